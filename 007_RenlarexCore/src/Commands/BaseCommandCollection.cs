@@ -1,0 +1,7 @@
+using System.Collections.ObjectModel;
+
+namespace Renlarex.Core.Commands
+{
+    public class BaseCommandCollection : ObservableCollection<BaseCommand>
+    { }
+}

@@ -1,0 +1,30 @@
+using System;
+
+namespace Renlarex.Core.IO.Internals
+{
+	/// <summary>
+	/// RESOURCETYPE_RESERVED is 3, which equals DISK | PRINT, although this enum is not marked
+	/// Flags.
+	/// </summary>
+	internal enum ResourceType
+	{
+		RESOURCETYPE_ANY = 0x00000000,
+		RESOURCETYPE_DISK = 0x00000001,
+		RESOURCETYPE_PRINT = 0x00000002,
+		RESOURCETYPE_RESERVED = 0x00000003
+	}
+
+	[Flags]
+	internal enum ResourceUsage
+	{
+		RESOURCEUSAGE_CONNECTABLE = 0x00000001,
+		RESOURCEUSAGE_CONTAINER = 0x00000002,
+		RESOURCEUSAGE_NOLOCALDEVICE = 0x00000004,
+		RESOURCEUSAGE_SIBLING = 0x00000008,
+		RESOURCEUSAGE_ATTACHED = 0x00000010,
+		/// <summary>
+		/// RESOURCEUSAGE_ALL is 19 (1 | 2 | 16). It leaves out NOLOCALDEVICE and SIBLING.
+		/// </summary>
+		RESOURCEUSAGE_ALL = (RESOURCEUSAGE_CONNECTABLE | RESOURCEUSAGE_CONTAINER | RESOURCEUSAGE_ATTACHED)
+	}
+}

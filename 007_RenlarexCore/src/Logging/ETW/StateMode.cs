@@ -1,0 +1,9 @@
+namespace Renlarex.Core.Logging.ETW
+{
+    public enum StateMode
+    { 
+        None,
+        Running,
+        Stopped
+    };
+}

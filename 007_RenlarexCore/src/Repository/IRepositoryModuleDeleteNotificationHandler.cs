@@ -1,0 +1,10 @@
+namespace Renlarex.Core.Repository
+{
+    /// <summary>
+    /// Told when a repository item is deleted.
+    /// </summary>
+    public interface IRepositoryModuleDeleteNotificationHandler
+	{
+		void NotifyDelete(IRepositoryItem item);
+	}
+}

@@ -1,0 +1,15 @@
+namespace Renlarex.OfficeLine.Data
+{
+    using System;
+
+    /// <summary>
+    /// Flags: both behaviours can be set together, giving 3.
+    /// </summary>
+    [Flags]
+    public enum GenericCommandBehaviour
+    {
+        None = 0,
+        EmptyStringsAllowed = 1,
+        NoQueryFilterRequired = 2,
+    }
+}

@@ -1,0 +1,11 @@
+namespace Renlarex.OfficeLine.Data
+{
+    /// <summary>
+    /// Input is 0, so an unset value means an input parameter.
+    /// </summary>
+    public enum GenericCommandParameterType
+    {
+        Input = 0,
+        Output,
+    }
+}

@@ -1,0 +1,12 @@
+namespace Renlarex.OfficeLine.Data
+{
+    /// <summary>
+    /// Current is 0, so it is the default position.
+    /// </summary>
+    public enum GenericRecordsetPositionType
+    {
+        Current = 0,
+        First,
+        Last,
+    }
+}

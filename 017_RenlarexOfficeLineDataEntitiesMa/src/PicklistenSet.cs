@@ -1,0 +1,92 @@
+using System;
+
+namespace Renlarex.OfficeLine.Data.Entities.Main
+{
+	/// <summary>
+	/// Represents database rows collectively.  Instances of this class exhibit behaviors exactly like those of the <see cref="EntitySet{TEntityItem}">EntitySet</see> class with respect to an entity type of <see cref="PicklistenItem"/>.
+	/// </summary>
+	[Serializable()]
+	public class PicklistenSet : EntitySet<PicklistenItem>
+	{
+		#region Instantiation
+
+		/// <summary>
+		/// Constructs a new instance of <see cref="PicklistenSet"/>.
+		/// </summary>
+		public PicklistenSet() : base()
+		{
+		}
+		#endregion
+
+		/// <summary>
+		/// Returns the type of instance represented by the object.
+		/// </summary>
+		/// <value>
+		/// Returns the type of <see cref="PicklistenItem"/>.
+		/// </value>
+		public override Type EntityType
+		{
+			get 
+			{
+				// This must name the item type, because the adapter builds set members from it.
+				return typeof(PicklistenItem);
+			}
+		}
+
+					/// <summary>
+		/// Fetches a <see cref="PicklistenSet"/> instance using an optional DataProvider, if supplied, when connecting to the database.
+		/// </summary>
+		/// <param name="adapter">Specifies the entity adapter to use when connecting the returned instance.</param>
+		/// <param name="mandant">Specifies the query parameter required for fetching the <see cref="PicklistenSet"/>.</param>
+		public static PicklistenSet Fetch(IEntityAdapter adapter, short mandant)
+		{
+			// This fetches every picking list of the client with committed reads only.
+			return Fetch(adapter, mandant, false);
+		}
+
+		/// <summary>
+		/// Fetches a <see cref="PicklistenSet"/> instance using an optional DataProvider, if supplied, when connecting to the database.
+		/// </summary>
+		/// <param name="adapter">Specifies the entity adapter to use when connecting the returned instance.</param>
+		/// <param name="mandant">Specifies the query parameter required for fetching the <see cref="PicklistenSet"/>.</param>
+		/// <param name="uncommittedSnapshot">Specifies that uncommitted changes from other transactions are to be included in the query results.  Sometimes referred to as &#x201C;dirty reads&#x201D;.</param>
+		public static PicklistenSet Fetch(IEntityAdapter adapter, short mandant, bool uncommittedSnapshot)
+		{
+			QueryParameterList parameters = new QueryParameterList();
+			parameters.UncommittedSnapshot = uncommittedSnapshot;
+			// This string is used as the column name in the query clause.
+			parameters.AddClauseParameter("Mandant", mandant);
+
+			return Fetch(adapter, parameters);
+		}
+		
+		/// <summary>
+		/// Fetches a <see cref="PicklistenSet"/> instance using an optional DataProvider, if supplied, when connecting to the database.
+		/// </summary>
+		/// <param name="adapter">Specifies the entity adapter to use when connecting the returned instance.</param>
+		/// <param name="parameters">Specifies the query parameters.</param>
+		/// <remarks>Returns an instance of <see cref="PicklistenSet"/> that contains <see cref="PicklistenItem"/> objects that match the search specified by <paramref name="parameters"/>.</remarks>
+		public static PicklistenSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
+		{
+			// This returns the set that the adapter produces for the parameters.
+			return adapter.Fetch<PicklistenSet>(parameters);
+		}
+
+		/// <summary>
+		/// Attempts to find a match within the set based on the supplied keys.
+		/// </summary>
+		/// <param name="pickID">Specifies the PickID key member to search for.</param>
+		/// <param name="mandant">Specifies the Mandant key member to search for.</param>
+		/// <returns>Returns the entity item instance that matches the specified keys, or null if no such matching item is found.</returns>
+		public PicklistenItem FindItem(int pickID, short mandant)
+		{
+			// This searches only the loaded items by PickID and Mandant and makes no database
+			// call.
+			Renlarex.Core.ComponentModel.PredicatePropertyCollection predicate = new Renlarex.Core.ComponentModel.PredicatePropertyCollection();
+			predicate.AddEquals("PickID", pickID);
+			predicate.AddEquals("Mandant", mandant);
+			return FindFirst(predicate);
+		}
+	}
+
+}

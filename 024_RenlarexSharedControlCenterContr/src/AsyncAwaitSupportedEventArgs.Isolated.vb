@@ -1,0 +1,3 @@
+Partial Public Class AsyncAwaitSupportedEventArgs
+    Inherits EventArgs
+End Class

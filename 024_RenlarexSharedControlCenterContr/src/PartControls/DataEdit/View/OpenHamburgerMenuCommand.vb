@@ -1,0 +1,10 @@
+Imports System.Windows.Input
+
+Namespace PartControls.DataEdit.View
+    Friend Class OpenHamburgerMenuCommand
+        ''' <summary>
+        ''' One shared instance, so every key and command binding matches the same command.
+        ''' </summary>
+        Public Shared OpenHamburgerMenu As RoutedCommand = New RoutedCommand()
+    End Class
+End Namespace

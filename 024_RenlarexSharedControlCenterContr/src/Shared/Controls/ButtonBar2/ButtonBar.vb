@@ -1,0 +1,4 @@
+Namespace [Shared].Controls.ButtonBar2
+Partial Friend Class ButtonBar
+End Class
+End Namespace

@@ -1,0 +1,32 @@
+Imports System.Windows
+
+Namespace [Shared].Hooks.Erfassung
+Partial Class TitleDetail
+
+    Private Sub ListViewSizeChanged(sender As Object, e As SizeChangedEventArgs)
+        If TypeOf sender Is Controls.ListView Then
+            Dim listView = DirectCast(sender, Controls.ListView)
+            Dim listViewWidth As Double = listView.ActualWidth
+            ' Widths are set only above 70, so they never go negative; a 300-wide list gives each
+            ' text block 230.
+            If (listViewWidth > 70) Then
+                AnzeigeA0Matchcode.Width = listViewWidth - 70
+                AnzeigeBelegnummer.Width = listViewWidth - 70
+                AnzeigeVorgangsnummer.Width = listViewWidth - 70
+            End If
+        End If
+    End Sub
+
+    Private Sub OnDataContextChanged(sender As Object, e As DependencyPropertyChangedEventArgs)
+        Dim dataEditPartVm = TryCast(e.NewValue, PartControls.DataEdit.View.DataEditPartViewModel)
+        If dataEditPartVm IsNot Nothing AndAlso dataEditPartVm.HookName = "Erfassung" Then
+            TitleDetailHook.Visibility = Windows.Visibility.Visible
+        Else
+            ' With another hook or no view model, the list keeps its Collapsed default from XAML
+            ' and gets zero width.
+            TitleDetailHook.Width = 0
+        End If
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,13 @@
+namespace Renlarex.Shared.ControlCenter.Export
+{
+    /// <summary>
+    /// Chooses the output target for Export and QuickExport.
+    /// </summary>
+    public enum ExportDestination
+    {
+        Printer,
+        Csv,
+        Pdf,
+        Email
+    }
+}

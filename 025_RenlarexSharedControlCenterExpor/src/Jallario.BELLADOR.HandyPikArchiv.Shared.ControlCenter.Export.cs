@@ -1,0 +1,53 @@
+using System.Drawing;
+using Renlarex.Shared.ControlCenter.Export.Properties;
+
+namespace Renlarex.Shared.ControlCenter.Export
+{
+    public enum TrafficLightColor
+    {
+        Red,
+        Yellow,
+        Green
+    }
+
+    public enum TrafficLightType
+    {
+        /// <summary>
+        /// Disabled shows neither a value nor a colour.
+        /// </summary>
+        Disabled,       //kein Wert oder Farbe
+        BeforeValue,    //Ampel vor dem Wert
+        AfterValue,     //Ampel nach dem Wert
+        AsValue,        //Ampel als Wert (ersetzt den Wert)
+        ColoredValue    //Color des Wertes ist die Ampelfarbe
+    }
+
+    public enum WertelistenType
+    {
+        WerteListeUndDiagramm,
+        NurDiagramm,
+        NurWerteListe
+    }
+
+    public enum PageNumberFormat
+    {
+        /// <summary>
+        /// Starts at 1, so the default 0 is not a valid format.
+        /// </summary>
+        SeiteN = 1,
+        SeiteNvonM = 2
+    }
+
+    public enum ColumnType
+    {
+        /// <summary>
+        /// Starts at 1, so the default 0 means no type.
+        /// </summary>
+        Boolean = 1,
+        Integer = 2,
+        Decimal = 3,
+        Date = 4,
+        String = 5,
+        Image = 6
+    }
+}

@@ -1,0 +1,204 @@
+using JetBrains.Annotations;
+using Renlarex.Core.Data;
+using Renlarex.Shared.RealTimeData.Common.Exceptions;
+using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
+using System;
+using System.Collections.Generic;
+
+namespace Renlarex.Shared.RealTimeData.Common
+{
+    /// <summary>
+    ///   Data structure class for a link part's link field.
+    /// </summary>
+    [Serializable]
+    [MetadataType]
+    public class LinkPartLinkField : FieldElement
+    {
+        /// <summary>
+        ///   Number of default values used internally.
+        /// </summary>
+        private const int DefaultValuesCount = 6;
+
+        /// <summary>
+        ///   Default constructor.
+        /// </summary>
+        public LinkPartLinkField()
+            : this(0, 0)
+        {
+        }
+
+        /// <summary>
+        ///   Constructor which sets data capacity.
+        /// </summary>
+        /// <param name="capacity"> Capacity of the values collection. </param>
+        /// <param name="childrenCapacity"> Capacit of the childern collection. </param>
+        public LinkPartLinkField(int capacity, int childrenCapacity)
+            : base(capacity + DefaultValuesCount, childrenCapacity)
+        {
+            // As with ListPartField, only these constructors seed the defaults; the container
+            // constructor keeps stored values.
+            Initialize();
+        }
+
+        /// <param name="container"> Container that contains the property data. </param>
+        public LinkPartLinkField(IDataContainerElement container)
+            : base(container)
+        {
+        }
+
+        private void Initialize()
+        {
+            // Set defaults for values. These values will be removed when they do not match the default anymore.
+            Fill(PropertyName.Type, (short)0);
+            Fill(PropertyName.FilterIndex, (short)0);
+            Fill(PropertyName.TrafficLight, Enumerations.TrafficLightType.Disabled);
+            Fill(PropertyName.TrafficLightValuation, Enumerations.TrafficLightValuation.BigRed);
+            Fill(PropertyName.IsTrafficLightLimitGreenInclusive, true);
+            Fill(PropertyName.IsTrafficLightLimitYellowInclusive, true);
+        }
+
+        [MetadataProperty(DefaultValue = 0)]
+        public short Type
+        {
+            get
+            {
+                return GetValue<short>(PropertyName.Type);
+            }
+            set
+            {
+                this[PropertyName.Type] = value;
+            }
+        }
+
+        /// <summary>
+        ///   filter index. 
+        /// </summary>
+        [MetadataProperty(DefaultValue = 0)]
+        public short FilterIndex
+        {
+            get
+            {
+                return GetValue<short>(PropertyName.FilterIndex);
+            }
+            set
+            {
+                this[PropertyName.FilterIndex] = value;
+            }
+        }
+
+        /// <summary>
+        ///   Validates all properties. Thereby all mandatory properties are required.
+        /// </summary>
+        public override void Validate()
+        {
+            Validate(PropertyName.Name);
+            Validate(PropertyName.Type);
+            Validate(PropertyName.FilterIndex);
+            Validate(PropertyName.TrafficLight);
+            Validate(PropertyName.TrafficLightValuation);
+        }
+
+        public override SortedList<string, ValidationException> EvalValidate()
+        {
+            var errors = base.EvalValidate();
+
+            EvalValidate(errors, PropertyName.Name);
+            EvalValidate(errors, PropertyName.Type);
+            EvalValidate(errors, PropertyName.FilterIndex);
+            EvalValidate(errors, PropertyName.TrafficLight);
+            EvalValidate(errors, PropertyName.TrafficLightValuation);
+
+            return errors;
+        }
+
+        /// <summary>
+        ///   Validates the property of the list part field given as parameter.
+        /// </summary>
+        /// <param name="propertyName"> Name of the property to validate. </param>
+        public override void Validate(string propertyName)
+        {
+            base.Validate(propertyName);
+
+            switch (propertyName)
+            {
+                case PropertyName.Type:
+                    // A zero type counts as missing, so the FilterIndex branches that test Type ==
+                    // 0 are only reached when Validate(FilterIndex) is called on its own, as
+                    // Validate() stops at the Type check.
+                    if (Type == 0)
+                    {
+                        throw new ValidationNullException(PropertyName.Type);
+                    }
+
+                    // less-equals: list-column, actions, progress
+                    // greater-equals: nested part types
+                    // always equals: list part type 99
+                    ValidationHelper.ValidateRange(PropertyName.Type, Type, -1, 99);
+                    break;
+
+                case PropertyName.FilterIndex:
+                    // A link with a type must leave FilterIndex at 0; only a type of 0 uses the
+                    // filter index, and then it must be between 1 and 9.
+                    if (Type != 0 && FilterIndex != 0)
+                    {
+                        throw new ValidationException(PropertyName.FilterIndex, FilterIndex, Properties.Resources.Error_ValueHasToBeZeroFormat(propertyName));
+                    }
+
+                    if (Type == 0)
+                    {
+                        ValidationHelper.ValidateRange(PropertyName.FilterIndex, FilterIndex, 1, 9);
+                    }
+
+                    break;
+
+                case PropertyName.TrafficLight:
+                    // Link fields accept only the Disabled and AfterValue styles, so
+                    // AsCellBackground and any other style are rejected here.
+                    if (TrafficLight != Enumerations.TrafficLightType.Disabled
+                        && TrafficLight != Enumerations.TrafficLightType.AfterValue)
+                    {
+                        throw new ValidationException(PropertyName.TrafficLight, TrafficLight, Properties.Resources.Error_PropertyValueCanOnlyBeXorYFormat(propertyName, "'Disabled (0)'", "'AfterValue (2)'"));
+                    }
+
+                    break;
+
+                case PropertyName.TrafficLightValuation:
+                    if (TrafficLight > Enumerations.TrafficLightType.Disabled && TrafficLightValuation == Enumerations.TrafficLightValuation.Undefined)
+                    {
+                        throw new ValidationNullException(PropertyName.TrafficLightValuation);
+                    }
+
+                    break;
+            }
+        }
+
+        /// <inheritdoc />
+        public override string ToString()
+        {
+            return string.Format("LinkPartLinkField: Name={0}", Name);
+        }
+    }
+
+    /// <summary>
+    ///   Dynamic list data structure class for all belonging link part fields.
+    /// </summary>
+    [Serializable]
+    public class LinkPartLinkFields : DataContainerSet<LinkPartLinkField>
+    {
+        public LinkPartLinkFields()
+        {
+        }
+
+        /// <param name="element"> Element that contains the properties. </param>
+        public LinkPartLinkFields(IDataContainerElement element)
+            : base(element)
+        {
+        }
+
+        /// <inheritdoc />
+        public override string ToString()
+        {
+            return string.Format("LinkPartLinkFields: Count={0}", Count);
+        }
+    }
+}

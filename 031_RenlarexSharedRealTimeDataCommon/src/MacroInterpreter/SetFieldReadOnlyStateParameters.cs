@@ -1,0 +1,32 @@
+using Renlarex.Shared.RealTimeData.Common.MacroInterpreter;
+
+namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
+{
+	/// <summary>
+	/// State, subform and field name for switching a field's read-only state.
+	/// </summary>
+	public class SetFieldReadOnlyStateParameters : MacroParametersBase
+	{
+		private bool _state;
+		public bool State
+		{
+			get { return _state; }
+			set { _state = value; }
+		}
+
+		private string _subForm;
+		public string SubForm
+		{
+			get { return _subForm; }
+			set { _subForm = value; }
+		}
+
+		private string _fieldName;
+		public string FieldName
+		{
+			get { return _fieldName; }
+			set { _fieldName = value; }
+		}
+
+	}
+}

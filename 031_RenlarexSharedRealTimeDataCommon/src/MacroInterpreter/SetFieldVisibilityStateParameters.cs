@@ -1,0 +1,52 @@
+namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
+{
+	/// <summary>
+	/// Parameters for SetFieldVisibleState
+	/// </summary>
+	public class SetFieldVisibilityStateParameters : MacroParametersBase
+	{
+        #region Variables
+
+        /// <summary>
+        /// Target visibility for the field, applied to FieldName within SubForm.
+        /// </summary>
+        private bool _state;
+        private string _subForm;
+        private string _fieldName;
+
+        #endregion
+
+        #region Properties
+
+        /// <summary>
+        /// Gets Or Sets The State Key.
+        /// </summary>
+        public bool State 
+        {
+            get => _state;
+            set => _state = value;
+        }
+
+        /// <summary>
+        /// Gets or sets the subForm.
+        /// </summary>
+        /// <value>The subForm.</value>
+        public string SubForm
+        {
+            // Sub-form that holds the field. SubForm and FieldName together locate the target.
+            get => _subForm;
+            set => _subForm = value;
+        }
+
+        /// <summary>
+        /// Gets or sets the name of the field.
+        /// </summary>
+        /// <value>The name of the field.</value>
+        public string FieldName
+        {
+            get => _fieldName;
+            set => _fieldName = value;
+        }
+        #endregion
+    }
+}
