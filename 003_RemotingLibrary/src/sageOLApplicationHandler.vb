@@ -108,10 +108,10 @@ Public Class sageOLApplicationHandler
     End Function
 
     Public Shared Function GetAssemblyPath() As String
-        ' CodeBase is a file URI, so the combined path is turned back into a local path by
-        ' Uri.LocalPath.
-        Dim uriPath As New System.Uri(IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.CodeBase), "PriveTor.exe"))
-        Return uriPath.LocalPath
+        ' CodeBase is a file URI, so it is turned into a local path before PriveTor.exe is
+        ' combined with its folder.
+        Dim uriPath As New System.Uri(System.Reflection.Assembly.GetExecutingAssembly.CodeBase)
+        Return IO.Path.Combine(IO.Path.GetDirectoryName(uriPath.LocalPath), "PriveTor.exe")
     End Function
 
     Public Shared Function GetAssemblyFolder() As String

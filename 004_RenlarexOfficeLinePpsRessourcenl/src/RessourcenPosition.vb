@@ -1219,7 +1219,7 @@ Public Class RessourcenPosition
             If comeFrom = "AG" Then
                 sqlString = "SELECT Artikelnummer, AuspraegungID,TransportzeitFremd,TransportZeitFremdText,StueckzeitFremd," _
                     & "StueckzeitFremdText,Lieferant,Bezeichnung1,Bezeichnung2,Dimensionstext " _
-                    & "FROM KHKPPSArbeitsgaenge " _
+                    & "FROM ELBELORPPSArbeitsgaenge " _
                     & "WHERE Mandant = " & Mandant.Id _
                     & " AND Arbeitsgangnummer = " & SqlStrings.ToSqlString(_arbeitsgangNummer)
                 Using arbeitsgaengeFremdReader As IGenericReader = Mandant.MainDevice.GenericConnection.CreateSqlStringCommand(sqlString).ExecuteReader
@@ -1260,7 +1260,7 @@ Public Class RessourcenPosition
             If _ressourceNummer <> String.Empty Then
 
                 sqlString = "SELECT Lagermengeneinheit, DezimalstellenLager, Matchcode " _
-                          & "FROM ELBELORArtikel WITH(ReadUncommitted) " _
+                          & "FROM KHKArtikel WITH(ReadUncommitted) " _
                           & "WHERE Mandant = " & Mandant.Id _
                           & " AND Artikelnummer = " & SqlStrings.ToSqlString(_ressourceNummer)
                 Using articleReader As IGenericReader = Mandant.MainDevice.GenericConnection.CreateSqlStringCommand(sqlString).ExecuteReader
@@ -1679,7 +1679,7 @@ Public Class RessourcenPosition
                 textBuilder.Append(" AND KtoArt = 'K' AND Kto = ")
                 textBuilder.Append(SqlStrings.ToSqlString(positionenReader.GetString("Fremdfertiger")))
 
-                FremdfertigerMatchcode = ConversionHelper.ToString(Mandant.MainDevice.Lookup.GetValue("Matchcode", "ELBELORKontokorrent", textBuilder.ToString, String.Empty))
+                FremdfertigerMatchcode = ConversionHelper.ToString(Mandant.MainDevice.Lookup.GetValue("Matchcode", "KHKKontokorrent", textBuilder.ToString, String.Empty))
             End If
             FremdfertigerBezeichnung = _matchcode
             If Not Info.IsNullOrEmpty(_auspraegungsHandle) Then
@@ -1746,15 +1746,15 @@ Public Class RessourcenPosition
             sqlString = "SELECT * "
             Select Case ressourceTypArbeitsgang
                 Case 2
-                    sqlString &= " FROM ELBELORPpsKapGruppen WITH(ReadUncommitted) " _
+                    sqlString &= " FROM KHKPpsKapGruppen WITH(ReadUncommitted) " _
                                 & "WHERE Mandant = " & Mandant.Id _
                                 & " AND KapGruppe = " & SqlStrings.ToSqlString(ressourceNummerArbeitsgang)
                 Case 3
-                    sqlString &= " FROM ELBELORMitarbeiter WITH(ReadUncommitted) " _
+                    sqlString &= " FROM KHKMitarbeiter WITH(ReadUncommitted) " _
                                 & "WHERE Mandant = " & Mandant.Id _
                                 & " AND Nummer = " & SqlStrings.ToSqlString(ressourceNummerArbeitsgang)
                 Case Else 'Arbeitsplatz
-                    sqlString &= " FROM ELBELORPpsArbeitsplaetze WITH(ReadUncommitted) " _
+                    sqlString &= " FROM KHKPpsArbeitsplaetze WITH(ReadUncommitted) " _
                                & "WHERE Mandant = " & Mandant.Id _
                                & " AND Arbeitsplatznummer = " & SqlStrings.ToSqlString(ressourceNummerArbeitsgang)
             End Select
@@ -1891,7 +1891,7 @@ Public Class RessourcenPosition
                 ' The column list here and the values list built below must stay in the same
                 ' order and count. Custom fields are appended to both lists in one loop so
                 ' they stay paired.
-                cmdString.Append("INSERT INTO ELBELORPpsRessourcenPositionen(" _
+                cmdString.Append("INSERT INTO KHKPpsRessourcenPositionen(" _
                 & "Mandant, " _
                 & "Artikelnummer, " _
                 & "Variante, " _
@@ -2139,7 +2139,7 @@ Public Class RessourcenPosition
                 ' be moved to another header or document line by saving it.
                 cmdString = New Text.StringBuilder(512)
 
-                cmdString.Append("UPDATE ELBELORPpsRessourcenPositionen SET Position = ")
+                cmdString.Append("UPDATE KHKPpsRessourcenPositionen SET Position = ")
                 cmdString.Append(Me.Position)
                 cmdString.Append(",AuspraegungID = ")
                 cmdString.Append(_auspraegungsHandle)
@@ -2356,7 +2356,7 @@ Public Class RessourcenPosition
             _arbeitsgangPositionen = New RessourcenArbeitsgangPositionCollection
 
             sqlString = "SELECT * " _
-                      & "FROM ELBELORPpsRessourcenAGPositionen With(ReadUncommitted) " _
+                      & "FROM KHKPpsRessourcenAGPositionen With(ReadUncommitted) " _
                       & "WHERE Mandant=" & Mandant.Id _
                       & " AND BelPosID=" & _belegPositionsHandle _
                       & " ORDER BY Position"
@@ -2410,8 +2410,8 @@ Public Class RessourcenPosition
                 auspraegungsHandle = 0
             End If
 
-            textBuilder.Append("SELECT * FROM ELBELORArtikel AS Art WITH(ReadUncommitted)" _
-                               & " INNER JOIN ELBELORArtikelVarianten AS Var WITH(ReadUncommitted)" _
+            textBuilder.Append("SELECT * FROM KHKArtikel AS Art WITH(ReadUncommitted)" _
+                               & " INNER JOIN KHKArtikelVarianten AS Var WITH(ReadUncommitted)" _
                                & " ON Art.Artikelnummer = Var.Artikelnummer AND Art.Mandant = Var.Mandant")
             textBuilder.Append(" WHERE Art.Artikelnummer = ")
             textBuilder.Append(SqlStrings.ToSqlString(ressourceNummer))
@@ -2480,7 +2480,7 @@ Public Class RessourcenPosition
                     ' The quantity calculation is stored as the description of the group that
                     ' the article's MengenberechnungVK refers to, or as empty when no group
                     ' matches.
-                    _mengeBerechnung = ConversionHelper.ToString(Mandant.MainDevice.Lookup.GetValue("Bezeichnung", "ELBELORGruppen", "Typ=40002 AND Gruppe = " & SqlStrings.ToSqlString(materialReader("MengenberechnungVK")), String.Empty))
+                    _mengeBerechnung = ConversionHelper.ToString(Mandant.MainDevice.Lookup.GetValue("Bezeichnung", "KHKGruppen", "Typ=40002 AND Gruppe = " & SqlStrings.ToSqlString(materialReader("MengenberechnungVK")), String.Empty))
                     _mengeDimensionen = String.Empty
 
                 End If
@@ -2493,7 +2493,7 @@ Public Class RessourcenPosition
             textBuilder.Append(SqlStrings.ToSqlString(ressourceNummer))
             textBuilder.Append(" AND AuspraegungId = ")
             textBuilder.Append(auspraegungsHandle)
-            _formelHandle = ConversionHelper.ToString(Mandant.MainDevice.Lookup.GetValue("FormelId", "ELBELORArtikelVarianten", textBuilder.ToString, String.Empty))
+            _formelHandle = ConversionHelper.ToString(Mandant.MainDevice.Lookup.GetValue("FormelId", "KHKArtikelVarianten", textBuilder.ToString, String.Empty))
 
             returnValue = True
 
@@ -2639,7 +2639,7 @@ Public Class RessourcenPosition
         Dim textBuilder As New Text.StringBuilder(128)
 
         Try
-            textBuilder.Append("SELECT * FROM ELBELORPpsWerkzeuge WITH(ReadUncommitted)" _
+            textBuilder.Append("SELECT * FROM KHKPpsWerkzeuge WITH(ReadUncommitted)" _
                                & " WHERE Mandant = ")
             textBuilder.Append(Mandant.Id)
             textBuilder.Append(" AND Werkzeugnummer = ")
@@ -2735,7 +2735,7 @@ Public Class RessourcenPosition
 
                     If arbeitsgangPosition.IsNew = False Then
                         ' Die Position ist geändert
-                        _isNew = Not Mandant.MainDevice.Lookup.RowExists("BelAGPosID", "ELBELORPpsRessourcenAGPositionen", "Mandant = " & Mandant.Id & " AND BelAgPosID = " & arbeitsgangPosition.BelegArbeitsgangPositionsHandle)
+                        _isNew = Not Mandant.MainDevice.Lookup.RowExists("BelAGPosID", "KHKPpsRessourcenAGPositionen", "Mandant = " & Mandant.Id & " AND BelAgPosID = " & arbeitsgangPosition.BelegArbeitsgangPositionsHandle)
                     End If
 
                     'Position mit index+1
@@ -2773,7 +2773,7 @@ Public Class RessourcenPosition
                     ' and one for 57.
                     textBuilder = New Text.StringBuilder(64)
 
-                    textBuilder.Append("DELETE FROM ELBELORPpsRessourcenAgPositionen" _
+                    textBuilder.Append("DELETE FROM KHKPpsRessourcenAgPositionen" _
                                        & " WHERE Mandant = ")
                     textBuilder.Append(Mandant.Id)
                     textBuilder.Append(" AND BelAgPosID = ")

@@ -8,7 +8,6 @@ namespace Renlarex.OfficeLine.Data {
 
     using Connection = ADODB.Connection;
     using ConnectionState = System.Data.ConnectionState;
-    using Logger = Renlarex.OfficeLine.Data.Diagnostics.Trace;
     using Microsoft.Practices.TransientFaultHandling;
     using Renlarex.Core.Tools;
 

@@ -6,9 +6,7 @@ using System.Globalization;
 using System.Text.RegularExpressions;
 using Microsoft.Practices.TransientFaultHandling;
 using Renlarex.OfficeLine.Data.Configuration;
-using Renlarex.OfficeLine.Data.Diagnostics;
 using Renlarex.OfficeLine.Data.Properties;
-using Logger = Renlarex.OfficeLine.Data.Diagnostics.Trace;
 
 namespace Renlarex.OfficeLine.Data {
     /// <summary>

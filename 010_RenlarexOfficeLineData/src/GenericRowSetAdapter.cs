@@ -1,7 +1,6 @@
 using System;
 using System.Globalization;
 using Renlarex.OfficeLine.Data.Schema;
-using Renlarex.Shared.Core.Utilities;
 
 namespace Renlarex.OfficeLine.Data
 {

@@ -2,7 +2,6 @@ using System;
 using System.Data.SqlClient;
 using System.Text;
 
-using Renlarex.OfficeLine.Contracts.Data;
 using Renlarex.OfficeLine.Data.Schema;
 
 namespace Renlarex.OfficeLine.Data

@@ -182,7 +182,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 			// Only the key fields are set on the temporary record, since the delete needs nothing
 			// more to find the row.
 			USysExcelExportItem entity = new USysExcelExportItem(reportName, reportMode, fieldID);
-			DeleteResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			// Failure is returned as false rather than thrown, so a missing row and a refused
 			// delete look the same to the caller.
 			return result.IsSucceeded;

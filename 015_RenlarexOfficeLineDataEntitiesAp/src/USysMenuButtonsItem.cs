@@ -586,7 +586,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 		{
 			// A record with only the key set is enough for the adapter to find the row to delete.
 			USysMenuButtonsItem entity = new USysMenuButtonsItem(menuID);
-			DeleteResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			// Returns false instead of throwing when the delete does not succeed.
 			return result.IsSucceeded;
 		}

@@ -430,7 +430,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 		{
 			// Only the key is set on the temporary record used for the delete.
 			USysMenuItem entity = new USysMenuItem(name);
-			DeleteResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			// Failure comes back as false, not as an exception.
 			return result.IsSucceeded;
 		}

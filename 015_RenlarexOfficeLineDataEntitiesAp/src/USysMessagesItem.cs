@@ -189,7 +189,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 		{
 			// Only the key is needed to find the row for the delete.
 			USysMessagesItem entity = new USysMessagesItem(iD);
-			DeleteResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			// Returns false rather than throwing when the delete fails.
 			return result.IsSucceeded;
 		}

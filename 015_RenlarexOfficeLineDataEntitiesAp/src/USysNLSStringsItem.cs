@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.Core.ComponentModel;
 using Renlarex.Core.Logging;
-using Renlarex.Core.Validation;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Application

@@ -1,7 +1,6 @@
 using System;
 using Renlarex.Core.Collections;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Validation;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Application

@@ -4,7 +4,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 	using System.Text;
 	using Renlarex.OfficeLine.Data.Entities.Application.DataFactories;
 	using Renlarex.Core.ComponentModel;
-	using Renlarex.OfficeLine.ComponentModel;
 
 	/// <summary>
 	/// Record of the daily tips table, keyed by ID alone. Fields are read and written by name

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Data.SqlTypes;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.CompilerServices;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Global

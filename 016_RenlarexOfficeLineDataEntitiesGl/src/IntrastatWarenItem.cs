@@ -3,9 +3,7 @@ using System.ComponentModel;
 using System.Data.SqlTypes;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.CompilerServices;
 using Renlarex.Core;
-using Renlarex.Core.Localization;
 
 namespace Renlarex.OfficeLine.Data.Entities.Global
 {

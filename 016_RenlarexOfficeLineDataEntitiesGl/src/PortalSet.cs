@@ -2,7 +2,6 @@ using System;
 using System.Data.SqlTypes;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.CompilerServices;
 
 namespace Renlarex.OfficeLine.Data.Entities.Global
 {

@@ -5,9 +5,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System.Text;
 
 	using Renlarex.Core.ComponentModel;
-	using Renlarex.Core.ComponentModel.Converters;
 	using Renlarex.Core.Resources;
-	using Renlarex.OfficeLine.Core.Resources;
 	using Renlarex.OfficeLine.Data;
 
 

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Reporting;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main {
 

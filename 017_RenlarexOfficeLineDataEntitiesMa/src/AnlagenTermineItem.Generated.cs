@@ -4,7 +4,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System.ComponentModel; 
 	using System.Security.Cryptography; 
 	
-	using Generation; 
 	
 	using Renlarex.Core.ComponentModel; 
 	using Renlarex.OfficeLine.Data;

@@ -3,7 +3,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System; 
 	using System.Security.Cryptography; 
 
-	using Generation; 
 	
 	using Renlarex.Core.ComponentModel; 
 	using Renlarex.OfficeLine.Data;

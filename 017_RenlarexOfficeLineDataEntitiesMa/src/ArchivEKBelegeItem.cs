@@ -1,9 +1,6 @@
 using System;
-using Renlarex.Util.GeneratorTools;
-using Renlarex.Util;
 using Renlarex.OfficeLine.Data;
 using System.ComponentModel;
-using Renlarex.OfficeLine.Globalization;
 
 
 

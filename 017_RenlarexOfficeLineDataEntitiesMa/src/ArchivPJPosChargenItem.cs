@@ -2,8 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Entities.General;
-using Renlarex.Core.Reporting.Expressions;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main {
     /// <summary>

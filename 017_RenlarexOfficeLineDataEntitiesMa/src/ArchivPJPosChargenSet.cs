@@ -1,6 +1,5 @@
 using System;
 
-using Renlarex.OfficeLine.Data.Entities.General;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main {
     /// <summary>

@@ -4,7 +4,6 @@ using System.Diagnostics.CodeAnalysis;
 using Renlarex.Core.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Build;
 using Renlarex.OfficeLine.Data.Entities;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

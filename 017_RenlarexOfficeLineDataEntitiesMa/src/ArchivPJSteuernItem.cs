@@ -5,7 +5,6 @@ using System.ComponentModel;
 using Renlarex.Core.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Build;
 using Renlarex.OfficeLine.Data.Entities;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -2,7 +2,6 @@ using System;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
 using System.Xml.Serialization;
-using Renlarex.Shared.Core;
 using System.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main {

@@ -5,9 +5,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
   using Renlarex.Core;
   using Renlarex.Core.IO;
   using Renlarex.Core.ComponentModel;
-  using Renlarex.Core.Specification;
   using Renlarex.OfficeLine.Data;
-  using Renlarex.OfficeLine.Data.Specification;
 
 
   /// <summary>

@@ -4,7 +4,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
   using Renlarex.Core;
   using Renlarex.OfficeLine.Data;
   using Renlarex.Core.IO;
-  using Renlarex.OfficeLine.Data.Specification;
   using Renlarex.Core.ComponentModel;
 
   /// <summary>

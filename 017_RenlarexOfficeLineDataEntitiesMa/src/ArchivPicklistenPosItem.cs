@@ -5,9 +5,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
   using Renlarex.Core;
   using Renlarex.Core.IO;
   using Renlarex.Core.ComponentModel;
-  using Renlarex.Core.Specification;
   using Renlarex.OfficeLine.Data;
-  using Renlarex.OfficeLine.Data.Specification;
 
 
   /// <summary>
@@ -527,7 +525,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     {
       // A line that is not yet stored can have no stored children, so an empty set is returned and
       // no query runs. That empty set is also what gets cached.
-      if(this.State == EntityDataState.Inserted)
+      if(this.State == EntityDataState.New)
         return new ArchivPicklistenPosChargenSet();
 
       // This loads by the line key alone, so the result holds every batch of this line, for
@@ -539,7 +537,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     {
       // A line that is only inserted has no stored withdrawals, so this returns an empty set and
       // skips the query.
-      if(this.State == EntityDataState.Inserted)
+      if(this.State == EntityDataState.New)
         return new ArchivPicklistenPosFLifoSet();
 
       return ArchivPicklistenPosFLifoSet.Fetch(this.Adapter, this.AenderungsNr, this.PickPosID, this.Mandant, false);
@@ -549,7 +547,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     {
       // A line that is only inserted has no stored serial numbers, so this returns an empty set
       // and skips the query.
-      if(this.State == EntityDataState.Inserted)
+      if(this.State == EntityDataState.New)
         return new ArchivPicklistenPosSerienNrSet();
 
       return ArchivPicklistenPosSerienNrSet.Fetch(this.Adapter, this.AenderungsNr, this.PickPosID, this.Mandant, false);

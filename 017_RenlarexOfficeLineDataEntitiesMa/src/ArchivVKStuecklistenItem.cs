@@ -2,8 +2,6 @@ using System;
 using System.Text;
 using Renlarex.OfficeLine.Data;
 using System.ComponentModel;
-using Renlarex.OfficeLine.Data.Misc;
-using Renlarex.Core.CrossCutting.Rule;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

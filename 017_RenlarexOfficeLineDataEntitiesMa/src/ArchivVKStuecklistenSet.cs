@@ -1,8 +1,6 @@
 using System;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core;
-using Renlarex.OfficeLine.Data.Misc;
-using Renlarex.Core.CrossCutting.Rule;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data.Entities;
 

@@ -4,7 +4,6 @@ using System.ComponentModel;
 
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Utilities;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main {
     /// <summary>

@@ -3,7 +3,6 @@ using System.Data.SqlClient;
 
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Utilities;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main {
     /// <summary>

@@ -5,9 +5,7 @@ using System.Data;
 using System.Text; 
 
 using Renlarex.OfficeLine.Shared;
-using Renlarex.OfficeLine.Shared.Data;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Shared.Security;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

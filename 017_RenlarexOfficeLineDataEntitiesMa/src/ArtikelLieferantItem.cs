@@ -543,8 +543,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <returns>Returns a ArtikelLieferantPreiseSet with all the ArtikelLieferantPreiseItem items related to the current item.</returns>
 		public ArtikelLieferantPreiseSet GetRelatedArtikelLieferantPreise()
 		{
-			// An item in Unknown state gets an empty set instead of a database query.
-			if (State == EntityDataState.Unknown)
+			// An item in New state gets an empty set instead of a database query.
+			if (State == EntityDataState.New)
 				return new ArtikelLieferantPreiseSet();
 			// Children are fetched by this item's full four-field key and read committed data
 			// only.
@@ -559,8 +559,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <returns>Returns a ArtikelLieferantRabatteSet with all the ArtikelLieferantRabatteItem items related to the current item.</returns>
 		public ArtikelLieferantRabatteSet GetRelatedArtikelLieferantRabatte()
 		{
-			// As with prices, an item in Unknown state gets an empty set without a query.
-			if (State == EntityDataState.Unknown)
+			// As with prices, an item in New state gets an empty set without a query.
+			if (State == EntityDataState.New)
 				return new ArtikelLieferantRabatteSet();
 			return ArtikelLieferantRabatteSet.Fetch(Adapter, Lieferant, Artikelnummer, Mandant, AuspraegungID, false);
 		}

@@ -1,7 +1,6 @@
 using System;
 using Renlarex.OfficeLine.Data;
 using System.ComponentModel;
-using Renlarex.Shared.Core;
 								
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {        
@@ -1468,7 +1467,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public static bool Delete(IEntityAdapter adapter, string artikelnummer, short mandant, int auspraegungID)
 		{
 			ArtikelVariantenItem item = new ArtikelVariantenItem(artikelnummer, mandant, auspraegungID);
-			EntityItemLock itemlock = adapter.TryDelete(item);
+			var itemlock = adapter.TryDelete(item);
 			return itemlock.IsSucceeded;
 		}
 		

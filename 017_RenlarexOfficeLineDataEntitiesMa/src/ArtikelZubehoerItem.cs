@@ -332,7 +332,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// A newly added accessory has no stored tiers yet, so an empty set is returned instead
 			// of querying.
-			if (this.State == EntityDataState.Added)
+			if (this.State == EntityDataState.New)
 				return new ArtikelZubehoerStaffelSet();
 			return ArtikelZubehoerStaffelSet.Fetch(this.Adapter, ZubehoerID, Mandant, false);
 		}

@@ -3,7 +3,6 @@ using System;
 using System.Data;
 using System.ComponentModel;
 
-using Renlarex.Core.DataAccess;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
 

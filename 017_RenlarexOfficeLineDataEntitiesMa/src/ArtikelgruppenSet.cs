@@ -1,6 +1,5 @@
 using System;
 
-using Renlarex.Core.DataAccess;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
 

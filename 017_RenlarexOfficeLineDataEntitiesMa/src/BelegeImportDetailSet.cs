@@ -1,6 +1,5 @@
 using System;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Expressions;
 using Renlarex.Core.ComponentModel;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -2,7 +2,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	using System;
 	using System.ComponentModel;
-	using Runtime.Serialization;
 
 	/// <summary>
 	/// One distribution booking line keyed by ID. Unlike the BG and plain variants, this record

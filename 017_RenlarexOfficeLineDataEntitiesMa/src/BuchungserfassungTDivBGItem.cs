@@ -2,7 +2,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	using System;
 	using System.ComponentModel;
-	using Runtime.Serialization;
 	
 
 	/// <summary>

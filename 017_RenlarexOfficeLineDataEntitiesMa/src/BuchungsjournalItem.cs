@@ -916,7 +916,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
             item.ID = iD;
             // Failure is reported through the Result rather than thrown, so a missing row or a
             // refused delete both come back as false and the caller cannot tell them apart.
-            Result result = adapter.TryDelete(item);
+            var result = adapter.TryDelete(item);
             return result.IsSucceeded;
         }
         #endregion //Object_Data_Provider

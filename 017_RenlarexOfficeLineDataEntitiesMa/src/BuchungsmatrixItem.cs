@@ -438,7 +438,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
             BuchungsmatrixItem item = new BuchungsmatrixItem(sollKto, sollArt, habenKto, habenArt, opEingabe, saldovortrag);
             // Failure comes back in the Result rather than as an exception, so this returns false
             // for both a missing row and a refused delete.
-            Result result = adapter.TryDelete(item);
+            var result = adapter.TryDelete(item);
             return result.IsSucceeded;
         }
         #endregion //Object_Data_Provider

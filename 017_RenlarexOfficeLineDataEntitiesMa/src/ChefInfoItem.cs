@@ -1,7 +1,6 @@
 using System;
 using System.Xml.Serialization;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Adapters.Main;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

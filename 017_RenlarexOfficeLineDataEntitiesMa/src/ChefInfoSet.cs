@@ -3,7 +3,6 @@ using System.ComponentModel.Design.Serialization;
 using System.Xml.Serialization;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
-using Renlarex.OfficeLine.Data.Adapters.Main;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -4,7 +4,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using Renlarex.OfficeLine.Data;
 	using Renlarex.Core;
 	using Renlarex.Core.Data;
-	using Renlarex.Core.Data.Predicates;
 	using Renlarex.Core.ComponentModel;
 	using Renlarex.Core.Diagnostics;
 	

@@ -1,9 +1,7 @@
 using System;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.UserOutput;
 
-using Renlarex.OfficeLine.Business;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

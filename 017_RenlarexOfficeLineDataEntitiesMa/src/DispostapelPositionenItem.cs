@@ -10,12 +10,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System.Resources;
 	using System.Text;
 	using Renlarex.Core;
-	using Renlarex.Core.Services;
 	using Renlarex.Core.ComponentModel;
 	using Renlarex.OfficeLine.Data;
-	using Renlarex.OfficeLine.Data.Services;
-	using Renlarex.OfficeLine.Metadata;
-	using Renlarex.OfficeLine.Resources;
 	
 	/// <summary>
 	/// The <c>DispostapelPositionenItem</c> type represents an entity item (row) of the <c>DispostapelPositionen</c> database table.

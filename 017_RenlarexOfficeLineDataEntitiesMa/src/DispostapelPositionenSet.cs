@@ -10,9 +10,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using Renlarex.Core;
 	using Renlarex.Core.ComponentModel;
 	using Renlarex.OfficeLine.Data;
-	using Renlarex.OfficeLine.Data.Services;
-	using Renlarex.OfficeLine.Metadata;
-	using Renlarex.OfficeLine.Resources;
 	
 	/// <summary>
 	/// Represents a set of entities of type <see cref="DispostapelPositionenItem"/>.

@@ -6,11 +6,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using Renlarex.OfficeLine.Data;
 	using Renlarex.Core;
 	using Renlarex.Core.Data;
-	using Renlarex.Core.Data.Predicates;
 	using Renlarex.Core.ComponentModel;
-	using Renlarex.Core.ConfigurationModel;
 	using Renlarex.Core.Diagnostics;
-	using Renlarex.Shared.Core.ComponentModel;
 
 	/// <summary>EntityItem of Druckbelege_A</summary>
 	[Serializable()]

@@ -3,8 +3,6 @@ using System;
 using Renlarex.Core.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.CommonStateCollections;
-using Renlarex.OfficeLine.Data.EntitySetStateCollections;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

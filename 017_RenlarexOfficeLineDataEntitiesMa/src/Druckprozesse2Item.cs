@@ -3,7 +3,6 @@ using System.Data;
 using System.ComponentModel;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.CommonStateCollections;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -275,12 +275,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
 
         /// <summary>
-        /// An item in state Virgin gets an empty set without a database query; otherwise the set is
+        /// An item in state New gets an empty set without a database query; otherwise the set is
         /// fetched by this item's TAN, so a TAN must be set first.
         /// </summary>
         public DruckprozesseDruckbelegeBenutzer2Set GetRelatedDruckprozesseDruckbelegeBenutzer2()
         {
-            if (base.State == EntityDataState.Virgin)
+            if (base.State == EntityDataState.New)
             {
                 return new DruckprozesseDruckbelegeBenutzer2Set();
             }

@@ -104,7 +104,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <summary>
 		/// Identifies KHKTimestamp column.
 		/// </summary>
-		public const string KHKTimestampFieldID = "KHKTimestamp";
+		public const string KHKTimestampFieldID = "ELBELORTimestamp";
 
 		/// <summary>
 		/// Identifies Timestamp column.

@@ -393,7 +393,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             
             // TryDelete reports failure in its result instead of throwing, so a missing record or
             // a refused delete gives false.
-            PerformQueryResult result = adapter.TryDelete(entity);
+            var result = adapter.TryDelete(entity);
             return result.IsSucceeded;
         }
         #endregion

@@ -415,7 +415,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             
             // Failure comes back in the result instead of an exception, so the method returns
             // false.
-            PerformQueryResult result = adapter.TryDelete(entity);
+            var result = adapter.TryDelete(entity);
             return result.IsSucceeded;
         }
         #endregion

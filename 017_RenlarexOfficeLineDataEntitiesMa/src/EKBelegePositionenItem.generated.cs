@@ -654,7 +654,7 @@ using Renlarex.OfficeLine.Data;
 				// True is written as -1, not 1, so that every bit is set. A value of 1 read from
 				// the store becomes -1 after a read-then-write round trip.
 				if (value)
-					this[LieferavisFieldID] = (Int16)-1;
+					this[LieferavisFieldID] = (Int16)(-1);
 				else 
 					this[LieferavisFieldID] = (Int16)0;
 			}
@@ -712,7 +712,7 @@ using Renlarex.OfficeLine.Data;
 			set
 			{
 				if (value)
-					this[EinzelpreisManuellFieldID] = (Int16)-1;
+					this[EinzelpreisManuellFieldID] = (Int16)(-1);
 				else 
 					this[EinzelpreisManuellFieldID] = (Int16)0;
 			}
@@ -1116,7 +1116,7 @@ using Renlarex.OfficeLine.Data;
 			set
 			{
 				if (value)
-					this[IstErledigtFieldID] = (Int16)-1;
+					this[IstErledigtFieldID] = (Int16)(-1);
 				else 
 					this[IstErledigtFieldID] = (Int16)0;
 			}
@@ -1133,7 +1133,7 @@ using Renlarex.OfficeLine.Data;
 			set
 			{
 				if (value)
-					this[SeitenumbruchFieldID] = (Int16)-1;
+					this[SeitenumbruchFieldID] = (Int16)(-1);
 				else 
 					this[SeitenumbruchFieldID] = (Int16)0;
 			}
@@ -1340,7 +1340,7 @@ using Renlarex.OfficeLine.Data;
 			set
 			{
 				if (value)
-					this[LagerplatzzuordnungFieldID] = (Int16)-1;
+					this[LagerplatzzuordnungFieldID] = (Int16)(-1);
 				else 
 					this[LagerplatzzuordnungFieldID] = (Int16)0;
 			}
@@ -1502,7 +1502,7 @@ using Renlarex.OfficeLine.Data;
 			set
 			{
 				if (value)
-					this[IstSkontierfaehigFieldID] = (Int16)-1;
+					this[IstSkontierfaehigFieldID] = (Int16)(-1);
 				else 
 					this[IstSkontierfaehigFieldID] = (Int16)0;
 			}

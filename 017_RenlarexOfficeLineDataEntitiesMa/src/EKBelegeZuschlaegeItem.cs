@@ -1,10 +1,7 @@
 using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Aggregation;
 using Renlarex.Core;
-using Renlarex.Shared.Core.Security;
-using Renlarex.OfficeLine.Data.Executor;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	#region EKBelegeZuschlaegeItem

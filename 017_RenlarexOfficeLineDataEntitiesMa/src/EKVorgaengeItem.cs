@@ -1,10 +1,7 @@
 using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Aggregation;
 using Renlarex.Core;
-using Renlarex.Shared.Core.Security;
-using Renlarex.OfficeLine.Data.Executor;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	#region EKVorgaengeItem
@@ -406,9 +403,9 @@ public class EKVorgaengeItem : EntityItem
 	/// <returns></returns>
 	public EKVorgaengePositionenSet GetRelatedEKVorgaengePositionen()
 	{
-		// An entity in Undefined state has no reliable key, so an empty set is returned instead of
+		// An entity in New state has no reliable key, so an empty set is returned instead of
 		// querying with it.
-		if (this.State == EntityDataState.Undefined)
+		if (this.State == EntityDataState.New)
 		{
 			return new EKVorgaengePositionenSet();
 		}

@@ -1,10 +1,7 @@
 using System;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core;
-using Renlarex.OfficeLine.Data.Executor;
 using Renlarex.Core.ComponentModel;
-using Renlarex.OfficeLine.Data.Aggregation;
-using Renlarex.Shared.Core.Security;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

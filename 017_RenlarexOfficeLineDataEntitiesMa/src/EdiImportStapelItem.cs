@@ -1,9 +1,6 @@
 using System;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.ServiceModel.Data.Entities;
-using Renlarex.OfficeLine.ServiceModel.Data.ValueSets;
-using Renlarex.Shared.Core;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -1,10 +1,6 @@
 using System;
 using System.ComponentModel;
 
-using Renlarex.Framework;
-using Renlarex.Framework.Extensions;
-using Renlarex.Framework.Localization;
-using Renlarex.Shared.Core;
 
 using Renlarex.OfficeLine.Data;
 

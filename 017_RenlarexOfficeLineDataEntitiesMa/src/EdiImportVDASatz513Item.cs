@@ -2,7 +2,6 @@ using System;
 
 using Renlarex.OfficeLine.Data;
 
-using Renlarex.Shared.Base;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -5,8 +5,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     using System.Data.SqlClient;
 
     using Renlarex.OfficeLine.Data;
-    using Renlarex.OfficeLine.Data.Modifier;
-    using Renlarex.OfficeLine.Resources;
 
     #region EdiImportVDASatz519Item
     /// <summary>

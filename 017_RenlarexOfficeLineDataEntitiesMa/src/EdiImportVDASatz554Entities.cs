@@ -1,6 +1,5 @@
 using System;
 using System.Xml.Serialization;
-using Renlarex.Shared.Core;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
 
@@ -954,7 +953,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			EdiImportVDASatz554Item item = new EdiImportVDASatz554Item();
 			item.Id = id;
-			OperationResult opResult = adapter.TryDelete(item);
+			var opResult = adapter.TryDelete(item);
 			return opResult.IsSucceeded;
 		}
 

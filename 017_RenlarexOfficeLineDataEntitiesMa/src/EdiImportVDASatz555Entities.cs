@@ -1,6 +1,5 @@
 using System;
 using System.Xml.Serialization;
-using Renlarex.Shared.Core;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
 
@@ -232,7 +231,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			EdiImportVDASatz555Item item = new EdiImportVDASatz555Item();
 			item.Id = id;
-			OperationResult opResult = adapter.TryDelete(item);
+			var opResult = adapter.TryDelete(item);
 			return opResult.IsSucceeded;
 		}
 

@@ -1,6 +1,5 @@
 using System;
 using System.Xml.Serialization;
-using Renlarex.Shared.Core;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
 
@@ -229,7 +228,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			EdiImportVDASatz556Item item = new EdiImportVDASatz556Item();
 			item.ID = iD;
-			OperationResult opResult = adapter.TryDelete(item);
+			var opResult = adapter.TryDelete(item);
 			return opResult.IsSucceeded;
 		}
 

@@ -2,10 +2,7 @@ using System;
 using System.ComponentModel;
 using System.Data.SqlTypes;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.ComponentModel.BinaryEncoding;
-using Renlarex.Core.SystemExtensions;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Common;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

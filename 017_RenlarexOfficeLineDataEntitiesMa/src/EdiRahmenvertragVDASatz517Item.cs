@@ -1,6 +1,5 @@
 using System;
 using Renlarex.OfficeLine.Data;
-using Renlarex.Core.OfficeLine;
 using Renlarex.OfficeLine.Data.Entities;
 using Renlarex.Core.ComponentModel;
 using System.Drawing.Design;
@@ -187,7 +186,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public static bool Delete(IEntityAdapter adapter, Int32 ravId, String pamNummerKunde, Int16 mandant)
 		{
 			EdiRahmenvertragVDASatz517Item item = new EdiRahmenvertragVDASatz517Item(ravId, pamNummerKunde, mandant);
-			DataResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

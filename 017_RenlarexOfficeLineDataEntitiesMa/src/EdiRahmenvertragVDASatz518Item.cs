@@ -1,6 +1,5 @@
 using System;
 using Renlarex.OfficeLine.Data;
-using Renlarex.Core.OfficeLine;
 using Renlarex.OfficeLine.Data.Entities;
 using Renlarex.Core.ComponentModel;
 using System.Drawing.Design;
@@ -163,7 +162,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public static bool Delete(IEntityAdapter adapter, Int32 ravId, Int16 mandant, Int32 satzID)
 		{
 			EdiRahmenvertragVDASatz518Item item = new EdiRahmenvertragVDASatz518Item(ravId, mandant, satzID);
-			DataResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

@@ -1,6 +1,5 @@
 using System;
 using Renlarex.OfficeLine.Data;
-using Renlarex.Core.OfficeLine;
 using Renlarex.OfficeLine.Data.Entities;
 using Renlarex.Core.ComponentModel;
 using System.Drawing.Design;
@@ -167,7 +166,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			EdiVDAOLConvertItem item = new EdiVDAOLConvertItem();
 			item.Id = id;
-			DataResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

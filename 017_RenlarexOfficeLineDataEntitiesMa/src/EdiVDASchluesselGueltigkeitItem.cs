@@ -1,6 +1,5 @@
 using System;
 using Renlarex.OfficeLine.Data;
-using Renlarex.Core.OfficeLine;
 using Renlarex.OfficeLine.Data.Entities;
 using Renlarex.Core.ComponentModel;
 using System.Drawing.Design;
@@ -164,7 +163,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			EdiVDASchluesselGueltigkeitItem item = new EdiVDASchluesselGueltigkeitItem();
 			item.Id = id;
-			DataResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

@@ -225,7 +225,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     public static bool Delete(IEntityAdapter adapter, int rueckmeldungId, short mandant)
     {
 			PpsFfApMaRueckmeldungItem item = new PpsFfApMaRueckmeldungItem(rueckmeldungId, mandant);
-			EntityAdapterOperationResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
     }
 

@@ -1,8 +1,6 @@
 using System;
 using System.ComponentModel;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.ComponentModel.MultiLanguage;
-using Renlarex.Core.Cqp;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

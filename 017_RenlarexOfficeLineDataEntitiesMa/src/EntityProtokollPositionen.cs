@@ -1,7 +1,5 @@
 using System;
 using System.ComponentModel;
-using Renlarex.OfficeLine.Data.EntityManager;
-using Renlarex.OfficeLine.Data.Reporting;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
 #pragma warning disable 1591

@@ -1,8 +1,6 @@
 using System;
 using System.ComponentModel.Design.Serialization;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.ComponentModel.MultiLanguage;
-using Renlarex.Core.ComponentModel.Validation;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -4,10 +4,8 @@ using System.Data;
 using System.Xml.Serialization;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Utilities;
 
 using Renlarex.Core;
-using Renlarex.Core.Utils;
 using Renlarex.Core.ComponentModel;
 using Renlarex.Core.Data;
 

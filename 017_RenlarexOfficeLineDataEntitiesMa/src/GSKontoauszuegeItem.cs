@@ -3,7 +3,6 @@ using System.ComponentModel;
 using System.Linq;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Constraints;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

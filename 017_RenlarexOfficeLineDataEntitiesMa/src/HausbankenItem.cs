@@ -358,12 +358,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
 
         /// <summary>
-        /// An item in state None gets an empty set instead of a database query, so an unsaved
+        /// An item in state New gets an empty set instead of a database query, so an unsaved
         /// master does not load children for an unsaved key.
         /// </summary>
         public GSKontoauszuegeSet GetRelatedGSKontoauszuege()
         {
-            if (State == EntityDataState.None)
+            if (State == EntityDataState.New)
                 return new GSKontoauszuegeSet();
             // The children are matched on this item's Hausbank and Mandant; the child's HB field
             // holds the parent's Hausbank value.
@@ -372,35 +372,35 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
         public GSTemplatesSet GetRelatedGSTemplates()
         {
-            if (State == EntityDataState.None)
+            if (State == EntityDataState.New)
                 return new GSTemplatesSet();
             return GSTemplatesSet.Fetch(Adapter, Hausbank, Mandant, false);
         }
 
         public HausbankenASet GetRelatedHausbankenA()
         {
-            if (State == EntityDataState.None)
+            if (State == EntityDataState.New)
                 return new HausbankenASet();
             return HausbankenASet.Fetch(Adapter, Hausbank, Mandant, false);
         }
 
         public HausbankenCHSet GetRelatedHausbankenCH()
         {
-            if (State == EntityDataState.None)
+            if (State == EntityDataState.New)
                 return new HausbankenCHSet();
             return HausbankenCHSet.Fetch(Adapter, Hausbank, Mandant, false);
         }
 
         public HausbankenDSet GetRelatedHausbankenD()
         {
-            if (State == EntityDataState.None)
+            if (State == EntityDataState.New)
                 return new HausbankenDSet();
             return HausbankenDSet.Fetch(Adapter, Hausbank, Mandant, false);
         }
 
         public HausbankenLSet GetRelatedHausbankenL()
         {
-            if (State == EntityDataState.None)
+            if (State == EntityDataState.New)
                 return new HausbankenLSet();
             return HausbankenLSet.Fetch(Adapter, Hausbank, Mandant, false);
         }

@@ -1,7 +1,6 @@
 using System;
 
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Utility;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

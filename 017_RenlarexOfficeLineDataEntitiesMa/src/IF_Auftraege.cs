@@ -2,8 +2,6 @@ using System;
 using System.Data;
 
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Utility;
-using Renlarex.OfficeLine.Data.Internal;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

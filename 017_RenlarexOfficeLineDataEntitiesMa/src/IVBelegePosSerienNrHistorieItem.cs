@@ -3,7 +3,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     using System.ComponentModel;
     using Renlarex.Core;
     using Renlarex.Core.ComponentModel;
-    using Renlarex.OfficeLine.Utilities;
     using Renlarex.OfficeLine.Data;
     
     /// <summary>

@@ -2,7 +2,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     using System;
     using Renlarex.Core;
     using Renlarex.Core.ComponentModel;
-    using Renlarex.OfficeLine.Utilities;
     using Renlarex.OfficeLine.Data;
     
     /// <summary>

@@ -776,7 +776,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 
          // Failure is reported through the return value instead of an exception; callers must
          // check the bool.
-         CommandExecutionResult result = adapter.TryDelete( item );
+         var result = adapter.TryDelete( item );
          return result.IsSucceeded;
       }
       /// <summary>

@@ -430,7 +430,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// A throwaway item holding only the key is enough for the delete; no fetch happens
 			// first.
 			KommissionierungItem item = new KommissionierungItem(kommissionierID, mandant);
-			DeleteEntityResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			// Failure is reported as false rather than thrown, so callers must check the result.
 			return result.IsSucceeded;
 		}

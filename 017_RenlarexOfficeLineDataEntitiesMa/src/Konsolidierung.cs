@@ -263,7 +263,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// A key-only item is enough to identify the row to delete; the outcome is returned as
 			// a flag instead of an exception.
 			KonsolidierungItem item = new KonsolidierungItem(mandant);
-			DeleteEntityResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 
@@ -728,7 +728,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// The row is addressed only by its three key values; no fetch happens before deleting.
 			KonsolidierungMandantenItem item = new KonsolidierungMandantenItem(quelleName, quelleMandant, mandant);
-			DeleteEntityResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 
@@ -1149,7 +1149,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// The item holds only the five key values; the result reports success as a flag.
 			KonsolidierungMandantenUmsItem item = new KonsolidierungMandantenUmsItem(quelleKto, quelleName, quelleMandant, ktoTyp, mandant);
-			DeleteEntityResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

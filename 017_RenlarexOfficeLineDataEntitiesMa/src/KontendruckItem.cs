@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Common;
 using Renlarex.OfficeLine.Data.Entities;
 using Renlarex.OfficeLine.Data.Entities.Main;
 

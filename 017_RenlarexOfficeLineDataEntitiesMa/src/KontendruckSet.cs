@@ -1,7 +1,6 @@
 using System;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Common;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

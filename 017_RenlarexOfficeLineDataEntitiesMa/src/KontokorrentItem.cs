@@ -5,7 +5,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System.Data.Common;
 
 	using Renlarex.OfficeLine.Data;
-	using Renlarex.OfficeLine.Data.Internal;
 
 	/// <summary>
 	/// Represents one row in the 'Main.Kontokorrent' table.
@@ -436,7 +435,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'KtoArt', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string KtoArtValue
 		{
@@ -470,7 +469,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'KtoTyp', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int16 KtoTypValue
 		{
@@ -502,7 +501,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Adresse', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int32 AdresseValue
 		{
@@ -524,7 +523,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'StandardAdresse', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int32 StandardAdresseValue
 		{
@@ -564,7 +563,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Bebuchbarkeit', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int32 BebuchbarkeitValue
 		{
@@ -594,7 +593,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'EULand', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string EULandValue
 		{
@@ -615,7 +614,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'EUUStID', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string EUUStIDValue
 		{
@@ -648,7 +647,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Zahlungskond', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string ZahlungskondValue
 		{
@@ -669,7 +668,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Inkassoart', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string InkassoartValue
 		{
@@ -690,7 +689,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Nettobedingung', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string NettobedingungValue
 		{
@@ -711,7 +710,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Skontobedingung1', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string Skontobedingung1Value
 		{
@@ -732,7 +731,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Skontobedingung2', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string Skontobedingung2Value
 		{
@@ -753,7 +752,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Skontoprozent1', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Decimal Skontoprozent1Value
 		{
@@ -775,7 +774,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Skontoprozent2', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Decimal Skontoprozent2Value
 		{
@@ -796,7 +795,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Kreditlimit', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Decimal KreditlimitValue
 		{
@@ -819,7 +818,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Gruppe', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string GruppeValue
 		{
@@ -840,7 +839,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Vertreter', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string VertreterValue
 		{
@@ -861,7 +860,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Mahnwesen', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int16 MahnwesenValue
 		{
@@ -882,7 +881,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Zahlungsverkehr', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int16 ZahlungsverkehrValue
 		{
@@ -912,7 +911,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'LetzteMahnung', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.DateTime LetzteMahnungValue
 		{
@@ -934,7 +933,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Zahlungsmoral', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string ZahlungsmoralValue
 		{
@@ -955,7 +954,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Liefermoral', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string LiefermoralValue
 		{
@@ -976,7 +975,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'GegenKto', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string GegenKtoValue
 		{
@@ -997,7 +996,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Kostenstelle', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string KostenstelleValue
 		{
@@ -1018,7 +1017,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Kostentraeger', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string KostentraegerValue
 		{
@@ -1039,7 +1038,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Tour', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string TourValue
 		{
@@ -1060,7 +1059,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Rechnungsempfaenger', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string RechnungsempfaengerValue
 		{
@@ -1081,7 +1080,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Rechnungskreis', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string RechnungskreisValue
 		{
@@ -1102,7 +1101,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'LetzterUmsatz', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.DateTime LetzterUmsatzValue
 		{
@@ -1124,7 +1123,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Formularvariante', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string FormularvarianteValue
 		{
@@ -1156,7 +1155,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Auswertungskennzeichen', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AuswertungskennzeichenValue
 		{
@@ -1177,7 +1176,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Preisliste', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int32 PreislisteValue
 		{
@@ -1198,7 +1197,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Rabattliste', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int32 RabattlisteValue
 		{
@@ -1219,7 +1218,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Erloescode', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int16 ErloescodeValue
 		{
@@ -1261,7 +1260,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Rabattsatz', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Decimal RabattsatzValue
 		{
@@ -1282,7 +1281,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Referenznummer', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string ReferenznummerValue
 		{
@@ -1303,7 +1302,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Versand', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string VersandValue
 		{
@@ -1324,7 +1323,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Lieferbedingung', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string LieferbedingungValue
 		{
@@ -1345,7 +1344,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Verkehrszweig', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string VerkehrszweigValue
 		{
@@ -1366,7 +1365,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Geschaeftsart', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string GeschaeftsartValue
 		{
@@ -1387,7 +1386,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Rabattgruppe', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string RabattgruppeValue
 		{
@@ -1408,7 +1407,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'ABCKlasse', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string ABCKlasseValue
 		{
@@ -1438,7 +1437,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'DataNormLiefKuerzel', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string DataNormLiefKuerzelValue
 		{
@@ -1469,7 +1468,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'KundenSteuerNr', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string KundenSteuerNrValue
 		{
@@ -1490,7 +1489,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'ZessionarID', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int32 ZessionarIDValue
 		{
@@ -1511,7 +1510,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'TransferSchemaID', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int32 TransferSchemaIDValue
 		{
@@ -1552,7 +1551,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AwvBelegart', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int16 AwvBelegartValue
 		{
@@ -1573,7 +1572,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AwvKennzahl', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AwvKennzahlValue
 		{
@@ -1594,7 +1593,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AwvKapitelnummer', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int16 AwvKapitelnummerValue
 		{
@@ -1615,7 +1614,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AwvWarenbezeichnung', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AwvWarenbezeichnungValue
 		{
@@ -1636,7 +1635,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AwvLand', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AwvLandValue
 		{
@@ -1657,7 +1656,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'WSKdNr', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string WSKdNrValue
 		{
@@ -1678,7 +1677,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'WSGuid', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string WSGuidValue
 		{
@@ -1719,7 +1718,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'WSName', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string WSNameValue
 		{
@@ -1740,7 +1739,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'WSEmail', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string WSEmailValue
 		{
@@ -1761,7 +1760,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'EigeneUStId', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string EigeneUStIdValue
 		{
@@ -1782,7 +1781,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AngefragteUStId', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AngefragteUStIdValue
 		{
@@ -1803,7 +1802,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'PruefName', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string PruefNameValue
 		{
@@ -1824,7 +1823,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'PruefStrasse', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string PruefStrasseValue
 		{
@@ -1845,7 +1844,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'PruefPlz', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string PruefPlzValue
 		{
@@ -1866,7 +1865,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'PruefOrt', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string PruefOrtValue
 		{
@@ -1887,7 +1886,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AntwortDatum', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.DateTime AntwortDatumValue
 		{
@@ -1909,7 +1908,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AntwortCode', 
 		/// which returns a default value when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public System.Int32 AntwortCodeValue
 		{
@@ -1930,7 +1929,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AntwortUStId', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AntwortUStIdValue
 		{
@@ -1951,7 +1950,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AntwortName', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AntwortNameValue
 		{
@@ -1972,7 +1971,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AntwortStrasse', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AntwortStrasseValue
 		{
@@ -1993,7 +1992,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AntwortPlz', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AntwortPlzValue
 		{
@@ -2014,7 +2013,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'AntwortOrt', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string AntwortOrtValue
 		{
@@ -2035,7 +2034,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// For date-bound entity lists, provides a wrapper around 'Bestaetigung', 
 		/// which returns an empty string when the property is null.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public string BestaetigungValue
 		{
@@ -2056,7 +2055,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <summary>
 		/// The strongly typed value accessor for the 'Timestamp' field.
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.HiddenForDataBinding]
+		[HiddenForDataBinding]
 		[System.ComponentModel.Browsable(false)]
 		public byte[] Timestamp
 		{
@@ -2083,7 +2082,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <summary>
 		/// A lazy-load accessor for a 1-to-N (one-to-many) child <see cref="ArtikelKundenItem"/> entities. 
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.TypeContained(typeof(ArtikelKundenItem))]
+		[TypeContained(typeof(ArtikelKundenItem))]
 		public ArtikelKundenSet RelatedArtikelKunden
 		{
 			get 
@@ -2111,7 +2110,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <summary>
 		/// A lazy-load accessor for a 1-to-N (one-to-many) child <see cref="ArtikelLieferantItem"/> entities. 
 		/// </summary>
-		[OfficeLine.Data.CodeGeneration.Engineering.TypeContained(typeof(ArtikelLieferantItem))]
+		[TypeContained(typeof(ArtikelLieferantItem))]
 		public ArtikelLieferantSet RelatedArtikelLieferant
 		{
 			get 

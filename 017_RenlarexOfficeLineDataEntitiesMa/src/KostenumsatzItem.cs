@@ -2,10 +2,8 @@ using System;
 using System.Xml.Serialization;
 using System.Runtime.Serialization.Formatters.Binary;
 using System.Security.Cryptography;
-using Renlarex.Shared.Core; 
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data; 
-using Renlarex.OfficeLine.Data.Manager;
  
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -2,9 +2,7 @@ using System;
 using System.Xml.Serialization;
 using System.Runtime.Serialization.Formatters.Binary;
 using System.Security.Cryptography;
-using Renlarex.Shared.Core; 
 using Renlarex.OfficeLine.Data; 
-using Renlarex.OfficeLine.Data.Manager;
  
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -688,13 +688,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         public LagerplatzbuchungenChargenSet GetRelatedLagerplatzbuchungenChargen()
         {
             // A new item has no stored rows yet, so it returns an empty set without a query.
-            if (State == EntityDataState.NewEntity) return new LagerplatzbuchungenChargenSet();
+            if (State == EntityDataState.New) return new LagerplatzbuchungenChargenSet();
             // Loads children by this posting's key and tenant, reading committed data only.
             return LagerplatzbuchungenChargenSet.Fetch(Adapter, BuchungsID, Mandant, false);
         }
         public LagerplatzbuchungenSerienNrSet GetRelatedLagerplatzbuchungenSerienNr()
         {
-            if (State == EntityDataState.NewEntity) return new LagerplatzbuchungenSerienNrSet();
+            if (State == EntityDataState.New) return new LagerplatzbuchungenSerienNrSet();
             return LagerplatzbuchungenSerienNrSet.Fetch(Adapter, BuchungsID, Mandant, false);
         }
         #endregion

@@ -6,8 +6,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
     using Renlarex.Core.ComponentModel;
     using Renlarex.OfficeLine.Data;
-    using Renlarex.OfficeLine.DataDictionary.Components;
-    using Renlarex.OfficeLine.DataDictionary.Reflection;
 
     /// <summary>Value object of an entity (Woche, Mandant).</summary>
     [Serializable]
@@ -354,7 +352,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             LiquiditaetsInfoItem q = new LiquiditaetsInfoItem(woche, mandant);
             // TryDelete reports a failure through the status object rather than by throwing, so a
             // failed delete becomes a plain false here.
-            ITransactionStatus result = adapter.TryDelete(q);
+            var result = adapter.TryDelete(q);
 
             return result.IsSucceeded;
         }

@@ -6,8 +6,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
     using Renlarex.Core.ComponentModel;
     using Renlarex.OfficeLine.Data;
-    using Renlarex.OfficeLine.DataDictionary.Components;
-    using Renlarex.OfficeLine.DataDictionary.Reflection;
 
     /// <summary>Value object of an entity (Mandant, Zahlungsrichtung, Position).</summary>
     [Serializable]
@@ -239,7 +237,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             LiquiditaetsInfoPlanungItem q = new LiquiditaetsInfoPlanungItem(mandant, zahlungsrichtung, position);
             // TryDelete reports a failure as a status rather than throwing, so a failed delete
             // shows up here only as false.
-            ITransactionStatus result = adapter.TryDelete(q);
+            var result = adapter.TryDelete(q);
 
             return result.IsSucceeded;
         }

@@ -6,8 +6,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
     using Renlarex.Core.ComponentModel;
     using Renlarex.OfficeLine.Data;
-    using Renlarex.OfficeLine.DataDictionary.Components;
-    using Renlarex.OfficeLine.DataDictionary.Reflection;
 
     /// <summary>Value object of an entity (Mandant, Zahlungsrichtung, Position, KontoVon).</summary>
     [Serializable]
@@ -231,7 +229,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             LiquiditaetsInfoPlanungKontenItem q = new LiquiditaetsInfoPlanungKontenItem(mandant, zahlungsrichtung, position, kontoVon);
             // A failed delete comes back as a status rather than an exception, and the caller only
             // sees false.
-            ITransactionStatus result = adapter.TryDelete(q);
+            var result = adapter.TryDelete(q);
 
             return result.IsSucceeded;
         }

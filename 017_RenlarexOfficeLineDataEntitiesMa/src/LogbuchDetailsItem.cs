@@ -3,8 +3,6 @@ using System.ComponentModel;
 using System.Diagnostics;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.DataDictionary.Components;
-using Renlarex.OfficeLine.DataDictionary.Reflection;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
@@ -216,7 +214,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			LogbuchDetailsItem q = new LogbuchDetailsItem(iD, mandant, feld);
 			// A failed delete comes back as a status rather than an exception, and the caller only
 			// sees false.
-			ITransactionStatus result = adapter.TryDelete(q);
+			var result = adapter.TryDelete(q);
 
 			return result.IsSucceeded;
 		}

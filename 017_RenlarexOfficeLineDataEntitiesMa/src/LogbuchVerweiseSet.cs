@@ -1,6 +1,5 @@
 using System;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Data.Common;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

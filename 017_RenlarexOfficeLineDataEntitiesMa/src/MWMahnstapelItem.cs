@@ -2,9 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.DataState;
-using Renlarex.OfficeLine.Data.HelperClasses;
-using Renlarex.Shared.Core.ComponentModel;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
@@ -359,9 +356,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <summary>Gets all related MWMahnungen for this MWMahnstapel.</summary>
 		public MWMahnungenSet GetRelatedMWMahnungen()
 		{
-			// A batch in the Created state has no stored reminders, so it gets an empty set
+			// A batch in the New state has no stored reminders, so it gets an empty set
 			// without a query.
-			if(this.State == EntityDataState.Created)
+			if(this.State == EntityDataState.New)
 			{
 				return new MWMahnungenSet();
 			}

@@ -525,7 +525,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// A new letter has no row yet, so it can have no stored line items; an empty set
 			// avoids a pointless query.
-			if(this.State == EntityDataState.NewEntity)
+			if(this.State == EntityDataState.New)
 			{
 				return new MWPositionenSet();
 			}

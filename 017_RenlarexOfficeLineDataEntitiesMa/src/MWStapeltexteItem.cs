@@ -343,7 +343,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// A new text has no row yet, so no letter can refer to it; an empty set is returned
 			// without a query.
-			if(this.State == EntityDataState.NewEntity)
+			if(this.State == EntityDataState.New)
 			{
 				return new MWMahnungenSet();
 			}

@@ -1,8 +1,6 @@
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Adapters;
 using Renlarex.OfficeLine.Data.Entities;
 using Renlarex.OfficeLine.Data.Entities.Main;
-using Renlarex.OfficeLine.Data.FactoryClasses;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -1,13 +1,8 @@
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
     using Shared;
-    using Renlarex.Shared.Diagnostics;
     using Renlarex.OfficeLine.Data;
     using Renlarex.OfficeLine.Data.Entities.Main.DataFactories;
-    using Renlarex.Shared.Data;
-    using Renlarex.Shared.Data.Design;
-    using Renlarex.Shared.API;
-    using Renlarex.Shared.Configuration;
 
     public partial class MainEntityFactories : EntityAdapterProvider
     {

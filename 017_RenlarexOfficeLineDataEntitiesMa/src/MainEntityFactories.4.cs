@@ -1,4 +1,3 @@
-using Renlarex.Shared.Core;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities.Main.DataFactories;
 

@@ -1,89 +1,8 @@
-using Renlarex.OfficeLine.Data.Adapters;
-using Renlarex.OfficeLine.Data.Entities.Core.FactoryClasses; 
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	public partial class MainEntityFactories : EntityAdapterProvider
 	{
-		/// <summary>
-		/// Each of these fields stays null until its property is first read. After that it holds
-		/// the one factory instance that every later read returns. Nothing here ever resets a field
-		/// to null, so the same object is kept for the life of this provider.
-		/// </summary>
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.HausbankenCHFactory _hausbankenCHFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.HausbankenDFactory _hausbankenDFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.HausbankenLFactory _hausbankenLFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IFAuftraegeFactory _iFAuftraegeFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IFAuftraegeStuecklistenFactory _iFAuftraegeStuecklistenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.ImportdefinitionenFactory _importdefinitionenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.ImportdefinitionenDetailsFactory _importdefinitionenDetailsFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.ImportdefinitionenKopfFactory _importdefinitionenKopfFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.ImportdefinitionenPositionenFactory _importdefinitionenPositionenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.InkassoartenFactory _inkassoartenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IntrastatGrundlagenFactory _intrastatGrundlagenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IntrastatMeldungFactory _intrastatMeldungFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IntrastatMeldungPositionenFactory _intrastatMeldungPositionenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegeFactory _iVBelegeFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegeHistorieFactory _iVBelegeHistorieFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegePosChargenHistorieFactory _iVBelegePosChargenHistorieFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegePositionenFactory _iVBelegePositionenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegePositionenChargenFactory _iVBelegePositionenChargenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegePositionenHistorieFactory _iVBelegePositionenHistorieFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegePositionenSerienNrFactory _iVBelegePositionenSerienNrFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegePosSerienNrHistorieFactory _iVBelegePosSerienNrHistorieFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegePosZugangKnHistorieFactory _iVBelegePosZugangKnHistorieFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVBelegePosZugangskennungFactory _iVBelegePosZugangskennungFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVKorrekturenFactory _iVKorrekturenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVZaehlergruppenFactory _iVZaehlergruppenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.IVZaehlergruppenHistorieFactory _iVZaehlergruppenHistorieFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KBBelegartenFactory _kBBelegartenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KBKassenFactory _kBKassenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KommissionierungFactory _kommissionierungFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KonsolidierungFactory _konsolidierungFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KonsolidierungMandantenFactory _konsolidierungMandantenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KonsolidierungMandantenUmsFactory _konsolidierungMandantenUmsFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KontendruckFactory _kontendruckFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KontenumsatzFactory _kontenumsatzFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KontenumsatzMemoFactory _kontenumsatzMemoFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KontokorrentFactory _kontokorrentFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenjournalFactory _kostenjournalFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenjournalBGFactory _kostenjournalBGFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenstellenFactory _kostenstellenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenstellenKostenSonstigeFactory _kostenstellenKostenSonstigeFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenstellenUmlageFactory _kostenstellenUmlageFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenumsatzFactory _kostenumsatzFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenumsatzAnBuFactory _kostenumsatzAnBuFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenumsatzBGFactory _kostenumsatzBGFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KostenumsatzMemoFactory _kostenumsatzMemoFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.KundenmanagerFactory _kundenmanagerFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerbestandHistorieFactory _lagerbestandHistorieFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerbewegungsartenFactory _lagerbewegungsartenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerorteFactory _lagerorteFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplaetzeFactory _lagerplaetzeFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplaetzePermanenteIVFactory _lagerplaetzePermanenteIVFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplatzbestaendeFactory _lagerplatzbestaendeFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplatzbestaendeChargenFactory _lagerplatzbestaendeChargenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplatzbestaendeSerienNrFactory _lagerplatzbestaendeSerienNrFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplatzbuchungenFactory _lagerplatzbuchungenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplatzbuchungenChargenFactory _lagerplatzbuchungenChargenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplatzbuchungenJobsFactory _lagerplatzbuchungenJobsFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplatzbuchungenSerienNrFactory _lagerplatzbuchungenSerienNrFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerplatzbuchungenZugKngFactory _lagerplatzbuchungenZugKngFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagerRegelnArtenFactory _lagerRegelnArtenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LagertechnikenArtenFactory _lagertechnikenArtenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LieferschwellenFactory _lieferschwellenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LiquiditaetsInfoFactory _liquiditaetsInfoFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LiquiditaetsInfoOptionenFactory _liquiditaetsInfoOptionenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LiquiditaetsInfoPlanungFactory _liquiditaetsInfoPlanungFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LiquiditaetsInfoPlanungKontenFactory _liquiditaetsInfoPlanungKontenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LogbuchFactory _logbuchFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LogbuchDetailsFactory _logbuchDetailsFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LogbuchVerweiseFactory _logbuchVerweiseFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.LohnartenFactory _lohnartenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.MahntexteFactory _mahntexteFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.MandantenFactory _mandantenFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.MandantenBenutzerFactory _mandantenBenutzerFactory;
-		private Renlarex.OfficeLine.Data.Entities.Main.DataFactories.MandantenPeriodenFactory _mandantenPeriodenFactory;
 
 		/// <summary>
 		/// Gets an instance of the factory for the HausbankenCH Entity type 

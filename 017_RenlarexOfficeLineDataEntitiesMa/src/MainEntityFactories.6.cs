@@ -1,4 +1,3 @@
-using Renlarex.OfficeLine.DataAccess;
 using Renlarex.OfficeLine.Data.Entities.Main.DataFactories;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,5 +1,4 @@
 namespace Renlarex.OfficeLine.Data.Entities.Main {
-    using Renlarex.OfficeLine.Data.Interfaces;
     using Renlarex.OfficeLine.Data.Schema;
     using System;
     

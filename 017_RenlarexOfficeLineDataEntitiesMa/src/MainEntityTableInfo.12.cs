@@ -15,7 +15,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // The table name passed here must match the database object exactly. The data layer
             // builds its statements from this string.
-            ITableInfo retVal = new TableInfo("ELBELORArtikelVarianten", true, true);
+            ITableInfo retVal = new TableInfo("KHKArtikelVarianten", true, true);
 
             // Artikelnummer is 31 wide in every table of this file that holds an item number,
             // including Ursprungsnummer and Zubehoernummer. Keep these widths in step, or keys
@@ -94,7 +94,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// Builds the column map for the storage-bin quantities of a variant. The key is the
         /// variant key plus PlatzID, so one variant can hold a separate quantity in each bin. Here
         /// Mandant is listed after the other key parts, so the key columns are not in the same
-        /// order as in ELBELORArtikelVarianten.
+        /// order as in KHKArtikelVarianten.
         /// </summary>
         public static ITableInfo GetInfoArtikelVariantenLagerplatz()
         {
@@ -191,7 +191,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public static ITableInfo GetInfoAuswertungskreiseJournale()
         {
-            ITableInfo retVal = new TableInfo("ELBELORAuswertungskreiseJournale", true, true);
+            ITableInfo retVal = new TableInfo("KHKAuswertungskreiseJournale", true, true);
 
             retVal.AddColumn("Auswertungskreis", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
             retVal.AddColumn("Journal", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));

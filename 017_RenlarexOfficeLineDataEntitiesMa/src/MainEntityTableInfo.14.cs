@@ -105,7 +105,7 @@ public partial class MainEntityTableInfo : IEntityTableInfoProvider, ITableInfoP
     /// </summary>
     public static ITableInfo GetInfoBewertungssaetze()
     {
-        ITableInfo tableInfo = new TableInfo("ELBELORBewertungssaetze", true, true);
+        ITableInfo tableInfo = new TableInfo("KHKBewertungssaetze", true, true);
         tableInfo.AddColumn("Mandant", 0, false, 0, false, true, false, false, false, true, false, false, typeof(short));
         tableInfo.AddColumn("Kennung", 1, false, 5, false, true, false, false, false, false, false, false, typeof(string));
         tableInfo.AddColumn("Bezeichnung", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));

@@ -8,7 +8,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	/// <summary>
 	/// Provides entity table information for entities of the <c>Main</c> database.
 	/// </summary>
-	public partial class MainEntityTableInfo : Renlarex.OfficeLine.Data.Schema.IEntityTableInfoProvider, Renlarex.OfficeLine.Data.Schema.ITableInfoProvider
+	public partial class MainEntityTableInfo : IEntityTableInfoProvider, Renlarex.OfficeLine.Data.Schema.ITableInfoProvider
 	{
 		/// <summary>
 		/// Builds the column map for the archive copy of the batch-entry table. It lists the same

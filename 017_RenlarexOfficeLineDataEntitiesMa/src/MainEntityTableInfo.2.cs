@@ -9,8 +9,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// </summary>
     public partial class MainEntityTableInfo: IEntityTableInfoProvider, ITableInfoProvider
     {
-        private static MainEntityTableInfo _instance = null;
-        private static Dictionary<string, GetInfoDelegate> _entityInfoMapping = null;
         public static MainEntityTableInfo Instance => _instance;
 
         /// <summary>
@@ -151,11 +149,11 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
 
         /// <summary>
-        /// Table informations for table ELBELORAdressenformate.
+        /// Table informations for table KHKAdressenformate.
         /// </summary>
         public static ITableInfo GetInfoAdressenformate()
         {
-            ITableInfo result = new TableInfo("ELBELORAdressenformate", true, true);
+            ITableInfo result = new TableInfo("KHKAdressenformate", true, true);
 
             // Land alone is the key, so there is one format row per country.
             result.AddColumn("Land", 1, false, 3, false, true, false, false, false, false, false, false, typeof(System.String));

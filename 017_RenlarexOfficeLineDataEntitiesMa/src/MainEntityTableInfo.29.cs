@@ -106,7 +106,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// </summary>
     public static ITableInfo GetInfoKontenumsatz()
     {
-      ITableInfo info = new TableInfo("ELBELORKontenumsatz", true, true);
+      ITableInfo info = new TableInfo("KHKKontenumsatz", true, true);
       info.AddColumn("Kto", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
       info.AddColumn("Periode", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
       // WKz has size 3 here and in the customer/supplier table, so a currency code longer than
@@ -154,7 +154,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// </summary>
     public static ITableInfo GetInfoKontokorrent()
     {
-      ITableInfo info = new TableInfo("ELBELORKontokorrent", true, true);
+      ITableInfo info = new TableInfo("KHKKontokorrent", true, true);
       info.AddColumn("Kto", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
       info.AddColumn("KtoArt", 1, false, 1, true, false, false, false, false, false, false, false, typeof(string));
       info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));

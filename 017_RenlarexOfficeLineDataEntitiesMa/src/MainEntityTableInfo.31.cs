@@ -248,14 +248,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             return ti;
         }
         #endregion
-        #region Tabelle "KHKLagerplatzbuchungenSerienNr"
+        #region Tabelle "ELBELORLagerplatzbuchungenSerienNr"
         /// <summary>
         /// Rows are identified by BuchungsID, Seriennummer and Mandant, so a serial number is
         /// recorded at most once per movement.
         /// </summary>
         static public Renlarex.OfficeLine.Data.Schema.ITableInfo GetInfoLagerplatzbuchungenSerienNr()
         {
-            TableInfo ti = new TableInfo("KHKLagerplatzbuchungenSerienNr", true, true);
+            TableInfo ti = new TableInfo("ELBELORLagerplatzbuchungenSerienNr", true, true);
             ti.AddColumn("BuchungsID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(Int32));
             ti.AddColumn("Seriennummer", 1, false, 50, false, true, false, false, false, false, false, false, typeof(string));
             ti.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(Int16));

@@ -243,18 +243,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
     
         /// <summary>
-        /// Ermittelt die Informationen zu Tabelle ELBELORMandanten.
+        /// Ermittelt die Informationen zu Tabelle KHKMandanten.
         /// </summary>
         /// <returns><see cref="ITableInfo"/>-Informationen.</returns>
         public static ITableInfo GetInfoMandanten()
         {
-            ITableInfo tableInfo = new TableInfo("ELBELORMandanten", true, true);
+            ITableInfo tableInfo = new TableInfo("KHKMandanten", true, true);
             // The key has four columns: Eigenschaft, Jahr, Mandant and PartnerId. A value can
             // therefore differ by year and by partner.
             tableInfo.AddColumn("Eigenschaft", 0, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
             tableInfo.AddColumn("Jahr", 1, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int16));
             tableInfo.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-            // PartnerId is part of the key and limited to 10 characters. ELBELORMandantenBenutzer
+            // PartnerId is part of the key and limited to 10 characters. KHKMandantenBenutzer
             // defines the same column.
             tableInfo.AddColumn("PartnerId", 3, false, 10, false, true, false, false, false, false, false, false, typeof(System.String));
             tableInfo.AddColumn("Bezeichnung", 4, false, 40, true, false, false, false, false, false, false, false, typeof(System.String));
@@ -267,13 +267,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
     
         /// <summary>
-        /// Ermittelt die Informationen zu Tabelle ELBELORMandantenBenutzer.
+        /// Ermittelt die Informationen zu Tabelle KHKMandantenBenutzer.
         /// </summary>
         /// <returns><see cref="ITableInfo"/>-Informationen.</returns>
         public static ITableInfo GetInfoMandantenBenutzer()
         {
-            ITableInfo tableInfo = new TableInfo("ELBELORMandantenBenutzer", true, true);
-            // This table replaces Jahr from ELBELORMandanten with UserName of length 128 in the
+            ITableInfo tableInfo = new TableInfo("KHKMandantenBenutzer", true, true);
+            // This table replaces Jahr from KHKMandanten with UserName of length 128 in the
             // key. It also has no Bezeichnung, Cache or Attribs columns.
             tableInfo.AddColumn("Eigenschaft", 0, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
             tableInfo.AddColumn("UserName", 1, false, 128, false, true, false, false, false, false, false, false, typeof(System.String));
@@ -286,12 +286,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
     
         /// <summary>
-        /// Ermittelt die Informationen zu Tabelle ELBELORMandantenPerioden.
+        /// Ermittelt die Informationen zu Tabelle KHKMandantenPerioden.
         /// </summary>
         /// <returns><see cref="ITableInfo"/>-Informationen.</returns>
         public static ITableInfo GetInfoMandantenPerioden()
         {
-            ITableInfo tableInfo = new TableInfo("ELBELORMandantenPerioden", true, true);
+            ITableInfo tableInfo = new TableInfo("KHKMandantenPerioden", true, true);
             // The key is Jahr, Periode and Mandant. Beginn and Ende are DateTime columns that pass
             // true in the fifth argument.
             tableInfo.AddColumn("Jahr", 0, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int16));
@@ -317,7 +317,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// <returns><see cref="ITableInfo"/>-Informationen.</returns>
         public static ITableInfo GetInfoMandantenPeriodenArchiv()
         {
-            // The column list matches ELBELORMandantenPerioden column for column, with the same
+            // The column list matches KHKMandantenPerioden column for column, with the same
             // positions, lengths and flags. A change to one table usually has to be made in the
             // other as well.
             ITableInfo tableInfo = new TableInfo("ELBELORMandantenPeriodenArchiv", true, true);
@@ -342,7 +342,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         public static ITableInfo GetInfoMandantenPeriodenPlanung()
         {
             // This table leaves out PeriodeGesamt and Gesperrt, so its columns after Mandant sit
-            // one position lower than in ELBELORMandantenPerioden, and Timestamp sits at 8 instead
+            // one position lower than in KHKMandantenPerioden, and Timestamp sits at 8 instead
             // of 10.
             ITableInfo tableInfo = new TableInfo("ELBELORMandantenPeriodenPlanung", true, true);
             tableInfo.AddColumn("Jahr", 0, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int16));

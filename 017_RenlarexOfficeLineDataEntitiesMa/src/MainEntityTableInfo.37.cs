@@ -66,7 +66,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Mandant is declared the same way in every table: key, not nullable, short, with the
             // tenth flag true. Keep that shape for new tables so tenant handling stays consistent.
-            TableInfo tableInfo1 = new TableInfo("ELBELORPpsArbeitsplaetze", true, true);
+            TableInfo tableInfo1 = new TableInfo("KHKPpsArbeitsplaetze", true, true);
             ((ITableInfo) tableInfo1).AddColumn("Arbeitsplatznummer", 0, false, 31, false, true, false, false, false, false, false, false, typeof (string));
             ((ITableInfo) tableInfo1).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof (short));
             ((ITableInfo) tableInfo1).AddColumn("Bezeichnung1", 2, false, 50, true, false, false, false, false, false, false, false, typeof (string));

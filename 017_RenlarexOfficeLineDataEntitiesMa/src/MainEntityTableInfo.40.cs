@@ -8,7 +8,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     ITableInfoProvider
   {
     /// <summary>
-    /// Builds the column map for KHKPpsFaBelegePositionen. Each call passes the column name, then
+    /// Builds the column map for ELBELORPpsFaBelegePositionen. Each call passes the column name, then
     /// its ordinal, a set of flags, the length, and the CLR type. The ordinals run 0 to 97 without
     /// gaps, in the same order as the calls, so a new column takes the next free ordinal at the
     /// end. Renumbering existing entries would shift every position after it.
@@ -16,7 +16,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     public static ITableInfo GetInfoPpsFaBelegePositionen()
     {
       // The two true flags apply to the whole table, not to any single column.
-      ITableInfo tableInfo = new TableInfo("KHKPpsFaBelegePositionen", true, true);
+      ITableInfo tableInfo = new TableInfo("ELBELORPpsFaBelegePositionen", true, true);
       // BelPosID, BelID and Mandant are the only columns with the sixth argument set, which marks
       // them as the row's key group. BelPosID alone also sets the ninth flag. The fifth argument
       // is false on all three, and false there goes with every column that must always hold a

@@ -1,7 +1,5 @@
 using System;
 using Renlarex.OfficeLine.Data.Schema;
-using Renlarex.OfficeLine.Data.Queries;
-using Renlarex.Shared.Core.System.Collections;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

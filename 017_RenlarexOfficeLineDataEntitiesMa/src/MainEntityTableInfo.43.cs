@@ -301,14 +301,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         #endregion
 
-        #region GetInfoPpsGemeinkostensaetze() [ELBELORPpsGemeinkostensaetze]
+        #region GetInfoPpsGemeinkostensaetze() [KHKPpsGemeinkostensaetze]
         /// <summary>
         /// Liefert die Tabellen-Schema-Informationen für die Entität 'PpsGemeinkostensaetze'.
         /// </summary>
         /// <returns>Tabellen-Schema-Informationen.</returns>
         public static ITableInfo GetInfoPpsGemeinkostensaetze()
         {
-            ITableInfo result = new TableInfo("ELBELORPpsGemeinkostensaetze", true, true);
+            ITableInfo result = new TableInfo("KHKPpsGemeinkostensaetze", true, true);
             // GemeinkostenID is a 4-character text key.
             result.AddColumn("GemeinkostenID", 0, false, 4, false, true, false, false, false, false, false, false, typeof(string));
             result.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(Int16));

@@ -1,7 +1,5 @@
 using System;
 using System.ComponentModel.DataAnnotations.Schema;
-using Renlarex.Shared.Core.BLL.Validation;
-using Renlarex.Shared.Core.DAL;
 using Renlarex.OfficeLine.Data.Schema;
 
 

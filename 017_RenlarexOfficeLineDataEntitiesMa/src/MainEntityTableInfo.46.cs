@@ -15,7 +15,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // The table name keeps its prefix exactly as stored. Lookups by name go through this
             // string, so it must match the database table.
-            ITableInfo t = new TableInfo("ELBELORPpsRessourcenPositionen", true, true);
+            ITableInfo t = new TableInfo("KHKPpsRessourcenPositionen", true, true);
             t.AddColumn("Artikelnummer", 0, false, 31, false, false, false, false, false, false, false, false, typeof(string));
             t.AddColumn("Variante", 1, false, 4, false, false, false, false, false, false, false, false, typeof(string));
             t.AddColumn("AuspraegungIDKopf", 2, false, 0, false, false, false, false, false, false, false, false, typeof(int));
@@ -100,7 +100,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public static ITableInfo GetInfoPpsRueckmeldungen()
         {
-            ITableInfo t = new TableInfo("ELBELORPpsRueckmeldungen", true, true);
+            ITableInfo t = new TableInfo("KHKPpsRueckmeldungen", true, true);
             // RueckmeldungID and BatchID both set the ninth flag, the same way LogID and BelPosID
             // do elsewhere in this file.
             t.AddColumn("RueckmeldungID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
@@ -246,7 +246,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public static ITableInfo GetInfoPpsRueckmeldungenLager()
         {
-            ITableInfo t = new TableInfo("ELBELORPpsRueckmeldungenLager", true, true);
+            ITableInfo t = new TableInfo("KHKPpsRueckmeldungenLager", true, true);
             t.AddColumn("RueckmeldungID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
             t.AddColumn("BatchID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
             t.AddColumn("PlatzID", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));

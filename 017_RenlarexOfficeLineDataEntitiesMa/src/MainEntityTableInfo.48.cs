@@ -115,7 +115,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// </summary>
 		public static ITableInfo GetInfoPpsSysStatus()
 		{
-			ITableInfo tableInfo = new TableInfo("ELBELORPpsSysStatus", true, true);
+			ITableInfo tableInfo = new TableInfo("KHKPpsSysStatus", true, true);
 			// The key is Token, Property and Mandant. Token is limited to 50 characters and
 			// Property to 255.
 			tableInfo.AddColumn("Token", 0, false, 50, false, true, false, false, false, false, false, false, typeof(string));
@@ -136,7 +136,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// </summary>
 		public static ITableInfo GetInfoPpsWerkzeuge()
 		{
-			ITableInfo tableInfo = new TableInfo("ELBELORPpsWerkzeuge", true, true);
+			ITableInfo tableInfo = new TableInfo("KHKPpsWerkzeuge", true, true);
 			tableInfo.AddColumn("Werkzeugnummer", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
 			tableInfo.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
 			tableInfo.AddColumn("Bezeichnung1", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));

@@ -1,7 +1,6 @@
 using System;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Schema;
-using Renlarex.OfficeLine.Data.Providers;
 using Renlarex.OfficeLine.Data.Entities;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,4 +1,3 @@
-using Renlarex.OfficeLine.Data.Entities.Constants;
 using Renlarex.OfficeLine.Data.Schema;
 using System;
 using Renlarex.OfficeLine.Data;

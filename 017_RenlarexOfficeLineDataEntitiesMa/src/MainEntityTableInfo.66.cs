@@ -1,6 +1,4 @@
 using Renlarex.OfficeLine.Data.Schema;
-using Renlarex.Shared.Core.Data;
-using Renlarex.Shared.Core.Utilities;
 using System;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main {

@@ -128,7 +128,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Wartezeittext is limited to 13 characters, while its numeric partner Wartezeit is
             // decimal. Text written into the text column must stay within 13 characters.
-            TableInfo info = new TableInfo("tELBELORPpsRessourcenAGPositionen", true, true);
+            TableInfo info = new TableInfo("tKHKPpsRessourcenAGPositionen", true, true);
 
             ((ITableInfo)info).AddColumn("ConnId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
             ((ITableInfo)info).AddColumn("BelAGPosID", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
@@ -156,7 +156,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Variante allows 4 characters but Hauptvariante allows 10. Copying a Hauptvariante
             // value into Variante can therefore exceed the column length.
-            TableInfo info = new TableInfo("tELBELORPpsRessourcenkopf", true, true);
+            TableInfo info = new TableInfo("tKHKPpsRessourcenkopf", true, true);
 
             ((ITableInfo)info).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
             ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
@@ -195,7 +195,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Each duration is stored twice: as text of up to 13 characters and as a decimal.
             // Examples are Ruestzeittext with Ruestzeit, and Stueckzeittext with Stueckzeit.
-            TableInfo info = new TableInfo("tELBELORPpsRessourcenpositionen", true, true);
+            TableInfo info = new TableInfo("tKHKPpsRessourcenpositionen", true, true);
 
             ((ITableInfo)info).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
             ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));

@@ -216,7 +216,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// </summary>
     public static ITableInfo GetInfoTempProtokoll()
     {
-      ITableInfo tableInfo = new TableInfo("tELBELORProtokoll", true, true);
+      ITableInfo tableInfo = new TableInfo("tKHKProtokoll", true, true);
       // ID is the only column with the eleventh flag set, and it also has the third flag that
       // elsewhere marks Timestamp. Rows written to this table therefore follow different rules for
       // ID than the print tables do.

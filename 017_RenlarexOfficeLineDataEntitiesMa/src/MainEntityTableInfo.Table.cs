@@ -230,7 +230,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// </summary>
 		public static ITableInfo GetInfoFestkonten()
         {
-            ITableInfo obj = new TableInfo("ELBELORFestkonten", true, true);
+            ITableInfo obj = new TableInfo("KHKFestkonten", true, true);
 	        obj.AddColumn("Typ", 1, false, 0, false, true, false, false, false, false, false, false, typeof (System.Int16));
 	        obj.AddColumn("Steuercode", 2, false, 0, false, true, false, false, false, false, false, false, typeof (System.Int16));
 	        // GueltigAb is a DateTime that carries the leading-column flag, so rows with the same
@@ -250,7 +250,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// </summary>
 		public static ITableInfo GetInfoGruppen()
         {
-            ITableInfo obj = new TableInfo("ELBELORGruppen", true, true);
+            ITableInfo obj = new TableInfo("KHKGruppen", true, true);
 	        obj.AddColumn("Typ",        0,      false,   0,      false,   true,    false,   false,   false,   false,   false,   false,    typeof (System.Int32));
 	        obj.AddColumn("Gruppe",     1,      false,   10,     false,   true,    false,   false,   false,   false,   false,   false,    typeof (System.String));
 	        obj.AddColumn("GruppeInt",  2,      false,   0,      false,   true,    false,   false,   false,   false,   false,   false,    typeof (System.Int32));

@@ -2,9 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.DataState;
-using Renlarex.OfficeLine.Data.HelperClasses;
-using Renlarex.Shared.Core.ComponentModel;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

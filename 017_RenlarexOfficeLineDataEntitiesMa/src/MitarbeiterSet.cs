@@ -3,10 +3,6 @@ using Renlarex.OfficeLine.Data;
 
 using Renlarex.Core.ComponentModel;
 
-using Renlarex.OfficeLine.Data.DataState;
-using Renlarex.OfficeLine.Data.HelperClasses;
-using Renlarex.OfficeLine.Data.DaoClasses;
-using Renlarex.Shared.Core.ComponentModel;
 
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

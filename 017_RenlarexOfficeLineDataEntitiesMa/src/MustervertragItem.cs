@@ -2,9 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.DataState;
-using Renlarex.OfficeLine.Data.HelperClasses;
-using Renlarex.Shared.Core.ComponentModel;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
@@ -278,9 +275,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <summary>Gets all related WdhVertrag for this Mustervertrag.</summary>
 		public WdhVertragSet GetRelatedWdhVertrag()
 		{
-			// A record in the Created state has no row yet, so no child can point at it and the
+			// A record in the New state has no row yet, so no child can point at it and the
 			// query is skipped.
-			if(this.State == EntityDataState.Created)
+			if(this.State == EntityDataState.New)
 			{
 				return new WdhVertragSet();
 			}

@@ -2,13 +2,9 @@
 
 using System;
 using System.ComponentModel;
-using Renlarex.Util.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Configuration;
 using Renlarex.Core.ComponentModel;
-using Renlarex.OfficeLine.Data.ComponentModel;
-using Renlarex.OfficeLine.Data.DataSets;
-using Renlarex.OfficeLine.Data.FeatureManager;
 
 #endregion
 
@@ -304,7 +300,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             PJBelegeItem entity = new PJBelegeItem(belID, erfassungstyp, mandant);
             // TryDelete reports failure through the result rather than throwing.
-            EntityMethodResult deleteResult = adapter.TryDelete(entity);
+            var deleteResult = adapter.TryDelete(entity);
             return deleteResult.IsSucceeded;
         }
         #endregion
@@ -532,7 +528,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Deletes by key only; without a Timestamp the delete carries no row-version check.
             PJBelegePositionenChargenItem entity = new PJBelegePositionenChargenItem(belPosID, belPosStID, platzID, charge, erfassungstyp, mandant, bestandsID);
-            EntityMethodResult deleteResult = adapter.TryDelete(entity);
+            var deleteResult = adapter.TryDelete(entity);
             return deleteResult.IsSucceeded;
         }
         #endregion

@@ -2,8 +2,6 @@
 using System;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.ComponentModel;
-using Renlarex.OfficeLine.Data.SpecialFolderContext;
 #endregion
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,8 +1,6 @@
 using System;
 using System.ComponentModel;
-using Renlarex.OfficeLine.Data.Persistence;
 using Renlarex.OfficeLine.Data;
-using Renlarex.Shared.Core.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

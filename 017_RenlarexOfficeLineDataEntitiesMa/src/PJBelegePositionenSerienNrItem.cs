@@ -5,7 +5,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System;
 	using Renlarex.Core;
 	using Renlarex.Core.ComponentModel;
-	using Renlarex.Core.Common;
 	using Renlarex.OfficeLine.Data;
 	using Renlarex.OfficeLine.Data.Entities;
 

@@ -1,9 +1,6 @@
 using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Module.Infos;
-using Renlarex.OfficeLine.Module.Data;
-using Renlarex.OfficeLine.Module.Business;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	/// <summary>

@@ -5,10 +5,6 @@ using System.ComponentModel.Design;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.Shared.Core.Data;
-using Renlarex.Shared.Core.Data.DbSchema;
-using Renlarex.Shared.Core.Data.DbAdapter;
-using Renlarex.Shared.Core.Data.DbAdapter.SqlDriver;
 
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,6 +1,4 @@
 using Renlarex.OfficeLine.Data;
-using Renlarex.Shared.Core.Data;
-using Renlarex.Shared.Core.Data.DbAdapter;
 using System;
 using System.ComponentModel;
 using System.Text;

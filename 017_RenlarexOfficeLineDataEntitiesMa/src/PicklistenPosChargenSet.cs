@@ -1,9 +1,6 @@
 using System;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.Shared.Core.Data;
-using Renlarex.Shared.Core.Data.DbSchema;
-using Renlarex.Shared.Core.Data.DbAdapter;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,7 +1,6 @@
 using System;
 using System.Text;
 using Renlarex.OfficeLine.Data;
-using Renlarex.Core.Utilities;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

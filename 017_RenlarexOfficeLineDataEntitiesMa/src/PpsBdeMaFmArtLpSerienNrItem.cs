@@ -2,7 +2,6 @@ using System;
 using System.Text;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data.Sql;
-using Renlarex.Shared.Core;
 using Renlarex.OfficeLine.Data;
 using System.Data;
 

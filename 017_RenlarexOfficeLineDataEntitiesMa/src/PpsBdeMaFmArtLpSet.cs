@@ -2,7 +2,6 @@ using System;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data.Sql;
 using Renlarex.OfficeLine.Data;
-using Renlarex.Shared.Core;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

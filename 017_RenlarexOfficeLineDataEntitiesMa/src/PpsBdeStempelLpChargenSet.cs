@@ -1,8 +1,6 @@
 using System;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.IO;
-using Renlarex.OfficeLine.Data.SqlObjects;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

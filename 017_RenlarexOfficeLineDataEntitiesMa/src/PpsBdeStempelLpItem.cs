@@ -2,8 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.IO;
-using Renlarex.OfficeLine.Data.SqlObjects;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,7 +1,6 @@
 using System;
 
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Reflection;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -2,7 +2,6 @@ using System;
 using System.Data;
 
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Reflection;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

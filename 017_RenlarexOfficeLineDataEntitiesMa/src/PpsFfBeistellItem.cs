@@ -320,7 +320,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     public static bool Delete(IEntityAdapter adapter, int belId, short mandant)
     {
 			PpsFfBeistellItem item = new PpsFfBeistellItem(belId, mandant);
-			EntityAdapterOperationResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
     }
 

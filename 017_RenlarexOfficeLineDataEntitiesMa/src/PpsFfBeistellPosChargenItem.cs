@@ -143,7 +143,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     public static bool Delete(IEntityAdapter adapter, int belId, int belPosId, int platzId, short mandant, string charge)
     {
 			PpsFfBeistellPosChargenItem item = new PpsFfBeistellPosChargenItem(belId, belPosId, platzId, mandant, charge);
-			EntityAdapterOperationResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
     }
       #endregion

@@ -1,11 +1,6 @@
 using System;
 using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.ExceptionManagement;
-using Renlarex.Core.RuleEngine;
-using Renlarex.Core.UI;
-using Renlarex.Core.UI.WebControls;
-using Renlarex.OfficeLine.ComponentModel;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,11 +1,7 @@
 using System;
 using System.ComponentModel;
 using Renlarex.Core;
-using Renlarex.Core.RuleEngine;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.UI;
-using Renlarex.Core.UI.WebControls;
-using Renlarex.OfficeLine.ComponentModel;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

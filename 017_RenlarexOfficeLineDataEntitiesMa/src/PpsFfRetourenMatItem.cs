@@ -1,8 +1,5 @@
 using System;
-using Renlarex.Core.Messaging;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Rules;
-using Renlarex.Core.Common;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;

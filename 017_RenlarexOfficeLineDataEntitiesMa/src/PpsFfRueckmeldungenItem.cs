@@ -5,17 +5,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
   using System.Text;
   using Renlarex.Core;
   using Renlarex.Core.Collections;
-  using Renlarex.Core.Utils;
   using Renlarex.Core.ComponentModel;
   using Renlarex.OfficeLine.Data;
-  using Renlarex.Shared.Data;
 
   #region Inherit using's
   
 	using System.Data.SqlClient;
 	using Renlarex.OfficeLine.Data;
-	using Renlarex.OfficeLine.Data.SchemaView;
-	using Renlarex.Shared.Core;
 
   #endregion
 

@@ -2,7 +2,6 @@ using System;
 using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.ConstraintCode;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	/// <summary>

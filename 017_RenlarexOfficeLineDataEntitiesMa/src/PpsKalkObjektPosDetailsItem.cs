@@ -2,11 +2,8 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Types;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Entities;
-using Renlarex.OfficeLine.Resources;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

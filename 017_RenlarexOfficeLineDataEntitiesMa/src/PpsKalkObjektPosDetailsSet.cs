@@ -3,8 +3,6 @@ using System;
 using Renlarex.Core.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Entities;
-using Renlarex.OfficeLine.Resources;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -1,6 +1,5 @@
 using System;
 using System.ComponentModel;
-using Renlarex.Shared.Core;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -1,5 +1,4 @@
 using System;
-using Renlarex.Shared.Core;
 using System.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -221,7 +221,7 @@ public const string TimestampFieldID = "Timestamp";
         // Only the key is needed to delete, so a bare item is built instead of fetching the row
         // first.
         PpsKalkSchemaPlatzhalterItem entity = new PpsKalkSchemaPlatzhalterItem(platzhalter, mandant);
-        OperationResult result = adapter.TryDelete(entity);
+        var result = adapter.TryDelete(entity);
         // A failed delete gives false instead of throwing; the reason is lost to the caller.
         return result.IsSucceeded;
     }

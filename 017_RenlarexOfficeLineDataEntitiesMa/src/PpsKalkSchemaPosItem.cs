@@ -295,7 +295,7 @@ public const string TimestampFieldID = "Timestamp";
         // Delete needs only the key, so no fetch happens first. The result is false on failure
         // instead of an exception.
         PpsKalkSchemaPosItem entity = new PpsKalkSchemaPosItem(kalkSchema, schemaPosId, mandant);
-        OperationResult result = adapter.TryDelete(entity);
+        var result = adapter.TryDelete(entity);
         return result.IsSucceeded;
     }
 

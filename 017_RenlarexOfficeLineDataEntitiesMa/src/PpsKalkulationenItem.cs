@@ -375,7 +375,7 @@ public const string TimestampFieldID = "Timestamp";
     {
         // Delete needs only the key. The result is false on failure instead of an exception.
         PpsKalkulationenItem entity = new PpsKalkulationenItem(kalkId, kalkIndex, mandant);
-        OperationResult result = adapter.TryDelete(entity);
+        var result = adapter.TryDelete(entity);
         return result.IsSucceeded;
     }
 
@@ -383,7 +383,7 @@ public const string TimestampFieldID = "Timestamp";
     {
         // An item that has never been stored has no child rows, so an empty set is returned
         // without querying the database.
-        if (State == EntityDataState.Created)
+        if (State == EntityDataState.New)
         {
             return new PpsKalkObjektKopfSet();
         }
@@ -393,7 +393,7 @@ public const string TimestampFieldID = "Timestamp";
 
     public PpsKalkObjektSchemaSet GetRelatedPpsKalkObjektSchema()
     {
-        if (State == EntityDataState.Created)
+        if (State == EntityDataState.New)
         {
             return new PpsKalkObjektSchemaSet();
         }
@@ -402,7 +402,7 @@ public const string TimestampFieldID = "Timestamp";
 
     public PpsKalkObjektSchemaPlatzSet GetRelatedPpsKalkObjektSchemaPlatz()
     {
-        if (State == EntityDataState.Created)
+        if (State == EntityDataState.New)
         {
             return new PpsKalkObjektSchemaPlatzSet();
         }

@@ -339,7 +339,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Only the key fields are set on this temporary item, which is enough for TryDelete to
 			// identify the row; the Timestamp is left unset.
 			PpsKapGruppenItem currentItem = new PpsKapGruppenItem(mandant, kapGruppe);
-			StatusResult status = adapter.TryDelete(currentItem);
+			var status = adapter.TryDelete(currentItem);
 			// Failure is reported as false and not thrown, so callers must check the result.
 			return (status.IsSucceeded);
 		}

@@ -302,7 +302,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// A key-only item is enough for TryDelete to locate the row.
 			PpsKapGruppenRessourcenItem currentItem = new PpsKapGruppenRessourcenItem(mandant, ressourceTyp, ressourceNummer, kapGruppe);
-			StatusResult status = adapter.TryDelete(currentItem);
+			var status = adapter.TryDelete(currentItem);
 			// A failed delete returns false instead of throwing.
 			return (status.IsSucceeded);
 		}

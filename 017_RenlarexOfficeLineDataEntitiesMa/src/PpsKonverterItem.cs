@@ -219,7 +219,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Key-only item used for the delete; it does not touch the child assignments loaded
 			// through RelatedPpsKonverterZuordnung.
 			PpsKonverterItem currentItem = new PpsKonverterItem(konvertername, konvertertyp);
-			StatusResult status = adapter.TryDelete(currentItem);
+			var status = adapter.TryDelete(currentItem);
 			// A failed delete returns false and does not throw.
 			return (status.IsSucceeded);
 		}
@@ -263,7 +263,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// A new item that has not been loaded has no stored children, so an empty set is
 			// returned and the database is not queried.
-			if (State == EntityDataState.Initial){
+			if (State == EntityDataState.New){
 				return new PpsKonverterZuordnungSet();
 			} else {
 				// Children are selected by name and type only, so assignments for all companies

@@ -371,7 +371,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// Key-only item used to locate the entry for deletion.
 			PpsKonverterLogItem currentItem = new PpsKonverterLogItem(logID, mandant);
-			StatusResult status = adapter.TryDelete(currentItem);
+			var status = adapter.TryDelete(currentItem);
 			// Failure is returned as false and not thrown.
 			return (status.IsSucceeded);
 		}

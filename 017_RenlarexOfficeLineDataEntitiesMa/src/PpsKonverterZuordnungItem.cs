@@ -297,7 +297,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// Key-only item, built in type, name order, used to locate the row for deletion.
 			PpsKonverterZuordnungItem currentItem = new PpsKonverterZuordnungItem(konvertertyp, konvertername, importserverId, mandant);
-			StatusResult status = adapter.TryDelete(currentItem);
+			var status = adapter.TryDelete(currentItem);
 			// A failed delete returns false and does not throw.
 			return (status.IsSucceeded);
 		}

@@ -3,8 +3,6 @@ using System.ComponentModel;
 
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Entities.Base;
-using Renlarex.Shared.Core.Collections;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
@@ -448,7 +446,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Only the key fields are set on this item; it exists solely to tell TryDelete which
 			// row to remove.
 			PpsRessourcenAGPositionenItem item = new PpsRessourcenAGPositionenItem(belAGPosID, mandant);
-			QueryStatus status = adapter.TryDelete(item);
+			var status = adapter.TryDelete(item);
 			// Reports the outcome as a bool, so a failed delete comes back as false from the
 			// returned status.
 			return status.IsSucceeded;

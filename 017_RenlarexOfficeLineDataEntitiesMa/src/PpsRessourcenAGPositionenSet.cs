@@ -2,8 +2,6 @@ using System;
 
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Entities.Base;
-using Renlarex.Shared.Core.Collections;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -3,8 +3,6 @@ using System.ComponentModel;
 
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Entities.Base;
-using Renlarex.Shared.Core.Collections;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
@@ -397,7 +395,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// Only the key fields are set; they identify the row for TryDelete.
 			PpsRessourcenbelegungItem item = new PpsRessourcenbelegungItem(belegungID, mandant);
-			QueryStatus status = adapter.TryDelete(item);
+			var status = adapter.TryDelete(item);
 			// A failed delete is reported as false from the returned status.
 			return status.IsSucceeded;
 		}

@@ -2,7 +2,6 @@ using System;
 
 using Renlarex.Core.ComponentModel;
 
-using Renlarex.Shared.Core;
 
 using Renlarex.OfficeLine.Data;
 

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using System.Data;
 
-using Renlarex.Shared.Core;
 
 using Renlarex.OfficeLine.Data;
 
@@ -227,7 +226,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// A header that has never been filled has no valid key, so an empty set is returned
 			// instead of querying with PlanId 0.
-			if (this.State == EntityDataState.NoValues)
+			if (this.State == EntityDataState.New)
 			{
 				return new PpsStlImportArbeitsplanPosSet();
 			}

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using System.Data;
 
-using Renlarex.Shared.Core;
 
 using Renlarex.OfficeLine.Data;
 

@@ -4,7 +4,6 @@ using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Configuration;
-using Renlarex.OfficeLine.Data.Emitter;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

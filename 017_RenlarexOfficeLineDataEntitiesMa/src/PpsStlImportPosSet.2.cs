@@ -1,6 +1,5 @@
 using System;
 
-using Renlarex.Core.Util;
 using Renlarex.Core.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
@@ -72,6 +71,11 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		findProperties.AddEquals("ImportPosTan", importPosTan);
 		findProperties.AddEquals("Mandant", mandant);
 		return FindFirst(findProperties);
+	}
+
+	public	static PpsStlImportPosSet Fetch(IEntityAdapter adapter, Int32 importTan , Int16 mandant )
+	{
+		return	Fetch(adapter, importTan, mandant, false);
 	}
 
 	/// <summary>

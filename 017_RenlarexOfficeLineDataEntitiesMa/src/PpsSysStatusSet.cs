@@ -1,6 +1,5 @@
 using System;
 
-using Renlarex.Core.Util;
 using Renlarex.Core.ComponentModel;
 
 using Renlarex.OfficeLine.Data;

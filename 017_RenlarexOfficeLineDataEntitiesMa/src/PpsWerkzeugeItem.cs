@@ -1,8 +1,6 @@
 using System;
 using System.ComponentModel;
 
-using Renlarex.Core.Util;
-using Renlarex.Core.EntityServices;
 using Renlarex.Core.ComponentModel;
 
 using Renlarex.OfficeLine.Data;

@@ -1,8 +1,6 @@
 using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.Shared.Core.ComponentModel;
-using Renlarex.Shared.Core.DataObjects;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -1,12 +1,6 @@
 using System;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.DataHandling.Data.DataSources;
-using Renlarex.OfficeLine.DataHandling.Data.Schema;
-using Renlarex.OfficeLine.Localization;
-using Renlarex.OfficeLine.Globalization;
-using Renlarex.OfficeLine.Utilities;
-using Renlarex.OfficeLine.Protocol;
 using Renlarex.OfficeLine.Data.Entities.Main;
 using Renlarex.OfficeLine.Data.Entities.Main;
 

@@ -2,14 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Configuration;
-using Renlarex.OfficeLine.DataHandling.Data.DataSources;
-using Renlarex.OfficeLine.DataHandling.Data.Schema;
-using Renlarex.OfficeLine.Localization;
-using Renlarex.OfficeLine.Trace;
-using Renlarex.OfficeLine.Globalization;
-using Renlarex.OfficeLine.Utilities;
-using Renlarex.OfficeLine.Protocol;
 using Renlarex.OfficeLine.Data.Entities.Main;
 using Renlarex.OfficeLine.Data.Entities.Main;
 
@@ -258,7 +250,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public static bool Delete(IEntityAdapter adapter, short mandant,int iD)
 		{
 			RabattlistenItem entity = new RabattlistenItem(mandant,iD);
-			DataResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			return result.IsSucceeded;
 		}
 

@@ -3,7 +3,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System;
 	using Renlarex.OfficeLine.Data;
 	using Renlarex.OfficeLine.Data.Entities;
-	using Renlarex.OfficeLine.Data.Ruleset;
 	using System.ComponentModel;
 
 	/// <summary>

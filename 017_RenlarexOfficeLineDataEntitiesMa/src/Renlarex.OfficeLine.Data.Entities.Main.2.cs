@@ -3,10 +3,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main  {
 	using System.Data;
 	using Renlarex.OfficeLine.Data;
 	using Renlarex.Core.ComponentModel;
-	using Renlarex.Core.Globalization;
-	using Renlarex.Core.Remoting.Serialization;
-	using Renlarex.Core.Remoting.Serialization.Formatters;
-	using Renlarex.OfficeLine.Data.FileSystem;
 	/// <summary>
 	/// One posted booking. Its key is Tan, TanArchiv and Mandant together; every other field is
 	/// nullable and has a nullable property plus a hidden *Value accessor.

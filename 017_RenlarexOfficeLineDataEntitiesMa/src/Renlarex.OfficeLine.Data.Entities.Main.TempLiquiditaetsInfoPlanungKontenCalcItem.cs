@@ -3,7 +3,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     using System;
     using System.ComponentModel;
     using Renlarex.OfficeLine.Data;
-    using Renlarex.Core.Utils.Ensure;
     using Renlarex.Core.ComponentModel;
     #endregion
 

@@ -2,7 +2,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     #region Using Directives
     using System;
     using Renlarex.OfficeLine.Data;
-    using Renlarex.Core.Utils.Ensure;
     using Renlarex.Core.ComponentModel;
     #endregion
 

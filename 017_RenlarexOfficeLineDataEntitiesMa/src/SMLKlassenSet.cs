@@ -3,10 +3,6 @@ using Renlarex.Core;
 using Renlarex.Core.Configuration;
 using Renlarex.Core.Diagnostics;
 using Renlarex.Core.ComponentModel;
-using Renlarex.OfficeLine.Core.Data;
-using Renlarex.OfficeLine.Core.Data.Constraints;
-using Renlarex.OfficeLine.Core.Data.Persistence;
-using Renlarex.OfficeLine.Core.Diagnostics;
 using Renlarex.OfficeLine.Data;
 
 

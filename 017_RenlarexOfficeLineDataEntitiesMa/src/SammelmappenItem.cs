@@ -1,7 +1,6 @@
 using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.SystemConstants;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -5,7 +5,6 @@ using System.Data.SqlTypes;
 using Renlarex.Core.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Validators;
 
 #region USysSecurityFormGroups model
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,7 +1,6 @@
 using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.SystemConstants;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
@@ -414,9 +413,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// <returns>SepaLsMandatVersionSet containing matching SepaLsMandatVersion instances.</returns>
     public SepaLsMandatVersionSet GetRelatedSepaLsMandatVersion()
     {
-      // An Undefined item has no stored key to query, so an empty set is returned instead of
+      // A New item has no stored key to query, so an empty set is returned instead of
       // making a data store call with an unset key.
-      if (this.State == EntityDataState.Undefined) 
+      if (this.State == EntityDataState.New) 
       {
         return new SepaLsMandatVersionSet();
       }
@@ -431,8 +430,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// <returns>SepaLsMandatVerwendungSet containing matching SepaLsMandatVerwendung instances.</returns>
     public SepaLsMandatVerwendungSet GetRelatedSepaLsMandatVerwendung()
     {
-      // As for versions, an Undefined item yields an empty set without querying.
-      if (this.State == EntityDataState.Undefined) 
+      // As for versions, a New item yields an empty set without querying.
+      if (this.State == EntityDataState.New) 
       {
         return new SepaLsMandatVerwendungSet();
       }

@@ -253,7 +253,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public StaffelrabattDetailsSet GetRelatedStaffelrabattDetails() 
 		{
 			// check state
-			if(this.State == EntityDataState.Created) 
+			if(this.State == EntityDataState.New) 
 			{
 				// no related entities available if item is in create state
 				return new StaffelrabattDetailsSet();
@@ -268,7 +268,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public StaffelrabattartenGruppenSet GetRelatedStaffelrabattartenGruppen() 
 		{
 			// check state
-			if(this.State == EntityDataState.Created) 
+			if(this.State == EntityDataState.New) 
 			{
 				// no related entities available if item is in create state
 				return new StaffelrabattartenGruppenSet();

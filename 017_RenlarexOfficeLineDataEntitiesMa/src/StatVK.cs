@@ -1,18 +1,10 @@
 using System;
 using System.ComponentModel;
 
-using Renlarex.Core.DateHandling;
 using Renlarex.Core.ComponentModel;
 using Renlarex.Core.Data;
-using Renlarex.Core.ResourceHandling;
-using Renlarex.Core.Planning;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Resources;
-using Renlarex.OfficeLine.Planning;
-using Renlarex.OfficeLine.Settings;
-using Renlarex.OfficeLine.Settings.Configurator;
-using Renlarex.OfficeLine.Configuration;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

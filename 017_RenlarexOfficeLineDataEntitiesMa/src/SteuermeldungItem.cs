@@ -3,7 +3,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System;
 	using System.ComponentModel;
 	using Renlarex.Core.ComponentModel;
-	using Renlarex.Core.Utilities;
 	using Renlarex.OfficeLine.Data;
 	using Renlarex.OfficeLine.Data.Entities;
 	#region SteuermeldungItem

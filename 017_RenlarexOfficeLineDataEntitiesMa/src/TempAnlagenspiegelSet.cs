@@ -2,7 +2,6 @@ using System;
 using Renlarex.Core.Data;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Providers;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

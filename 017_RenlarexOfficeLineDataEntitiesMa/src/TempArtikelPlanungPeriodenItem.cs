@@ -3,7 +3,6 @@ using System.ComponentModel;
 using Renlarex.Core.Data;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Providers;
 
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

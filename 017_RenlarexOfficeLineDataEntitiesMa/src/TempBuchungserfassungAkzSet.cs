@@ -4,7 +4,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     using Renlarex.Core;
     using Renlarex.Core.ComponentModel;
     using Renlarex.OfficeLine.Data;
-    using Renlarex.OfficeLine.Data.Entities.Common;
     using Renlarex.OfficeLine.Data.Entities.Main;
 
 

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Business;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
@@ -45,7 +44,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// <summary>Field Land</summary>
 		public const string LandFieldID = "Land";
 		/// <summary>Field KHKTimestamp</summary>
-		public const string KHKTimestampFieldID = "KHKTimestamp";
+		public const string KHKTimestampFieldID = "ELBELORTimestamp";
 		/// <summary>Field Timestamp</summary>
 		public const string TimestampFieldID = "Timestamp";
 		#endregion

@@ -2,10 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.Core.Shared.Collections;
-using Renlarex.Core.Technical;
-using Renlarex.Core.Shared.Serialization;
-using Renlarex.OfficeLine.Data.MetaInfo;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

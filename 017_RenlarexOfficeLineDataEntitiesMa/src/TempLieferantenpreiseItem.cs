@@ -1,6 +1,5 @@
 using System;
 using System.ComponentModel;
-using Renlarex.Business;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 

@@ -1,5 +1,4 @@
 using System;
-using Renlarex.Business;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 

@@ -1,6 +1,5 @@
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.SchemaAdapter;
 using System;
 using System.ComponentModel;
 using System.Data;

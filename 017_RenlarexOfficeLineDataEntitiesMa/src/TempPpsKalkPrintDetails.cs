@@ -6,8 +6,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 	using System.Xml.Serialization;
 	using Renlarex.Core.ComponentModel;
 	using Renlarex.OfficeLine.Data;
-	using Renlarex.OfficeLine.Data.Services;
-	using Renlarex.OfficeLine.Utilities;
 
 	/// <summary>
 	/// Represents the entity object 'TempPpsKalkPrintDetails'.

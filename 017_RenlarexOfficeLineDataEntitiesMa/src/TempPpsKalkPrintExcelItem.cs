@@ -5,7 +5,6 @@ using Renlarex.Core;
 using Renlarex.Core.Data;
 using Renlarex.Core.ComponentModel;
 using Renlarex.Core.Diagnostics;
-using Renlarex.Shared.Core;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -4,7 +4,6 @@ using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
-using Renlarex.OfficeLine.Data.Entities.Validators;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	/// <summary>
@@ -345,7 +344,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			TempPpsLeistungslohnItem item = new TempPpsLeistungslohnItem(connID, position);
 			// TryDelete reports failure through its result rather than throwing, so callers get
 			// false instead of an exception.
-			ExecutionResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

@@ -4,7 +4,6 @@ using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
-using Renlarex.OfficeLine.Data.Entities.Validators;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	/// <summary>
@@ -344,7 +343,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Key-only item; TryDelete returns false rather than throwing when the delete does not
 			// succeed.
 			TempPpsMitarbeiterBuchungenItem item = new TempPpsMitarbeiterBuchungenItem(connID, mandant, iD);
-			ExecutionResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

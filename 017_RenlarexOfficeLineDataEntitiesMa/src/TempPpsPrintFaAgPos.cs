@@ -4,7 +4,6 @@ using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
-using Renlarex.OfficeLine.Data.Entities.Validators;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	/// <summary>
@@ -346,7 +345,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Key-only item; BelID is not needed because it is not part of the key.
 			TempPpsPrintFaAgPosItem item = new TempPpsPrintFaAgPosItem(mandant, connID, belPosID, belPosIDAG);
 			// A failed delete shows as false from IsSucceeded, not as an exception.
-			ExecutionResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

@@ -4,7 +4,6 @@ using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
-using Renlarex.OfficeLine.Data.Entities.Validators;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	/// <summary>
@@ -206,7 +205,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// Key-only item; the other fields are not needed to address the row.
 			TempPpsPrintFaBelegeItem item = new TempPpsPrintFaBelegeItem(connID, belID, mandant);
-			ExecutionResult result = adapter.TryDelete(item);
+			var result = adapter.TryDelete(item);
 			return result.IsSucceeded;
 		}
 

@@ -3,9 +3,6 @@ using System.Diagnostics.CodeAnalysis;
 using System.Runtime.CompilerServices;
 using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Localization;
-using Renlarex.Core.Thinning;
-using Renlarex.OfficeLine.Core.Reflection;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,8 +1,6 @@
 using System;
 using System.ComponentModel;
 using Renlarex.Core.ComponentModel;
-using Renlarex.OfficeLine.Resources;
-using Renlarex.Shared.Core.Utilities;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

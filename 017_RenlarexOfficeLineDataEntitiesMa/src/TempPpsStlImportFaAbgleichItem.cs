@@ -2,8 +2,6 @@ using System;
 using System.ComponentModel;
 using System.Web;
 using Renlarex.Core.ComponentModel;
-using Renlarex.OfficeLine.Resources;
-using Renlarex.OfficeLine.Utilities;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,6 +1,5 @@
 using System;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.DataAccess;
 using Renlarex.Core;
 using Renlarex.OfficeLine.Data;
 using Renlarex;

@@ -2,8 +2,6 @@ using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Schema;
 using Renlarex.OfficeLine.Data.Entities;
-using Renlarex.OfficeLine.Data.Validation;
-using Renlarex.OfficeLine.Data.Security;
 using System.ComponentModel;
 using System;
 

@@ -2,16 +2,10 @@ using System;
 using System.Linq.Expressions;
 using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.ComponentModel.Behavior;
-using Renlarex.Core.ComponentModel.Converter;
-using Renlarex.Core.ComponentModel.PropertyModel;
 using Renlarex.Core.Configuration;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities;
-using Renlarex.OfficeLine.Data.Key;
-using Renlarex.Security;
 
-using Renlarex.OfficeLine.Data.Entities.Main.Expressions;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -1,7 +1,5 @@
 using System;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Core;
-using Renlarex.Shared.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities;
 

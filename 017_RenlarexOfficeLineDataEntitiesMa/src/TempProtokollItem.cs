@@ -3,10 +3,6 @@ using System.ComponentModel;
 using System.Data;
 
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Core.Client.ComponentModel;
-using Renlarex.OfficeLine.Core.Communication;
-using Renlarex.OfficeLine.Core.Business;
-using Renlarex.OfficeLine.Core.Client;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -1,7 +1,6 @@
 using System;
 
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Core.Client.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

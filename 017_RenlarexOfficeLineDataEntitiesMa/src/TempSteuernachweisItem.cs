@@ -4,7 +4,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	using System.Text;
 	using System.ComponentModel;
 	using Renlarex.Core;
-	using Renlarex.Core.Components;
 	using Renlarex.Core.ComponentModel;
 	using Renlarex.OfficeLine.Data;
 

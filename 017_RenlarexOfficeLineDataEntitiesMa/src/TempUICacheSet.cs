@@ -2,7 +2,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	using System;
 	using Renlarex.Core;
-	using Renlarex.Core.Components;
 	using Renlarex.Core.ComponentModel;
 	using Renlarex.OfficeLine.Data;
 

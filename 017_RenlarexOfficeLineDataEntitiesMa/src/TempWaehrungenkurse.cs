@@ -244,7 +244,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// A transient item holding just the key is enough for the delete; no fetch happens
 			// first, and the result reports whether a row was removed rather than throwing.
 			TempWaehrungenkurseItem block = new TempWaehrungenkurseItem(connID, wkz, periode, mandant); 
-			DeleteResult result = adapter.TryDelete(block);
+			var result = adapter.TryDelete(block);
 			return result.IsSucceeded;
 		}
 		#endregion

@@ -189,7 +189,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Deleting by key builds a fresh item and does not need an earlier fetch; a missing
 			// row yields false instead of an exception.
 			TextbausteineBelegartenItem block = new TextbausteineBelegartenItem(textbaustein, belegart, mandant); 
-			DeleteResult result = adapter.TryDelete(block);
+			var result = adapter.TryDelete(block);
 			return result.IsSucceeded;
 		}
 		#endregion

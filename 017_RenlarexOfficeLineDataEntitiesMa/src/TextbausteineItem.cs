@@ -243,7 +243,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// A false result means the delete did not succeed, for example when no row with this
 			// key exists.
 			TextbausteineItem block = new TextbausteineItem(textbaustein, sprache, klasse, mandant); 
-			DeleteResult result = adapter.TryDelete(block);
+			var result = adapter.TryDelete(block);
 			return result.IsSucceeded;
 		}
 		#endregion

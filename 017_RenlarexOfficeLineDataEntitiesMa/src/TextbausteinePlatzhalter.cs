@@ -177,7 +177,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// Since the key is global, deleting a placeholder removes it for every client.
 			TextbausteinePlatzhalterItem block = new TextbausteinePlatzhalterItem(platzhalter); 
-			DeleteResult result = adapter.TryDelete(block);
+			var result = adapter.TryDelete(block);
 			return result.IsSucceeded;
 		}
 		#endregion

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.Shared.Core;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -2,7 +2,6 @@ using System;
 using System.Data.SqlTypes;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.Shared.Core;
 using Renlarex.Core.ComponentModel;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

@@ -1,10 +1,5 @@
 using System;
 using System.Data.Common;
-using Renlarex.OfficeLine.Entities;
-using Renlarex.Core.Queries.Clauses;
-using Renlarex.Core.Queries.Command;
-using Renlarex.Core.Queries.Command.Objects;
-using Renlarex.Core.Queries.Command.Summaries;
 using Renlarex.Core.ComponentModel;
 using Renlarex.Core;
 namespace Renlarex.OfficeLine.Data.Entities.Main {
@@ -202,7 +197,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 		/// </summary>
 		public static bool Delete( IEntityAdapter adapter, int streamID, short mandant ) {
 			TransferXMLStreamsItem tmpItem = new TransferXMLStreamsItem(streamID, mandant);
-			EntityResult res = adapter.TryDelete(tmpItem);
+			var res = adapter.TryDelete(tmpItem);
 			return res.IsSucceeded;
 		}
 		

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Utils;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	#region Class: USysDMSDocumentTypeItem
@@ -772,7 +771,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// A throwaway item carrying only the key values is enough for the delete; it has no
 			// adapter of its own, and the one passed in does the work.
 			USysDMSDocumentTypeItem entity = new USysDMSDocumentTypeItem(erpId, eRPArchiveID);
-			EntityActionResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			// A failed delete is reported as false rather than thrown, because TryDelete returns a
 			// result object.
 			return result.IsSucceeded;

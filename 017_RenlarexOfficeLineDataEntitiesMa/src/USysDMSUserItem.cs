@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Utils;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	#region Class: USysDMSUserItem
@@ -238,7 +237,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// The key-only item is passed to TryDelete; a failure shows up as false, not an
 			// exception.
 			USysDMSUserItem entity = new USysDMSUserItem(archiveConfigurationID, erpUserName);
-			EntityActionResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			return result.IsSucceeded;
 		}
 		#endregion // Static Methods

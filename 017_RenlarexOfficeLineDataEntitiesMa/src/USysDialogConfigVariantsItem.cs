@@ -338,7 +338,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// A transient item has no stored row yet, so querying would find no children. An empty
 			// set is returned instead.
-			if (this.State == EntityDataState.Transient)
+			if (this.State == EntityDataState.New)
 				return new USysDialogConfigVariantItemsSet();
 			else
                 return USysDialogConfigVariantItemsSet.Fetch(this.Adapter, this.TAN, this.Mandant, false);

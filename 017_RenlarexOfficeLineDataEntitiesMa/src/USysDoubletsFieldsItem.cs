@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Utils;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	#region Class: USysDoubletsFieldsItem
@@ -213,7 +212,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// Only Source is set on this item; the delete succeeds or fails by that one key.
 			USysDoubletsFieldsItem entity = new USysDoubletsFieldsItem(source);
-			EntityActionResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			return result.IsSucceeded;
 		}
 		#endregion // Static Methods

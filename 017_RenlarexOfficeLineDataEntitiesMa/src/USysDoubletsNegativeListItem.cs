@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Utils;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	#region Class: USysDoubletsNegativeListItem
@@ -215,7 +214,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// Only the key is set, and the result comes back as a bool.
 			USysDoubletsNegativeListItem entity = new USysDoubletsNegativeListItem(iD);
-			EntityActionResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			return result.IsSucceeded;
 		}
 		#endregion // Static Methods

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Utils;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	#region Class: USysDoubletsNumbersItem
@@ -179,7 +178,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// A key-only item is used for the delete, and success is returned as a bool.
 			USysDoubletsNumbersItem entity = new USysDoubletsNumbersItem(n);
-			EntityActionResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			return result.IsSucceeded;
 		}
 		#endregion // Static Methods

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using System.Data;
 using Core=Renlarex.Core;
-using Shared=Renlarex.Shared.Core;
 
 using Renlarex.Core.ComponentModel;
 
@@ -168,7 +167,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             tree,
                 token,
                 property);
-            IExecutionState state = adapter.TryDelete(itemToDelete);
+            var state = adapter.TryDelete(itemToDelete);
             return state.IsSucceeded;
         }
         #endregion

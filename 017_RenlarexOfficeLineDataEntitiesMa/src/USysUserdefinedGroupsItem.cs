@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using System.Data;
 using Core=Renlarex.Core;
-using Shared=Renlarex.Shared.Core;
 
 using Renlarex.Core.ComponentModel;
 
@@ -133,7 +132,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             USysUserdefinedGroupsItem itemToDelete = new USysUserdefinedGroupsItem(
             iD);
-            IExecutionState state = adapter.TryDelete(itemToDelete);
+            var state = adapter.TryDelete(itemToDelete);
             return state.IsSucceeded;
         }
         #endregion

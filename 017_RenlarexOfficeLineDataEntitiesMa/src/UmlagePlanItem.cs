@@ -1,10 +1,5 @@
 using System;
 using System.Data.Common;
-using Renlarex.OfficeLine.Entities;
-using Renlarex.Core.Queries.Clauses;
-using Renlarex.Core.Queries.Command;
-using Renlarex.Core.Queries.Command.Objects;
-using Renlarex.Core.Queries.Command.Summaries;
 using Renlarex.Core.ComponentModel;
 using Renlarex.Core;
 namespace Renlarex.OfficeLine.Data.Entities.Main {
@@ -129,16 +124,16 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 		/// </summary>
 		public static bool Delete( IEntityAdapter adapter, short planID, short mandant ) {
 			UmlagePlanItem tmpItem = new UmlagePlanItem(planID, mandant);
-			EntityResult res = adapter.TryDelete(tmpItem);
+			var res = adapter.TryDelete(tmpItem);
 			return res.IsSucceeded;
 		}
 		
 		/// <summary>
-		/// An item in the Added state has no stored steps, so an empty set is returned instead of a
+		/// An item in the New state has no stored steps, so an empty set is returned instead of a
 		/// query.
 		/// </summary>
 		public UmlageSchrittSet GetRelatedUmlageSchritt() {
-			if (this.State == EntityDataState.Added) {
+			if (this.State == EntityDataState.New) {
 				return new UmlageSchrittSet();
 			}
 			

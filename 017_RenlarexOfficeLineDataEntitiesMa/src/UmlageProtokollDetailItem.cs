@@ -1,10 +1,5 @@
 using System;
 using System.Data.Common;
-using Renlarex.OfficeLine.Entities;
-using Renlarex.Core.Queries.Clauses;
-using Renlarex.Core.Queries.Command;
-using Renlarex.Core.Queries.Command.Objects;
-using Renlarex.Core.Queries.Command.Summaries;
 using Renlarex.Core.ComponentModel;
 using Renlarex.Core;
 namespace Renlarex.OfficeLine.Data.Entities.Main {
@@ -173,7 +168,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 		public static bool Delete( IEntityAdapter adapter, int iD ) {
 			UmlageProtokollDetailItem tmpItem = new UmlageProtokollDetailItem();
 			tmpItem.ID = iD;
-			EntityResult res = adapter.TryDelete(tmpItem);
+			var res = adapter.TryDelete(tmpItem);
 			return res.IsSucceeded;
 		}
 		

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Shared.Utils;
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {
 	#region Class: UsysDMSDocumentTypeMappingItem
@@ -277,7 +276,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Only the key fields are set on this item; the adapter deletes by them and success
 			// comes back as a bool.
 			UsysDMSDocumentTypeMappingItem entity = new UsysDMSDocumentTypeMappingItem(archiveConfigurationID, erpDocumentType);
-			EntityActionResult result = adapter.TryDelete(entity);
+			var result = adapter.TryDelete(entity);
 			return result.IsSucceeded;
 		}
 		#endregion // Static Methods

@@ -3,7 +3,6 @@ using System.Text;
 using System.ComponentModel;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.Diagnostics;
-using Renlarex.Core.Localization;
 using Renlarex.Core.Security;
 using Renlarex.Core;
 

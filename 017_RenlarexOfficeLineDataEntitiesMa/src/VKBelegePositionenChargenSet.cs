@@ -1,8 +1,6 @@
 using System;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.Diagnostics;
-using Renlarex.Core.Diagnostics.Performance;
-using Renlarex.Core.Localization;
 using Renlarex.Core.Security;
 using Renlarex.Core;
 using Renlarex.Core.ComponentModel;

@@ -11,7 +11,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	/// Represents a record of the VStVerguetungA table.
 	/// </summary>
 	[Serializable()]
-	public class VStVerguetungAItem : Renlarex.OfficeLine.Data.Entities.EntityItem
+	public class VStVerguetungAItem : EntityItem
 	{
 		#region Field Identifier Definitions
 

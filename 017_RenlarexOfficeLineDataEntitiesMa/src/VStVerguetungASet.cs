@@ -10,7 +10,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	/// Represents a set of <see cref="VStVerguetungAItem"/> entity items.
 	/// </summary>
 	[Serializable()]
-	public class VStVerguetungASet : Renlarex.OfficeLine.Data.Entities.EntitySet<VStVerguetungAItem>
+	public class VStVerguetungASet : EntitySet<VStVerguetungAItem>
 	{
 		#region Constructors
 

@@ -11,7 +11,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	/// Represents a record of the VStVerguetungOpA table.
 	/// </summary>
 	[Serializable()]
-	public class VStVerguetungOpAItem : Renlarex.OfficeLine.Data.Entities.EntityItem
+	public class VStVerguetungOpAItem : EntityItem
 	{
 		#region Field Identifier Definitions
 

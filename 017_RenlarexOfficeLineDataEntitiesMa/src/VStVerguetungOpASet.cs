@@ -10,7 +10,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	/// Represents a set of <see cref="VStVerguetungOpAItem"/> entity items.
 	/// </summary>
 	[Serializable()]
-	public class VStVerguetungOpASet : Renlarex.OfficeLine.Data.Entities.EntitySet<VStVerguetungOpAItem>
+	public class VStVerguetungOpASet : EntitySet<VStVerguetungOpAItem>
 	{
 		#region Constructors
 

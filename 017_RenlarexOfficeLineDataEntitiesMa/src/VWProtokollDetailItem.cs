@@ -11,7 +11,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 	/// Represents a record of the VWProtokollDetail table.
 	/// </summary>
 	[Serializable()]
-	public class VWProtokollDetailItem : Renlarex.OfficeLine.Data.Entities.EntityItem
+	public class VWProtokollDetailItem : EntityItem
 	{
 		#region Field Identifier Definitions
 

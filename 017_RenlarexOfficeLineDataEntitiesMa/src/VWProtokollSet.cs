@@ -1,6 +1,4 @@
 using System;
-using Renlarex.OfficeLine.Data.EntityManager;
-using Renlarex.OfficeLine.Data.Reporting;
 using Renlarex.OfficeLine.Data;
 using Renlarex.Core.ComponentModel;
 #pragma warning disable 1591

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using System.Data;
 using Core=Renlarex.Core;
-using Shared=Renlarex.Shared.Core;
 
 using Renlarex.Core.ComponentModel;
 
@@ -165,7 +164,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             VariantenAnzeigeTexteItem itemToDelete = new VariantenAnzeigeTexteItem(
             auspraegungID,
                 mandant);
-            IExecutionState state = adapter.TryDelete(itemToDelete);
+            var state = adapter.TryDelete(itemToDelete);
             return state.IsSucceeded;
         }
         #endregion

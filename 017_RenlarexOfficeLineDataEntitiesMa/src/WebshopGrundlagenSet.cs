@@ -2,7 +2,6 @@ using System;
 using Renlarex.Core;
 using Renlarex.Core.ComponentModel;
 using Renlarex.Core.Data;
-using Renlarex.Core.Globalization;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main

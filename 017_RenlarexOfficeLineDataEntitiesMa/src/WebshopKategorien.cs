@@ -4,10 +4,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     using System.ComponentModel;
     using System.Runtime.CompilerServices;
     using Renlarex.Core.ComponentModel;
-    using Renlarex.OfficeLine.Core.Common;
-    using Renlarex.OfficeLine.Core.Runtime;
     using Renlarex.OfficeLine.Data;
-    using Renlarex.Util;
 
     /// <summary>
     /// Typed row for a web shop category, keyed by WSGuid and Mandant; field IDs name the columns

@@ -4,10 +4,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     using System.ComponentModel;
     using System.Runtime.CompilerServices;
     using Renlarex.Core.ComponentModel;
-    using Renlarex.OfficeLine.Core.Common;
-    using Renlarex.OfficeLine.Core.Runtime;
     using Renlarex.OfficeLine.Data;
-    using Renlarex.Util;
 
     /// <summary>
     /// Sync log row keyed by ProtokollID and Mandant; there is no collection type for it in this

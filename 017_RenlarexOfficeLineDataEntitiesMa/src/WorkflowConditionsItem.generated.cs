@@ -1,18 +1,10 @@
 using System;
 using System.ComponentModel;
 using System.Linq;
-using Renlarex.Core.Application;
-using Renlarex.Core.Utilities;
-using Renlarex.Core.AppLogging;
-using Renlarex.Core.TransactionManager;
 using Renlarex.Core.ComponentModel;
-using Renlarex.Core.Specifications;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Entities;
-using Renlarex.OfficeLine.Data.Entities.ValueChecking;
-using Renlarex.OfficeLine.Data.Entities.Handler;
 using Renlarex.OfficeLine.Data.Entities.Main;
-using Renlarex.OfficeLine.Application;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using Renlarex.Core.Logging;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Logging;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

@@ -2,7 +2,6 @@ using System;
 using Renlarex.Core.Logging;
 using Renlarex.Core.ComponentModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Logging;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main
 {

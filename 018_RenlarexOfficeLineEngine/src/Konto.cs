@@ -778,13 +778,13 @@ namespace Renlarex.OfficeLine.Engine
         {
             // The query returns two result sets: the master data joined with its account type, and
             // then the journals in which the account is blocked.
-            const string cmdTxt = @"SELECT ELBELORSachkonten.Bezeichnung, ELBELORSachkontenarten.Kontenart, ELBELORSachkontenarten.Kostenrechnung, 
-                ELBELORSachkontenarten.Vorzeichentausch, ELBELORSachkontenarten.Saldovortrag, ELBELORSachkontenarten.Attribut, ELBELORSachkontenarten.Kontengruppe, 
-                ELBELORSachkonten.Steuerklasse, ELBELORSachkonten.Steuercode, ELBELORSachkonten.WKz, ELBELORSachkonten.Bebuchbarkeit, ELBELORSachkonten.Akz,
-                ELBELORSachkonten.Kostenstelle, ELBELORSachkonten.Kostentraeger, ELBELORSachkonten.Teilnahme
-                FROM ELBELORSachkonten INNER JOIN ELBELORSachkontenarten ON ELBELORSachkonten.Kontenart = ELBELORSachkontenarten.Kontengruppe                 
-                WHERE ELBELORSachkonten.Mandant=@Mandant AND ELBELORSachkonten.SaKto=@Sachkonto
-                ;SELECT Journal FROM ELBELORSachkontenJournale WHERE Mandant=@Mandant AND SaKto=@Sachkonto";
+            const string cmdTxt = @"SELECT KHKSachkonten.Bezeichnung, KHKSachkontenarten.Kontenart, KHKSachkontenarten.Kostenrechnung, 
+                KHKSachkontenarten.Vorzeichentausch, KHKSachkontenarten.Saldovortrag, KHKSachkontenarten.Attribut, KHKSachkontenarten.Kontengruppe, 
+                KHKSachkonten.Steuerklasse, KHKSachkonten.Steuercode, KHKSachkonten.WKz, KHKSachkonten.Bebuchbarkeit, KHKSachkonten.Akz,
+                KHKSachkonten.Kostenstelle, KHKSachkonten.Kostentraeger, KHKSachkonten.Teilnahme
+                FROM KHKSachkonten INNER JOIN KHKSachkontenarten ON KHKSachkonten.Kontenart = KHKSachkontenarten.Kontengruppe                 
+                WHERE KHKSachkonten.Mandant=@Mandant AND KHKSachkonten.SaKto=@Sachkonto
+                ;SELECT Journal FROM KHKSachkontenJournale WHERE Mandant=@Mandant AND SaKto=@Sachkonto";
 
             IGenericCommand cmd = GenericCommand.CreateSqlStringCommand(_device, cmdTxt);
             cmd.AppendInParameter("Mandant", typeof(short), _mandantID);
@@ -912,14 +912,14 @@ namespace Renlarex.OfficeLine.Engine
                                     "Convert(Money,Sum(HabenFw)) As JvzHabenFw,\r\n" +
                                     "Convert(Money,Sum(SaldovortragEw)) As JvzVortragEw, \r\n" +
                                     "Convert(Money,Sum(SaldovortragFw)) As JvzVortragFw\r\n" +
-                            "FROM ELBELORKontenumsatz";
+                            "FROM KHKKontenumsatz";
 
             // A negative journal selects an evaluation circle: its absolute value chooses the
             // group, and turnover is limited to that group's journals.
             if (journal < 0)
             {
-                sb2 += " INNER JOIN ELBELORAuswertungskreiseJournale Awk ON \r\n" +
-                       "         Awk.Journal = ELBELORKontenumsatz.Journal AND\r\n" +
+                sb2 += " INNER JOIN KHKAuswertungskreiseJournale Awk ON \r\n" +
+                       "         Awk.Journal = KHKKontenumsatz.Journal AND\r\n" +
                        "         Awk.Auswertungskreis = " + ConversionHelper.ToString(Math.Abs(journal));
             }
 
@@ -970,7 +970,7 @@ namespace Renlarex.OfficeLine.Engine
 
             baseCmd.ResetToBookmark("baseClause");
 
-            var sb1 = new QueryStringBuilder(_device.QueryParameterFormatter, "SELECT Gruppe FROM ELBELORGruppen");
+            var sb1 = new QueryStringBuilder(_device.QueryParameterFormatter, "SELECT Gruppe FROM KHKGruppen");
             sb1.AppendAndEqualsClause("Typ", (int)KontoTyp.Buchungskreis);
             sb1.AppendAndEqualsClause("Mandant", 0);
             sb1.AppendAndEqualsClause("Tag", "-1");
@@ -1244,7 +1244,7 @@ namespace Renlarex.OfficeLine.Engine
             // (EC 12)". It is cut to 80 characters before it is quoted.
             var aBez = (Bezeichnung + " (" + ktoCode + " " + erloescode.ToString(CultureInfo.InvariantCulture) + ")").Left(80).ToSqlString();
             var cols2 = string.Format(CultureInfo.InvariantCulture, cols, aClone, aBez);
-            var sb2 = "INSERT INTO ELBELORSachkonten (" + cols1 + ") SELECT " + cols2 + " FROM ELBELORSachkonten";
+            var sb2 = "INSERT INTO KHKSachkonten (" + cols1 + ") SELECT " + cols2 + " FROM KHKSachkonten";
             var cloneCmd = new QueryStringBuilder(_device.QueryParameterFormatter, sb2);
             cloneCmd.AppendAndEqualsClause("Mandant", _mandantID);
             cloneCmd.AppendAndEqualsClause("SaKto", Kontonummer);

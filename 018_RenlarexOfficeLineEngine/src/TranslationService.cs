@@ -254,7 +254,7 @@ namespace Renlarex.OfficeLine.Engine
 			_dictionary.Clear();
 
 			var command = _globalDevice.GenericConnection.CreateSqlStringCommand();
-			command.CommandText = "SELECT Expression, Translation FROM KHKDictionary WHERE Language=@Language";
+			command.CommandText = "SELECT Expression, Translation FROM ELBELORDictionary WHERE Language=@Language";
 
 			command.AppendInParameter("Language", typeof(string), language);
 

@@ -15,7 +15,7 @@ Friend NotInheritable Class DialogExceptionMananger
     ''' DialogExceptionMananger.X(...)".
     ''' </summary>
     Private Shared Function TraceException(ex As Exception) As Exception
-        TraceLog.ErrorFormat(TraceLog.Logger, "Renlarex.Shared.Dialogs: " & ex.ToString())
+        TraceLog.ErrorFormat(TraceLog.Logger, "Renlarex.Shared.Dialogs: {0}", ex.ToString())
         Return ex
     End Function
 

@@ -6,7 +6,6 @@ namespace Renlarex.Shared.RealTimeData.Common
 
     using Renlarex.Core.ComponentModel;
     using Renlarex.Core.Data;
-    using Renlarex.Core.Data.Properties;
 
     /// <summary>
     /// The contact object.

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 
 using Renlarex.Core.Data;
-using Renlarex.Core.Helpers;
 
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;

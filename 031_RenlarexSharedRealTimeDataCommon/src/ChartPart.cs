@@ -61,40 +61,40 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			// The part type is written first so the base part is marked as a chart before any
 			// chart-specific values are set.
-			this.Fill(MetadataSchema.ChartPart.Type, Enumerations.PartType.Chart);
+			this.Fill(MetadataConstants.Type, Enumerations.PartType.Chart);
 
 			// Bar is the default chart type. Validate rejects Undefined, so a new part passes that
 			// check without further setup.
-			this.Fill(MetadataSchema.ChartPart.ChartType, Enumerations.ChartType.Bar);
-			this.Fill(MetadataSchema.ChartPart.IsChartTypeBarAllowed, true);
-			this.Fill(MetadataSchema.ChartPart.IsChartTypeStackedBarAllowed, true);
-			this.Fill(MetadataSchema.ChartPart.IsChartTypeColumnAllowed, true);
-			this.Fill(MetadataSchema.ChartPart.IsChartTypeStackedColumnAllowed, true);
-			this.Fill(MetadataSchema.ChartPart.IsChartTypeLineAllowed, true);
-			this.Fill(MetadataSchema.ChartPart.IsChartTypeStackedLineAllowed, true);
+			this.Fill(MetadataConstants.ChartType, Enumerations.ChartType.Bar);
+			this.Fill(MetadataConstants.IsChartTypeBarAllowed, true);
+			this.Fill(MetadataConstants.IsChartTypeStackedBarAllowed, true);
+			this.Fill(MetadataConstants.IsChartTypeColumnAllowed, true);
+			this.Fill(MetadataConstants.IsChartTypeStackedColumnAllowed, true);
+			this.Fill(MetadataConstants.IsChartTypeLineAllowed, true);
+			this.Fill(MetadataConstants.IsChartTypeStackedLineAllowed, true);
 			// Bubble is the only chart kind off by default. Turning it on makes Validate require
 			// bubble size fields matched to every value field.
-			this.Fill(MetadataSchema.ChartPart.IsChartTypeBubbleAllowed, false);
-			this.Fill(MetadataSchema.ChartPart.IsChartTypePieAllowed, true);
-			this.Fill(MetadataSchema.ChartPart.IsChartTypeDoughnutAllowed, true);
-			this.Fill(MetadataSchema.ChartPart.IsValueOrientationHorizontal, false);
-			this.Fill(MetadataSchema.ChartPart.Presentation, Enumerations.ChartPartPresentation.Chart);
+			this.Fill(MetadataConstants.IsChartTypeBubbleAllowed, false);
+			this.Fill(MetadataConstants.IsChartTypePieAllowed, true);
+			this.Fill(MetadataConstants.IsChartTypeDoughnutAllowed, true);
+			this.Fill(MetadataConstants.IsValueOrientationHorizontal, false);
+			this.Fill(MetadataConstants.Presentation, Enumerations.ChartPartPresentation.Chart);
 			// NoSum goes with NumberOfCategories of zero. Validate throws if NoSum is combined
 			// with a category count above zero, so these two defaults must change together.
-			this.Fill(MetadataSchema.ChartPart.CalculationModeCategories, Enumerations.CalculationModeCategoryType.NoSum);
-			this.Fill(MetadataSchema.ChartPart.NumberOfCategories, (short)0);
-			this.Fill(MetadataSchema.ChartPart.ShowGridLinesCategoryAxis, false);
-			this.Fill(MetadataSchema.ChartPart.ShowGridLinesValueAxis, true);
-			this.Fill(MetadataSchema.ChartPart.ShowStripLinesCategoryAxis, false);
-			this.Fill(MetadataSchema.ChartPart.ShowStripLinesValueAxis, false);
-			this.Fill(MetadataSchema.ChartPart.IsAnimated, true);
+			this.Fill(MetadataConstants.CalculationModeCategories, Enumerations.CalculationModeCategoryType.NoSum);
+			this.Fill(MetadataConstants.NumberOfCategories, (short)0);
+			this.Fill(MetadataConstants.ShowGridLinesCategoryAxis, false);
+			this.Fill(MetadataConstants.ShowGridLinesValueAxis, true);
+			this.Fill(MetadataConstants.ShowStripLinesCategoryAxis, false);
+			this.Fill(MetadataConstants.ShowStripLinesValueAxis, false);
+			this.Fill(MetadataConstants.IsAnimated, true);
 
-			this.Fill(MetadataSchema.ChartPart.UsesTimeRelatedData, false);
+			this.Fill(MetadataConstants.UsesTimeRelatedData, false);
 			// Stored as an int, unlike the short used for NumberOfCategories. The type written
 			// here is what later reads of this key will get back.
-			this.Fill(MetadataSchema.ChartPart.DisplayDataOnKey, 0);
+			this.Fill(MetadataConstants.DisplayDataOnKey, 0);
 
-			this.Fill(MetadataSchema.ChartPart.IsAvailableForControlCenter, false);
+			this.Fill(MetadataConstants.IsAvailableForControlCenter, false);
 		}
 		#endregion
 
@@ -107,11 +107,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetChild<DataSource>(MetadataSchema.ChartPart.DataSource);
+				return this.GetChild<DataSource>(MetadataConstants.DataSource);
 			}
 			set
 			{
-				this.SetChild(value, MetadataSchema.ChartPart.DataSource);
+				this.SetChild(value, MetadataConstants.DataSource);
 			}
 		}
 
@@ -123,11 +123,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.DataSourcePartnerId);
+				return this.GetValue<string>(MetadataConstants.DataSourcePartnerId);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.DataSourcePartnerId] = value;
+				this[MetadataConstants.DataSourcePartnerId] = value;
 			}
 		}
 
@@ -139,11 +139,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.DataSourcePackageId);
+				return this.GetValue<string>(MetadataConstants.DataSourcePackageId);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.DataSourcePackageId] = value;
+				this[MetadataConstants.DataSourcePackageId] = value;
 			}
 		}
 
@@ -155,11 +155,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.DataSourceName);
+				return this.GetValue<string>(MetadataConstants.DataSourceName);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.DataSourceName] = value;
+				this[MetadataConstants.DataSourceName] = value;
 			}
 		}
 
@@ -191,11 +191,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<Enumerations.ChartType>(MetadataSchema.ChartPart.ChartType);
+				return this.GetValue<Enumerations.ChartType>(MetadataConstants.ChartType);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.ChartType] = value.Value;
+				this[MetadataConstants.ChartType] = value.Value;
 			}
 		}
 
@@ -208,11 +208,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypeBarAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypeBarAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypeBarAllowed] = value;
+				this[MetadataConstants.IsChartTypeBarAllowed] = value;
 			}
 		}
 
@@ -225,11 +225,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypeStackedBarAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypeStackedBarAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypeStackedBarAllowed] = value;
+				this[MetadataConstants.IsChartTypeStackedBarAllowed] = value;
 			}
 		}
 
@@ -242,11 +242,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypeColumnAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypeColumnAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypeColumnAllowed] = value;
+				this[MetadataConstants.IsChartTypeColumnAllowed] = value;
 			}
 		}
 
@@ -259,11 +259,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypeStackedColumnAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypeStackedColumnAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypeStackedColumnAllowed] = value;
+				this[MetadataConstants.IsChartTypeStackedColumnAllowed] = value;
 			}
 		}
 
@@ -276,11 +276,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypeLineAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypeLineAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypeLineAllowed] = value;
+				this[MetadataConstants.IsChartTypeLineAllowed] = value;
 			}
 		}
 
@@ -293,11 +293,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypeStackedLineAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypeStackedLineAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypeStackedLineAllowed] = value;
+				this[MetadataConstants.IsChartTypeStackedLineAllowed] = value;
 			}
 		}
 
@@ -310,11 +310,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypeBubbleAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypeBubbleAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypeBubbleAllowed] = value;
+				this[MetadataConstants.IsChartTypeBubbleAllowed] = value;
 			}
 		}
 
@@ -327,11 +327,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypePieAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypePieAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypePieAllowed] = value;
+				this[MetadataConstants.IsChartTypePieAllowed] = value;
 			}
 		}
 
@@ -344,11 +344,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsChartTypeDoughnutAllowed);
+				return this.GetValue<bool>(MetadataConstants.IsChartTypeDoughnutAllowed);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsChartTypeDoughnutAllowed] = value;
+				this[MetadataConstants.IsChartTypeDoughnutAllowed] = value;
 			}
 		}
 
@@ -361,11 +361,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsValueOrientationHorizontal);
+				return this.GetValue<bool>(MetadataConstants.IsValueOrientationHorizontal);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsValueOrientationHorizontal] = value;
+				this[MetadataConstants.IsValueOrientationHorizontal] = value;
 			}
 		}
 
@@ -378,11 +378,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<Enumerations.ChartPartPresentation>(MetadataSchema.ChartPart.Presentation);
+				return this.GetValue<Enumerations.ChartPartPresentation>(MetadataConstants.Presentation);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.Presentation] = value.Value;
+				this[MetadataConstants.Presentation] = value.Value;
 			}
 		}
 
@@ -394,11 +394,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<Enumerations.CalculationModeCategoryType>(MetadataSchema.ChartPart.CalculationModeCategories);
+				return this.GetValue<Enumerations.CalculationModeCategoryType>(MetadataConstants.CalculationModeCategories);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.CalculationModeCategories] = value.Value;
+				this[MetadataConstants.CalculationModeCategories] = value.Value;
 			}
 		}
 
@@ -410,11 +410,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<short>(MetadataSchema.ChartPart.NumberOfCategories);
+				return this.GetValue<short>(MetadataConstants.NumberOfCategories);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.NumberOfCategories] = value;
+				this[MetadataConstants.NumberOfCategories] = value;
 			}
 		}
 
@@ -426,11 +426,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.TitleCategoryOthers);
+				return this.GetValue<string>(MetadataConstants.TitleCategoryOthers);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.TitleCategoryOthers] = value;
+				this[MetadataConstants.TitleCategoryOthers] = value;
 			}
 		}
 
@@ -442,11 +442,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.TitleCategoryAxis);
+				return this.GetValue<string>(MetadataConstants.TitleCategoryAxis);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.TitleCategoryAxis] = value;
+				this[MetadataConstants.TitleCategoryAxis] = value;
 			}
 		}
 
@@ -458,11 +458,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.TitleValueAxis);
+				return this.GetValue<string>(MetadataConstants.TitleValueAxis);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.TitleValueAxis] = value;
+				this[MetadataConstants.TitleValueAxis] = value;
 			}
 		}
 
@@ -474,11 +474,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.TitleLegend);
+				return this.GetValue<string>(MetadataConstants.TitleLegend);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.TitleLegend] = value;
+				this[MetadataConstants.TitleLegend] = value;
 			}
 		}
 
@@ -490,11 +490,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.ShowGridLinesCategoryAxis);
+				return this.GetValue<bool>(MetadataConstants.ShowGridLinesCategoryAxis);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.ShowGridLinesCategoryAxis] = value;
+				this[MetadataConstants.ShowGridLinesCategoryAxis] = value;
 			}
 		}
 
@@ -506,11 +506,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.ShowGridLinesValueAxis);
+				return this.GetValue<bool>(MetadataConstants.ShowGridLinesValueAxis);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.ShowGridLinesValueAxis] = value;
+				this[MetadataConstants.ShowGridLinesValueAxis] = value;
 			}
 		}
 
@@ -522,11 +522,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.ShowStripLinesCategoryAxis);
+				return this.GetValue<bool>(MetadataConstants.ShowStripLinesCategoryAxis);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.ShowStripLinesCategoryAxis] = value;
+				this[MetadataConstants.ShowStripLinesCategoryAxis] = value;
 			}
 		}
 
@@ -538,11 +538,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.ShowStripLinesValueAxis);
+				return this.GetValue<bool>(MetadataConstants.ShowStripLinesValueAxis);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.ShowStripLinesValueAxis] = value;
+				this[MetadataConstants.ShowStripLinesValueAxis] = value;
 			}
 		}
 
@@ -554,11 +554,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.IsAnimated);
+				return this.GetValue<bool>(MetadataConstants.IsAnimated);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.IsAnimated] = value;
+				this[MetadataConstants.IsAnimated] = value;
 			}
 		}
 
@@ -571,11 +571,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetChild<FunctionSet>(MetadataSchema.ChartPart.FunctionSet);
+				return this.GetChild<FunctionSet>(MetadataConstants.FunctionSet);
 			}
 			set
 			{
-				this.SetChild(value, MetadataSchema.ChartPart.FunctionSet);
+				this.SetChild(value, MetadataConstants.FunctionSet);
 			}
 		}
 
@@ -587,11 +587,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.FunctionSetPartnerId);
+				return this.GetValue<string>(MetadataConstants.FunctionSetPartnerId);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.FunctionSetPartnerId] = value;
+				this[MetadataConstants.FunctionSetPartnerId] = value;
 			}
 		}
 
@@ -603,11 +603,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.FunctionSetPackageId);
+				return this.GetValue<string>(MetadataConstants.FunctionSetPackageId);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.FunctionSetPackageId] = value;
+				this[MetadataConstants.FunctionSetPackageId] = value;
 			}
 		}
 
@@ -619,11 +619,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<string>(MetadataSchema.ChartPart.FunctionSetName);
+				return this.GetValue<string>(MetadataConstants.FunctionSetName);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.FunctionSetName] = value;
+				this[MetadataConstants.FunctionSetName] = value;
 			}
 		}
 
@@ -658,11 +658,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 			{
 				// Created on first read through the factory, so callers never receive null from
 				// this getter.
-				return this.GetChild<FunctionSetActivations>(MetadataSchema.ChartPart.FunctionSetActivationList, () => new FunctionSetActivations());
+				return this.GetChild<FunctionSetActivations>(MetadataConstants.FunctionSetActivationList, () => new FunctionSetActivations());
 			}
 			set
 			{
-				this.SetChild(value, MetadataSchema.ChartPart.FunctionSetActivationList);
+				this.SetChild(value, MetadataConstants.FunctionSetActivationList);
 			}
 		}
 
@@ -675,11 +675,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		{
 			get
 			{
-				return this.GetValue<bool>(MetadataSchema.ChartPart.UsesTimeRelatedData);
+				return this.GetValue<bool>(MetadataConstants.UsesTimeRelatedData);
 			}
 			set
 			{
-				this[MetadataSchema.ChartPart.UsesTimeRelatedData] = value;
+				this[MetadataConstants.UsesTimeRelatedData] = value;
 			}
 		}
 
@@ -855,38 +855,38 @@ namespace Renlarex.Shared.RealTimeData.Common
 			// step.
 			base.Validate();
 
-			this.Validate(MetadataSchema.ChartPart.DataSourcePartnerId);
-			this.Validate(MetadataSchema.ChartPart.DataSourcePackageId);
-			this.Validate(MetadataSchema.ChartPart.DataSourceName);
+			this.Validate(MetadataConstants.DataSourcePartnerId);
+			this.Validate(MetadataConstants.DataSourcePackageId);
+			this.Validate(MetadataConstants.DataSourceName);
 
-			this.Validate(MetadataSchema.ChartPart.ChartType);
-			this.Validate(MetadataSchema.ChartPart.ChildTitleExtension);
-			this.Validate(MetadataSchema.ChartPart.NumberOfCategories);
-			this.Validate(MetadataSchema.ChartPart.TitleCategoryAxis);
-			this.Validate(MetadataSchema.ChartPart.TitleCategoryOthers);
-			this.Validate(MetadataSchema.ChartPart.TitleValueAxis);
-			this.Validate(MetadataSchema.ChartPart.TitleLegend);
-			this.Validate(MetadataSchema.ChartPart.Height);
-			this.Validate(MetadataSchema.ChartPart.MinimumHeight);
-			this.Validate(MetadataSchema.ChartPart.RefreshNotifications);
-			this.Validate(MetadataSchema.ChartPart.Refresh);
+			this.Validate(MetadataConstants.ChartType);
+			this.Validate(MetadataConstants.ChildTitleExtension);
+			this.Validate(MetadataConstants.NumberOfCategories);
+			this.Validate(MetadataConstants.TitleCategoryAxis);
+			this.Validate(MetadataConstants.TitleCategoryOthers);
+			this.Validate(MetadataConstants.TitleValueAxis);
+			this.Validate(MetadataConstants.TitleLegend);
+			this.Validate(MetadataConstants.Height);
+			this.Validate(MetadataConstants.MinimumHeight);
+			this.Validate(MetadataConstants.RefreshNotifications);
+			this.Validate(MetadataConstants.Refresh);
 
-			this.Validate(MetadataSchema.ChartPart.FunctionSetPartnerId);
-			this.Validate(MetadataSchema.ChartPart.FunctionSetPackageId);
-			this.Validate(MetadataSchema.ChartPart.FunctionSetName);
-			this.Validate(MetadataSchema.ChartPart.FunctionSetActivationList);
+			this.Validate(MetadataConstants.FunctionSetPartnerId);
+			this.Validate(MetadataConstants.FunctionSetPackageId);
+			this.Validate(MetadataConstants.FunctionSetName);
+			this.Validate(MetadataConstants.FunctionSetActivationList);
 
-			this.Validate(MetadataSchema.ChartPart.DisplayDataOnKey);
-			this.Validate(MetadataSchema.ChartPart.DataReplacementMessage);
+			this.Validate(MetadataConstants.DisplayDataOnKey);
+			this.Validate(MetadataConstants.DataReplacementMessage);
 
-			this.Validate(MetadataSchema.ChartPart.ModificationAssemblyName);
-			this.Validate(MetadataSchema.ChartPart.ModificationClassName);
+			this.Validate(MetadataConstants.ModificationAssemblyName);
+			this.Validate(MetadataConstants.ModificationClassName);
 
 			// Validate only throws when Fields is null. EvalValidate also reports an empty
 			// collection, so the two methods differ on empty input.
 			if (this.Fields == null)
 			{
-				throw new ValidationRequiredCollectionEmptyException(MetadataSchema.ChartPart.Fields);
+				throw new ValidationRequiredCollectionEmptyException(MetadataConstants.Fields);
 			}
 			else
 			{
@@ -899,9 +899,9 @@ namespace Renlarex.Shared.RealTimeData.Common
 				if (this.Fields.Where(f => f.IsFavorite == true).Count() > 20)
 				{
 					throw new ValidationException(
-						string.Join(".", new string[] { MetadataSchema.ChartPart.Fields, MetadataSchema.ChartPartField.IsFavorite }),
+						string.Join(".", new string[] { MetadataConstants.Fields, MetadataConstants.IsFavorite }),
 						this.Fields,
-						string.Format("Too many fields with a {0} option.", MetadataSchema.ChartPartField.IsFavorite));
+						string.Format("Too many fields with a {0} option.", MetadataConstants.IsFavorite));
 				}
 			}
 
@@ -912,7 +912,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 				if (this.Fields.Where(f => f.Type == Enumerations.ChartFieldType.BubbleSize).Count() == 0)
 				{
 					throw new ValidationException(
-						MetadataSchema.ChartPart.Fields,
+						MetadataConstants.Fields,
 						this.Fields,
 						"Es wurden keine Felder definiert, die die Blasengröße beim Blasendiagramm bestimmen.");
 				}
@@ -923,7 +923,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					if (this.Fields.Where(f => f.Type == Enumerations.ChartFieldType.BubbleSize && f.ValueNumber == valueField.ValueNumber).Count() == 0)
 					{
 						throw new ValidationException(
-							MetadataSchema.ChartPart.Fields,
+							MetadataConstants.Fields,
 							this.Fields,
 							string.Format("Zum Feld '{0}' existiert kein anderes Feld, das die Blasengörße bestimmt.", valueField.Name));
 					}
@@ -940,47 +940,47 @@ namespace Renlarex.Shared.RealTimeData.Common
 			// list.
 			SortedList<string, ValidationException> validationErrors = base.EvalValidate();
 
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.DataSourcePartnerId);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.DataSourcePackageId);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.DataSourceName);
+			this.EvalValidate(validationErrors, MetadataConstants.DataSourcePartnerId);
+			this.EvalValidate(validationErrors, MetadataConstants.DataSourcePackageId);
+			this.EvalValidate(validationErrors, MetadataConstants.DataSourceName);
 
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.ChartType);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.ChildTitleExtension);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.NumberOfCategories);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.TitleCategoryAxis);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.TitleCategoryOthers);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.TitleValueAxis);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.TitleLegend);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.Height);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.MinimumHeight);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.RefreshNotifications);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.Refresh);
+			this.EvalValidate(validationErrors, MetadataConstants.ChartType);
+			this.EvalValidate(validationErrors, MetadataConstants.ChildTitleExtension);
+			this.EvalValidate(validationErrors, MetadataConstants.NumberOfCategories);
+			this.EvalValidate(validationErrors, MetadataConstants.TitleCategoryAxis);
+			this.EvalValidate(validationErrors, MetadataConstants.TitleCategoryOthers);
+			this.EvalValidate(validationErrors, MetadataConstants.TitleValueAxis);
+			this.EvalValidate(validationErrors, MetadataConstants.TitleLegend);
+			this.EvalValidate(validationErrors, MetadataConstants.Height);
+			this.EvalValidate(validationErrors, MetadataConstants.MinimumHeight);
+			this.EvalValidate(validationErrors, MetadataConstants.RefreshNotifications);
+			this.EvalValidate(validationErrors, MetadataConstants.Refresh);
 
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.FunctionSetPartnerId);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.FunctionSetPackageId);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.FunctionSetName);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.FunctionSetActivationList);
+			this.EvalValidate(validationErrors, MetadataConstants.FunctionSetPartnerId);
+			this.EvalValidate(validationErrors, MetadataConstants.FunctionSetPackageId);
+			this.EvalValidate(validationErrors, MetadataConstants.FunctionSetName);
+			this.EvalValidate(validationErrors, MetadataConstants.FunctionSetActivationList);
 
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.DisplayDataOnKey);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.DataReplacementMessage);
+			this.EvalValidate(validationErrors, MetadataConstants.DisplayDataOnKey);
+			this.EvalValidate(validationErrors, MetadataConstants.DataReplacementMessage);
 
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.ModificationAssemblyName);
-			this.EvalValidate(validationErrors, MetadataSchema.ChartPart.ModificationClassName);
+			this.EvalValidate(validationErrors, MetadataConstants.ModificationAssemblyName);
+			this.EvalValidate(validationErrors, MetadataConstants.ModificationClassName);
 
 			if (this.Fields == null || this.Fields.Count == 0)
 			{
-				this.AddValidationError(validationErrors, new ValidationRequiredCollectionEmptyException(MetadataSchema.ChartPart.Fields));
+				this.AddValidationError(validationErrors, new ValidationRequiredCollectionEmptyException(MetadataConstants.Fields));
 			}
 			else
 			{
-				this.ExecuteEvalValidateForList(validationErrors, MetadataSchema.ChartPart.Fields, this.Fields.ToList());
+				this.ExecuteEvalValidateForList(validationErrors, MetadataConstants.Fields, this.Fields.ToList());
 
 				if (this.Fields.Where(f => f.IsFavorite == true).Count() > 20)
 				{
 					this.AddValidationError(validationErrors, new ValidationException(
-						string.Join("[].", new string[] { MetadataSchema.ChartPart.Fields, MetadataSchema.ChartPartField.IsFavorite }),
+						string.Join("[].", new string[] { MetadataConstants.Fields, MetadataConstants.IsFavorite }),
 						this.Fields,
-						string.Format("Too many fields with a {0} option.", MetadataSchema.ChartPartField.IsFavorite)));
+						string.Format("Too many fields with a {0} option.", MetadataConstants.IsFavorite)));
 				}
 
 				// Если используется пузырьковая диаграмма
@@ -991,7 +991,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					{
 						this.AddValidationError(validationErrors,
 							new ValidationException(
-							MetadataSchema.ChartPart.Fields,
+							MetadataConstants.Fields,
 							this.Fields,
 							"Es wurden keine Felder definiert, die die Blasengröße beim Blasendiagramm bestimmen."));
 					}
@@ -1003,7 +1003,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 						{
 							this.AddValidationError(validationErrors,
 								new ValidationException(
-								MetadataSchema.ChartPart.Fields,
+								MetadataConstants.Fields,
 								this.Fields,
 								string.Format("Zum Feld '{0}' existiert kein anderes Feld, das die Blasengörße bestimmt.", valueField.Name)));
 						}
@@ -1026,62 +1026,62 @@ namespace Renlarex.Shared.RealTimeData.Common
 
 			switch (propertyName)
 			{
-				case MetadataSchema.ChartPart.DataSourcePartnerId:
-					ValidationHelper.NullValidation(MetadataSchema.ChartPart.DataSourcePartnerId, this.DataSourcePartnerId);
-					ValidationHelper.StringLengthValidation(MetadataSchema.ChartPart.DataSourcePartnerId, this.DataSourcePartnerId, 10);
+				case MetadataConstants.DataSourcePartnerId:
+					ValidationHelper.NullValidation(MetadataConstants.DataSourcePartnerId, this.DataSourcePartnerId);
+					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, this.DataSourcePartnerId, 10);
 					break;
-				case MetadataSchema.ChartPart.DataSourcePackageId:
-					ValidationHelper.NullValidation(MetadataSchema.ChartPart.DataSourcePackageId, this.DataSourcePackageId);
-					ValidationHelper.StringLengthValidation(MetadataSchema.ChartPart.DataSourcePackageId, this.DataSourcePackageId, 20);
+				case MetadataConstants.DataSourcePackageId:
+					ValidationHelper.NullValidation(MetadataConstants.DataSourcePackageId, this.DataSourcePackageId);
+					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, this.DataSourcePackageId, 20);
 					break;
-				case MetadataSchema.ChartPart.DataSourceName:
-					ValidationHelper.ValidateName(MetadataSchema.ChartPart.DataSourceName, this.DataSourceName, true);
+				case MetadataConstants.DataSourceName:
+					ValidationHelper.ValidateName(MetadataConstants.DataSourceName, this.DataSourceName, true);
 					break;
-				case MetadataSchema.ChartPart.ChartType:
+				case MetadataConstants.ChartType:
 					if (this.ChartType == Enumerations.ChartType.Undefined)
 					{
-						throw new ValidationNullException(MetadataSchema.ChartPart.ChartType);
+						throw new ValidationNullException(MetadataConstants.ChartType);
 					}
 					break;
-				case MetadataSchema.ChartPart.ChildTitleExtension:
-					ValidationHelper.StringLengthValidation(MetadataSchema.ChartPart.ChildTitleExtension, this.ChildTitleExtension, 255);
+				case MetadataConstants.ChildTitleExtension:
+					ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, this.ChildTitleExtension, 255);
 					break;
-				case MetadataSchema.ChartPart.NumberOfCategories:
-					ValidationHelper.ValidateNegativeValue(MetadataSchema.ChartPart.NumberOfCategories, this.NumberOfCategories);
+				case MetadataConstants.NumberOfCategories:
+					ValidationHelper.ValidateNegativeValue(MetadataConstants.NumberOfCategories, this.NumberOfCategories);
 					// A category count above zero needs a summing calculation mode. NoSum requires
 					// the count to be exactly zero.
 					if (this.CalculationModeCategories == Enumerations.CalculationModeCategoryType.NoSum && this.NumberOfCategories > 0)
 					{
 						throw new ValidationException(
-							MetadataSchema.ChartPart.NumberOfCategories,
+							MetadataConstants.NumberOfCategories,
 							this.NumberOfCategories,
-							string.Format(Resources.Error_ValueHasToBeZero, MetadataSchema.ChartPart.NumberOfCategories));
+							string.Format(Resources.Error_ValueHasToBeZero, MetadataConstants.NumberOfCategories));
 					}
 					break;
-				case MetadataSchema.ChartPart.TitleCategoryAxis:
-					ValidationHelper.StringLengthValidation(MetadataSchema.ChartPart.TitleCategoryAxis, this.TitleCategoryAxis, 70);
+				case MetadataConstants.TitleCategoryAxis:
+					ValidationHelper.StringLengthValidation(MetadataConstants.TitleCategoryAxis, this.TitleCategoryAxis, 70);
 					break;
-				case MetadataSchema.ChartPart.TitleCategoryOthers:
-					ValidationHelper.StringLengthValidation(MetadataSchema.ChartPart.TitleCategoryOthers, this.TitleCategoryOthers, 70);
+				case MetadataConstants.TitleCategoryOthers:
+					ValidationHelper.StringLengthValidation(MetadataConstants.TitleCategoryOthers, this.TitleCategoryOthers, 70);
 					break;
-				case MetadataSchema.ChartPart.TitleValueAxis:
-					ValidationHelper.StringLengthValidation(MetadataSchema.ChartPart.TitleValueAxis, this.TitleValueAxis, 70);
+				case MetadataConstants.TitleValueAxis:
+					ValidationHelper.StringLengthValidation(MetadataConstants.TitleValueAxis, this.TitleValueAxis, 70);
 					break;
-				case MetadataSchema.ChartPart.TitleLegend:
-					ValidationHelper.StringLengthValidation(MetadataSchema.ChartPart.TitleLegend, this.TitleLegend, 70);
+				case MetadataConstants.TitleLegend:
+					ValidationHelper.StringLengthValidation(MetadataConstants.TitleLegend, this.TitleLegend, 70);
 					break;
-				case MetadataSchema.ChartPart.Height:
-					ValidationHelper.ValidateRange(MetadataSchema.ChartPart.Height, this.Height, 80, 760);
+				case MetadataConstants.Height:
+					ValidationHelper.ValidateRange(MetadataConstants.Height, this.Height, 80, 760);
 					break;
-				case MetadataSchema.ChartPart.MinimumHeight:
-					ValidationHelper.ValidateRange(MetadataSchema.ChartPart.MinimumHeight, this.MinimumHeight, 80, 300);
+				case MetadataConstants.MinimumHeight:
+					ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, this.MinimumHeight, 80, 300);
 					break;
-				case MetadataSchema.ChartPart.Refresh:
+				case MetadataConstants.Refresh:
 					// The range starts at -1, so -1 is accepted alongside zero and values up to
 					// 120.
-					ValidationHelper.ValidateRange(MetadataSchema.ChartPart.Refresh, this.Refresh, -1, 120);
+					ValidationHelper.ValidateRange(MetadataConstants.Refresh, this.Refresh, -1, 120);
 					break;
-				case MetadataSchema.ChartPart.RefreshNotifications:
+				case MetadataConstants.RefreshNotifications:
 					// A null or empty notification list passes without error; only present entries
 					// are validated.
 					if (this.RefreshNotifications != null && this.RefreshNotifications.Count > 0)

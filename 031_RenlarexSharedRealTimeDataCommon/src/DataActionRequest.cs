@@ -3,7 +3,6 @@ using System.Collections.Generic;
 
 using Renlarex.Core.Data;
 using Renlarex.Core.Expressions;
-using Renlarex.Core.Helpers;
 
 namespace Renlarex.Shared.RealTimeData.Common
 {

@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using Renlarex.Core.Utilities;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 using Renlarex.Shared.RealTimeData.Common.Properties;

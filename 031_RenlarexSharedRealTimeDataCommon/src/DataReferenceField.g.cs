@@ -1,9 +1,9 @@
 using System;
+using System.Linq;
 using System.Collections.Generic;
 using System.ComponentModel;
 using JetBrains.Annotations;
 using Renlarex.Core.Data;
-using Renlarex.Core.Xml;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 using Renlarex.Shared.RealTimeData.Common.Properties;

@@ -3,6 +3,7 @@ using Renlarex.Core.Data;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 using Renlarex.Shared.RealTimeData.Common.Properties;
 using System;
+using System.Linq;
 using System.Collections.Generic;
 
 namespace Renlarex.Shared.RealTimeData.Common

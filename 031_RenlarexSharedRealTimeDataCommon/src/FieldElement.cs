@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Renlarex.Core.Data;
-using Renlarex.Shared.RealTimeData.Common.Enumerations;
+using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.SDataContractAttributes;
 using Renlarex.Shared.RealTimeData.Common.Utilities;

@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using System.IO;
 using System.Xml.Linq;
 
@@ -56,7 +57,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 
             // Each configuration is written as a child in set order, and an empty set gives an
             // empty root element.
-            ForEach( item => { root.Add( item.ToXElement() ); } );
+            this.ForEach( item => { root.Add( item.ToXElement() ); } );
 
             return root;
         }

@@ -9,7 +9,6 @@ using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.Utilities;
 
-using Renlarex.Shared.ServiceModel.Wawi.GlobalEnums;
 
 namespace Renlarex.Shared.RealTimeData.Common
 {

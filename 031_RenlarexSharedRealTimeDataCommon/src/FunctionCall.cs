@@ -9,7 +9,7 @@
 using System;
 using System.Collections.Generic;
 using Renlarex.Core.Data;
-using Renlarex.Shared.RealTimeData.Common.Enumerations;
+using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 using SD = Renlarex.Shared.RealTimeData.Common.SDataContractAttributes;

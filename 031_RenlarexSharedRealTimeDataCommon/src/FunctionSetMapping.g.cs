@@ -4,7 +4,6 @@ using System.Linq;
 using JetBrains.Annotations;
 using Renlarex.Core.Data;
 using Renlarex.Core.Logging;
-using Renlarex.Core.Xml;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 using Renlarex.Shared.RealTimeData.Common.Properties;

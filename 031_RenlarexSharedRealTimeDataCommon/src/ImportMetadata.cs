@@ -1,5 +1,4 @@
 using Renlarex.Core.Data;
-using Renlarex.Core.Utils;
 
 namespace Renlarex.Shared.RealTimeData.Common
 {

@@ -49,12 +49,12 @@ namespace Renlarex.Shared.RealTimeData.Common
         private void Initialize()
         {
             // Set defaults for values. These values will be removed when they do not match the default anymore.
-            Fill(PropertyName.Type, (short)0);
-            Fill(PropertyName.FilterIndex, (short)0);
-            Fill(PropertyName.TrafficLight, Enumerations.TrafficLightType.Disabled);
-            Fill(PropertyName.TrafficLightValuation, Enumerations.TrafficLightValuation.BigRed);
-            Fill(PropertyName.IsTrafficLightLimitGreenInclusive, true);
-            Fill(PropertyName.IsTrafficLightLimitYellowInclusive, true);
+            Fill(MetadataConstants.Type, (short)0);
+            Fill(MetadataConstants.FilterIndex, (short)0);
+            Fill(MetadataConstants.TrafficLight, Enumerations.TrafficLightType.Disabled);
+            Fill(MetadataConstants.TrafficLightValuation, Enumerations.TrafficLightValuation.BigRed);
+            Fill(MetadataConstants.IsTrafficLightLimitGreenInclusive, true);
+            Fill(MetadataConstants.IsTrafficLightLimitYellowInclusive, true);
         }
 
         [MetadataProperty(DefaultValue = 0)]
@@ -62,11 +62,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<short>(PropertyName.Type);
+                return GetValue<short>(MetadataConstants.Type);
             }
             set
             {
-                this[PropertyName.Type] = value;
+                this[MetadataConstants.Type] = value;
             }
         }
 
@@ -78,11 +78,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<short>(PropertyName.FilterIndex);
+                return GetValue<short>(MetadataConstants.FilterIndex);
             }
             set
             {
-                this[PropertyName.FilterIndex] = value;
+                this[MetadataConstants.FilterIndex] = value;
             }
         }
 
@@ -91,22 +91,22 @@ namespace Renlarex.Shared.RealTimeData.Common
         /// </summary>
         public override void Validate()
         {
-            Validate(PropertyName.Name);
-            Validate(PropertyName.Type);
-            Validate(PropertyName.FilterIndex);
-            Validate(PropertyName.TrafficLight);
-            Validate(PropertyName.TrafficLightValuation);
+            Validate(MetadataConstants.Name);
+            Validate(MetadataConstants.Type);
+            Validate(MetadataConstants.FilterIndex);
+            Validate(MetadataConstants.TrafficLight);
+            Validate(MetadataConstants.TrafficLightValuation);
         }
 
         public override SortedList<string, ValidationException> EvalValidate()
         {
             var errors = base.EvalValidate();
 
-            EvalValidate(errors, PropertyName.Name);
-            EvalValidate(errors, PropertyName.Type);
-            EvalValidate(errors, PropertyName.FilterIndex);
-            EvalValidate(errors, PropertyName.TrafficLight);
-            EvalValidate(errors, PropertyName.TrafficLightValuation);
+            EvalValidate(errors, MetadataConstants.Name);
+            EvalValidate(errors, MetadataConstants.Type);
+            EvalValidate(errors, MetadataConstants.FilterIndex);
+            EvalValidate(errors, MetadataConstants.TrafficLight);
+            EvalValidate(errors, MetadataConstants.TrafficLightValuation);
 
             return errors;
         }
@@ -121,51 +121,51 @@ namespace Renlarex.Shared.RealTimeData.Common
 
             switch (propertyName)
             {
-                case PropertyName.Type:
+                case MetadataConstants.Type:
                     // A zero type counts as missing, so the FilterIndex branches that test Type ==
                     // 0 are only reached when Validate(FilterIndex) is called on its own, as
                     // Validate() stops at the Type check.
                     if (Type == 0)
                     {
-                        throw new ValidationNullException(PropertyName.Type);
+                        throw new ValidationNullException(MetadataConstants.Type);
                     }
 
                     // less-equals: list-column, actions, progress
                     // greater-equals: nested part types
                     // always equals: list part type 99
-                    ValidationHelper.ValidateRange(PropertyName.Type, Type, -1, 99);
+                    ValidationHelper.ValidateRange(MetadataConstants.Type, Type, -1, 99);
                     break;
 
-                case PropertyName.FilterIndex:
+                case MetadataConstants.FilterIndex:
                     // A link with a type must leave FilterIndex at 0; only a type of 0 uses the
                     // filter index, and then it must be between 1 and 9.
                     if (Type != 0 && FilterIndex != 0)
                     {
-                        throw new ValidationException(PropertyName.FilterIndex, FilterIndex, Properties.Resources.Error_ValueHasToBeZeroFormat(propertyName));
+                        throw new ValidationException(MetadataConstants.FilterIndex, FilterIndex, Properties.Resources.Error_ValueHasToBeZeroFormat(propertyName));
                     }
 
                     if (Type == 0)
                     {
-                        ValidationHelper.ValidateRange(PropertyName.FilterIndex, FilterIndex, 1, 9);
+                        ValidationHelper.ValidateRange(MetadataConstants.FilterIndex, FilterIndex, 1, 9);
                     }
 
                     break;
 
-                case PropertyName.TrafficLight:
+                case MetadataConstants.TrafficLight:
                     // Link fields accept only the Disabled and AfterValue styles, so
                     // AsCellBackground and any other style are rejected here.
                     if (TrafficLight != Enumerations.TrafficLightType.Disabled
                         && TrafficLight != Enumerations.TrafficLightType.AfterValue)
                     {
-                        throw new ValidationException(PropertyName.TrafficLight, TrafficLight, Properties.Resources.Error_PropertyValueCanOnlyBeXorYFormat(propertyName, "'Disabled (0)'", "'AfterValue (2)'"));
+                        throw new ValidationException(MetadataConstants.TrafficLight, TrafficLight, Properties.Resources.Error_PropertyValueCanOnlyBeXorYFormat(propertyName, "'Disabled (0)'", "'AfterValue (2)'"));
                     }
 
                     break;
 
-                case PropertyName.TrafficLightValuation:
+                case MetadataConstants.TrafficLightValuation:
                     if (TrafficLight > Enumerations.TrafficLightType.Disabled && TrafficLightValuation == Enumerations.TrafficLightValuation.Undefined)
                     {
-                        throw new ValidationNullException(PropertyName.TrafficLightValuation);
+                        throw new ValidationNullException(MetadataConstants.TrafficLightValuation);
                     }
 
                     break;

@@ -4,7 +4,6 @@ using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 using Renlarex.Shared.RealTimeData.Common.Properties;
 using Renlarex.Shared.RealTimeData.Common.Utilities;
-using Renlarex.Shared.SysUtils;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -54,13 +53,13 @@ namespace Renlarex.Shared.RealTimeData.Common
         private void Initialize()
         {
             // Set defaults for values. These values will be removed when they do not match the default anymore.
-            Fill(PropertyName.Type, Enumerations.PartType.List);
+            Fill(MetadataConstants.Type, Enumerations.PartType.List);
             // Lists are sortable unless metadata turns sorting off; with Type this makes four
             // defaults, matching DefaultValuesCount, so the values collection gets room for them
             // beyond the requested capacity.
-            Fill(PropertyName.CanSort, true);
-            Fill(PropertyName.DisplayDataOnKey, 0);
-            Fill(PropertyName.IsAvailableForControlCenter, false);
+            Fill(MetadataConstants.CanSort, true);
+            Fill(MetadataConstants.DisplayDataOnKey, 0);
+            Fill(MetadataConstants.IsAvailableForControlCenter, false);
         }
 
         /// <summary>
@@ -71,11 +70,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.SelectionPartPartnerId);
+                return GetValue<string>(MetadataConstants.SelectionPartPartnerId);
             }
             set
             {
-                this[PropertyName.SelectionPartPartnerId] = value;
+                this[MetadataConstants.SelectionPartPartnerId] = value;
             }
         }
 
@@ -87,11 +86,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.SelectionPartPackageId);
+                return GetValue<string>(MetadataConstants.SelectionPartPackageId);
             }
             set
             {
-                this[PropertyName.SelectionPartPackageId] = value;
+                this[MetadataConstants.SelectionPartPackageId] = value;
             }
         }
 
@@ -103,11 +102,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.SelectionPartName);
+                return GetValue<string>(MetadataConstants.SelectionPartName);
             }
             set
             {
-                this[PropertyName.SelectionPartName] = value;
+                this[MetadataConstants.SelectionPartName] = value;
             }
         }
 
@@ -135,11 +134,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetChild<SelectionPart>(PropertyName.SelectionPart);
+                return GetChild<SelectionPart>(MetadataConstants.SelectionPart);
             }
             set
             {
-                SetChild(value, PropertyName.SelectionPart);
+                SetChild(value, MetadataConstants.SelectionPart);
             }
         }
 
@@ -150,11 +149,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetChild<DataSource>(PropertyName.DataSource);
+                return GetChild<DataSource>(MetadataConstants.DataSource);
             }
             set
             {
-                SetChild(value, PropertyName.DataSource);
+                SetChild(value, MetadataConstants.DataSource);
             }
         }
 
@@ -166,11 +165,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.DataSourcePartnerId);
+                return GetValue<string>(MetadataConstants.DataSourcePartnerId);
             }
             set
             {
-                this[PropertyName.DataSourcePartnerId] = value;
+                this[MetadataConstants.DataSourcePartnerId] = value;
             }
         }
 
@@ -182,11 +181,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.DataSourcePackageId);
+                return GetValue<string>(MetadataConstants.DataSourcePackageId);
             }
             set
             {
-                this[PropertyName.DataSourcePackageId] = value;
+                this[MetadataConstants.DataSourcePackageId] = value;
             }
         }
 
@@ -198,11 +197,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.DataSourceName);
+                return GetValue<string>(MetadataConstants.DataSourceName);
             }
             set
             {
-                this[PropertyName.DataSourceName] = value;
+                this[MetadataConstants.DataSourceName] = value;
             }
         }
 
@@ -231,11 +230,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<bool>(PropertyName.CanSort);
+                return GetValue<bool>(MetadataConstants.CanSort);
             }
             set
             {
-                this[PropertyName.CanSort] = value;
+                this[MetadataConstants.CanSort] = value;
             }
         }
 
@@ -247,11 +246,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetChild<FunctionSet>(PropertyName.FunctionSet);
+                return GetChild<FunctionSet>(MetadataConstants.FunctionSet);
             }
             set
             {
-                SetChild(value, PropertyName.FunctionSet);
+                SetChild(value, MetadataConstants.FunctionSet);
             }
         }
 
@@ -263,11 +262,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.FunctionSetPartnerId);
+                return GetValue<string>(MetadataConstants.FunctionSetPartnerId);
             }
             set
             {
-                this[PropertyName.FunctionSetPartnerId] = value;
+                this[MetadataConstants.FunctionSetPartnerId] = value;
             }
         }
 
@@ -279,11 +278,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.FunctionSetPackageId);
+                return GetValue<string>(MetadataConstants.FunctionSetPackageId);
             }
             set
             {
-                this[PropertyName.FunctionSetPackageId] = value;
+                this[MetadataConstants.FunctionSetPackageId] = value;
             }
         }
 
@@ -295,11 +294,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.FunctionSetName);
+                return GetValue<string>(MetadataConstants.FunctionSetName);
             }
             set
             {
-                this[PropertyName.FunctionSetName] = value;
+                this[MetadataConstants.FunctionSetName] = value;
             }
         }
 
@@ -330,11 +329,11 @@ namespace Renlarex.Shared.RealTimeData.Common
             {
                 // The factory supplies an empty collection when none is stored, which backs the
                 // NotNull annotation.
-                return GetChild<FunctionSetActivations>(PropertyName.FunctionSetActivationList, () => new FunctionSetActivations());
+                return GetChild<FunctionSetActivations>(MetadataConstants.FunctionSetActivationList, () => new FunctionSetActivations());
             }
             set
             {
-                SetChild(value, PropertyName.FunctionSetActivationList);
+                SetChild(value, MetadataConstants.FunctionSetActivationList);
             }
         }
 
@@ -348,11 +347,11 @@ namespace Renlarex.Shared.RealTimeData.Common
             {
                 // The factory supplies an empty collection when no fields are stored, so callers
                 // can enumerate without a null check.
-                return GetChild<ListPartFields>(PropertyName.Fields, () => new ListPartFields());
+                return GetChild<ListPartFields>(MetadataConstants.Fields, () => new ListPartFields());
             }
             set
             {
-                SetChild(value, PropertyName.Fields);
+                SetChild(value, MetadataConstants.Fields);
             }
         }
 
@@ -363,11 +362,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<int>(PropertyName.FrozenColumnCount);
+                return GetValue<int>(MetadataConstants.FrozenColumnCount);
             }
             set
             {
-                this[PropertyName.FrozenColumnCount] = value;
+                this[MetadataConstants.FrozenColumnCount] = value;
             }
         }
 
@@ -378,11 +377,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetChild<ExportButtons>(PropertyName.ExportButtons, () => new ExportButtons());
+                return GetChild<ExportButtons>(MetadataConstants.ExportButtons, () => new ExportButtons());
             }
             set
             {
-                SetChild(value, PropertyName.ExportButtons);
+                SetChild(value, MetadataConstants.ExportButtons);
             }
         }
 
@@ -393,11 +392,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<bool>(PropertyName.HasTotalLine);
+                return GetValue<bool>(MetadataConstants.HasTotalLine);
             }
             set
             {
-                this[PropertyName.HasTotalLine] = value;
+                this[MetadataConstants.HasTotalLine] = value;
             }
         }
 
@@ -408,11 +407,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.ActiveNamedFilterName);
+                return GetValue<string>(MetadataConstants.ActiveNamedFilterName);
             }
             set
             {
-                this[PropertyName.ActiveNamedFilterName] = value;
+                this[MetadataConstants.ActiveNamedFilterName] = value;
             }
         }
 
@@ -423,11 +422,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetChild<FilterConfigurations>(PropertyName.NamedFilters, () => new FilterConfigurations());
+                return GetChild<FilterConfigurations>(MetadataConstants.NamedFilters, () => new FilterConfigurations());
             }
             set
             {
-                SetChild(value, PropertyName.NamedFilters);
+                SetChild(value, MetadataConstants.NamedFilters);
             }
         }
 
@@ -468,8 +467,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         /// </summary>
         public bool? ShowSearchControl
         {
-            get { return GetValue<bool?>(PropertyName.ShowSearchControl); }
-            set { this[PropertyName.ShowSearchControl] = value; }
+            get { return GetValue<bool?>(MetadataConstants.ShowSearchControl); }
+            set { this[MetadataConstants.ShowSearchControl] = value; }
         }
 
         /// <summary>
@@ -477,8 +476,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         /// </summary>
         public int RecordLimit
         {
-            get { return GetValue<int>(PropertyName.RecordLimit); }
-            set { this[PropertyName.RecordLimit] = value; }
+            get { return GetValue<int>(MetadataConstants.RecordLimit); }
+            set { this[MetadataConstants.RecordLimit] = value; }
         }
 
         /// <summary>
@@ -490,28 +489,28 @@ namespace Renlarex.Shared.RealTimeData.Common
             // property, unlike EvalValidate, which collects every error.
             base.Validate();
 
-            Validate(PropertyName.DataSourcePartnerId);
-            Validate(PropertyName.DataSourcePackageId);
-            Validate(PropertyName.DataSourceName);
-            Validate(PropertyName.ChildTitleExtension);
-            Validate(PropertyName.Height);
-            Validate(PropertyName.MinimumHeight);
-            Validate(PropertyName.RefreshNotifications);
-            Validate(PropertyName.Refresh);
-            Validate(PropertyName.FunctionSetPartnerId);
-            Validate(PropertyName.FunctionSetPackageId);
-            Validate(PropertyName.FunctionSetName);
-            Validate(PropertyName.FunctionSetActivationList);
-            Validate(PropertyName.DisplayDataOnKey);
-            Validate(PropertyName.DataReplacementMessage);
-            Validate(PropertyName.ModificationAssemblyName);
-            Validate(PropertyName.ModificationClassName);
+            Validate(MetadataConstants.DataSourcePartnerId);
+            Validate(MetadataConstants.DataSourcePackageId);
+            Validate(MetadataConstants.DataSourceName);
+            Validate(MetadataConstants.ChildTitleExtension);
+            Validate(MetadataConstants.Height);
+            Validate(MetadataConstants.MinimumHeight);
+            Validate(MetadataConstants.RefreshNotifications);
+            Validate(MetadataConstants.Refresh);
+            Validate(MetadataConstants.FunctionSetPartnerId);
+            Validate(MetadataConstants.FunctionSetPackageId);
+            Validate(MetadataConstants.FunctionSetName);
+            Validate(MetadataConstants.FunctionSetActivationList);
+            Validate(MetadataConstants.DisplayDataOnKey);
+            Validate(MetadataConstants.DataReplacementMessage);
+            Validate(MetadataConstants.ModificationAssemblyName);
+            Validate(MetadataConstants.ModificationClassName);
 
             // With the NotNull getter this branch is not reached in practice; the Fields getter
             // supplies an empty collection instead.
             if (Fields == null)
             {
-                throw new ValidationRequiredCollectionEmptyException(PropertyName.Fields);
+                throw new ValidationRequiredCollectionEmptyException(MetadataConstants.Fields);
             }
 
             if (Fields != null)
@@ -525,7 +524,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // The property path is joined with "." here, whereas EvalValidate joins it
                     // with "[].", so the two paths reporting the same error differ.
                     throw new ValidationException(
-                                                  String.Join(".", PropertyName.Fields, PropertyName.TrafficLight),
+                                                  String.Join(".", MetadataConstants.Fields, MetadataConstants.TrafficLight),
                                                   Fields,
                                                   "Too many fields with a traffic light type 'AsCellBackground' option.");
                 }
@@ -540,47 +539,47 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             var errors = base.EvalValidate();
 
-            EvalValidate(errors, PropertyName.DataSourcePartnerId);
-            EvalValidate(errors, PropertyName.DataSourcePackageId);
-            EvalValidate(errors, PropertyName.DataSourceName);
-            EvalValidate(errors, PropertyName.ChildTitleExtension);
-            EvalValidate(errors, PropertyName.Height);
-            EvalValidate(errors, PropertyName.MinimumHeight);
+            EvalValidate(errors, MetadataConstants.DataSourcePartnerId);
+            EvalValidate(errors, MetadataConstants.DataSourcePackageId);
+            EvalValidate(errors, MetadataConstants.DataSourceName);
+            EvalValidate(errors, MetadataConstants.ChildTitleExtension);
+            EvalValidate(errors, MetadataConstants.Height);
+            EvalValidate(errors, MetadataConstants.MinimumHeight);
 
             // RefreshNotifications is left out of the per-property list here because it is
             // validated item by item at the end of the method.
-            EvalValidate(errors, PropertyName.Refresh);
-            EvalValidate(errors, PropertyName.FunctionSetPartnerId);
-            EvalValidate(errors, PropertyName.FunctionSetPackageId);
-            EvalValidate(errors, PropertyName.FunctionSetName);
-            EvalValidate(errors, PropertyName.FunctionSetActivationList);
-            EvalValidate(errors, PropertyName.DisplayDataOnKey);
-            EvalValidate(errors, PropertyName.DataReplacementMessage);
-            EvalValidate(errors, PropertyName.ModificationAssemblyName);
-            EvalValidate(errors, PropertyName.ModificationClassName);
+            EvalValidate(errors, MetadataConstants.Refresh);
+            EvalValidate(errors, MetadataConstants.FunctionSetPartnerId);
+            EvalValidate(errors, MetadataConstants.FunctionSetPackageId);
+            EvalValidate(errors, MetadataConstants.FunctionSetName);
+            EvalValidate(errors, MetadataConstants.FunctionSetActivationList);
+            EvalValidate(errors, MetadataConstants.DisplayDataOnKey);
+            EvalValidate(errors, MetadataConstants.DataReplacementMessage);
+            EvalValidate(errors, MetadataConstants.ModificationAssemblyName);
+            EvalValidate(errors, MetadataConstants.ModificationClassName);
 
             if (Fields == null)
             {
-                AddValidationError(errors, new ValidationRequiredCollectionEmptyException(PropertyName.Fields));
+                AddValidationError(errors, new ValidationRequiredCollectionEmptyException(MetadataConstants.Fields));
             }
             else
             {
                 // Each field contributes its own errors under the Fields path, so one bad column
                 // does not hide errors in the others.
-                ExecuteEvalValidateForList(errors, PropertyName.Fields, Fields);
+                ExecuteEvalValidateForList(errors, MetadataConstants.Fields, Fields);
 
                 var count = Fields.Where(p => p.TrafficLight == Enumerations.TrafficLightType.AsCellBackground).Count();
                 if (count > 1)
                 {
                     AddValidationError(errors, new ValidationException(
-                                                  String.Join("[].", PropertyName.Fields, PropertyName.TrafficLight),
+                                                  String.Join("[].", MetadataConstants.Fields, MetadataConstants.TrafficLight),
                                                   Fields,
                                                   "Too many fields with a traffic light type 'AsCellBackground' option."));
                 }
             }
 
             // Validate refresh notifications.
-            ExecuteEvalValidateForList(errors, PropertyName.RefreshNotifications, RefreshNotifications);
+            ExecuteEvalValidateForList(errors, MetadataConstants.RefreshNotifications, RefreshNotifications);
 
             return errors;
         }
@@ -595,37 +594,37 @@ namespace Renlarex.Shared.RealTimeData.Common
 
             switch (propertyName)
             {
-                case PropertyName.DataSourcePartnerId:
+                case MetadataConstants.DataSourcePartnerId:
                     // Partner ID must be present and at most 10 characters long.
-                    ValidationHelper.NullValidation(PropertyName.DataSourcePartnerId, DataSourcePartnerId);
-                    ValidationHelper.StringLengthValidation(PropertyName.DataSourcePartnerId, DataSourcePartnerId, 10);
+                    ValidationHelper.NullValidation(MetadataConstants.DataSourcePartnerId, DataSourcePartnerId);
+                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, DataSourcePartnerId, 10);
                     break;
 
-                case PropertyName.DataSourcePackageId:
+                case MetadataConstants.DataSourcePackageId:
                     // Package ID must be present and at most 20 characters long.
-                    ValidationHelper.NullValidation(PropertyName.DataSourcePackageId, DataSourcePackageId);
-                    ValidationHelper.StringLengthValidation(PropertyName.DataSourcePackageId, DataSourcePackageId, 20);
+                    ValidationHelper.NullValidation(MetadataConstants.DataSourcePackageId, DataSourcePackageId);
+                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, DataSourcePackageId, 20);
                     break;
 
-                case PropertyName.DataSourceName:
-                    ValidationHelper.ValidateName(PropertyName.DataSourceName, DataSourceName, true);
+                case MetadataConstants.DataSourceName:
+                    ValidationHelper.ValidateName(MetadataConstants.DataSourceName, DataSourceName, true);
                     break;
 
-                case PropertyName.ChildTitleExtension:
-                    ValidationHelper.StringLengthValidation(PropertyName.ChildTitleExtension, ChildTitleExtension, 255);
+                case MetadataConstants.ChildTitleExtension:
+                    ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, ChildTitleExtension, 255);
                     break;
 
-                case PropertyName.Height:
+                case MetadataConstants.Height:
                     // Height must lie between 80 and 760, whereas MinimumHeight is capped lower,
                     // at 300.
-                    ValidationHelper.ValidateRange(PropertyName.Height, Height, 80, 760);
+                    ValidationHelper.ValidateRange(MetadataConstants.Height, Height, 80, 760);
                     break;
 
-                case PropertyName.MinimumHeight:
-                    ValidationHelper.ValidateRange(PropertyName.MinimumHeight, MinimumHeight, 80, 300);
+                case MetadataConstants.MinimumHeight:
+                    ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, MinimumHeight, 80, 300);
                     break;
 
-                case PropertyName.RefreshNotifications:
+                case MetadataConstants.RefreshNotifications:
                     if (RefreshNotifications != null && RefreshNotifications.Count > 0)
                     {
                         RefreshNotifications.ForEach(p => p.Validate());
@@ -633,18 +632,18 @@ namespace Renlarex.Shared.RealTimeData.Common
 
                     break;
 
-                case PropertyName.Refresh:
+                case MetadataConstants.Refresh:
                     // -1 is the lowest accepted value, 0 is accepted too, and the upper bound is
                     // 120.
-                    ValidationHelper.ValidateRange(PropertyName.Refresh, Refresh, -1, 120);
+                    ValidationHelper.ValidateRange(MetadataConstants.Refresh, Refresh, -1, 120);
                     break;
 
-                case PropertyName.FunctionSetPartnerId:
-                case PropertyName.FunctionSetPackageId:
-                case PropertyName.FunctionSetName:
+                case MetadataConstants.FunctionSetPartnerId:
+                case MetadataConstants.FunctionSetPackageId:
+                case MetadataConstants.FunctionSetName:
                 // These four fall through to the shared break, so they get only whatever the base
                 // class checks.
-                case PropertyName.FunctionSetActivationList:
+                case MetadataConstants.FunctionSetActivationList:
                     // Never perform any additional validation on these properties.
                     break;
             }
@@ -765,32 +764,32 @@ namespace Renlarex.Shared.RealTimeData.Common
         private void Initialize()
         {
             // Set defaults for values. These values will be removed when they do not match the default anymore.
-            Fill(PropertyName.Width, 150);
-            Fill(PropertyName.Visibility, Enumerations.Visibility.Visible);
+            Fill(MetadataConstants.Width, 150);
+            Fill(MetadataConstants.Visibility, Enumerations.Visibility.Visible);
             // Position defaults to 0, which fails the greater-than-zero check while the column is
             // Visible, so visible fields need an explicit position.
-            Fill(PropertyName.Position, 0);
-            Fill(PropertyName.Alignment, Enumerations.Alignment.Left);
-            Fill(PropertyName.Functionality, Enumerations.Functionality.None);
-            Fill(PropertyName.TrafficLight, Enumerations.TrafficLightType.Disabled);
+            Fill(MetadataConstants.Position, 0);
+            Fill(MetadataConstants.Alignment, Enumerations.Alignment.Left);
+            Fill(MetadataConstants.Functionality, Enumerations.Functionality.None);
+            Fill(MetadataConstants.TrafficLight, Enumerations.TrafficLightType.Disabled);
             // A valuation is preset so that enabling a traffic light does not trip the
             // Undefined-valuation check.
-            Fill(PropertyName.TrafficLightValuation, Enumerations.TrafficLightValuation.BigRed);
-            Fill(PropertyName.IsTrafficLightLimitGreenInclusive, true);
-            Fill(PropertyName.IsTrafficLightLimitYellowInclusive, true);
-            Fill(PropertyName.LicenseOptionFlags, 0);
-            Fill(PropertyName.SageLicenseOptionFlags, 0);
+            Fill(MetadataConstants.TrafficLightValuation, Enumerations.TrafficLightValuation.BigRed);
+            Fill(MetadataConstants.IsTrafficLightLimitGreenInclusive, true);
+            Fill(MetadataConstants.IsTrafficLightLimitYellowInclusive, true);
+            Fill(MetadataConstants.LicenseOptionFlags, 0);
+            Fill(MetadataConstants.SageLicenseOptionFlags, 0);
         }
 
         public bool IsSortable
         {
             get
             {
-                return GetValue<bool>(PropertyName.IsSortable);
+                return GetValue<bool>(MetadataConstants.IsSortable);
             }
             set
             {
-                this[PropertyName.IsSortable] = value;
+                this[MetadataConstants.IsSortable] = value;
             }
         }
 
@@ -798,11 +797,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<bool>(PropertyName.IsOrderedAsc);
+                return GetValue<bool>(MetadataConstants.IsOrderedAsc);
             }
             set
             {
-                this[PropertyName.IsOrderedAsc] = value;
+                this[MetadataConstants.IsOrderedAsc] = value;
             }
         }
 
@@ -810,11 +809,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<bool>(PropertyName.IsOrderedDesc);
+                return GetValue<bool>(MetadataConstants.IsOrderedDesc);
             }
             set
             {
-                this[PropertyName.IsOrderedDesc] = value;
+                this[MetadataConstants.IsOrderedDesc] = value;
             }
         }
 
@@ -823,11 +822,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<Enumerations.Functionality>(PropertyName.Functionality);
+                return GetValue<Enumerations.Functionality>(MetadataConstants.Functionality);
             }
             set
             {
-                this[PropertyName.Functionality] = value;
+                this[MetadataConstants.Functionality] = value;
             }
         }
 
@@ -838,11 +837,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<Enumerations.TotalLineFieldBehavior>(PropertyName.IncludeInTotalLine);
+                return GetValue<Enumerations.TotalLineFieldBehavior>(MetadataConstants.IncludeInTotalLine);
             }
             set
             {
-                this[PropertyName.IncludeInTotalLine] = value;
+                this[MetadataConstants.IncludeInTotalLine] = value;
             }
         }
 
@@ -865,11 +864,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.LicenseApplication);
+                return GetValue<string>(MetadataConstants.LicenseApplication);
             }
             set
             {
-                this[PropertyName.LicenseApplication] = value;
+                this[MetadataConstants.LicenseApplication] = value;
             }
         }
 
@@ -881,11 +880,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<int>(PropertyName.LicenseOptionFlags);
+                return GetValue<int>(MetadataConstants.LicenseOptionFlags);
             }
             set
             {
-                this[PropertyName.LicenseOptionFlags] = value;
+                this[MetadataConstants.LicenseOptionFlags] = value;
             }
         }
 
@@ -897,11 +896,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<string>(PropertyName.SageLicenseApplication);
+                return GetValue<string>(MetadataConstants.SageLicenseApplication);
             }
             set
             {
-                this[PropertyName.SageLicenseApplication] = value;
+                this[MetadataConstants.SageLicenseApplication] = value;
             }
         }
 
@@ -913,11 +912,11 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetValue<int>(PropertyName.SageLicenseOptionFlags);
+                return GetValue<int>(MetadataConstants.SageLicenseOptionFlags);
             }
             set
             {
-                this[PropertyName.SageLicenseOptionFlags] = value;
+                this[MetadataConstants.SageLicenseOptionFlags] = value;
             }
         }
 
@@ -929,28 +928,28 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             // Unlike ListPart.Validate, this does not call base.Validate() first; only the listed
             // properties are checked.
-            Validate(PropertyName.Name);
-            Validate(PropertyName.Width);
-            Validate(PropertyName.Position);
-            Validate(PropertyName.TrafficLightValuation);
-            Validate(PropertyName.LicenseApplication);
-            Validate(PropertyName.LicenseOptionFlags);
-            Validate(PropertyName.SageLicenseApplication);
-            Validate(PropertyName.SageLicenseOptionFlags);
+            Validate(MetadataConstants.Name);
+            Validate(MetadataConstants.Width);
+            Validate(MetadataConstants.Position);
+            Validate(MetadataConstants.TrafficLightValuation);
+            Validate(MetadataConstants.LicenseApplication);
+            Validate(MetadataConstants.LicenseOptionFlags);
+            Validate(MetadataConstants.SageLicenseApplication);
+            Validate(MetadataConstants.SageLicenseOptionFlags);
         }
 
         public override SortedList<string, ValidationException> EvalValidate()
         {
             var errors = base.EvalValidate();
 
-            EvalValidate(errors, PropertyName.Name);
-            EvalValidate(errors, PropertyName.Width);
-            EvalValidate(errors, PropertyName.Position);
-            EvalValidate(errors, PropertyName.TrafficLightValuation);
-            EvalValidate(errors, PropertyName.LicenseApplication);
-            EvalValidate(errors, PropertyName.LicenseOptionFlags);
-            EvalValidate(errors, PropertyName.SageLicenseApplication);
-            EvalValidate(errors, PropertyName.SageLicenseOptionFlags);
+            EvalValidate(errors, MetadataConstants.Name);
+            EvalValidate(errors, MetadataConstants.Width);
+            EvalValidate(errors, MetadataConstants.Position);
+            EvalValidate(errors, MetadataConstants.TrafficLightValuation);
+            EvalValidate(errors, MetadataConstants.LicenseApplication);
+            EvalValidate(errors, MetadataConstants.LicenseOptionFlags);
+            EvalValidate(errors, MetadataConstants.SageLicenseApplication);
+            EvalValidate(errors, MetadataConstants.SageLicenseOptionFlags);
 
             return errors;
         }
@@ -965,67 +964,67 @@ namespace Renlarex.Shared.RealTimeData.Common
 
             switch (propertyName)
             {
-                case PropertyName.Width:
+                case MetadataConstants.Width:
                     // Width is not checked when the column is Forbidden, so a forbidden field may
                     // hold any width.
                     if (Visibility != Enumerations.Visibility.Forbidden)
                     {
-                        ValidationHelper.ValidateRange(PropertyName.Width, Width, 10, 600);
+                        ValidationHelper.ValidateRange(MetadataConstants.Width, Width, 10, 600);
                     }
 
                     break;
 
-                case PropertyName.Position:
+                case MetadataConstants.Position:
                     // Only visible columns need a position greater than zero; hidden or forbidden
                     // ones may keep 0.
                     if (Visibility == Enumerations.Visibility.Visible)
                     {
-                        ValidationHelper.ValidateGreaterThanZeroValue(PropertyName.Position, Position);
+                        ValidationHelper.ValidateGreaterThanZeroValue(MetadataConstants.Position, Position);
                     }
 
                     break;
 
-                case PropertyName.TrafficLightValuation:
+                case MetadataConstants.TrafficLightValuation:
                     // This relies on the enum ordering: any type above Disabled counts as an
                     // active traffic light, and an active light needs a defined valuation.
                     if (TrafficLight > Enumerations.TrafficLightType.Disabled && TrafficLightValuation == Enumerations.TrafficLightValuation.Undefined)
                     {
-                        throw new ValidationNullException(PropertyName.TrafficLightValuation);
+                        throw new ValidationNullException(MetadataConstants.TrafficLightValuation);
                     }
 
                     break;
 
-                case PropertyName.LicenseApplication:
+                case MetadataConstants.LicenseApplication:
                     if (!string.IsNullOrEmpty(LicenseApplication))
                     {
-                        ValidationHelper.StringLengthValidation(PropertyName.LicenseApplication, LicenseApplication, 20);
+                        ValidationHelper.StringLengthValidation(MetadataConstants.LicenseApplication, LicenseApplication, 20);
                     }
 
                     break;
 
-                case PropertyName.LicenseOptionFlags:
+                case MetadataConstants.LicenseOptionFlags:
                     // Naming a licence application without any option flag is rejected; flags
                     // without an application pass.
                     if (!string.IsNullOrEmpty(LicenseApplication) && LicenseOptionFlags == 0)
                     {
-                        throw new ValidationException(PropertyName.LicenseOptionFlags, LicenseOptionFlags, string.Format(Resources.Error_ValueCannotBeZero, PropertyName.LicenseOptionFlags));
+                        throw new ValidationException(MetadataConstants.LicenseOptionFlags, LicenseOptionFlags, string.Format(Resources.Error_ValueCannotBeZero, MetadataConstants.LicenseOptionFlags));
                     }
 
                     break;
 
-                case PropertyName.SageLicenseApplication:
+                case MetadataConstants.SageLicenseApplication:
                     if (!string.IsNullOrEmpty(SageLicenseApplication))
                     {
-                        ValidationHelper.StringLengthValidation(PropertyName.SageLicenseApplication, SageLicenseApplication, 20);
+                        ValidationHelper.StringLengthValidation(MetadataConstants.SageLicenseApplication, SageLicenseApplication, 20);
                     }
 
                     break;
 
-                case PropertyName.SageLicenseOptionFlags:
+                case MetadataConstants.SageLicenseOptionFlags:
                     // Same pairing rule as LicenseOptionFlags, applied to the vendor licence pair.
                     if (!string.IsNullOrEmpty(SageLicenseApplication) && SageLicenseOptionFlags == 0)
                     {
-                        throw new ValidationException(PropertyName.SageLicenseOptionFlags, SageLicenseOptionFlags, string.Format(Resources.Error_ValueCannotBeZero, PropertyName.SageLicenseOptionFlags));
+                        throw new ValidationException(MetadataConstants.SageLicenseOptionFlags, SageLicenseOptionFlags, string.Format(Resources.Error_ValueCannotBeZero, MetadataConstants.SageLicenseOptionFlags));
                     }
 
                     break;

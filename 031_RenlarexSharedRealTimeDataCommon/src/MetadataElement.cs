@@ -13,7 +13,7 @@ namespace Renlarex.Shared.RealTimeData.Common
     /// elements, with per-property validation also exposed through IDataErrorInfo.
     /// </summary>
     [Serializable]
-    public abstract class MetadataElement : DataContainer, IDataErrorInfo
+    public abstract partial class MetadataElement : DataContainer, IDataErrorInfo
     {
         private string[] _keyElements;
 

@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using JetBrains.Annotations;
 using Renlarex.Core.Data;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;

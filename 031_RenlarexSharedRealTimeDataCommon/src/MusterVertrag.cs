@@ -4,7 +4,6 @@ namespace Renlarex.Shared.RealTimeData.Common
 
     using Renlarex.Core.ComponentModel;
     using Renlarex.Core.Data;
-    using Renlarex.Core.Data.Properties;
 
     /// <summary>
     /// The template object

@@ -8,7 +8,7 @@
 
 using System;
 using Renlarex.Core.Data;
-using Renlarex.Shared.RealTimeData.Common.Enumerations;
+using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 using Renlarex.Shared.RealTimeData.Common.SDataContractAttributes;
 

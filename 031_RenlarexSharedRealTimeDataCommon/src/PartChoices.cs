@@ -1,10 +1,7 @@
 using System;
 using Renlarex.Core;
 using Renlarex.Core.Data;
-using Renlarex.Core.Diagnostic;
-using Renlarex.Core.Finance;
 using Renlarex.Core.Collections;
-using Renlarex.ServiceModel;
 
 namespace Renlarex.Shared.RealTimeData.Common
 {

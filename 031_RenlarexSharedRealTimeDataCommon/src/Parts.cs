@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using System.Collections.Generic;
 using JetBrains.Annotations;
 using Renlarex.Core.Data;
@@ -39,8 +40,8 @@ namespace Renlarex.Shared.RealTimeData.Common
 
         private void Initialize()
         {
-            Fill(Constants.TagName.Type, Enumerations.PartType.DataEdit);
-            Fill(Constants.TagName.IsAvailableForMenu, false);
+            Fill(MetadataConstants.Type, Enumerations.PartType.DataEdit);
+            Fill(MetadataConstants.IsAvailableForMenu, false);
         }
 
         /// <summary>
@@ -59,8 +60,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         [MetadataProperty]
         public int SpecialPrimaryKey1ForNew
         {
-            get { return GetValue<int>(Constants.TagName.SpecialPrimaryKey1ForNew); }
-            set { this[Constants.TagName.SpecialPrimaryKey1ForNew] = value; }
+            get { return GetValue<int>(MetadataConstants.SpecialPrimaryKey1ForNew); }
+            set { this[MetadataConstants.SpecialPrimaryKey1ForNew] = value; }
         }
 
         [MetadataProperty(DefaultValue = Enumerations.Country.All)]
@@ -75,43 +76,43 @@ namespace Renlarex.Shared.RealTimeData.Common
         [MetadataProperty]
         public string HookName
         {
-            get { return GetValue<string>(Constants.TagName.HookName); }
-            set { this[Constants.TagName.HookName] = value; }
+            get { return GetValue<string>(MetadataConstants.HookName); }
+            set { this[MetadataConstants.HookName] = value; }
         }
 
         [CanBeNull]
         public FunctionSet FunctionSet
         {
-            get { return GetChild<FunctionSet>(Constants.TagName.FunctionSet); }
-            set { SetChild(value, Constants.TagName.FunctionSet); }
+            get { return GetChild<FunctionSet>(MetadataConstants.FunctionSet); }
+            set { SetChild(value, MetadataConstants.FunctionSet); }
         }
 
         [MetadataProperty]
         public string FunctionSetPartnerId
         {
-            get { return GetValue<string>(Constants.TagName.FunctionSetPartnerId); }
-            set { this[Constants.TagName.FunctionSetPartnerId] = value; }
+            get { return GetValue<string>(MetadataConstants.FunctionSetPartnerId); }
+            set { this[MetadataConstants.FunctionSetPartnerId] = value; }
         }
 
         [MetadataProperty]
         public string FunctionSetPackageId
         {
-            get { return GetValue<string>(Constants.TagName.FunctionSetPackageId); }
-            set { this[Constants.TagName.FunctionSetPackageId] = value; }
+            get { return GetValue<string>(MetadataConstants.FunctionSetPackageId); }
+            set { this[MetadataConstants.FunctionSetPackageId] = value; }
         }
         
         [MetadataProperty(DefaultValue = false)]
         public bool IsAvailableForMenu
         {
-            get { return GetValue<bool>(Constants.TagName.IsAvailableForMenu); }
-            set { this[Constants.TagName.IsAvailableForMenu] = value; }
+            get { return GetValue<bool>(MetadataConstants.IsAvailableForMenu); }
+            set { this[MetadataConstants.IsAvailableForMenu] = value; }
         }
 
         [MetadataProperty]
         public string FunctionSetName
         {
-            get { return GetValue<string>(Constants.TagName.FunctionSetName); }
-            set { this[Constants.TagName.FunctionSetName] = value; }
+            get { return GetValue<string>(MetadataConstants.FunctionSetName); }
+            set { this[MetadataConstants.FunctionSetName] = value; }
         }
 
         /// <summary>
@@ -142,44 +143,44 @@ namespace Renlarex.Shared.RealTimeData.Common
             {
                 // Reading creates and attaches an empty activation list when none exists, so the
                 // getter never returns null.
-                return GetChild(Constants.TagName.FunctionSetActivationList, () => new FunctionSetActivations());
+                return GetChild(MetadataConstants.FunctionSetActivationList, () => new FunctionSetActivations());
             }
-            set { SetChild(value, Constants.TagName.FunctionSetActivationList); }
+            set { SetChild(value, MetadataConstants.FunctionSetActivationList); }
         }
 
         [MetadataProperty]
         public Enumerations.ListPartEditMode NavigationPartEditMode
         {
-            get { return GetValue<Enumerations.ListPartEditMode>(Constants.TagName.NavigationPartEditMode); }
-            set { this[Constants.TagName.NavigationPartEditMode] = value; }
+            get { return GetValue<Enumerations.ListPartEditMode>(MetadataConstants.NavigationPartEditMode); }
+            set { this[MetadataConstants.NavigationPartEditMode] = value; }
         }
 
         [MetadataProperty]
         public bool NavigationPartAutoSave
         {
-            get { return GetValue<bool>(Constants.TagName.NavigationPartAutoSave); }
-            set { this[Constants.TagName.NavigationPartAutoSave] = value; }
+            get { return GetValue<bool>(MetadataConstants.NavigationPartAutoSave); }
+            set { this[MetadataConstants.NavigationPartAutoSave] = value; }
         }
 
         [MetadataProperty]
         public string NavigationPartPartnerId
         {
-            get { return GetValue<string>(Constants.TagName.NavigationPartPartnerId); }
-            set { this[Constants.TagName.NavigationPartPartnerId] = value; }
+            get { return GetValue<string>(MetadataConstants.NavigationPartPartnerId); }
+            set { this[MetadataConstants.NavigationPartPartnerId] = value; }
         }
 
         [MetadataProperty]
         public string NavigationPartPackageId
         {
-            get { return GetValue<string>(Constants.TagName.NavigationPartPackageId); }
-            set { this[Constants.TagName.NavigationPartPackageId] = value; }
+            get { return GetValue<string>(MetadataConstants.NavigationPartPackageId); }
+            set { this[MetadataConstants.NavigationPartPackageId] = value; }
         }
 
         [MetadataProperty]
         public string NavigationPartName
         {
-            get { return GetValue<string>(Constants.TagName.NavigationPartName); }
-            set { this[Constants.TagName.NavigationPartName] = value; }
+            get { return GetValue<string>(MetadataConstants.NavigationPartName); }
+            set { this[MetadataConstants.NavigationPartName] = value; }
         }
 
         public string NavigationPartFullName
@@ -201,14 +202,14 @@ namespace Renlarex.Shared.RealTimeData.Common
 
         public string NavigationPartConfigurationId
         {
-            get { return GetValue<string>(Constants.TagName.NavigationPartConfigurationId); }
-            set { this[Constants.TagName.NavigationPartConfigurationId] = value; }
+            get { return GetValue<string>(MetadataConstants.NavigationPartConfigurationId); }
+            set { this[MetadataConstants.NavigationPartConfigurationId] = value; }
         }
 
         public PartChoice NavigationPartMetadata
         {
-            get { return GetChild<PartChoice>(Constants.TagName.NavigationPartMetadata); }
-            set { SetChild(value, Constants.TagName.NavigationPartMetadata); }
+            get { return GetChild<PartChoice>(MetadataConstants.NavigationPartMetadata); }
+            set { SetChild(value, MetadataConstants.NavigationPartMetadata); }
         }
 
         [MetadataProperty(IsLocalizable = true)]
@@ -217,8 +218,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             // The getter creates an empty page set on first read, which backs the NotNull
             // annotation; even so, Validate still checks for null.
-            get { return GetChild(Constants.TagName.Pages, () => new DataPartPages()); }
-            set { SetChild(value, Constants.TagName.Pages); }
+            get { return GetChild(MetadataConstants.Pages, () => new DataPartPages()); }
+            set { SetChild(value, MetadataConstants.Pages); }
         }
 
         [NotNull]
@@ -227,43 +228,43 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             get
             {
-                return GetChild(Constants.TagName.Fields, () => new DataEditPartFields());
+                return GetChild(MetadataConstants.Fields, () => new DataEditPartFields());
             }
-            set { SetChild(value, Constants.TagName.Fields); }
+            set { SetChild(value, MetadataConstants.Fields); }
         }
 
         [MetadataProperty]
         public string PermissionPathDesktop
         {
-            get { return GetValue<string>(Constants.TagName.PermissionPathDesktop); }
-            set { this[Constants.TagName.PermissionPathDesktop] = value; }
+            get { return GetValue<string>(MetadataConstants.PermissionPathDesktop); }
+            set { this[MetadataConstants.PermissionPathDesktop] = value; }
         }
 
         [MetadataProperty]
         public Enumerations.DataEditUsageEnum Usage
         {
-            get { return GetValue<Enumerations.DataEditUsageEnum>(Constants.TagName.Usage); }
-            set { this[Constants.TagName.Usage] = value; }
+            get { return GetValue<Enumerations.DataEditUsageEnum>(MetadataConstants.Usage); }
+            set { this[MetadataConstants.Usage] = value; }
         }
 
         public DataEditConfigurations Configuration
         {
-            get { return GetChild(Constants.TagName.Configuration, () => new DataEditConfigurations()); }
-            set { SetChild(value, Constants.TagName.Configuration); }
+            get { return GetChild(MetadataConstants.Configuration, () => new DataEditConfigurations()); }
+            set { SetChild(value, MetadataConstants.Configuration); }
         }
 
         [MetadataProperty]
         public string DataClassFilterValues
         {
-            get { return GetValue<string>(Constants.TagName.DataClassFilterValues); }
-            set { this[Constants.TagName.DataClassFilterValues] = value; }
+            get { return GetValue<string>(MetadataConstants.DataClassFilterValues); }
+            set { this[MetadataConstants.DataClassFilterValues] = value; }
         }
 
         [MetadataProperty]
         public bool UseRuntimeCaching
         {
-            get { return GetValue<bool>(Constants.TagName.UseRuntimeCaching); }
-            set { this[Constants.TagName.UseRuntimeCaching] = value; }
+            get { return GetValue<bool>(MetadataConstants.UseRuntimeCaching); }
+            set { this[MetadataConstants.UseRuntimeCaching] = value; }
         }
 
         #endregion
@@ -278,26 +279,26 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             base.Validate();
 
-            Validate(Constants.TagName.PrimaryKey1);
-            Validate(Constants.TagName.PrimaryKey2);
-            Validate(Constants.TagName.PrimaryKey3);
-            Validate(Constants.TagName.FunctionSetPartnerId);
-            Validate(Constants.TagName.FunctionSetPackageId);
-            Validate(Constants.TagName.FunctionSetName);
-            Validate(Constants.TagName.FunctionSetActivationList);
-            Validate(Constants.TagName.SpecialPrimaryKey1ForNew);
-            Validate(Constants.TagName.LicenseApplication);
-            Validate(Constants.TagName.LicenseOptionFlags);
-            Validate(Constants.TagName.SageLicenseApplication);
-            Validate(Constants.TagName.SageLicenseOptionFlags);
-            Validate(Constants.TagName.Pages);
-            Validate(Constants.TagName.FieldGroups);
-            Validate(Constants.TagName.Fields);
-            Validate(Constants.TagName.IsAvailableForMenu);
-            Validate(Constants.TagName.DataRecordName);
-            Validate(Constants.TagName.DataStructureName);
-            Validate(Constants.TagName.NavigationPartEditMode);
-            Validate(Constants.TagName.NavigationPartAutoSave);
+            Validate(MetadataConstants.PrimaryKey1);
+            Validate(MetadataConstants.PrimaryKey2);
+            Validate(MetadataConstants.PrimaryKey3);
+            Validate(MetadataConstants.FunctionSetPartnerId);
+            Validate(MetadataConstants.FunctionSetPackageId);
+            Validate(MetadataConstants.FunctionSetName);
+            Validate(MetadataConstants.FunctionSetActivationList);
+            Validate(MetadataConstants.SpecialPrimaryKey1ForNew);
+            Validate(MetadataConstants.LicenseApplication);
+            Validate(MetadataConstants.LicenseOptionFlags);
+            Validate(MetadataConstants.SageLicenseApplication);
+            Validate(MetadataConstants.SageLicenseOptionFlags);
+            Validate(MetadataConstants.Pages);
+            Validate(MetadataConstants.FieldGroups);
+            Validate(MetadataConstants.Fields);
+            Validate(MetadataConstants.IsAvailableForMenu);
+            Validate(MetadataConstants.DataRecordName);
+            Validate(MetadataConstants.DataStructureName);
+            Validate(MetadataConstants.NavigationPartEditMode);
+            Validate(MetadataConstants.NavigationPartAutoSave);
         }
 
         /// <summary>
@@ -309,28 +310,28 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             SortedList<string, ValidationException> list = base.EvalValidate();
 
-            EvalValidate(list, Constants.TagName.PrimaryKey1);
-            EvalValidate(list, Constants.TagName.PrimaryKey2);
-            EvalValidate(list, Constants.TagName.PrimaryKey3);
-            EvalValidate(list, Constants.TagName.FunctionSetPartnerId);
-            EvalValidate(list, Constants.TagName.FunctionSetPackageId);
-            EvalValidate(list, Constants.TagName.FunctionSetName);
-            EvalValidate(list, Constants.TagName.FunctionSetActivationList);
-            EvalValidate(list, Constants.TagName.SpecialPrimaryKey1ForNew);
-            EvalValidate(list, Constants.TagName.LicenseApplication);
-            EvalValidate(list, Constants.TagName.LicenseOptionFlags);
-            EvalValidate(list, Constants.TagName.SageLicenseApplication);
-            EvalValidate(list, Constants.TagName.SageLicenseOptionFlags);
-            EvalValidate(list, Constants.TagName.IsAvailableForMenu);
-            EvalValidate(list, Constants.TagName.DataRecordName);
-            EvalValidate(list, Constants.TagName.DataStructureName);
-            EvalValidate(list, Constants.TagName.NavigationPartEditMode);
-            EvalValidate(list, Constants.TagName.NavigationPartAutoSave);
+            EvalValidate(list, MetadataConstants.PrimaryKey1);
+            EvalValidate(list, MetadataConstants.PrimaryKey2);
+            EvalValidate(list, MetadataConstants.PrimaryKey3);
+            EvalValidate(list, MetadataConstants.FunctionSetPartnerId);
+            EvalValidate(list, MetadataConstants.FunctionSetPackageId);
+            EvalValidate(list, MetadataConstants.FunctionSetName);
+            EvalValidate(list, MetadataConstants.FunctionSetActivationList);
+            EvalValidate(list, MetadataConstants.SpecialPrimaryKey1ForNew);
+            EvalValidate(list, MetadataConstants.LicenseApplication);
+            EvalValidate(list, MetadataConstants.LicenseOptionFlags);
+            EvalValidate(list, MetadataConstants.SageLicenseApplication);
+            EvalValidate(list, MetadataConstants.SageLicenseOptionFlags);
+            EvalValidate(list, MetadataConstants.IsAvailableForMenu);
+            EvalValidate(list, MetadataConstants.DataRecordName);
+            EvalValidate(list, MetadataConstants.DataStructureName);
+            EvalValidate(list, MetadataConstants.NavigationPartEditMode);
+            EvalValidate(list, MetadataConstants.NavigationPartAutoSave);
             // Pages needs the explicit type argument DataPartPage, while the other two lists let
             // it be inferred.
-            ExecuteEvalValidateForList<DataPartPage>(list, Constants.TagName.Pages, Pages);
-            ExecuteEvalValidateForList(list, Constants.TagName.FieldGroups, FieldGroups);
-            ExecuteEvalValidateForList(list, Constants.TagName.Fields, Fields);
+            ExecuteEvalValidateForList<DataPartPage>(list, MetadataConstants.Pages, Pages);
+            ExecuteEvalValidateForList(list, MetadataConstants.FieldGroups, FieldGroups);
+            ExecuteEvalValidateForList(list, MetadataConstants.Fields, Fields);
 
             return list;
         }
@@ -351,92 +352,92 @@ namespace Renlarex.Shared.RealTimeData.Common
 
             switch (propertyName)
             {
-                case Constants.TagName.PrimaryKey1:
+                case MetadataConstants.PrimaryKey1:
                     // Each primary key must lie between 0 and 9 as ValidationHelper.ValidateRange
                     // defines the bounds; for example 10 is rejected.
                     ValidationHelper.ValidateRange(propertyName, PrimaryKey1, 0, 9);
                     return;
 
-                case Constants.TagName.PrimaryKey2:
+                case MetadataConstants.PrimaryKey2:
                     ValidationHelper.ValidateRange(propertyName, PrimaryKey2, 0, 9);
                     return;
 
-                case Constants.TagName.PrimaryKey3:
+                case MetadataConstants.PrimaryKey3:
                     ValidationHelper.ValidateRange(propertyName, PrimaryKey3, 0, 9);
                     return;
 
-                case Constants.TagName.FunctionSetPartnerId:
-                case Constants.TagName.FunctionSetPackageId:
-                case Constants.TagName.FunctionSetName:
+                case MetadataConstants.FunctionSetPartnerId:
+                case MetadataConstants.FunctionSetPackageId:
+                case MetadataConstants.FunctionSetName:
                     // The partner id, package id and name form one optional reference, so all
                     // three are checked together whichever one was asked for; an error is reported
                     // under the FunctionSetPartnerId tag even if the name alone triggered it.
-                    ValidationHelper.ValidateOptionalReference(Constants.TagName.FunctionSetPartnerId, FunctionSetPartnerId,
-                        Constants.TagName.FunctionSetPackageId, FunctionSetPackageId, Constants.TagName.FunctionSetName, FunctionSetName);
+                    ValidationHelper.ValidateOptionalReference(MetadataConstants.FunctionSetPartnerId, FunctionSetPartnerId,
+                        MetadataConstants.FunctionSetPackageId, FunctionSetPackageId, MetadataConstants.FunctionSetName, FunctionSetName);
                     return;
 
                 // Activations are not checked here, apart from whatever base.Validate did before
                 // the switch.
-                case Constants.TagName.FunctionSetActivationList:
+                case MetadataConstants.FunctionSetActivationList:
                     return;
 
-                case Constants.TagName.SpecialPrimaryKey1ForNew:
+                case MetadataConstants.SpecialPrimaryKey1ForNew:
                     ValidationHelper.ValidateRange(propertyName, SpecialPrimaryKey1ForNew, 0, 9);
                     return;
 
-                case Constants.TagName.Pages:
+                case MetadataConstants.Pages:
                     // Each page validates itself; an exception from one page stops the loop, so
                     // later pages are not checked.
                     if (Pages != null)
                         Pages.ForEach(p => p.Validate());
                     break;
 
-                case Constants.TagName.FieldGroups:
+                case MetadataConstants.FieldGroups:
                     if (FieldGroups != null)
                         FieldGroups.ForEach(p => p.Validate());
                     break;
 
-                case Constants.TagName.Fields:
+                case MetadataConstants.Fields:
                     if (Fields != null)
                         Fields.ForEach(p => p.Validate());
                     break;
 
-                case Constants.TagName.IsAvailableForMenu:
+                case MetadataConstants.IsAvailableForMenu:
                     return;
 
-                case Constants.TagName.DataRecordName:
+                case MetadataConstants.DataRecordName:
                     // DataRecordName is required only for the Stammdaten usage; every other usage
                     // skips the null check.
                     if (Usage != Enumerations.DataEditUsageEnum.Stammdaten)
                         return;
-                    ValidationHelper.NullValidation(Constants.TagName.DataRecordName, DataRecordName);
+                    ValidationHelper.NullValidation(MetadataConstants.DataRecordName, DataRecordName);
                     return;
 
-                case Constants.TagName.DataStructureName:
+                case MetadataConstants.DataStructureName:
                     // DataStructureName is required for Erfassung and StammdatenDataService; any
                     // other usage leaves it optional.
                     switch (Usage)
                     {
                         case Enumerations.DataEditUsageEnum.Erfassung:
                         case Enumerations.DataEditUsageEnum.StammdatenDataService:
-                            ValidationHelper.NullValidation(Constants.TagName.DataStructureName, DataStructureName);
+                            ValidationHelper.NullValidation(MetadataConstants.DataStructureName, DataStructureName);
                             break;
                     }
                     return;
 
-                case Constants.TagName.NavigationPartEditMode:
+                case MetadataConstants.NavigationPartEditMode:
                     // Any edit mode other than ReadOnly needs a navigation part to edit, so
                     // NavigationPartName must be set; the error names NavigationPartName even
                     // though it is raised for the edit-mode property.
                     if (NavigationPartEditMode != Enumerations.ListPartEditMode.ReadOnly && string.IsNullOrEmpty(NavigationPartName))
-                        throw new ValidationException(propertyName, NavigationPartEditMode, string.Format(Resources.Error_ValidationNullException, Constants.TagName.NavigationPartName));
+                        throw new ValidationException(propertyName, NavigationPartEditMode, string.Format(Resources.Error_ValidationNullException, MetadataConstants.NavigationPartName));
                     break;
 
-                case Constants.TagName.NavigationPartAutoSave:
+                case MetadataConstants.NavigationPartAutoSave:
                     // Auto-save likewise needs a navigation part; with NavigationPartAutoSave
                     // false, an empty name is allowed.
                     if (NavigationPartAutoSave && string.IsNullOrEmpty(NavigationPartName))
-                        throw new ValidationException(propertyName, NavigationPartAutoSave, string.Format(Resources.Error_ValidationNullException, Constants.TagName.NavigationPartName));
+                        throw new ValidationException(propertyName, NavigationPartAutoSave, string.Format(Resources.Error_ValidationNullException, MetadataConstants.NavigationPartName));
                     break;
             }
         }
@@ -450,9 +451,9 @@ namespace Renlarex.Shared.RealTimeData.Common
         public override List<string> GetPropertiesForAppending()
         {
             List<string> allowedPropertyNames = base.GetPropertiesForAppending();
-            allowedPropertyNames.Add(Constants.TagName.Pages);
-            allowedPropertyNames.Add(Constants.TagName.FieldGroups);
-            allowedPropertyNames.Add(Constants.TagName.Fields);
+            allowedPropertyNames.Add(MetadataConstants.Pages);
+            allowedPropertyNames.Add(MetadataConstants.FieldGroups);
+            allowedPropertyNames.Add(MetadataConstants.Fields);
             return allowedPropertyNames;
         }
         #endregion
@@ -524,8 +525,8 @@ namespace Renlarex.Shared.RealTimeData.Common
 
         private void SetDefaults()
         {
-            Fill(Constants.TagName.IsDisabled, false);
-            Fill(Constants.TagName.IsTabStop, true);
+            Fill(MetadataConstants.IsDisabled, false);
+            Fill(MetadataConstants.IsTabStop, true);
         }
         #endregion
 
@@ -534,22 +535,22 @@ namespace Renlarex.Shared.RealTimeData.Common
         [MetadataProperty]
         public string SubPartPartnerId
         {
-            get { return GetValue<string>(Constants.TagName.SubPartPartnerId); }
-            set { this[Constants.TagName.SubPartPartnerId] = value; }
+            get { return GetValue<string>(MetadataConstants.SubPartPartnerId); }
+            set { this[MetadataConstants.SubPartPartnerId] = value; }
         }
 
         [MetadataProperty]
         public string SubPartPackageId
         {
-            get { return GetValue<string>(Constants.TagName.SubPartPackageId); }
-            set { this[Constants.TagName.SubPartPackageId] = value; }
+            get { return GetValue<string>(MetadataConstants.SubPartPackageId); }
+            set { this[MetadataConstants.SubPartPackageId] = value; }
         }
 
         [MetadataProperty]
         public string SubPartName
         {
-            get { return GetValue<string>(Constants.TagName.SubPartName); }
-            set { this[Constants.TagName.SubPartName] = value; }
+            get { return GetValue<string>(MetadataConstants.SubPartName); }
+            set { this[MetadataConstants.SubPartName] = value; }
         }
 
         public string SubPartFullName
@@ -572,8 +573,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         [MetadataProperty]
         public MultiDataEditPart SubPart
         {
-            get { return GetChild<MultiDataEditPart>(Constants.TagName.SubPart); }
-            set { SetChild(value, Constants.TagName.SubPart); }
+            get { return GetChild<MultiDataEditPart>(MetadataConstants.SubPart); }
+            set { SetChild(value, MetadataConstants.SubPart); }
         }
 
         [MetadataProperty(IsIndex = true, DefaultValue = Enumerations.Country.All)]
@@ -581,8 +582,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             // Unlike the part classes, a field stores its own country, and it is part of the
             // index, so the same field name may exist once per country.
-            get { return (ComparableEnum<Enumerations.Country>) GetValue<Enumerations.Country>(Constants.TagName.Country); }
-            set { this[Constants.TagName.Country] = value.Value; }
+            get { return (ComparableEnum<Enumerations.Country>) GetValue<Enumerations.Country>(MetadataConstants.Country); }
+            set { this[MetadataConstants.Country] = value.Value; }
         }
         #endregion
 
@@ -594,10 +595,10 @@ namespace Renlarex.Shared.RealTimeData.Common
         /// </summary>
         public override void Validate()
         {
-            Validate(Constants.TagName.SubPartPartnerId);
-            Validate(Constants.TagName.SubPartPackageId);
-            Validate(Constants.TagName.SubPartName);
-            Validate(Constants.TagName.NumberOfLines);
+            Validate(MetadataConstants.SubPartPartnerId);
+            Validate(MetadataConstants.SubPartPackageId);
+            Validate(MetadataConstants.SubPartName);
+            Validate(MetadataConstants.NumberOfLines);
 
             base.Validate();
         }
@@ -606,10 +607,10 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             SortedList<string, ValidationException> list = base.EvalValidate();
 
-            EvalValidate(list, Constants.TagName.SubPartPartnerId);
-            EvalValidate(list, Constants.TagName.SubPartPackageId);
-            EvalValidate(list, Constants.TagName.SubPartName);
-            EvalValidate(list, Constants.TagName.NumberOfLines);
+            EvalValidate(list, MetadataConstants.SubPartPartnerId);
+            EvalValidate(list, MetadataConstants.SubPartPackageId);
+            EvalValidate(list, MetadataConstants.SubPartName);
+            EvalValidate(list, MetadataConstants.NumberOfLines);
 
             return list;
         }
@@ -620,17 +621,17 @@ namespace Renlarex.Shared.RealTimeData.Common
 
             switch (propertyName)
             {
-                case Constants.TagName.SubPartPartnerId:
-                case Constants.TagName.SubPartPackageId:
-                case Constants.TagName.SubPartName:
+                case MetadataConstants.SubPartPartnerId:
+                case MetadataConstants.SubPartPackageId:
+                case MetadataConstants.SubPartName:
                     // Only a field of type Child must name a complete sub-part reference; for
                     // every other field type, a sub-part reference is forbidden.
                     if (Type == Enumerations.UserInterfaceFieldType.Child)
-                        ValidationHelper.ValidateReference(Constants.TagName.SubPartPartnerId, SubPartPartnerId,
-                            Constants.TagName.SubPartPackageId, SubPartPackageId, Constants.TagName.SubPartName, SubPartName);
+                        ValidationHelper.ValidateReference(MetadataConstants.SubPartPartnerId, SubPartPartnerId,
+                            MetadataConstants.SubPartPackageId, SubPartPackageId, MetadataConstants.SubPartName, SubPartName);
                     else
-                        ValidationHelper.ValidateForbiddenReference(Constants.TagName.SubPartPartnerId, SubPartPartnerId,
-                            Constants.TagName.SubPartPackageId, SubPartPackageId, Constants.TagName.SubPartName, SubPartName);
+                        ValidationHelper.ValidateForbiddenReference(MetadataConstants.SubPartPartnerId, SubPartPartnerId,
+                            MetadataConstants.SubPartPackageId, SubPartPackageId, MetadataConstants.SubPartName, SubPartName);
                     break;
             }
         }
@@ -700,13 +701,13 @@ namespace Renlarex.Shared.RealTimeData.Common
         public DataInfoPart(IDataContainerElement container)
             : base(container)
         {
-            Fill(Constants.TagName.Country, Enumerations.Country.All);
+            Fill(MetadataConstants.Country, Enumerations.Country.All);
         }
 
         private void Initialize()
         {
-            Fill(Constants.TagName.Type, Enumerations.PartType.DataInfo);
-            Fill(Constants.TagName.Country, Enumerations.Country.All);
+            Fill(MetadataConstants.Type, Enumerations.PartType.DataInfo);
+            Fill(MetadataConstants.Country, Enumerations.Country.All);
         }
 
         #endregion
@@ -725,15 +726,15 @@ namespace Renlarex.Shared.RealTimeData.Common
         [MetadataProperty]
         public DataInfoPartFields Fields
         {
-            get { return GetChild(Constants.TagName.Fields, () => new DataInfoPartFields()); }
-            set { SetChild(value, Constants.TagName.Fields); }
+            get { return GetChild(MetadataConstants.Fields, () => new DataInfoPartFields()); }
+            set { SetChild(value, MetadataConstants.Fields); }
         }
 
         [MetadataProperty]
         public string PictureFieldName
         {
-            get { return GetValue<string>(Constants.TagName.PictureFieldName); }
-            set { this[Constants.TagName.PictureFieldName] = value; }
+            get { return GetValue<string>(MetadataConstants.PictureFieldName); }
+            set { this[MetadataConstants.PictureFieldName] = value; }
         }
 
         #endregion
@@ -742,30 +743,30 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             base.Validate();
 
-            Validate(Constants.TagName.LicenseApplication);
-            Validate(Constants.TagName.LicenseOptionFlags);
-            Validate(Constants.TagName.PrimaryKey1);
-            Validate(Constants.TagName.PrimaryKey2);
-            Validate(Constants.TagName.PrimaryKey3);
-            Validate(Constants.TagName.SageLicenseApplication);
-            Validate(Constants.TagName.SageLicenseOptionFlags);
-            Validate(Constants.TagName.FieldGroups);
-            Validate(Constants.TagName.Fields);
+            Validate(MetadataConstants.LicenseApplication);
+            Validate(MetadataConstants.LicenseOptionFlags);
+            Validate(MetadataConstants.PrimaryKey1);
+            Validate(MetadataConstants.PrimaryKey2);
+            Validate(MetadataConstants.PrimaryKey3);
+            Validate(MetadataConstants.SageLicenseApplication);
+            Validate(MetadataConstants.SageLicenseOptionFlags);
+            Validate(MetadataConstants.FieldGroups);
+            Validate(MetadataConstants.Fields);
         }
 
         public override SortedList<string, ValidationException> EvalValidate()
         {
             SortedList<string, ValidationException> list = base.EvalValidate();
 
-            EvalValidate(list, Constants.TagName.LicenseApplication);
-            EvalValidate(list, Constants.TagName.LicenseOptionFlags);
-            EvalValidate(list, Constants.TagName.PrimaryKey1);
-            EvalValidate(list, Constants.TagName.PrimaryKey2);
-            EvalValidate(list, Constants.TagName.PrimaryKey3);
-            EvalValidate(list, Constants.TagName.SageLicenseApplication);
-            EvalValidate(list, Constants.TagName.SageLicenseOptionFlags);
-            ExecuteEvalValidateForList(list, Constants.TagName.FieldGroups, FieldGroups);
-            ExecuteEvalValidateForList(list, Constants.TagName.Fields, Fields);
+            EvalValidate(list, MetadataConstants.LicenseApplication);
+            EvalValidate(list, MetadataConstants.LicenseOptionFlags);
+            EvalValidate(list, MetadataConstants.PrimaryKey1);
+            EvalValidate(list, MetadataConstants.PrimaryKey2);
+            EvalValidate(list, MetadataConstants.PrimaryKey3);
+            EvalValidate(list, MetadataConstants.SageLicenseApplication);
+            EvalValidate(list, MetadataConstants.SageLicenseOptionFlags);
+            ExecuteEvalValidateForList(list, MetadataConstants.FieldGroups, FieldGroups);
+            ExecuteEvalValidateForList(list, MetadataConstants.Fields, Fields);
 
             return list;
         }
@@ -783,24 +784,24 @@ namespace Renlarex.Shared.RealTimeData.Common
 
             switch (propertyName)
             {
-                case Constants.TagName.PrimaryKey1:
+                case MetadataConstants.PrimaryKey1:
                     ValidationHelper.ValidateRange(propertyName, PrimaryKey1, 0, 9);
                     return;
 
-                case Constants.TagName.PrimaryKey2:
+                case MetadataConstants.PrimaryKey2:
                     ValidationHelper.ValidateRange(propertyName, PrimaryKey2, 0, 9);
                     return;
 
-                case Constants.TagName.PrimaryKey3:
+                case MetadataConstants.PrimaryKey3:
                     ValidationHelper.ValidateRange(propertyName, PrimaryKey3, 0, 9);
                     return;
 
-                case Constants.TagName.FieldGroups:
+                case MetadataConstants.FieldGroups:
                     if (FieldGroups != null)
                         FieldGroups.ForEach(p => p.Validate());
                     break;
 
-                case Constants.TagName.Fields:
+                case MetadataConstants.Fields:
                     if (Fields != null)
                         Fields.ForEach(p => p.Validate());
                     break;
@@ -813,8 +814,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         public override List<string> GetPropertiesForAppending()
         {
             List<string> allowedPropertyNames = base.GetPropertiesForAppending();
-            allowedPropertyNames.Add(Constants.TagName.FieldGroups);
-            allowedPropertyNames.Add(Constants.TagName.Fields);
+            allowedPropertyNames.Add(MetadataConstants.FieldGroups);
+            allowedPropertyNames.Add(MetadataConstants.Fields);
             return allowedPropertyNames;
         }
         public override string ToString()
@@ -900,7 +901,7 @@ namespace Renlarex.Shared.RealTimeData.Common
         /// </summary>
         public override void Validate()
         {
-            Validate(Constants.TagName.NumberOfLines);
+            Validate(MetadataConstants.NumberOfLines);
 
             base.Validate();
         }
@@ -909,7 +910,7 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             SortedList<string, ValidationException> list = base.EvalValidate();
 
-            EvalValidate(list, Constants.TagName.NumberOfLines);
+            EvalValidate(list, MetadataConstants.NumberOfLines);
 
             return list;
         }

@@ -2,11 +2,8 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using Renlarex.Core.Data;
-using Renlarex.Shared.RealTimeData.Common.DataAccess.CQRS.Queries;
-using Renlarex.Shared.RealTimeData.Common.DataAccess.CQRS.Queries.Models;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
-using Renlarex.Shared.RealTimeData.Common.Resources;
 using Renlarex.Shared.RealTimeData.Common.Utilities;
 using PartType = Renlarex.Shared.RealTimeData.Common.Enumerations.PartType;
 

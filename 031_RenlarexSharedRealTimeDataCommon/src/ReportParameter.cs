@@ -1,5 +1,5 @@
 using Renlarex.Core.Data;
-using Renlarex.Shared.RealTimeData.Common.Enumerations;
+using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 using Renlarex.Shared.RealTimeData.Common.Utilities;
 using System;
 

@@ -3,7 +3,6 @@ using System.Linq;
 using Renlarex.Core.Data;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
-using Renlarex.Shared.RealTimeData.Common.Resources;
 
 namespace Renlarex.Shared.RealTimeData.Common
 {

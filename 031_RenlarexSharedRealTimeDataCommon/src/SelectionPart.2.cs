@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using Renlarex.Core.Data;
-using Renlarex.Core.Utils;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
 

@@ -1,11 +1,10 @@
 using System;
+using System.Linq;
 using System.Collections.Generic;
 using JetBrains.Annotations;
 using Renlarex.Core.Data;
-using Renlarex.Shared.RealTimeData.Common.DataAccess.CQRS.Queries.Models;
 using Renlarex.Shared.RealTimeData.Common.Exceptions;
 using Renlarex.Shared.RealTimeData.Common.MetadataSchema;
-using Renlarex.Shared.RealTimeData.Common.Resources;
 using Renlarex.Shared.RealTimeData.Common.Utilities;
 using PartType = Renlarex.Shared.RealTimeData.Common.Enumerations.PartType;
 

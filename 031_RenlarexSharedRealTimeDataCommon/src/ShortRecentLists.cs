@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using Renlarex.Core.Data;
-using Renlarex.Core.Utils;
 
 namespace Renlarex.Shared.RealTimeData.Common
 {

@@ -1,6 +1,5 @@
 using System;
 using Renlarex.Core.Data;
-using Renlarex.Core.Utils;
 
 namespace Renlarex.Shared.RealTimeData.Common
 {

@@ -10,7 +10,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 
     using Renlarex.Shared.RealTimeData.Common.Exceptions;
     using Renlarex.Shared.RealTimeData.Common.Properties;
-    using Renlarex.Shared.RealTimeData.Common.Enumerations;
+    using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 
     using System.Xml;
 

@@ -11,6 +11,10 @@ namespace Renlarex.Core.Commands
         {
         }
 
+        public DelegatingCommand(string text, Action<object> executeHandler) : this(text, executeHandler, null)
+        {
+        }
+
         public DelegatingCommand(string text, Action<object> executeHandler, Func<object, bool> canExecuteHandler) : base(text)
         {
             if (executeHandler == null && canExecuteHandler == null)

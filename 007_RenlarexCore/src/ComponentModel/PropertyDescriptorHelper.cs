@@ -19,7 +19,7 @@ namespace Renlarex.Core.ComponentModel
         {
             // An empty name is also reported as ArgumentNullException.
             if (string.IsNullOrEmpty(propertyName))
-                throw new ArgumentNullException("propertyName", Resources.PropertyNameNullOrEmptyException);
+                throw new ArgumentNullException("propertyName", Properties.Resources.PropertyNameNullOrEmptyException);
             var properties = TypeDescriptor.GetProperties(type);
             return GetPropertyDescriptor(properties, propertyName, type);
         }
@@ -42,7 +42,7 @@ namespace Renlarex.Core.ComponentModel
                 // Unlike the single-name overload, this path throws NullReferenceException for a
                 // missing name.
                 if (string.IsNullOrEmpty(propertyName))
-                    throw new NullReferenceException(Resources.PropertyNameNullOrEmptyException);
+                    throw new NullReferenceException(Properties.Resources.PropertyNameNullOrEmptyException);
                 descriptors[i] = GetPropertyDescriptor(properties, propertyName, type);
             }
             return descriptors;

@@ -25,18 +25,18 @@ namespace Renlarex.Core.Configuration
         return;
 
       if (warnIfMissing)
-        log.Warning(string.Format(CultureInfo.InvariantCulture, Resources.ConfigurationMissingConfigFile, fileName));
+        log.Warning(string.Format(CultureInfo.InvariantCulture, Properties.Resources.ConfigurationMissingConfigFile, fileName));
 
       // The default copy sits beside the target with ".default" appended, e.g. app.config is
       // created from app.config.default.
       var defaultFileName = fileName + ".default";
       if (!File.Exists(defaultFileName))
         throw new ConfigurationErrorsException(string.Format(CultureInfo.InvariantCulture,
-                                                             Resources.ConfigurationMissingConfigDefaultFile,
+                                                             Properties.Resources.ConfigurationMissingConfigDefaultFile,
                                                              defaultFileName));
 
       log.Information(string.Format(CultureInfo.InvariantCulture,
-                                    Resources.ConfigurationCopyFromDefaultFile,
+                                    Properties.Resources.ConfigurationCopyFromDefaultFile,
                                     fileName,
                                     defaultFileName));
       // Copies without overwrite, so this throws if the file appears after the existence check.

@@ -2,7 +2,7 @@ using System.Collections.Generic;
 
 namespace Renlarex.Core.Data
 {
-	public interface IDataContainer
+	public interface IDataContainer : IDataContainerElement
 	{
 		string KeyValue { get; set; }
 

@@ -15,6 +15,8 @@ namespace Renlarex.Core.Expressions
         {
         }
 
+        public override ExpressionType NodeType => ExpressionType.FieldAssignment;
+
 
         public FieldAssignmentExpression(FieldExpression field, IExpression value)
         {

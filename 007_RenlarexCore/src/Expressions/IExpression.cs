@@ -3,7 +3,7 @@ namespace Renlarex.Core.Expressions
 	/// <summary>
 	/// Defines the basic responsbilities of an SubSonicExpression objects.
 	/// </summary>
-	public interface IExpression : IVisitableExpression
+	public interface IExpression : IVisitableExpression, System.Xml.Serialization.IXmlSerializable
 	{
 		/// <summary>
 		/// Gets the type of this <see cref="IExpression"/> node.

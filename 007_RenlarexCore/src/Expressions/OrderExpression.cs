@@ -28,6 +28,8 @@ namespace Renlarex.Core.Expressions
         {
         }
 
+        public override ExpressionType NodeType => ExpressionType.Order;
+
         public OrderExpression(FieldExpression field)
             : this(field, false)
         {

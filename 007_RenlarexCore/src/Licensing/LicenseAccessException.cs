@@ -17,7 +17,7 @@ namespace Renlarex.Core.Licensing
     readonly int _errorCode;
 
     public LicenseAccessException()
-      : base(Resources.LicenseExceptionMessageBase)
+      : base(Properties.Resources.LicenseExceptionMessageBase)
     {
     }
 
@@ -45,7 +45,7 @@ namespace Renlarex.Core.Licensing
     /// text.
     /// </summary>
     public LicenseAccessException(string message, Exception innerException)
-      : base(Resources.LicenseExceptionMessageBase, innerException)
+      : base(Properties.Resources.LicenseExceptionMessageBase, innerException)
     {
       _reason = message;
     }
@@ -78,11 +78,11 @@ namespace Renlarex.Core.Licensing
       {
         string message = base.Message;
         if(!string.IsNullOrEmpty(_reason))
-          message += Environment.NewLine + string.Format(CultureInfo.InvariantCulture, Resources.LicenseExceptionMessageReason, _reason);
+          message += Environment.NewLine + string.Format(CultureInfo.InvariantCulture, Properties.Resources.LicenseExceptionMessageReason, _reason);
 
         // An error code of 0 counts as "no code" and is left out of the message.
         if(_errorCode != 0)
-          message += Environment.NewLine + string.Format(CultureInfo.InvariantCulture, Resources.LicenseExceptionMessageErrorCode, _errorCode);
+          message += Environment.NewLine + string.Format(CultureInfo.InvariantCulture, Properties.Resources.LicenseExceptionMessageErrorCode, _errorCode);
         // Resource texts use "|" as a line break, so it is turned into real newlines here.
         return message.Replace("|", Environment.NewLine);
       }

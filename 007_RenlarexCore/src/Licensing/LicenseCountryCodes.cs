@@ -6,6 +6,8 @@ namespace Renlarex.Core.Licensing
     public enum LicenseCountryCodes
     {
         None = 0,
+        // country 0 counts as available for every licence
+        Global = None,
         Germany = 1,
         Switzerland = 2,
         Austria = 4,

@@ -212,7 +212,7 @@ namespace Renlarex.Core.Licensing
             // Only exactly 0 is treated as failure here, unlike the "<= 0" checks in the agreement
             // methods.
             if (licenseHandle == 0)
-                throw new LicenseAccessException(Resources.LicenseExeptionMessageLibraryAccessFailed);
+                throw new LicenseAccessException(Properties.Resources.LicenseExeptionMessageLibraryAccessFailed);
 
             try
             {
@@ -227,7 +227,7 @@ namespace Renlarex.Core.Licensing
                         // The error code is read from the same handle right after the failed Set,
                         // before release, so it reflects that record.
                         int errorCode = SafeNativeMethods.GetInt32(licenseHandle, "License.ErrorCode","" ,"", "");
-                        throw new LicenseAccessException(Resources.LicenseExceptionMessageInvalidData, errorCode);
+                        throw new LicenseAccessException(Properties.Resources.LicenseExceptionMessageInvalidData, errorCode);
                     }
                     index++;
                 }
@@ -254,7 +254,7 @@ namespace Renlarex.Core.Licensing
             var licenseHandle = SafeNativeMethods.Create("LicenseInfo");
 
             if (licenseHandle == 0)
-                throw new LicenseAccessException(Resources.LicenseExeptionMessageLibraryAccessFailed);
+                throw new LicenseAccessException(Properties.Resources.LicenseExeptionMessageLibraryAccessFailed);
 
             try
             {
@@ -279,7 +279,7 @@ namespace Renlarex.Core.Licensing
             var licenseHandle = SafeNativeMethods.Create("LicenseInfo");
 
             if (licenseHandle == 0)
-                throw new LicenseAccessException(Resources.LicenseExeptionMessageLibraryAccessFailed);
+                throw new LicenseAccessException(Properties.Resources.LicenseExeptionMessageLibraryAccessFailed);
 
             try
             {
@@ -342,7 +342,7 @@ namespace Renlarex.Core.Licensing
 
             var licenseHandle = SafeNativeMethods.Create("LicenseInfo");
             if (licenseHandle == 0)
-                throw new LicenseAccessException(Resources.LicenseExeptionMessageLibraryAccessFailed);
+                throw new LicenseAccessException(Properties.Resources.LicenseExeptionMessageLibraryAccessFailed);
 
             try
             {
@@ -351,7 +351,7 @@ namespace Renlarex.Core.Licensing
                 if (!SafeNativeMethods.Set(licenseHandle, "Source", initialLicense, "", "", "", "", "", ""))
                 {
                     int errorCode = SafeNativeMethods.GetInt32(licenseHandle, "License.ErrorCode","" ,"", "");
-                    throw new LicenseAccessException(Resources.LicenseExceptionMessageInvalidData, errorCode);
+                    throw new LicenseAccessException(Properties.Resources.LicenseExceptionMessageInvalidData, errorCode);
                 }
 
                 // 0 is sent as an empty string, any other code in its decimal text, e.g. 17

@@ -88,12 +88,12 @@ namespace Renlarex.Core.Licensing
                     // code would then no longer come from this record.
                     int errorCode = ErrorCode;
                     Close();
-                    throw new LicenseAccessException(Resources.LicenseExceptionMessageInvalidData, errorCode);
+                    throw new LicenseAccessException(Properties.Resources.LicenseExceptionMessageInvalidData, errorCode);
                 }
             }
             else
             {
-                throw new LicenseAccessException(Resources.LicenseExeptionMessageLibraryAccessFailed);
+                throw new LicenseAccessException(Properties.Resources.LicenseExeptionMessageLibraryAccessFailed);
             }
         }
 

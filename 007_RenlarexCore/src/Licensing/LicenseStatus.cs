@@ -31,6 +31,11 @@ namespace Renlarex.Core.Licensing
         /// <summary>
         /// Unlimited
         /// </summary>
-        Unlimited = 8
+        Unlimited = 8,
+
+        /// <summary>
+        /// Serial number demo (expires with the date held in the serial number)
+        /// </summary>
+        SerialNumberDemo = 16
     }
 }

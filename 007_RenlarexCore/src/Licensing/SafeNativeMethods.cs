@@ -22,7 +22,27 @@ namespace Renlarex.Core.Licensing
         /// passes -1 in place of a handle.
         /// </summary>
         [DllImport("License.dll", EntryPoint = "Create")]
-        internal static extern int Create(string licenseObject);
+        private static extern int CreateNative(string licenseObject);
+
+        /// <summary>
+        /// Without the library no object is created: the handle is 0, which the callers report
+        /// as a failed library access.
+        /// </summary>
+        internal static int Create(string licenseObject)
+        {
+            try
+            {
+                return CreateNative(licenseObject);
+            }
+            catch (DllNotFoundException)
+            {
+                return 0;
+            }
+            catch (EntryPointNotFoundException)
+            {
+                return 0;
+            }
+        }
 
         [DllImport("License.dll", EntryPoint = "Release")]
         internal static extern void Release(int hLicense);

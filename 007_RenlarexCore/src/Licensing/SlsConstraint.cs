@@ -46,7 +46,7 @@ namespace Renlarex.Core.Licensing
             }
             catch
             {
-                throw new InvalidCastException(string.Format(Resources.LicenseExceptionInvalidCast, Value, Name, typeof(T).Name));
+                throw new InvalidCastException(string.Format(Properties.Resources.LicenseExceptionInvalidCast, Value, Name, typeof(T).Name));
             }
         }
 

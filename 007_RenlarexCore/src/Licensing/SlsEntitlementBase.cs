@@ -93,7 +93,7 @@ namespace Renlarex.Core.Licensing
             // calls below need a valid handle.
             if (licenseHandle == 0)
             {
-                throw new LicenseAccessException(Resources.LicenseExeptionMessageLibraryAccessFailed);
+                throw new LicenseAccessException(Properties.Resources.LicenseExeptionMessageLibraryAccessFailed);
             }
 
             // Daten belegen
@@ -197,7 +197,7 @@ namespace Renlarex.Core.Licensing
             }
             if (!reader.IsOpen)
             {
-                throw new ArgumentException(Resources.ErrorReaderIsClosed, "reader");
+                throw new ArgumentException(Properties.Resources.ErrorReaderIsClosed, "reader");
             }
 
             // Variablen initialisieren
@@ -228,8 +228,8 @@ namespace Renlarex.Core.Licensing
                     SlsConstraint constraint = reader.GetConstraint(name);
                     if (constraint == null)
                     {
-                        _logger.LogError("Ermittle Beschränkung '{0}': {1}", name, string.Format(Resources.LicenseExceptionInvalidConstraint, name));
-                        throw new LicenseAccessException(string.Format(Resources.LicenseExceptionInvalidConstraint, name));
+                        _logger.LogError("Ermittle Beschränkung '{0}': {1}", name, string.Format(Properties.Resources.LicenseExceptionInvalidConstraint, name));
+                        throw new LicenseAccessException(string.Format(Properties.Resources.LicenseExceptionInvalidConstraint, name));
                     }
 
                     _constraints.Add(constraint);
@@ -351,7 +351,7 @@ namespace Renlarex.Core.Licensing
             int result;
             if (!Int32.TryParse(value, out result))
             {
-                throw new LicenseAccessException(string.Format(Resources.LicenseExceptionInvalidCastInt32, value, name));
+                throw new LicenseAccessException(string.Format(Properties.Resources.LicenseExceptionInvalidCastInt32, value, name));
             }
             return result;
         }
@@ -365,7 +365,7 @@ namespace Renlarex.Core.Licensing
             DateTime result;
             if (!DateTime.TryParse(value, out result))
             {
-                throw new LicenseAccessException(string.Format(Resources.LicenseExceptionInvalidCastDate, value, name));
+                throw new LicenseAccessException(string.Format(Properties.Resources.LicenseExceptionInvalidCastDate, value, name));
             }
             return result;
         }
@@ -386,7 +386,7 @@ namespace Renlarex.Core.Licensing
                     DateTime dt;
                     if (!DateTime.TryParse(item, out dt))
                     {
-                        throw new LicenseAccessException(string.Format(Resources.LicenseExceptionInvalidCastDate, item, name));
+                        throw new LicenseAccessException(string.Format(Properties.Resources.LicenseExceptionInvalidCastDate, item, name));
                     }
                     result.Add(dt);
                 }
@@ -640,7 +640,7 @@ namespace Renlarex.Core.Licensing
         {
             if (interval == 0)
             {
-                throw new ArgumentOutOfRangeException("interval", interval, Resources.ErrorIntervalTooSmall);
+                throw new ArgumentOutOfRangeException("interval", interval, Properties.Resources.ErrorIntervalTooSmall);
             }
 
             using (SlsEntitlementReader reader = new SlsEntitlementReader())

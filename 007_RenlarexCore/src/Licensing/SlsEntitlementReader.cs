@@ -57,7 +57,7 @@ namespace Renlarex.Core.Licensing
       if(_licenseHandle == 0)
       {
         _logger.LogError("Erzeuge LicenseHandle: Fehler [{0}]", LicenseInfoObject);
-        throw new LicenseAccessException(Resources.LicenseExeptionMessageLibraryAccessFailed);
+        throw new LicenseAccessException(Properties.Resources.LicenseExeptionMessageLibraryAccessFailed);
       }
       else
         _logger.LogVerbose("Erzeuge LicenseHandle: {0} [{1}]", _licenseHandle, LicenseInfoObject);
@@ -185,7 +185,7 @@ namespace Renlarex.Core.Licensing
     public string GetLastErrorText(int bufferLength)
     {
       if(bufferLength <= 0)
-        throw new ArgumentOutOfRangeException("bufferLength", bufferLength, Resources.ErrorBufferLengthTooSmall);
+        throw new ArgumentOutOfRangeException("bufferLength", bufferLength, Properties.Resources.ErrorBufferLengthTooSmall);
 
       var length = bufferLength;
       var str = new StringBuilder(length);
@@ -194,11 +194,11 @@ namespace Renlarex.Core.Licensing
         return str.ToString();
 
       if(length <= bufferLength)
-        return Resources.LicenseExceptionMessageBase;
+        return Properties.Resources.LicenseExceptionMessageBase;
 
       str = new StringBuilder(length);
       result = SafeNativeMethods.Get(str, ref length, _licenseHandle, SLSPropertyErrorText, "", "", "", "", "", "", "");
-      return result ? str.ToString() : Resources.LicenseExceptionMessageBase;
+      return result ? str.ToString() : Properties.Resources.LicenseExceptionMessageBase;
     }
 
     public int GetLastErrorCode()
@@ -252,7 +252,7 @@ namespace Renlarex.Core.Licensing
         param2 = "";
 
       if(bufferLength <= 0)
-        throw new ArgumentOutOfRangeException("bufferLength", bufferLength, Resources.ErrorBufferLengthTooSmall);
+        throw new ArgumentOutOfRangeException("bufferLength", bufferLength, Properties.Resources.ErrorBufferLengthTooSmall);
 
       var success = Get(ref result, name, param1, param2, bufferLength);
       if(!success)
@@ -395,7 +395,7 @@ namespace Renlarex.Core.Licensing
         throw new ArgumentNullException("name");
 
       if(bufferLength <= 0)
-        throw new ArgumentOutOfRangeException("bufferLength", bufferLength, Resources.ErrorBufferLengthTooSmall);
+        throw new ArgumentOutOfRangeException("bufferLength", bufferLength, Properties.Resources.ErrorBufferLengthTooSmall);
 
       var success = Get(ref result, SLSProperty, name, bufferLength);
       if(!success)
@@ -515,7 +515,7 @@ namespace Renlarex.Core.Licensing
         param2 = "";
 
       if(bufferLength <= 0)
-        throw new ArgumentOutOfRangeException("bufferLength", bufferLength, Resources.ErrorBufferLengthTooSmall);
+        throw new ArgumentOutOfRangeException("bufferLength", bufferLength, Properties.Resources.ErrorBufferLengthTooSmall);
 
       int length = bufferLength;
       StringBuilder str = new StringBuilder(length);

@@ -18,7 +18,8 @@ namespace Renlarex.Core.Logging
         /// </summary>
         public LoggingConfiguration()
         {
-            _isETWLoggingEnabled = true;
+            // ETW writers exist from Windows XP on; elsewhere only System.Diagnostics is used.
+            _isETWLoggingEnabled = Renlarex.Core.SystemUtilities.OSInfos.abXP();
             _isSystemDiagnosticsLoggingEnabled = true;
             // Only the component-name flag is set by default; the other LoggingOptions bits start
             // cleared.

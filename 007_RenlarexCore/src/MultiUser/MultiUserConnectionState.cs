@@ -23,6 +23,15 @@ namespace Renlarex.Core.MultiUser
         ConnectionNotPossible = 0x63,
         ClientObjectError = 0x0a,
         InvalidConnectionParameter = 0x0b,
-        UnknownError = 0x0c
+        UnknownError = 0x0c,
+
+        // Names used by the current callers for the same codes (the enum above is another version).
+        Undefined = None,
+        Success = Open,
+        ConnectedImClient = Open,
+        ConnectionFull = MaxStationsExceeded,
+        CouldNotDetermineComputerName = ComputerNameNotDetectable,
+        InvalidLogFileName = InvalidDatabaseName,
+        MixedLinesNotSupported = MixedLines
     }
 }

@@ -748,11 +748,11 @@ namespace Renlarex.Core.Repository
 						// always offered inside a collection.
 						if (ParentCollection.CanMoveItems)
 						{
-							commands.Add(new DelegatingCommand(Resources.RepositoryCommandMoveUp, (obj) => MoveUp(), (obj) => CanMoveUp(obj)));
-							commands.Add(new DelegatingCommand(Resources.RepositoryCommandMoveDown, (obj) => MoveDown(), (obj) => CanMoveDown(obj)));
+							commands.Add(new DelegatingCommand(Properties.Resources.RepositoryCommandMoveUp, (obj) => MoveUp(), (obj) => CanMoveUp(obj)));
+							commands.Add(new DelegatingCommand(Properties.Resources.RepositoryCommandMoveDown, (obj) => MoveDown(), (obj) => CanMoveDown(obj)));
 						}
 
-						commands.Add(new DelegatingCommand(Resources.RepositoryCommandDelete, (obj) => RemoveFromParentCollection(), (obj) => CanRemoveFromParentCollection(obj)));
+						commands.Add(new DelegatingCommand(Properties.Resources.RepositoryCommandDelete, (obj) => RemoveFromParentCollection(), (obj) => CanRemoveFromParentCollection(obj)));
 					}
 				}
 

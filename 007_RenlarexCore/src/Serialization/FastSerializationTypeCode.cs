@@ -6,6 +6,7 @@ namespace Renlarex.Core.Serialization
     internal enum FastSerializationTypeCode : byte
     {
         NullType    = 0x00,
+        NullValue   = NullType,
         StringType  = 0x01,
         EmptyString = 0x02
     }

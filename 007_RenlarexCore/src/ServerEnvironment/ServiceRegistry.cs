@@ -69,7 +69,7 @@ namespace Renlarex.Core.ServerEnvironment
 
             // errorText is always overwritten, even on success, when it is formatted with an empty
             // list. Callers should check the return value, not the text.
-            errorText = String.Format(Resources.ErrorSetInfrastructurePassword, String.Join(Environment.NewLine, errServices.ToArray()));
+            errorText = String.Format(Properties.Resources.ErrorSetInfrastructurePassword, String.Join(Environment.NewLine, errServices.ToArray()));
             return retValue;
         }
 

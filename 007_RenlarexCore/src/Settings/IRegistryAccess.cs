@@ -3,7 +3,7 @@ namespace Renlarex.Core.Settings
     /// <summary>
     /// The overloads without key use a default root key.
     /// </summary>
-    public interface IRegistryAccess
+    public interface IRegistryAccess : System.IDisposable
     {
         /// <summary>
         /// defaultValue comes back when the value is not there.

@@ -4,7 +4,6 @@ using System.Collections.Specialized;
 using System.ComponentModel;
 using System.Linq;
 using JetBrains.Annotations;
-using Renlarex.Core.Common;
 using Renlarex.Core.Data;
 
 namespace Renlarex.Core.Tools

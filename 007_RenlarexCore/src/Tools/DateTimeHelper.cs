@@ -213,11 +213,11 @@ namespace Renlarex.Core.Tools
                     return date;
                 }
 
-                throw new ArgumentException(Resources.Argument_InvalidDateGerman, "value");
+                throw new ArgumentException(Properties.Resources.Argument_InvalidDateGerman, "value");
             }
             catch
             {
-                throw new ArgumentException(Resources.Argument_InvalidDateGerman, "value");
+                throw new ArgumentException(Properties.Resources.Argument_InvalidDateGerman, "value");
             }
         }
 
@@ -296,7 +296,7 @@ namespace Renlarex.Core.Tools
                     Convert.ToInt32(m.Groups["day"].Value, CultureInfo.InvariantCulture));
             }
 
-            throw new ArgumentException(Resources.Argument_InvalidDateJet, "value");
+            throw new ArgumentException(Properties.Resources.Argument_InvalidDateJet, "value");
         }
 
         /// <summary>
@@ -358,7 +358,7 @@ namespace Renlarex.Core.Tools
                     Convert.ToInt32(m.Groups["day"].Value, CultureInfo.InvariantCulture));
             }
 
-            throw new ArgumentException(Resources.Argument_InvalidDateAdo, "value");
+            throw new ArgumentException(Properties.Resources.Argument_InvalidDateAdo, "value");
         }
 
         /// <summary>

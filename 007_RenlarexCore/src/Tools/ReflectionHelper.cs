@@ -134,30 +134,30 @@ namespace Renlarex.Core.Tools
 			ParameterInfo[] paramsInfo = ctor.GetParameters();
 
 			//create a single param of type object[]
-			ParameterExpression param = Expression.Parameter(typeof(object[]), "args");
+			ParameterExpression param = System.Linq.Expressions.Expression.Parameter(typeof(object[]), "args");
 
-			Expression[] argsExp = new Expression[paramsInfo.Length];
+			System.Linq.Expressions.Expression[] argsExp = new System.Linq.Expressions.Expression[paramsInfo.Length];
 
 			//pick each arg from the params array 
 			//and create a typed expression of them
 			for (int i = 0; i < paramsInfo.Length; i++)
 			{
-				Expression index = Expression.Constant(i);
+				System.Linq.Expressions.Expression index = System.Linq.Expressions.Expression.Constant(i);
 				Type paramType = paramsInfo[i].ParameterType;
 
-				Expression paramAccessorExp = Expression.ArrayIndex(param, index);
-				Expression paramCastExp = Expression.Convert(paramAccessorExp, paramType);
+				System.Linq.Expressions.Expression paramAccessorExp = System.Linq.Expressions.Expression.ArrayIndex(param, index);
+				System.Linq.Expressions.Expression paramCastExp = System.Linq.Expressions.Expression.Convert(paramAccessorExp, paramType);
 
 				argsExp[i] = paramCastExp;
 			}
 
 			//make a NewExpression that calls the
 			//ctor with the args we just created
-			NewExpression newExp = Expression.New(ctor, argsExp);
+			NewExpression newExp = System.Linq.Expressions.Expression.New(ctor, argsExp);
 
 			//create a lambda with the New
 			//Expression as body and our param object[] as arg
-			LambdaExpression lambda = Expression.Lambda(typeof(ObjectActivator<T>), newExp, param);
+			LambdaExpression lambda = System.Linq.Expressions.Expression.Lambda(typeof(ObjectActivator<T>), newExp, param);
 
 			//compile it
 			ObjectActivator<T> compiled = (ObjectActivator<T>) lambda.Compile();

@@ -52,7 +52,6 @@ namespace Renlarex.Core.Tools
         /// EndMessageLoop, so the loop cannot wait forever on a finished task.
         /// </summary>
         [DebuggerStepThrough]
-        [SecurityCritical]
         private static async void PostDelegateNoRet(object state)
         {
             Tuple<Func<Task>, ExclusiveSynchronizationContext> parameters = (Tuple<Func<Task>, ExclusiveSynchronizationContext>)state;
@@ -121,7 +120,6 @@ namespace Renlarex.Core.Tools
         }
 
         [DebuggerStepThrough]
-        [SecurityCritical]
         private static async void PostDelegateWithRet<T>(object state)
         {
             var info = (PostDelegateInfo<T>)state;

@@ -29,7 +29,7 @@ namespace Renlarex.Core.Tools
             catch (Exception) { }
         }
 
-        internal static Type GetTypeFromCache(string typeName)
+        internal static Type GetTypeFromCache(this string typeName)
         {
             Type outValue;
             if (_types.TryGetValue(typeName, out outValue)) {

@@ -45,7 +45,7 @@ namespace Renlarex.Core.Tools
           throw new ArgumentOutOfRangeException(
           "MajorVersion", 
              value, 
-             string.Format(Resources.VersionNegative, value, "MajorVersion"));
+             string.Format(Properties.Resources.VersionNegative, value, "MajorVersion"));
         }
         _majorVersion = value; 
       }
@@ -65,7 +65,7 @@ namespace Renlarex.Core.Tools
           throw new ArgumentOutOfRangeException(
           "MinorVersion", 
             value, 
-            string.Format(Resources.VersionNegative, value, "MinorVersion"));
+            string.Format(Properties.Resources.VersionNegative, value, "MinorVersion"));
         }
         _minorVersion = value; 
       }
@@ -85,7 +85,7 @@ namespace Renlarex.Core.Tools
           throw new ArgumentOutOfRangeException(
           "Revision", 
             value, 
-            string.Format(Resources.VersionNegative, value, "Revision"));
+            string.Format(Properties.Resources.VersionNegative, value, "Revision"));
         }
         _revision = value; 
       }

@@ -1,7 +1,7 @@
 using Renlarex.OfficeLine.Shared;
 using Renlarex.OfficeLine.Shared.Settings;
 using Renlarex.Settings.OfficeLine;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using DbString = Renlarex.Core.Tools.StringHelper;
 using System;
 using System.Collections;

@@ -2,7 +2,7 @@ using System;
 using System.Globalization;
 using Renlarex.Core.Settings;
 using Renlarex.OfficeLine.Shared;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using CoreStringHelper = Renlarex.Core.Tools.StringHelper;
 
 namespace Renlarex.OfficeLine.Data.Configuration

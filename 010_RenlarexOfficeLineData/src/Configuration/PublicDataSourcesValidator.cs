@@ -61,9 +61,9 @@ namespace Renlarex.OfficeLine.Data.Configuration
             }
 
             this._isAspAdmin = false;
-            // Hosted mode is on only when ASPMode is Server. Outside it, the current user and the
+            // Hosted mode is on only when ASPMode is Run. Outside it, the current user and the
             // admin flag stay unset and the hosted rules are skipped.
-            this._isAspRun = ConfigurationService.CommonSettings.ASPMode == ASPModes.Server;
+            this._isAspRun = ConfigurationService.CommonSettings.ASPMode == ASPModes.Run;
             if (this._isAspRun)
             {
                 this._currentNtUser = SecurityHelper.CurrentlyLoggedNTUserWithDomain;

@@ -1,7 +1,7 @@
 using System;
 using Renlarex.OfficeLine.Shared;
 using Renlarex.OfficeLine.Shared.Settings;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Data.DBSecurity
 {

@@ -4,7 +4,7 @@ using Renlarex.OfficeLine.Shared.Settings;
 using System;
 using System.Security.Principal;
 using Renlarex.Settings.OfficeLine.AbstractSubServices;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Data.DBSecurity
 {

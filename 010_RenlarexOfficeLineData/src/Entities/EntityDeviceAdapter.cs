@@ -60,8 +60,9 @@ namespace Renlarex.OfficeLine.Data.Entities
 				container.Fill(reader.GetName(i), reader.GetValue(i));
 			}
 
-			// State is set after filling, because Fill records no changes.
-			item.State = uncommittedSnapshot ? EntityDataState.UncommittedSnapshot : EntityDataState.ReadOnly;
+			// State is set after filling, because Fill records no changes. A read item is Old, so
+			// its changes are saved as an update.
+			item.State = uncommittedSnapshot ? EntityDataState.UncommittedSnapshot : EntityDataState.Old;
 		}
 
 		private static IDataAccessResultState TryFillList(IEntitySet list, IGenericCommand command, bool uncommittedSnapshot)
@@ -90,7 +91,7 @@ namespace Renlarex.OfficeLine.Data.Entities
 			// Column names are read once, on the first row, and reused for every row.
 			string[] names = new string[reader.FieldCount];
 
-			EntityDataState state = uncommittedSnapshot ? EntityDataState.UncommittedSnapshot : EntityDataState.ReadOnly;
+			EntityDataState state = uncommittedSnapshot ? EntityDataState.UncommittedSnapshot : EntityDataState.Old;
 
 			if (reader.Read())
 			{

@@ -4,8 +4,6 @@ namespace Renlarex.OfficeLine.Data.Jet
     using System.Globalization;
     using System.IO;
     using Renlarex.Core.Tools;
-    using Renlarex.Core.Tools.Data;
-    using Renlarex.Settings.OfficeLine.Shared;
 
     /// <summary>
     /// Builds connection strings for an Access database file through the ACE OLE DB provider; only

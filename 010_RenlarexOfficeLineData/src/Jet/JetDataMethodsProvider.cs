@@ -3,8 +3,6 @@ namespace Renlarex.OfficeLine.Data.Jet
     using System;
     using System.Collections.Generic;
     using Renlarex.Core.Tools;
-    using Renlarex.Core.Tools.Data;
-    using Renlarex.Settings.OfficeLine.Shared;
 
     /// <summary>
     /// Database administration methods for the file database. Login, user, role, password, backup

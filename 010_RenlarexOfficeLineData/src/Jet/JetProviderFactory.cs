@@ -72,9 +72,9 @@ namespace Renlarex.OfficeLine.Data.Jet
         /// Importing data tables is not offered for the file database; this throws instead of
         /// returning null.
         /// </summary>
-        public Renlarex.Core.Tools.Data.IDataTableImportProvider CreateDataTableImportProvider()
+        public IDataTableImportProvider CreateDataTableImportProvider()
         {
-            throw Renlarex.Core.Tools.Data.DataExceptionManager.NotSupported();
+            throw DataExceptionManager.NotSupported();
         }
 
         public IDatabaseUserPossibilitiesProvider GetDatabaseUserPossibilitiesProvider()

@@ -3,7 +3,6 @@ namespace Renlarex.OfficeLine.Data.Jet
     using System;
     using System.Data;
     using System.Globalization;
-    using Renlarex.Core.Tools.Data;
 
     /// <summary>
     /// Query syntax and type mappings for Access SQL.

@@ -5,7 +5,6 @@ namespace Renlarex.OfficeLine.Data.Sql
 	using Microsoft.Practices.TransientFaultHandling;
     using Renlarex.Core.Tools;
     using Renlarex.OfficeLine.Shared.Data;
-    using Renlarex.Shared.Core.Tools;
     using Renlarex.OfficeLine.Data;
 
     /// <summary>

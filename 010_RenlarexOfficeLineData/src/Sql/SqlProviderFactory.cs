@@ -1,7 +1,7 @@
 using Renlarex.OfficeLine.Data.Configuration;
 using Renlarex.OfficeLine.Data.Sql.AzureSql;
 using Renlarex.OfficeLine.Data.Sql.MsSql;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Data.Sql
 {

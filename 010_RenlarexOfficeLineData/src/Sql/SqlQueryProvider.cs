@@ -2,7 +2,7 @@ using System;
 using System.Data;
 using System.Globalization;
 using Renlarex.OfficeLine.Data.Configuration;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Data.Sql
 {

@@ -10,7 +10,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// This factory wraps the item and set types so callers work through the adapter given to the
     /// constructor. Every row is keyed by connID and id.
     /// </summary>
-    public class TempPpsPrintFfMatChargenFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsPrintFfMatChargenItem, TempPpsPrintFfMatChargenSet>
+    public class TempPpsPrintFfMatChargenFactory : EntityFactory<TempPpsPrintFfMatChargenItem, TempPpsPrintFfMatChargenSet>
     {
         public TempPpsPrintFfMatChargenFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -68,7 +68,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsPrintFfMatLagerFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsPrintFfMatLagerItem, TempPpsPrintFfMatLagerSet>
+    public class TempPpsPrintFfMatLagerFactory : EntityFactory<TempPpsPrintFfMatLagerItem, TempPpsPrintFfMatLagerSet>
     {
         public TempPpsPrintFfMatLagerFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -106,7 +106,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsPrintFfMatPosFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsPrintFfMatPosItem, TempPpsPrintFfMatPosSet>
+    public class TempPpsPrintFfMatPosFactory : EntityFactory<TempPpsPrintFfMatPosItem, TempPpsPrintFfMatPosSet>
     {
         public TempPpsPrintFfMatPosFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -144,7 +144,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsPrintFfMatSerienNrFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsPrintFfMatSerienNrItem, TempPpsPrintFfMatSerienNrSet>
+    public class TempPpsPrintFfMatSerienNrFactory : EntityFactory<TempPpsPrintFfMatSerienNrItem, TempPpsPrintFfMatSerienNrSet>
     {
         public TempPpsPrintFfMatSerienNrFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -182,7 +182,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsPrintFfTextPosFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsPrintFfTextPosItem, TempPpsPrintFfTextPosSet>
+    public class TempPpsPrintFfTextPosFactory : EntityFactory<TempPpsPrintFfTextPosItem, TempPpsPrintFfTextPosSet>
     {
         public TempPpsPrintFfTextPosFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -220,7 +220,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsPrintProjektKopfFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsPrintProjektKopfItem, TempPpsPrintProjektKopfSet>
+    public class TempPpsPrintProjektKopfFactory : EntityFactory<TempPpsPrintProjektKopfItem, TempPpsPrintProjektKopfSet>
     {
         public TempPpsPrintProjektKopfFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -265,7 +265,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// As with the other project print factories, each row is keyed by connID and id.
     /// </summary>
-    public class TempPpsPrintProjektMainFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsPrintProjektMainItem, TempPpsPrintProjektMainSet>
+    public class TempPpsPrintProjektMainFactory : EntityFactory<TempPpsPrintProjektMainItem, TempPpsPrintProjektMainSet>
     {
         public TempPpsPrintProjektMainFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -303,7 +303,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsPrintProjektPosFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsPrintProjektPosItem, TempPpsPrintProjektPosSet>
+    public class TempPpsPrintProjektPosFactory : EntityFactory<TempPpsPrintProjektPosItem, TempPpsPrintProjektPosSet>
     {
         public TempPpsPrintProjektPosFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -345,7 +345,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// Every operation on this factory needs the full seven-part key, and listing is scoped by
     /// mandant.
     /// </summary>
-    public class TempPpsProjektRueckmeldungenFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsProjektRueckmeldungenItem, TempPpsProjektRueckmeldungenSet>
+    public class TempPpsProjektRueckmeldungenFactory : EntityFactory<TempPpsProjektRueckmeldungenItem, TempPpsProjektRueckmeldungenSet>
     {
         public TempPpsProjektRueckmeldungenFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -394,7 +394,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Listing is per mandant; single rows need all four key fields.
     /// </summary>
-    public class TempPpsRessourcenAGPositionenFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsRessourcenAGPositionenItem, TempPpsRessourcenAGPositionenSet>
+    public class TempPpsRessourcenAGPositionenFactory : EntityFactory<TempPpsRessourcenAGPositionenItem, TempPpsRessourcenAGPositionenSet>
     {
         public TempPpsRessourcenAGPositionenFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -436,7 +436,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsRessourcenkopfFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsRessourcenkopfItem, TempPpsRessourcenkopfSet>
+    public class TempPpsRessourcenkopfFactory : EntityFactory<TempPpsRessourcenkopfItem, TempPpsRessourcenkopfSet>
     {
         public TempPpsRessourcenkopfFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -478,7 +478,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsRessourcenpositionenFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsRessourcenpositionenItem, TempPpsRessourcenpositionenSet>
+    public class TempPpsRessourcenpositionenFactory : EntityFactory<TempPpsRessourcenpositionenItem, TempPpsRessourcenpositionenSet>
     {
         public TempPpsRessourcenpositionenFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -520,7 +520,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsSaegelisteFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsSaegelisteItem, TempPpsSaegelisteSet>
+    public class TempPpsSaegelisteFactory : EntityFactory<TempPpsSaegelisteItem, TempPpsSaegelisteSet>
     {
         public TempPpsSaegelisteFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -562,7 +562,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsStlImportFaAbgleichFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsStlImportFaAbgleichItem, TempPpsStlImportFaAbgleichSet>
+    public class TempPpsStlImportFaAbgleichFactory : EntityFactory<TempPpsStlImportFaAbgleichItem, TempPpsStlImportFaAbgleichSet>
     {
         public TempPpsStlImportFaAbgleichFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -611,7 +611,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPpsStlImportFaAbgleichPosFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPpsStlImportFaAbgleichPosItem, TempPpsStlImportFaAbgleichPosSet>
+    public class TempPpsStlImportFaAbgleichPosFactory : EntityFactory<TempPpsStlImportFaAbgleichPosItem, TempPpsStlImportFaAbgleichPosSet>
     {
         public TempPpsStlImportFaAbgleichPosFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -661,7 +661,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// Create takes only connID, while GetItem and Delete also need iD. The iD is not chosen by the
     /// caller here, so read it from the created item before fetching or deleting that row again.
     /// </summary>
-    public class TempPreisRabattAenderungsListeFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPreisRabattAenderungsListeItem, TempPreisRabattAenderungsListeSet>
+    public class TempPreisRabattAenderungsListeFactory : EntityFactory<TempPreisRabattAenderungsListeItem, TempPreisRabattAenderungsListeSet>
     {
         public TempPreisRabattAenderungsListeFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -705,7 +705,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     }
 
 
-    public class TempPrintBelegKopfEKFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPrintBelegKopfEKItem, TempPrintBelegKopfEKSet>
+    public class TempPrintBelegKopfEKFactory : EntityFactory<TempPrintBelegKopfEKItem, TempPrintBelegKopfEKSet>
     {
         public TempPrintBelegKopfEKFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -751,7 +751,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// This mirrors the purchase-side header factory with the same connID, infodruckId and
     /// infodruckDatum key.
     /// </summary>
-    public class TempPrintBelegKopfVKFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPrintBelegKopfVKItem, TempPrintBelegKopfVKSet>
+    public class TempPrintBelegKopfVKFactory : EntityFactory<TempPrintBelegKopfVKItem, TempPrintBelegKopfVKSet>
     {
         public TempPrintBelegKopfVKFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -792,7 +792,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Rows are keyed per print run by infodruckId and infodruckDatum, plus connID and a short iD.
     /// </summary>
-    public class TempPrintChargeFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPrintChargeItem, TempPrintChargeSet>
+    public class TempPrintChargeFactory : EntityFactory<TempPrintChargeItem, TempPrintChargeSet>
     {
         public TempPrintChargeFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -837,7 +837,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Footer rows use the same four-part key as charges and delivery addresses.
     /// </summary>
-    public class TempPrintFusstextFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPrintFusstextItem, TempPrintFusstextSet>
+    public class TempPrintFusstextFactory : EntityFactory<TempPrintFusstextItem, TempPrintFusstextSet>
     {
         public TempPrintFusstextFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {
@@ -882,7 +882,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Delivery address rows use the same four-part key as charges and footer texts.
     /// </summary>
-    public class TempPrintLieferadressenFactory : Renlarex.OfficeLine.Data.EntityFactory<TempPrintLieferadressenItem, TempPrintLieferadressenSet>
+    public class TempPrintLieferadressenFactory : EntityFactory<TempPrintLieferadressenItem, TempPrintLieferadressenSet>
     {
         public TempPrintLieferadressenFactory(Renlarex.OfficeLine.Data.IEntityAdapter adapter) : base(adapter)
         {

@@ -1,4 +1,3 @@
-using Renlarex.Shared.Core.Data.Adapters;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
 {

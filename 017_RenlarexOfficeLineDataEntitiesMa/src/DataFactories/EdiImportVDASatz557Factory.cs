@@ -1,7 +1,5 @@
 namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
 {
-    using Renlarex.Shared.Core.Util;
-    using Renlarex.OfficeLine.Data.Base;
 
   
     /// <summary>

@@ -1,5 +1,3 @@
-using Renlarex.OfficeLine.Data.Entities.Main.EntitySets;
-using Renlarex.OfficeLine.Data.Entities.Main.EntityItems;
 using System;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories

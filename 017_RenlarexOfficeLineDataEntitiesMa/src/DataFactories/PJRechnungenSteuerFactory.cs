@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PJRechnungenSteuerFactory
     /// </summary>
-    public class PJRechnungenSteuerFactory : Renlarex.OfficeLine.Data.EntityFactory<PJRechnungenSteuerItem, PJRechnungenSteuerSet>
+    public class PJRechnungenSteuerFactory : EntityFactory<PJRechnungenSteuerItem, PJRechnungenSteuerSet>
     {
         /// <summary>
         /// Initializes a new instance of the PJRechnungenSteuerFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PKonfigAktionenFactory
     /// </summary>
-    public class PKonfigAktionenFactory : Renlarex.OfficeLine.Data.EntityFactory<PKonfigAktionenItem, PKonfigAktionenSet>
+    public class PKonfigAktionenFactory : EntityFactory<PKonfigAktionenItem, PKonfigAktionenSet>
     {
         /// <summary>
         /// Initializes a new instance of the PKonfigAktionenFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PKonfigAktionsCodesFactory
     /// </summary>
-    public class PKonfigAktionsCodesFactory : Renlarex.OfficeLine.Data.EntityFactory<PKonfigAktionsCodesItem, PKonfigAktionsCodesSet>
+    public class PKonfigAktionsCodesFactory : EntityFactory<PKonfigAktionsCodesItem, PKonfigAktionsCodesSet>
     {
         /// <summary>
         /// Initializes a new instance of the PKonfigAktionsCodesFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PlanungVerteilungFactory
     /// </summary>
-    public class PlanungVerteilungFactory : Renlarex.OfficeLine.Data.EntityFactory<PlanungVerteilungItem, PlanungVerteilungSet>
+    public class PlanungVerteilungFactory : EntityFactory<PlanungVerteilungItem, PlanungVerteilungSet>
     {
         /// <summary>
         /// Initializes a new instance of the PlanungVerteilungFactory class, using a specified data adapter.

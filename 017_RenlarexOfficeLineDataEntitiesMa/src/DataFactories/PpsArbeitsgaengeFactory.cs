@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsArbeitsgaengeFactory
     /// </summary>
-    public class PpsArbeitsgaengeFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsArbeitsgaengeItem, PpsArbeitsgaengeSet>
+    public class PpsArbeitsgaengeFactory : EntityFactory<PpsArbeitsgaengeItem, PpsArbeitsgaengeSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsArbeitsgaengeFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsArbeitsplaetzeFactory
     /// </summary>
-    public class PpsArbeitsplaetzeFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsArbeitsplaetzeItem, PpsArbeitsplaetzeSet>
+    public class PpsArbeitsplaetzeFactory : EntityFactory<PpsArbeitsplaetzeItem, PpsArbeitsplaetzeSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsArbeitsplaetzeFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsArtikelSplitFactory
     /// </summary>
-    public class PpsArtikelSplitFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsArtikelSplitItem, PpsArtikelSplitSet>
+    public class PpsArtikelSplitFactory : EntityFactory<PpsArtikelSplitItem, PpsArtikelSplitSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsArtikelSplitFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeApFactory
     /// </summary>
-    public class PpsBdeApFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeApItem, PpsBdeApSet>
+    public class PpsBdeApFactory : EntityFactory<PpsBdeApItem, PpsBdeApSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeApFactory class, using a specified data adapter.

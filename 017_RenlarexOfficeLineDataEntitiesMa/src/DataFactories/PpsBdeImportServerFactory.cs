@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeImportServerFactory
     /// </summary>
-    public class PpsBdeImportServerFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeImportServerItem, PpsBdeImportServerSet>
+    public class PpsBdeImportServerFactory : EntityFactory<PpsBdeImportServerItem, PpsBdeImportServerSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeImportServerFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeKommtGehtFactory
     /// </summary>
-    public class PpsBdeKommtGehtFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeKommtGehtItem, PpsBdeKommtGehtSet>
+    public class PpsBdeKommtGehtFactory : EntityFactory<PpsBdeKommtGehtItem, PpsBdeKommtGehtSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeKommtGehtFactory class, using a specified data adapter.

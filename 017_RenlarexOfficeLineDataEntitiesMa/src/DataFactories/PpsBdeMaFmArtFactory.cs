@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeMaFmArtFactory
     /// </summary>
-    public class PpsBdeMaFmArtFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeMaFmArtItem, PpsBdeMaFmArtSet>
+    public class PpsBdeMaFmArtFactory : EntityFactory<PpsBdeMaFmArtItem, PpsBdeMaFmArtSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeMaFmArtFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeMaFmArtLpChargenFactory
     /// </summary>
-    public class PpsBdeMaFmArtLpChargenFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeMaFmArtLpChargenItem, PpsBdeMaFmArtLpChargenSet>
+    public class PpsBdeMaFmArtLpChargenFactory : EntityFactory<PpsBdeMaFmArtLpChargenItem, PpsBdeMaFmArtLpChargenSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeMaFmArtLpChargenFactory class, using a specified data adapter.

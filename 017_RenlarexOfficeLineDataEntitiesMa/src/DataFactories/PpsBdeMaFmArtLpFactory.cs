@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeMaFmArtLpFactory
     /// </summary>
-    public class PpsBdeMaFmArtLpFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeMaFmArtLpItem, PpsBdeMaFmArtLpSet>
+    public class PpsBdeMaFmArtLpFactory : EntityFactory<PpsBdeMaFmArtLpItem, PpsBdeMaFmArtLpSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeMaFmArtLpFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeMaFmArtLpSerienNrFactory
     /// </summary>
-    public class PpsBdeMaFmArtLpSerienNrFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeMaFmArtLpSerienNrItem, PpsBdeMaFmArtLpSerienNrSet>
+    public class PpsBdeMaFmArtLpSerienNrFactory : EntityFactory<PpsBdeMaFmArtLpSerienNrItem, PpsBdeMaFmArtLpSerienNrSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeMaFmArtLpSerienNrFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeMaFmFactory
     /// </summary>
-    public class PpsBdeMaFmFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeMaFmItem, PpsBdeMaFmSet>
+    public class PpsBdeMaFmFactory : EntityFactory<PpsBdeMaFmItem, PpsBdeMaFmSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeMaFmFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeStempelFactory
     /// </summary>
-    public class PpsBdeStempelFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeStempelItem, PpsBdeStempelSet>
+    public class PpsBdeStempelFactory : EntityFactory<PpsBdeStempelItem, PpsBdeStempelSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeStempelFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeStempelLpChargenFactory
     /// </summary>
-    public class PpsBdeStempelLpChargenFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeStempelLpChargenItem, PpsBdeStempelLpChargenSet>
+    public class PpsBdeStempelLpChargenFactory : EntityFactory<PpsBdeStempelLpChargenItem, PpsBdeStempelLpChargenSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeStempelLpChargenFactory class, using a specified data adapter.

@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories
     /// <summary>
     /// Data Access Factory for PpsBdeStempelLpFactory
     /// </summary>
-    public class PpsBdeStempelLpFactory : Renlarex.OfficeLine.Data.EntityFactory<PpsBdeStempelLpItem, PpsBdeStempelLpSet>
+    public class PpsBdeStempelLpFactory : EntityFactory<PpsBdeStempelLpItem, PpsBdeStempelLpSet>
     {
         /// <summary>
         /// Initializes a new instance of the PpsBdeStempelLpFactory class, using a specified data adapter.

@@ -1,6 +1,4 @@
 using System.Data.Common;
-using Renlarex.OfficeLine.Core.Serialization;
-using Renlarex.OfficeLine.Utilities.File;
 
 using Renlarex.OfficeLine.Data;
 namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories

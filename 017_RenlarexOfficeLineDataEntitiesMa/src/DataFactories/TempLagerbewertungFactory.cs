@@ -1,5 +1,4 @@
 using System;
-using Renlarex.Framework.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories

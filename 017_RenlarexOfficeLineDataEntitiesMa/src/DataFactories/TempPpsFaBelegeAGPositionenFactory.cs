@@ -1,4 +1,3 @@
-using Renlarex.Framework.Data;
 using Renlarex.OfficeLine.Data.Entities.Main;
 
 namespace Renlarex.OfficeLine.Data.Entities.Main.DataFactories

@@ -438,7 +438,7 @@ namespace Renlarex.OfficeLine.Engine.Tasks
 				IGenericCommand deleteCommand = this.Mandant.MainDevice.GenericConnection.CreateSqlStringCommand();
 				deleteCommand.AppendInParameter("MandantID", typeof(short), this.Mandant.Id);
 				deleteCommand.AppendInParameter("Jahr", typeof(short), _jahr);
-				deleteCommand.CommandText = "DELETE FROM KHKMandantenPeriodenPlanung WHERE Mandant=@MandantID AND Jahr>=@Jahr";
+				deleteCommand.CommandText = "DELETE FROM ELBELORMandantenPeriodenPlanung WHERE Mandant=@MandantID AND Jahr>=@Jahr";
 				deleteCommand.ExecuteNonQuery();
 				RaiseMeterUpdate(this, new TaskMeterUpdateEventArgs());
 				// Planning periods start one year after the fiscal year; the date is advanced in

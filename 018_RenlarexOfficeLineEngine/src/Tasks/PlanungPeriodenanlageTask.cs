@@ -105,7 +105,7 @@ namespace Renlarex.OfficeLine.Engine.Tasks
             command.AppendInParameter("LastYaerNew", typeof(short), _lastYearNew);
             command.AppendInParameter("MandantID", typeof(short), Mandant.Id);
 
-            command.CommandText = "DELETE FROM KHKMandantenPeriodenPlanung  " +
+            command.CommandText = "DELETE FROM ELBELORMandantenPeriodenPlanung  " +
                                   " WHERE Mandant=@MandantID AND Jahr>@LastYaerNew";
             command.ExecuteNonQuery();
             RaiseMeterUpdate(this, new TaskMeterUpdateEventArgs());

@@ -4,7 +4,6 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 	using System.Collections.Generic;
 	using System.Xml;
 	using Renlarex.Core.Logging;
-	using Renlarex.Shared.Core.Trace;
 	using Renlarex.Shared.RealTimeData.Common.Exceptions;
 	using Renlarex.Shared.RealTimeData.Common.Properties;
 

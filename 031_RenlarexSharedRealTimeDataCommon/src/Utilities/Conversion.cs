@@ -1,5 +1,4 @@
 using System.Linq;
-using Renlarex.Shared.Client;
 using Renlarex.Shared.ServiceModel.Http;
 using System;
 using System.Diagnostics.CodeAnalysis;

@@ -10,6 +10,7 @@ namespace Renlarex.Core.Diagnostics.ETW
 		Error,
 		Warning,
 		Information,
+		Info = Information,
 		Verbose
 	}
 }

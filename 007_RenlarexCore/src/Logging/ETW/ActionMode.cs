@@ -7,6 +7,7 @@ namespace Renlarex.Core.Logging.ETW
     { 
         Start,
         Edit,
-        Stop
+        Stop,
+        Close
     };
 }

@@ -21,7 +21,7 @@ namespace Renlarex.Core.Logging.ETW
         private static WindowsEventTracing _instance;
 
         // Event source/provider's handle.
-        private static ILogWriter _logWriterETW;
+        private static Diagnostics.ETW.ILogWriter _logWriterETW;
 
         /// <summary>
         /// This is a lock object only; the array contents are never used.

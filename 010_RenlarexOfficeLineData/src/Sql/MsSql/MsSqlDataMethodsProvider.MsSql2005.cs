@@ -1,7 +1,6 @@
 using Microsoft.Practices.TransientFaultHandling;
 using Renlarex.Core.Tools;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Exceptions;
 
 using System;
 using System.Collections.Generic;

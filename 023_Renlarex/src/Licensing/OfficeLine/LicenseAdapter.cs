@@ -169,7 +169,7 @@ namespace Renlarex.Licensing.OfficeLine
             // written.
             LicenseItem licenseItem = TryGetLicenseItem(newLicenseDataStorage, (int)LicenseProductLine.OfficeLine, 901, CommonConstants.LicenseVersion);
             if (licenseItem == null)
-                licenseItem = TryGetLicenseItem(newLicenseDataStorage, (int)LicenseProductLine.OfficeLine, (int)ProductLineCodeOfficeLine.OfficeLine, CommonConstants.LicenseVersion);
+                licenseItem = TryGetLicenseItem(newLicenseDataStorage, (int)LicenseProductLine.OfficeLine, (int)LicenseProductCode.OLSystem, CommonConstants.LicenseVersion);
             if (licenseItem == null)
                 throw new OfficeLineException(Properties.LicenseVersionDoesNotMatch);
 

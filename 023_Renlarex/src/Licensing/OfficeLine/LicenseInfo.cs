@@ -5,7 +5,7 @@ using System.Xml.Serialization;
 using Renlarex.Core.Licensing;
 using Renlarex.Core.Tools;
 using Renlarex.OfficeLine.Shared;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Properties = Renlarex.OfficeLine.Shared.Properties.Resources;
 
 namespace Renlarex.Licensing.OfficeLine

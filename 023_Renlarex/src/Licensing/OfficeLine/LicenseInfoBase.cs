@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Diagnostics.CodeAnalysis;
 using System.Diagnostics.Contracts;
+using NotNullAttribute = JetBrains.Annotations.NotNullAttribute;
 using System.Globalization;
 using Renlarex.Core.Licensing;
 using Renlarex.Core.Settings;

@@ -3,7 +3,7 @@ using System.Linq;
 using Renlarex.Core.Licensing;
 using Renlarex.Core.Tools;
 using Renlarex.OfficeLine.Shared;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Properties = Renlarex.OfficeLine.Shared.Properties.Resources;
 
 namespace Renlarex.Licensing.OfficeLine
@@ -118,7 +118,7 @@ namespace Renlarex.Licensing.OfficeLine
                     new LicenseDataStorageRemoteRegistry(@"Sage Mobile\License", "Key");
                 
                 return mobileLicense.CreateLicenseFromDifferentStorage(ApplicationToken.Mobile,
-                    LicenseProductLine.MobileCRMAndERP, 10);
+                    LicenseProductLine.Mobile, 10);
             }
             if (ApplicationToken.XRM.Equals(applicationToken))
             {
@@ -180,7 +180,7 @@ namespace Renlarex.Licensing.OfficeLine
         private void ApplyRules(License license)
         {
             // A license without a country code fails outright and skips all option rules.
-            if (license.Country == CodeCountryEnum.None)
+            if (license.Country == (int)LicenseCountryCodes.None)
             {
                 license.Failed = true;
                 license.ReasonForFailure = Properties.LicenseMissingCountryCode;
@@ -224,13 +224,13 @@ namespace Renlarex.Licensing.OfficeLine
                     if (license.ApplicationToken.AnnotationsInfo == null || !license.ApplicationToken.AnnotationsInfo.Annotations.Contains("-" + ApplicationToken.Produktion.Name))
                     {
                         //tweak: if the license module ABF 2 exsits and there is no '-ABF2' annotation --> consider this added for ABF 1.0
-                        license.Options = BitOperations.SetBit(license.Options, (int)LicenseOptionsWawi.Production, true);
+                        license.Options = BitOperations.SetBit(license.Options, (int)LicenseOptionsWawi.Produktion, true);
                     }
                 }
                 if(TryGetLicenseItem(ApplicationToken.Produktkonfigurator)!= null)
                 {
                     //tweak: if the license module Product Configurator exsits --> consider PC as added for ABF 1.0
-                    license.Options = BitOperations.SetBit(license.Options, (int)LicenseOptionsWawi.Konfigurator, true);
+                    license.Options = BitOperations.SetBit(license.Options, (int)LicenseOptionsWawi.Produktkonfigurator, true);
                 }
                 if (isSubscription)
                 {
@@ -242,7 +242,7 @@ namespace Renlarex.Licensing.OfficeLine
                 if (!ProduktKonfiguratorAvailable(false))
                 {
                     //suppress option 'Konfigurator'
-                    license.SuppressedOptions = BitOperations.SetBit(license.SuppressedOptions, (int)LicenseOptionsWawi.Konfigurator, true);
+                    license.SuppressedOptions = BitOperations.SetBit(license.SuppressedOptions, (int)LicenseOptionsWawi.Produktkonfigurator, true);
                 }
 
                 return;

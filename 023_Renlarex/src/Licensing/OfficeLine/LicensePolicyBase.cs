@@ -155,7 +155,7 @@ namespace Renlarex.Licensing.OfficeLine
 		protected internal LicenseItem TryGetLicenseItem(ApplicationToken applicationToken)
 		{
 			// Looks up the OL product line at the version given to the constructor.
-			return TryGetLicenseItem(applicationToken, LicenseProductLine.OL, _version);
+			return TryGetLicenseItem(applicationToken, LicenseProductLine.OfficeLine, _version);
 		}
 
 		/// <summary>

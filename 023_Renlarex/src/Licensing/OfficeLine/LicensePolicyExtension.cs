@@ -1,20 +1,18 @@
 using System.Diagnostics.CodeAnalysis;
 using Renlarex.Core.Diagnostics;
-using Renlarex.Core.Environment;
-using Renlarex.Core.Globalization;
 using Renlarex.Core.Licensing;
 using Renlarex.OfficeLine.Shared;
 using Renlarex.OfficeLine.Shared.Helpers;
 
 namespace Renlarex.Licensing.OfficeLine
 {
-	internal class LicensePolicyExtension
+	internal static class LicensePolicyExtension
 	{
         /// <summary>
         /// Never returns null. A missing licence item becomes an invalid licence carrying the
         /// LicenseNotFound message, not an exception.
         /// </summary>
-        internal static License CreateLicenseFromDifferentStorage(ILicenseDataStorage storage, ApplicationToken applicationToken, LicenseProductLine productLine, int version)
+        internal static License CreateLicenseFromDifferentStorage(this ILicenseDataStorage storage, ApplicationToken applicationToken, LicenseProductLine productLine, int version)
         {
             var licensePolicy = new LicensePolicy(new LicenseAdapter(storage), version);
             License license;

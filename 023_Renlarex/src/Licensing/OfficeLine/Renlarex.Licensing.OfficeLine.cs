@@ -145,6 +145,13 @@ namespace Renlarex.Licensing.OfficeLine
     Switchable = 8,
     PublicApplicationAndSubApplication = Public | Application | SubApplication,
     PublicSubApplication = Public | SubApplication,
+    /// <summary>
+    /// Names of the same flags as other versions read them: a public application, one that can be
+    /// licensed as a sub-application, and one whose use is switched in the settings.
+    /// </summary>
+    PublicApplication = Public,
+    Licensable = SubApplication,
+    LicensableInSettings = Switchable,
   }
 
   /// <summary>
@@ -502,7 +509,13 @@ namespace Renlarex.Licensing.OfficeLine
 
       Onlinebanking = 1 << 22,
 
-      DatevImport = 1 << 23
+      DatevImport = 1 << 23,
+
+      /// <summary>
+      /// Account reconciliation. The policy toggles this bit, so it is available unless the licence
+      /// item carries it. Bit 24 is unused by the other Rewe options.
+      /// </summary>
+      AccountReconciliationAvailable = 1 << 24
   }
 
   /// <summary>
@@ -576,7 +589,13 @@ namespace Renlarex.Licensing.OfficeLine
       /// <summary>
       /// Other Languages.
       /// </summary>
-      OtherLanguages = 1 << 18
+      OtherLanguages = 1 << 18,
+
+      /// <summary>
+      /// Marks an application licence of a subscription customer (set by the policy, never read
+      /// from the licence). Bit 29 is used by no module's options.
+      /// </summary>
+      IsSubscription = 1 << 29
   }
 
   [Flags]

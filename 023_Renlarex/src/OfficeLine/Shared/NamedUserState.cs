@@ -12,6 +12,12 @@ namespace Renlarex.OfficeLine.Shared
     /// </summary>
     NotIsNamedUser = 0,
     IsNamedUser = 1,
-    IsManipulatedNamedUser = 2
+    IsManipulatedNamedUser = 2,
+    /// <summary>
+    /// Names of the same states as the engine reads them, plus the maintenance user being set up.
+    /// </summary>
+    Denied = NotIsNamedUser,
+    Granted = IsNamedUser,
+    Creating = 3
   }
 }

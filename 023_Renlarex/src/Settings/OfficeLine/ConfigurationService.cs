@@ -2,7 +2,7 @@ using System;
 using System.IO;
 using Renlarex.Core.Settings;
 using Renlarex.Core.Tools;
-using Renlarex.Licensing.OfficeLine.LicenseService;
+using static Renlarex.Licensing.OfficeLine.LicenseService;
 using Renlarex.OfficeLine.Shared;
 using Renlarex.OfficeLine.Shared.Properties;
 

@@ -4,6 +4,10 @@ namespace Renlarex.Settings.OfficeLine
 {
     public class IdleRegistryAccess : IRegistryAccess
     {
+        public void Dispose()
+        {
+        }
+
         public void DeleteKey(string subkey)
         {
         }

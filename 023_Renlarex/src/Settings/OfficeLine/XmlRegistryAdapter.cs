@@ -511,6 +511,13 @@ namespace Renlarex.Settings.OfficeLine
             get { return _configFilePath; }
         }
 
+        /// <summary>
+        /// The file is opened only for each load or save, so nothing stays open to release.
+        /// </summary>
+        public virtual void Dispose()
+        {
+        }
+
         #endregion
     }
 

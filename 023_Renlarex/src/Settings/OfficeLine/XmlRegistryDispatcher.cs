@@ -7,7 +7,7 @@ namespace Renlarex.Settings.OfficeLine
     public class XmlRegistryDispatcher : IRegistryAccess
     {
         #region Constants and Enums
-        private static readonly string dispatchedPath = "/Sage/" +
+        private static readonly string dispatchedPath = "/Contoso/" +
                                                         CommonConstants.InternalApplicationName + "/";
         #endregion
 
@@ -145,5 +145,12 @@ namespace Renlarex.Settings.OfficeLine
         #endregion
 
         #endregion
+
+        /// <summary>
+        /// The two strategies belong to the caller that passed them in and are not disposed here.
+        /// </summary>
+        public void Dispose()
+        {
+        }
     }
 }

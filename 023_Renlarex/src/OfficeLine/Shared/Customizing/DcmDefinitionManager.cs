@@ -4,7 +4,6 @@ using System.Collections.ObjectModel;
 using System.IO;
 using System.Xml;
 using Renlarex.OfficeLine.Shared.Properties;
-using Renlarex.Shared.Core.Environment.Configurations;
 
 // ReSharper disable CheckNamespace
 

@@ -1,7 +1,7 @@
 using Renlarex.Core.Licensing;
 using Renlarex.Licensing;
 using Renlarex.Licensing.OfficeLine;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Renlarex.OfficeLine.Shared.Properties;
 using System;
 using System.Collections.Generic;

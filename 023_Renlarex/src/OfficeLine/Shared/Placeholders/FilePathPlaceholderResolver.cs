@@ -3,7 +3,7 @@ namespace Renlarex.OfficeLine.Shared.Placeholders {
     using System.Collections.Generic;
     using System.Linq;
     using Renlarex.Settings.OfficeLine;
-    using Renlarex.Settings.OfficeLine.ConfigurationService;
+    using static Renlarex.Settings.OfficeLine.ConfigurationService;
     using Renlarex.OfficeLine.Shared.Properties;
 
     /// <summary>

@@ -2,8 +2,8 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.Resources;
 using System.Threading;
-using Renlarex.Licensing.OfficeLine.LicenseService;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Licensing.OfficeLine.LicenseService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Shared.Resources
 {

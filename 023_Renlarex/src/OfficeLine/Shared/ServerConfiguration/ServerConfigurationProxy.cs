@@ -5,7 +5,7 @@ using System.Net.Sockets;
 using System.Threading;
 using System.Text.RegularExpressions;
 using Renlarex.Core.Tools;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Renlarex.Shared.ApplicationServer;
 using System.Threading.Tasks;
 using System.Diagnostics;
@@ -45,7 +45,7 @@ namespace Renlarex.OfficeLine.Shared.ServerConfiguration
 		{
 			get
 			{
-				return GetState(_applicationServerRegKey);
+				return GetState(Name);
 			}
 			set
 			{
@@ -57,7 +57,7 @@ namespace Renlarex.OfficeLine.Shared.ServerConfiguration
 		{
 			get
 			{
-				return GetCapability(_applicationServerRegKey);
+				return GetCapability(Name);
 			}
 			set
 			{

@@ -352,7 +352,7 @@ namespace Renlarex.Shared.Presentation.Infrastructure
             foreach (var propertyName in properties)
             {
                 if (!string.IsNullOrEmpty(propertyName))
-                    Validate(propertyName);
+                    ValidateWithoutPropertyChanged(propertyName);
             }
         }
         #endregion

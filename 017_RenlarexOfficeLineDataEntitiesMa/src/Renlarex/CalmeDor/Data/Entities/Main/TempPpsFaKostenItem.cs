@@ -1,8 +1,8 @@
 using System;
-using Renlarex.CalmeDor.Data;
+using Renlarex.OfficeLine.Data;
 using System.Data.Common;
 
-namespace Renlarex.CalmeDor.Data.Entities.Main
+namespace Renlarex.OfficeLine.Data.Entities.Main
 {
   /// <summary>
   /// Implements a TempPpsFaKostenItem object, a single row from the

@@ -1,9 +1,9 @@
 using System;
-using Renlarex.CalmeDor.Data;
+using Renlarex.OfficeLine.Data;
 using System.Data.Common;
 using Renlarex.Core.ComponentModel;
 
-namespace Renlarex.CalmeDor.Data.Entities.Main
+namespace Renlarex.OfficeLine.Data.Entities.Main
 {
   /// <summary>
   /// Provides access to collections of TempPpsFaKostenItem objects.

@@ -1,0 +1,24 @@
+-- History tables that RemotingLibrary writes into the ERP's main database
+-- (SQLLogTableName = DPSBOMHISTORIE, and the article history DPSARTIKELHISTORIE).
+CREATE TABLE DPSBOMHISTORIE (
+    ID                   INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RESSLISTARTNUMMER    VARCHAR(50)  NULL,
+    RESSLISTPOSARTNUMMER VARCHAR(50)  NULL,
+    RESSLISTPOSID        VARCHAR(50)  NULL,
+    AKTION               VARCHAR(10)  NULL,
+    FELD                 VARCHAR(100) NULL,
+    FELD_WERT_ALT        VARCHAR(MAX) NULL,
+    FELD_WERT_NEU        VARCHAR(MAX) NULL,
+    XMLDATEI             VARCHAR(255) NULL,
+    AENDERUNGSBLOCK_ID   INT          NOT NULL,
+    DATUM                DATETIME     NULL,
+    GEPRUEFT             BIT          NOT NULL DEFAULT 0
+);
+
+CREATE TABLE DPSARTIKELHISTORIE (
+    ID        INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ARTNUMMER VARCHAR(50)  NULL,
+    DATUM     DATETIME     NULL,
+    AKTION    INT          NULL,
+    XMLDATEI  VARCHAR(255) NULL
+);

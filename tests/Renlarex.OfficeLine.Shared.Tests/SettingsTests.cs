@@ -1,0 +1,79 @@
+using System;
+using System.IO;
+using Renlarex.Core.Settings;
+using Renlarex.Settings.OfficeLine;
+using Xunit;
+
+namespace Renlarex.OfficeLine.Shared.Tests
+{
+    public class SettingsTests : IDisposable
+    {
+        private readonly string _dir = Path.Combine(Path.GetTempPath(), "olshared-" + Guid.NewGuid().ToString("N"));
+
+        public SettingsTests()
+        {
+            Directory.CreateDirectory(_dir);
+        }
+
+        public void Dispose()
+        {
+            Directory.Delete(_dir, true);
+        }
+
+        private string WriteConfig(string path, string app, string body)
+        {
+            Directory.CreateDirectory(Path.GetDirectoryName(path));
+            File.WriteAllText(path, "<?xml version=\"1.0\"?><configuration><" + app + ">" + body + "</" + app + "></configuration>");
+            return path;
+        }
+
+        [Fact]
+        public void UserConfigFileUnderApplicationDataIsReadByCommonSettings()
+        {
+            // The per-user .Config lives under the application data folder, which Mono takes from XDG_CONFIG_HOME.
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _dir);
+            var access = new ConfigurationAccess("TestApp", "1.0");
+            var file = access.GetConfigFileName(false);
+            Assert.Equal(Path.Combine(_dir, "Contoso", "TestApp", "1.0", "TestApp.Config"), file);
+            WriteConfig(file, "TestApp", "<options><add name=\"Debug\" value=\"1\" type=\"int\"/></options>");
+
+            Assert.True(new CommonSettings(access).IsDebugMode);
+        }
+
+        [Fact]
+        public void ConfigFileIsWrittenAndReloadedWhenChangedOutside()
+        {
+            var file = WriteConfig(Path.Combine(_dir, "App.Config"), "App", "<server><add name=\"Name\" value=\"srv1\" type=\"string\"/></server>");
+            var access = new XmlRegistryConcurrentAccess(file, "App", @"Software\Contoso\App\1.0");
+            Assert.Equal("srv1", access.QueryValue("Server", "Name", null));
+            Assert.Equal(60, access.QueryValueInt32("Options", "Timeout", 60));
+
+            access.SetValue("Options", "Timeout", 90);
+            Assert.Equal(90, new XmlRegistryConcurrentAccess(file, "App", @"Software\Contoso\App\1.0").QueryValue("Options", "Timeout", 0));
+
+            System.Threading.Thread.Sleep(1100);
+            WriteConfig(file, "App", "<server><add name=\"Name\" value=\"srv2\" type=\"string\"/></server>");
+            Assert.Equal("srv2", access.QueryValue("Server", "Name", null));
+        }
+
+        [Fact]
+        public void DispatcherSendsApplicationKeysToConfigFileAndOthersToRegistry()
+        {
+            var config = new XmlRegistryConcurrentAccess(WriteConfig(Path.Combine(_dir, "c.Config"), "OfficeLine", "<a><add name=\"v\" value=\"config\"/></a>"), "OfficeLine", @"Software\Contoso\OfficeLine\8.0");
+            var registry = new XmlRegistryConcurrentAccess(WriteConfig(Path.Combine(_dir, "r.Config"), "OfficeLine", "<a><add name=\"v\" value=\"registry\"/></a>"), "OfficeLine", @"Software\Other");
+            IRegistryAccess dispatcher = new XmlRegistryDispatcher(config, registry);
+
+            Assert.Equal("config", dispatcher.QueryValue("A", "v", null, @"Software\Contoso\OfficeLine\8.0"));
+            Assert.Equal("config", dispatcher.QueryValue("A", "v", null));
+            Assert.Equal("registry", dispatcher.QueryValue("A", "v", null, @"Software\Other"));
+        }
+
+        [Fact]
+        public void MissingMachineConfigFileFailsValidation()
+        {
+            var access = new ConfigurationAccess("NoSuchApp" + Guid.NewGuid().ToString("N"), "1.0");
+            var ex = Assert.Throws<SettingsAccessException>(() => access.ValidateCommonSettings());
+            Assert.Contains(access.GetConfigFileName(true), ex.Message);
+        }
+    }
+}
