@@ -2,6 +2,7 @@ using System;
 using System.Globalization;
 using Renlarex.Core.Licensing;
 using Renlarex.Core.Settings;
+using Renlarex.Settings.OfficeLine;
 using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.Licensing.OfficeLine

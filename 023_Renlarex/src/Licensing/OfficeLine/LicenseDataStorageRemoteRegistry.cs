@@ -1,6 +1,7 @@
 using System.Diagnostics.CodeAnalysis;
 using Renlarex.Core.Licensing;
 using Renlarex.Core.Tools;
+using Renlarex.Settings.OfficeLine;
 using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.Licensing.OfficeLine

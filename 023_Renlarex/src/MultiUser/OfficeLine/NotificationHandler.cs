@@ -64,7 +64,7 @@ namespace Renlarex.MultiUser.OfficeLine
                     case NotificationQueryMode.SuppressRepeated:
                         SetSuppressionState(false);
                         break;
-                    case NotificationQueryMode.SuppressNone:
+                    case NotificationQueryMode.Default:
                         SetSuppressionState(false);
                         break;
                     default:

@@ -46,7 +46,7 @@ namespace Renlarex.OfficeLine.Shared
             if (minCharClassMatchCount > GetCharClassCount(charClasses))
             {
                 // The parameter name passed here differs from the constructor's parameter name.
-                throw new ArgumentOutOfRangeException("minCharClassMatches", minCharClassMatchCount, Resources.PasswordPolicyMinCharClassMatchesTooHigh);
+                throw new ArgumentOutOfRangeException("minCharClassMatches", minCharClassMatchCount, Properties.Resources.PasswordPolicyMinCharClassMatchesTooHigh);
             }
 
             // Zero is accepted and then makes the character classes optional, so only length rules
@@ -140,7 +140,7 @@ namespace Renlarex.OfficeLine.Shared
                     // A failed class is reported even when the password passes overall, but those
                     // messages are discarded on success.
                     sb.AppendLine(validator.ValidationErrorMessage);
-                    if (validator.ValidatorType == ValidatorTypes.LengthRule)
+                    if (validator.ValidatorType == ValidatorTypes.Length)
                     {
                         // Only a failing length rule sets the result to false outright; a failing
                         // class only withholds a match.

@@ -27,7 +27,7 @@ namespace Renlarex.OfficeLine.Shared
 
         public override string ValidationErrorMessage
         {
-            get { return Resources.PasswordPolicySpecialCharValidatorMessageFormat(MinMatchCount.ToString()); }
+            get { return Properties.Resources.PasswordPolicySpecialCharValidatorMessageFormat(MinMatchCount.ToString()); }
         }
 
         public override ValidatorTypes ValidatorType
@@ -59,7 +59,7 @@ namespace Renlarex.OfficeLine.Shared
 
         public override string ValidationErrorMessage
         {
-            get { return Resources.PasswordPolicyLetterValidatorMessageFormat(MinMatchCount.ToString()); }
+            get { return Properties.Resources.PasswordPolicyLetterValidatorMessageFormat(MinMatchCount.ToString()); }
         }
 
         public override ValidatorTypes ValidatorType
@@ -91,7 +91,7 @@ namespace Renlarex.OfficeLine.Shared
 
         public override string ValidationErrorMessage
         {
-            get { return Resources.PasswordPolicyUpperCaseLetterValidatorMessageFormat(MinMatchCount.ToString()); }
+            get { return Properties.Resources.PasswordPolicyUpperCaseLetterValidatorMessageFormat(MinMatchCount.ToString()); }
         }
 
         public override ValidatorTypes ValidatorType
@@ -123,7 +123,7 @@ namespace Renlarex.OfficeLine.Shared
 
         public override string ValidationErrorMessage
         {
-            get { return Resources.PasswordPolicyLowerCaseLetterValidatorMessageFormat(MinMatchCount.ToString()); }
+            get { return Properties.Resources.PasswordPolicyLowerCaseLetterValidatorMessageFormat(MinMatchCount.ToString()); }
         }
 
         public override ValidatorTypes ValidatorType
@@ -155,7 +155,7 @@ namespace Renlarex.OfficeLine.Shared
 
         public override string ValidationErrorMessage
         {
-            get { return Resources.PasswordPolicyDigitValidatorMessageFormat(MinMatchCount.ToString()); }
+            get { return Properties.Resources.PasswordPolicyDigitValidatorMessageFormat(MinMatchCount.ToString()); }
         }
 
         public override ValidatorTypes ValidatorType
@@ -190,7 +190,7 @@ namespace Renlarex.OfficeLine.Shared
             // A minimum of zero would let every non-empty password pass, so it is rejected here.
             if (minMatchCount == 0)
             {
-                throw new ArgumentOutOfRangeException("minMatchCount", Resources.PasswordPolicyMinMatchCountZero);
+                throw new ArgumentOutOfRangeException("minMatchCount", Properties.Resources.PasswordPolicyMinMatchCountZero);
             }
 
             this._regexPattern = regexPattern;

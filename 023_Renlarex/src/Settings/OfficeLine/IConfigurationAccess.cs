@@ -10,5 +10,17 @@ namespace Renlarex.Settings.OfficeLine
     IRegistryAccess LocalMachineConfig { get; }
     IRegistryAccess CurrentUserConfig { get; }
     IRegistryAccess RemoteRegistry { get; }
+
+    /// <summary>
+    /// The Windows registry keys and the dispatchers (config file first, registry otherwise), the
+    /// registry keys of the application and its data folders, as ConfigurationAccess offers them.
+    /// </summary>
+    IRegistryAccess LocalMachineRegistry { get; }
+    IRegistryAccess CurrentUserRegistry { get; }
+    IRegistryAccess LocalMachine { get; }
+    IRegistryAccess CurrentUser { get; }
+    string RegistryDefaultKey { get; }
+    string RemoteRegistryDefaultKey { get; }
+    string GetApplicationDataPath(bool allUsers);
   }
 }

@@ -466,7 +466,7 @@ namespace Renlarex.OfficeLine.Shared.Customizing
             {
                 // Every other failure, including malformed XML and duplicate list names, is
                 // wrapped so callers see one exception type.
-                throw new DcmDefinitionsLoadException(Resources.DcmDefinitionsLoadErrorInfo, exception);
+                throw new DcmDefinitionsLoadException(Properties.Resources.DcmDefinitionsLoadErrorInfo, exception);
             }
         }
 

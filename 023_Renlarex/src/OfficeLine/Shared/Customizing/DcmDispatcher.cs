@@ -93,7 +93,7 @@ namespace Renlarex.OfficeLine.Shared.Customizing
             }
             catch (Exception exception)
             {
-                throw new DcmDispatcherExecuteException(Resources.DcmCallErrorInfoFormat(currentList, context.Listname), exception);
+                throw new DcmDispatcherExecuteException(Properties.Resources.DcmCallErrorInfoFormat(currentList, context.Listname), exception);
             }
 
             // Always true when returning normally; failure is signalled only by the exception.

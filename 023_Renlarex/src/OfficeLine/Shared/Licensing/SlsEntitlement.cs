@@ -51,10 +51,10 @@ namespace Renlarex.OfficeLine.Shared.Licensing
                             // MissingSoftwareSerialNumberException.
                             var customerInfo = LicenseService.LicenseInfo.CustomerInfo;
                             if (customerInfo == null)
-                                throw new InvalidLicenseException(Resources.LicenseCustomerInfoNotFound);
+                                throw new InvalidLicenseException(Properties.Resources.LicenseCustomerInfoNotFound);
 
                             if (string.IsNullOrEmpty(customerInfo.SoftwareSerialNumber))
-                                throw new MissingSoftwareSerialNumberException(Resources.LicenseSoftwareSerialNumberNotFound);
+                                throw new MissingSoftwareSerialNumberException(Properties.Resources.LicenseSoftwareSerialNumberNotFound);
 
                             try
                             {
@@ -64,7 +64,7 @@ namespace Renlarex.OfficeLine.Shared.Licensing
                             {
                                 // Any construction failure is wrapped as InvalidLicenseException.
                                 // The original exception is kept as the inner exception.
-                                throw new InvalidLicenseException(Resources.LicenseSlsErrorFormat(ex.Message), ex);
+                                throw new InvalidLicenseException(Properties.Resources.LicenseSlsErrorFormat(ex.Message), ex);
                             }
                         }
                     }
@@ -204,12 +204,12 @@ namespace Renlarex.OfficeLine.Shared.Licensing
                     // passed.
                     if (validTo.Value.AddMonths(-1) < DateTime.Now)
                     {
-                        message = Resources.SubscriptionExpireWarningMessageFormat(validTo.Value.ToString("dd.MM.yyyy"));
+                        message = Properties.Resources.SubscriptionExpireWarningMessageFormat(validTo.Value.ToString("dd.MM.yyyy"));
                     }
                 }
                 else
                 {
-                    message = Resources.SubscriptionNoExpireDate;
+                    message = Properties.Resources.SubscriptionNoExpireDate;
                     // mustStop is set only when an active subscription has no end date at all.
                     mustStop = true;
                 }
@@ -230,12 +230,12 @@ namespace Renlarex.OfficeLine.Shared.Licensing
                     // expired from the first moment after midnight on that day.
                     if (DateTime.Now > validTo.Value)
                     {
-                        message = Resources.SubscriptionExpiredMessage;
+                        message = Properties.Resources.SubscriptionExpiredMessage;
                     }
                 }
                 else
                 {
-                    message = Resources.SubscriptionNoExpireDate;
+                    message = Properties.Resources.SubscriptionNoExpireDate;
                     mustStop = true;
                 }
             }

@@ -2,7 +2,6 @@ namespace Renlarex.OfficeLine.Shared.Placeholders {
     using System;
     using System.Collections.Generic;
     using System.Linq;
-    using Renlarex.Settings.OfficeLine;
     using static Renlarex.Settings.OfficeLine.ConfigurationService;
     using Renlarex.OfficeLine.Shared.Properties;
 

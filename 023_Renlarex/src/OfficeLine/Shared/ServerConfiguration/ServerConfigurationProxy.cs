@@ -174,7 +174,7 @@ namespace Renlarex.OfficeLine.Shared.ServerConfiguration
 
                 // No server running 
                 if (!hosts.Any(item => item.HostState == HostConfiguration.State.Running))
-                    throw new ServerConfigurationException(Resources.NoServerRunningExceptionMessage);
+                    throw new ServerConfigurationException(Properties.Resources.NoServerRunningExceptionMessage);
 
                 var tryIndex = 0;
 
@@ -199,7 +199,7 @@ namespace Renlarex.OfficeLine.Shared.ServerConfiguration
                 }
 
                 if (endpoints.Count == 0)
-                    throw new ServerConfigurationException(Resources.EndpointNotAvailableErrorMessageFormat(authentication));
+                    throw new ServerConfigurationException(Properties.Resources.EndpointNotAvailableErrorMessageFormat(authentication));
 
                 // Gives the same user the same endpoint as long as the endpoint list and its order
                 // do not change. For example, a hash of -7 with 3 endpoints gives index 1.
@@ -207,7 +207,7 @@ namespace Renlarex.OfficeLine.Shared.ServerConfiguration
 
                 var endpoint = endpoints.ElementAtOrDefault(index);
                 if (endpoint == null)
-                    throw new ServerConfigurationException(Resources.EndpointNotAvailableErrorMessageFormat(authentication));
+                    throw new ServerConfigurationException(Properties.Resources.EndpointNotAvailableErrorMessageFormat(authentication));
 
                 return endpoint;
             }
