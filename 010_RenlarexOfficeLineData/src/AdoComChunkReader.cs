@@ -51,7 +51,7 @@ namespace Renlarex.OfficeLine.Data
 				for (int i = 0; i < _fieldCount; i++) {
 					ADODB.Field field = _fields[i];
 					_nameIndexMap.Add(field.Name, i);
-					_fieldDataType[i] = field.Type;
+					_fieldDataType[i] = (ADODBDataType)field.Type;
 					_columnsToGet[i] = i;
 				}
 				#endregion

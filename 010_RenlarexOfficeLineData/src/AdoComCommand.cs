@@ -253,7 +253,7 @@ namespace Renlarex.OfficeLine.Data
 		{
 			if (_realCommand != null)
 			{
-				for (var i = 0, n = _realCommand.Parameters.Count; i < n; i++)
+				for (int i = 0, n = _realCommand.Parameters.Count; i < n; i++)
 				{
 					// Deleting index 0 repeatedly empties the collection, since indices shift
 					// after every delete.
@@ -333,7 +333,7 @@ namespace Renlarex.OfficeLine.Data
 
 		private void DoAppendInParameter(string name, Type dataType, int size, object value)
 		{
-			var realParameter = _realCommand.CreateParameter(name, _adoComConnection.Device.QueryProvider.GetAdoDbDataType(dataType),
+			var realParameter = _realCommand.CreateParameter(name, (DataType)_adoComConnection.Device.QueryProvider.GetAdoDbDataType(dataType),
 			                                                 Direction.adParamInput, size, null);
 
 			ConfigureParameter(realParameter, value);
@@ -359,7 +359,7 @@ namespace Renlarex.OfficeLine.Data
             object value = null;
 			var realParameter = _realCommand.CreateParameter(
                 name,
-                _adoComConnection.Device.QueryProvider.GetAdoDbDataType(dataType),
+                (DataType)_adoComConnection.Device.QueryProvider.GetAdoDbDataType(dataType),
 			    Direction.adParamOutput,
                 size,
                 value

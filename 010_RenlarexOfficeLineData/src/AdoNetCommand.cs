@@ -25,7 +25,7 @@ namespace Renlarex.OfficeLine.Data {
             : base(commandType, commandText, useEnhancedTimeout) {
             _adoNetConnection = connection;
             _command = _adoNetConnection.RealConnection.CreateCommand();
-            _command.CommandType = commandType == GenericCommandType.Stp ? CommandType.StoredProcedure : CommandType.Text;
+            _command.CommandType = commandType == GenericCommandType.Stp ? System.Data.CommandType.StoredProcedure : System.Data.CommandType.Text;
         }
 
         /// <summary>

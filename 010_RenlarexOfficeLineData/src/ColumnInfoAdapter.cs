@@ -2,6 +2,7 @@ namespace Renlarex.OfficeLine.Data
 {
     using System;
     using System.Data;
+    using System.Data.Common;
     using System.Globalization;
     using Renlarex.OfficeLine.Data.Schema;
 

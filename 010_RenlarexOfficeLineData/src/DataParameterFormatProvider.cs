@@ -42,7 +42,7 @@ namespace Renlarex.OfficeLine.Data
             if (arg is string)
             {
                 // The flag is true only for format "s0", compared without regard to case.
-                return arg.ToSqlString(0 == string.Compare(format, "s0", StringComparison.OrdinalIgnoreCase));
+                return SqlStrings.ToSqlString(arg, 0 == string.Compare(format, "s0", StringComparison.OrdinalIgnoreCase));
             }
 
             if (arg is DateTime)

@@ -15,7 +15,7 @@ namespace Renlarex.OfficeLine.Data
         /// Initializes a new instance of the <see cref="DataTransactionMultiConnectionException"/> class.
         /// </summary>
         public DataTransactionMultiConnectionException() :
-            base(Data.Properties.Resources.DataTransactionMultiConnectionException)
+            base(Renlarex.OfficeLine.Data.Properties.Resources.DataTransactionMultiConnectionException)
         {
         }
         

@@ -7,5 +7,10 @@ namespace Renlarex.OfficeLine.Data
     {
         Input = 0,
         Output,
+
+        /// <summary>
+        /// Name of another version for <see cref="Input"/>.
+        /// </summary>
+        In = Input,
     }
 }

@@ -7,5 +7,10 @@ namespace Renlarex.OfficeLine.Data
     {
         SqlString = 0,
         StoredProc,
+
+        /// <summary>
+        /// Name of another version for <see cref="StoredProc"/>.
+        /// </summary>
+        Stp = StoredProc,
     }
 }

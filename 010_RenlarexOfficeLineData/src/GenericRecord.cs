@@ -14,6 +14,9 @@ namespace Renlarex.OfficeLine.Data
         public abstract object GetValue(string name);
         public abstract int GetValues(object[] values);
 
+        public object this[int i] => GetValue(i);
+        public object this[string name] => GetValue(name);
+
         public bool IsDBNull(int i) => IsNull(GetValue(i));
         public bool IsDBNull(string name) => IsNull(GetValue(name));
 

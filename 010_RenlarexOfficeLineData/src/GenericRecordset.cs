@@ -1,5 +1,6 @@
 using System;
 using System.Linq;
+using Renlarex.OfficeLine.Shared.Data;
 using Renlarex.OfficeLine.Data.Schema;
 
 namespace Renlarex.OfficeLine.Data

@@ -8,5 +8,11 @@ namespace Renlarex.OfficeLine.Data
         Current = 0,
         First,
         Last,
+
+        /// <summary>
+        /// Name of another version for <see cref="Current"/>: a move relative to the current
+        /// row.
+        /// </summary>
+        Next = Current,
     }
 }

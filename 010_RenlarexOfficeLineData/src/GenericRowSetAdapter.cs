@@ -1,6 +1,7 @@
 using System;
 using System.Globalization;
 using Renlarex.OfficeLine.Data.Schema;
+using Renlarex.OfficeLine.Shared.Data;
 
 namespace Renlarex.OfficeLine.Data
 {

@@ -9,6 +9,8 @@ namespace Renlarex.OfficeLine.Data
     /// </summary>
     public interface IGenericRecord
     {
+        object this[int i] { get; }
+        object this[string name] { get; }
         object GetValue(int i);
         object GetValue(string name);
         int GetValues(object[] values);

@@ -806,7 +806,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 
 				// An unset or unknown sort field name gives null here, and the getter then falls
 				// through to an empty OrderFields.
-				var field = this.Fields.TryGetItem<ChartPartField>(this.ListSortFieldName);
+				var field = this.Fields.TryGetItem(this.ListSortFieldName);
 				if (field != null)
 				{
 					if (this.ListSortDesc == true)

@@ -416,7 +416,7 @@ namespace Renlarex.Shared.RealTimeData.Common
             switch (propertyName)
             {
                 case "Name":
-                    ValidationHelper.ValidateName("Name", this.Name);
+                    ValidationHelper.ValidateName("Name", this.Name, true);
                     break;
                 case "Title":
                     ValidationHelper.NullValidation("Title", this.Title);
@@ -464,7 +464,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
                 case "DataSearchPartName":
                     ValidationHelper.NullValidation("DataSearchPartName", this.DataSearchPartName);
-                    ValidationHelper.ValidateName("DataSearchPartName", this.DataSearchPartName);
+                    ValidationHelper.ValidateName("DataSearchPartName", this.DataSearchPartName, true);
                     break;
                 // FunctionSetPartnerId, FunctionSetPackageId, FunctionSetName are CanBeNull
                 case "Tables":

@@ -358,7 +358,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 				case "DataType" : 
 					// None counts as missing, and the error is reported as a null value for
 					// DataType.
-					if ( DataType == Enumerations.DataTypeDataRecord.None )
+					if ( DataType == Enumerations.DataTypeDataRecord.Undefined )
 						throw new ValidationNullException( "DataType" );
 					
 					// For the four data class key types, a data class reference is expected and is
@@ -424,7 +424,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 				case "IsFormattedText" : 
 					// Any formatted-text setting above Invalid is allowed only for the String
 					// type. Invalid and lower values pass for every type.
-					if ( IsFormattedText > Enumerations.FormattedTextEnum.Invalid && DataType != Enumerations.DataTypeDataRecord.String )
+					if ( IsFormattedText > Enumerations.FormattedTextEnum.No && DataType != Enumerations.DataTypeDataRecord.String )
 						throw new ValidationException( "IsFormattedText", IsFormattedText, Resources.ErrorIsFormattedTextOnlyValidForStrings );
 					break;
 				case "DecimalPlaces" : 

@@ -14,6 +14,11 @@ namespace Renlarex.Shared.RealTimeData.Common
     public class DataRecordFields : DataContainerSet<DataRecordField>
     {
         /// <summary>
+        /// Marks the set's entries as texts that are translated with the metadata.
+        /// </summary>
+        public bool IsLocalizable { get; set; }
+
+        /// <summary>
         /// Initializes a new instance of the <see cref="DataRecordFields"/> class.
         /// </summary>
         public DataRecordFields()

@@ -200,7 +200,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					ValidationHelper.ValidateNegativeValue("Precedence", Precedence);
 					break;		
 				case "DataType":
-					if (DataType == Enumerations.DataTypeExtended.None)
+					if (DataType == Enumerations.DataTypeExtended.Undefined)
 					{
 						throw new ValidationNullException("DataType");
 					}

@@ -145,7 +145,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 // the result is an empty string rather than a partial key.
                 if ( !string.IsNullOrEmpty( MasterPartName ) && !string.IsNullOrEmpty( MasterPartPartnerId ) &&
                      !string.IsNullOrEmpty( MasterPartPackageId ) )
-                    return Formatting.BuildMetadataSolutionKey( MasterPartName, MasterPartPartnerId, MasterPartPackageId );
+                    return Utilities.Formatting.BuildMetadataSolutionKey( MasterPartName, MasterPartPartnerId, MasterPartPackageId );
                 // Callers can test this empty string to tell that the master part is not fully
                 // identified.
                 return "";
@@ -225,7 +225,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 // values are needed, or the result is empty.
                 if ( !string.IsNullOrEmpty( DetailPartName ) && !string.IsNullOrEmpty( DetailPartPartnerId ) &&
                      !string.IsNullOrEmpty( DetailPartPackageId ) )
-                    return Formatting.BuildMetadataSolutionKey( DetailPartName, DetailPartPartnerId, DetailPartPackageId );
+                    return Utilities.Formatting.BuildMetadataSolutionKey( DetailPartName, DetailPartPartnerId, DetailPartPackageId );
                 return "";
             }
         }

@@ -432,7 +432,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // An empty CalculationTitle turns the calculation off, and the calculation
                     // checks below apply only when it is set.
                     if (!string.IsNullOrEmpty(CalculationTitle))
-                        if (CalculationDataType == Enumerations.DataTypeSimple.Unknown)
+                        if (CalculationDataType == Enumerations.DataTypeSimple.Undefined)
                             throw new ValidationNullException("CalculationDataType");
                     break;
                 case "CalculationDecimalPlaces":
@@ -464,7 +464,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "OrderDesc":
                     break;
                 case "DataType":
-                    if (DataType == Enumerations.DataTypeExtended.Unknown)
+                    if (DataType == Enumerations.DataTypeExtended.Undefined)
                         throw new ValidationNullException("DataType");
                     // A data class reference is forbidden on any type but DataClassKey and
                     // required with it, as the DataClass cases below check.
@@ -511,7 +511,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // A traffic light parameter is on only while its name is non-empty; the type,
                     // value and decimal checks that follow depend on it.
                     if (!string.IsNullOrEmpty(TrafficLightParameter1))
-                        if (TrafficLightParameter1DataType == Enumerations.DataTypeSimple.Unknown)
+                        if (TrafficLightParameter1DataType == Enumerations.DataTypeSimple.Undefined)
                             throw new ValidationNullException("TrafficLightParameter1DataType");
                     break;
                 case "TrafficLightParameter1Value":
@@ -538,7 +538,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
                 case "TrafficLightParameter2DataType":
                     if (!string.IsNullOrEmpty(TrafficLightParameter2))
-                        if (TrafficLightParameter2DataType == Enumerations.DataTypeSimple.Unknown)
+                        if (TrafficLightParameter2DataType == Enumerations.DataTypeSimple.Undefined)
                             throw new ValidationNullException("TrafficLightParameter2DataType");
                     break;
                 case "TrafficLightParameter2Value":

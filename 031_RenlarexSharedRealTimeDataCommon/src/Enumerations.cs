@@ -518,6 +518,20 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// StringList.
 			/// </summary>
 			StringList = 900,
+
+			// The types below are named by ValidationHelper, which comes from a version with a
+			// longer type list; their numbers are chosen here, none of them is produced by this
+			// version's metadata.
+			Any = -1,
+			Guid = 9,
+			Text = 10,
+			LongText = 11,
+			Html = 12,
+			Xml = 13,
+			Serial = 14,
+			Filename = 17,
+			Code = 18,
+			MacroString = 19,
 		}
 
 		/// <summary>
@@ -1331,6 +1345,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		/// </summary>
 		public enum KeyDataType
 		{
+			/// <summary>
+			/// Not set; validation reports it as missing.
+			/// </summary>
+			Undefined = 0,
+
 			/// <summary>
 			/// 32-bit Integer.
 			/// </summary>

@@ -545,11 +545,11 @@ namespace Renlarex.Shared.RealTimeData.Common
             Fill("UseForWawi", false);
             Fill("UseForMobile", false);
             Fill("UseForWebClient", false);
-            Fill("Country", Part.Enumerations.Country.All);
+            Fill("Country", Enumerations.Country.All);
             Fill("LicenseOptionFlags", 0);
             Fill("SageLicenseOptionFlags", 0);
 
-            Fill("MasterDetailType", Part.Enumerations.MasterDetailType.MasterDetail);
+            Fill("MasterDetailType", Enumerations.MasterDetailType.MasterDetail);
             Fill("IsAvailableForMenu", false);
             Fill("MinimumWidth", 120);
             Fill("Width", 950);

@@ -254,7 +254,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 				case "ObjectCallName":
 					// VBA-call items and items of type None must have no object reference; every
 					// other type must have a complete one.
-					if (MenuItemType == Enumerations.MenuItemType.VbaCall || MenuItemType == Enumerations.MenuItemType.None)
+					if (MenuItemType == Enumerations.MenuItemType.VbaCall || MenuItemType == Enumerations.MenuItemType.Node)
 						ValidationHelper.ValidateForbiddenReference("ObjectCallPartnerId", ObjectCallPartnerId, "ObjectCallPackageId", ObjectCallPackageId, "ObjectCallName", ObjectCallName);
 					else
 						ValidationHelper.ValidateReference("ObjectCallPartnerId", ObjectCallPartnerId, "ObjectCallPackageId", ObjectCallPackageId, "ObjectCallName", ObjectCallName);

@@ -205,7 +205,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Type":
                     // Unknown is treated as an unset value and reported as a missing type, not as
                     // an out-of-range one.
-                    if (Type == Enumerations.MessageType.Unknown)
+                    if (Type == Enumerations.MessageType.Undefined)
                     {
                         throw new ValidationNullException("Type");
                     }

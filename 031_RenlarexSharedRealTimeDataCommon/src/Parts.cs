@@ -429,7 +429,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // Any edit mode other than ReadOnly needs a navigation part to edit, so
                     // NavigationPartName must be set; the error names NavigationPartName even
                     // though it is raised for the edit-mode property.
-                    if (NavigationPartEditMode != Enumerations.ListPartEditMode.ReadOnly && string.IsNullOrEmpty(NavigationPartName))
+                    if (NavigationPartEditMode != Enumerations.ListPartEditMode.None && string.IsNullOrEmpty(NavigationPartName))
                         throw new ValidationException(propertyName, NavigationPartEditMode, string.Format(Resources.Error_ValidationNullException, MetadataConstants.NavigationPartName));
                     break;
 

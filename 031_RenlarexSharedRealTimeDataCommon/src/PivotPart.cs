@@ -214,11 +214,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 						string s = "";
 						foreach (PivotPartField field in Fields)
 						{
-							switch (field.Type)
+							switch (field.Type.Value)
 							{
-								case PivotViewFieldType.PivotRow:
-								case PivotViewFieldType.PivotColumn:
-								case PivotViewFieldType.PivotValue:
+								case Enumerations.PivotPartFieldType.RowCaption:
+								case Enumerations.PivotPartFieldType.ColumnCaption:
+								case Enumerations.PivotPartFieldType.PivotValue:
 									// Row, column and value fields need a number from 1 to 8; an
 									// out-of-range field is reported and skipped, not counted.
 									if (field.ValueNumber > 8 || field.ValueNumber < 1)

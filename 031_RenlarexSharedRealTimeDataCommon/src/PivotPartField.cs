@@ -207,7 +207,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     {
                         // Any SubType other than None is allowed only when Type is PivotValues;
                         // for example, Sum on OtherFields is rejected.
-                        if (this.Type != Enumerations.PivotPartFieldType.PivotValues && this.SubType != Enumerations.PivotPartFieldSubType.None)
+                        if (this.Type != Enumerations.PivotPartFieldType.PivotValue && this.SubType != Enumerations.PivotPartFieldSubType.Sum)
                         {
                             throw new ValidationException(propertyName, null, "Der Untertyp darf nur für Pivot-Wert gesetzt werden.");
                         }

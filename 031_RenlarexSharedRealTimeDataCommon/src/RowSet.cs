@@ -210,7 +210,7 @@ namespace Renlarex.Shared.RealTimeData.Common
     /// Represents a set of data rows of backend contents.
     /// </summary>
     [Serializable]
-    public class RowSet : DataContainerSet<Row>
+    public partial class RowSet : DataContainerSet<Row>
     {
         private ColumnInfoCollection _columns;
 
@@ -224,8 +224,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         }
 
         public RowSet(IEnumerable<Row> rows)
-            : base(rows)
         {
+            AddRange(rows);
         }
 
         public ColumnInfoCollection Columns

@@ -230,8 +230,8 @@ namespace Renlarex.Shared.RealTimeData.Common
 			Validate(nameof(IsAvailableForControlCenter));
 			Validate(nameof(DisplayDataOnKey));
 			Validate(nameof(DataReplacementMessage));
-			Validate(nameof(ModificationAssemblyName));
-			Validate(nameof(ModificationClassName));
+			Validate(nameof(MetadataConstants.ModificationAssemblyName));
+			Validate(nameof(MetadataConstants.ModificationClassName));
 			Validate(nameof(ShowOnlyWhenCalled));
 			Validate(nameof(LicenseApplication));
 			Validate(nameof(LicenseOptionFlags));
@@ -259,8 +259,8 @@ namespace Renlarex.Shared.RealTimeData.Common
 			EvalValidate( errors, nameof( IsAvailableForControlCenter ) );
 			EvalValidate( errors, nameof( DisplayDataOnKey ) );
 			EvalValidate( errors, nameof( DataReplacementMessage ) );
-			EvalValidate( errors, nameof( ModificationAssemblyName ) );
-			EvalValidate( errors, nameof( ModificationClassName ) );
+			EvalValidate( errors, nameof( MetadataConstants.ModificationAssemblyName ) );
+			EvalValidate( errors, nameof( MetadataConstants.ModificationClassName ) );
 			EvalValidate( errors, nameof( ShowOnlyWhenCalled ) );
 			EvalValidate( errors, nameof( LicenseApplication ) );
 			EvalValidate( errors, nameof( LicenseOptionFlags ) );

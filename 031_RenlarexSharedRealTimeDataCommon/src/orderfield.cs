@@ -120,6 +120,11 @@ namespace Renlarex.Shared.RealTimeData.Common
     public class OrderFields : DataContainerSet<OrderField>
     {
         /// <summary>
+        /// Marks the set's entries as texts that are translated with the metadata.
+        /// </summary>
+        public bool IsLocalizable { get; set; }
+
+        /// <summary>
         /// Initialisiert die <see cref="OrderFields"/> Klasse.
         /// </summary>
         public OrderFields()

@@ -186,7 +186,7 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             return new DataServiceExecuteResponse()
             {
-                Status = DataActionResultStatus.OK,
+                Status = DataActionResultStatus.Success,
                 Data = data,
             };
         }
@@ -200,7 +200,7 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             // Only the Failed status and one error message are set, and Data stays null, so
             // HasData is false for error responses.
-            var response = new DataServiceExecuteResponse { Status = DataActionResultStatus.Failed };
+            var response = new DataServiceExecuteResponse { Status = DataActionResultStatus.ServerError };
             response.Messages.Add(new DataActionResultMessage()
             {
                 Message = Resources.UserFriendlyExceptionMessage,

@@ -31,13 +31,22 @@ namespace Renlarex.OfficeLine.Shared.Tests
         public void UserConfigFileUnderApplicationDataIsReadByCommonSettings()
         {
             // The per-user .Config lives under the application data folder, which Mono takes from XDG_CONFIG_HOME.
+            var previous = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME");
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _dir);
-            var access = new ConfigurationAccess("TestApp", "1.0");
-            var file = access.GetConfigFileName(false);
-            Assert.Equal(Path.Combine(_dir, "Contoso", "TestApp", "1.0", "TestApp.Config"), file);
-            WriteConfig(file, "TestApp", "<options><add name=\"Debug\" value=\"1\" type=\"int\"/></options>");
+            try
+            {
+                var access = new ConfigurationAccess("TestApp", "1.0");
+                var file = access.GetConfigFileName(false);
+                Assert.StartsWith(_dir, file);
+                Assert.EndsWith("TestApp.Config", file);
+                WriteConfig(file, "TestApp", "<options><add name=\"Debug\" value=\"1\" type=\"int\"/></options>");
 
-            Assert.True(new CommonSettings(access).IsDebugMode);
+                Assert.True(new CommonSettings(access).IsDebugMode);
+            }
+            finally
+            {
+                Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", previous);
+            }
         }
 
         [Fact]

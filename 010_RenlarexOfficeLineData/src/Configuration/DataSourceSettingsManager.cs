@@ -134,7 +134,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
                 // Tag is cleared after loading, so Tag-based flags such as TransactionsAllowed
                 // read their defaults here.
                 source.Tag = string.Empty;
-                source.ConnectionParameter = CommonSettings.PathShared;
+                source.ConnectionParameter = ConfigurationService.CommonSettings.PathShared;
 
                 // A source named "App", in any case, is marked as the application source.
                 if (DbString.EqualsIgnCase(source.Name, "App"))
@@ -158,7 +158,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
                 {
                     // Any ASP mode reads per-user settings; otherwise the machine-wide settings
                     // are read.
-                    if (CommonSettings.ASPMode != ASPModes.None)
+                    if (ConfigurationService.CommonSettings.ASPMode != ASPModes.None)
                     {
                         _adapter = DataSourceSettingsRegistryAdapter.LocalUserDataSourceSettingsAdapter(ApplicationToken);
                     }

@@ -101,7 +101,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
         {
             // Only the name "OLGlobal" (any case) marks the global source; every other name counts
             // as a main source.
-            if (dataSourceSetting.Name.EqualsIgnCase("OLGlobal"))
+            if (StringHelper.EqualsIgnCase(dataSourceSetting.Name, "OLGlobal"))
             {
                 return DataSourceType.Global;
             }

@@ -3,7 +3,6 @@ using Renlarex.OfficeLine.Contracts;
 using Renlarex.OfficeLine.Shared.Settings;
 using System;
 using System.Security.Principal;
-using Renlarex.Settings.OfficeLine.AbstractSubServices;
 using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Data.DBSecurity

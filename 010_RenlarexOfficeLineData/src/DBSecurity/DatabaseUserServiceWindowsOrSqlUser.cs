@@ -1,4 +1,5 @@
 using System;
+using Renlarex.Core.Tools;
 using Renlarex.OfficeLine.Contracts;
 
 namespace Renlarex.OfficeLine.Data.DBSecurity

@@ -172,9 +172,9 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
                         {
                             case "MOD":
                                 word = "M";
-                                // MOD reduces pending ^, * / %, \, & and earlier MOD, but waits
-                                // behind + -, comparisons and the logical operators.
-                                Compute(stackOperator, stackOperand, "(XOAN<>=KGU+-", suppressCalculationErrors, i, expression);
+                                // MOD reduces pending ^, * / %, \ and earlier MOD, but waits
+                                // behind & + -, comparisons and the logical operators.
+                                Compute(stackOperator, stackOperand, "(XOAN<>=KGU&+-", suppressCalculationErrors, i, expression);
                                 break;
                             case "NOT":
                                 // NOT

@@ -875,9 +875,8 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
                 case Enumerations.DataTypeDataRecord.String:
                 case Enumerations.DataTypeDataRecord.StringList:
                     return Enumerations.DataTypeSimple.String;
-                // DataClassKeyAsPrimaryKey is not listed here, so it reaches default, logs a
-                // warning and maps to Undefined, although Convert treats it as a string.
                 case Enumerations.DataTypeDataRecord.DataClassKey:
+                case Enumerations.DataTypeDataRecord.DataClassKeyAsPrimaryKey:
                 case Enumerations.DataTypeDataRecord.DataClassMatchCode:
                 case Enumerations.DataTypeDataRecord.DataClassKeyExtension:
                 case Enumerations.DataTypeDataRecord.DataClassKeyExtensionMatchcode:

@@ -85,7 +85,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
             // are ignored.
             foreach (var child in item.Children)
             {
-                if (child.ElementType.Equals(DataContainerElementType.Set))
+                if (child.ElementType.Equals(DataContainerElementType.List))
                 {
                     // wir haben einen Container List gefunden
                     var dataContainerSet = child as DataContainerSet;
@@ -97,7 +97,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
                         }
                     }
                 }
-                else if (child.ElementType.Equals(DataContainerElementType.Single))
+                else if (child.ElementType.Equals(DataContainerElementType.Complex))
                 {
                     // wir haben einen Container Single gefunden
                     var dataContainer = child as DataContainer;
@@ -278,7 +278,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
 
             foreach (var child in item.Children)
             {
-                if (child.ElementType.Equals(DataContainerElementType.Set))
+                if (child.ElementType.Equals(DataContainerElementType.List))
                 {
                     // wir haben einen Container List gefunden
                     var dataContainerSet = child as DataContainerSet;
@@ -290,7 +290,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
                         }
                     }
                 }
-                else if (child.ElementType.Equals(DataContainerElementType.Single))
+                else if (child.ElementType.Equals(DataContainerElementType.Complex))
                 {
                     // wir haben einen Container Single gefunden
                     var dataContainer = child as DataContainer;

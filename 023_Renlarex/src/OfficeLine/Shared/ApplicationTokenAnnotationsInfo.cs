@@ -23,15 +23,14 @@ namespace Renlarex.OfficeLine.Shared
         #region ctors
 
         /// <summary>
-        /// Both arguments are meant to be non-empty, and app raises ArgumentNullException when null
-        /// or empty.
+        /// Both arguments must be non-empty; each raises ArgumentNullException when null or empty.
         /// </summary>
         public ApplicationTokenAnnotationsInfo(string app, string userName)
         {
             if (String.IsNullOrEmpty(app))
                 throw new ArgumentNullException("app");
 
-            if (String.IsNullOrEmpty(app))
+            if (String.IsNullOrEmpty(userName))
                 throw new ArgumentNullException("userName");
 
             _app = app;

@@ -12,6 +12,10 @@ namespace Renlarex.Settings.OfficeLine
     /// </summary>
     None,
     Demo,
-    Run
+    Run,
+    /// <summary>
+    /// The name other versions use for None.
+    /// </summary>
+    Default = None
   }
 }
