@@ -33,6 +33,7 @@ Public NotInheritable Class Konstanten
 #Region "Sub-Enums"
     Public Enum RessourcenListeTypKapazitaetsstellenArten As Short
         NichtDefiniert = 0
+        keine = NichtDefiniert
         Arbeitsplatz = 1
         Kapazitaetsgruppe = 2
         Mitarbeiter = 3

@@ -1185,6 +1185,7 @@ Public Class RessourcenPosition
 
                 Case "AG"
                     SetRessourceArbeitsgang(ressourceNummer)
+                    returnValue = True
                 Case "WZ"
                     returnValue = SetRessourceWerkzeug(ressourceNummer)
 

@@ -18,5 +18,10 @@ namespace Renlarex.OfficeLine.Data
         NotLike = 8,
         Between = 9,
         NotBetween = 10,
+
+        // Names of another version:
+        Unknown = 0,
+        Unequal = NotEquals,
+        LessOrEqualsThan = LessOrEqals,
     }
 }

@@ -7,6 +7,11 @@ namespace Renlarex.OfficeLine.Data
     {
         None = 0,
         FieldLevel,
-        RowLevel
+        RowLevel,
+
+        /// <summary>
+        /// Name of another version for <see cref="None"/>.
+        /// </summary>
+        FreeLocking = None
     }
 }

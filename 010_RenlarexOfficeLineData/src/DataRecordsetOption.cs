@@ -6,6 +6,11 @@ namespace Renlarex.OfficeLine.Data
     public enum DataRecordsetOption
     {
         None = 0,
-        UseServer
+        UseServer,
+
+        /// <summary>
+        /// Name of another version for <see cref="None"/>: a client-side cursor.
+        /// </summary>
+        UseClient = None
     }
 }

@@ -10,6 +10,12 @@ namespace Renlarex.OfficeLine.Data
     {
         None = 0,
         IgnoreUserDefinedFields = 1,
-        AllowEmptyStrings = 2
+        AllowEmptyStrings = 2,
+
+        /// <summary>
+        /// Name of another version; this version never copies auto-increment columns and does
+        /// not act on it.
+        /// </summary>
+        KeepAutoIncrement = 4
     }
 }

@@ -11,5 +11,11 @@ namespace Renlarex.OfficeLine.Data
         None = 0,
         EmptyStringsAllowed = 1,
         NoQueryFilterRequired = 2,
+
+        /// <summary>
+        /// Name of another version; this version sends no default parameter values and does not
+        /// act on it.
+        /// </summary>
+        NoDefaultValues = 4,
     }
 }

@@ -12,5 +12,6 @@ namespace Renlarex.OfficeLine.Data
         /// Name of another version for <see cref="StoredProc"/>.
         /// </summary>
         Stp = StoredProc,
+        StoredProcedure = StoredProc,
     }
 }

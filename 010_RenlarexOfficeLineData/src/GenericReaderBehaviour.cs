@@ -14,6 +14,13 @@ namespace Renlarex.OfficeLine.Data
         EnforceConnectedReader = 2,
         PreferConnectedReader = 4,
         ReadAllExpected = 8,
-        SingleResult = 16
+        SingleResult = 16,
+
+        // Names of another version. Connected is the connected reader; this version does not act
+        // on the others.
+        Connected = EnforceConnectedReader,
+        CloseConnection = 32,
+        NoLock = 64,
+        SingleRecord = 128
     }
 }

@@ -34,9 +34,6 @@ namespace Renlarex.OfficeLine.Data
         public bool GetDBBoolean(int i) => ToBoolean(GetValue(i));
         public bool GetDBBoolean(string name) => ToBoolean(GetValue(name));
 
-        public byte GetByte(int i) => GetByte(GetValue(i), 0);
-        public byte GetByte(string name) => GetByte(GetValue(name), 0);
-
         public short GetInt16(int i) => GetNullableInt16(i).GetValueOrDefault();
         public short GetInt16(string name) => GetNullableInt16(name).GetValueOrDefault();
         public short? GetNullableInt16(int i) => ToNullableInt16(GetValue(i));
@@ -46,9 +43,6 @@ namespace Renlarex.OfficeLine.Data
         public int GetInt32(string name) => GetNullableInt32(name).GetValueOrDefault();
         public int? GetNullableInt32(int i) => ToNullableInt32(GetValue(i));
         public int? GetNullableInt32(string name) => ToNullableInt32(GetValue(name));
-
-        public long GetInt64(int i) => IsNull(GetValue(i)) ? 0L : Convert.ToInt64(GetValue(i), CultureInfo.InvariantCulture);
-        public long GetInt64(string name) => IsNull(GetValue(name)) ? 0L : Convert.ToInt64(GetValue(name), CultureInfo.InvariantCulture);
 
         public decimal GetDecimal(int i) => GetNullableDecimal(i).GetValueOrDefault();
         public decimal GetDecimal(string name) => GetNullableDecimal(name).GetValueOrDefault();
@@ -66,17 +60,12 @@ namespace Renlarex.OfficeLine.Data
         public DateTime? GetNullableDateTime(int i) => ToNullableDateTime(GetValue(i));
         public DateTime? GetNullableDateTime(string name) => ToNullableDateTime(GetValue(name));
 
-        public Guid GetGuid(int i) => ToGuid(GetValue(i));
-        public Guid GetGuid(string name) => ToGuid(GetValue(name));
-
         public virtual byte[] GetBytes(int i) => GetValue(i) as byte[] ?? new byte[0];
         public virtual byte[] GetBytes(string name) => GetValue(name) as byte[] ?? new byte[0];
 
         #region Conversions
 
         private static bool IsNull(object value) => value == null || value == DBNull.Value;
-
-        private static byte GetByte(object value, byte defaultValue) => IsNull(value) ? defaultValue : Convert.ToByte(value, CultureInfo.InvariantCulture);
 
         private static string ToNullableString(object value) => IsNull(value) ? null : Convert.ToString(value, CultureInfo.InvariantCulture);
 
@@ -94,13 +83,6 @@ namespace Renlarex.OfficeLine.Data
         private static decimal? ToNullableDecimal(object value) => IsNull(value) ? (decimal?)null : Convert.ToDecimal(value, CultureInfo.InvariantCulture);
 
         private static DateTime? ToNullableDateTime(object value) => IsNull(value) ? (DateTime?)null : Convert.ToDateTime(value, CultureInfo.InvariantCulture);
-
-        private static Guid ToGuid(object value)
-        {
-            if (IsNull(value)) return Guid.Empty;
-            if (value is Guid) return (Guid)value;
-            return new Guid(Convert.ToString(value, CultureInfo.InvariantCulture));
-        }
 
         #endregion
     }

@@ -25,8 +25,6 @@ namespace Renlarex.OfficeLine.Data
         bool GetBoolean(string name);
         bool GetDBBoolean(int i);
         bool GetDBBoolean(string name);
-        byte GetByte(int i);
-        byte GetByte(string name);
         short GetInt16(int i);
         short GetInt16(string name);
         short? GetNullableInt16(int i);
@@ -35,8 +33,6 @@ namespace Renlarex.OfficeLine.Data
         int GetInt32(string name);
         int? GetNullableInt32(int i);
         int? GetNullableInt32(string name);
-        long GetInt64(int i);
-        long GetInt64(string name);
         decimal GetDecimal(int i);
         decimal GetDecimal(string name);
         decimal? GetNullableDecimal(int i);
@@ -49,8 +45,6 @@ namespace Renlarex.OfficeLine.Data
         DateTime GetDateTime(string name);
         DateTime? GetNullableDateTime(int i);
         DateTime? GetNullableDateTime(string name);
-        Guid GetGuid(int i);
-        Guid GetGuid(string name);
         byte[] GetBytes(int i);
         byte[] GetBytes(string name);
     }

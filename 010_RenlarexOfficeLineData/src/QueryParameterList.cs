@@ -140,11 +140,13 @@ namespace Renlarex.OfficeLine.Data
         /// <param name="fieldName">The name of the clause parameter.</param>
         /// <param name="value">The value of the clause parameter.</param>
         /// <param name="comparisonType">The type of comparison for the clause.</param>
-        public void AddClauseParameter(string fieldName, object value, ClauseParameterComparisonType comparisonType)
+        /// <returns>This list, so that further parameters can be chained.</returns>
+        public QueryParameterList AddClauseParameter(string fieldName, object value, ClauseParameterComparisonType comparisonType)
         {
             AddClauseParameter(
                 new ClauseParameter(fieldName, value, comparisonType)
             );
+            return this;
         }
 
         /// <summary>
@@ -152,11 +154,13 @@ namespace Renlarex.OfficeLine.Data
         /// </summary>
         /// <param name="fieldNameForEquals">The name of the clause parameter.</param>
         /// <param name="value">The value of the clause parameter.</param>
-        public void AddClauseParameter(string fieldNameForEquals, object value)
+        /// <returns>This list, so that further parameters can be chained.</returns>
+        public QueryParameterList AddClauseParameter(string fieldNameForEquals, object value)
         {
             AddClauseParameter(
                 new ClauseParameter(fieldNameForEquals, value, ClauseParameterComparisonType.Equals)
             );
+            return this;
         }
 
         /// <summary>

@@ -7,6 +7,13 @@ namespace Renlarex.OfficeLine.Data
     {
         None = 0,
         AdoNet,
-        AdoCom
+        AdoCom,
+
+        // Names of another version:
+        Idle = None,
+        /// <summary>
+        /// A transaction is open on a .NET connection.
+        /// </summary>
+        Active2ndNet = AdoNet
     }
 }

@@ -112,10 +112,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       string zaehler,
       bool uncommittedSnapshot)
     {
-      return IVZaehlergruppenHistorieItem.Fetch(adapter, new QueryParameterList()
+      QueryParameterList parameters = new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      }.AddClauseParameter("ZaehllisteID", (object) zaehllisteID).AddClauseParameter("Mandant", (object) mandant).AddClauseParameter("Zaehler", (object) zaehler));
+      };
+      parameters.AddClauseParameter("ZaehllisteID", (object) zaehllisteID);
+      parameters.AddClauseParameter("Mandant", (object) mandant);
+      parameters.AddClauseParameter("Zaehler", (object) zaehler);
+      return IVZaehlergruppenHistorieItem.Fetch(adapter, parameters);
     }
 
     public static IVZaehlergruppenHistorieItem Fetch(

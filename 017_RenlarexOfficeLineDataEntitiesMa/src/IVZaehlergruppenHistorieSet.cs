@@ -30,10 +30,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       bool uncommittedSnapshot)
     {
-      return IVZaehlergruppenHistorieSet.Fetch(adapter, new QueryParameterList()
+      QueryParameterList parameters = new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      }.AddClauseParameter("Mandant", (object) mandant));
+      };
+      parameters.AddClauseParameter("Mandant", (object) mandant);
+      return IVZaehlergruppenHistorieSet.Fetch(adapter, parameters);
     }
 
     public static IVZaehlergruppenHistorieSet Fetch(
@@ -52,7 +54,11 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       string zaehler)
     {
-      return this.FindFirst(new PredicatePropertyCollection().AddEquals("ZaehllisteID", (object) zaehllisteID).AddEquals("Mandant", (object) mandant).AddEquals("Zaehler", (object) zaehler));
+      PredicatePropertyCollection properties = new PredicatePropertyCollection();
+      properties.AddEquals("ZaehllisteID", (object) zaehllisteID);
+      properties.AddEquals("Mandant", (object) mandant);
+      properties.AddEquals("Zaehler", (object) zaehler);
+      return this.FindFirst(properties);
     }
   }
 }

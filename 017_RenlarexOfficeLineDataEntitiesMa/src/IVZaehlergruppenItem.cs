@@ -88,10 +88,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       string zaehler,
       bool uncommittedSnapshot)
     {
-      return IVZaehlergruppenItem.Fetch(adapter, new QueryParameterList()
+      QueryParameterList parameters = new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      }.AddClauseParameter("ZaehllisteID", (object) zaehllisteID).AddClauseParameter("Mandant", (object) mandant).AddClauseParameter("Zaehler", (object) zaehler));
+      };
+      parameters.AddClauseParameter("ZaehllisteID", (object) zaehllisteID);
+      parameters.AddClauseParameter("Mandant", (object) mandant);
+      parameters.AddClauseParameter("Zaehler", (object) zaehler);
+      return IVZaehlergruppenItem.Fetch(adapter, parameters);
     }
 
     public static IVZaehlergruppenItem Fetch(

@@ -25,10 +25,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       bool uncommittedSnapshot)
     {
-      return IVZaehlergruppenSet.Fetch(adapter, new QueryParameterList()
+      QueryParameterList parameters = new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      }.AddClauseParameter("Mandant", (object) mandant));
+      };
+      parameters.AddClauseParameter("Mandant", (object) mandant);
+      return IVZaehlergruppenSet.Fetch(adapter, parameters);
     }
 
     public static IVZaehlergruppenSet Fetch(
@@ -41,6 +43,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// <summary>
     /// Matches within the loaded items only; returns the first hit on all three key fields.
     /// </summary>
-    public IVZaehlergruppenItem FindItem(int zaehllisteID, short mandant, string zaehler) => this.FindFirst(new PredicatePropertyCollection().AddEquals("ZaehllisteID", (object) zaehllisteID).AddEquals("Mandant", (object) mandant).AddEquals("Zaehler", (object) zaehler));
+    public IVZaehlergruppenItem FindItem(int zaehllisteID, short mandant, string zaehler)
+    {
+      PredicatePropertyCollection properties = new PredicatePropertyCollection();
+      properties.AddEquals("ZaehllisteID", (object) zaehllisteID);
+      properties.AddEquals("Mandant", (object) mandant);
+      properties.AddEquals("Zaehler", (object) zaehler);
+      return this.FindFirst(properties);
+    }
   }
 }

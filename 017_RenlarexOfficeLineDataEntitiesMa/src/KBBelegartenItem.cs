@@ -194,10 +194,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
       short mandant,
       bool uncommittedSnapshot)
     {
-      return KBBelegartenItem.Fetch(adapter, new QueryParameterList()
+      QueryParameterList parameters = new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      }.AddClauseParameter("Belegart", (object) belegart).AddClauseParameter("Mandant", (object) mandant));
+      };
+      parameters.AddClauseParameter("Belegart", (object) belegart);
+      parameters.AddClauseParameter("Mandant", (object) mandant);
+      return KBBelegartenItem.Fetch(adapter, parameters);
     }
 
     public static KBBelegartenItem Fetch(

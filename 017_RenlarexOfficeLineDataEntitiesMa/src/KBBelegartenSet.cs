@@ -25,10 +25,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       bool uncommittedSnapshot)
     {
-      return KBBelegartenSet.Fetch(adapter, new QueryParameterList()
+      QueryParameterList parameters = new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      }.AddClauseParameter("Mandant", (object) mandant));
+      };
+      parameters.AddClauseParameter("Mandant", (object) mandant);
+      return KBBelegartenSet.Fetch(adapter, parameters);
     }
 
     public static KBBelegartenSet Fetch(
@@ -41,6 +43,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// <summary>
     /// Searches loaded items only; returns the first match on type code and company.
     /// </summary>
-    public KBBelegartenItem FindItem(string belegart, short mandant) => this.FindFirst(new PredicatePropertyCollection().AddEquals("Belegart", (object) belegart).AddEquals("Mandant", (object) mandant));
+    public KBBelegartenItem FindItem(string belegart, short mandant)
+    {
+      PredicatePropertyCollection properties = new PredicatePropertyCollection();
+      properties.AddEquals("Belegart", (object) belegart);
+      properties.AddEquals("Mandant", (object) mandant);
+      return this.FindFirst(properties);
+    }
   }
 }

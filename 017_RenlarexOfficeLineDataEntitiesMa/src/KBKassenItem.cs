@@ -206,10 +206,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       bool uncommittedSnapshot)
     {
-      return KBKassenItem.Fetch(adapter, new QueryParameterList()
+      QueryParameterList parameters = new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      }.AddClauseParameter("Kasse", (object) kasse).AddClauseParameter("Mandant", (object) mandant));
+      };
+      parameters.AddClauseParameter("Kasse", (object) kasse);
+      parameters.AddClauseParameter("Mandant", (object) mandant);
+      return KBKassenItem.Fetch(adapter, parameters);
     }
 
     public static KBKassenItem Fetch(

@@ -22,10 +22,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// </summary>
     public static KBKassenSet Fetch(IEntityAdapter adapter, short mandant, bool uncommittedSnapshot)
     {
-      return KBKassenSet.Fetch(adapter, new QueryParameterList()
+      QueryParameterList parameters = new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      }.AddClauseParameter("Mandant", (object) mandant));
+      };
+      parameters.AddClauseParameter("Mandant", (object) mandant);
+      return KBKassenSet.Fetch(adapter, parameters);
     }
 
     public static KBKassenSet Fetch(
@@ -38,6 +40,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// <summary>
     /// Searches loaded items only; returns the first match on register code and company.
     /// </summary>
-    public KBKassenItem FindItem(string kasse, short mandant) => this.FindFirst(new PredicatePropertyCollection().AddEquals("Kasse", (object) kasse).AddEquals("Mandant", (object) mandant));
+    public KBKassenItem FindItem(string kasse, short mandant)
+    {
+      PredicatePropertyCollection properties = new PredicatePropertyCollection();
+      properties.AddEquals("Kasse", (object) kasse);
+      properties.AddEquals("Mandant", (object) mandant);
+      return this.FindFirst(properties);
+    }
   }
 }

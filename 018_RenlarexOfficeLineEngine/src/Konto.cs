@@ -971,7 +971,7 @@ namespace Renlarex.OfficeLine.Engine
             baseCmd.ResetToBookmark("baseClause");
 
             var sb1 = new QueryStringBuilder(_device.QueryParameterFormatter, "SELECT Gruppe FROM KHKGruppen");
-            sb1.AppendAndEqualsClause("Typ", (int)KontoTyp.Buchungskreis);
+            sb1.AppendAndEqualsClause("Typ", (int)KhkGruppen.KhkGruppenTypen.Buchungskreise);
             sb1.AppendAndEqualsClause("Mandant", 0);
             sb1.AppendAndEqualsClause("Tag", "-1");
 
@@ -1239,10 +1239,10 @@ namespace Renlarex.OfficeLine.Engine
                                 Konsolidierung, Memo, DatevKto, DatevAutomatik, UVaKennziffer, Favorit";
 
             var cols1 = string.Format(CultureInfo.InvariantCulture, cols, "SaKto", "Bezeichnung");
-            var aClone = clone.ToSqlString();
+            var aClone = SqlStrings.ToSqlString(clone);
             // The name is this account's name plus the suffix and the code, for example "Erlöse
             // (EC 12)". It is cut to 80 characters before it is quoted.
-            var aBez = (Bezeichnung + " (" + ktoCode + " " + erloescode.ToString(CultureInfo.InvariantCulture) + ")").Left(80).ToSqlString();
+            var aBez = SqlStrings.ToSqlString((Bezeichnung + " (" + ktoCode + " " + erloescode.ToString(CultureInfo.InvariantCulture) + ")").Left(80));
             var cols2 = string.Format(CultureInfo.InvariantCulture, cols, aClone, aBez);
             var sb2 = "INSERT INTO KHKSachkonten (" + cols1 + ") SELECT " + cols2 + " FROM KHKSachkonten";
             var cloneCmd = new QueryStringBuilder(_device.QueryParameterFormatter, sb2);

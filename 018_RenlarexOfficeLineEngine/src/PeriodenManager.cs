@@ -381,7 +381,7 @@ namespace Renlarex.OfficeLine.Engine
 
             // If both ends share the same year caption (case-insensitive), the year is written
             // once: "P1 - P2 Year". Otherwise each end carries its own year.
-            if (periodeItemLwb.BezeichnungJahr.EqualsIgnCase(periodeItemUpb.BezeichnungJahr))
+            if (StringHelper.EqualsIgnCase(periodeItemLwb.BezeichnungJahr, periodeItemUpb.BezeichnungJahr))
                 return string.Format(CultureInfo.InvariantCulture, "{0} - {1} {2}",
                     periodeItemLwb.BezeichnungPeriode, periodeItemUpb.BezeichnungPeriode, periodeItemUpb.BezeichnungJahr);
             else

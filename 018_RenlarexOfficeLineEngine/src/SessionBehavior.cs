@@ -18,6 +18,17 @@ namespace Renlarex.OfficeLine.Engine
         NoLifetimeLocks = 16,
         NoSaip = 32,
         DoNotUseOtherDevices=64,
-        Server=DeviceValidateUser+DeviceLazyLoading+ManagedCodeOnly+NoLifetimeLocks+NoSaip
+        Server=DeviceValidateUser+DeviceLazyLoading+ManagedCodeOnly+NoLifetimeLocks+NoSaip,
+
+        // Names of another version: the device and SAIP bits above under their newer names, and
+        // bits of their own for the other session options.
+        LazyLoading = DeviceLazyLoading,
+        DisableSaipSessions = NoSaip,
+        DisableSemaphores = 128,
+        DisableTanManager = 256,
+        DisableTranslation = 512,
+        NoCheckNumericRange = 1024,
+        ServerConnection = 2048,
+        MissingDataServiceAsWarning = 4096
     }
 }

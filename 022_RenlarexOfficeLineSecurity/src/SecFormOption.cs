@@ -245,13 +245,13 @@ namespace Renlarex.OfficeLine.Security
             foreach (SecUser user in users)
             {
                 // Check user
-                if (BitOperations.IsTrue(GetDeniedRights(UserType.User, user.Name), (int)deniedRightToCheck))
+                if (BitOperations.IsTrue((int)GetDeniedRights(UserType.User, user.Name), (int)deniedRightToCheck))
                 {
                     bolDenied = true;
                     break;
                 }
                 // Check all groups of user
-                else if (user.Groups.Any(group => BitOperations.IsTrue(GetDeniedRights(UserType.Group, group.Name), (int)deniedRightToCheck)))
+                else if (user.Groups.Any(group => BitOperations.IsTrue((int)GetDeniedRights(UserType.Group, group.Name), (int)deniedRightToCheck)))
                 {
                     bolDenied = true;
                 }
@@ -297,7 +297,7 @@ namespace Renlarex.OfficeLine.Security
             // check client
             clientRight = _securityRoot.Clients.ValidateGroup(mandantId, clientRightToCheck, groupName);
             // check for read only
-            if (_securityRoot.Clients.ValidateUser(mandantId, UserRights.Read, groupName) == ClientRights.ReadOnly)
+            if (_securityRoot.Clients.ValidateGroup(mandantId, UserRights.Read, groupName) == ClientRights.ReadOnly)
                 return false;
             // check for unlimited
             if (clientRight == ClientRights.Unlimited)
@@ -310,7 +310,7 @@ namespace Renlarex.OfficeLine.Security
                 return false;
 
             // first check group
-            if (BitOperations.IsTrue(GetDeniedRights(UserType.Group, groupName), (int)deniedRightToCheck))
+            if (BitOperations.IsTrue((int)GetDeniedRights(UserType.Group, groupName), (int)deniedRightToCheck))
                 return true;
 
             // Group inheritance
@@ -318,7 +318,7 @@ namespace Renlarex.OfficeLine.Security
             // A restriction on any group that contains groupName, at any depth, is inherited.
             foreach (var group in _securityRoot.Groups)
             {
-                if (group.IsGroupMemberInGroup(groupName) && BitOperations.IsTrue(GetDeniedRights(UserType.Group, group.Name), (int)deniedRightToCheck))
+                if (group.IsGroupMemberInGroup(groupName) && BitOperations.IsTrue((int)GetDeniedRights(UserType.Group, group.Name), (int)deniedRightToCheck))
                 {
                     bolDenied = true;
                     break;

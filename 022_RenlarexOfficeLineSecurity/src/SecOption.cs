@@ -4,7 +4,7 @@ using System.Text;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Shared;
 using Renlarex.OfficeLine.Shared.Licensing;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Renlarex.Core.Tools;
 
 namespace Renlarex.OfficeLine.Security
@@ -476,7 +476,7 @@ namespace Renlarex.OfficeLine.Security
         /// "USysSecurityRightsFixed" + "09" + "2" + "0" + "0015", i.e.
         /// "USysSecurityRightsFixed09200015".
         /// </summary>
-        private string getFixedRightsTableName()
+        internal static string getFixedRightsTableName()
         {
             string s = "USysSecurityRightsFixed";
             s += CommonSettings.VersionInfo.MajorVersion.ToString("00");

@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using System.Text;
-using Renlarex.OfficeLine.Facade;
 using Renlarex.OfficeLine.Data;
 
 namespace Renlarex.OfficeLine.Security

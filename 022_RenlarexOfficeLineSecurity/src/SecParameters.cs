@@ -5,7 +5,6 @@ using System.Text;
 using Renlarex.Core.Tools;
 
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Facade;
 
 namespace Renlarex.OfficeLine.Security
 {

@@ -1,5 +1,4 @@
 using System;
-using Renlarex.OfficeLine.Shared.Exceptions;
 
 namespace Renlarex.OfficeLine.Security {
 	/// <summary>

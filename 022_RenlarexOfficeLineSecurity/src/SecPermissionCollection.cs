@@ -1,6 +1,5 @@
 using System;
 using System.Collections.ObjectModel;
-using Renlarex.OfficeLine.Shared.Exceptions;
 
 namespace Renlarex.OfficeLine.Security {
 	/// <summary>

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Shared.Exceptions;
 
 
 namespace Renlarex.OfficeLine.Security {

@@ -1,4 +1,3 @@
-using Renlarex.OfficeLine.Shared.Exceptions;
 
 namespace Renlarex.OfficeLine.Security {
 	/// <summary>

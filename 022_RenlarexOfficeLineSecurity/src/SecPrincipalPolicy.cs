@@ -1,7 +1,7 @@
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Contracts;
 
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 using ServiceSettings = Renlarex.OfficeLine.Shared.Settings.EnviromentSettings;
 

@@ -2,7 +2,7 @@ using System;
 
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Contracts;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 using ServiceSettings = Renlarex.OfficeLine.Shared.Settings.EnviromentSettings;
 

@@ -4,7 +4,7 @@ using System.Threading.Tasks;
 
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.DBSecurity;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Security {
 	/// <summary>

@@ -36,7 +36,7 @@ namespace Renlarex.OfficeLine.Security
 		public override bool LoadGroups(SecGroupCollection groups)
 		{
 			string[] roles = SecurityRoot.Device.DataMethodsProvider.SqlGetDatabaseRoles(
-				roleName => ! SecurityRoot.Device.DataMethodsProvider.SqlIsSystemRole(roleName));
+				roleName => ! SecurityRoot.Device.DataMethodsProvider.SqlIsSystemRole(roleName)).ToArray();
 
 			foreach (string role in roles)
 				groups.Add(SecGroup.Instance(SecurityRoot, role));
@@ -420,7 +420,7 @@ namespace Renlarex.OfficeLine.Security
 						// A row is skipped only when both conditions hold: the caller allowed
 						// skipping, and the connection reports a unique-key violation. Any other
 						// error is recorded and ends the copy.
-						if (!skipDuplicateKeyErrors || gc.LastErrorNumber != GenericConnectionError.NotUniqueConstraintKey)
+						if (!skipDuplicateKeyErrors || (gc.LastErrorNumber != GenericConnectionError.PrimaryKeyViolation && gc.LastErrorNumber != GenericConnectionError.SecondaryKeyViolation))
 						{
 							SecurityRoot.Errors.AppendException(ex);
 							return false;

@@ -93,7 +93,7 @@ namespace Renlarex.OfficeLine.Security
             {
                 foreach (var user in users)
                 {
-                    if (user.DatabaseUserName.EqualsIgnCase(m))
+                    if (StringHelper.EqualsIgnCase(user.DatabaseUserName, m))
                     {
                         user.IsNTGroup = true;
                     }
@@ -173,7 +173,7 @@ namespace Renlarex.OfficeLine.Security
                 {
                     // Every database user already belongs to public, so adding it as a role member
                     // is skipped.
-                    if (!group.Name.EqualsIgnCase("public"))
+                    if (!StringHelper.EqualsIgnCase(group.Name, "public"))
                     {
                         RoleManager.AddMemberToRole(user.Name, group.Name, SecurityRoot.Device.SourceConfiguration.DatabaseName);
                     }

@@ -246,7 +246,7 @@ namespace Renlarex.OfficeLine.Security
             var result = false;
             foreach (var parameter in Parameters)
             {
-                if (userType == parameter.UserType && userName.EqualsIgnCase(parameter.UserName))
+                if (userType == parameter.UserType && StringHelper.EqualsIgnCase(userName, parameter.UserName))
                 {
                     ruleFound = true;
 
@@ -262,7 +262,7 @@ namespace Renlarex.OfficeLine.Security
                                 ConversionHelper.ToInt32(parameterValue),
                                 ConversionHelper.ToInt32(parameter.Value1),
                                 ToComparisonOperatorType(parameter.Operator),
-                                ComparisonNullHandlingType.DbNullValueEqualsComparisonValue);
+                                ComparisonNullHandlingType.NullAsMin);
                             break;
 
                         case 8:
@@ -270,7 +270,7 @@ namespace Renlarex.OfficeLine.Security
                                 ConversionHelper.ToString(parameterValue),
                                 ConversionHelper.ToString(parameter.Value1),
                                 ToComparisonOperatorType(parameter.Operator),
-                                ComparisonNullHandlingType.DbNullValueEqualsComparisonValue);
+                                ComparisonNullHandlingType.NullAsMin);
                             break;
 
                         case 6:
@@ -279,11 +279,11 @@ namespace Renlarex.OfficeLine.Security
                                 ConversionHelper.ToDecimal(parameterValue),
                                 ConversionHelper.ToDecimal(parameter.Value1),
                                 ToComparisonOperatorType(parameter.Operator),
-                                ComparisonNullHandlingType.DbNullValueEqualsComparisonValue);
+                                ComparisonNullHandlingType.NullAsMin);
                             break;
 
                         default:
-                            confirmed = PredicateValueComparer.Compare(parameterValue, parameter.Value1, ToComparisonOperatorType(parameter.Operator), ComparisonNullHandlingType.DbNullValueEqualsComparisonValue);
+                            confirmed = PredicateValueComparer.Compare(parameterValue, parameter.Value1, ToComparisonOperatorType(parameter.Operator), ComparisonNullHandlingType.NullAsMin);
                             break;
                     }
 
@@ -297,16 +297,16 @@ namespace Renlarex.OfficeLine.Security
                                 confirmed = PredicateValueComparer.Compare(
                                     ConversionHelper.ToInt32(parameterValue),
                                     ConversionHelper.ToInt32(parameter.Value2),
-                                    ComparisonOperatorType.LessEqual,
-                                    ComparisonNullHandlingType.DbNullValueEqualsComparisonValue);
+                                    ComparisonOperatorType.LessThanOrEqual,
+                                    ComparisonNullHandlingType.NullAsMin);
                                 break;
 
                             case 8:
                                 confirmed = PredicateValueComparer.Compare(
                                     ConversionHelper.ToString(parameterValue),
                                     ConversionHelper.ToString(parameter.Value2),
-                                    ComparisonOperatorType.LessEqual,
-                                    ComparisonNullHandlingType.DbNullValueEqualsComparisonValue);
+                                    ComparisonOperatorType.LessThanOrEqual,
+                                    ComparisonNullHandlingType.NullAsMin);
                                 break;
 
                             case 6:
@@ -314,12 +314,12 @@ namespace Renlarex.OfficeLine.Security
                                 confirmed = PredicateValueComparer.Compare(
                                     ConversionHelper.ToDecimal(parameterValue),
                                     ConversionHelper.ToDecimal(parameter.Value2),
-                                    ComparisonOperatorType.LessEqual,
-                                    ComparisonNullHandlingType.DbNullValueEqualsComparisonValue);
+                                    ComparisonOperatorType.LessThanOrEqual,
+                                    ComparisonNullHandlingType.NullAsMin);
                                 break;
 
                             default:
-                                confirmed = PredicateValueComparer.Compare(parameterValue, parameter.Value2, ComparisonOperatorType.LessEqual, ComparisonNullHandlingType.DbNullValueEqualsComparisonValue);
+                                confirmed = PredicateValueComparer.Compare(parameterValue, parameter.Value2, ComparisonOperatorType.LessThanOrEqual, ComparisonNullHandlingType.NullAsMin);
                                 break;
                         }
                     }
@@ -364,7 +364,7 @@ namespace Renlarex.OfficeLine.Security
             var queryClause = string.Empty;
             foreach (var parameter in Parameters)
             {
-                if (userType == parameter.UserType && userName.EqualsIgnCase(parameter.UserName))
+                if (userType == parameter.UserType && StringHelper.EqualsIgnCase(userName, parameter.UserName))
                 {
                     // "$&$" marks where the caller inserts the column name; for example Between 1
                     // and 5 becomes "$&$>=1 AND $&$<=5".
@@ -448,17 +448,17 @@ namespace Renlarex.OfficeLine.Security
                 case ParameterOperator.Equal:
                     return ComparisonOperatorType.Equal;
                 case ParameterOperator.Less:
-                    return ComparisonOperatorType.Less;
+                    return ComparisonOperatorType.LessThan;
                 case ParameterOperator.LessEqual:
-                    return ComparisonOperatorType.LessEqual;
+                    return ComparisonOperatorType.LessThanOrEqual;
                 case ParameterOperator.Greater:
-                    return ComparisonOperatorType.Greater;
+                    return ComparisonOperatorType.GreaterThan;
                 case ParameterOperator.GreaterEqual:
-                    return ComparisonOperatorType.GreaterEqual;
+                    return ComparisonOperatorType.GreaterThanOrEqual;
                 case ParameterOperator.NotEqual:
-                    return ComparisonOperatorType.NotEqual;
+                    return ComparisonOperatorType.NonEqual;
                 default:
-                    return ComparisonOperatorType.GreaterEqual;
+                    return ComparisonOperatorType.GreaterThanOrEqual;
             }
         }
 

@@ -53,7 +53,7 @@ namespace Renlarex.OfficeLine.Security
             cmd.AppendInParameter("Description", typeof(string), rule.Description);
             cmd.AppendInParameter("ParameterDesc", typeof(string), rule.ParameterName);
             cmd.AppendInParameter("ParameterType", typeof(short), rule.ParameterType);
-            OLResult result = cmd.TryExecuteNonQuery();
+            GenericCommandExecuteResult result = cmd.TryExecuteNonQuery();
             if (result.State.IsSucceeded)
             {
                 _internalCollection.Add(rule);
@@ -83,7 +83,7 @@ namespace Renlarex.OfficeLine.Security
                    @"DELETE FROM USysSecurityRules WHERE RuleName=@RuleName AND PermissionName=@PermissionName";
             cmd.AppendInParameter("RuleName", typeof(string), rule.Name);
             cmd.AppendInParameter("PermissionName", typeof(string), _permissionName);
-            OLResult result = cmd.TryExecuteNonQuery();
+            GenericCommandExecuteResult result = cmd.TryExecuteNonQuery();
             if (result.State.IsSucceeded)
             {
                 _internalCollection.Remove(rule);

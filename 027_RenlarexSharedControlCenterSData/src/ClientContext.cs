@@ -6,7 +6,6 @@ using JetBrains.Annotations;
 using Renlarex.Core.Diagnostics;
 using Renlarex.Core.Logging;
 using Renlarex.Core.Security;
-using Renlarex.Core.Services;
 using Renlarex.Core.Tools;
 using Renlarex.Shared.RealTimeData.Common;
 using Renlarex.Shared.SData.Client;

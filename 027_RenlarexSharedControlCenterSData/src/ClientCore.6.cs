@@ -4,7 +4,7 @@ using System.Threading.Tasks;
 using Renlarex.Core;
 using Renlarex.Core.ObjectModel;
 using Renlarex.Shared.RealTimeData.Common;
-using Renlarex.Shared.RealTimeData.Common.Enumerations;
+using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 using Renlarex.Shared.SData.Client;
 using Renlarex.Shared.ServiceModel;
 #if !SILVERLIGHT

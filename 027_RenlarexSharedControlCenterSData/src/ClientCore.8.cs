@@ -163,6 +163,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return part;
         }
 
+#if DUPLICATE_OF_CLIENTCORE_9
+        // The same member stands in ClientCore.9.cs (with its load-time log); that copy is built.
         /// <summary>
         /// Gets the data search part for the specified configuration.
         /// </summary>
@@ -211,6 +213,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             // Unlike the other part loaders, this one records no load time.
             return part;
         }
+
+#endif
 
         /// <summary>
         /// Executes a data service request.

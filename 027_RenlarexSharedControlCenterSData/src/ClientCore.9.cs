@@ -12,10 +12,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
     using Renlarex.Core.Data;
     using Renlarex.Core.Diagnostics;
     using Renlarex.Core.Expressions;
-    using Renlarex.Core.Localization;
     using Renlarex.Core.Logging;
     using Renlarex.OfficeLine.Shared;
-    using Renlarex.Shared.ControlCenter.SDataClient.ConfigurationSection;
     using Renlarex.Shared.RealTimeData.Common;
     using Renlarex.Shared.RealTimeData.Common.Utilities;
     using Renlarex.Shared.SData.Client;

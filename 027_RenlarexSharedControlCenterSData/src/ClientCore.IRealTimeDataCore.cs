@@ -3,7 +3,7 @@ using System.Threading;
 using System.Threading.Tasks;
 using Renlarex.Core.Expressions;
 using Renlarex.Shared.RealTimeData.Common;
-using Renlarex.Shared.RealTimeData.Common.Enumerations;
+using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 using Renlarex.Shared.RealTimeData.Common.Extensions;
 using Renlarex.Shared.RealTimeData.Common.Hierarchy;
 using Renlarex.Shared.SData.Client;

@@ -181,31 +181,16 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                 await Task.WhenAll(blobStorageTask, reportingTask, metadataTask).ConfigureAwait(false);
 
                 // pin geladene oder neu erzeugte Schemas bis zum release
-                ClientContext metadataContext = new ClientContext(context, ClientContext.ModelId.Metadata);
-                metadataContext.Execute(s =>
-                                        {
-                                            var contract = s.Contracts.Active;
-                                            DataContainer container = s.ContractLoader.GetContract(contract.Name, contract.ContractDefinitionKey, false).ContractDefinition;
-                                        });
+                ClientContext metadataContext = await ClientContext.CreateClientContextAsync("ControlCenterMetadata", context, _syncQueue, _asyncQueue).ConfigureAwait(false);
                 _metadataContext = metadataContext;
 
-                // Each context after the metadata context takes the schema provider of the context
-                // built just before it, so the four form a chain from metadata to data, references
-                // and master data. Building them in a different order would hand out a provider
-                // that has not been set up yet.
-                SchemaProvider schemaProvider = metadataContext.Service.SchemaProvider;
-                ClientContext dataContext = new ClientContext(context, ClientContext.ModelId.Data);
-                dataContext.Configure(a => a.SchemaProvider = schemaProvider);
+                ClientContext dataContext = await ClientContext.CreateClientContextAsync("ControlCenterData", context, _syncQueue, _asyncQueue).ConfigureAwait(false);
                 _dataContext = dataContext;
 
-                schemaProvider = dataContext.Service.SchemaProvider;
-                ClientContext referencesContext = new ClientContext(context, ClientContext.ModelId.DataReferences);
-                referencesContext.Configure(a => a.SchemaProvider = schemaProvider);
+                ClientContext referencesContext = await ClientContext.CreateClientContextAsync("DataReferences", context, _syncQueue, _asyncQueue).ConfigureAwait(false);
                 _referencesContext = referencesContext;
 
-                schemaProvider = referencesContext.Service.SchemaProvider;
-                ClientContext masterDataContext = new ClientContext(context, ClientContext.ModelId.MasterData);
-                masterDataContext.Configure(a => a.SchemaProvider = schemaProvider);
+                ClientContext masterDataContext = await ClientContext.CreateClientContextAsync("MasterData", context, _syncQueue, _asyncQueue).ConfigureAwait(false);
                 _masterDataContext = masterDataContext;
 
                 // Handlers are attached only after all four fields are assigned. Reinitialize
@@ -222,10 +207,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                 if (ClientCore.Cache != null)
                     ClientCore.Cache.Clear();
 
-                ClientCore.Cache = ResourceStoreAdapter.Restore(
-                    context.DatabaseName,
-                    context.ServerInfo.Credential.Name,
-                    context.ServerInfo.Credential.Password);
+                ClientCore.Cache = await ResourceStoreAdapter.LoadAsync(context).ConfigureAwait(false);
 
                 TraceLog.Logger.LogInformation("End ControlCenter ClientCore Initialize start in ms {0}", HighResolutionTimer.Now() - start);
 

@@ -13,7 +13,7 @@ using Renlarex.Shared.SData.Client.Core;
 using Renlarex.Shared.ControlCenter.SDataClient.Properties;
 
 namespace Renlarex.Shared.ControlCenter.SDataClient {
-    internal static class Extensions {
+    internal static partial class Extensions {
         internal const string ApplicationIdHeader = "X-ApplicationId";
         internal const string ContextTokenHeader = "X-ContextToken";
         internal const string SubContextHeader = "X-SubContext";

@@ -2,7 +2,6 @@ using System;
 
 using Renlarex.Core.Data;
 using Renlarex.Shared.RealTimeData.Common;
-using Renlarex.Shared.RealTimeData.Common.Interfaces;
 using Renlarex.Core.Expressions;
 using System.Linq;
 using Renlarex.Core.Tools;

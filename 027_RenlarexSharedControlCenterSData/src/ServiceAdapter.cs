@@ -12,7 +12,6 @@ using Renlarex.Shared.SData;
 using Renlarex.Shared.SData.Client;
 using Renlarex.Shared.SData.Expression;
 using Renlarex.Shared.SData.Serialization;
-using Renlarex.Shared.SData.Serialization.Extensions;
 using Renlarex.Shared.SData.Syndication;
 using Renlarex.Shared.SData.Url;
 using Renlarex.Shared.ServiceModel;

@@ -74,6 +74,6 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
         /// <summary>
         /// Used when the settings give no media types, in this order of preference.
         /// </summary>
-        private static readonly MediaType[] _defaultMediaTypes = new[] { MediaType.OData_V3_JsonVerbose, MediaType.Application_Json };
+        private static readonly MediaType[] _defaultMediaTypes = new[] { MediaType.JSON };
     }
 }

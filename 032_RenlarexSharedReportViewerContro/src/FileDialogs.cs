@@ -4,7 +4,7 @@ using System.IO;
 using System.Windows;
 using System.Windows.Interop;
 using Microsoft.Win32;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Renlarex.Shared.Dialogs;
 
 namespace Renlarex.Shared.ReportViewerControl

@@ -9,7 +9,7 @@ using System.Linq;
 using System.Windows.Forms;
 
 using Renlarex.Shared.RealTimeData.Common;
-using Renlarex.Shared.RealTimeData.Common.Enumerations;
+using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 
 namespace Renlarex.Shared.ReportViewerControl {
     public class PrintWithSettingsForm : BorderlessForm {

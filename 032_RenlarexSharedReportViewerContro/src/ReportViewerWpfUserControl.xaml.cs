@@ -1,6 +1,6 @@
 using Renlarex.Core.Diagnostics;
 using Renlarex.Core.Logging;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Renlarex.Shared.RealTimeData.Common;
 using Stimulsoft.Base;
 using System;

@@ -6,7 +6,7 @@ using System.Reflection;
 using System.Windows;
 using System.Windows.Input;
 using Renlarex.OfficeLine.Shared;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using CommandManager = System.Windows.Input.CommandManager;
 
 namespace Renlarex.Shared.ReportViewerControl

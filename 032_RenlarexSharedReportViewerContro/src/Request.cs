@@ -10,7 +10,7 @@ namespace Renlarex.Shared.ReportViewerControl {
 
     using Renlarex.Core.Logging;
     using Renlarex.Settings.OfficeLine;
-    using Renlarex.Settings.OfficeLine.ConfigurationService;
+    using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 
     internal class Request {

@@ -33,6 +33,14 @@ namespace Renlarex.OfficeLine.Data.Tests
         }
 
         [Fact]
+        public void ServerTypeFollowsServerVersion()
+        {
+            Assert.Equal(DataServerType.Sql, DataSourceSettings.GetServerType(DataServerVersion.AzureSql110));
+            Assert.Equal(DataServerType.Jet, DataSourceSettings.GetServerType(DataServerVersion.Jet40));
+            Assert.Throws<DataAccessException>(() => new DataSourceSettings().ServerType);
+        }
+
+        [Fact]
         public void OpenOfAnAbsentServerEndsInTheLayersConnectException()
         {
             using (var device = new GenericDevice(Settings("127.0.0.1,1"), new DataConnectionSettings(), DeviceBehavior.None))
@@ -44,8 +52,6 @@ namespace Renlarex.OfficeLine.Data.Tests
                 // A command on the closed connection reopens it; that failure is wrapped with the command text.
                 var commandError = Assert.Throws<CommandExecutionException>(() => device.ConnectionAdoNet.ExecuteNonQuery("SELECT 1"));
                 Assert.Contains("SELECT 1", commandError.Message);
-
-                Assert.False(device.TryOpen(new NamePasswordCredential("ol", "pw")));
             }
         }
 

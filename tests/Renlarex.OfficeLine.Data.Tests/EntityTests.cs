@@ -27,7 +27,7 @@ namespace Renlarex.OfficeLine.Data.Tests
             public ITableInfo GetTableInfo(Type entityType) => TableCommandTests.Table();
         }
 
-        private static DataTable Rows(params object[] idNameTimestamp)
+        internal static DataTable Rows(params object[] idNameTimestamp)
         {
             var table = new DataTable();
             table.Columns.Add("ID", typeof(int));
@@ -49,6 +49,11 @@ namespace Renlarex.OfficeLine.Data.Tests
 
             var item = adapter.Fetch<TestItem>(q);
             Assert.Equal(EntityDataState.Old, item.State);
+            Assert.False(item.IsDirty(false));
+
+            // A field set back to the value it was read with is no longer a change.
+            item.Name = "changed";
+            item.Name = "old";
             Assert.False(item.IsDirty(false));
 
             item.Name = "new";

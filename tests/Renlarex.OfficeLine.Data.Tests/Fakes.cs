@@ -140,6 +140,6 @@ namespace Renlarex.OfficeLine.Data.Tests
         public int GetNames(string[] names) { for (int i = 0; i < FieldCount; i++) names[i] = _reader.GetName(i); return FieldCount; }
         public string GetName(int i) => _reader.GetName(i);
         public int GetOrdinal(string name) => _reader.GetOrdinal(name);
-        public ColumnInfo[] GetColumnInfo() => throw new NotSupportedException();
+        public ColumnInfo[] GetColumnInfo() => ColumnInfoAdapter.GetColumnInfo(_reader.GetSchemaTable());
     }
 }

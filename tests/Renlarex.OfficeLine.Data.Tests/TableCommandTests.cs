@@ -8,7 +8,7 @@ namespace Renlarex.OfficeLine.Data.Tests
     {
         internal static TableInfo Table()
         {
-            var t = new TableInfo("T", false, false);
+            var t = new TableInfo("T", true, true);
             t.AddColumn("ID", 0, false, 4, false, true, false, false, false, false, false, false, typeof(int));
             t.AddColumn("Name", 1, false, 50, true, false, false, false, false, false, false, false, typeof(string));
             t.AddColumn("Timestamp", 2, true, 8, false, false, false, true, false, false, false, false, typeof(byte[]));
@@ -52,6 +52,9 @@ namespace Renlarex.OfficeLine.Data.Tests
             var delete = new TableDeleteCommand(device, Table());
             delete.AddClause("ID", 7, ClauseParameterComparisonType.NotEquals);
             Assert.Equal("DELETE FROM [T] WHERE [ID]<>@p1 {p1=7}", Run(delete.CreateCommand()));
+
+            // Dates go to SQL Server with their time of day.
+            Assert.Equal(System.Data.DbType.DateTime, device.QueryProvider.GetAdoNetDataType(typeof(DateTime)));
         }
     }
 }

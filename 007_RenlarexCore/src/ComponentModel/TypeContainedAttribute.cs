@@ -3,10 +3,10 @@ using System;
 namespace Renlarex.Core.ComponentModel
 {
     /// <summary>
-    /// Names the item type a collection-valued property holds, e.g. the entity item type of a
-    /// related entity set.
+    /// Names the item type of the collection a property or method gives, e.g. the entity item
+    /// type of a related entity set.
     /// </summary>
-    [AttributeUsage(AttributeTargets.Property, AllowMultiple = false, Inherited = true)]
+    [AttributeUsage(AttributeTargets.Property | AttributeTargets.Method, AllowMultiple = false, Inherited = true)]
     public sealed class TypeContainedAttribute : Attribute
     {
         public TypeContainedAttribute(Type type)

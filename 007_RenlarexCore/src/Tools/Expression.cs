@@ -172,7 +172,7 @@ namespace Renlarex.Core.Tools
 		#endregion
 
 		#region Parameter
-		public static string GetParameter(string expression, string argument)
+		public static string GetParameter(this string expression, string argument)
 		{
 			return GetParameter(expression, argument, "");
 		}

@@ -18,7 +18,7 @@ namespace Renlarex.Core.Tools
                 ignoreCase ? StringComparison.OrdinalIgnoreCase : StringComparison.Ordinal);
         }
 
-        public static bool EqualsIgnCase(string value1, string value2)
+        public static bool EqualsIgnCase(this string value1, string value2)
         {
             return string.Equals(value1, value2, StringComparison.OrdinalIgnoreCase);
         }

@@ -11,19 +11,16 @@ namespace Renlarex.OfficeLine.Data
 	/// default ("" for strings) for a missing or NULL value, the nullable getters return null.
 	/// </summary>
 	[Serializable]
-	public abstract class EntityItem : IEntityItem, INotifyPropertyChanged
+	public abstract class EntityItem : IEntityItem
 	{
 		private IEntityDataContainer _container;
 
 		[NonSerialized]
 		private IEntityAdapter _adapter;
 
-		[NonSerialized]
-		private PropertyChangedEventHandler _propertyChanged;
-
 		protected EntityItem()
 		{
-			SetContainer(new EntityDataContainer());
+			_container = new EntityDataContainer();
 		}
 
 		public abstract Type EntityType { get; }
@@ -169,7 +166,7 @@ namespace Renlarex.OfficeLine.Data
 				throw DataExceptionManager.ArgumentNull("source");
 			}
 
-			SetContainer(source._container.Clone());
+			_container = source._container.Clone();
 			_adapter = source._adapter;
 		}
 
@@ -267,27 +264,5 @@ namespace Renlarex.OfficeLine.Data
 		}
 
 		#endregion
-
-		public event PropertyChangedEventHandler PropertyChanged
-		{
-			add { _propertyChanged += value; }
-			remove { _propertyChanged -= value; }
-		}
-
-		private void SetContainer(IEntityDataContainer container)
-		{
-			if (_container != null)
-			{
-				_container.PropertyChanged -= OnContainerPropertyChanged;
-			}
-
-			_container = container;
-			_container.PropertyChanged += OnContainerPropertyChanged;
-		}
-
-		private void OnContainerPropertyChanged(object sender, PropertyChangedEventArgs e)
-		{
-			_propertyChanged?.Invoke(this, e);
-		}
 	}
 }

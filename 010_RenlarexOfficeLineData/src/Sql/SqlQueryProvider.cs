@@ -146,9 +146,8 @@ namespace Renlarex.OfficeLine.Data.Sql
                 if (CommonSettings.IsUnicodeAware) return DbType.String;
                 return DbType.AnsiString;
             }
-            // DbType.Date drops the time of day, unlike the ADODB mapping above, which keeps it as
-            // a timestamp.
-            if (dataType == typeof(DateTime)) return DbType.Date;
+            // DateTime keeps the time of day, like the ADODB mapping above, which uses a timestamp.
+            if (dataType == typeof(DateTime)) return DbType.DateTime;
             if (dataType == typeof(decimal)) return DbType.Currency;
             if (dataType == typeof(double)) return DbType.Double;
             if (dataType == typeof(float)) return DbType.Single;

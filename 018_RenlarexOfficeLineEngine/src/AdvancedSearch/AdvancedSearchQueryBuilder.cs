@@ -183,7 +183,7 @@ namespace Renlarex.OfficeLine.Engine.AdvancedSearch
             return StringHelper.Format(mainDomainFieldCaseTemplate,
                 fieldQuery,
                 parameter.Operator,
-                parameter.ValueSqlFormatted.ToSqlString(),
+                SqlStrings.ToSqlString(parameter.ValueSqlFormatted),
                 searchResultCase);
         }
 
@@ -197,7 +197,7 @@ namespace Renlarex.OfficeLine.Engine.AdvancedSearch
         {
             // The snippet is turned into a SQL string literal so that it can be returned from the
             // CASE.
-            return StringHelper.Format(advancedSearchResult, field.DomainDescription, field.Description, parameter.Value).ToSqlString();
+            return SqlStrings.ToSqlString(StringHelper.Format(advancedSearchResult, field.DomainDescription, field.Description, parameter.Value));
         }
 
         private static string SubDomainQuery(AdvancedSearchParameter parameter, AdvancedSearchDomain domain)
@@ -223,7 +223,7 @@ namespace Renlarex.OfficeLine.Engine.AdvancedSearch
                     subDomainFieldCaseTemplate,
                     fieldQuery,
                     parameter.Operator,
-                    parameter.ValueSqlFormatted.ToSqlString(),
+                    SqlStrings.ToSqlString(parameter.ValueSqlFormatted),
                     AdvancedSearchResult(field, parameter));
             }
 

@@ -12,7 +12,7 @@ namespace Renlarex.Shared.SData.Url
     /// <summary>
     /// An SData URL split into its parts.
     /// </summary>
-    public class SDataUri
+    public partial class SDataUri
     {
         /// <summary>
         /// The query parameters of the URL, null when the URL has no query part.

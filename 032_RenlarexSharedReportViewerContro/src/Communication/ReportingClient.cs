@@ -11,7 +11,7 @@ using System.Xml;
 using Renlarex.Core.Data;
 using Renlarex.Settings.OfficeLine;
 using Renlarex.Shared.RealTimeData.Common;
-using Renlarex.Shared.RealTimeData.Common.Enumerations;
+using static Renlarex.Shared.RealTimeData.Common.Enumerations;
 
 namespace Renlarex.Shared.ReportViewerControl.Communication
 {

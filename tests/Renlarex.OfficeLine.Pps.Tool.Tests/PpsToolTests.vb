@@ -1,0 +1,112 @@
+Imports Renlarex.OfficeLine.Pps.Tool
+
+Public Class PositionNummerierungTests
+
+    Private Class Pos
+        Inherits BelegPositionBase
+
+        Public Sub New(ByVal name As String, ByVal praefix As String, ByVal nummer As Integer, ByVal position As Integer)
+            FremdfertigerBezeichnung = name
+            PositionExternPraefix = praefix
+            PositionExtern = nummer
+            Me.Position = position
+        End Sub
+    End Class
+
+    Private Shared Function Names(ByVal items As IEnumerable(Of Pos)) As String
+        Return String.Join(",", items.Select(Function(p) p.FremdfertigerBezeichnung & p.Position))
+    End Function
+
+    <Fact>
+    Public Sub AssembleCountsFromStartwertAndCapsAtLength()
+        Dim n As New PositionNummerierung With {.PositionExternPraefix = " A ", .PositionExternTrennzeichen = "-", .PositionExternSuffix = "X",
+                                                .PositionExternStartwert = 10, .PositionExternStep = 10, .PositionExternLaenge = 2}
+        n.PositionExternAssemble(True)
+        Assert.Equal("A-10-X", n.PositionExternAnzeige)
+        n.PositionExternAssemble(True)
+        Assert.Equal("A-20-X", n.PositionExternAnzeige)
+
+        n.PositionExtern = 95
+        n.PositionExternAssemble(True)
+        Assert.Equal(99, n.PositionExtern)
+
+        n.PositionExternPraefix = String.Empty
+        n.PositionExternAssemble(False)
+        Assert.Equal("99-X", n.PositionExternAnzeige)
+    End Sub
+
+    <Fact>
+    Public Sub SortOrdersByPrefixNumberThenPositionAndRenumbers()
+        Dim c As New BelegPositionenBaseCollection(Of Pos) From {
+            New Pos("b", "B", 1, 1), New Pos("a20", "A", 20, 2), New Pos("a10y", "A", 10, 4), New Pos("a10x", "A", 10, 3)}
+
+        Assert.True(c.Sort(Enumerationen.SortOrderType.Ascending))
+        Assert.Equal("a10x1,a10y2,a203,b4", Names(c))
+
+        c.Sort(Enumerationen.SortOrderType.Descending)
+        Assert.Equal("b1,a202,a10y3,a10x4", Names(c))
+    End Sub
+
+    <Fact>
+    Public Sub RenumberGivesStepsAndReportsOverflow()
+        Dim c As New BelegPositionenBaseCollection(Of Pos) From {New Pos("x", "", 0, 1), New Pos("y", "", 0, 2)}
+        Dim n As New PositionNummerierung With {.PositionExternPraefix = "P", .PositionExternTrennzeichen = ".",
+                                                .PositionExternStartwert = 10, .PositionExternStep = 5, .PositionExternLaenge = 2}
+
+        Assert.True(c.Renumber(n))
+        Assert.Equal({"P.10", "P.15"}, c.Select(Function(p) p.PositionExternAnzeige).ToArray())
+        Assert.Equal("P", c(1).PositionExternPraefix)
+
+        n.PositionExternLaenge = 1
+        Assert.False(c.Renumber(n))
+        Assert.Equal({9, 9}, c.Select(Function(p) p.PositionExtern).ToArray())
+    End Sub
+
+End Class
+
+Public Class BasicFunctionsTests
+
+    <Fact>
+    Public Sub CBool2ReadsNumbersTextsAndResourceYesNo()
+        Assert.True(BasicFunctions.CBool2("-1"))
+        Assert.False(BasicFunctions.CBool2("0"))
+        Assert.True(BasicFunctions.CBool2("Wahr"))
+        Assert.True(BasicFunctions.CBool2("ja"))
+        Assert.False(BasicFunctions.CBool2("Nein"))
+        Assert.False(BasicFunctions.CBool2(String.Empty))
+        Assert.Throws(Of ArgumentOutOfRangeException)(Sub() BasicFunctions.CBool2("FALSE"))
+    End Sub
+
+    <Fact>
+    Public Sub SollmengeScalesByHeadQuantityUnlessOneOff()
+        Assert.Equal(10D, BasicFunctions.Sollmenge(2D, 50D, 10D, False))
+        Assert.Equal(100D, BasicFunctions.Sollmenge(2D, 50D, 0D, False))
+        Assert.Equal(2D, BasicFunctions.Sollmenge(2D, 50D, 10D, True))
+    End Sub
+
+    <Fact>
+    Public Sub RoundFixRoundsUpOrDownAtDecimals()
+        Assert.Equal(544D, BasicFunctions.RoundFix(543.45D, 0, 1))
+        Assert.Equal(12.34D, BasicFunctions.RoundFix(12.3456D, 2, 0))
+        Assert.Equal(12.35D, BasicFunctions.RoundFix(12.3456D, 2, 1))
+    End Sub
+
+End Class
+
+Public Class ZeitKonvertierungTests
+
+    <Fact>
+    Public Sub TimeStringToTimeSpanAcceptsMidnightAsFullDay()
+        Assert.Equal(New TimeSpan(24, 0, 0), ZeitKonvertierung.TimeStringToTimeSpan("24:00"))
+        Assert.Equal(New TimeSpan(7, 30, 15), ZeitKonvertierung.TimeStringToTimeSpan("07:30:15"))
+        Assert.Throws(Of ArgumentOutOfRangeException)(Sub() ZeitKonvertierung.TimeStringToTimeSpan(String.Empty))
+        Assert.Throws(Of FormatException)(Sub() ZeitKonvertierung.TimeStringToTimeSpan("24:00:30"))
+    End Sub
+
+    <Fact>
+    Public Sub ErsterMontagLiegtImJahr()
+        Assert.Equal(New Date(2024, 1, 1), ZeitKonvertierung.ErmittelnErsterMontagJahr(2024))
+        Assert.Equal(New Date(2026, 1, 5), ZeitKonvertierung.ErmittelnErsterMontagJahr(2026))
+    End Sub
+
+End Class

@@ -1,0 +1,46 @@
+using System.Collections.Generic;
+using Renlarex.Shared.RealTimeData.Common.MacroInterpreter;
+using Xunit;
+using Cmd = Renlarex.Shared.RealTimeData.Common.Enumerations.MacroCommand;
+
+namespace Renlarex.Shared.RealTimeData.Common.Tests
+{
+    public class MacroInterpreterTests
+    {
+        private static List<string> Run(out bool cancel, params Macro[] lines)
+        {
+            var calls = new List<string>();
+            var macros = new Macros();
+            foreach (var line in lines)
+                macros.Add(line);
+
+            MacroHandler.ExecuteMacros(null, macros,
+                args => calls.Add(args.Type + " " + args.SetFieldValueParams.FieldName + "=" + args.SetFieldValueParams.Value),
+                "test", false, false, out cancel);
+            return calls;
+        }
+
+        [Fact]
+        public void Macro_SetsFieldsThroughHostCallback_AndCancelStopsIt()
+        {
+            var calls = Run(out var cancel,
+                new Macro(Cmd.SetVariable, "_n", "2*3"),
+                new Macro(Cmd.If, "[_n] > 5"),
+                new Macro(Cmd.SetFieldValue, "[Total]", "[_n] & \"x\""),
+                new Macro(Cmd.Else),
+                new Macro(Cmd.SetFieldValue, "[Total]", "\"no\""),
+                new Macro(Cmd.EndIf),
+                new Macro(Cmd.Cancel),
+                new Macro(Cmd.SetFieldValue, "[Other]", "1"));
+
+            Assert.True(cancel);
+            Assert.Equal(new[] { "SetFieldValue Total=6x" }, calls);
+        }
+
+        [Fact]
+        public void EndIfWithoutIf_FailsAsMacroException()
+        {
+            Assert.Throws<MacroException>(() => Run(out _, new Macro(Cmd.EndIf)));
+        }
+    }
+}

@@ -1,0 +1,26 @@
+using Xunit;
+using E = Renlarex.Shared.RealTimeData.Common.Enumerations;
+
+namespace Renlarex.Shared.RealTimeData.Common.Tests
+{
+    public class MetadataXmlTests
+    {
+        [Fact]
+        public void FilterConfigurations_RoundTripThroughXml()
+        {
+            var filters = new FieldFilters();
+            filters.Add(new FieldFilter { FieldName = "Kunde", FilterType = E.FilterType.Between, FilterValue1 = "A", FilterValue2 = "M", CalculationValue = "" });
+            var set = new FilterConfigurations();
+            set.Add(new FilterConfiguration { Name = "Mine", Filters = filters });
+
+            var back = FilterConfigurations.LoadFromXmlString(set.ToXmlString());
+
+            var config = Assert.Single(back);
+            Assert.Equal("Mine", config.Name);
+            var filter = Assert.Single(config.Filters);
+            Assert.Equal("Kunde", filter.FieldName);
+            Assert.Equal(E.FilterType.Between, filter.FilterType);
+            Assert.Equal("M", filter.FilterValue2);
+        }
+    }
+}
