@@ -788,7 +788,7 @@ Public NotInheritable Class SaipAdapter
         _systemData(_licenseMandatorCount) = lic.Clients.ToString()
 
         ' Partnerlizenz
-        _systemData(_licenseBusinessPartnerLicense) = BooleanToString(LicenseService.LicenseInfo.CustomerInfo.CustomerStatus = LicenseCustomerStatus.BusinessPartner)
+        _systemData(_licenseBusinessPartnerLicense) = BooleanToString(LicenseService.LicenseInfo.CustomerInfo.CustomerStatus = LicenseCustomerStatus.Fachhaendler)
 
         ' Sprachpaket inkl. Englisch
         _systemData(_licenseLanguageEnglish) = BooleanToString(lic.OptionAvailable(LicenseOption.LanguageEnglish))

@@ -5,7 +5,7 @@ namespace Renlarex.OfficeLine.Internal
   using System.Reflection;
   using System.Runtime.CompilerServices;
   using Renlarex.Core.Settings;
-  using Renlarex.Settings.OfficeLine.ConfigurationService;
+  using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
   [DebuggerNonUserCode, DebuggerStepThrough]
   public sealed class AuthenticationStorageAdapter

@@ -14,8 +14,7 @@ namespace Renlarex.OfficeLine.Internal
   using Renlarex.OfficeLine.Data.Configuration;
   using Renlarex.OfficeLine.Data.DBSecurity;
   using Renlarex.OfficeLine.Shared;
-  using Renlarex.OfficeLine.WebShop.Contracts;
-  using Renlarex.Settings.OfficeLine.ConfigurationService;
+  using static Renlarex.Settings.OfficeLine.ConfigurationService;
   using System.Runtime.ExceptionServices;
   using static Renlarex.Core.UnifiedExceptionHandling.ExceptionManager;
 

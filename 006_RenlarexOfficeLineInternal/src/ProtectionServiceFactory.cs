@@ -34,6 +34,19 @@ namespace Renlarex.OfficeLine.Internal
     #endregion
 
     #region Methoden
+    internal ProtectedMethodProvider GetProtectedMethodProvider()
+    {
+      // Built on first use and kept until FreeProtectedMethodProvider drops it.
+      lock (_instance)
+      {
+        if (_protectedMethodProvider == null)
+        {
+          _protectedMethodProvider = new ProtectedMethodProvider();
+        }
+        return _protectedMethodProvider;
+      }
+    }
+
     internal void FreeProtectedMethodProvider()
     {
       // The field is copied to a local, then disposed, then cleared, so the next access builds a

@@ -16,9 +16,12 @@ namespace Renlarex.OfficeLine.Data
         Server = 0,
         Client = ValidateUser | ValidateData | ComAccessRequired,
 
-        // Names of another version. OpenADOConnectionPrimary and MainDevice are the COM access
-        // bit, as the COM wrappers that pass 4 and 7 expect; the main device's own options and
-        // the session options take bits of their own.
+        // Names of another version, mapped onto the checks above: ValidateToken is the user check
+        // (validating connector), PrepareMandants the data check (mandants and database state),
+        // and OpenADOConnectionPrimary, MainDevice and UseInternalUser the COM access bit (the
+        // COM wrappers pass 4 and 7; the main device hands UseInternalUser to its connectors as
+        // "COM connection required", and the device creates that connection only with this bit).
+        // The session options take bits of their own.
 
         /// <summary>
         /// The device also opens the ADO COM connection, which becomes primary for Jet.
@@ -26,16 +29,16 @@ namespace Renlarex.OfficeLine.Data
         OpenADOConnectionPrimary = ComAccessRequired,
         MainDevice = ComAccessRequired,
         Main = MainDevice,
-        ValidateToken = 8,
-        PrepareMandants = 16,
-        UseInternalUser = 32,
+        UseInternalUser = ComAccessRequired,
+        ValidateToken = ValidateUser,
+        PrepareMandants = ValidateData,
         /// <summary>
-        /// The main device's default: validating connector, mandant preparation and internal user.
+        /// The main device's default: both checks, without the COM connection.
         /// </summary>
-        Default = ValidateToken | PrepareMandants | UseInternalUser,
-        WantDefaultConnection = 64,
-        NoCheckNumberRange = 128,
-        ServerConnection = 256,
-        SuppressMissingDataService = 512
+        Default = ValidateToken | PrepareMandants,
+        WantDefaultConnection = 8,
+        NoCheckNumberRange = 16,
+        ServerConnection = 32,
+        SuppressMissingDataService = 64
     }
 }

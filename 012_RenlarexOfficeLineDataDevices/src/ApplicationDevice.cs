@@ -10,8 +10,13 @@ using Renlarex.OfficeLine.Shared;
 
 namespace Renlarex.OfficeLine.Data.Devices
 {
+  /// <summary>
+  /// Represents an application device user.  This should be used internally rather then external usage.
+  /// </summary>
   public partial class ApplicationDevice : GenericDevice
   {
+    private ApplicationEntityFactories _entities;
+
     public static ApplicationDevice Create(DataSourceSettings dataSourceSettings, ApplicationToken applicationToken, DataConnectionSettings connectionSettings, NamePasswordCredential credentials, IClientCallback clientCallback, DeviceBehavior options)
     {
       if (applicationToken == null)

@@ -1,14 +1,12 @@
 using System;
 using Renlarex.OfficeLine.Data;
-using Renlarex.OfficeLine.Data.Config.Provider;
 using Renlarex.OfficeLine.Data.Configuration;
 using Renlarex.OfficeLine.Data.Entities;
 using Renlarex.OfficeLine.Data.Entities.Global;
-using Renlarex.Shared.Core;
 using Renlarex.Core.Tools;
 using System.Globalization;
 using System.Runtime.CompilerServices;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Renlarex.OfficeLine.Internal;
 
 namespace Renlarex.OfficeLine.Data.Devices
@@ -24,6 +22,12 @@ namespace Renlarex.OfficeLine.Data.Devices
 
         #region Create
         private const string GlobalDatabaseSourceSettingsName = "OLGlobal";
+
+        /// <summary>
+        /// Options of a global device created without any: no COM connection, as the engine asks for
+        /// explicitly (default(DeviceBehavior)).
+        /// </summary>
+        private static DeviceBehavior NewBehavior => default(DeviceBehavior);
 
         /// <summary>
         /// Erstellt die Globalverbindung (ohne Führungslinien)

@@ -8,7 +8,7 @@ using Renlarex.OfficeLine.Data.Entities;
 using Renlarex.OfficeLine.Data.Entities.Main;
 using Renlarex.OfficeLine.Internal;
 using Renlarex.OfficeLine.Shared;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Data.Devices
 {
@@ -221,7 +221,7 @@ namespace Renlarex.OfficeLine.Data.Devices
     private static bool IsPasswordPolicyActive(string userId, GenericDevice device)
     {
       // The user name is embedded as a SQL string literal through ToSqlString.
-      return device.Lookup.GetBoolean("UsePasswordPolicy", "USysSecurityUser", "UserName=" + userId.ToSqlString());
+      return device.Lookup.GetBoolean("UsePasswordPolicy", "USysSecurityUser", "UserName=" + SqlStrings.ToSqlString(userId));
     }
 
     /// <summary>
@@ -495,7 +495,7 @@ namespace Renlarex.OfficeLine.Data.Devices
 
       // Second check: lists the Windows groups of the user through xp_logininfo. A failure is only
       // logged, so the group query then finds an empty table.
-      selectCommand = string.Format(CultureInfo.InvariantCulture, "INSERT #olNTGroups Exec Master..xp_logininfo {0},'all'", userName.ToSqlString());
+      selectCommand = string.Format(CultureInfo.InvariantCulture, "INSERT #olNTGroups Exec Master..xp_logininfo {0},'all'", SqlStrings.ToSqlString(userName));
 
       var state = device.ConnectionAdoNet.TryExecuteNonQuery(selectCommand);
       if (!state.State.IsSucceeded)

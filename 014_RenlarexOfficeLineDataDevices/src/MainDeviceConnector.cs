@@ -136,7 +136,7 @@ namespace Renlarex.OfficeLine.Data.Devices
             // Unlike the user check in the other connector, this one uses GetUserName rather than
             // the raw server login name.
             if (!_credential.GetUserName().Contains("\\") && (string.IsNullOrEmpty(device.Lookup.GetString("Description", "USysSecurityUser",
-                    string.Format(CultureInfo.InvariantCulture, "UserName={0}", _credential.GetUserName().ToSqlString())))))
+                    string.Format(CultureInfo.InvariantCulture, "UserName={0}", SqlStrings.ToSqlString(_credential.GetUserName()))))))
             {
                 device.Close();
                 throw MainDeviceExceptionManager.DatabaseOpenInvalidUserDescription();
@@ -160,7 +160,7 @@ namespace Renlarex.OfficeLine.Data.Devices
                 if (khkAppReInit == 0)
                 {
                     //'Open the same connection that the client is using
-                    _clientCallback.OpenConnection(device.ConnectionStringProvider.GetConnectionString(ConnectionStringTarget.NoDatabaseOly), internalUserCredential.Name, internalUserCredential.Password, mainDevice.LinkedTablesList);
+                    _clientCallback.OpenConnection(device.ConnectionStringProvider.GetConnectionString(ConnectionStringTarget.NoDatabaseOly, null), internalUserCredential.Name, internalUserCredential.Password, mainDevice.LinkedTablesList);
                 }
 
                 // In debug mode transactions are switched off and a separate COM connection is

@@ -73,7 +73,7 @@ namespace Renlarex.OfficeLine.Data.Devices
             // Names containing a backslash are treated as domain logins and skip the check; any
             // other login must have a non-empty Description row in USysSecurityUser.
             if (!_credential.Name.Contains("\\") && (string.IsNullOrEmpty(device.Lookup.GetString("Description", "USysSecurityUser",
-                    string.Format(CultureInfo.InvariantCulture, "UserName={0}", _credential.Name.ToSqlString())))))
+                    string.Format(CultureInfo.InvariantCulture, "UserName={0}", SqlStrings.ToSqlString(_credential.Name))))))
             {
                 device.Close();
                 throw MainDeviceExceptionManager.DatabaseOpenInvalidUserDescription();

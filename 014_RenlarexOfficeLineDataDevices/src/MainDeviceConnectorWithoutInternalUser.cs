@@ -6,6 +6,7 @@ namespace Renlarex.OfficeLine.Data.Devices
 	using ADODB;
 	using Renlarex.Core.Tools;
 	using Renlarex.OfficeLine.Data;
+	using Renlarex.OfficeLine.Data.Entities;
 	using Renlarex.OfficeLine.Data.Entities.Main;
 	using Renlarex.OfficeLine.Internal;
 	using Renlarex.OfficeLine.Shared;

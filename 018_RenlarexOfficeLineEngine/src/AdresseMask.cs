@@ -6,7 +6,6 @@ namespace Renlarex.OfficeLine.Engine
 	using System.Text;
 	using Renlarex.OfficeLine.Data;
 	using Renlarex.OfficeLine.Data.Devices;
-	using Renlarex.OfficeLine.Shared.Configuration;
 
 	public class AdresseMask
     {

@@ -1,6 +1,5 @@
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Shared;
-using Renlarex.OfficeLine.Shared.Configuration;
 using Renlarex.OfficeLine.Shared.Customizing;
 using ListIds = Renlarex.OfficeLine.Shared.Customizing.DcmDefinitionManager.DcmListId;
 

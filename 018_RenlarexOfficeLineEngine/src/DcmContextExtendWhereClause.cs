@@ -2,7 +2,6 @@ using System.Diagnostics.CodeAnalysis;
 using Renlarex.Core.Data;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Shared;
-using Renlarex.OfficeLine.Shared.Configuration;
 using Renlarex.OfficeLine.Shared.Customizing;
 
 namespace Renlarex.OfficeLine.Engine

@@ -6,7 +6,6 @@ using Renlarex.Core.Tools;
 
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Configuration;
-using Renlarex.OfficeLine.Data.Diagnostics;
 using Renlarex.OfficeLine.Data.Devices;
 
 using Renlarex.OfficeLine.Shared;

@@ -26,11 +26,10 @@ namespace Renlarex.OfficeLine.Engine {
     using Renlarex.OfficeLine.Data.Sql;
     using System.Linq;
     
-    using Renlarex.Settings.OfficeLine.ConfigurationService;
+    using static Renlarex.Settings.OfficeLine.ConfigurationService;
     using Renlarex.MultiUser.OfficeLine;
     using Renlarex.Licensing.OfficeLine;
     using Renlarex.OfficeLine.Saip;
-    using Renlarex.OfficeLine.Shared.OlsFunctions;
  
     
     public class Mandant : IDisposable

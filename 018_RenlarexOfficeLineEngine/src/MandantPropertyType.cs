@@ -13,6 +13,10 @@ namespace Renlarex.OfficeLine.Engine
         Double = 5,
         Decimal = 6,
         EncryptedString = 7,
-        FormatString = 8
+        FormatString = 8,
+
+        // Names of another version for the same codes.
+        String = Vnt,
+        DateTime = Date
     }
 }

@@ -6,7 +6,6 @@ using System.Globalization;
 using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 
-using Renlarex.Core.Environment.Os;
 using Renlarex.Core.Licensing;
 using Renlarex.Core.Logging;
 using Renlarex.Core.MultiUser;
@@ -18,7 +17,6 @@ using Renlarex.MultiUser.OfficeLine;
 using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Data.Configuration;
 using Renlarex.OfficeLine.Data.Devices;
-using Renlarex.OfficeLine.Data.Devices.Application;
 using Renlarex.OfficeLine.Data.Devices.Global;
 using Renlarex.OfficeLine.Data.Devices.Main;
 using Renlarex.OfficeLine.Data.Entities.Main;

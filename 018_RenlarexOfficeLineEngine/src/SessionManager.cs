@@ -6,7 +6,7 @@ namespace Renlarex.OfficeLine.Engine
     using Renlarex.Core.Tools;
     using Renlarex.OfficeLine.Data.Configuration;
     using Renlarex.OfficeLine.Shared;
-    using Renlarex.Settings.OfficeLine.ConfigurationService;
+    using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
     /// <summary>
     /// Sessions in insertion order, keyed by session Id.

@@ -11,5 +11,8 @@ namespace Renlarex.OfficeLine.Engine
         EuroOhneUumsatzsteuerId = 3,
         Verbund = 4,
         Export = 5,
+
+        // Name of another version: no tax mode given.
+        NoTax = Frei,
     }
 }

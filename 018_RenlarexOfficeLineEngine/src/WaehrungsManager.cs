@@ -10,7 +10,7 @@ namespace Renlarex.OfficeLine.Engine
     using Renlarex.Core.Tools;
     using Renlarex.MultiUser.OfficeLine;
     using Renlarex.OfficeLine.Shared;
-    using Renlarex.Settings.OfficeLine.ConfigurationService;
+    using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
     /// <summary>
     /// Der WaehrungsManager ist verantwortlich für den Zugriff auf die Währungen aus der Mandantendatenbank. 

@@ -358,7 +358,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                             TraceLog.Logger.LogTime("SDataCoreInitialize", start, $"Get Schema {_contractName}", "SDATA-CLIENT-CORE-INITIALIZE");
                             return result;
                         }
-                    }), s => s.SchemaChangedEvent -= OnSchemaChanged);
+                    }), s => s.SchemaChangedEvent -= OnSchemaChanged, AsyncLazyFlags.None);
                     // When a definition was already loaded, the contract is built from it directly
                     // and set as the lazy's value. This skips fetching the schema again from the
                     // new server settings.
@@ -382,7 +382,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
         {
             // Cancellation ends the wait only. The shared contract creation is not cancelled for
             // other callers.
-            return TaskExtensions.ConfigureAwaitCancellelation(GetServiceAsync(context), cancellationToken);
+            return Renlarex.Core.Tools.TaskExtensions.ConfigureAwaitCancellelation(GetServiceAsync(context), cancellationToken);
         }
 
         private void ReleaseService([JetBrains.Annotations.NotNull] SDataContract service)

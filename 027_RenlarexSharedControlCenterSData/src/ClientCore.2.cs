@@ -237,7 +237,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 		public PrintAndExportSettings LoadExportSettings(string key, ApplicationContext context)
 		{
 			PrintAndExportSettings result = null;
-			MetadataContext.Execute(s => result = ServiceAdapter.GetItem<PrintAndExportSettings>(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "PrintAndExportSettings", key, context: context), context), context);
+			MetadataContext.Execute(s => result = ServiceAdapter.GetItem<PrintAndExportSettings>(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "PrintAndExportSettings", key, null, context), context), context);
 			return result;
 		}
 
@@ -264,7 +264,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
 			MetadataContext.Execute(s =>
 			{
-				ServiceAdapter.PutItem(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "PrintAndExportSettings", key, context: context), settings, context);
+				ServiceAdapter.PutItem(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "PrintAndExportSettings", key, null, context), settings, context);
 				// The change flag is cleared only after PutItem returns, so a failed write leaves
 				// the settings marked as changed.
 				settings.HasChanges = false;
@@ -314,7 +314,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 		public HostSettings LoadHostSettings(string key, ApplicationContext context)
 		{
 			HostSettings result = null;
-			MetadataContext.Execute(s => result = ServiceAdapter.GetItem<HostSettings>(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "HostSettings", key, context: context), context), context);
+			MetadataContext.Execute(s => result = ServiceAdapter.GetItem<HostSettings>(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "HostSettings", key, null, context), context), context);
 			return result;
 		}
 
@@ -340,7 +340,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
 			MetadataContext.Execute(s =>
 			{
-				ServiceAdapter.PutItem(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "HostSettings", key, context: context), settings, context);
+				ServiceAdapter.PutItem(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "HostSettings", key, null, context), settings, context);
 				// The change flag is cleared only after PutItem returns, so a failed write leaves
 				// the settings marked as changed.
 				settings.HasChanges = false;

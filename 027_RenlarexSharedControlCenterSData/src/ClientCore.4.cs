@@ -227,31 +227,31 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
         {
             switch (partType)
             {
-                case PartType.Part:
+                case PartType.Undefined:
                     return "Part";
-                case PartType.ListPart:
+                case PartType.List:
                     return "ListPart";
-                case PartType.ChartPart:
+                case PartType.Chart:
                     return "ChartPart";
-                case PartType.BrowserPart:
+                case PartType.Browser:
                     return "BrowserPart";
-                case PartType.LinkPart:
+                case PartType.Link:
                     return "LinkPart";
-                case PartType.MasterDetailPart:
+                case PartType.MasterDetail:
                     return "MasterDetailPart";
-                case PartType.DataEditPart:
+                case PartType.DataEdit:
                     return "DataEditPart";
-                case PartType.DataInfoPart:
+                case PartType.DataInfo:
                     return "DataInfoPart";
-                case PartType.DataSearchPart:
+                case PartType.DataSearch:
                     return "DataSearchPart";
-                case PartType.TreePart:
+                case PartType.Tree:
                     return "TreePart";
-                case PartType.SelectionPart:
+                case PartType.Selection:
                     return "SelectionPart";
-                case PartType.PivotPart:
+                case PartType.Pivot:
                     return "PivotPart";
-                case PartType.MultiDataEditPart:
+                case PartType.MultiDataEdit:
                     return "MultiDataEditPart";
                 default:
                     // Every new PartType member needs a case here, or this call throws for it.

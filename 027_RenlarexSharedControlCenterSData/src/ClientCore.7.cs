@@ -1,9 +1,5 @@
 using Renlarex.Core.Expressions;
-using Renlarex.Shared.CacheProxyClient;
-using Renlarex.Shared.Contracts;
 using Renlarex.Shared.RealTimeData.Common;
-using Renlarex.Shared.Serialization;
-using Renlarex.Shared.ServiceModel.ServiceModel;
 using System;
 using System.Threading;
 using System.Threading.Tasks;
@@ -103,6 +99,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return part;
         }
 
+#if NEWER_VERSION_DESIGN_MODE_CACHE
+        // GetListOfParts and GetListOfUsersParts come from a newer version: they need ApplicationContext.IsDesignMode and a cache proxy client, neither of which is in the tree; nothing calls them.
         /// <summary>
         /// Get a list of scheduler
         /// </summary>
@@ -142,6 +140,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return result ?? MetadataContext.Execute<UserParts>(contract =>
                 result = ServiceAdapter.GetList<UserParts>(contract, resourceStoreItemIdentifier, context), context);
         }
+
+#endif
 
         /// <summary>
         /// Delete an item.

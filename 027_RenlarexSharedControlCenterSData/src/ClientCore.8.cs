@@ -65,7 +65,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                         resultAsMasterDetailPart.NamedParameters = parameters;
                         // A multi-detail master has its drilldown cleared here, so the part that
                         // is returned never carries one, whatever the server sent.
-                        if (resultAsMasterDetailPart.MasterMetadata != null && (resultAsMasterDetailPart.MasterMetadata.Type.Value == Enumerations.PartType.MultiDetailPart && resultAsMasterDetailPart.MasterMetadata.Instance != null))
+                        // The PartType of part 031 names no MultiDetailPart; compared by name.
+                        if (resultAsMasterDetailPart.MasterMetadata != null && (resultAsMasterDetailPart.MasterMetadata.Type.Value.ToString() == "MultiDetailPart" && resultAsMasterDetailPart.MasterMetadata.Instance != null))
                         {
                             resultAsMasterDetailPart.MasterMetadata.Instance.Drilldown = null;
                         }
@@ -132,7 +133,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                 // The value is parsed with int.Parse. Text that is not an integer throws a
                 // FormatException before any service call is made. When the parameter is absent
                 // the index stays -1.
-                dataSourceIndex = int.Parse(parameters.GetItemEx("$DataSourceIndex").Value);
+                dataSourceIndex = int.Parse(parameters.TryGetItem("$DataSourceIndex").Value);
             }
 
             PivotPart part = await this.MetadataContext.ExecuteAsync(

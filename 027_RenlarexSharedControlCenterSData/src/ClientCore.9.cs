@@ -117,10 +117,10 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             HostSettings result = null;
 
             return await this.MetadataContext.ExecuteAsync<HostSettings>(
-                       client => result = ServiceAdapter.GetItem<HostSettings>(
+                       client => Task.FromResult(result = ServiceAdapter.GetItem<HostSettings>(
                                      client,
                                      new ResourceStoreItemIdentifier("ControlCenterMetadata", "HostSettings", key, null, context),
-                                     context),
+                                     context)),
                        context,
                        cancellationToken);
         }
@@ -152,10 +152,10 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             PrintAndExportSettings result = null;
 
             var printAndExportSettings = await this.MetadataContext.ExecuteAsync<PrintAndExportSettings>(
-                                     client => result = ServiceAdapter.GetItem<PrintAndExportSettings>(
+                                     client => Task.FromResult(result = ServiceAdapter.GetItem<PrintAndExportSettings>(
                                                    client,
                                                    new ResourceStoreItemIdentifier("ControlCenterMetadata", "PrintAndExportSettings", key, null, context),
-                                                   context),
+                                                   context)),
                                      context,
                                      cancellationToken);
 
@@ -209,11 +209,11 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             DataQueryResult result = null;
 
             return await this.MasterDataContext.ExecuteAsync<DataQueryResult>(
-                       client => result = ServiceAdapter.ExecuteServiceOperation<AppConfigRequest, DataQueryResult>(
+                       client => Task.FromResult(result = ServiceAdapter.ExecuteServiceOperation<AppConfigRequest, DataQueryResult>(
                                      client,
                                      dataSourceKey,
                                      requestParams,
-                                     context),
+                                     context)),
                        context,
                        cancellationToken);
         }
@@ -303,11 +303,11 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Row result = null;
 
             var row = await this.ReferencesContext.ExecuteAsync<Row>(
-                             client => result = ServiceAdapter.GetItem<Row>(
+                             client => Task.FromResult(result = ServiceAdapter.GetItem<Row>(
                                            client,
                                            dataReferenceKey,
                                            itemKey,
-                                           context),
+                                           context)),
                              context,
                              cancellationToken);
 

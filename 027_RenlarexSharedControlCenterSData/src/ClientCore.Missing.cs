@@ -1,7 +1,7 @@
 // Members of IRealTimeDataCore (part 031) that none of the ClientCore files of this part holds in
 // the form the interface names. Written from the interface and from the neighbouring members:
-// the same requests in the other argument orders (ClientCore.7, ClientCore.9), the sync DataService
-// call (ClientCore.2) and the request/response operations (ClientCore.3).
+// the same requests in the other argument orders (ClientCore.7, ClientCore.9), the operation name
+// of the sync DataService call (ClientCore.2) and the request/response operations (ClientCore.3).
 using System;
 using System.Threading;
 using System.Threading.Tasks;
@@ -14,24 +14,16 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 {
     public partial class ClientCore : IRealTimeDataCore
     {
-        public async Task<FunctionSet> CallDynamicMenuAsync(ApplicationContext context, string dllName, string className, NamedParameters parameters, CancellationToken cancellationToken)
+        public Task<FunctionSet> CallDynamicMenuAsync(ApplicationContext context, string dllName, string className, NamedParameters parameters, CancellationToken cancellationToken)
         {
-            var request = new CallDynamicMenuRequest { ApplicationId = context.ApplicationId, DLLName = dllName, ClassName = className, Parameters = parameters };
-
-            return await MetadataContext.ExecuteAsync<FunctionSet>(async s =>
-            {
-                var response = await ServiceAdapter.ExecuteServiceOperationAsync<CallDynamicMenuRequest, CallDynamicMenuResponse>(s, "CallDynamicMenu", request, context, cancellationToken).ConfigureAwait(false);
-                return response != null ? response.GetChild<FunctionSet>("Parameters") : null;
-            }, context, cancellationToken).ConfigureAwait(false);
+            return CallDynamicMenuAsync(dllName, className, parameters, context, cancellationToken);
         }
 
         public Task<DataServiceExecuteResponse> ExecuteDataServiceAsync(DataServiceExecuteRequest request, ApplicationContext context, CancellationToken cancellationToken)
         {
             // The same operation name as the synchronous ExecuteDataService.
             var operationName = request.ResourceName.Replace('.', '_') + "_Execute";
-            return MasterDataContext.ExecuteAsync<DataServiceExecuteResponse>(
-                s => ServiceAdapter.ExecuteServiceOperationAsync<DataServiceExecuteRequest, DataServiceExecuteResponse>(s, operationName, request, context, cancellationToken),
-                context, cancellationToken);
+            return ExecuteDataServiceAsync(operationName, request, context, cancellationToken);
         }
 
         public Task<ControlCenterSettings> LoadControlCenterSettingsAsync(string key, ApplicationContext context, CancellationToken cancellationToken)

@@ -523,7 +523,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Messages result = null;
 
             ResourceStoreItemIdentifier resourceStoreItemIdentifier = new ResourceStoreItemIdentifier
-                                                                      (ClientContext.SchemaName.ControlCenterMetadata,
+                                                                      (ContractNames.Metadata,
                                                                           "Message",
                                                                           null,
                                                                           expression,
@@ -533,7 +533,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             // expression. Execute's own return value is discarded, and the result is captured
             // through the closure, so it stays null if the lambda never runs.
             MetadataContext.Execute<Messages>(
-                s => result = ResourceStoreAdapter.Restore(s, resourceStoreItemIdentifier, 0, context),
+                s => result = ServiceAdapter.GetList<Messages>(s, resourceStoreItemIdentifier, context),
                 context);
 
             return result;
@@ -550,7 +550,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Message result = null;
 
             MetadataContext.Execute<Message>(
-                s => result = ServiceAdapter.GetItem<Message>(s, ClientContext.SchemaName.ControlCenterMetadata, "Message", key, context),
+                s => result = ServiceAdapter.GetItem<Message>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "Message", key, null, context), context),
                 context);
 
             return result;
@@ -571,14 +571,14 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
         {
             MenuDefinitionItems result = null;
             var resourceStoreItemIdentifier = new ResourceStoreItemIdentifier(
-                ClientContext.SchemaName.ControlCenterMetadata,
+                ContractNames.Metadata,
                 "MenuDefinitionItem",
                 null,
                 expression,
                 context);
 
             MetadataContext.Execute<MenuDefinitionItems>(
-                s => result = ResourceStoreAdapter.Restore(s, resourceStoreItemIdentifier, 0, context),
+                s => result = ServiceAdapter.GetList<MenuDefinitionItems>(s, resourceStoreItemIdentifier, context),
                 context);
 
             return result;
@@ -599,7 +599,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             // An empty key selects the whole group collection of the resource, not a single group.
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetItem<Groups>(s, ClientContext.SchemaName.ControlCenterMetadata, "PartGroup", "", context),
+                s => result = ServiceAdapter.GetItem<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "PartGroup", "", null, context), context),
                 context);
 
             return result;
@@ -615,7 +615,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Groups result = null;
 
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetItem<Groups>(s, ClientContext.SchemaName.ControlCenterMetadata, "ReportGroup", "", context),
+                s => result = ServiceAdapter.GetItem<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "ReportGroup", "", null, context), context),
                 context);
 
             return result;
@@ -631,7 +631,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Groups result = null;
 
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetItem<Groups>(s, ClientContext.SchemaName.ControlCenterMetadata, "LinkGroup", "", context),
+                s => result = ServiceAdapter.GetItem<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "LinkGroup", "", null, context), context),
                 context);
 
             return result;
@@ -648,7 +648,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Group result = null;
 
             MetadataContext.Execute<Group>(
-                s => result = ServiceAdapter.GetItem<Group>(s, ClientContext.SchemaName.ControlCenterMetadata, "PartGroup", groupKey, context),
+                s => result = ServiceAdapter.GetItem<Group>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "PartGroup", groupKey, null, context), context),
                 context);
 
             return result;
@@ -711,7 +711,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             Part result = null;
             MetadataContext.Execute<Part>(
-                s => result = ServiceAdapter.CreateResource(s, ClientContext.SchemaName.ControlCenterMetadata, resourceName, key, part, context),
+                s => result = ServiceAdapter.PostItem(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, resourceName, key, null, context), part, context),
                 context);
 
             return result;
@@ -746,7 +746,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                           .ExecuteAsync(
                               s =>
                               {
-                                  Part part = ServiceAdapter.GetItem<Part>(s, ClientContext.SchemaName.ControlCenterMetadata, resourceNames, key, context);
+                                  Part part = ServiceAdapter.GetItem<Part>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, resourceNames, key, null, context), context);
                                   return Task.FromResult(part);
                               },
                               context,
@@ -769,6 +769,9 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return TaskHelper.RunSync(() => GetPartAsync(partKey, partType, configId, context, CancellationToken.None));
         }
 
+#if DUPLICATE_OF_CLIENTCORE_7
+        // The same member stands in ClientCore.7.cs in its current form (ResourceStoreItemIdentifier
+        // requests, part loaders); that copy is built. This one uses the older resource-set API.
         /// <summary>
         /// Gets the part asynchronously.
         /// </summary>
@@ -786,7 +789,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Part result = await MetadataContext.ExecuteAsync(
                               s =>
                               {
-                                  var part = ServiceAdapter.GetItem<Part>(s, ClientContext.SchemaName.ControlCenterMetadata, GetResourceNameByPartType(partType), key, context);
+                                  var part = ServiceAdapter.GetItem<Part>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, GetResourceNameByPartType(partType), key, null, context), context);
                                   return Task.FromResult(part);
                               },
                               context, cancellationToken).ConfigureAwait(false);
@@ -794,6 +797,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return result;
         }
 
+
+#endif
 
         /// <summary>
         /// Gets the part with children.
@@ -808,6 +813,9 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return TaskHelper.RunSync(() => GetPartWithChildrenAsync(partKey, configId, parameters, context, CancellationToken.None));
         }
 
+#if DUPLICATE_OF_CLIENTCORE_7
+        // The same member stands in ClientCore.7.cs in its current form (ResourceStoreItemIdentifier
+        // requests, part loaders); that copy is built. This one uses the older resource-set API.
         public async Task<Part> GetPartWithChildrenAsync(string partKey, string configId, NamedParameters parameters, ApplicationContext context, CancellationToken cancellationToken)
         {
             var key = CreatePartInstanceKey(partKey, configId);
@@ -818,7 +826,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                             {
                                 var part = await ServiceAdapter.GetItemAsync(
                                                s,
-                                               ClientContext.SchemaName.ControlCenterMetadata,
+                                               ContractNames.Metadata,
                                                new[] { "MasterDetailPart", "ReportPart", "OverviewPart", "SelectionPart", "ContactMixPart" },
                                                key,
                                                parameters,
@@ -838,6 +846,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return result;
         }
 
+#endif
+
         /// <summary>
         /// Gets the part with children.
         /// </summary>
@@ -853,6 +863,9 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return TaskHelper.RunSync(() => GetPartWithChildrenAsync(partKey, partType, configId, parameters, context, CancellationToken.None));
         }
 
+#if DUPLICATE_OF_CLIENTCORE_7
+        // The same member stands in ClientCore.7.cs in its current form (ResourceStoreItemIdentifier
+        // requests, part loaders); that copy is built. This one uses the older resource-set API.
         /// <summary>
         /// Gets the part with children asynchronously.
         /// </summary>
@@ -872,7 +885,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             var result = await MetadataContext.ExecuteAsync(
                 async s =>
                 {
-                    var part = await ServiceAdapter.GetItemAsync(s, ClientContext.SchemaName.ControlCenterMetadata, GetResourceNameByPartType(partType), key, parameters, context, cancellationToken)
+                    var part = await ServiceAdapter.GetItemAsync(s, ContractNames.Metadata, GetResourceNameByPartType(partType), key, parameters, context, cancellationToken)
                                                    .ConfigureAwait(false);
                     ((SDataResourceSet)part).Resolve(s);
                     foreach (var child in ((SDataResourceSet)part))
@@ -886,6 +899,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             return result;
         }
+
+#endif
 
         #endregion
 
@@ -901,14 +916,14 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Parts result = null;
 
             var resourceStoreItemIdentifier = new ResourceStoreItemIdentifier
-                                              (ClientContext.SchemaName.ControlCenterMetadata,
+                                              (ContractNames.Metadata,
                                                   "Part",
                                                   null,
                                                   expression,
                                                   context);
 
             MetadataContext.Execute<Parts>(
-                s => result = ResourceStoreAdapter.Restore(s, resourceStoreItemIdentifier, 0, context),
+                s => result = ServiceAdapter.GetList<Parts>(s, resourceStoreItemIdentifier, context),
                 context);
 
             return result;
@@ -924,14 +939,14 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             UserParts result = null;
 
             var resourceStoreItemIdentifier = new ResourceStoreItemIdentifier
-                                              (ClientContext.SchemaName.ControlCenterMetadata,
+                                              (ContractNames.Metadata,
                                                   "UserPart",
                                                   null,
                                                   expression,
                                                   context);
 
             MetadataContext.Execute<UserParts>(
-                s => result = ResourceStoreAdapter.Restore(s, resourceStoreItemIdentifier, 0, context),
+                s => result = ServiceAdapter.GetList<UserParts>(s, resourceStoreItemIdentifier, context),
                 context);
 
             return result;
@@ -977,7 +992,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                 s =>
                 {
                     // PutItem writes to the resource of the part's type under the instance key.
-                    result = ServiceAdapter.PutItem<Part>(s, new ResourceStoreItemIdentifier(ClientContext.SchemaName.ControlCenterMetadata, resourceName, key, null, context),
+                    result = ServiceAdapter.PutItem<Part>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, resourceName, key, null, context),
                                                           part, context);
 
                     // Changesstatus ist abhänizig von einem reload auf der Businesslogik
@@ -1010,7 +1025,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             string resourceName = GetResourceNameByPartType(partType);
 
             MetadataContext.Execute<bool>(
-                s => result = ServiceAdapter.DeleteResource(s, ClientContext.SchemaName.ControlCenterMetadata, resourceName, key, context),
+                s => result = ServiceAdapter.DeleteItem(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, resourceName, key, null, context), context),
                 context);
 
             return result;

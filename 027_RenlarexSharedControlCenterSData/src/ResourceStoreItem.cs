@@ -31,17 +31,16 @@ namespace Renlarex.Shared.ControlCenter.SDataClient {
         public string ETag { get { return this.GetValue<string>("ETag"); } private set { this["ETag"] = value; } }
         public IDataContainerElement Data {
             get { return this.GetChild("Data"); }
-            // Only container and set values are stored. A list or any other type leaves the
-            // previous Data unchanged. A null value throws when ElementType is read.
+            // Only container and set values are stored. Any other type leaves the previous Data
+            // unchanged. A null value throws when ElementType is read.
             private set {
                 switch (value.ElementType) {
-                    case DataContainerElementType.Container:
+                    case DataContainerElementType.Complex:
                         this.SetChild(value as DataContainer, "Data");
                         break;
-                    case DataContainerElementType.Set:
+                    case DataContainerElementType.List:
                         this.SetChild(value as DataContainerSet, "Data");
                         break;
-                    case DataContainerElementType.List:
                     default:
                         break;
                 }
@@ -84,6 +83,10 @@ namespace Renlarex.Shared.ControlCenter.SDataClient {
 
         public ResourceStoreItemIdentifier(string contractName, string resourceName, string selector, IExpression whereExpression,string orderBy,
             ApplicationContext context) : this (contractName, resourceName, selector, whereExpression, orderBy, context.Languages.ToCommaSeparated()) {
+        }
+
+        public ResourceStoreItemIdentifier(string contractName, string resourceName, string selector)
+            : this(contractName, resourceName, selector, null, null, (string)null) {
         }
 
         /// <summary>

@@ -574,7 +574,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
                 // Data is mapped only on Succeeded; any other non-success status maps errors
                 // instead. NotModified is neither, so it gets no data.
-                if (result.Status == DataActionResultStatus.Succeeded)
+                if (result.Status == DataActionResultStatus.Success)
                 {
                     MapDataSet(result, response);
                 }
@@ -672,7 +672,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
                 MapReadStatus(response, result);
 
-                if (result.Status == DataActionResultStatus.Succeeded)
+                if (result.Status == DataActionResultStatus.Success)
                 {
                     MapData(result, response);
                 }
@@ -769,7 +769,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
                 MapTemplateStatus(response, result);
 
-                if (result.Status == DataActionResultStatus.Succeeded)
+                if (result.Status == DataActionResultStatus.Success)
                 {
                     MapData(result, response);
                 }
@@ -841,7 +841,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
                 MapCreateStatus(response, result);
 
-                if (result.Status == DataActionResultStatus.Succeeded)
+                if (result.Status == DataActionResultStatus.Success)
                 {
                     MapData(result, response);
                 }
@@ -926,9 +926,9 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
                 MapUpdateStatus(response, result);
 
-                // NotPossible is handled like success here, so on a version conflict the server's
+                // ConcurrencyError is handled like success here, so on a version conflict the server's
                 // returned data, if any, is still put on the result and replaces nothing else.
-                if (result.Status == DataActionResultStatus.NotPossible || result.Status == DataActionResultStatus.Succeeded)
+                if (result.Status == DataActionResultStatus.ConcurrencyError || result.Status == DataActionResultStatus.Success)
                 {
                     MapData(result, response);
                 }
@@ -959,7 +959,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                 switch (response.HttpStatusCode)
                 {
                     case System.Net.HttpStatusCode.PreconditionFailed:
-                        result.Status = DataActionResultStatus.NotPossible;
+                        result.Status = DataActionResultStatus.ConcurrencyError;
                         return;
 
                     default:
@@ -1038,7 +1038,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
                 // Errors are mapped for every outcome except Succeeded and NotFound, so a missing
                 // record on delete gives no messages.
-                if (result.Status != DataActionResultStatus.Succeeded && result.Status != DataActionResultStatus.NotFound)
+                if (result.Status != DataActionResultStatus.Success && result.Status != DataActionResultStatus.NotFound)
                 {
                     MapErrors(result, response);
                 }
@@ -1064,7 +1064,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                 switch (response.HttpStatusCode)
                 {
                     case System.Net.HttpStatusCode.OK:
-                        result.Status = DataActionResultStatus.Succeeded;
+                        result.Status = DataActionResultStatus.Success;
                         return;
 
                     case System.Net.HttpStatusCode.NotFound:
@@ -1153,11 +1153,11 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                 case System.Net.HttpStatusCode.OK:
                 case System.Net.HttpStatusCode.Created:
                 case System.Net.HttpStatusCode.NoContent:
-                    result.Status = DataActionResultStatus.Succeeded;
+                    result.Status = DataActionResultStatus.Success;
                     break;
 
                 case System.Net.HttpStatusCode.NotModified:
-                    result.Status = DataActionResultStatus.NotModified;
+                    result.Status = DataActionResultStatus.NotModfied;
                     break;
 
                 case System.Net.HttpStatusCode.Forbidden:
@@ -1165,9 +1165,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                     break;
 
                 case System.Net.HttpStatusCode.Unauthorized:
-                    // 401 Unauthorized maps to NotAllowed, while 403 Forbidden has its own
-                    // Forbidden status.
-                    result.Status = DataActionResultStatus.NotAllowed;
+                    // 401 Unauthorized and 403 Forbidden each have their own status.
+                    result.Status = DataActionResultStatus.Unauthorized;
                     break;
 
                 case System.Net.HttpStatusCode.Conflict:
@@ -1184,26 +1183,26 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
                 case System.Net.HttpStatusCode.BadRequest:
                     // Truncation is checked before validation, so a response that carries both
-                    // codes is reported as FieldValueTruncated.
+                    // codes is reported as FieldTruncated.
                     if (result.Messages.Exists(item => item.MessageCode == DataActionResult.CodeForFieldTruncated))
                     {
-                        result.Status = DataActionResultStatus.FieldValueTruncated;
+                        result.Status = DataActionResultStatus.FieldTruncated;
                         break;
                     }
                     if (result.Messages.Exists(item => item.MessageCode == DataActionResult.CodeForValidationFailed))
                     {
-                        result.Status = DataActionResultStatus.BusinessRuleViolation;
+                        result.Status = DataActionResultStatus.ValidationFailed;
                         break;
                     }
                     result.Status = DataActionResultStatus.BadRequest;
                     break;
 
                 case System.Net.HttpStatusCode.PreconditionFailed:
-                    result.Status = DataActionResultStatus.NotPossible;
+                    result.Status = DataActionResultStatus.ConcurrencyError;
                     break;
 
                 default:
-                    result.Status = DataActionResultStatus.Failed;
+                    result.Status = DataActionResultStatus.ServerError;
                     break;
             }
         }
@@ -1251,15 +1250,11 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             switch (request.PayloadPreference)
             {
-                case DataActionResponsePreference.HandlingLeniency_Lenient:
-                    preferHeader.ReturnPreference = PreferHttpHeader.ReturnPreferenceType.Lenient;
-                    break;
-
-                case DataActionResponsePreference.Minimal:
+                case DataActionResponsePreference.NoPayload:
                     preferHeader.ReturnPreference = PreferHttpHeader.ReturnPreferenceType.Minimal;
                     break;
 
-                case DataActionResponsePreference.Representation:
+                case DataActionResponsePreference.FullPayload:
                     preferHeader.ReturnPreference = PreferHttpHeader.ReturnPreferenceType.Representation;
                     break;
 

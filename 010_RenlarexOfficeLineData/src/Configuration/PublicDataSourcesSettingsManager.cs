@@ -101,7 +101,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
         {
             // Only the name "OLGlobal" (any case) marks the global source; every other name counts
             // as a main source.
-            if (StringHelper.EqualsIgnCase(dataSourceSetting.Name, "OLGlobal"))
+            if (dataSourceSetting.Name.EqualsIgnCase("OLGlobal"))
             {
                 return DataSourceType.Global;
             }

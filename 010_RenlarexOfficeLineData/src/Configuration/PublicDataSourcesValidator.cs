@@ -132,7 +132,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
             // ASPUsers\<user>\<source name>\Active is "1". Sources whose Applications equal
             // "OLGlobal" are exempt.
             if (this._isAspRun
-                && !StringHelper.EqualsIgnCase(dataSourceSettings.Applications, "OLGlobal")
+                && !dataSourceSettings.Applications.EqualsIgnCase("OLGlobal")
                 && !this._isAspAdmin  // Admins sollen alle Datenquellen sehen (und öffnen)
                 && ConversionHelper.ToString(ConfigurationService.ConfigurationAccess.RemoteRegistry.QueryValue(regTreeASPUsers + "\\" + this._currentNtUser + "\\" + dataSourceSettings.Name, regTreeASPActive, "0")) != "1")
             {
@@ -155,7 +155,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
 
             // A source bound to a workstation is shown only on the machine with that name; an
             // empty Station allows every machine.
-            if (!string.IsNullOrEmpty(dataSourceSettings.Station) && !StringHelper.EqualsIgnCase(dataSourceSettings.Station, this._station))
+            if (!string.IsNullOrEmpty(dataSourceSettings.Station) && !dataSourceSettings.Station.EqualsIgnCase(this._station))
             {
                 return false;
             }

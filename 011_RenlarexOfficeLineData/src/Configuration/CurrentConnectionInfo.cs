@@ -1,7 +1,7 @@
 using System;
 using System.Runtime.CompilerServices;
 using Renlarex.OfficeLine.Internal;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 
 namespace Renlarex.OfficeLine.Data.Configuration
 {

@@ -7,9 +7,7 @@ namespace Renlarex.OfficeLine.Engine.Tasks
 	using Renlarex.OfficeLine.Shared;
 	using Renlarex.OfficeLine.Data;
 	using Renlarex.OfficeLine.Data.Entities.Main;
-	using Renlarex.OfficeLine.Internal.Loader.V1;
 	using Renlarex.Core.Tools;
-	using Renlarex.Shared.Core;
 	using Renlarex.Core.MultiUser;
 
 

@@ -3,7 +3,6 @@ using Renlarex.OfficeLine.Data;
 using Renlarex.OfficeLine.Engine.Properties;
 using Renlarex.Core.MultiUser;
 using Renlarex.Core.Tools;
-using Renlarex.OfficeLine.Entities;
 
 namespace Renlarex.OfficeLine.Engine.Tasks
 {

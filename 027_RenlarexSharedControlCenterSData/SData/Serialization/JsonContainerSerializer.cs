@@ -151,6 +151,8 @@ namespace Renlarex.Shared.SData.Serialization
                 obj = value as Dictionary<string, object>;
                 if (items == null && obj != null && obj.ContainsKey("$resources"))
                     items = obj["$resources"] as List<object>;
+                if (obj != null && obj.ContainsKey("$diagnoses"))
+                    set.SetAnnotation(Client.Diagnoses.FromJson(obj["$diagnoses"] as List<object>));
                 FillSet(set, items);
                 return set;
             }

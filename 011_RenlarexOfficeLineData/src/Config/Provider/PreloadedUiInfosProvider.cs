@@ -8,7 +8,7 @@ using Renlarex.Core.Logging;
 using Renlarex.Core.Settings;
 using Renlarex.Core.Tools;
 using Renlarex.OfficeLine.Internal;
-using Renlarex.Settings.OfficeLine.ConfigurationService;
+using static Renlarex.Settings.OfficeLine.ConfigurationService;
 using Renlarex.Shared.SData.Client;
 
 namespace Renlarex.OfficeLine.Data.Config.Provider
@@ -49,7 +49,7 @@ namespace Renlarex.OfficeLine.Data.Config.Provider
                         {
                             // Nach einem Monat wird der Eintrag gelöscht.
                             userConfig.DeleteKey(entry, RegKey);
-                            yield break;
+                            continue;
                         }
                     }
 
@@ -78,7 +78,7 @@ namespace Renlarex.OfficeLine.Data.Config.Provider
                         // An entry that cannot be decrypted is removed so it is not retried on the
                         // next run.
                         userConfig.DeleteKey(entry, RegKey);
-                        yield break;
+                        continue;
                     }
 
                     yield return (sdataClientConfig, useIntegratedSecurity, savedDatasource);

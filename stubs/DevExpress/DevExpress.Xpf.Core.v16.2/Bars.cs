@@ -1,0 +1,137 @@
+// Stand-in for DevExpress.Xpf.Bars (DevExpress WPF 16.2, bars and popup menus): bar items, the
+// item-link collections of a sub-item, the controller actions that customize menus and
+// toolbars, and the BarManager that hosts them. No menu is shown here: the items and actions are
+// kept in their collections for the code that reads them.
+using System;
+using System.Collections.ObjectModel;
+using System.Windows;
+using System.Windows.Controls;
+using System.Windows.Markup;
+
+namespace DevExpress.Xpf.Bars
+{
+    /// <summary>An element that a menu or toolbar customization applies.</summary>
+    public interface IControllerAction
+    {
+    }
+
+    /// <summary>A controller action of a bar manager (bar items are such actions too).</summary>
+    public interface IBarManagerControllerAction : IControllerAction
+    {
+    }
+
+    /// <summary>The collection of customizations (items and actions) of a menu.</summary>
+    public class BarManagerActionCollection : ObservableCollection<IBarManagerControllerAction>
+    {
+    }
+
+    public enum CollectionActionKind
+    {
+        Insert,
+        Remove,
+        Replace
+    }
+
+    /// <summary>An action that inserts, removes or replaces the element named ElementName.</summary>
+    public class CollectionAction : FrameworkContentElement, IBarManagerControllerAction
+    {
+        public CollectionActionKind Kind { get; set; }
+        public string ElementName { get; set; }
+    }
+
+    public class InsertAction : CollectionAction
+    {
+        public InsertAction() { Kind = CollectionActionKind.Insert; }
+    }
+
+    public class RemoveAction : CollectionAction
+    {
+        public RemoveAction() { Kind = CollectionActionKind.Remove; }
+    }
+
+    public class ReplaceAction : CollectionAction
+    {
+        public ReplaceAction() { Kind = CollectionActionKind.Replace; }
+    }
+
+    public delegate void ItemClickEventHandler(object sender, ItemClickEventArgs e);
+
+    public class ItemClickEventArgs : RoutedEventArgs
+    {
+        public ItemClickEventArgs(BarItem item, BarItemLink link)
+        {
+            Item = item;
+            Link = link;
+        }
+
+        public BarItem Item { get; private set; }
+        public BarItemLink Link { get; private set; }
+    }
+
+    /// <summary>A menu or toolbar command.</summary>
+    public class BarItem : FrameworkContentElement, IBarManagerControllerAction
+    {
+        private bool _isVisible = true;
+
+        public object Content { get; set; }
+
+        public bool IsVisible
+        {
+            get { return _isVisible; }
+            set { _isVisible = value; }
+        }
+
+        public event ItemClickEventHandler ItemClick;
+    }
+
+    public class BarButtonItem : BarItem
+    {
+    }
+
+    public class BarCheckItem : BarItem
+    {
+        public bool? IsChecked { get; set; }
+    }
+
+    /// <summary>The link through which a bar item stands in a menu.</summary>
+    public class BarItemLink
+    {
+        public BarItemLink(BarItem item)
+        {
+            Item = item;
+        }
+
+        public BarItem Item { get; private set; }
+    }
+
+    public class BarItemLinkCollection : ObservableCollection<BarItemLink>
+    {
+        /// <summary>Adds a link to the item and returns it.</summary>
+        public BarItemLink Add(BarItem item)
+        {
+            var link = new BarItemLink(item);
+            Add(link);
+            return link;
+        }
+    }
+
+    /// <summary>A submenu. Items declared in XAML and items added through ItemLinks both show in it.</summary>
+    [ContentProperty("Items")]
+    public class BarSubItem : BarItem
+    {
+        public BarSubItem()
+        {
+            Items = new ObservableCollection<BarItem>();
+            ItemLinks = new BarItemLinkCollection();
+        }
+
+        public ObservableCollection<BarItem> Items { get; private set; }
+        public BarItemLinkCollection ItemLinks { get; private set; }
+    }
+
+    /// <summary>Hosts bars and menus for the content it wraps.</summary>
+    public class BarManager : ContentControl
+    {
+        public bool CreateStandardLayout { get; set; }
+    }
+}
