@@ -37,18 +37,6 @@ Public Class Artikel
 
 #Region "Properties"
 
-    Public ReadOnly Property Artikelnummer As String
-        Get
-            Return _artikelnummer
-        End Get
-    End Property
-
-    Public ReadOnly Property AuspraegungID As Int32
-        Get
-            Return _auspraegungId
-        End Get
-    End Property
-
     ''' <summary>
     ''' Der Preis der Variante nach der Preisbasis, bezogen auf die Lagermengeneinheit
     ''' (Preis der Basismengeneinheit mal UmrechnungsfaktorLME), wie in BasicFunctions.RessourceEinzelPreis.
@@ -87,7 +75,7 @@ Public Class Artikel
     ''' <summary>
     ''' Liest Artikel und Variante. Ohne Treffer bleiben Preis 0, Faktor 1 und keine Eigenfertigung.
     ''' </summary>
-    Public Function ArtikeldatenRead() As Boolean
+    Public Sub ArtikeldatenRead()
         Dim sql As String = "SELECT KHKArtikel.IstFertigungsartikel, KHKArtikel.UmrechnungsFaktorLME, KHKArtikel.DezimalstellenBasis," &
                             " KHKArtikelVarianten.MittlererEK, KHKArtikelVarianten.KalkulatorischerEK, KHKArtikelVarianten.LetzterEK" &
                             " FROM KHKArtikel WITH(Readuncommitted) INNER JOIN KHKArtikelVarianten WITH(Readuncommitted)" &
@@ -100,7 +88,7 @@ Public Class Artikel
         command.AppendInParameter("Auspraegung", GetType(Int32), _auspraegungId)
 
         Using reader As IGenericReader = command.ExecuteReader()
-            If Not reader.Read() Then Return False
+            If Not reader.Read() Then Return
 
             _istEigenfertigung = reader.GetDBBoolean("IstFertigungsartikel")
             _umrechnungsfaktorLME = BasicFunctions.UmrechnungsfaktorKonvertieren(reader.GetDecimal("UmrechnungsFaktorLME"))
@@ -115,9 +103,7 @@ Public Class Artikel
                     _basisPreis = reader.GetDecimal("LetzterEK") * _umrechnungsfaktorLME
             End Select
         End Using
-
-        Return True
-    End Function
+    End Sub
 
 #End Region
 

@@ -89,7 +89,7 @@ Public NotInheritable Class BasicFunctions
       copyItem.AddFixedValue(oCopyDef.FieldName, oCopyDef.FieldValue)
     Next
 
-    copy.Execute(copyItem, DataTableCopyOptions.KeepAutoIncrement, New DataValueFormatterNotNull(DataValueFormattingOptions.None))
+    copy.Execute(copyItem, DataTableCopyOptions.KeepAutoIncrement, New DataValueFormatterNotNull(DataValueFormattingOptions.InvalidDateToNull))
 
     ' The function always returns True; a failed copy surfaces as an exception.
     Return True

@@ -36,6 +36,7 @@ Public NotInheritable Class Konstanten
         keine = NichtDefiniert
         Arbeitsplatz = 1
         Kapazitaetsgruppe = 2
+        Kapazitätsgruppe = Kapazitaetsgruppe
         Mitarbeiter = 3
         Fremdfertiger = 4
     End Enum

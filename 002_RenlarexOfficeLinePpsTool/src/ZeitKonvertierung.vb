@@ -180,10 +180,10 @@ Public NotInheritable Class ZeitKonvertierung
          ' 0 seconds.
          Dim mintNeuerWert As Double = ((zeit - mintStunden) * (mintZeitForamtParser)) + 0.000000001
          mintMinuten = CLng(Math.Floor(mintNeuerWert))
-         ' CLng rounds to the nearest whole number. The two checks below carry a value equal to
-         ' the base into the next unit, first seconds into minutes, then minutes into hours.
+         ' CLng rounds to the nearest whole number. The two checks below carry a full unit into
+         ' the next one, first seconds (per minute unit) into minutes, then minutes into hours.
          mintSekunden = CLng((mintNeuerWert - mintMinuten) * (hilfstundenWerteRelation))
-         If mintSekunden = mintZeitForamtParser Then
+         If mintSekunden = hilfstundenWerteRelation Then
             mintMinuten += 1
             mintSekunden = 0
          End If
@@ -294,9 +294,9 @@ Public NotInheritable Class ZeitKonvertierung
       End Select
 
       'Konvertieren, wenn Sekunden größer als eine Minute, Minuten größer als eine Stunde
-      If intSekunden >= mintZeitForamtParser Then
-         intMinuten = intMinuten + CInt(Math.Floor(intSekunden / mintZeitForamtParser))
-         intSekunden = intSekunden Mod mintZeitForamtParser
+      If intSekunden >= 3600 \ mintZeitForamtParser Then
+         intMinuten = intMinuten + intSekunden \ (3600 \ mintZeitForamtParser)
+         intSekunden = intSekunden Mod (3600 \ mintZeitForamtParser)
       End If
       If intMinuten >= mintZeitForamtParser Then
          intStunden = intStunden + CInt(Math.Floor(intMinuten / mintZeitForamtParser))

@@ -436,7 +436,7 @@ Public Class RessourcenKopf
         _errors = New ApplicationStateInfo
         _mandant = mandant
 
-        If Not LicenseService.LicenseInfo.OptionAvailable(LicenseOptionsWawi.BMKBaukastenFertigung) Then
+        If Not LicenseService.LicenseInfo.OptionAvailable(LicenseOptionsWawi.Produktion) Then
             _errors.AppendError(5927, My.Resources.FehlerFehlendeLizenz)
             Return False
         End If
@@ -882,7 +882,7 @@ Public Class RessourcenKopf
             ' Without the Variantenverwaltung license, the article is treated as having no
             ' variants.
             _hatVariantenWawi = _varianteWawi <> String.Empty
-            If Not LicenseService.LicenseInfo.OptionAvailable(LicenseOptionsWawi.Variantenverwaltung) Then
+            If Not LicenseService.LicenseInfo.OptionAvailable(LicenseOptionsWawi.Varianten) Then
                 ' This only changes the caller's variable. That value is used when the header is
                 ' taken from the article master.
                 auspraegungsHandle = 0

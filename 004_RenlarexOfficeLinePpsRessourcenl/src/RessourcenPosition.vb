@@ -1437,7 +1437,7 @@ Public Class RessourcenPosition
         ' Variants are reported only when there is a handle above zero and the licence option
         ' is present. Without the option, a stored handle is still loaded but HatVariantenWawi
         ' stays False.
-        _hatVariantenWawi = _auspraegungsHandle > 0 And LicenseService.LicenseInfo.OptionAvailable(268435456)
+        _hatVariantenWawi = _auspraegungsHandle > 0 And LicenseService.LicenseInfo.OptionAvailable(CType(268435456, LicenseOptionsWawi))
 
         If positionenReader.Contains("Position") Then _
             Me.Position = positionenReader.GetInt16("Position")
@@ -2407,7 +2407,7 @@ Public Class RessourcenPosition
             ' Without the licence option the variant handle is forced to 0 before the query,
             ' so only a variant row with AuspraegungID 0 can match. The caller sees the 0
             ' through the ByRef parameter.
-            If Not LicenseService.LicenseInfo.OptionAvailable(2048) Then
+            If Not LicenseService.LicenseInfo.OptionAvailable(LicenseOptionsWawi.Varianten) Then
                 auspraegungsHandle = 0
             End If
 
@@ -2433,7 +2433,7 @@ Public Class RessourcenPosition
 
                     _varianteWawi = materialReader.GetString("Variante")
                     _hatVariantenWawi = (_varianteWawi <> String.Empty)
-                    If Not LicenseService.LicenseInfo.OptionAvailable(2048) Then
+                    If Not LicenseService.LicenseInfo.OptionAvailable(LicenseOptionsWawi.Varianten) Then
                         _hatVariantenWawi = False
                         _varianteWawi = String.Empty
                     End If

@@ -3,7 +3,6 @@ namespace Renlarex.OfficeLine.Internal
   using System;
   using System.IO;
   using System.Reflection;
-  using System.Runtime.CompilerServices;
   using Renlarex.Core.Tools;
   using Renlarex.OfficeLine.Data;
   using Renlarex.OfficeLine.Data.Configuration;
@@ -25,10 +24,11 @@ namespace Renlarex.OfficeLine.Internal
 
   /// <summary>
   /// The managed half of the provider. The native protected-methods library and the protected core
-  /// assembly do not ship with this tree, so everything that encrypts, decrypts, hashes or hands out
-  /// database credentials refuses with the exception the native core raises for a broken
-  /// installation. What is managed here: the Bin folder check, the choice of the user manager and
-  /// the provider's own life cycle.
+  /// assembly do not ship with this tree, so nothing is encrypted, decrypted or hashed here: those
+  /// calls refuse with the exception the native core raises for a broken installation, and the
+  /// credential lookups find no credential (null), which their callers already handle as a failed
+  /// login. What is managed here: the Bin folder check, the choice of the user manager and the
+  /// provider's own life cycle.
   /// </summary>
   public sealed partial class ProtectedMethodProvider
   {
@@ -207,29 +207,30 @@ namespace Renlarex.OfficeLine.Internal
       return null;
     }
 
+    // The credentials are kept by the protected core; without it there is none to hand out.
     internal NamePasswordCredential HandleGlobalDeviceCredential(Assembly assembly, NamePasswordCredential credential)
     {
-      throw NativeCoreMissing("HandleGlobalDeviceCredential");
+      return null;
     }
 
     internal NamePasswordCredential GetMainDeviceAdminCredential(Assembly assembly, IGenericConnection currentConnection)
     {
-      throw NativeCoreMissing("GetMainDeviceAdminCredential");
+      return null;
     }
 
     internal NamePasswordCredential GetInternalUserCredential(Assembly assembly, IGenericDevice device, NamePasswordCredential sourceCredential)
     {
-      throw NativeCoreMissing("GetInternalUserCredential");
+      return null;
     }
 
     internal NamePasswordCredential GetDefaultUserCredential(Assembly assembly, string datasourceName)
     {
-      throw NativeCoreMissing("GetDefaultUserCredential");
+      return null;
     }
 
     internal NamePasswordCredential GetDefaultUserCredentialFromCache(Assembly assembly, string datasourceName)
     {
-      throw NativeCoreMissing("GetDefaultUserCredentialFromCache");
+      return null;
     }
 
     internal bool TrySaveDefaultUserCredentialIntoCache(Assembly assembly, NamePasswordCredential credential, string datasourceName)
@@ -239,17 +240,19 @@ namespace Renlarex.OfficeLine.Internal
 
     internal void DeleteDefaultUserCredentialCache(string datasourceName)
     {
-      throw NativeCoreMissing("DeleteDefaultUserCredentialCache");
+      // Nothing is cached, so there is nothing to delete.
     }
 
     internal bool ShouldValidateMetadataLicenseInfo(Assembly assembly, IDataSourceSettings sourceConfiguration)
     {
-      throw NativeCoreMissing("ShouldValidateMetadataLicenseInfo");
+      // The stored marker (Options\MetaDataInfo) is protected and cannot be read here, so the
+      // metadata licence is validated on every open.
+      return true;
     }
 
     internal void UpdateMetadataLicenseInfo(Assembly assembly, IDataSourceSettings sourceConfiguration)
     {
-      throw NativeCoreMissing("UpdateMetadataLicenseInfo");
+      // Without the protected core no marker can be written; the next open validates again.
     }
     #endregion
   }

@@ -534,7 +534,7 @@ Public MustInherit Class ControlCenterHostBase
         End Set
     End Property
 
-    Public ReadOnly Property CreatedAt As DateTime
+    Public ReadOnly Property CreatedAt As DateTime Implements IHostPresenter.CreatedAt
         Get
             Return _createdAt
         End Get

@@ -826,9 +826,7 @@ Public Class ControlCenterPresenter
                                                          progress As IProgress(Of String)
                                                         ) As Task(Of Dictionary(Of String, Object))
 
-        Return Task.Run(Function() As Dictionary(Of String, Object)
-                            Return SharedFunctions.InitializeRTDCore(cancellationToken, progress)
-                        End Function,
+        Return Task.Run(Function() InitializeServerAsync(progress, cancellationToken),
                cancellationToken)
 
     End Function

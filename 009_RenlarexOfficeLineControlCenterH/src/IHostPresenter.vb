@@ -142,4 +142,14 @@ Public Interface IHostPresenter
     ''' Disable user input on View and return disposeable scope. User input can be enabled after scope is disposed
     ''' </summary>
     Function BlockUserInput() As IDisposable
+
+    ''' <summary>
+    ''' True while at least one scope from BlockUserInput is still open.
+    ''' </summary>
+    ReadOnly Property UserInputIsBlocked As Boolean
+
+    ''' <summary>
+    ''' When the presenter was created. The cache compares it with the current date.
+    ''' </summary>
+    ReadOnly Property CreatedAt As DateTime
 End Interface

@@ -33,8 +33,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			/// </summary>
 			public static PpsArbeitsplaetzeSet Fetch(IEntityAdapter adapter, System.Int16 mandant, bool uncommittedSnapshot)
 			{
-				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot };
-				parameters.AddClauseParameter(PpsArbeitsplaetzeItem.MandantFieldID, mandant);
+				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot }
+				 .AddClauseParameter(PpsArbeitsplaetzeItem.MandantFieldID, mandant)
+				;
 
 				return Fetch(adapter, parameters);
 			}
@@ -237,11 +238,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			public static PpsArtikelSplitItem Fetch(IEntityAdapter adapter, System.Int16 mandant, System.String artikelnummerQuelle, System.Int32 auspraegungIDQuelle, System.Int16 splitIndex, bool uncommittedSnapshot)
 			{
-				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot };
-				parameters.AddClauseParameter(PpsArtikelSplitItem.MandantFieldID, mandant);
-				parameters.AddClauseParameter(PpsArtikelSplitItem.ArtikelnummerQuelleFieldID, artikelnummerQuelle);
-				parameters.AddClauseParameter(PpsArtikelSplitItem.AuspraegungIDQuelleFieldID, auspraegungIDQuelle);
-				parameters.AddClauseParameter(PpsArtikelSplitItem.SplitIndexFieldID, splitIndex);
+				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot }
+				 .AddClauseParameter(PpsArtikelSplitItem.MandantFieldID, mandant)
+				 .AddClauseParameter(PpsArtikelSplitItem.ArtikelnummerQuelleFieldID, artikelnummerQuelle)
+				 .AddClauseParameter(PpsArtikelSplitItem.AuspraegungIDQuelleFieldID, auspraegungIDQuelle)
+				 .AddClauseParameter(PpsArtikelSplitItem.SplitIndexFieldID, splitIndex)
+				;
 
 				return Fetch(adapter, parameters);
 			}
@@ -302,8 +304,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			/// </summary>
 			public static PpsArtikelSplitSet Fetch(IEntityAdapter adapter, System.Int16 mandant, bool uncommittedSnapshot)
 			{
-				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot };
-				parameters.AddClauseParameter(PpsArtikelSplitItem.MandantFieldID, mandant);
+				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot }
+				 .AddClauseParameter(PpsArtikelSplitItem.MandantFieldID, mandant)
+				;
 
 				return Fetch(adapter, parameters);
 			}
@@ -332,10 +335,11 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			/// </summary>
 			public static PpsArtikelSplitSet Fetch(IEntityAdapter adapter, System.String artikelnummerQuelle, System.Int16 mandant, System.Int32 auspraegungIDQuelle, System.Boolean uncommittedSnapshot)
 			{
-				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot };
-				parameters.AddClauseParameter(PpsArtikelSplitItem.ArtikelnummerQuelleFieldID, artikelnummerQuelle);
-				parameters.AddClauseParameter(PpsArtikelSplitItem.MandantFieldID, mandant);
-				parameters.AddClauseParameter(PpsArtikelSplitItem.AuspraegungIDQuelleFieldID, auspraegungIDQuelle);
+				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot }
+				 .AddClauseParameter(PpsArtikelSplitItem.ArtikelnummerQuelleFieldID, artikelnummerQuelle)
+				 .AddClauseParameter(PpsArtikelSplitItem.MandantFieldID, mandant)
+				 .AddClauseParameter(PpsArtikelSplitItem.AuspraegungIDQuelleFieldID, auspraegungIDQuelle)
+				;
 
 				return Fetch(adapter, parameters);
 			}
@@ -1028,9 +1032,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			public static PpsBdeApItem Fetch(IEntityAdapter adapter, System.Int32 buchungsId, System.Int16 mandant, bool uncommittedSnapshot)
 			{
-				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot };
-				parameters.AddClauseParameter(PpsBdeApItem.BuchungsIdFieldID, buchungsId);
-				parameters.AddClauseParameter(PpsBdeApItem.MandantFieldID, mandant);
+				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot }
+				 .AddClauseParameter(PpsBdeApItem.BuchungsIdFieldID, buchungsId)
+				 .AddClauseParameter(PpsBdeApItem.MandantFieldID, mandant)
+				;
 
 				return Fetch(adapter, parameters);
 			}
@@ -1091,8 +1096,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			/// </summary>
 			public static PpsBdeApSet Fetch(IEntityAdapter adapter, System.Int16 mandant, bool uncommittedSnapshot)
 			{
-				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot };
-				parameters.AddClauseParameter(PpsBdeApItem.MandantFieldID, mandant);
+				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot }
+				 .AddClauseParameter(PpsBdeApItem.MandantFieldID, mandant)
+				;
 
 				return Fetch(adapter, parameters);
 			}
@@ -1340,9 +1346,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			public static PpsBdeImportServerItem Fetch(IEntityAdapter adapter, System.Int32 importserverId, System.Int16 mandant, bool uncommittedSnapshot)
 			{
-				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot };
-				parameters.AddClauseParameter(PpsBdeImportServerItem.ImportserverIdFieldID, importserverId);
-				parameters.AddClauseParameter(PpsBdeImportServerItem.MandantFieldID, mandant);
+				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot }
+				 .AddClauseParameter(PpsBdeImportServerItem.ImportserverIdFieldID, importserverId)
+				 .AddClauseParameter(PpsBdeImportServerItem.MandantFieldID, mandant)
+				;
 
 				return Fetch(adapter, parameters);
 			}
@@ -1403,8 +1410,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			/// </summary>
 			public static PpsBdeImportServerSet Fetch(IEntityAdapter adapter, System.Int16 mandant, bool uncommittedSnapshot)
 			{
-				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot };
-				parameters.AddClauseParameter(PpsBdeImportServerItem.MandantFieldID, mandant);
+				var parameters = new Renlarex.OfficeLine.Data.QueryParameterList { UncommittedSnapshot = uncommittedSnapshot }
+				 .AddClauseParameter(PpsBdeImportServerItem.MandantFieldID, mandant)
+				;
 
 				return Fetch(adapter, parameters);
 			}

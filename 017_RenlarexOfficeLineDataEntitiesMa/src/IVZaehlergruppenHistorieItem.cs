@@ -112,14 +112,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       string zaehler,
       bool uncommittedSnapshot)
     {
-      QueryParameterList parameters = new QueryParameterList()
+      return IVZaehlergruppenHistorieItem.Fetch(adapter, new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      };
-      parameters.AddClauseParameter("ZaehllisteID", (object) zaehllisteID);
-      parameters.AddClauseParameter("Mandant", (object) mandant);
-      parameters.AddClauseParameter("Zaehler", (object) zaehler);
-      return IVZaehlergruppenHistorieItem.Fetch(adapter, parameters);
+      }.AddClauseParameter("ZaehllisteID", (object) zaehllisteID).AddClauseParameter("Mandant", (object) mandant).AddClauseParameter("Zaehler", (object) zaehler));
     }
 
     public static IVZaehlergruppenHistorieItem Fetch(

@@ -30,12 +30,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       bool uncommittedSnapshot)
     {
-      QueryParameterList parameters = new QueryParameterList()
+      return IVZaehlergruppenHistorieSet.Fetch(adapter, new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      };
-      parameters.AddClauseParameter("Mandant", (object) mandant);
-      return IVZaehlergruppenHistorieSet.Fetch(adapter, parameters);
+      }.AddClauseParameter("Mandant", (object) mandant));
     }
 
     public static IVZaehlergruppenHistorieSet Fetch(

@@ -25,12 +25,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       bool uncommittedSnapshot)
     {
-      QueryParameterList parameters = new QueryParameterList()
+      return IVZaehlergruppenSet.Fetch(adapter, new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      };
-      parameters.AddClauseParameter("Mandant", (object) mandant);
-      return IVZaehlergruppenSet.Fetch(adapter, parameters);
+      }.AddClauseParameter("Mandant", (object) mandant));
     }
 
     public static IVZaehlergruppenSet Fetch(

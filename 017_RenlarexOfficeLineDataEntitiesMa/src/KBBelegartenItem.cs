@@ -194,13 +194,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
       short mandant,
       bool uncommittedSnapshot)
     {
-      QueryParameterList parameters = new QueryParameterList()
+      return KBBelegartenItem.Fetch(adapter, new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      };
-      parameters.AddClauseParameter("Belegart", (object) belegart);
-      parameters.AddClauseParameter("Mandant", (object) mandant);
-      return KBBelegartenItem.Fetch(adapter, parameters);
+      }.AddClauseParameter("Belegart", (object) belegart).AddClauseParameter("Mandant", (object) mandant));
     }
 
     public static KBBelegartenItem Fetch(

@@ -25,12 +25,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       bool uncommittedSnapshot)
     {
-      QueryParameterList parameters = new QueryParameterList()
+      return KBBelegartenSet.Fetch(adapter, new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      };
-      parameters.AddClauseParameter("Mandant", (object) mandant);
-      return KBBelegartenSet.Fetch(adapter, parameters);
+      }.AddClauseParameter("Mandant", (object) mandant));
     }
 
     public static KBBelegartenSet Fetch(

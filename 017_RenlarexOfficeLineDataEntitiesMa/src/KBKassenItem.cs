@@ -206,13 +206,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       short mandant,
       bool uncommittedSnapshot)
     {
-      QueryParameterList parameters = new QueryParameterList()
+      return KBKassenItem.Fetch(adapter, new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      };
-      parameters.AddClauseParameter("Kasse", (object) kasse);
-      parameters.AddClauseParameter("Mandant", (object) mandant);
-      return KBKassenItem.Fetch(adapter, parameters);
+      }.AddClauseParameter("Kasse", (object) kasse).AddClauseParameter("Mandant", (object) mandant));
     }
 
     public static KBKassenItem Fetch(

@@ -22,12 +22,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
     /// </summary>
     public static KBKassenSet Fetch(IEntityAdapter adapter, short mandant, bool uncommittedSnapshot)
     {
-      QueryParameterList parameters = new QueryParameterList()
+      return KBKassenSet.Fetch(adapter, new QueryParameterList()
       {
         UncommittedSnapshot = uncommittedSnapshot
-      };
-      parameters.AddClauseParameter("Mandant", (object) mandant);
-      return KBKassenSet.Fetch(adapter, parameters);
+      }.AddClauseParameter("Mandant", (object) mandant));
     }
 
     public static KBKassenSet Fetch(

@@ -271,7 +271,7 @@ namespace Renlarex.OfficeLine.Engine
 
             if (applicationDataSourceSettings == null)
             {
-                EngineExceptionMananger.MissingDeviceSettings("Application", _applicationToken.Name);
+                throw EngineExceptionMananger.MissingDeviceSettings("Application", _applicationToken.Name);
             }
 
             return CreateApplicationDevice(applicationDataSourceSettings, credential, _deviceBehavior);

@@ -279,7 +279,7 @@ namespace Renlarex.OfficeLine.Engine
             queryParams.AddClauseParameter("Mandant", _mandantID);
             queryParams.AddClauseParameter("Typ", ktoSys);
             queryParams.AddClauseParameter("Steuercode", steuercode);
-            queryParams.AddOrderByParameter("GueltigAb", OrderByParameterType.Desc);
+            queryParams.AddOrderByParameter("GueltigAb", OrderByParameterType.Descending);
             FestkontenSet festkontenSet = _device.Entities.Festkonten.GetList(queryParams);
 
             FestkontoList festkontoList = new FestkontoList();

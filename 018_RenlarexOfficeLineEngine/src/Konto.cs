@@ -798,7 +798,7 @@ namespace Renlarex.OfficeLine.Engine
                     Gruppe = rd.GetString("Kontengruppe");
                     WkzIntern = rd.GetString("Wkz");
                     Steuerklasse = rd.GetInt16("Steuerklasse");
-                    Steuercode = rd.GetNullableInt16("Steuercode").ReplaceNullByArgument((short)-1);
+                    Steuercode = rd.GetNullableInt16("Steuercode") ?? (short)-1;
                     IsBilanzkonto = rd.GetInt16("Saldovortrag") > 0;
                     Vorzeichentausch = rd.GetDBBoolean("Vorzeichentausch");
 
@@ -830,7 +830,7 @@ namespace Renlarex.OfficeLine.Engine
 
                     // The AKZ flag is read only when the license allows it; otherwise the default
                     // of false is kept.
-                    if (_currentLicense.OptionAvailable((int)LicenseOption.licFlagAkz))
+                    if (_currentLicense.OptionAvailable((int)LicenseOptionsRewe.AZV))
                         IsAkz = rd.GetDBBoolean("Akz");
 
                     _gesperrteJournale.Clear();
@@ -1039,7 +1039,7 @@ namespace Renlarex.OfficeLine.Engine
 
             IsAkz = false;
 
-            if (_currentLicense.OptionAvailable((int)LicenseOption.licFlagAkz))
+            if (_currentLicense.OptionAvailable((int)LicenseOptionsRewe.AZV))
             {
                 var cmdParms = new QueryParameterList();
                 cmdParms.AddClauseParameter("Mandant", mandantID);

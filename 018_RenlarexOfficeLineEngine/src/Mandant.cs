@@ -26,7 +26,7 @@ namespace Renlarex.OfficeLine.Engine {
     using Renlarex.OfficeLine.Data.Sql;
     using System.Linq;
     
-    using static Renlarex.Settings.OfficeLine.ConfigurationService;
+    using Renlarex.Settings.OfficeLine;
     using Renlarex.MultiUser.OfficeLine;
     using Renlarex.Licensing.OfficeLine;
     using Renlarex.OfficeLine.Saip;
@@ -148,7 +148,7 @@ namespace Renlarex.OfficeLine.Engine {
                 return;
             }
 
-            _semaphoreApplication = _multiUserSession.MainContext.AquireSemaphore("OfficeLine", _applicationToken.Name, _isExclusive ? SemaphoreLockMode.Exclusive : SemaphoreLockMode.Normal);
+            _semaphoreApplication = _multiUserSession.MainContext.AquireSemaphore("OfficeLine", _applicationToken.Name, _isExclusive ? SemaphoreLockMode.Exclusive : SemaphoreLockMode.Read);
 
             if (_semaphoreApplication.Failed) {
                 throw EngineExceptionMananger.MandantEngineLocked(_semaphoreApplication.LockUser);
@@ -164,7 +164,7 @@ namespace Renlarex.OfficeLine.Engine {
                 return null;
             }
 
-            Semaphore semaphoreUser = _multiUserSession.MainMandantIndependentContext.AquireSemaphore("Benutzer", _benutzer.Name, SemaphoreLockMode.Normal);
+            Semaphore semaphoreUser = _multiUserSession.MainMandantIndependentContext.AquireSemaphore("Benutzer", _benutzer.Name, SemaphoreLockMode.Read);
 
             if (semaphoreUser.Failed)
             {
@@ -381,11 +381,11 @@ namespace Renlarex.OfficeLine.Engine {
                 hasLicenseAppDesigner = true;
 
 #pragma warning disable S2589 // optimization-warning
-                if (license.Validate(Convert.ToInt32(LicenseOptionsAppDesigner.OptionsSchemeEnterprise), (short) 0)) {
+                if (license.Validate(Convert.ToInt32(LicenseOptionsAppDesigner.ExtendedDesigner), (short) 0)) {
                     hasEnterprise = true;
-                } else if (license.Validate(Convert.ToInt32(LicenseOptionsAppDesigner.OptionsSchemeProfessional), (short) 0)) {
+                } else if (license.Validate(Convert.ToInt32(LicenseOptionsAppDesigner.ProfessionalDesigner), (short) 0)) {
                     hasProfessional = true;
-                } else if (license.Validate(Convert.ToInt32(LicenseOptionsAppDesigner.OptionsSchemeBasic), (short) 0)) {
+                } else if (license.Validate(Convert.ToInt32(LicenseOptionsAppDesigner.BasicDesigner), (short) 0)) {
                     hasBasic = true;
                 } else {
                     TraceLog.Logger.Information(string.Format("No specific AppDesigner License"));
@@ -1257,7 +1257,7 @@ namespace Renlarex.OfficeLine.Engine {
         #region DCM
         
         public bool ExecuteDCM(string dcmDefinitionListName, DcmContextEngine context) {
-            return ExecuteDCM(DcmDefinitionManager.DcmListId.None, dcmDefinitionListName, context);
+            return ExecuteDCM(DcmDefinitionManager.DcmListId.Undefined, dcmDefinitionListName, context);
         }
 
         public bool ExecuteDCM(DcmDefinitionManager.DcmListId dcmDefinitionListId, DcmContextEngine context) {
@@ -1273,7 +1273,7 @@ namespace Renlarex.OfficeLine.Engine {
         }
         
         public bool ExecuteDCM2(string dcmDefinitionListName, DcmContextEngine2 context) {
-            return ExecuteDCM2(DcmDefinitionManager.DcmListId.None, dcmDefinitionListName, context);
+            return ExecuteDCM2(DcmDefinitionManager.DcmListId.Undefined, dcmDefinitionListName, context);
         }
 
         public bool ExecuteDCM2(DcmDefinitionManager.DcmListId dcmDefinitionListId, DcmContextEngine2 context) {

@@ -91,15 +91,15 @@ namespace Renlarex.OfficeLine.Engine
             var queryParams = new QueryParameterList();
 
             queryParams.AddClauseParameter("Mandant", _mandantID);
-            queryParams.AddOrderByParameter("Jahr", OrderByParameterType.Asc);
-            queryParams.AddOrderByParameter("Periode", OrderByParameterType.Asc);
+            queryParams.AddOrderByParameter("Jahr", OrderByParameterType.Ascending);
+            queryParams.AddOrderByParameter("Periode", OrderByParameterType.Ascending);
 
             var mandantenperioden = _device.Entities.MandantenPerioden.GetList(queryParams);
 
             queryParams = new QueryParameterList();
             queryParams.AddClauseParameter("Mandant", _mandantID);
-            queryParams.AddOrderByParameter("Jahr", OrderByParameterType.Asc);
-            queryParams.AddOrderByParameter("Periode", OrderByParameterType.Asc);
+            queryParams.AddOrderByParameter("Jahr", OrderByParameterType.Ascending);
+            queryParams.AddOrderByParameter("Periode", OrderByParameterType.Ascending);
 
             var mandantenperiodenPlanung = _device.Entities.MandantenPeriodenPlanung.GetList(queryParams);
 
@@ -255,6 +255,15 @@ namespace Renlarex.OfficeLine.Engine
             var j = anzahl / periodenImJahr; // Jahre
             var p = anzahl % periodenImJahr; // Perioden
 
+            // Going back before the start of the year: the division truncates towards zero, so a
+            // negative remainder is moved into the previous year. Example with 12 per year:
+            // 2020/3 minus 5 gives -2, which becomes j -1 and p 10, that is 2019/10.
+            if (p < 0)
+            {
+                p += periodenImJahr;
+                j--;
+            }
+
             // A remainder of 0 means the last period of the previous year, not period 0. Example
             // with 12 per year: 2020/10 plus 2 gives 12, so j is 1 and p is 0, which becomes j 0
             // and p 12, that is 2020/12. By contrast, 2020/11 plus 3 gives 14, so j is 1 and p is
@@ -381,7 +390,7 @@ namespace Renlarex.OfficeLine.Engine
 
             // If both ends share the same year caption (case-insensitive), the year is written
             // once: "P1 - P2 Year". Otherwise each end carries its own year.
-            if (StringHelper.EqualsIgnCase(periodeItemLwb.BezeichnungJahr, periodeItemUpb.BezeichnungJahr))
+            if (periodeItemLwb.BezeichnungJahr.EqualsIgnCase(periodeItemUpb.BezeichnungJahr))
                 return string.Format(CultureInfo.InvariantCulture, "{0} - {1} {2}",
                     periodeItemLwb.BezeichnungPeriode, periodeItemUpb.BezeichnungPeriode, periodeItemUpb.BezeichnungJahr);
             else

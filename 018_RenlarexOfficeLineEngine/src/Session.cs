@@ -1236,7 +1236,7 @@ namespace Renlarex.OfficeLine.Engine
             SecurityServices.VerificationState verification = securityServices.VerifySignature(fileName, passWord);
             // Tries the default or given password first. Only if that fails does it try each key
             // stored under Security\Keys, stopping at the first one that verifies.
-            if (verification != SecurityServices.VerificationState.Verified)
+            if (verification != SecurityServices.VerificationState.Success)
             {
                 string[] subKeyNames =
                     ConfigurationService.ConfigurationAccess.RemoteRegistry.EnumKey(@"Security\Keys");
@@ -1272,7 +1272,7 @@ namespace Renlarex.OfficeLine.Engine
 
                         verification = securityServices.VerifySignature(fileName, displayPassword);
 
-                        if (verification == SecurityServices.VerificationState.Verified)
+                        if (verification == SecurityServices.VerificationState.Success)
                         {
                             break;
                         }
@@ -1280,7 +1280,7 @@ namespace Renlarex.OfficeLine.Engine
                 }
             }
 
-            return (verification == SecurityServices.VerificationState.Verified);
+            return (verification == SecurityServices.VerificationState.Success);
         }
 
 

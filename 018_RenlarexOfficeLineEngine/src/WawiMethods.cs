@@ -156,7 +156,7 @@ namespace Renlarex.OfficeLine.Engine
         public string GetArtikelVariantenText(int auspraegungId, ArtikelVariantenTextType textType, string artikelnummer, string sprache)
         {
             // Without this license option the variant text is always empty.
-            if (!Renlarex.Licensing.OfficeLine.LicenseService.LicenseInfo.OptionAvailable(Renlarex.Licensing.OfficeLine.LicenseOptionsWawi.PLW1997))
+            if (!Renlarex.Licensing.OfficeLine.LicenseService.LicenseInfo.OptionAvailable(Renlarex.Licensing.OfficeLine.LicenseOptionsWawi.Varianten))
                 return string.Empty;
 
             // Id 0 together with an article that has a variant is reported as a base article. If

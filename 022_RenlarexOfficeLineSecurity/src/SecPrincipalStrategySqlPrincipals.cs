@@ -93,7 +93,7 @@ namespace Renlarex.OfficeLine.Security
             {
                 foreach (var user in users)
                 {
-                    if (StringHelper.EqualsIgnCase(user.DatabaseUserName, m))
+                    if (user.DatabaseUserName.EqualsIgnCase(m))
                     {
                         user.IsNTGroup = true;
                     }
@@ -173,7 +173,7 @@ namespace Renlarex.OfficeLine.Security
                 {
                     // Every database user already belongs to public, so adding it as a role member
                     // is skipped.
-                    if (!StringHelper.EqualsIgnCase(group.Name, "public"))
+                    if (!group.Name.EqualsIgnCase("public"))
                     {
                         RoleManager.AddMemberToRole(user.Name, group.Name, SecurityRoot.Device.SourceConfiguration.DatabaseName);
                     }

@@ -246,7 +246,7 @@ namespace Renlarex.OfficeLine.Security
             var result = false;
             foreach (var parameter in Parameters)
             {
-                if (userType == parameter.UserType && StringHelper.EqualsIgnCase(userName, parameter.UserName))
+                if (userType == parameter.UserType && userName.EqualsIgnCase(parameter.UserName))
                 {
                     ruleFound = true;
 
@@ -364,7 +364,7 @@ namespace Renlarex.OfficeLine.Security
             var queryClause = string.Empty;
             foreach (var parameter in Parameters)
             {
-                if (userType == parameter.UserType && StringHelper.EqualsIgnCase(userName, parameter.UserName))
+                if (userType == parameter.UserType && userName.EqualsIgnCase(parameter.UserName))
                 {
                     // "$&$" marks where the caller inserts the column name; for example Between 1
                     // and 5 becomes "$&$>=1 AND $&$<=5".

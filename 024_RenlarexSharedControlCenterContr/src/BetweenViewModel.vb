@@ -1,3 +1,4 @@
+Imports Visibility = System.Windows.Visibility
 Imports System.ComponentModel
 Imports Renlarex.Shared.ControlCenter.Controller.Shared
 Imports System.Windows.Input

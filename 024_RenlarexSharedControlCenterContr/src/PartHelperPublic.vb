@@ -19,7 +19,7 @@ Public NotInheritable Class PartHelperPublic
 	''' <summary>kalibriert den Just-In-Time Compiler indem nach Abschließen des loadings ein aufgeblasenes Fenster aufgerufen wird</summary>
 	Private Shared _preloadUiResourcesTask As Task = Nothing
 	Private Shared ReadOnly _preloadUiResourcesLock As New Object
-	Private Shared _theme As Theme
+	Private Shared _theme As DevExpress.Xpf.Core.Theme
 	Private Const UsePreloadWindow As Boolean = False 'OL-29128 Flackern in Bestandsliste, so setting waitcursor
 
 	Private Sub New()
@@ -29,9 +29,9 @@ Public NotInheritable Class PartHelperPublic
 		AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf CurrentDomain_AssemblyResolve
 		AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf CurrentDomain_UnhandledException
 		If _theme Is Nothing Then
-			_theme = New Theme("SageOLDefault", "DevExpress.Xpf.Themes.SageOLDefault.v16.2", "Standard Themes", Nothing, Nothing)
+			_theme = New DevExpress.Xpf.Core.Theme("SageOLDefault", "DevExpress.Xpf.Themes.SageOLDefault.v16.2", "Standard Themes", Nothing, Nothing)
 			_theme.AssemblyName = "DevExpress.Xpf.Themes.SageOLDefault.v16.2"
-			Theme.RegisterTheme(_theme)
+			DevExpress.Xpf.Core.Theme.RegisterTheme(_theme)
 		End If
 	End Sub
 

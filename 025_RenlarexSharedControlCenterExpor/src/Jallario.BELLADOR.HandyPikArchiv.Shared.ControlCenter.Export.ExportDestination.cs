@@ -8,6 +8,8 @@ namespace Renlarex.Shared.ControlCenter.Export
         Printer,
         Csv,
         Pdf,
-        Email
+        Email,
+        // 024 PartExport: the print preview shown by the host.
+        Preview
     }
 }

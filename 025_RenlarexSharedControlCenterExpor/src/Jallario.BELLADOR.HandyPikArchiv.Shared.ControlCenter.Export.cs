@@ -35,7 +35,11 @@ namespace Renlarex.Shared.ControlCenter.Export
         /// Starts at 1, so the default 0 is not a valid format.
         /// </summary>
         SeiteN = 1,
-        SeiteNvonM = 2
+        SeiteNvonM = 2,
+        /// <summary>
+        /// No page numbers (024 PartExport passes it for every value other than 1 and 2).
+        /// </summary>
+        Simple = 0
     }
 
     public enum ColumnType
@@ -48,6 +52,12 @@ namespace Renlarex.Shared.ControlCenter.Export
         Decimal = 3,
         Date = 4,
         String = 5,
-        Image = 6
+        Image = 6,
+        // The names 024 PartExport uses (another version): a plain value, and aliases of the types above.
+        Value = 0,
+        Zahl = Decimal,
+        ShortDate = Date,
+        Text = String,
+        LongText = String
     }
 }

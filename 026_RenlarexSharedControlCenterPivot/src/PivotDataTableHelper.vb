@@ -69,11 +69,11 @@ Public Class PivotDataTableHelper
 									If objArray(j) IsNot Nothing Then
 										' An empty label falls back to the formatted raw code.
 										If String.IsNullOrEmpty(objArray(j).ToString()) Then
-											objArray(j) = Utilities.Formatting.Format(fieldValue, col.DataType, , False)
+											objArray(j) = Utilities.Formatting.Format(fieldValue, col.DataType, False)
 										End If
 									End If
 								Else
-									objArray(j) = Utilities.Formatting.Format(fieldValue, col.DataType, , False)
+									objArray(j) = Utilities.Formatting.Format(fieldValue, col.DataType, False)
 								End If
 							Next
 							dataTable.Rows.Add(objArray)

@@ -37,7 +37,7 @@ Public Class PivotExportController
 								' Embedded quotes are doubled so Excel reads them inside a
 								' quoted field.
 								Dim itmStrForExcel As String = itmStr.Replace("""", """""")
-								itmStrForExcel = itmStrForExcel.Replace(Environment.NewLine, "CHR$(10)")
+								itmStrForExcel = itmStrForExcel.Replace(Environment.NewLine, vbLf)
 								sw.Write("""" & itmStrForExcel & """")
 							Else
 								sw.Write(itm)

@@ -441,6 +441,20 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
         /// </summary>
         private void LogTimeIfOnUIThread(long start, Thread requestIssuedBy, SynchronizationContext context, bool syncExecution, bool syncRequest)
         {
+            // Where WPF (PresentationFramework) is not installed, as under Mono, there is no UI
+            // thread to log for.
+            try
+            {
+                LogTimeIfOnWpfUIThread(start, requestIssuedBy, context, syncExecution, syncRequest);
+            }
+            catch (System.IO.FileNotFoundException)
+            {
+            }
+        }
+
+        [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
+        private void LogTimeIfOnWpfUIThread(long start, Thread requestIssuedBy, SynchronizationContext context, bool syncExecution, bool syncRequest)
+        {
             System.Windows.Application app = System.Windows.Application.Current;
             if (app != null)
             {

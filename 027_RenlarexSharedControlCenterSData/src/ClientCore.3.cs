@@ -29,7 +29,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             // returns the local, so it does not depend on what Execute hands back.
             ReferencesContext.Execute<Row>(delegate(SDataContract s)
             {
-                result = ServiceAdapter.GetDataItem(s, dataReferenceKey, itemKey, context);
+                result = ServiceAdapter.GetItem<Row>(s, dataReferenceKey, itemKey, context);
                 return result;
             }
             , context);
@@ -61,7 +61,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                         {
                             // The caller's token is passed on to the service call as well as to
                             // ExecuteAsync, so cancellation can reach the remote request.
-                            result = await ServiceAdapter.GetRecordAsync(s, request, context, cancellationToken);
+                            result = await ServiceAdapter.ReadAsync<DataContainer>(s, request, context, cancellationToken);
                         }, context, cancellationToken);
 
             return result;
@@ -82,7 +82,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             await MetadataContext.ExecuteAsync(async delegate (SDataContract s)
             {
-                result = await ServiceAdapter.GetRecordTemplateAsync(s, request, context, cancellationToken);
+                result = await ServiceAdapter.TemplateAsync<DataContainer>(s, request, context, cancellationToken);
             }, context, cancellationToken);
 
             return result;
@@ -327,7 +327,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             {
                 // Report parts are read from the "ControlCenterMetadata" store, resource
                 // "ReportPart", addressed by partKey.
-                result = await s.GetResourceStoreItemAsync<ReportPart>("ControlCenterMetadata", "ReportPart", partKey, context, cancellationToken);
+                result = await ServiceAdapter.GetItemAsync<ReportPart>(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "ReportPart", partKey, null, context), context, cancellationToken);
             }, context, cancellationToken);
 
             return result;
@@ -344,7 +344,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             ResourceStoreItemIdentifier resourceStoreItemIdentifier = new ResourceStoreItemIdentifier("ControlCenterMetadata", "ReportPart", null, expression, context);
             MetadataContext.Execute(delegate (SDataContract s)
             {
-                result = s.GetResourceStoreItems<ReportParts>(resourceStoreItemIdentifier, context);
+                result = ServiceAdapter.GetList<ReportParts>(s, resourceStoreItemIdentifier, context);
                 return result;
             }, context);
             return result;
@@ -361,7 +361,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             ResourceStoreItemIdentifier resourceStoreItemIdentifier = new ResourceStoreItemIdentifier("ControlCenterMetadata", "ReportDefinition", null, expression, context);
             MetadataContext.Execute(delegate (SDataContract s)
             {
-                result = s.GetResourceStoreItems<ReportDefinitions>(resourceStoreItemIdentifier, context);
+                result = ServiceAdapter.GetList<ReportDefinitions>(s, resourceStoreItemIdentifier, context);
                 return result;
             }, context);
             return result;
@@ -378,7 +378,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             ReportPrinters result = null;
             MetadataContext.Execute(delegate (SDataContract s)
             {
-                result = s.GetResourceStoreItems<ReportPrinters>("ControlCenterMetadata", "ReportPrinters", null, expression, null, context);
+                result = ServiceAdapter.GetList<ReportPrinters>(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "ReportPrinters", null, expression, null, context), context);
                 return result;
             }, context);
 
@@ -399,7 +399,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             string selector = String.Join(";.;", bericht, mandantId, userName, computerName);
             MetadataContext.Execute(delegate (SDataContract s)
             {
-                result = s.GetResourceStoreItem<ReportPrinter>("ControlCenterMetadata", "ReportPrinter", selector, context);
+                result = ServiceAdapter.GetItem<ReportPrinter>(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "ReportPrinter", selector, null, context), context);
                 return result;
             }, context);
             return result;
@@ -413,9 +413,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             ReportPrinter result = null;
             MetadataContext.Execute(delegate (SDataContract s)
             {
-                // The item is added under the "BerichtName" field of the store, and reportPrinter
-                // is passed in both item positions.
-                result = s.AddResourceStoreItem<ReportPrinter>("ControlCenterMetadata", "ReportPrinter", "BerichtName", reportPrinter, reportPrinter, context);
+                // The printer is posted to the "ReportPrinter" resource.
+                result = ServiceAdapter.PostItem(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "ReportPrinter", null, null, context), reportPrinter, context);
                 return result;
             }, context);
             return result;
@@ -430,10 +429,10 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             MetadataContext.Execute(delegate (SDataContract s)
             {
                 //selector muss beim Update gebildet werden (nicht out Item), denn out-Item wird mangels BerichtFullName über Query gebildet, und darin ist BerichtName nicht enthalten(Inheritance)
-                string selector = String.Join(";.;", reportPrinter.BerichtName, reportPrinter.MandantId,reportPrinter.UserId,reportPrinter.ComputerName);
+                string selector = String.Join(";.;", reportPrinter.Bericht, reportPrinter.Mandant,reportPrinter.UserName,reportPrinter.ComputerName);
                 // The selector passed here comes from the incoming printer, so an update addresses
                 // the record whose four key fields the caller sent.
-                result = s.UpdateResourceStoreItem<ReportPrinter>("ControlCenterMetadata", "ReportPrinter", selector, reportPrinter, context);
+                result = ServiceAdapter.PutItem(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "ReportPrinter", selector, null, context), reportPrinter, context);
                 return result;
             }, context);
 
@@ -451,7 +450,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             string selector = String.Join(";.;", bericht, mandantId, userName, computerName);
             MetadataContext.Execute(delegate (SDataContract s)
             {
-                s.DeleteResourceStoreItem("ControlCenterMetadata", "ReportPrinter", selector, context);
+                ServiceAdapter.DeleteItem(s, new ResourceStoreItemIdentifier("ControlCenterMetadata", "ReportPrinter", selector, null, context), context);
                 return result;
             }, context);
             return result;
@@ -486,7 +485,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             await MetadataContext.ExecuteAsync(async delegate (SDataContract s)
             {
-                result= await ServiceAdapter.ExecuteServiceOperationAsync<SaveRecentListsRequest, SaveRecentListsResponse>(s, "SaveRecentLists", request, context);
+                result= await ServiceAdapter.ExecuteServiceOperationAsync<SaveRecentListsRequest, SaveRecentListsResponse>(s, "SaveRecentLists", request, context, cancellationToken);
             }, context, cancellationToken);
 
             return result;
@@ -507,7 +506,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             GetRecentListRequest request = new GetRecentListRequest() { Resource = resource, Name = name, DataClassFullname = dataClassFullname, DataClassFilterValues = dataClassFilterValues };
             await MetadataContext.ExecuteAsync(async delegate (SDataContract s)
             {
-                result = await ServiceAdapter.ExecuteServiceOperationAsync<GetRecentListRequest, GetRecentListResponse>(s, "GetRecentList", request, context);
+                result = await ServiceAdapter.ExecuteServiceOperationAsync<GetRecentListRequest, GetRecentListResponse>(s, "GetRecentList", request, context, cancellationToken);
             }, context, cancellationToken);
 
             return result;
@@ -527,7 +526,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             await MetadataContext.ExecuteAsync(async delegate (SDataContract s)
             {
-                result = await ServiceAdapter.ExecuteServiceOperationAsync<DeleteRecentListRequest, DeleteRecentListResponse>(s, "DeleteRecentLists", request, context);
+                result = await ServiceAdapter.ExecuteServiceOperationAsync<DeleteRecentListRequest, DeleteRecentListResponse>(s, "DeleteRecentLists", request, context, cancellationToken);
             }, context, cancellationToken);
 
             return result;

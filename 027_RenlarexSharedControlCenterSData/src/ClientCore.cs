@@ -599,7 +599,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             // An empty key selects the whole group collection of the resource, not a single group.
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetItem<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "PartGroup", "", null, context), context),
+                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "PartGroup", "", null, context), context),
                 context);
 
             return result;
@@ -615,7 +615,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Groups result = null;
 
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetItem<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "ReportGroup", "", null, context), context),
+                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "ReportGroup", "", null, context), context),
                 context);
 
             return result;
@@ -631,7 +631,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Groups result = null;
 
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetItem<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "LinkGroup", "", null, context), context),
+                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "LinkGroup", "", null, context), context),
                 context);
 
             return result;
@@ -731,22 +731,14 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
         public async Task<Part> GetPartAsync(string partKey, string configId, ApplicationContext context, CancellationToken cancellationToken)
         {
             string key = CreatePartInstanceKey(partKey, configId);
-            // Without a part type, all part resource catalogs are queried under the same key. The
-            // same list is repeated in GetPartWithChildrenAsync, and the two lists must stay in
-            // step.
-            string[] resourceNames = {
-                "MasterDetailPart",
-                "ReportPart",
-                "OverviewPart",
-                "SelectionPart",
-                "ContactMixPart"
-            };
+            // Without a part type the part is read from the "Part" resource, as the typed
+            // GetPartAsync does.
 
             Part result = await MetadataContext
                           .ExecuteAsync(
                               s =>
                               {
-                                  Part part = ServiceAdapter.GetItem<Part>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, resourceNames, key, null, context), context);
+                                  Part part = ServiceAdapter.GetItem<Part>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "Part", key, null, context), context);
                                   return Task.FromResult(part);
                               },
                               context,

@@ -14,17 +14,18 @@ namespace Renlarex.Shared.ControlCenter.SDataClient {
         /// Turns a failure of a request to the app server at url into the exception shown to the
         /// user: an unknown host name gives a name resolution failure, another transport failure a
         /// client exception, a server error (5xx) an internal error with its possible reasons, a
-        /// rejected sign-in (401) an internal error naming the credentials. Anything else, and
-        /// cancellation, is returned unchanged.
+        /// rejected sign-in (401) an internal error naming the credentials. Anything else, a
+        /// failed connection and cancellation, is returned unchanged.
         /// </summary>
         internal static Exception HandleAppServerRequestException(this Exception ex, string url) {
             var aggregate = ex as AggregateException;
             if (aggregate != null && aggregate.InnerExceptions.Count == 1)
                 return aggregate.InnerExceptions[0].HandleAppServerRequestException(url);
 
-            var connection = ex as ServerConnectionException;
-            if (connection != null && connection.Exception != null)
-                return connection.Exception.HandleAppServerRequestException(url);
+            // A failed connection passes unchanged, so that the request loop of
+            // ServiceExecutionContext can try another app server.
+            if (ex is ServerConnectionException)
+                return ex;
 
             var web = ex as WebException;
             if (web != null) {

@@ -24,7 +24,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
     /// client. The plain variants throw SDataClientDiagnosesException on any unexpected status. The
     /// DataActionResult variants instead report the outcome through Status and Messages.
     /// </summary>
-    internal static class ServiceAdapter
+    internal static partial class ServiceAdapter
     {
         #region GetList
 

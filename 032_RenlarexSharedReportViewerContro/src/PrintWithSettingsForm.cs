@@ -93,10 +93,10 @@ namespace Renlarex.Shared.ReportViewerControl {
                     NumCopies.Text = copies.ToString(CultureInfo.InvariantCulture);
                 }
 
-                // Any report type name that does not parse is treated as UnKnown, which gets the
+                // Any report type name that does not parse is treated as Undefined, which gets the
                 // single printer/tray layout.
                 if (!Enum.TryParse(_vm.GetParameterValue("$ReportTypeName"), out ReportPartType reportType)) {
-                    reportType = ReportPartType.UnKnown;
+                    reportType = ReportPartType.Undefined;
                 }
                 InitControls(reportType);
             }
@@ -107,7 +107,7 @@ namespace Renlarex.Shared.ReportViewerControl {
 
         /// <summary>
         /// Lays out rows at a 25 px pitch starting at y = 39; labels sit at x = 9 and input panels
-        /// at x = 140. A Detail report shows six rows, with Copies at row 6 (y = 189) and a height
+        /// at x = 140. A Correspondence report shows six rows, with Copies at row 6 (y = 189) and a height
         /// of 295. Every other type shows two rows, with Copies at row 2 (y = 89) and a height of
         /// 215.
         /// </summary>
@@ -125,7 +125,7 @@ namespace Renlarex.Shared.ReportViewerControl {
 
                 panelIndex++;
                 switch (reportType) {
-                case ReportPartType.Detail:
+                case ReportPartType.Correspondence:
                     LblPrinter2.Location = new Point(9, 39 + panelIndex * 25);
                     LblPrinter2.Text = ReportingLocalizationManager.Get("Caption_PrinterFollowingPages");
                     PnlPrinter2.Location = new Point(140, 39 + panelIndex * 25);

@@ -306,7 +306,8 @@ namespace Renlarex.Shared.ReportViewerControl
                 var buttonList = new List<string> { "save", "print", "printwithsettings", "openpdf" };
                 // The e-mail button is enabled only for the desktop application, but it is always
                 // included when disabling.
-                if (reportingApplication == ReportingApplicationEnum.Desktop)
+                // The ReportingApplicationEnum of part 031 names no Desktop application; compared by name.
+                if (reportingApplication.ToString() == "Desktop")
                 {
                     buttonList.Add("email");
                 }

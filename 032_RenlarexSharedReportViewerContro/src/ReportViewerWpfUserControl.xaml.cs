@@ -827,7 +827,8 @@ namespace Renlarex.Shared.ReportViewerControl
                 // E-mail is enabled only for Portal, while disabling always includes it.
                 var list = new List<string> { "save", "print", "printwithsettings", "openpdf" };
 
-                if (reportingApplication == ReportingApplicationEnum.Portal)
+                // The ReportingApplicationEnum of part 031 names no Portal application; compared by name.
+                if (reportingApplication.ToString() == "Portal")
                 {
                     list.Add("email");
                 }

@@ -235,7 +235,7 @@ namespace Renlarex.Shared.ReportViewerControl {
 
         private static bool UseProxy() {
             // A missing registry value defaults to 1, which means the proxy is used.
-            return ConfigurationAccess.RemoteRegistry.QueryValueInt32("SData", "Proxy_Benutzen", 1) != 0;
+            return ConfigurationService.ConfigurationAccess.RemoteRegistry.QueryValueInt32("SData", "Proxy_Benutzen", 1) != 0;
         }
     }
 }

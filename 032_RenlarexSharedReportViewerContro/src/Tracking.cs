@@ -7,9 +7,14 @@ namespace Renlarex.Shared.ReportViewerControl {
     /// follow the lower-case property names.
     /// </summary>
     [SerializableAttribute()]
-    [XmlRootAttribute("tracking", Namespace="http://schemas.sage.com/sdata/2008/1", IsNullable=false)]
-    [XmlTypeAttribute(TypeName="tracking--type", Namespace="http://schemas.sage.com/sdata/2008/1")]
+    [XmlRootAttribute("tracking", Namespace=SDataNamespace, IsNullable=false)]
+    [XmlTypeAttribute(TypeName="tracking--type", Namespace=SDataNamespace)]
     public class Tracking {
+
+            /// <summary>
+            /// The XML namespace of the SData payloads (tracking, diagnoses).
+            /// </summary>
+            internal const string SDataNamespace = "http://schemas.sage.com/sdata/2008/1";
             
             private string trackingIdField;
             

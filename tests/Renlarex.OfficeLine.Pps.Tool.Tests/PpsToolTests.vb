@@ -62,6 +62,23 @@ Public Class PositionNummerierungTests
         Assert.Equal({9, 9}, c.Select(Function(p) p.PositionExtern).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub DisassembleSplitsDisplayAndRejectsTooLongParts()
+        Dim m = InMemoryMandant.Create(New Dictionary(Of Integer, String) From {
+            {Engine.PropertyIds.PpsPositionExternPraefix, ""}, {Engine.PropertyIds.PpsPositionExternSuffix, ""},
+            {Engine.PropertyIds.PpsPositionExternStep, "10"}, {Engine.PropertyIds.PpsPositionExternStartwert, "10"},
+            {Engine.PropertyIds.PpsPositionExternTrennzeichen, "."}, {Engine.PropertyIds.PpsPositionExternAuto, "0"},
+            {Engine.PropertyIds.PpsPositionExternLaenge, "4"}})
+        Dim p As New Pos("p", "", 0, 1) With {.PositionExternAnzeige = "A.10.X"}
+
+        Assert.True(p.PositionExternDisassemble(m))
+        Assert.Equal({"A", "10", "X", "A.10.X"}, {p.PositionExternPraefix, CStr(p.PositionExtern), p.PositionExternSuffix, p.PositionExternAnzeige})
+
+        p.PositionExternAnzeige = "AB1234567.5"
+        Assert.False(p.PositionExternDisassemble(m))
+        Assert.Equal("A", p.PositionExternPraefix)
+    End Sub
+
 End Class
 
 Public Class BasicFunctionsTests
@@ -107,6 +124,53 @@ Public Class ZeitKonvertierungTests
     Public Sub ErsterMontagLiegtImJahr()
         Assert.Equal(New Date(2024, 1, 1), ZeitKonvertierung.ErmittelnErsterMontagJahr(2024))
         Assert.Equal(New Date(2026, 1, 5), ZeitKonvertierung.ErmittelnErsterMontagJahr(2026))
+    End Sub
+
+End Class
+
+Public Class ZeitKonvertierungMandantTests
+
+    Private Shared Function Mandant(ByVal basis As String) As Engine.Mandant
+        ' TextToTime reads the base from property 50750, TimeToText from PpsZeitformat.
+        Return InMemoryMandant.Create(New Dictionary(Of Integer, String) From {
+            {50750, basis}, {Engine.PropertyIds.PpsZeitformat, basis}, {Engine.PropertyIds.PpsZeitformatTrennzeichen, ","}})
+    End Function
+
+    <Fact>
+    Public Sub DecimalBaseTextAndTimeRoundTrip()
+        Dim m = Mandant("100")
+        Assert.Equal(1.5, ZeitKonvertierung.TextToTime("01,50,00", m))
+        Assert.Equal("01,50,00", ZeitKonvertierung.TimeToText(1.5, m))
+        Assert.Equal(5400.0, ZeitKonvertierung.TextToTime("01,50,00", m, True))
+        ' At base 100 a minute unit is 36 seconds: a full unit of seconds carries into the minutes.
+        Assert.Equal("01,50,00", ZeitKonvertierung.TimeToText(1.4999999, m))
+        Assert.Equal("01,11,14", ZeitKonvertierung.TimeTextFormat("01,10,50", m))
+    End Sub
+
+    <Fact>
+    Public Sub MinuteBaseWithDaysSecondsAndMalformedText()
+        Dim m = Mandant("60")
+        Assert.Equal("01,30,00", ZeitKonvertierung.TimeToText(5400, m, True))
+        Assert.Equal("02,02,00,00", ZeitKonvertierung.TimeToText(50, m, False, True))
+        Assert.Equal(26.5, ZeitKonvertierung.TextToTime("1,02,30,00", m, False, True))
+        Assert.Equal(0.0, ZeitKonvertierung.TextToTime("01,30", m))
+        Assert.Equal(String.Empty, ZeitKonvertierung.TimeToText(0, m))
+        Assert.Throws(Of ArgumentNullException)(Sub() ZeitKonvertierung.TextToTime(String.Empty, Nothing))
+    End Sub
+
+End Class
+
+Public Class BusinessProcessTests
+
+    <Fact>
+    Public Sub WorkInProgressStopsWithoutLicence()
+        Dim process As New BusinessProcesses.WorkInProgress With {
+            .Mandant = InMemoryMandant.Create(New Dictionary(Of Integer, String) From {{Engine.PropertyIds.MandantLand, "49"}})}
+
+        Dim ex = Assert.Throws(Of Global.Renlarex.Shared.RealTimeData.Core.BusinessProcessException)(
+            Sub() process.Execute(New Global.Renlarex.Shared.RealTimeData.Common.RowSet()))
+        Assert.Equal("WorkInProgressCalculate", ex.Source)
+        Assert.False(String.IsNullOrEmpty(ex.Message))
     End Sub
 
 End Class

@@ -271,8 +271,7 @@ Namespace Helper
         End Function
 
         Private Async Function IsValidAsync(item As CacheItem) As Task(Of Boolean)
-            Await item.Presenter.EnsureEnviromentRevisionLoadedAsync().ConfigureAwait(False)
-            Return item.Presenter.IsEnviromentRevisionValid
+            Return Await item.Presenter.IsEnviromentRevisionValidAsync().ConfigureAwait(False)
         End Function
 
         Private Sub StartIsValidTask(key As String, item As CacheItem,

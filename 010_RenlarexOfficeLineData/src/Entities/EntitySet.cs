@@ -80,12 +80,11 @@ namespace Renlarex.OfficeLine.Data
 			return item;
 		}
 
-		public T FindFirst(string propertyName, object value)
+		public T FindFirst(string fieldId, object value)
 		{
-			PropertyDescriptor property = PropertyDescriptorHelper.GetPropertyDescriptor(typeof(T), propertyName);
 			foreach (T item in Items)
 			{
-				if (PredicateValueComparer.Compare(property.GetValue(item), value, ComparisonOperatorType.Equal, ComparisonNullHandlingType.NullFails))
+				if (PredicateValueComparer.Compare(item[fieldId], value, ComparisonOperatorType.Equal, ComparisonNullHandlingType.NullFails))
 				{
 					return item;
 				}
@@ -98,13 +97,12 @@ namespace Renlarex.OfficeLine.Data
 		/// </summary>
 		public T FindFirst(PredicatePropertyCollection clause)
 		{
-			PropertyDescriptor[] properties = PropertyDescriptorHelper.GetPropertyDescriptors(typeof(T), clause);
 			foreach (T item in Items)
 			{
 				bool matches = true;
 				for (int i = 0; i < clause.Count && matches; i++)
 				{
-					matches = PredicateValueComparer.Compare(properties[i].GetValue(item), clause[i].Value, clause[i].ComparisonOperator, ComparisonNullHandlingType.NullFails);
+					matches = PredicateValueComparer.Compare(item[clause[i].Name], clause[i].Value, clause[i].ComparisonOperator, ComparisonNullHandlingType.NullFails);
 				}
 				if (matches)
 				{

@@ -27,6 +27,11 @@ namespace Renlarex.OfficeLine.Data
 		/// child.
 		/// </summary>
 		void UpdateConstrainedData(IEntityItem childEntity);
+
+		/// <summary>
+		/// Reads or writes a field value by its field id.
+		/// </summary>
+		object this[string fieldId] { get; set; }
 	}
 
 	/// <summary>

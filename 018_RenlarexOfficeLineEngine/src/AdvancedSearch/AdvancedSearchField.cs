@@ -40,7 +40,7 @@ namespace Renlarex.OfficeLine.Engine.AdvancedSearch
             get
             {
                 var result = new AdvancedSearchFieldCollection();
-                result.AddRange(this.Where(field => field.Active));
+                result.AddRange(this.Where(item => item.Active));
                 return result;
             }
         }

@@ -53,7 +53,7 @@ namespace Renlarex.OfficeLine.Engine.Tasks
             // Maps the largest possible date to its period and back, giving the start of the last
             // existing period; the step below moves it to the first new period.
             _beginnDatum = Mandant.PeriodenManager.PeriodenGesamt.Periode2Date(
-                Mandant.PeriodenManager.PeriodenGesamt.Date2Periode(new DateTime(9999, 1, 1)));
+                (int)Mandant.PeriodenManager.PeriodenGesamt.Date2Periode(new DateTime(9999, 1, 1)));
 
             // Four operative periods means quarters, so the next period starts three months on;
             // otherwise periods are taken as months.

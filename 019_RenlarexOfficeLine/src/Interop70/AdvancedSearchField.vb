@@ -12,14 +12,14 @@ Namespace Interop70
     Public Class AdvancedSearchField
         Implements OLSysIInterop70.AdvancedSearchField
 
-        Private _realObject As Engine.AdvancedSearch.AdvancedSearchField
+        Private _realObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField
 
         Public Sub New()
             ' The parameterless constructor exists so COM can create an empty field.
-            Me._realObject = New Engine.AdvancedSearch.AdvancedSearchField()
+            Me._realObject = New Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField()
         End Sub
 
-        Public Sub New(realObject As Engine.AdvancedSearch.AdvancedSearchField)
+        Public Sub New(realObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField)
             Me._realObject = realObject
         End Sub
 

@@ -13,16 +13,16 @@ Namespace Interop70
     <System.Runtime.InteropServices.ProgId("OLSysIInterop70.AdvancedSearchFields")>
     <System.Runtime.InteropServices.Guid("ffabc6e9-29a9-49d6-9a15-8cb36f8958d9")>
     Public Class AdvancedSearchFields
-        Inherits VBCollectionBase(Of AdvancedSearchField, Engine.AdvancedSearch.AdvancedSearchField)
+        Inherits VBCollectionBase(Of AdvancedSearchField, Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField)
         Implements OLSysIInterop70.AdvancedSearchFields
 
-        Private _realObject As Engine.AdvancedSearch.AdvancedSearchFieldCollection
+        Private _realObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchFieldCollection
 
         Public Sub New()
-            Me._realObject = New Engine.AdvancedSearch.AdvancedSearchFieldCollection()
+            Me._realObject = New Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchFieldCollection()
         End Sub
 
-        Public Sub New(realObject As Engine.AdvancedSearch.AdvancedSearchFieldCollection)
+        Public Sub New(realObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchFieldCollection)
             Me._realObject = realObject
         End Sub
 
@@ -56,7 +56,7 @@ Namespace Interop70
             End Get
         End Property
 
-        Protected Overrides ReadOnly Property GetRealItem(key As String) As Engine.AdvancedSearch.AdvancedSearchField
+        Protected Overrides ReadOnly Property GetRealItem(key As String) As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField
             Get
                 ' The key goes through HandleString before the name lookup, because it comes from
                 ' COM.
@@ -65,7 +65,7 @@ Namespace Interop70
             End Get
         End Property
 
-        Protected Overrides ReadOnly Property GetRealList As IList(Of Engine.AdvancedSearch.AdvancedSearchField)
+        Protected Overrides ReadOnly Property GetRealList As IList(Of Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField)
             Get
                 ' The engine collection itself serves as the list. It therefore has to implement
                 ' IList of engine fields.

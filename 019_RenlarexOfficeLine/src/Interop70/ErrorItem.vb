@@ -1,5 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports vba = Microsoft.VisualBasic
 Imports Renlarex.Core.Tools.COMInteropHelper
 Imports Renlarex.OfficeLine.Shared
 
@@ -83,7 +82,7 @@ Namespace Interop70
 
             Case Else
                 Err.Raise(5, "OLSysIInterop70.ErrorItem(vntUniversal)", _
-                          "Nicht unterstützte Funktion " & vba.LTrim(vba.Str(lngFunction)) & "!")
+                          "Nicht unterstützte Funktion " & LTrim(Str(lngFunction)) & "!")
 
         End Select
         vntUniversal70 = Nothing

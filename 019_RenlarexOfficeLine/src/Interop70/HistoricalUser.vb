@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports vba = Microsoft.VisualBasic
 Imports Renlarex.OfficeLine.Data.Entities.Main
 
 Namespace Interop70

@@ -1,6 +1,5 @@
 Imports Renlarex.Core.Tools.COMInteropHelper
 Imports Renlarex.OfficeLine.Shared
-Imports vba = Microsoft.VisualBasic
 Imports Renlarex.OfficeLine.Constants
 
 Namespace Interop70
@@ -186,7 +185,7 @@ Public Class ParameterBag
 
             Case Else
                 Err.Raise(5, " OLSysIInterop70.ParameterBag(vntUniversal)", _
-                          "Nicht unterstützte Funktion " & vba.LTrim(vba.Str(lngFunction)) & "!")
+                          "Nicht unterstützte Funktion " & LTrim(Str(lngFunction)) & "!")
 
         End Select
         vntUniversal70 = Nothing

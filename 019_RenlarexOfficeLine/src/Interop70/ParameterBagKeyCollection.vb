@@ -1,4 +1,3 @@
-Imports vba = Microsoft.VisualBasic
 
 Namespace Interop70
 ''' <summary>
@@ -48,7 +47,7 @@ Public Class ParameterBagKeyCollection
 
             Case Else
                 Err.Raise(5, "OLSysIInterop70.ParameterBagKeys(vntUniversal)", _
-                          "Nicht unterstützte Funktion " & vba.LTrim(vba.Str(lngFunction)) & "!")
+                          "Nicht unterstützte Funktion " & LTrim(Str(lngFunction)) & "!")
 
         End Select
         vntUniversal70 = Nothing

@@ -17,10 +17,10 @@ Namespace Interop70
         ''' The engine period this wrapper forwards to. No member replaces it after construction,
         ''' and no property caches a value, so every read goes to the engine.
         ''' </summary>
-        Private _realPeriode As Engine.Periode
+        Private _realPeriode As Renlarex.OfficeLine.Engine.Periode
 
         ' Wird innerhalt dieser Assembly instantiiert
-        Friend Sub New(ByVal realPeriode As Engine.Periode)
+        Friend Sub New(ByVal realPeriode As Renlarex.OfficeLine.Engine.Periode)
             ' The only constructor is Friend and takes a parameter. With no public parameterless
             ' constructor, COM clients cannot create the class by ProgId, and instances come only
             ' from this assembly.
@@ -31,7 +31,7 @@ Namespace Interop70
         ''' Gibt das korrespondiere Objekt aus Renlarex.OfficeLine.Engine.dll zurück.
         ''' </summary>
         <ComVisible(False)> _
-        Public ReadOnly Property GetRealObject() As Engine.Periode Implements OLSysIInterop70.Periode.GetRealObject
+        Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Periode Implements OLSysIInterop70.Periode.GetRealObject
             Get
                 ' ComVisible(False) hides this member from COM clients. .NET callers use it to get
                 ' back the engine object that was passed to the constructor.
@@ -142,13 +142,13 @@ Namespace Interop70
     <ProgId("OLSysIInterop70.PeriodeCollection")> _
     <Guid("0b18b74a-7c63-43eb-ba28-2e1056a06cd4")> _
     Public Class PeriodeCollection
-        Inherits VBCollectionBase(Of Periode, Engine.Periode)
+        Inherits VBCollectionBase(Of Periode, Renlarex.OfficeLine.Engine.Periode)
         Implements OLSysIInterop70.PeriodeCollection
 
-        Private _realCollection As Engine.PeriodenCollection
+        Private _realCollection As Renlarex.OfficeLine.Engine.PeriodenCollection
 
         ' Wird innerhalt dieser Assembly instantiiert
-        Friend Sub New(ByVal realCollection As Engine.PeriodenCollection)
+        Friend Sub New(ByVal realCollection As Renlarex.OfficeLine.Engine.PeriodenCollection)
             _realCollection = realCollection
         End Sub
 
@@ -186,7 +186,7 @@ Namespace Interop70
         ''' Gibt das korrespondiere Objekt aus Renlarex.OfficeLine.Engine.dll zurück.
         ''' </summary>
         <ComVisible(False)> _
-        Public ReadOnly Property GetRealObject() As Engine.PeriodenCollection Implements OLSysIInterop70.PeriodeCollection.GetRealObject
+        Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.PeriodenCollection Implements OLSysIInterop70.PeriodeCollection.GetRealObject
             Get
                 Return _realCollection
             End Get
@@ -202,7 +202,7 @@ Namespace Interop70
 
         ' implemenation of the indexer
         ' -> accessing item (key) in collection in VBCollectionBase(Of Periode, Engine.Periode)
-        Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Engine.Periode
+        Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Renlarex.OfficeLine.Engine.Periode
             Get
                 Call COMInteropHelper.HandleString(key)
                 Return _realCollection.Item(key)
@@ -210,7 +210,7 @@ Namespace Interop70
         End Property
 
         ' Gibt die interne Liste an die underlying Funktionen in VBCollectionBase(Of Periode, Engine.Periode) zurück
-        Protected Overrides ReadOnly Property GetRealList() As IList(Of Engine.Periode)
+        Protected Overrides ReadOnly Property GetRealList() As IList(Of Renlarex.OfficeLine.Engine.Periode)
             Get
                 ' This returns the engine collection itself, not a copy, so the base class works
                 ' on the live engine list.

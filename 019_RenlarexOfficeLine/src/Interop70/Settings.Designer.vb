@@ -19,19 +19,3 @@ Namespace Interop70
 		End Property
 	End Class
 End Namespace
-
-Namespace My
-    
-    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
-     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
-    Friend Module MySettingsProperty
-        
-        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
-        Friend ReadOnly Property Settings() As Global.Renlarex.OfficeLine.Interop70.Settings
-            Get
-                Return Global.Renlarex.OfficeLine.Interop70.Settings.Default
-            End Get
-        End Property
-    End Module
-End Namespace

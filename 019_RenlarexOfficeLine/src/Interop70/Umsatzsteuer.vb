@@ -15,9 +15,9 @@ Namespace Interop70
         ''' No member replaces this field after construction, and every property reads straight
         ''' through to it.
         ''' </summary>
-        Private _realUmsatzsteuer As Engine.Umsatzsteuer
+        Private _realUmsatzsteuer As Renlarex.OfficeLine.Engine.Umsatzsteuer
 
-        Public Sub New(ByVal realUmsatzsteuer As Engine.Umsatzsteuer)
+        Public Sub New(ByVal realUmsatzsteuer As Renlarex.OfficeLine.Engine.Umsatzsteuer)
             ' The constructor is public but takes a parameter. With no parameterless constructor,
             ' COM clients cannot create the class by ProgId, so instances come from .NET code that
             ' holds an engine Umsatzsteuer.
@@ -28,7 +28,7 @@ Namespace Interop70
         ''' Gibt das korrespondiere Objekt aus Renlarex.OfficeLine.Engine.dll zurück.
         ''' </summary>
         <ComVisible(False)> _
-        Public ReadOnly Property GetRealObject() As Engine.Umsatzsteuer Implements OLSysIInterop70.Umsatzsteuer.GetRealObject
+        Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Umsatzsteuer Implements OLSysIInterop70.Umsatzsteuer.GetRealObject
             Get
                 Return _realUmsatzsteuer
             End Get
@@ -148,7 +148,7 @@ Namespace Interop70
                 ' wrapper is built on every read, so two reads give two different objects. Each of
                 ' those objects subscribes to the engine currency's QueryRate through its
                 ' WithEvents field.
-                Dim realWaehrung As Engine.Waehrung = _realUmsatzsteuer.Waehrung
+                Dim realWaehrung As Renlarex.OfficeLine.Engine.Waehrung = _realUmsatzsteuer.Waehrung
                 If realWaehrung Is Nothing Then
                     Return Nothing
                 Else
@@ -225,9 +225,9 @@ Namespace Interop70
         ''' _realObject_QueryRate to the engine currency's QueryRate. The handler stays attached as
         ''' long as this field refers to that engine object.
         ''' </summary>
-        Private WithEvents _realWaehrung As Engine.Waehrung
+        Private WithEvents _realWaehrung As Renlarex.OfficeLine.Engine.Waehrung
 
-        Public Sub New(ByVal realWaehrung As Engine.Waehrung)
+        Public Sub New(ByVal realWaehrung As Renlarex.OfficeLine.Engine.Waehrung)
             ' The constructor is public but takes a parameter, so COM clients cannot create this
             ' class by ProgId. Instances come from .NET code such as Umsatzsteuer.oWKz.
             _realWaehrung = realWaehrung
@@ -237,7 +237,7 @@ Namespace Interop70
         ''' Gibt das korrespondiere Objekt aus Renlarex.OfficeLine.Engine.dll zurück.
         ''' </summary>
         <ComVisible(False)> _
-        Public ReadOnly Property GetRealObject() As Engine.Waehrung Implements OLSysIInterop70.Waehrung.GetRealObject
+        Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Waehrung Implements OLSysIInterop70.Waehrung.GetRealObject
             Get
                 Return _realWaehrung
             End Get
@@ -413,7 +413,7 @@ Namespace Interop70
         Public Function sAmountInLetters(ByVal cAmount As Decimal) As String Implements OLSysIInterop70.Waehrung.sAmountInLetters
             ' This is a Shared engine call, so the text depends only on cAmount and not on this
             ' currency.
-            Return Engine.Waehrung.GetAmountInLetters(cAmount)
+            Return Renlarex.OfficeLine.Engine.Waehrung.GetAmountInLetters(cAmount)
         End Function
 
         ''' <summary > 
@@ -461,20 +461,20 @@ Namespace Interop70
             Return _realWaehrung.UmrechnungskursZurEigenwaehrung(nManID, lPeriodeJahr, nMode)
         End Function
 
-        Friend Shared Function GetInternalWaehrung(oCurrency As OLSysIInterop70.Waehrung) As Engine.Waehrung
+        Friend Shared Function GetInternalWaehrung(oCurrency As OLSysIInterop70.Waehrung) As Renlarex.OfficeLine.Engine.Waehrung
             ' Nothing maps to Nothing, and the engine decides what that means.
             If oCurrency Is Nothing Then
                 Return Nothing
             Else
                 ' Any argument other than Nothing must be an instance of this assembly's Waehrung
                 ' class. A different implementation of the interface raises InvalidCastException.
-                Dim realWaehrung As Engine.Waehrung = CType(oCurrency, Waehrung).GetRealObject
+                Dim realWaehrung As Renlarex.OfficeLine.Engine.Waehrung = CType(oCurrency, Waehrung).GetRealObject
                 Return realWaehrung
             End If
         End Function
 
         ' https://msdn.microsoft.com/library/8x8xa9td(v=vs.110).aspx 
-        Private Sub _realObject_QueryRate(sender As Object, eventArgs As Engine.QueryRateEventArgs) Handles _realWaehrung.QueryRate
+        Private Sub _realObject_QueryRate(sender As Object, eventArgs As Renlarex.OfficeLine.Engine.QueryRateEventArgs) Handles _realWaehrung.QueryRate
             ' eventArgs.Value is passed to the ByRef dRate parameter. If the property is writable,
             ' VB copies the handler's value back into it after the call, and that is how a rate
             ' supplied by a COM client reaches the engine.

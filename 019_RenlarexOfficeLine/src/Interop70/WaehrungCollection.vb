@@ -1,5 +1,4 @@
 Imports System
-Imports vba = Microsoft.VisualBasic
 Imports Renlarex.Core.Tools.COMInteropHelper
 
 Namespace Interop70
@@ -93,7 +92,7 @@ Public Class WaehrungCollection
 
             Case Else
                 Err.Raise(5, "OLSysIInterop70.WaehrungCollection(vntUniversal)", _
-                          "Nicht unterstützte Funktion " & vba.LTrim(vba.Str(lngFunction)) & "!")
+                          "Nicht unterstützte Funktion " & LTrim(Str(lngFunction)) & "!")
 
         End Select
         vntUniversal70 = Nothing

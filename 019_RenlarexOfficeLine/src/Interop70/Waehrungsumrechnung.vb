@@ -1,6 +1,5 @@
 Imports System
 Imports System.Data.SqlClient
-Imports vba = Microsoft.VisualBasic
 Imports Renlarex.Core.Tools.COMInteropHelper
 
 Namespace Interop70
@@ -46,7 +45,7 @@ Public Class Waehrungsumrechnung
         Select Case lngFunction
             Case Else
                 Err.Raise(5, "OLSysIInterop70.Waehrungsumrechnung(vntUniversal)", _
-                          "Nicht unterstützte Funktion " & vba.LTrim(vba.Str(lngFunction)) & "!")
+                          "Nicht unterstützte Funktion " & LTrim(Str(lngFunction)) & "!")
         End Select
         Return Nothing
     End Function

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports vba = Microsoft.VisualBasic
 Imports Renlarex.Core.Tools.COMInteropHelper
 
 
@@ -221,7 +220,7 @@ Public Class Zahlungskondition
 
             Case Else
                 Err.Raise(5, "OLSysIInterop70.Zahlungskondition(vntUniversal)", _
-                          "Nicht unterstützte Funktion " & vba.LTrim(vba.Str(lngFunction)) & "!")
+                          "Nicht unterstützte Funktion " & LTrim(Str(lngFunction)) & "!")
 
         End Select
         vntUniversal70 = Nothing

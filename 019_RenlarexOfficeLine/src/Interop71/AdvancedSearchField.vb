@@ -12,15 +12,15 @@ Namespace Interop71
 Public Class AdvancedSearchField
 	Implements OLSysIInterop71.AdvancedSearchField
 
-	Private _realObject As Engine.AdvancedSearch.AdvancedSearchField
+	Private _realObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField
 
 	Public Sub New()
 		' Parameterless constructor for COM activation. It creates a standalone engine field that
 		' belongs to no collection or definition.
-		_realObject = New Engine.AdvancedSearch.AdvancedSearchField()
+		_realObject = New Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField()
 	End Sub
 
-	Public Sub New(ByVal realObject As Engine.AdvancedSearch.AdvancedSearchField)
+	Public Sub New(ByVal realObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField)
 		' Keeps the engine field by reference. Setting bActive therefore changes the field inside
 		' the definition it came from.
 		_realObject = realObject

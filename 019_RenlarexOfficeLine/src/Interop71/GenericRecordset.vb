@@ -1,5 +1,6 @@
 Imports System.Runtime.InteropServices
 Imports Renlarex.Core.Tools
+Imports System.Reflection
 Imports Renlarex.OfficeLine.Data.Schema
 
 Namespace Interop71

@@ -20,17 +20,17 @@ Namespace Interop71
 		''' The only constructor is Friend, so COM cannot create a Periode by ProgId; instances come
 		''' only from this assembly.
 		''' </summary>
-		Friend Sub New(ByVal realPeriode As Engine.Periode)
+		Friend Sub New(ByVal realPeriode As Renlarex.OfficeLine.Engine.Periode)
 			_realPeriode = realPeriode
 		End Sub
 
-		Private _realPeriode As Engine.Periode
+		Private _realPeriode As Renlarex.OfficeLine.Engine.Periode
 
 		''' <summary>
 		''' Hidden from COM; .NET code unwraps the engine object through it.
 		''' </summary>
 		<ComVisible(False)>
-		Public ReadOnly Property GetRealObject() As Engine.Periode
+		Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Periode
 			Get
 				Return _realPeriode
 			End Get

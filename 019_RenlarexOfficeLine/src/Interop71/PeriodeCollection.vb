@@ -14,15 +14,15 @@ Namespace Interop71
 	<Guid("36d82e34-cdfe-4cf9-9e32-738f0a38c176")>
 	<ProgId("OLSysIInterop71.PeriodeCollection")>
 	Public Class PeriodeCollection
-		Inherits VBCollectionBase(Of Periode, Engine.Periode)
+		Inherits VBCollectionBase(Of Periode, Renlarex.OfficeLine.Engine.Periode)
 
 		Implements OLSysIInterop71.PeriodeCollection
 
-		Friend Sub New(ByVal realCollection As Engine.PeriodenCollection)
+		Friend Sub New(ByVal realCollection As Renlarex.OfficeLine.Engine.PeriodenCollection)
 			_realCollection = realCollection
 		End Sub
 
-		Private _realCollection As Engine.PeriodenCollection
+		Private _realCollection As Renlarex.OfficeLine.Engine.PeriodenCollection
 
 		''' <summary>
 		''' Also implements IEnumerable.GetEnumerator, so .NET For Each and COM enumeration share
@@ -58,7 +58,7 @@ Namespace Interop71
 		End Function
 
 		<ComVisible(False)>
-		Public ReadOnly Property GetRealObject() As Engine.PeriodenCollection
+		Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.PeriodenCollection
 			Get
 				Return _realCollection
 			End Get
@@ -70,14 +70,14 @@ Namespace Interop71
 			End Get
 		End Property
 
-		Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Engine.Periode
+		Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Renlarex.OfficeLine.Engine.Periode
 			Get
 				HandleString(key)
 				Return _realCollection.Item(key)
 			End Get
 		End Property
 
-		Protected Overrides ReadOnly Property GetRealList() As System.Collections.Generic.IList(Of Engine.Periode)
+		Protected Overrides ReadOnly Property GetRealList() As System.Collections.Generic.IList(Of Renlarex.OfficeLine.Engine.Periode)
 			Get
 				' The engine collection itself is returned, not a copy, so the base sees its
 				' current contents.

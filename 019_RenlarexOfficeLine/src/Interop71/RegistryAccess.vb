@@ -163,7 +163,7 @@ Namespace Interop71
         Public Function GetRegDefaultKey() As String Implements _RegistryAccess.GetRegDefaultKey
             ' Not read from the registry here. The configured default key comes from the
             ' configuration service.
-            Return Settings.OfficeLine.ConfigurationService.ConfigurationAccess.RegistryDefaultKey
+            Return Renlarex.Settings.OfficeLine.ConfigurationService.ConfigurationAccess.RegistryDefaultKey
         End Function
 
 
@@ -230,9 +230,9 @@ Namespace Interop71
         ''' </summary>
         Private Shared Function RealRegistryAccess(bAllUsers As Boolean) As IRegistryAccess
             If bAllUsers Then
-                Return Settings.OfficeLine.ConfigurationService.ConfigurationAccess.LocalMachine
+                Return Renlarex.Settings.OfficeLine.ConfigurationService.ConfigurationAccess.LocalMachine
             Else
-                Return Settings.OfficeLine.ConfigurationService.ConfigurationAccess.CurrentUser
+                Return Renlarex.Settings.OfficeLine.ConfigurationService.ConfigurationAccess.CurrentUser
             End If
         End Function
 

@@ -19,15 +19,15 @@ Namespace Interop71
 		''' <summary>
 		''' Public, so .NET code outside this assembly may also wrap an engine tax rate.
 		''' </summary>
-		Public Sub New(ByVal realUmsatzsteuer As Engine.Umsatzsteuer)
+		Public Sub New(ByVal realUmsatzsteuer As Renlarex.OfficeLine.Engine.Umsatzsteuer)
 			_realUmsatzsteuer = realUmsatzsteuer
 		End Sub
 
-		Private _realUmsatzsteuer As Engine.Umsatzsteuer
+		Private _realUmsatzsteuer As Renlarex.OfficeLine.Engine.Umsatzsteuer
 
 
 		<ComVisible(False)>
-		Public ReadOnly Property GetRealObject() As Engine.Umsatzsteuer
+		Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Umsatzsteuer
 			Get
 				Return _realUmsatzsteuer
 			End Get

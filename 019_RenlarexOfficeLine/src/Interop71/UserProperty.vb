@@ -20,20 +20,20 @@ Namespace Interop71
 		''' object then wraps a new engine field of its own.
 		''' </summary>
 		Public Sub New()
-			_realUserProperty = New Engine.UserDefinedField()
+			_realUserProperty = New Renlarex.OfficeLine.Engine.UserDefinedField()
 		End Sub
 
 		''' <summary>
 		''' Wraps an existing engine field, so changes made through Name and value reach that field.
 		''' </summary>
-		Friend Sub New(ByVal realUserProperty As Engine.UserDefinedField)
+		Friend Sub New(ByVal realUserProperty As Renlarex.OfficeLine.Engine.UserDefinedField)
 			_realUserProperty = realUserProperty
 		End Sub
 
-		Private _realUserProperty As Engine.UserDefinedField
+		Private _realUserProperty As Renlarex.OfficeLine.Engine.UserDefinedField
 
 		<ComVisible(False)>
-		Public ReadOnly Property GetRealObject() As Engine.UserDefinedField
+		Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.UserDefinedField
 			Get
 				Return _realUserProperty
 			End Get

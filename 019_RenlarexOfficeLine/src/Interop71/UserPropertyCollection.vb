@@ -14,7 +14,7 @@ Namespace Interop71
 	<Guid("fccf49f6-5b57-4650-90ea-2abaeb07fecb")>
 	<ProgId("OLSysIInterop71.UserPropertyCollection")>
 	Public Class UserPropertyCollection
-		Inherits VBCollectionBase(Of UserProperty, Engine.UserDefinedField)
+		Inherits VBCollectionBase(Of UserProperty, Renlarex.OfficeLine.Engine.UserDefinedField)
 
 		Implements OLSysIInterop71.UserPropertyCollection
 
@@ -22,11 +22,11 @@ Namespace Interop71
 		''' Public, unlike the other collections' Friend constructors, so .NET code outside this
 		''' assembly may wrap a field collection.
 		''' </summary>
-		Public Sub New(ByVal realCollection As Engine.UserDefinedFieldCollection)
+		Public Sub New(ByVal realCollection As Renlarex.OfficeLine.Engine.UserDefinedFieldCollection)
 			_realCollection = realCollection
 		End Sub
 
-		Private _realCollection As Engine.UserDefinedFieldCollection
+		Private _realCollection As Renlarex.OfficeLine.Engine.UserDefinedFieldCollection
 
 		''' <summary>
 		''' Also implements IEnumerable.GetEnumerator, so .NET For Each and COM enumeration share
@@ -68,7 +68,7 @@ Namespace Interop71
 		End Function
 
 		<ComVisible(False)>
-		Public ReadOnly Property GetRealObject() As Engine.UserDefinedFieldCollection
+		Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.UserDefinedFieldCollection
 			Get
 				Return _realCollection
 			End Get
@@ -80,14 +80,14 @@ Namespace Interop71
 			End Get
 		End Property
 
-		Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Engine.UserDefinedField
+		Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Renlarex.OfficeLine.Engine.UserDefinedField
 			Get
 				HandleString(key)
 				Return _realCollection.Item(key)
 			End Get
 		End Property
 
-		Protected Overrides ReadOnly Property GetRealList() As System.Collections.Generic.IList(Of Engine.UserDefinedField)
+		Protected Overrides ReadOnly Property GetRealList() As System.Collections.Generic.IList(Of Renlarex.OfficeLine.Engine.UserDefinedField)
 			Get
 				' The collection itself is returned, not a copy, so the base sees its current
 				' contents.

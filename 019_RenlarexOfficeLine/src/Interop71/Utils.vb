@@ -28,7 +28,7 @@ Namespace Interop71
             COMInteropHelper.HandleString(sAppName)
             COMInteropHelper.HandleString(sAppDevice)
             ' bInvalidLicense is passed on to the service as an output for the VB6 caller.
-            Return Settings.OfficeLine.ConfigurationService.GetValidatedUserLanguage(ApplicationToken.FromName(sAppName), sAppDevice, bInvalidLicense)
+            Return Renlarex.Settings.OfficeLine.ConfigurationService.GetValidatedUserLanguage(ApplicationToken.FromName(sAppName), sAppDevice, bInvalidLicense)
         End Function
 
         <MethodImpl(MethodImplOptions.NoOptimization Or MethodImplOptions.NoInlining)>

@@ -18,7 +18,7 @@ Namespace Interop71
 	Public Class Waehrung
 		Implements OLSysIInterop71.Waehrung
 
-		Public Sub New(ByVal realWaehrung As Engine.Waehrung)
+		Public Sub New(ByVal realWaehrung As Renlarex.OfficeLine.Engine.Waehrung)
 			_realWaehrung = realWaehrung
 		End Sub
 
@@ -26,10 +26,10 @@ Namespace Interop71
 		''' WithEvents is required by the Handles clause below. Assigning the field in the
 		''' constructor connects the engine's QueryRate to this wrapper.
 		''' </summary>
-		Private WithEvents _realWaehrung As Engine.Waehrung
+		Private WithEvents _realWaehrung As Renlarex.OfficeLine.Engine.Waehrung
 
 		<ComVisible(False)>
-		Public ReadOnly Property GetRealObject() As Engine.Waehrung
+		Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Waehrung
 			Get
 				Return _realWaehrung
 			End Get
@@ -155,7 +155,7 @@ Namespace Interop71
 		''' Forwards the engine event to COM sinks. eventArgs.Value goes in ByRef, so a rate a
 		''' handler assigns to dRate is written back to the engine's event args.
 		''' </summary>
-		Private Shadows Sub _realObject_QueryRate(ByVal sender As Object, ByVal eventArgs As Engine.QueryRateEventArgs) _
+		Private Shadows Sub _realObject_QueryRate(ByVal sender As Object, ByVal eventArgs As Renlarex.OfficeLine.Engine.QueryRateEventArgs) _
 			Handles _realWaehrung.QueryRate
 			RaiseEvent QueryRate(eventArgs.Periode, eventArgs.Mode, eventArgs.Value)
 		End Sub
@@ -163,7 +163,7 @@ Namespace Interop71
 		Public Function sAmountInLetters(ByVal cAmount As Decimal) As String _
 															 Implements OLSysIInterop71.Waehrung.sAmountInLetters
 			' This is a shared engine call, so the result does not depend on this currency.
-			Return Engine.Waehrung.GetAmountInLetters(cAmount)
+			Return Renlarex.OfficeLine.Engine.Waehrung.GetAmountInLetters(cAmount)
 		End Function
 
 		Public Function sRate(ByVal lPeriode As Integer, ByVal dRate As Double) As String Implements OLSysIInterop71.Waehrung.sRate
@@ -211,7 +211,7 @@ Namespace Interop71
 		''' Nothing maps to Nothing. Any other object must be this assembly's Waehrung; an interface
 		''' implementation from elsewhere makes CType throw InvalidCastException.
 		''' </summary>
-		Friend Shared Function GetInternalWaehrung(ByVal oCurrency As OLSysIInterop71.Waehrung) As Engine.Waehrung
+		Friend Shared Function GetInternalWaehrung(ByVal oCurrency As OLSysIInterop71.Waehrung) As Renlarex.OfficeLine.Engine.Waehrung
 
 			If oCurrency Is Nothing Then
 				Return Nothing

@@ -15,15 +15,15 @@ Namespace Interop71
 	<Guid("820f31bc-0d45-4247-90d1-dcd6009c8485")>
 	<ProgId("OLSysIInterop71.WaehrungCollection")>
 	Public Class WaehrungCollection
-		Inherits VBCollectionBase(Of Waehrung, Engine.Waehrung)
+		Inherits VBCollectionBase(Of Waehrung, Renlarex.OfficeLine.Engine.Waehrung)
 
 		Implements OLSysIInterop71.WaehrungCollection
 
-		Friend Sub New(ByVal realCollection As Engine.WaehrungCollection)
+		Friend Sub New(ByVal realCollection As Renlarex.OfficeLine.Engine.WaehrungCollection)
 			_realCollection = realCollection
 		End Sub
 
-		Private _realCollection As Engine.WaehrungCollection
+		Private _realCollection As Renlarex.OfficeLine.Engine.WaehrungCollection
 
 		''' <summary>
 		''' Also implements IEnumerable.GetEnumerator, so .NET For Each and COM enumeration share
@@ -60,7 +60,7 @@ Namespace Interop71
 		End Function
 
 		<ComVisible(False)>
-		Public ReadOnly Property GetRealObject() As Engine.WaehrungCollection
+		Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.WaehrungCollection
 			Get
 				Return _realCollection
 			End Get
@@ -72,14 +72,14 @@ Namespace Interop71
 			End Get
 		End Property
 
-		Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Engine.Waehrung
+		Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Renlarex.OfficeLine.Engine.Waehrung
 			Get
 				HandleString(key)
 				Return _realCollection.Item(key)
 			End Get
 		End Property
 
-		Protected Overrides ReadOnly Property GetRealList() As System.Collections.Generic.IList(Of Engine.Waehrung)
+		Protected Overrides ReadOnly Property GetRealList() As System.Collections.Generic.IList(Of Renlarex.OfficeLine.Engine.Waehrung)
 			Get
 				' The collection itself is returned, not a copy, so the base sees its current
 				' contents.

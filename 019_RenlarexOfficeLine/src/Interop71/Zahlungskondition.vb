@@ -27,7 +27,7 @@ Namespace Interop71
         ''' Every member reads and writes this engine object. The wrapper keeps no property values
         ''' of its own.
         ''' </summary>
-        Private _realZahlungskondition As Engine.Zahlungskondition
+        Private _realZahlungskondition As Renlarex.OfficeLine.Engine.Zahlungskondition
 
         ''' <summary>
         ''' The public parameterless constructor lets COM clients create the class by ProgId. Each
@@ -35,20 +35,20 @@ Namespace Interop71
         ''' </summary>
         Public Sub New()
             MyBase.New()
-            _realZahlungskondition = New Engine.Zahlungskondition
+            _realZahlungskondition = New Renlarex.OfficeLine.Engine.Zahlungskondition
         End Sub
 
         ''' <summary>
         ''' Used from .NET to wrap an existing engine object. Nothing is not checked here, so a
         ''' Nothing argument fails only at the first property access.
         ''' </summary>
-        Public Sub New(realZahlungskondition As Engine.Zahlungskondition)
+        Public Sub New(realZahlungskondition As Renlarex.OfficeLine.Engine.Zahlungskondition)
             MyBase.New()
             _realZahlungskondition = realZahlungskondition
         End Sub
 
         <System.Runtime.InteropServices.ComVisible(False)>
-        Public ReadOnly Property GetRealObject() As Engine.Zahlungskondition
+        Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Zahlungskondition
             Get
                 Return _realZahlungskondition
             End Get

@@ -57,7 +57,7 @@ Partial Public Class ErrorCollection
         End Get
     End Property
 
-    Public Shadows Function GetEnumerator() As System.Collections.IEnumerator
+    Public Shadows Function GetEnumerator() As System.Collections.IEnumerator Implements System.Collections.IEnumerable.GetEnumerator
         Return MyBase.GetEnumerator()
     End Function
 

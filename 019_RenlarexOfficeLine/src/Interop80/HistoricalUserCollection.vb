@@ -72,7 +72,7 @@ Partial Public Class HistoricalUserCollection
     ''' The COM GetEnumerator is bound privately and forwards to the base enumerator. This gives COM
     ''' clients the same sequence as .NET callers of the shadowing GetEnumerator.
     ''' </summary>
-    Private Function HistUserCollection_GetEnumerator() As System.Collections.IEnumerator Implements OLSysIInterop80._HistUserCollection.GetEnumerator
+    Private Function HistUserCollection_GetEnumerator() As System.Collections.IEnumerator Implements OLSysIInterop80._HistUserCollection.GetEnumerator, System.Collections.IEnumerable.GetEnumerator
         Return Me.GetEnumerator1
     End Function
     Public Shadows ReadOnly Property Item(ByVal index As Object) As HistoricalUser
@@ -93,7 +93,7 @@ Partial Public Class HistoricalUserCollection
 #End Region
 
 #Region " Obsoletes "
-    Public Function oItem(ByVal vntItem As Object) As OLSysIInterop80.HistUser
+    Public Function oItem(ByVal vntItem As Object) As OLSysIInterop80.HistUser Implements OLSysIInterop80._HistUserCollection.oItem
         Return MyBase.Item(vntItem)
     End Function
     Public Function vntUniversal80(ByVal lFunction As Integer, ByRef vntParams As System.Array) As Object Implements OLSysIInterop80.HistUserCollection.vntUniversal80

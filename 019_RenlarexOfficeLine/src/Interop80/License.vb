@@ -17,7 +17,7 @@ Namespace Interop80
 ''' COM wrapper for one application's licence. The default constructor leaves _realLicense unset, so
 ''' Create must run before any member that reads it.
 ''' </summary>
-<System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(_License)), _
+<System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(OLSysIInterop80._License)), _
    System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None), _
    System.Runtime.InteropServices.GuidAttribute("5e580b14-904d-4b12-bb9b-92f9fedc38cc"), _
    System.Runtime.InteropServices.ProgId("OLSysIInterop80.License")> _

@@ -9,7 +9,7 @@ Namespace Interop80
 
 <System.Runtime.InteropServices.ProgIdAttribute("OLSysIInterop80.LicenseInfo"), _
     System.Runtime.InteropServices.GuidAttribute("9e30ae5c-0100-4223-917a-d9b6b669d053"), _
-    System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(_LicenseInfo)), _
+    System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(OLSysIInterop80._LicenseInfo)), _
     System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 Public Class LicenseInfo
     Implements OLSysIInterop80.LicenseInfo

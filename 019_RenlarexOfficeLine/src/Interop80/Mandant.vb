@@ -345,7 +345,7 @@ Partial Public Class Mandant
         COMInteropHelper.HandleString(sGJName)
         ' This only builds and configures the task. The returned Task wraps it. The defaults -1
         ' for nSteuerart and nAfA are passed on unchanged.
-        Dim task As New Engine.Tasks.GesamtPeriodenanlageTask(_realMandant)
+        Dim task As New Renlarex.OfficeLine.Engine.Tasks.GesamtPeriodenanlageTask(_realMandant)
         With task
             .Jahr = nJahr
             .BeginnDatum = dtBeginn
@@ -1004,7 +1004,7 @@ Partial Public Class Mandant
     ''' <returns>Boolean, ob CodeSecurity greift, oder nicht</returns>
     Public Function bIsCodeSecurityActive() As Boolean Implements OLSysIInterop80.Mandant.bIsCodeSecurityActive
         ' This is a session-wide static check and does not depend on this mandant.
-        Return Engine.Session.IsCodeSecurityActive()
+        Return Renlarex.OfficeLine.Engine.Session.IsCodeSecurityActive()
     End Function
 
     ''' <summary>

@@ -10,7 +10,7 @@ Namespace Interop80
 <System.Runtime.InteropServices.ProgIdAttribute("OLSysIInterop80.Notification"), _
   System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None), _
   System.Runtime.InteropServices.GuidAttribute("ac0411c3-9f6f-4610-b262-5daeffcf7507"), _
-  System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(_Notification))> _
+  System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(OLSysIInterop80._Notification))> _
 Public Class Notification
     Implements OLSysIInterop80.Notification
 

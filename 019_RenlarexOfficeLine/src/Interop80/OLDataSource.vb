@@ -28,7 +28,7 @@ Public Class OLDataSource
     ''' Holds the configuration while no device exists; after that, the properties use the device's
     ''' SourceConfiguration instead.
     ''' </summary>
-    Private _realDataSourceSettings As New DataSourceSettings
+    Private _realDataSourceSettings As New Data.Configuration.DataSourceSettings
 
     ''' <summary>
     ''' True only while BeginTrans has switched the device to the COM connection and no commit or
@@ -54,7 +54,7 @@ Public Class OLDataSource
     ''' <summary>
     ''' Eine existierende Datenquelle.
     ''' </summary>
-    Public Sub New(dataSourceSettings As DataSourceSettings)
+    Public Sub New(dataSourceSettings As Data.Configuration.DataSourceSettings)
         _realDataSourceSettings = dataSourceSettings
 
         ' The settings must be assigned first, because CreateRealDevice picks the device type
@@ -91,7 +91,7 @@ Public Class OLDataSource
     ''' Erzeugt neue Datenquelleneinstellungen, wie es für die Konstruktoren von <see cref="OLDataSource"/> benötigt wird.
     ''' </summary>
     <Runtime.InteropServices.ComVisible(False)> _
-    Public Shared Function CreateSettings(oDatasource As OLSysIInterop80.OLDataSource) As DataSourceSettings
+    Public Shared Function CreateSettings(oDatasource As OLSysIInterop80.OLDataSource) As Data.Configuration.DataSourceSettings
 
         ' For this class, a Clone of its current settings is returned, taken from the device while
         ' one exists.
@@ -102,7 +102,7 @@ Public Class OLDataSource
 
         ' Any other implementation is read field by field through the COM interface. SourceType
         ' and ServerType are not among the copied fields.
-        Dim settings As New DataSourceSettings()
+        Dim settings As New Data.Configuration.DataSourceSettings()
         settings.Applications = oDatasource.sApplications
         settings.Args = oDatasource.sArgs
         settings.DatabaseName = oDatasource.sDatabaseName
@@ -122,7 +122,7 @@ Public Class OLDataSource
     ''' New in Version 80.
     ''' </summary>
     <Runtime.InteropServices.ComVisible(False)> _
-    Public Sub ResetDataSourceSettings(newDataSourceSettings As DataSourceSettings)
+    Public Sub ResetDataSourceSettings(newDataSourceSettings As Data.Configuration.DataSourceSettings)
 
         ' Drops the device. Until the next bOpen, all properties read and write the new settings,
         ' and bIsConnected returns False.
@@ -177,7 +177,7 @@ Public Class OLDataSource
 
             ' And does not short-circuit, so both conditions are evaluated; only SOOE together
             ' with Azure SQL Server takes the helper path.
-            If ConfigurationService.CommonSettings.IsSOOE And DataSourceSettings.IsAzureSqlServer(_realDataSourceSettings.ServerVersion) Then
+            If ConfigurationService.CommonSettings.IsSOOE And Data.Configuration.DataSourceSettings.IsAzureSqlServer(_realDataSourceSettings.ServerVersion) Then
                 If PublicDataSourcesSettingsManager.FigureOutDataSourceType(_realDataSourceSettings) = DataSourceType.Global Then
                     Return GlobalDevice.LinkConnectionStringForSeos(_realDevice)
                 Else
@@ -222,7 +222,7 @@ Public Class OLDataSource
 
         ' On SOOE with Azure SQL Server, sUID and sPWD are not used; the Global or Main helper
         ' opens the device itself.
-        If ConfigurationService.CommonSettings.IsSOOE And DataSourceSettings.IsAzureSqlServer(_realDataSourceSettings.ServerVersion) Then    'SOOE only
+        If ConfigurationService.CommonSettings.IsSOOE And Data.Configuration.DataSourceSettings.IsAzureSqlServer(_realDataSourceSettings.ServerVersion) Then    'SOOE only
             If PublicDataSourcesSettingsManager.FigureOutDataSourceType(_realDataSourceSettings) = DataSourceType.Global Then
                 Return GlobalDevice.TryOpenForSeos(_realDevice)
             Else
@@ -1034,7 +1034,7 @@ Public Class OLDataSource
         End Get
     End Property
 
-    Private ReadOnly Property DataSourceSettings() As DataSourceSettings
+    Private ReadOnly Property DataSourceSettings() As Data.Configuration.DataSourceSettings
         Get
             ' Prefers the device's configuration while one exists, matching the property getters.
             If _realDevice Is Nothing Then

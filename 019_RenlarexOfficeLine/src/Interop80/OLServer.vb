@@ -16,7 +16,7 @@ Namespace Interop80
 <System.Runtime.InteropServices.ProgIdAttribute("OLSysIInterop80.OLServer"), _
  System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None), _
  System.Runtime.InteropServices.GuidAttribute("d5fad00b-bedb-43b8-9172-5575bc52e900"), _
- System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(_OLServer))> _
+ System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(OLSysIInterop80._OLServer))> _
 Partial Public Class OLServer
     Implements OLSysIInterop80.OLServer
 
@@ -27,7 +27,7 @@ Partial Public Class OLServer
     ''' Field initialisers run before the constructor body, so the registry access is created
     ''' against this server name.
     ''' </summary>
-    Private _serverName As String = Settings.OfficeLine.ConfigurationService.CommonSettings.ServerName
+    Private _serverName As String = Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.ServerName
 
     ''' <summary>
     ''' Created with the instance. ServiceClose disposes it and sets it to Nothing, after which both

@@ -16,7 +16,7 @@ Namespace Interop80
     <ComDefaultInterface(GetType(OLSysIInterop80._PublicDataSources))> _
     <ClassInterface(ClassInterfaceType.None)> _
     Public Class PublicDataSources
-        Inherits VBCustomCollection(Of OLDataSource, DataSourceSettings)
+        Inherits VBCustomCollection(Of OLDataSource, Data.Configuration.DataSourceSettings)
         Implements OLSysIInterop80.PublicDataSources
 
         ''' <summary>
@@ -89,7 +89,7 @@ Namespace Interop80
         ''' <value>Given <see cref="DataSourceSettings"/> Object.</value>
         ''' <returns>Item by given key (min 1).</returns>
         ''' <remarks>Not for COM Interop.</remarks>
-        Protected Overrides ReadOnly Property DoGetRealItem(ByVal key As String) As DataSourceSettings
+        Protected Overrides ReadOnly Property DoGetRealItem(ByVal key As String) As Data.Configuration.DataSourceSettings
             Get
                 COMInteropHelper.HandleString(key)
                 Return _realPublicDataSources(key)
@@ -103,7 +103,7 @@ Namespace Interop80
         ''' <value>Given <see cref="DataSourceSettings"/> Object.</value>
         ''' <returns>Item indexed by given index (min 0).</returns>
         ''' <remarks>Not for COM Interop.</remarks>
-        Protected Overrides ReadOnly Property DoGetRealItem(ByVal index As Integer) As DataSourceSettings
+        Protected Overrides ReadOnly Property DoGetRealItem(ByVal index As Integer) As Data.Configuration.DataSourceSettings
             Get
                 Return _realPublicDataSources(index)
             End Get

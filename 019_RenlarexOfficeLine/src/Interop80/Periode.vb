@@ -11,15 +11,15 @@ Public Class Periode
     Implements OLSysIInterop80.Periode
 
 
-    Private _realPeriode As Engine.Periode
+    Private _realPeriode As Renlarex.OfficeLine.Engine.Periode
 
-    Friend Sub New(ByVal realPeriode As Engine.Periode)
+    Friend Sub New(ByVal realPeriode As Renlarex.OfficeLine.Engine.Periode)
         Me._realPeriode = realPeriode
     End Sub
 
 #Region "Schnittstelle OLSysIInterop80.Periode"
     <ComVisible(False)>
-    Public ReadOnly Property GetRealObject() As Engine.Periode
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Periode
         Get
             Return Me._realPeriode
         End Get

@@ -10,12 +10,12 @@ Namespace Interop80
 ''' </summary>
 <ComDefaultInterface(GetType(OLSysIInterop80._PeriodeCollection)), ClassInterface(ClassInterfaceType.None), Guid("7439853e-2a28-47cf-a8d6-00796e3a799b"), ProgId("OLSysIInterop80.PeriodeCollection")>
 Public Class PeriodeCollection
-    Inherits VBCollectionBase(Of Periode, Engine.Periode)
+    Inherits VBCollectionBase(Of Periode, Renlarex.OfficeLine.Engine.Periode)
     Implements OLSysIInterop80.PeriodeCollection
 
-    Private _realCollection As Engine.PeriodenCollection
+    Private _realCollection As Renlarex.OfficeLine.Engine.PeriodenCollection
 
-    Friend Sub New(ByVal realCollection As Engine.PeriodenCollection)
+    Friend Sub New(ByVal realCollection As Renlarex.OfficeLine.Engine.PeriodenCollection)
         MyBase.New()
         Me._realCollection = realCollection
     End Sub
@@ -69,7 +69,7 @@ Public Class PeriodeCollection
     End Function
 
     <ComVisible(False)>
-    Public ReadOnly Property GetRealObject() As Engine.PeriodenCollection
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.PeriodenCollection
         Get
             Return Me._realCollection
         End Get
@@ -90,7 +90,7 @@ Public Class PeriodeCollection
         End Get
     End Property
 
-    Protected Overrides ReadOnly Property GetRealList As IList(Of Engine.Periode)
+    Protected Overrides ReadOnly Property GetRealList As IList(Of Renlarex.OfficeLine.Engine.Periode)
         Get
             Return Me._realCollection
         End Get

@@ -10,7 +10,7 @@ Namespace Interop80
 
 <System.Runtime.InteropServices.ProgId("OLSysIInterop80.SecRule"), _
   System.Runtime.InteropServices.GuidAttribute("1d2b7268-aec2-4089-ba08-0728bcea596b"), _
-  System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(_SecRule)), _
+  System.Runtime.InteropServices.ComDefaultInterfaceAttribute(GetType(OLSysIInterop80._SecRule)), _
   System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 Partial Public Class SecRule
     Implements OLSysIInterop80.SecRule

@@ -11,7 +11,7 @@ Namespace Interop80
 Public Class Session
     Implements OLSysIInterop80.Session
 
-    Private _realSession As Engine.Session
+    Private _realSession As Renlarex.OfficeLine.Engine.Session
     Private _externalLicense As License
     Private _devices As OLDataSourceCollection
     Private _hwnd As Integer
@@ -19,7 +19,7 @@ Public Class Session
     ''' <summary>
     ''' hwnd is stored only to hand it to each Mandant created by oCreateMandant.
     ''' </summary>
-    Friend Sub New(ByVal realSession As Engine.Session, ByVal hwnd As Integer)
+    Friend Sub New(ByVal realSession As Renlarex.OfficeLine.Engine.Session, ByVal hwnd As Integer)
         Me._realSession = realSession
         ' Built once, so oDevices always returns the same wrapper instance.
         Me._devices = New OLDataSourceCollection(Me._realSession.Devices.DevicesCollection)
@@ -29,7 +29,7 @@ Public Class Session
 #Region "Schnittstelle OLSysIInterop80.Session"
 
     <ComVisible(False)>
-    Public ReadOnly Property GetRealObject() As Engine.Session
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Session
         Get
             Return Me._realSession
         End Get
@@ -48,7 +48,7 @@ Public Class Session
 #Region "Funktionen"
     Public Function oCreateBenutzer(sName As String) As OLSysIInterop80.Benutzer Implements OLSysIInterop80.Session.oCreateBenutzer
         COMInteropHelper.HandleString(sName)
-        Return New Benutzer(New Engine.Benutzer(sName, Me._realSession.Devices.Main))
+        Return New Benutzer(New Renlarex.OfficeLine.Engine.Benutzer(sName, Me._realSession.Devices.Main))
     End Function
 
     Public Function oCreateMandant(nManId As Short, Optional bExclusive As Boolean = False, Optional oSecurity As OLSysIInterop80.OLSecurity = Nothing, Optional oAccessProject As Object = Nothing) As OLSysIInterop80.Mandant Implements OLSysIInterop80.Session.oCreateMandant
@@ -63,7 +63,7 @@ Public Class Session
             End Try
         End If
 
-        Dim iMandant As Engine.Mandant
+        Dim iMandant As Renlarex.OfficeLine.Engine.Mandant
         Dim iSecurity As Security.OLSecurity
 
         If oSecurity Is Nothing Then
@@ -77,11 +77,11 @@ Public Class Session
         Try
             iMandant = Me._realSession.CreateMandant(nManId, bExclusive, iSecurity)
             Return New Mandant(iMandant, Me._hwnd)
-        Catch ex As Engine.MandantException
-            Engine.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
+        Catch ex As Renlarex.OfficeLine.Engine.MandantException
+            Renlarex.OfficeLine.Engine.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
             Throw
         Catch ex As Renlarex.Core.MultiUser.MultiUserException
-            Engine.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
+            Renlarex.OfficeLine.Engine.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
             Throw
         Catch ex As Exception
             Throw

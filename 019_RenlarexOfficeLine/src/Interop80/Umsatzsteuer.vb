@@ -12,10 +12,10 @@ Namespace Interop80
 Public Class Umsatzsteuer
     Implements OLSysIInterop80.Umsatzsteuer
 
-    Private _realUmsatzsteuer As Engine.Umsatzsteuer
+    Private _realUmsatzsteuer As Renlarex.OfficeLine.Engine.Umsatzsteuer
 
 #Region "Konstruktoren"
-    Public Sub New(realUmsatzsteuer As Engine.Umsatzsteuer)
+    Public Sub New(realUmsatzsteuer As Renlarex.OfficeLine.Engine.Umsatzsteuer)
         Me._realUmsatzsteuer = realUmsatzsteuer
     End Sub
 #End Region
@@ -23,7 +23,7 @@ Public Class Umsatzsteuer
 
 #Region "Schnittstelle OLSysIInterop80.Umsatzsteuer"
     <ComVisible(False)>
-    Public ReadOnly Property GetRealObject() As Engine.Umsatzsteuer
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Umsatzsteuer
         Get
             Return Me._realUmsatzsteuer
         End Get
@@ -92,7 +92,7 @@ Public Class Umsatzsteuer
 
     Public ReadOnly Property oWKz() As OLSysIInterop80.Waehrung Implements OLSysIInterop80.Umsatzsteuer.oWKz
         Get
-            Dim realWaehrung As Engine.Waehrung = Me._realUmsatzsteuer.Waehrung
+            Dim realWaehrung As Renlarex.OfficeLine.Engine.Waehrung = Me._realUmsatzsteuer.Waehrung
             ' When the engine has no currency, COM clients get Nothing rather than a wrapper
             ' around Nothing.
             If realWaehrung Is Nothing Then Return Nothing

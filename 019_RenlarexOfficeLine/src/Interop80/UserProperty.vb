@@ -13,7 +13,7 @@ Namespace Interop80
 Public Class UserProperty
     Implements OLSysIInterop80.UserProperty
 
-    Private _realUserProperty As Engine.UserDefinedField
+    Private _realUserProperty As Renlarex.OfficeLine.Engine.UserDefinedField
 
 #Region "Konstruktoren"
     ''' <summary>
@@ -21,14 +21,14 @@ Public Class UserProperty
     ''' ProgId. It wraps a new engine field.
     ''' </summary>
     Sub New()
-        Me._realUserProperty = New Engine.UserDefinedField
+        Me._realUserProperty = New Renlarex.OfficeLine.Engine.UserDefinedField
     End Sub
 
     ''' <summary>
     ''' Friend, so only this assembly can wrap an existing engine field. COM clients cannot reach
     ''' this overload.
     ''' </summary>
-    Friend Sub New(ByVal realUserProperty As Engine.UserDefinedField)
+    Friend Sub New(ByVal realUserProperty As Renlarex.OfficeLine.Engine.UserDefinedField)
         Me._realUserProperty = realUserProperty
     End Sub
 #End Region
@@ -36,7 +36,7 @@ Public Class UserProperty
 #Region "Schnittstelle OLSysIInterop80.UserProperty"
 
     <ComVisible(False)>
-    Public ReadOnly Property GetRealObject() As Engine.UserDefinedField
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.UserDefinedField
         Get
             Return Me._realUserProperty
         End Get
@@ -140,11 +140,11 @@ End Class
 ''' VBCollectionBase through the Protected Overrides below.
 ''' </summary>
 <ClassInterface(ClassInterfaceType.None), Guid("ce3e4900-87a6-4efc-bdda-dc2148447866"), ComDefaultInterface(GetType(OLSysIInterop80._UserPropertyCollection)), ProgId("OLSysIInterop80.UserPropertyCollection")> _
-Public Class UserPropertyCollection : Inherits VBCollectionBase(Of UserProperty, Engine.UserDefinedField) : Implements OLSysIInterop80.UserPropertyCollection
+Public Class UserPropertyCollection : Inherits VBCollectionBase(Of UserProperty, Renlarex.OfficeLine.Engine.UserDefinedField) : Implements OLSysIInterop80.UserPropertyCollection
 
-    Private _realCollection As Engine.UserDefinedFieldCollection
+    Private _realCollection As Renlarex.OfficeLine.Engine.UserDefinedFieldCollection
 
-    Public Sub New(ByVal realCollection As Engine.UserDefinedFieldCollection)
+    Public Sub New(ByVal realCollection As Renlarex.OfficeLine.Engine.UserDefinedFieldCollection)
         MyBase.New()
         Me._realCollection = realCollection
     End Sub
@@ -210,7 +210,7 @@ Public Class UserPropertyCollection : Inherits VBCollectionBase(Of UserProperty,
 
 #Region "Interop80.CollectionBase;<Friends>"
     <ComVisible(False)>
-    Public ReadOnly Property GetRealObject() As Engine.UserDefinedFieldCollection
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.UserDefinedFieldCollection
         Get
             Return Me._realCollection
         End Get
@@ -230,7 +230,7 @@ Public Class UserPropertyCollection : Inherits VBCollectionBase(Of UserProperty,
         End Get
     End Property
 
-    Protected Overrides ReadOnly Property GetRealList As IList(Of Engine.UserDefinedField)
+    Protected Overrides ReadOnly Property GetRealList As IList(Of Renlarex.OfficeLine.Engine.UserDefinedField)
         Get
             Return Me._realCollection
         End Get

@@ -15,9 +15,9 @@ Public Class Waehrung
     ''' WithEvents is needed for the Handles clause on _realObject_QueryRate. Without it the
     ''' engine's QueryRate would never reach COM clients.
     ''' </summary>
-    Private WithEvents _realWaehrung As Engine.Waehrung
+    Private WithEvents _realWaehrung As Renlarex.OfficeLine.Engine.Waehrung
 
-    Sub New(ByVal realWaehrung As Engine.Waehrung)
+    Sub New(ByVal realWaehrung As Renlarex.OfficeLine.Engine.Waehrung)
         Me._realWaehrung = realWaehrung
     End Sub
 
@@ -26,7 +26,7 @@ Public Class Waehrung
     ''' GetInternalWaehrung does.
     ''' </summary>
     <ComVisible(False)>
-    Public ReadOnly Property GetRealObject As Engine.Waehrung
+    Public ReadOnly Property GetRealObject As Renlarex.OfficeLine.Engine.Waehrung
         Get
             Return Me._realWaehrung
         End Get
@@ -125,7 +125,7 @@ Public Class Waehrung
     Public Function sAmountInLetters(cAmount As Decimal) As String Implements OLSysIInterop80.Waehrung.sAmountInLetters
         ' Calls a Shared engine member, so the result does not depend on which currency instance
         ' it is called on.
-        Return Engine.Waehrung.GetAmountInLetters(cAmount)
+        Return Renlarex.OfficeLine.Engine.Waehrung.GetAmountInLetters(cAmount)
     End Function
 
     Public Function sRate(lPeriode As Integer, dRate As Double) As String Implements OLSysIInterop80.Waehrung.sRate
@@ -162,10 +162,10 @@ Public Class Waehrung
     ''' Nothing on to the engine. DirectCast throws InvalidCastException when the object implements
     ''' the interface but is not this wrapper class.
     ''' </summary>
-    Friend Shared Function GetInternalWaehrung(oCurrency As OLSysIInterop80.Waehrung) As Engine.Waehrung
+    Friend Shared Function GetInternalWaehrung(oCurrency As OLSysIInterop80.Waehrung) As Renlarex.OfficeLine.Engine.Waehrung
         If oCurrency Is Nothing Then Return Nothing
         Dim oExternalWaehrung As Waehrung = DirectCast(oCurrency, Waehrung)
-        Dim oInternalWaehrung As Engine.Waehrung = oExternalWaehrung.GetRealObject
+        Dim oInternalWaehrung As Renlarex.OfficeLine.Engine.Waehrung = oExternalWaehrung.GetRealObject
         Return oInternalWaehrung
     End Function
 

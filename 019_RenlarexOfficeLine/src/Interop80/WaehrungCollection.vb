@@ -8,12 +8,12 @@ Namespace Interop80
 ''' </summary>
 <ComDefaultInterface(GetType(OLSysIInterop80._WaehrungCollection)), ClassInterface(ClassInterfaceType.None), Guid("b8944a75-b03e-4d1e-82d1-b0ab6f64db1c"), ProgId("OLSysIInterop80.WaehrungCollection")>
 Public Class WaehrungCollection
-    Inherits VBCollectionBase(Of Waehrung, Engine.Waehrung)
+    Inherits VBCollectionBase(Of Waehrung, Renlarex.OfficeLine.Engine.Waehrung)
     Implements OLSysIInterop80.WaehrungCollection
 
-    Private _realCollection As Engine.WaehrungCollection
+    Private _realCollection As Renlarex.OfficeLine.Engine.WaehrungCollection
 
-    Friend Sub New(ByVal realCollection As Engine.WaehrungCollection)
+    Friend Sub New(ByVal realCollection As Renlarex.OfficeLine.Engine.WaehrungCollection)
         MyBase.New()
         Me._realCollection = realCollection
     End Sub
@@ -69,7 +69,7 @@ Public Class WaehrungCollection
     End Function
 
     <ComVisible(False)>
-    Public ReadOnly Property GetRealObject() As Engine.WaehrungCollection
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.WaehrungCollection
         Get
             Return Me._realCollection
         End Get
@@ -90,7 +90,7 @@ Public Class WaehrungCollection
         End Get
     End Property
 
-    Protected Overrides ReadOnly Property GetRealList As IList(Of Engine.Waehrung)
+    Protected Overrides ReadOnly Property GetRealList As IList(Of Renlarex.OfficeLine.Engine.Waehrung)
         Get
             Return Me._realCollection
         End Get

@@ -13,18 +13,18 @@ Namespace Interop80
 Public Class Waehrungsumrechnung
     Implements OLSysIInterop80.Waehrungsumrechnung
 
-    Private _realWaehrungsumrechnung As Engine.WaehrungUmrechnung
+    Private _realWaehrungsumrechnung As Renlarex.OfficeLine.Engine.WaehrungUmrechnung
 
     ''' <summary>
     ''' This is the only constructor and it is Friend, so COM clients cannot create this class and
     ''' only code in this assembly can.
     ''' </summary>
-    Friend Sub New(ByVal realWaehrungsumrechnung As Engine.WaehrungUmrechnung)
+    Friend Sub New(ByVal realWaehrungsumrechnung As Renlarex.OfficeLine.Engine.WaehrungUmrechnung)
         _realWaehrungsumrechnung = realWaehrungsumrechnung
     End Sub
 
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Public ReadOnly Property GetRealObject() As Engine.WaehrungUmrechnung
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.WaehrungUmrechnung
         Get
             Return _realWaehrungsumrechnung
         End Get

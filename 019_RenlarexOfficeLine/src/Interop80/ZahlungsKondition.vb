@@ -14,17 +14,17 @@ Namespace Interop80
 Public Class Zahlungskondition
     Implements OLSysIInterop80.Zahlungskondition
 
-    Private _realZahlungskondition As Engine.Zahlungskondition
+    Private _realZahlungskondition As Renlarex.OfficeLine.Engine.Zahlungskondition
 
     ''' <summary>
     ''' COM clients need this public parameterless constructor to create a payment term. It starts
     ''' from a new engine object.
     ''' </summary>
     Public Sub New()
-        _realZahlungskondition = New Engine.Zahlungskondition
+        _realZahlungskondition = New Renlarex.OfficeLine.Engine.Zahlungskondition
     End Sub
 
-    Public Sub New(ByVal realZahlungskondition As Engine.Zahlungskondition)
+    Public Sub New(ByVal realZahlungskondition As Renlarex.OfficeLine.Engine.Zahlungskondition)
         _realZahlungskondition = realZahlungskondition
     End Sub
 
@@ -32,7 +32,7 @@ Public Class Zahlungskondition
     ''' This property is hidden from COM. It lets .NET callers reach the wrapped engine object.
     ''' </summary>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Public ReadOnly Property GetRealObject() As Engine.Zahlungskondition
+    Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Zahlungskondition
         Get
             Return _realZahlungskondition
         End Get

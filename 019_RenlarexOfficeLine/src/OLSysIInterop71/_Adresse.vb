@@ -12,11 +12,12 @@ Public Interface _Adresse
     ReadOnly Property bValid As Boolean
     <System.Runtime.InteropServices.DispId(1745027073)>
     ReadOnly Property hHandle As Integer
+    Property vntProperty(<System.Runtime.InteropServices.In()> ByVal nProperty As AdressePropEnum) As <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Object
     ''' <summary>
     ''' vntDefault may be omitted. It travels as a VARIANT, so any COM-compatible value fits.
     ''' </summary>
     <System.Runtime.InteropServices.DispId(1610809347)>
-    Function vntProperty2(<System.Runtime.InteropServices.In()> ByVal nProperty As AdressePropEnum, <System.Runtime.InteropServices.In(), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByVal vntDefault As Object) As <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Object
+    Function vntProperty2(<System.Runtime.InteropServices.In()> ByVal nProperty As AdressePropEnum, <System.Runtime.InteropServices.In(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByVal vntDefault As Object = Nothing) As <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Object
     ''' <summary>
     ''' An omitted argument means a height of 7 and bLieferanschrift False. These defaults are
     ''' compiled into the calling code, so changing them only affects callers rebuilt afterwards.

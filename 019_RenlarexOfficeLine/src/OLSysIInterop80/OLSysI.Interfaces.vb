@@ -21,13 +21,13 @@ Namespace Global.OLSysIInterop80
       ''' <summary>
       ''' The Nothing default for a Boolean is False, so omitting bWarning passes False.
       ''' </summary>
-      <DispId(1610809347)> Function oAdd2(ByVal lNumber As Integer, ByVal sDescription As String, Optional ByVal sSource As String = Nothing, Optional ByVal bWarning As Boolean = Nothing, Optional ByVal vntArg1 As Object = Nothing, Optional ByVal vntArg2 As Object = Nothing, Optional ByVal vntArg3 As Object = Nothing) As ErrorItem
+      <DispId(1610809347)> Function oAdd2(ByVal lNumber As Integer, ByVal sDescription As String, Optional ByVal sSource As String = "", Optional ByVal bWarning As Boolean = Nothing, Optional ByVal vntArg1 As Object = Nothing, Optional ByVal vntArg2 As Object = Nothing, Optional ByVal vntArg3 As Object = Nothing) As ErrorItem
       ''' <summary>
       ''' nCount sits between methods because its vtable slot does. Its property-range id does not
       ''' decide its position, so keep it here.
       ''' </summary>
       <DispId(1745027072)> ReadOnly Property nCount() As Integer
-      <DispId(1610809348)> Function oAddErr(ByVal errObj As VBA.ErrObject, Optional ByVal sSource As String = Nothing) As ErrorItem
+      <DispId(1610809348)> Function oAddErr(ByVal errObj As VBA.ErrObject, Optional ByVal sSource As String = "") As ErrorItem
       ''' <summary>
       ''' DispId 0 is the COM default value member, the one the DefaultMember attribute above names.
       ''' </summary>
@@ -91,6 +91,7 @@ Namespace Global.OLSysIInterop80
       <DispId(1610809345)> Sub Add(ByVal value As Integer, Optional ByVal key As String = Nothing)
       <DispId(1610809346)> Sub Remove(ByVal index As Integer)
       <DispId(1610809347)> Function vntUniversal80(ByVal lFunction As Integer, <[In](), Out()> ByRef vntParams As System.Array) As Object
+      Default ReadOnly Property Item(ByVal index As Object) As Integer
    End Interface
 
    <ComImport(), Guid("21BF552E-410A-48B8-9F99-D942DB5B75C7")> _
@@ -102,6 +103,7 @@ Namespace Global.OLSysIInterop80
       <DispId(1610809345)> Sub Add(ByVal lValue As Integer)
       <DispId(1610809346)> Sub Remove(ByVal index As Integer)
       <DispId(1610809347)> Function vntUniversal80(ByVal lFunction As Integer, <[In](), Out()> ByRef vntParams As System.Array) As Object
+      Default ReadOnly Property Item(ByVal index As Integer) As Integer
    End Interface
 
    <ComImport(), Guid("B33AB25E-790E-448A-9D78-C133CD8DE404")> _

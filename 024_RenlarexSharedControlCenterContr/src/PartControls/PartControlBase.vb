@@ -132,7 +132,7 @@ Namespace PartControls
         ''' UpdateParameterInput
         ''' </summary>
         ''' <remarks></remarks>
-        Protected Class WorkerIn
+        Public Class WorkerIn
 
             ''' <summary>
             ''' Private Backing field for Public Property Drilldown
@@ -366,7 +366,7 @@ Namespace PartControls
         ''' False = use cached values if possible,
         ''' True = reload values via channel</param>
         ''' <param name="cancellationToken">cancellationToken</param>
-        Protected Overridable Function UpdateViewAsync(ByVal loadData As Boolean, ByVal cancellationToken As CancellationToken, ByVal refresh As Boolean, ByVal detailed As Boolean) As Task
+        Protected Overridable Function UpdateViewAsync(ByVal loadData As Boolean, ByVal cancellationToken As CancellationToken, Optional ByVal refresh As Boolean = False, Optional ByVal detailed As Boolean = False) As Task
             Return TaskConstants.Completed
         End Function
 

@@ -1,3 +1,4 @@
+Imports ColumnDefinition = Renlarex.Shared.ControlCenter.Export.ColumnDefinition
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports System.Windows

@@ -447,7 +447,7 @@ Namespace Tools
 #Region "Invokation"
 
         <DebuggerStepThrough>
-        Public Async Function InkoveAsyncEx(disp As Dispatcher, func As Func(Of Task), dispPrio As DispatcherPriority, cancellationToken As Threading.CancellationToken) As Task
+        Public Async Function InkoveAsyncEx(disp As Dispatcher, func As Func(Of Task), dispPrio As DispatcherPriority, cancellationToken As System.Threading.CancellationToken) As Task
             ' Cancellation is checked when the queued delegate runs, not when it is queued. The
             ' returned task completes once func has been started, not when its task finishes.
             If dispPrio = DispatcherPriority.Invalid Then Throw New ArgumentException("dispPrio")
@@ -469,7 +469,7 @@ Namespace Tools
         End Function
 
         <DebuggerStepThrough>
-        Public Async Function InkoveAsyncEx(Of T)(disp As Dispatcher, func As Func(Of Task(Of T)), dispPrio As DispatcherPriority, cancellationToken As Threading.CancellationToken) As Task(Of T)
+        Public Async Function InkoveAsyncEx(Of T)(disp As Dispatcher, func As Func(Of Task(Of T)), dispPrio As DispatcherPriority, cancellationToken As System.Threading.CancellationToken) As Task(Of T)
             ' Cancellation is checked only when the queued delegate runs. The awaited task is set
             ' before func runs, so func's own result is not what is returned.
             If dispPrio = DispatcherPriority.Invalid Then Throw New ArgumentException("dispPrio")

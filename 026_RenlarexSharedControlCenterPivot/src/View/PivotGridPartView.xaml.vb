@@ -42,7 +42,7 @@ Namespace View
         ''' <summary>
         ''' Field tags keyed by field Name while the layout is saved to a stream.
         ''' </summary>
-        Private _tagsInFields As SortedList(Of String, PivotPartField)
+        Private _tagsInFields As New SortedList(Of String, PivotPartField)
 
 #End Region
 
@@ -840,8 +840,8 @@ Namespace View
             'convert old type to new type, because old type and new type have diferent values
             Select Case oldValue
                 Case PivotPartFieldSubType.Count : oldToNewValue = FieldSummaryType.Count
-                Case PivotPartFieldSubType.Max : oldToNewValue = FieldSummaryType.Max
-                Case PivotPartFieldSubType.Min : oldToNewValue = FieldSummaryType.Min
+                Case PivotPartFieldSubType.Maximum : oldToNewValue = FieldSummaryType.Max
+                Case PivotPartFieldSubType.Minimum : oldToNewValue = FieldSummaryType.Min
                 Case PivotPartFieldSubType.Sum : oldToNewValue = FieldSummaryType.Sum
             End Select
 
@@ -853,8 +853,8 @@ Namespace View
                 'convert new type to old type
                 Select Case newValue
                     Case FieldSummaryType.Count : newToOldValue = PivotPartFieldSubType.Count
-                    Case FieldSummaryType.Max : newToOldValue = PivotPartFieldSubType.Max
-                    Case FieldSummaryType.Min : newToOldValue = PivotPartFieldSubType.Min
+                    Case FieldSummaryType.Max : newToOldValue = PivotPartFieldSubType.Maximum
+                    Case FieldSummaryType.Min : newToOldValue = PivotPartFieldSubType.Minimum
                     Case FieldSummaryType.Sum : newToOldValue = PivotPartFieldSubType.Sum
                 End Select
 

@@ -21,6 +21,15 @@ Public Class PivotGridPartViewModel
     Private _mandant As String
 #End Region
 
+    ''' <summary>
+    ''' Takes the part's metadata. The chart row height is stored in star units; -1 (not set, and
+    ''' what ApplyGridColumnWidth stores for 1) gives the default of 1*.
+    ''' </summary>
+    Public Sub New(ByVal metadata As PivotPart)
+        Me.Metadata = metadata
+        Me.ChartRowHeight = New GridLength(If(metadata.ChartHeight < 0, 1, metadata.ChartHeight), GridUnitType.Star)
+    End Sub
+
 
 #Region "Public Functions"
     ''' <summary>
@@ -62,9 +71,9 @@ Public Class PivotGridPartViewModel
                                     Select Case CType(field.SubType, PivotPartFieldSubType)
                                         Case PivotPartFieldSubType.Count
                                             summaryTypeName = My.Resources.Resources.Count
-                                        Case PivotPartFieldSubType.Max
+                                        Case PivotPartFieldSubType.Maximum
                                             summaryTypeName = "Max"
-                                        Case PivotPartFieldSubType.Min
+                                        Case PivotPartFieldSubType.Minimum
                                             summaryTypeName = "Min"
                                     End Select
 
@@ -157,9 +166,9 @@ Public Class PivotGridPartViewModel
         Select Case summaryType
             Case PivotPartFieldSubType.Count
                 Return FieldSummaryType.Count
-            Case PivotPartFieldSubType.Max
+            Case PivotPartFieldSubType.Maximum
                 Return FieldSummaryType.Max
-            Case PivotPartFieldSubType.Min
+            Case PivotPartFieldSubType.Minimum
                 Return FieldSummaryType.Min
             Case PivotPartFieldSubType.Sum
                 Return FieldSummaryType.Sum

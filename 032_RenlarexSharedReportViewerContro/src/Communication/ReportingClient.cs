@@ -257,7 +257,7 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
                 var processIdParam = namedParameters.TryGetItem(HostProcessIdName);
                 if (processIdParam == null)
                 {
-                    processIdParam = new NamedParameter(HostProcessIdName, "0", DataTypeSimple.Number);
+                    processIdParam = new NamedParameter(HostProcessIdName, "0", DataTypeSimple.Integer);
                     namedParameters.Add(processIdParam);
                 }
                 // Always overwritten with this process's ID in invariant culture, even if the

@@ -207,7 +207,7 @@ namespace DevExpress.Xpf.PivotGrid
         }
 
         public PivotGridFieldCollection Fields { get; private set; }
-        public BarManagerActionCollection CellMenuCustomizations { get; private set; }
+        public BarManagerActionCollection CellMenuCustomizations { get; set; }
         public BarManagerActionCollection HeaderMenuCustomizations { get; private set; }
 
         public object DataSource

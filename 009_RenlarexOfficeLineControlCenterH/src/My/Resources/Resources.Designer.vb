@@ -120,6 +120,12 @@ Namespace My.Resources
             End Get
         End Property
         
+        Friend ReadOnly Property InitializationOfRealTimeCoreFailed() As String
+            Get
+                Return Resources.ResourceManager.GetString("InitializationOfRealTimeCoreFailed", _resourceCulture)
+            End Get
+        End Property
+        
         Friend ReadOnly Property InitializeMethodErrorBase() As String
             Get
                 Return Resources.ResourceManager.GetString("InitializeMethodErrorBase", _resourceCulture)
@@ -213,6 +219,12 @@ Namespace My.Resources
         Friend ReadOnly Property PartClosingMessage() As String
             Get
                 Return Resources.ResourceManager.GetString("PartClosingMessage", _resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property PartIsNotAccessable() As String
+            Get
+                Return Resources.ResourceManager.GetString("PartIsNotAccessable", _resourceCulture)
             End Get
         End Property
         

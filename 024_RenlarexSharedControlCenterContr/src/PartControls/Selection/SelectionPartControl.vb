@@ -235,7 +235,7 @@ Namespace PartControls.Selection
         ''' Wird aufgerufen, wenn im Part eine Aktualisierung der View gebraucht wird. Das ist
         ''' z.B. dann der Fall, wenn die Metadaten sich geändert haben.
         ''' </summary>
-        Protected Overrides Function UpdateViewAsync(withData As Boolean, cancellationToken As Threading.CancellationToken, Optional ignoreHighResourcesFlag As Boolean = False, Optional deleteFilters As Boolean = False) As Threading.Tasks.Task
+        Protected Overrides Function UpdateViewAsync(withData As Boolean, cancellationToken As System.Threading.CancellationToken, Optional ignoreHighResourcesFlag As Boolean = False, Optional deleteFilters As Boolean = False) As System.Threading.Tasks.Task
             ' No data is loaded here. withData, cancellationToken and deleteFilters have no effect
             ' in this override.
             Prepare(ignoreHighResourcesFlag)
@@ -247,7 +247,7 @@ Namespace PartControls.Selection
         ''' <summary>
         ''' Lädt die Daten aus der Datenquelle.
         ''' </summary>
-        Protected Overrides Function LoadData(workerIn As WorkerIn, ByRef cancellationToken As Threading.CancellationToken, progress As IProgress(Of PartControlProgress)) As Object
+        Protected Overrides Function LoadData(workerIn As WorkerIn, ByRef cancellationToken As System.Threading.CancellationToken, progress As IProgress(Of PartControlProgress)) As Object
             ' Metadaten prüfen
             If Metadata Is Nothing Then
                 TraceLog.Logger.Error("Die Metadaten sind ungültig.")

@@ -1,3 +1,4 @@
+Imports Visibility = System.Windows.Visibility
 Imports Renlarex.[Shared].RealTimeData.Common.Enumerations
 Imports Renlarex.[Shared].ControlCenter.Controller.PartControls
 Imports Renlarex.[Shared].ControlCenter.Export

@@ -1,3 +1,4 @@
+Imports Visibility = System.Windows.Visibility
 Imports System.Collections.ObjectModel
 Imports System.Globalization
 Imports Renlarex.Core.Expressions

@@ -531,7 +531,7 @@ Partial Friend Class DataEditPartViewModel
     ''' <param name="functionName"></param>
     ''' <param name="enable"></param>
     ''' <remarks></remarks>
-    Friend Event EnableChildFunctionEvent(ByVal functionName As String, ByVal enable As Boolean)
+    Friend Event EnableChildFunctionEvent As EnableChildFunctionEventEventHandler
     Friend Sub OnEnableChildFunction(functionName As String, enable As Boolean)
         RaiseEvent EnableChildFunctionEvent(functionName, enable)
     End Sub

@@ -249,7 +249,7 @@ Namespace PartControls.DataEdit.View
         ''' by every caller that passes the same instances, so captions are compared across all
         ''' those groups.
         ''' </summary>
-        Public Sub AddField(fieldMetadata As DataEditPartField, fieldMetadata2 As DataEditPartField, checkFieldCaptions As Dictionary(Of String, DataEditField), doubleFieldCaptions As List(Of DataEditField), subParts As List(Of DataEditField), uiDispatcher As System.Windows.Threading.Dispatcher, hiddenFieldsInDxConfig As HashSet(Of String), asyncPostInitializeTasks As IList(Of Threading.Tasks.Task))
+        Public Sub AddField(fieldMetadata As DataEditPartField, fieldMetadata2 As DataEditPartField, checkFieldCaptions As Dictionary(Of String, DataEditField), doubleFieldCaptions As List(Of DataEditField), subParts As List(Of DataEditField), uiDispatcher As System.Windows.Threading.Dispatcher, hiddenFieldsInDxConfig As HashSet(Of String), asyncPostInitializeTasks As IList(Of System.Threading.Tasks.Task))
             If fieldMetadata Is Nothing Then
                 Return
             End If
@@ -736,7 +736,7 @@ Namespace PartControls.DataEdit.View
         ''' Adds a group to the detail area. It has no page row, so Nothing is passed as the row.
         ''' Nothing happens when the metadata or the main view model is missing.
         ''' </summary>
-        Public Sub AddDetailGroup(groupMetadata As DataPartFieldGroup, fields As IEnumerable(Of DataEditPartField), checkFieldCaptions As Dictionary(Of String, DataEditField), doubleFieldCaptions As List(Of DataEditField), subParts As List(Of DataEditField), uiDispatcher As System.Windows.Threading.Dispatcher, hiddenFieldsInDxConfig As HashSet(Of String), asyncPostInitializeTasks As IList(Of Threading.Tasks.Task))
+        Public Sub AddDetailGroup(groupMetadata As DataPartFieldGroup, fields As IEnumerable(Of DataEditPartField), checkFieldCaptions As Dictionary(Of String, DataEditField), doubleFieldCaptions As List(Of DataEditField), subParts As List(Of DataEditField), uiDispatcher As System.Windows.Threading.Dispatcher, hiddenFieldsInDxConfig As HashSet(Of String), asyncPostInitializeTasks As IList(Of System.Threading.Tasks.Task))
             If groupMetadata Is Nothing Then
                 Return
             End If
@@ -891,7 +891,7 @@ Namespace PartControls.DataEdit.View
         ''' Same steps as DataEditPage.AddDetailGroup, but the group is linked to this row and added
         ''' to Groups. Nothing happens when the metadata or the main view model is missing.
         ''' </summary>
-        Public Sub AddGroup(metadata As DataPartFieldGroup, fields As IEnumerable(Of DataEditPartField), checkFieldCaptions As Dictionary(Of String, DataEditField), doubleFieldCaptions As List(Of DataEditField), subParts As List(Of DataEditField), uiDispatcher As System.Windows.Threading.Dispatcher, hiddenFieldsInDxConfig As HashSet(Of String), asyncPostInitializeTasks As IList(Of Threading.Tasks.Task))
+        Public Sub AddGroup(metadata As DataPartFieldGroup, fields As IEnumerable(Of DataEditPartField), checkFieldCaptions As Dictionary(Of String, DataEditField), doubleFieldCaptions As List(Of DataEditField), subParts As List(Of DataEditField), uiDispatcher As System.Windows.Threading.Dispatcher, hiddenFieldsInDxConfig As HashSet(Of String), asyncPostInitializeTasks As IList(Of System.Threading.Tasks.Task))
             If metadata Is Nothing Then
                 Return
             End If

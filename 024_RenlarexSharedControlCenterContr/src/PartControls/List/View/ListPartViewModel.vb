@@ -56,7 +56,7 @@ Namespace PartControls.List.View
 
 #Region "Constructor/Destructor"
 
-        Friend Sub New(partControl As ListPartControl, metadata As ListPart, workIn As PartControlBase.WorkerIn, serviceGuid As Guid, appContext As ApplicationContext, dataEditPart As DataEditPart, dataEditPartViewModel As DataEditPartViewModel, synchronizationContext As Threading.SynchronizationContext)
+        Friend Sub New(partControl As ListPartControl, metadata As ListPart, workIn As PartControlBase.WorkerIn, serviceGuid As Guid, appContext As ApplicationContext, dataEditPart As DataEditPart, dataEditPartViewModel As DataEditPartViewModel, synchronizationContext As System.Threading.SynchronizationContext)
 
             ' Metadata is stored first because IsServerModeList and HasSelectionPart below both
             ' read it.
@@ -908,13 +908,6 @@ Namespace PartControls.List.View
             End SyncLock
         End Function
 
-        Private Async Sub StartNotificationTimer()
-            SyncLock _notificationTimerLock
-                _notificationTimerCount += 1
-                _notificationTimerIsActive = True
-            End SyncLock
-        End Sub
-
         Private Function IsNavigationKeyDown() As Boolean
             ' Keys that move the grid's current row: Up, Down, PageUp, PageDown, Enter and Tab.
             If Keyboard.IsKeyDown(Key.Up) OrElse Keyboard.IsKeyDown(Key.Down) OrElse Keyboard.IsKeyDown(Key.PageUp) _
@@ -1578,10 +1571,6 @@ Namespace PartControls.List.View
             ' Raised even after an error, so the view picks up whatever columns were built.
             Me.OnPropertyChanged("Columns")
         End Sub
-
-        Private Async Function NotifyItemSelectionChangingAsync(oldItem As Row, newItem As Row) As Task(Of Boolean)
-            Return False
-        End Function
 
         Private Sub NotifyItemSelectionChanged(item As Row)
             ' hasException starts True, so the early Returns also reset IsEditDataLoading in

@@ -24,14 +24,14 @@ Partial Class PrimaryButtonBar
     
     #ExternalSource("..\..\..\..\Shared\Controls\ButtonBar2\PrimaryButtonBar.xaml",28)
     <System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1823:AvoidUnusedPrivateFields")>  _
-    Friend WithEvents SollMatchcode As Renlarex.Shared.ControlCenter.Controller.DataFieldTextBox
+    Friend WithEvents SollMatchcode As Renlarex.Shared.ControlCenter.Controller.Shared.Controls.DataFieldTextBox
     
     #End ExternalSource
     
     
     #ExternalSource("..\..\..\..\Shared\Controls\ButtonBar2\PrimaryButtonBar.xaml",29)
     <System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1823:AvoidUnusedPrivateFields")>  _
-    Friend WithEvents SollSaldo As Renlarex.Shared.ControlCenter.Controller.DataFieldTextBox
+    Friend WithEvents SollSaldo As Renlarex.Shared.ControlCenter.Controller.Shared.Controls.DataFieldTextBox
     
     #End ExternalSource
     
@@ -45,14 +45,14 @@ Partial Class PrimaryButtonBar
     
     #ExternalSource("..\..\..\..\Shared\Controls\ButtonBar2\PrimaryButtonBar.xaml",34)
     <System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1823:AvoidUnusedPrivateFields")>  _
-    Friend WithEvents HabenMatchcode As Renlarex.Shared.ControlCenter.Controller.DataFieldTextBox
+    Friend WithEvents HabenMatchcode As Renlarex.Shared.ControlCenter.Controller.Shared.Controls.DataFieldTextBox
     
     #End ExternalSource
     
     
     #ExternalSource("..\..\..\..\Shared\Controls\ButtonBar2\PrimaryButtonBar.xaml",35)
     <System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1823:AvoidUnusedPrivateFields")>  _
-    Friend WithEvents HabenSaldo As Renlarex.Shared.ControlCenter.Controller.DataFieldTextBox
+    Friend WithEvents HabenSaldo As Renlarex.Shared.ControlCenter.Controller.Shared.Controls.DataFieldTextBox
     
     #End ExternalSource
     
@@ -128,11 +128,11 @@ Partial Class PrimaryButtonBar
             Return
         End If
         If (connectionId = 3) Then
-            Me.SollMatchcode = CType(target,Renlarex.Shared.ControlCenter.Controller.DataFieldTextBox)
+            Me.SollMatchcode = CType(target,Renlarex.Shared.ControlCenter.Controller.Shared.Controls.DataFieldTextBox)
             Return
         End If
         If (connectionId = 4) Then
-            Me.SollSaldo = CType(target,Renlarex.Shared.ControlCenter.Controller.DataFieldTextBox)
+            Me.SollSaldo = CType(target,Renlarex.Shared.ControlCenter.Controller.Shared.Controls.DataFieldTextBox)
             Return
         End If
         If (connectionId = 5) Then
@@ -140,11 +140,11 @@ Partial Class PrimaryButtonBar
             Return
         End If
         If (connectionId = 6) Then
-            Me.HabenMatchcode = CType(target,Renlarex.Shared.ControlCenter.Controller.DataFieldTextBox)
+            Me.HabenMatchcode = CType(target,Renlarex.Shared.ControlCenter.Controller.Shared.Controls.DataFieldTextBox)
             Return
         End If
         If (connectionId = 7) Then
-            Me.HabenSaldo = CType(target,Renlarex.Shared.ControlCenter.Controller.DataFieldTextBox)
+            Me.HabenSaldo = CType(target,Renlarex.Shared.ControlCenter.Controller.Shared.Controls.DataFieldTextBox)
             Return
         End If
         If (connectionId = 8) Then

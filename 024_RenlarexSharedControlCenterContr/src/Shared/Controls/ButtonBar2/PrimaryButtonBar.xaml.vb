@@ -40,7 +40,7 @@ Partial Class PrimaryButtonBar
 		End Set
 	End Property
 
-	Public Property ParentSelectionState As Renlarex.Shared.ControlCenter.Controller.ContextMenuManager.SelectionUnit
+	Public Property ParentSelectionState As Renlarex.Shared.ControlCenter.Controller.Shared.ContextMenuManager.SelectionUnit
 		Get
 			Return ViewModel.ParentSelectionState
 		End Get

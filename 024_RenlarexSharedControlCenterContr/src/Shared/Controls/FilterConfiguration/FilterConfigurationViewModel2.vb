@@ -22,7 +22,7 @@ Namespace [Shared].Controls.FilterConfiguration
         ''' Captured once. When no context is passed it falls back to the one current on the
         ''' constructing thread, which is Nothing on a thread without a synchronization context.
         ''' </summary>
-        Private ReadOnly _synchronizationContext As Threading.SynchronizationContext
+        Private ReadOnly _synchronizationContext As System.Threading.SynchronizationContext
         ''' <summary>
         ''' Full operator set, used only to build the filter summary texts in CreateInfoText.
         ''' </summary>
@@ -42,8 +42,8 @@ Namespace [Shared].Controls.FilterConfiguration
         ''' Initialize creates FieldsSource, UserFilters and FilterItems with one empty filter row.
         ''' Fields are loaded later by Initialize(partModel, partPresenter).
         ''' </summary>
-        Public Sub New(ByVal syncContext As Threading.SynchronizationContext)
-            _synchronizationContext = If(syncContext, Threading.SynchronizationContext.Current)
+        Public Sub New(ByVal syncContext As System.Threading.SynchronizationContext)
+            _synchronizationContext = If(syncContext, System.Threading.SynchronizationContext.Current)
 
             _operatorsComplete = New FilterOperatorCollection()
 
@@ -77,7 +77,7 @@ Namespace [Shared].Controls.FilterConfiguration
             End Set
         End Property
 
-        Public ReadOnly Property SynchronizationContext As Threading.SynchronizationContext
+        Public ReadOnly Property SynchronizationContext As System.Threading.SynchronizationContext
             Get
                 Return _synchronizationContext
             End Get

@@ -1,0 +1,23 @@
+Imports System.Threading.Tasks
+Imports Renlarex.Shared.ControlCenter.Controller.PartControls
+Imports Renlarex.Shared.RealTimeData.Common
+
+''' <summary>
+''' A part shown by a host (list, chart, tree, data edit...). PartControlBase implements it.
+''' </summary>
+Public Interface IPartControl
+    Property AppContext As ControlCenterAppContext
+    Function ApplyNewMetadata(metadata As IPartMetadata) As Task
+    Function ApplySearchPhraseAsync(searchString As String) As Task
+    Function BuildConfig() As PartMetadata
+    Sub ClearViewForCaching()
+    ReadOnly Property DataReferenceCache() As DataReferenceCache
+    Function GetAllChildControls() As PartControlBase()
+    Sub Initialize(metadata As IPartMetadata, refresh As Boolean)
+    Property IsInitialized() As Boolean
+    Sub PartConfigurationSaved(config As PartMetadata)
+    Sub SaveChildConfigurations(serverCore As ICore, withUi As Boolean)
+    Sub SearchInMessageBus(searchText As String)
+    Property SharedParts As IEnumerable(Of Part)
+    Function UpdateAsync(detailed As Boolean, refresh As Boolean) As Task
+End Interface

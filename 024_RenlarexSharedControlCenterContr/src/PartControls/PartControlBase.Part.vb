@@ -1,0 +1,266 @@
+Imports System.ComponentModel
+Imports System.Threading
+Imports Renlarex.Shared.ControlCenter.Controller.Shared.LightBox
+Imports Renlarex.Shared.RealTimeData.Common
+
+Namespace PartControls
+
+    ''' <summary>
+    ''' The part side of PartControlBase that the part controls build on: the host, the metadata given at
+    ''' construction, and the overridable steps (load data, build the view, properties, dialogs) whose base
+    ''' versions do nothing or give the neutral answer.
+    ''' </summary>
+    Partial Public MustInherit Class PartControlBase
+
+        Private ReadOnly _host As IHost
+
+        Public Sub New(host As IHost, metadata As Part, isPreview As Boolean)
+            Me.New()
+            _host = host
+            Me.Metadata = metadata
+            Me.IsPreview = isPreview
+        End Sub
+
+        ''' <summary>
+        ''' The host the part is shown in.
+        ''' </summary>
+        Public ReadOnly Property Host As IHost
+            Get
+                Return _host
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The title of the part, from its metadata.
+        ''' </summary>
+        Public Overridable ReadOnly Property Title As String
+            Get
+                Return If(Me.Metadata IsNot Nothing, Me.Metadata.Title, String.Empty)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The named parameters the part was opened with (drill-down, data edit actions).
+        ''' </summary>
+        Public Property Parameters As NamedParameters
+
+#Region "Interfaces of the part control"
+
+        Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
+
+        Protected Sub NotifyPropertyChanged(propertyName As String)
+            RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs(propertyName))
+        End Sub
+
+        Public Event CloseLightboxEvent(sender As Object, e As EventArgs) Implements ILightboxContent.CloseLightboxEvent
+        Public Event CloseLightboxIfValidEvent(sender As Object, e As EventArgs) Implements ILightboxContent.CloseLightboxIfValidEvent
+
+        ''' <summary>
+        ''' A part shown in a light box closes without asking.
+        ''' </summary>
+        Public Overridable Function CanClose() As Boolean Implements ILightboxContent.CanClose
+            Return True
+        End Function
+
+        Private ReadOnly Property LightboxContent As UIElement Implements ILightboxContent.Content
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public Overridable Sub ClearViewForCaching() Implements IPartControl.ClearViewForCaching
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Me.Release()
+        End Sub
+
+#End Region
+
+#Region "Overridable steps"
+
+        Public Overridable Sub Initialize()
+        End Sub
+
+        Public Overridable Sub Release()
+        End Sub
+
+        Public Overridable Sub Activate()
+        End Sub
+
+        Public Overridable Sub Deactivate()
+        End Sub
+
+        Public Overridable Sub Prepare(Optional ignoreHighResourcesFlag As Boolean = False)
+        End Sub
+
+        Public Overridable Sub Notify(token As String)
+        End Sub
+
+        Public Overridable ReadOnly Property CanEditProperties As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Overridable Sub OpenProperties()
+        End Sub
+
+        Public Overridable ReadOnly Property CanClosePart As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public Overridable ReadOnly Property CanMinimizePanel As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public Overridable ReadOnly Property CanMaximizePanel As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public Overridable ReadOnly Property CanSwitchView As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Overridable Sub SwitchView()
+        End Sub
+
+        Public Overridable Sub CloseDialog()
+        End Sub
+
+        Public Overridable Sub MaximizeDialog()
+        End Sub
+
+        Public Overridable Sub MinimizeDialog()
+        End Sub
+
+        Public Overridable Sub CloseMainLightbox()
+        End Sub
+
+        Public Overridable Sub ShowWindowsNotification(text As String)
+        End Sub
+
+        Public Overridable ReadOnly Property IsDialogIsCurrentlyCached As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Overridable Function PrepareToGetCachedForEmptyReopen() As Boolean
+            Return False
+        End Function
+
+        Public Overridable Function PrepareReopenAsync() As Task
+            Return Task.FromResult(True)
+        End Function
+
+        Public Overridable Sub PrepareReopenFinished()
+        End Sub
+
+        ''' <summary>
+        ''' The application context of the host, which parts with their own context replace.
+        ''' </summary>
+        Public Overridable Function GetSpecificAppContext() As ApplicationContext
+            Return If(Me.Host IsNot Nothing, Me.Host.AppInfo, Nothing)
+        End Function
+
+        Public Overridable Function GetMasterDetailParameters() As NamedParameters
+            Return Nothing
+        End Function
+
+        Public Overridable Function GetMacroRecordCreateInfoAsync(Optional includeChildDefaultValues As Boolean = False) As Task(Of Object)
+            Return Task.FromResult(Of Object)(Nothing)
+        End Function
+
+        Protected Overridable Sub RaiseOnClosePart()
+        End Sub
+
+        Protected Overridable Function GetKeyFields() As List(Of FieldElement)
+            Return New List(Of FieldElement)()
+        End Function
+
+        Protected Overridable Function UseColumnForGetData([field] As FieldElement) As Boolean
+            Return True
+        End Function
+
+        Protected Overridable Function GetRecordCountAsDisplayString() As String
+            Return String.Empty
+        End Function
+
+        Protected Overridable Function ShouldSaveConfiguration() As Boolean
+            Return Me.Metadata IsNot Nothing AndAlso Me.Metadata.HasChanges
+        End Function
+
+        Protected Overridable Function InitializeCoreAsync() As Task
+            Return Task.FromResult(True)
+        End Function
+
+        Protected Overridable Sub PreloadDataReferenceCache(cancellationToken As CancellationToken)
+        End Sub
+
+        ''' <summary>
+        ''' Loads the data of the part on a worker; the base part has none.
+        ''' </summary>
+        Protected Overridable Function LoadData(workerIn As WorkerIn, ByRef cancellationToken As CancellationToken, progress As IProgress(Of PartControlProgress)) As Object
+            Return Nothing
+        End Function
+
+        Protected Overridable Function LoadDataAsync(workerIn As WorkerIn, cancellationToken As CancellationToken, progress As IProgress(Of PartControlProgress)) As Task(Of Object)
+            Return Task.FromResult(LoadData(workerIn, cancellationToken, progress))
+        End Function
+
+        Protected Overridable Function PrecreatePartViewAsync(cancellationToken As CancellationToken) As Task(Of Object)
+            Return Task.FromResult(Of Object)(Nothing)
+        End Function
+
+        ''' <summary>
+        ''' Builds the view while the data loads; parts that need no data for it ignore the load task.
+        ''' </summary>
+        Protected Overridable Function PrecreatePartViewAsync(loadDataAwaitable As Task(Of WorkerOut), cancellationToken As CancellationToken) As Task(Of Object)
+            Return PrecreatePartViewAsync(cancellationToken)
+        End Function
+
+        Protected Overridable Sub InitializeView(dataIn As Object)
+        End Sub
+
+        Protected Overridable Sub InitializeView(dataIn As Object, precreatePartViewResult As Object)
+            InitializeView(dataIn)
+        End Sub
+
+        Protected Overridable Function InitializeViewAsync(dataIn As Object, precreatePartViewResult As Object) As Task
+            InitializeView(dataIn, precreatePartViewResult)
+            Return Task.FromResult(True)
+        End Function
+
+        Protected Overridable Function UpdatePartialDoWorkAsync(workerIn As WorkerIn, cancellationToken As CancellationToken, progress As IProgress(Of PartControlProgress)) As Task(Of Object)
+            Return LoadDataAsync(workerIn, cancellationToken, progress)
+        End Function
+
+        Protected Overridable Async Function UpdatePartialDoWorkWithDebugInfoAsync(workerIn As WorkerIn, cancellationToken As CancellationToken, progress As IProgress(Of PartControlProgress), debugInfo As String) As Task(Of Tuple(Of Object, String))
+            Dim data = Await UpdatePartialDoWorkAsync(workerIn, cancellationToken, progress)
+            Return Tuple.Create(data, debugInfo)
+        End Function
+
+        Protected Overridable Sub UpdatePartialCompleted(workerOut As WorkerOut)
+        End Sub
+
+        Protected Overridable Sub UpdateSynchronousCompleted(dataIn As Object)
+        End Sub
+
+        Protected Overridable Function UpdateOnLoadAsync(searchText As String, autoSearch As Boolean, cancellationToken As CancellationToken) As Task
+            Return Task.FromResult(True)
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace

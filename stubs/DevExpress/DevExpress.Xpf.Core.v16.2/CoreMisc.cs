@@ -1,0 +1,293 @@
+// Stand-in for DevExpress.Xpf.Core (themes, DXBorder, routed cancel arguments, wait indicator
+// types), DevExpress.Xpf.Core.Serialization (the layout serializer's attached events and handler
+// registration), DevExpress.Xpf.Core.Native.LayoutHelper (visual tree search), DevExpress.Mvvm
+// (DelegateCommand and the interactivity behaviors) and DevExpress.Xpf.NavBar (DevExpress WPF
+// 16.2). Themes are registered by name only; no layout is ever saved or restored here, so the
+// serializer's events are never raised.
+using System;
+using System.Collections.Generic;
+using System.Collections.ObjectModel;
+using System.Windows;
+using System.Windows.Controls;
+using System.Windows.Input;
+using System.Windows.Markup;
+using System.Windows.Media;
+
+namespace DevExpress.Xpf.Core
+{
+    public class Theme
+    {
+        private static readonly Dictionary<string, Theme> Themes = new Dictionary<string, Theme>();
+
+        public Theme(string name, string fullName, string category, Uri smallGlyph, Uri largeGlyph)
+        {
+            Name = name;
+            FullName = fullName;
+            Category = category;
+        }
+
+        public string Name { get; private set; }
+        public string FullName { get; private set; }
+        public string Category { get; private set; }
+        public string AssemblyName { get; set; }
+
+        public static void RegisterTheme(Theme theme)
+        {
+            Themes[theme.Name] = theme;
+        }
+    }
+
+    public interface IColumnChooserState
+    {
+    }
+
+    public interface IColumnChooser
+    {
+        UIElement TopContainer { get; }
+        void Show();
+        void Hide();
+        void ApplyState(IColumnChooserState state);
+        void SaveState(IColumnChooserState state);
+        void Destroy();
+    }
+
+    public interface IColumnChooserFactory
+    {
+        IColumnChooser Create(Control owner);
+    }
+
+    public class DXBorder : Border
+    {
+    }
+
+    public class CancelRoutedEventArgs : RoutedEventArgs
+    {
+        public bool Cancel { get; set; }
+    }
+}
+
+namespace DevExpress.Xpf.Core.ConditionalFormatting
+{
+    /// <summary>The appearance a conditional formatting rule applies.</summary>
+    public class Format
+    {
+        public Brush Background { get; set; }
+        public Brush Foreground { get; set; }
+        public ImageSource Icon { get; set; }
+    }
+}
+
+namespace DevExpress.Xpf.Core.Serialization
+{
+    public class AllowPropertyEventArgs : RoutedEventArgs
+    {
+        public string PropertyName { get; set; }
+        public bool Allow { get; set; }
+    }
+
+    public delegate void AllowPropertyEventHandler(object sender, AllowPropertyEventArgs e);
+
+    public class LayoutUpgradeEventArgs : RoutedEventArgs
+    {
+        public string RestoredVersion { get; set; }
+    }
+
+    public delegate void LayoutUpgradeEventHandler(object sender, LayoutUpgradeEventArgs e);
+
+    public delegate void EndDeserializingEventHandler(object sender, EndDeserializingEventArgs e);
+
+    public class EndDeserializingEventArgs : RoutedEventArgs
+    {
+        public string RestoredVersion { get; set; }
+    }
+
+    public static class DXSerializer
+    {
+        public static readonly RoutedEvent AllowPropertyEvent =
+            EventManager.RegisterRoutedEvent("AllowProperty", RoutingStrategy.Direct, typeof(AllowPropertyEventHandler), typeof(DXSerializer));
+        public static readonly RoutedEvent LayoutUpgradeEvent =
+            EventManager.RegisterRoutedEvent("LayoutUpgrade", RoutingStrategy.Direct, typeof(LayoutUpgradeEventHandler), typeof(DXSerializer));
+        public static readonly RoutedEvent EndDeserializingEvent =
+            EventManager.RegisterRoutedEvent("EndDeserializing", RoutingStrategy.Direct, typeof(EndDeserializingEventHandler), typeof(DXSerializer));
+
+        public static void AddAllowPropertyHandler(DependencyObject d, AllowPropertyEventHandler handler)
+        {
+            ((UIElement)d).AddHandler(AllowPropertyEvent, handler);
+        }
+
+        public static void RemoveAllowPropertyHandler(DependencyObject d, AllowPropertyEventHandler handler)
+        {
+            ((UIElement)d).RemoveHandler(AllowPropertyEvent, handler);
+        }
+
+        public static void AddLayoutUpgradeHandler(DependencyObject d, LayoutUpgradeEventHandler handler)
+        {
+            ((UIElement)d).AddHandler(LayoutUpgradeEvent, handler);
+        }
+
+        public static void AddEndDeserializingHandler(DependencyObject d, EndDeserializingEventHandler handler)
+        {
+            ((UIElement)d).AddHandler(EndDeserializingEvent, handler);
+        }
+
+        public static void RemoveEndDeserializingHandler(DependencyObject d, EndDeserializingEventHandler handler)
+        {
+            ((UIElement)d).RemoveHandler(EndDeserializingEvent, handler);
+        }
+    }
+}
+
+namespace DevExpress.Xpf.Core.Native
+{
+    public static class LayoutHelper
+    {
+        /// <summary>The first element below root (depth first) that matches, or null.</summary>
+        public static FrameworkElement FindElement(FrameworkElement root, Predicate<FrameworkElement> predicate)
+        {
+            int count = VisualTreeHelper.GetChildrenCount(root);
+            for (int i = 0; i < count; i++)
+            {
+                var child = VisualTreeHelper.GetChild(root, i) as FrameworkElement;
+                if (child == null) continue;
+                if (predicate(child)) return child;
+                FrameworkElement found = FindElement(child, predicate);
+                if (found != null) return found;
+            }
+            return null;
+        }
+
+        public static FrameworkElement FindElementByName(FrameworkElement root, string name)
+        {
+            return FindElement(root, e => e.Name == name);
+        }
+    }
+}
+
+namespace DevExpress.Mvvm
+{
+    /// <summary>A command that calls the given delegates.</summary>
+    public class DelegateCommand : ICommand
+    {
+        private readonly Action _execute;
+        private readonly Func<bool> _canExecute;
+
+        public DelegateCommand(Action execute) : this(execute, null) { }
+
+        public DelegateCommand(Action execute, Func<bool> canExecute)
+        {
+            _execute = execute;
+            _canExecute = canExecute;
+        }
+
+        public event EventHandler CanExecuteChanged;
+
+        public bool CanExecute(object parameter) { return _canExecute == null || _canExecute(); }
+        public void Execute(object parameter) { _execute(); }
+        public void RaiseCanExecuteChanged() { CanExecuteChanged?.Invoke(this, EventArgs.Empty); }
+    }
+}
+
+namespace DevExpress.Mvvm.UI.Interactivity
+{
+    public abstract class Behavior : Freezable
+    {
+        public DependencyObject AssociatedObject { get; private set; }
+
+        public void Attach(DependencyObject obj)
+        {
+            AssociatedObject = obj;
+            OnAttached();
+        }
+
+        public void Detach()
+        {
+            OnDetaching();
+            AssociatedObject = null;
+        }
+
+        protected virtual bool AllowAttachInDesignMode { get { return true; } }
+        protected virtual void OnAttached() { }
+        protected virtual void OnDetaching() { }
+        protected override Freezable CreateInstanceCore() { return (Freezable)Activator.CreateInstance(GetType()); }
+    }
+
+    public abstract class Behavior<T> : Behavior where T : DependencyObject
+    {
+        public new T AssociatedObject { get { return (T)base.AssociatedObject; } }
+    }
+
+    /// <summary>The behaviors attached to an element; adding one attaches it.</summary>
+    public class BehaviorCollection : ObservableCollection<Behavior>
+    {
+        private readonly DependencyObject _owner;
+
+        public BehaviorCollection(DependencyObject owner) { _owner = owner; }
+
+        protected override void InsertItem(int index, Behavior item)
+        {
+            base.InsertItem(index, item);
+            item.Attach(_owner);
+        }
+
+        protected override void RemoveItem(int index)
+        {
+            this[index].Detach();
+            base.RemoveItem(index);
+        }
+    }
+
+    public static class Interaction
+    {
+        private static readonly DependencyProperty BehaviorsProperty =
+            DependencyProperty.RegisterAttached("BehaviorsInternal", typeof(BehaviorCollection), typeof(Interaction), new PropertyMetadata(null));
+
+        public static BehaviorCollection GetBehaviors(DependencyObject d)
+        {
+            var behaviors = (BehaviorCollection)d.GetValue(BehaviorsProperty);
+            if (behaviors == null)
+            {
+                behaviors = new BehaviorCollection(d);
+                d.SetValue(BehaviorsProperty, behaviors);
+            }
+            return behaviors;
+        }
+    }
+}
+
+namespace DevExpress.Xpf.NavBar
+{
+    public class NavBarGroupExpandedChangedEventArgs : RoutedEventArgs
+    {
+        public NavBarGroup Group { get; set; }
+        public bool IsExpanded { get; set; }
+    }
+
+    public delegate void NavBarGroupExpandedChangedEventHandler(object sender, NavBarGroupExpandedChangedEventArgs e);
+
+    public enum DisplaySource { Items, Content }
+
+    public class NavBarGroup : HeaderedContentControl
+    {
+        public DisplaySource DisplaySource { get; set; }
+    }
+
+    public class NavBarViewBase : Control
+    {
+    }
+
+    public class ExplorerBarView : NavBarViewBase
+    {
+        public event NavBarGroupExpandedChangedEventHandler GroupExpandedChanged;
+    }
+
+    public class NavBarControl : Control
+    {
+        public NavBarControl()
+        {
+            Groups = new ObservableCollection<NavBarGroup>();
+        }
+
+        public ObservableCollection<NavBarGroup> Groups { get; set; }
+        public NavBarViewBase View { get; set; }
+    }
+}

@@ -1,0 +1,293 @@
+// Stand-in for DevExpress.Xpf.Docking, DevExpress.Xpf.Docking.Base, .Platform, .VisualElements and
+// DevExpress.Xpf.Layout.Core (DevExpress WPF 16.2 dock layout manager): the manager with its layout
+// root, the layout items and groups with their dependency properties, the layout controller and
+// layout view (with their overridable factory methods and UI service listeners), and the event
+// arguments of the manager's events. Items are kept in their groups; no docking, dragging or
+// drawing happens here.
+using System;
+using System.Collections.Generic;
+using System.Collections.ObjectModel;
+using System.Windows;
+using System.Windows.Controls;
+using System.Windows.Markup;
+using DevExpress.Xpf.Docking.Base;
+using DevExpress.Xpf.Layout.Core;
+
+namespace DevExpress.Xpf.Layout.Core
+{
+    public interface IUIElement { }
+    public interface ILayoutElement { }
+    public interface IView { }
+}
+
+namespace DevExpress.Xpf.Docking
+{
+    public enum GroupBorderStyle { NoBorder, Group, GroupBox, Tabbed }
+
+    public class BaseLayoutItem : HeaderedContentControl
+    {
+        public static readonly DependencyProperty IsActiveProperty = Register("IsActive", typeof(bool), false);
+        public static readonly DependencyProperty ShowCaptionProperty = Register("ShowCaption", typeof(bool), true);
+        public static new readonly DependencyProperty MarginProperty = Register("Margin", typeof(Thickness), new Thickness());
+        public static readonly DependencyProperty CustomizationCaptionProperty = Register("CustomizationCaption", typeof(object), null);
+        public static readonly DependencyProperty AllowSelectionProperty = Register("AllowSelection", typeof(bool), true);
+        public static readonly DependencyProperty AllowRenameProperty = Register("AllowRename", typeof(bool), true);
+        public static readonly DependencyProperty AllowMoveProperty = Register("AllowMove", typeof(bool), true);
+        public static readonly DependencyProperty AllowHideProperty = Register("AllowHide", typeof(bool), true);
+        public static readonly DependencyProperty AllowFloatProperty = Register("AllowFloat", typeof(bool), true);
+        public static readonly DependencyProperty AllowDragProperty = Register("AllowDrag", typeof(bool), true);
+        public static readonly DependencyProperty AllowDockProperty = Register("AllowDock", typeof(bool), true);
+        public static readonly DependencyProperty AllowContextMenuProperty = Register("AllowContextMenu", typeof(bool), true);
+        public static readonly DependencyProperty AllowCloseProperty = Register("AllowClose", typeof(bool), true);
+        public static readonly DependencyProperty AllowActivateProperty = Register("AllowActivate", typeof(bool), true);
+
+        private static DependencyProperty Register(string name, Type type, object defaultValue)
+        {
+            return DependencyProperty.Register(name, type, typeof(BaseLayoutItem), new FrameworkPropertyMetadata(defaultValue));
+        }
+
+        public bool ShowCaption
+        {
+            get { return (bool)GetValue(ShowCaptionProperty); }
+            set { SetValue(ShowCaptionProperty, value); }
+        }
+
+        public object CustomizationCaption
+        {
+            get { return GetValue(CustomizationCaptionProperty); }
+            set { SetValue(CustomizationCaptionProperty, value); }
+        }
+
+        public LayoutGroup Parent { get; internal set; }
+    }
+
+    public class BaseLayoutItemCollection : ObservableCollection<BaseLayoutItem>
+    {
+        private readonly LayoutGroup _owner;
+
+        public BaseLayoutItemCollection(LayoutGroup owner)
+        {
+            _owner = owner;
+        }
+
+        protected override void InsertItem(int index, BaseLayoutItem item)
+        {
+            base.InsertItem(index, item);
+            item.Parent = _owner;
+        }
+
+        protected override void RemoveItem(int index)
+        {
+            this[index].Parent = null;
+            base.RemoveItem(index);
+        }
+    }
+
+    [ContentProperty("Items")]
+    public class LayoutGroup : BaseLayoutItem
+    {
+        public static readonly DependencyProperty OrientationProperty =
+            DependencyProperty.Register("Orientation", typeof(Orientation), typeof(LayoutGroup), new FrameworkPropertyMetadata(Orientation.Horizontal));
+        public static readonly DependencyProperty GroupBorderStyleProperty =
+            DependencyProperty.Register("GroupBorderStyle", typeof(GroupBorderStyle), typeof(LayoutGroup), new FrameworkPropertyMetadata(GroupBorderStyle.NoBorder));
+        public static readonly DependencyProperty DockItemIntervalProperty =
+            DependencyProperty.Register("DockItemInterval", typeof(double), typeof(LayoutGroup), new FrameworkPropertyMetadata(0.0));
+        public static readonly DependencyProperty DestroyOnClosingChildrenProperty =
+            DependencyProperty.Register("DestroyOnClosingChildren", typeof(bool), typeof(LayoutGroup), new FrameworkPropertyMetadata(true));
+        public static readonly DependencyProperty TabContentCacheModeProperty =
+            DependencyProperty.Register("TabContentCacheMode", typeof(object), typeof(LayoutGroup), new FrameworkPropertyMetadata(null));
+
+        public LayoutGroup()
+        {
+            Items = new BaseLayoutItemCollection(this);
+        }
+
+        public BaseLayoutItemCollection Items { get; private set; }
+
+        public Orientation Orientation
+        {
+            get { return (Orientation)GetValue(OrientationProperty); }
+            set { SetValue(OrientationProperty, value); }
+        }
+    }
+
+    public class DocumentGroup : LayoutGroup { }
+    public class ContentItem : BaseLayoutItem { }
+    public class LayoutPanel : ContentItem { }
+    public class DocumentPanel : LayoutPanel { }
+    public class LayoutControlItem : ContentItem { }
+    public class FixedItem : BaseLayoutItem { }
+    public class LabelItem : FixedItem { }
+
+    public interface ILayoutController { }
+
+    public class LayoutController : ILayoutController
+    {
+        public LayoutController(DockLayoutManager container)
+        {
+            Container = container;
+        }
+
+        public DockLayoutManager Container { get; private set; }
+
+        protected virtual ReadOnlyCollection<BaseLayoutItem> CreateFixedItemsCollection()
+        {
+            return new ReadOnlyCollection<BaseLayoutItem>(new List<BaseLayoutItem>());
+        }
+    }
+
+    public interface ILayoutAdapter
+    {
+        string Resolve(DockLayoutManager owner, object viewModel);
+    }
+
+    public class DockLayoutManager : Control
+    {
+        public static readonly DependencyProperty FloatingModeProperty =
+            DependencyProperty.Register("FloatingMode", typeof(object), typeof(DockLayoutManager), new FrameworkPropertyMetadata(null));
+        public static readonly DependencyProperty DockingStyleProperty =
+            DependencyProperty.Register("DockingStyle", typeof(object), typeof(DockLayoutManager), new FrameworkPropertyMetadata(null));
+        public static readonly DependencyProperty ClosedPanelsBarVisibilityProperty =
+            DependencyProperty.Register("ClosedPanelsBarVisibility", typeof(object), typeof(DockLayoutManager), new FrameworkPropertyMetadata(null));
+        public static readonly DependencyProperty AllowDocumentSelectorProperty =
+            DependencyProperty.Register("AllowDocumentSelector", typeof(bool), typeof(DockLayoutManager), new FrameworkPropertyMetadata(true));
+        public static readonly DependencyProperty AllowCustomizationProperty =
+            DependencyProperty.Register("AllowCustomization", typeof(bool), typeof(DockLayoutManager), new FrameworkPropertyMetadata(true));
+        private static readonly DependencyProperty DockLayoutManagerProperty =
+            DependencyProperty.RegisterAttached("DockLayoutManager", typeof(DockLayoutManager), typeof(DockLayoutManager), new FrameworkPropertyMetadata(null, FrameworkPropertyMetadataOptions.Inherits));
+
+        private LayoutGroup _layoutRoot;
+
+        public DockLayoutManager()
+        {
+            SetValue(DockLayoutManagerProperty, this);
+        }
+
+        public LayoutGroup LayoutRoot
+        {
+            get { return _layoutRoot; }
+            set { _layoutRoot = value; }
+        }
+
+        /// <summary>The manager that hosts the element (inherited down the element tree), or null.</summary>
+        public static DockLayoutManager GetDockLayoutManager(DependencyObject obj)
+        {
+            return (DockLayoutManager)obj.GetValue(DockLayoutManagerProperty);
+        }
+
+        protected virtual void OnDispose() { }
+        protected virtual IView CreateLayoutView(IUIElement element) { return null; }
+        protected virtual ILayoutController CreateLayoutController() { return new LayoutController(this); }
+
+        public event LayoutItemEndRenamingEventHandler LayoutItemEndRenaming;
+        public event IsCustomizationChangedEventHandler IsCustomizationChanged;
+        public event DockItemActivatedEventHandler DockItemActivated;
+        public event RequestUniqueNameEventHandler RequestUniqueName;
+        public event ShowingMenuEventHandler ShowingMenu;
+        public event LayoutItemMovedEventHandler LayoutItemMoved;
+        public event LayoutItemRestoredEventHandler LayoutItemRestored;
+        public event LayoutItemHiddenEventHandler LayoutItemHidden;
+        public event LayoutItemSelectionChangingEventHandler LayoutItemSelectionChanging;
+        public event DockItemDockingEventHandler DockItemEndDocking;
+        public event DockOperationStartingEventHandler DockOperationStarting;
+        public event DockOperationCompletedEventHandler DockOperationCompleted;
+    }
+}
+
+namespace DevExpress.Xpf.Docking.Base
+{
+    public class LayoutItemEndRenamingEventArgs : RoutedEventArgs
+    {
+        public BaseLayoutItem Item { get; set; }
+    }
+
+    public delegate void LayoutItemEndRenamingEventHandler(object sender, LayoutItemEndRenamingEventArgs e);
+
+    public class ItemEventArgs : RoutedEventArgs
+    {
+        public BaseLayoutItem Item { get; set; }
+    }
+
+    public class ItemCancelEventArgs : ItemEventArgs
+    {
+        public bool Cancel { get; set; }
+    }
+
+    public class IsCustomizationChangedEventArgs : RoutedEventArgs
+    {
+        public bool Value { get; set; }
+    }
+
+    public delegate void IsCustomizationChangedEventHandler(object sender, IsCustomizationChangedEventArgs e);
+
+    public class DockItemActivatedEventArgs : RoutedEventArgs
+    {
+        public BaseLayoutItem Item { get; set; }
+        public BaseLayoutItem OldItem { get; set; }
+    }
+
+    public delegate void DockItemActivatedEventHandler(object sender, DockItemActivatedEventArgs ea);
+
+    public class RequestUniqueNameEventArgs : RoutedEventArgs
+    {
+        public string Name { get; set; }
+        public DependencyObject[] Targets { get; set; }
+    }
+
+    public delegate void RequestUniqueNameEventHandler(object sender, RequestUniqueNameEventArgs ea);
+
+    public class ShowingMenuEventArgs : RoutedEventArgs
+    {
+        public DevExpress.Xpf.Bars.BarManagerActionCollection ActionList { get; set; }
+    }
+
+    public delegate void ShowingMenuEventHandler(object sender, ShowingMenuEventArgs e);
+
+    public class LayoutItemMovedEventArgs : ItemEventArgs { }
+    public delegate void LayoutItemMovedEventHandler(object sender, LayoutItemMovedEventArgs e);
+
+    public class LayoutItemRestoredEventArgs : ItemEventArgs { }
+    public delegate void LayoutItemRestoredEventHandler(object sender, LayoutItemRestoredEventArgs e);
+
+    public class LayoutItemHiddenEventArgs : ItemEventArgs { }
+    public delegate void LayoutItemHiddenEventHandler(object sender, LayoutItemHiddenEventArgs e);
+
+    public class LayoutItemSelectionChangingEventArgs : ItemCancelEventArgs { }
+    public delegate void LayoutItemSelectionChangingEventHandler(object sender, LayoutItemSelectionChangingEventArgs e);
+
+    public class DockItemDockingEventArgs : ItemCancelEventArgs { }
+    public delegate void DockItemDockingEventHandler(object sender, DockItemDockingEventArgs e);
+
+    public class DockOperationStartingEventArgs : ItemCancelEventArgs { }
+    public delegate void DockOperationStartingEventHandler(object sender, DockOperationStartingEventArgs e);
+
+    public class DockOperationCompletedEventArgs : ItemEventArgs { }
+    public delegate void DockOperationCompletedEventHandler(object sender, DockOperationCompletedEventArgs e);
+}
+
+namespace DevExpress.Xpf.Docking.Platform
+{
+    using DevExpress.Xpf.Layout.Core;
+
+    public enum ContextAction { }
+
+    public class LayoutView : IView
+    {
+        public LayoutView(IUIElement viewUIElement) { }
+        protected virtual void RegisterListeners() { }
+        protected void RegisterUIServiceListener(object listener) { }
+    }
+
+    public class LayoutViewClientDraggingListener
+    {
+        public IView View { get; set; }
+        public virtual bool CanDrop(Point point, ILayoutElement element) { return true; }
+    }
+
+    public class LayoutViewContextActionServiceListener
+    {
+        public virtual bool OnExecute(ILayoutElement element, ContextAction action) { return false; }
+        protected bool ScrollNextCore(BaseLayoutItem item) { return false; }
+        protected bool ScrollPrevCore(BaseLayoutItem item) { return false; }
+    }
+}

@@ -1,0 +1,292 @@
+// Stand-in for DevExpress.Xpf.Grid (DevExpress WPF 16.2 data grid and tree list): the grid and tree
+// list controls with their views, columns, nodes, summaries, menus and event arguments. The
+// controls keep their items source, columns, selection and settings; no rows are laid out or drawn.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Collections.ObjectModel;
+using System.ComponentModel;
+using System.Windows;
+using System.Windows.Controls;
+using System.Windows.Markup;
+using DevExpress.Data;
+using DevExpress.Data.Filtering;
+using DevExpress.Xpf.Bars;
+using DevExpress.Xpf.Editors.Settings;
+
+namespace DevExpress.Xpf.Grid
+{
+    public enum FixedStyle { None, Left, Right }
+    public enum FilterPopupMode { Default, List, CheckedList, Date }
+    public enum GridMenuType { Column, TotalSummary, GroupPanel, RowCell, GroupSummary }
+    public enum GridViewNavigationStyle { Row, Cell, None }
+    public enum MultiSelectMode { None, Row, Cell }
+    public enum NewItemRowPosition { None, Top, Bottom }
+    public enum AutoFilterCondition { Default, Like, Equals, Contains }
+
+    public class BaseColumn : FrameworkContentElement
+    {
+        public object Header { get; set; }
+    }
+
+    public class ColumnBase : BaseColumn
+    {
+        public static readonly DependencyProperty FieldNameProperty =
+            DependencyProperty.Register("FieldName", typeof(string), typeof(ColumnBase), new FrameworkPropertyMetadata(null));
+
+        public string FieldName
+        {
+            get { return (string)GetValue(FieldNameProperty); }
+            set { SetValue(FieldNameProperty, value); }
+        }
+
+        public DataTemplate CellTemplate { get; set; }
+        public double ActualWidth { get; set; }
+        public double Width { get; set; }
+        public bool Visible { get; set; }
+        public int VisibleIndex { get; set; }
+        public FixedStyle Fixed { get; set; }
+        public BaseEditSettings EditSettings { get; set; }
+        public bool ReadOnly { get; set; }
+        public bool AllowEditing { get; set; }
+        public ColumnSortOrder SortOrder { get; set; }
+        public int SortIndex { get; set; }
+        public int GroupIndex { get; set; }
+        public FilterPopupMode FilterPopupMode { get; set; }
+        public AutoFilterCondition AutoFilterCondition { get; set; }
+    }
+
+    public class GridColumn : ColumnBase
+    {
+    }
+
+    public class TreeListColumn : ColumnBase
+    {
+    }
+
+    public class GridColumnCollection : ObservableCollection<GridColumn>
+    {
+    }
+
+    public class TreeListColumnCollection : ObservableCollection<TreeListColumn>
+    {
+    }
+
+    public class SummaryItemBase : FrameworkContentElement
+    {
+        public string FieldName { get; set; }
+        public SummaryItemType SummaryType { get; set; }
+        public string DisplayFormat { get; set; }
+        public object Tag2 { get; set; }
+    }
+
+    public class GridSummaryItem : SummaryItemBase
+    {
+    }
+
+    public class GridSortInfo
+    {
+        public GridSortInfo() { }
+        public GridSortInfo(string fieldName, System.ComponentModel.ListSortDirection sortOrder)
+        {
+            FieldName = fieldName;
+            SortOrder = sortOrder;
+        }
+        public string FieldName { get; set; }
+        public System.ComponentModel.ListSortDirection SortOrder { get; set; }
+    }
+
+    public class GridSortInfoCollection : ObservableCollection<GridSortInfo>
+    {
+    }
+
+    public abstract class DataViewBase : Control
+    {
+        public DataViewBase()
+        {
+            RowCellMenuCustomizations = new BarManagerActionCollection();
+            ColumnMenuCustomizations = new BarManagerActionCollection();
+        }
+
+        public BarManagerActionCollection RowCellMenuCustomizations { get; set; }
+        public BarManagerActionCollection ColumnMenuCustomizations { get; set; }
+        public DataControlBase DataControl { get; internal set; }
+        public int FocusedRowHandle { get; set; }
+        public object FocusedRow { get; set; }
+        public bool AllowEditing { get; set; }
+        public bool ShowSearchPanel { get; set; }
+        public GridViewNavigationStyle NavigationStyle { get; set; }
+
+        protected virtual object GetAutoFilterValue(ColumnBase column, CriteriaOperator op)
+        {
+            return null;
+        }
+
+        protected virtual CriteriaOperator CreateAutoFilterCriteria(string fieldName, AutoFilterCondition condition, object value)
+        {
+            return null;
+        }
+
+        protected virtual CriteriaOperator CreateAutoFilterCriteria(string fieldName, AutoFilterCondition condition, object value, DevExpress.Data.Filtering.Helpers.ClauseType clauseType)
+        {
+            return null;
+        }
+
+        protected virtual GridFilterColumn CreateFilterColumn(ColumnBase column, bool useDomainDataSourceRestrictions, bool useWcfSource)
+        {
+            return new GridFilterColumn(column, useDomainDataSourceRestrictions, useWcfSource);
+        }
+    }
+
+    public abstract class GridDataViewBase : DataViewBase
+    {
+    }
+
+    public class GridViewBase : GridDataViewBase
+    {
+        public bool ShowGroupPanel { get; set; }
+    }
+
+    public class TableView : GridViewBase
+    {
+        public bool AutoWidth { get; set; }
+        public bool ShowAutoFilterRow { get; set; }
+        public bool ShowTotalSummary { get; set; }
+        public NewItemRowPosition NewItemRowPosition { get; set; }
+        public MultiSelectMode MultiSelectMode { get; set; }
+    }
+
+    public class TreeListView : GridDataViewBase
+    {
+        public string KeyFieldName { get; set; }
+        public string ParentFieldName { get; set; }
+        public TreeListNodeCollection Nodes { get; } = new TreeListNodeCollection();
+        public TreeListNode FocusedNode { get; set; }
+    }
+
+    public class TreeListNode
+    {
+        public TreeListNode() { Nodes = new TreeListNodeCollection(); }
+        public TreeListNode(object content) : this() { Content = content; }
+        public object Content { get; set; }
+        public TreeListNode ParentNode { get; internal set; }
+        public TreeListNodeCollection Nodes { get; private set; }
+        public bool IsExpanded { get; set; }
+        public int RowHandle { get; set; }
+    }
+
+    public class TreeListNodeCollection : ObservableCollection<TreeListNode>
+    {
+    }
+
+    public abstract class DataControlBase : Control
+    {
+        public const int InvalidRowHandle = int.MinValue;
+        public const int NewItemRowHandle = -2147483647;
+
+        public static readonly DependencyProperty ItemsSourceProperty =
+            DependencyProperty.Register("ItemsSource", typeof(object), typeof(DataControlBase), new FrameworkPropertyMetadata(null));
+
+        public static readonly DependencyProperty SelectedItemsProperty =
+            DependencyProperty.Register("SelectedItems", typeof(IList), typeof(DataControlBase), new FrameworkPropertyMetadata(null));
+
+        public static readonly DependencyProperty SelectedItemProperty =
+            DependencyProperty.Register("SelectedItem", typeof(object), typeof(DataControlBase), new FrameworkPropertyMetadata(null));
+
+        protected DataControlBase()
+        {
+            SelectedItems = new ObservableCollection<object>();
+        }
+
+        public object ItemsSource
+        {
+            get { return GetValue(ItemsSourceProperty); }
+            set { SetValue(ItemsSourceProperty, value); }
+        }
+
+        public IList SelectedItems
+        {
+            get { return (IList)GetValue(SelectedItemsProperty); }
+            set { SetValue(SelectedItemsProperty, value); }
+        }
+
+        public object SelectedItem
+        {
+            get { return GetValue(SelectedItemProperty); }
+            set { SetValue(SelectedItemProperty, value); }
+        }
+
+        public MultiSelectMode SelectionMode { get; set; }
+        public CriteriaOperator FilterCriteria { get; set; }
+        public string FilterString { get; set; }
+        public object CurrentItem { get; set; }
+        public int CurrentColumnIndex { get; set; }
+
+        public void BeginDataUpdate() { }
+        public void EndDataUpdate() { }
+        public void RefreshData() { }
+    }
+
+    public abstract class GridDataControlBase : DataControlBase
+    {
+    }
+
+    public class GridControl : GridDataControlBase
+    {
+        public static readonly DependencyProperty ViewProperty =
+            DependencyProperty.Register("View", typeof(DataViewBase), typeof(GridControl), new FrameworkPropertyMetadata(null));
+
+        public GridControl()
+        {
+            Columns = new GridColumnCollection();
+            SortInfo = new GridSortInfoCollection();
+            TotalSummary = new ObservableCollection<GridSummaryItem>();
+            GroupSummary = new ObservableCollection<GridSummaryItem>();
+        }
+
+        public DataViewBase View
+        {
+            get { return (DataViewBase)GetValue(ViewProperty); }
+            set { SetValue(ViewProperty, value); if (value != null) value.DataControl = this; }
+        }
+
+        public GridColumnCollection Columns { get; set; }
+        public GridSortInfoCollection SortInfo { get; private set; }
+        public ObservableCollection<GridSummaryItem> TotalSummary { get; private set; }
+        public ObservableCollection<GridSummaryItem> GroupSummary { get; private set; }
+
+        public event RoutedEventHandler AutoGeneratedColumns;
+        public event RoutedEventHandler StartGrouping;
+        public event RoutedEventHandler EndGrouping;
+        public event RoutedEventHandler StartSorting;
+        public event RoutedEventHandler EndSorting;
+        public event RoutedEventHandler FilterChanged;
+        public event CurrentItemChangedEventHandler CurrentItemChanged;
+        public event CurrentColumnChangedEventHandler CurrentColumnChanged;
+        public event CopyingToClipboardEventHandler CopyingToClipboard;
+    }
+
+    public class TreeListControl : DataControlBase
+    {
+        public static readonly DependencyProperty ViewProperty =
+            DependencyProperty.Register("View", typeof(TreeListView), typeof(TreeListControl), new FrameworkPropertyMetadata(null));
+
+        public TreeListControl()
+        {
+            Columns = new TreeListColumnCollection();
+        }
+
+        public TreeListView View
+        {
+            get { return (TreeListView)GetValue(ViewProperty); }
+            set { SetValue(ViewProperty, value); if (value != null) value.DataControl = this; }
+        }
+
+        public TreeListColumnCollection Columns { get; set; }
+    }
+}
+
+namespace DevExpress.Xpf.Grid
+{
+    public enum WaitIndicatorType { None, Panel, Default }
+}

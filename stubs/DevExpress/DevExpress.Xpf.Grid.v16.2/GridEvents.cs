@@ -1,0 +1,200 @@
+// Stand-in for the event arguments and helper elements of DevExpress.Xpf.Grid, .TreeList,
+// .DragDrop and .Native (DevExpress WPF 16.2): selection, editing, menu, clipboard, display-text and
+// tree drag-and-drop event arguments, cell editors, row data and the search control.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Windows;
+using System.Windows.Controls;
+using System.Windows.Media;
+using DevExpress.Xpf.Bars;
+using DevExpress.Xpf.Editors;
+
+namespace DevExpress.Xpf.Grid
+{
+    public class GridSelectionChangedEventArgs : RoutedEventArgs
+    {
+        public CollectionChangeAction Action { get; set; }
+        public int ControllerRow { get; set; }
+    }
+
+    public delegate void GridSelectionChangedEventHandler(object sender, GridSelectionChangedEventArgs e);
+
+    public class SelectedItemChangedEventArgs : RoutedEventArgs
+    {
+        public object OldItem { get; set; }
+        public object NewItem { get; set; }
+    }
+
+    public class CurrentItemChangedEventArgs : RoutedEventArgs
+    {
+        public object OldItem { get; set; }
+        public object NewItem { get; set; }
+    }
+
+    public delegate void CurrentItemChangedEventHandler(object sender, CurrentItemChangedEventArgs e);
+
+    public class CurrentColumnChangedEventArgs : RoutedEventArgs
+    {
+        public ColumnBase OldColumn { get; set; }
+        public ColumnBase NewColumn { get; set; }
+    }
+
+    public delegate void CurrentColumnChangedEventHandler(object sender, CurrentColumnChangedEventArgs e);
+
+    public class RowDoubleClickEventArgs : RoutedEventArgs
+    {
+    }
+
+    public class EditorEventArgs : RoutedEventArgs
+    {
+        public IBaseEdit Editor { get; set; }
+        public ColumnBase Column { get; set; }
+        public object Row { get; set; }
+        public int RowHandle { get; set; }
+    }
+
+    public class ShowingEditorEventArgs : RoutedEventArgs
+    {
+        public bool Cancel { get; set; }
+        public ColumnBase Column { get; set; }
+        public object Row { get; set; }
+        public int RowHandle { get; set; }
+    }
+
+    public class TreeListEditorEventArgs : RoutedEventArgs
+    {
+        public IBaseEdit Editor { get; set; }
+        public ColumnBase Column { get; set; }
+        public TreeListNode Node { get; set; }
+    }
+
+    public class TreeListShowingEditorEventArgs : RoutedEventArgs
+    {
+        public bool Cancel { get; set; }
+        public ColumnBase Column { get; set; }
+        public TreeListNode Node { get; set; }
+    }
+
+    public class TreeListNodeAllowEventArgs : RoutedEventArgs
+    {
+        public bool Allow { get; set; }
+        public TreeListNode Node { get; set; }
+    }
+
+    public class GridMenuEventArgs : RoutedEventArgs
+    {
+        public GridMenuType MenuType { get; set; }
+        public BarManagerActionCollection Customizations { get; set; }
+    }
+
+    public class CustomColumnDisplayTextEventArgs : EventArgs
+    {
+        public ColumnBase Column { get; set; }
+        public object Value { get; set; }
+        public string DisplayText { get; set; }
+        public bool ShowAsNullText { get; set; }
+    }
+
+    public class CopyingToClipboardEventArgs : RoutedEventArgs
+    {
+        public IEnumerable<int> RowHandles { get; set; }
+    }
+
+    public delegate void CopyingToClipboardEventHandler(object sender, CopyingToClipboardEventArgs e);
+
+    public class PastingFromClipboardEventArgs : RoutedEventArgs
+    {
+    }
+
+    public class GridControlBand : FrameworkContentElement
+    {
+    }
+
+    public class RowData : DependencyObject
+    {
+        public object Row { get; set; }
+        public int RowHandle { get; set; }
+    }
+
+    public class TreeListRowData : RowData
+    {
+        public TreeListNode Node { get; set; }
+    }
+
+    public abstract class TreeListNodeImageSelector
+    {
+        public abstract ImageSource Select(TreeListRowData rowData);
+    }
+
+    public class EditGridCellData : DependencyObject
+    {
+    }
+
+    public class CellEditor : ContentControl
+    {
+    }
+
+    public class RowControl : Control
+    {
+    }
+
+    public class GridSearchControlBase : Control
+    {
+        protected virtual void UpdateFilterCriteria()
+        {
+        }
+    }
+
+    /// <summary>The filter column of a grid column, used by the filter editor.</summary>
+    public class GridFilterColumn
+    {
+        public GridFilterColumn(ColumnBase column, bool useDomainDataSourceRestrictions, bool useWcfSource)
+        {
+            Column = column;
+        }
+
+        public ColumnBase Column { get; private set; }
+    }
+
+    public class GridSearchControl : GridSearchControlBase
+    {
+    }
+
+
+}
+
+namespace DevExpress.Xpf.Grid.DragDrop
+{
+    using DevExpress.Xpf.Grid;
+
+    public class TreeListStartDragEventArgs : RoutedEventArgs
+    {
+        public bool CanDrag { get; set; }
+        public IList DraggedRows { get; set; }
+    }
+
+    public class TreeListDragOverEventArgs : RoutedEventArgs
+    {
+        public bool AllowDrop { get; set; }
+        public TreeListNode TargetNode { get; set; }
+        public IList DraggedRows { get; set; }
+    }
+
+    public class TreeListDropEventArgs : RoutedEventArgs
+    {
+        public TreeListNode TargetNode { get; set; }
+        public IList DraggedRows { get; set; }
+    }
+
+    public class TreeListDroppedEventArgs : RoutedEventArgs
+    {
+        public TreeListNode TargetNode { get; set; }
+        public IList DraggedRows { get; set; }
+    }
+
+    public class DragLeaveEventArgs : RoutedEventArgs
+    {
+    }
+}

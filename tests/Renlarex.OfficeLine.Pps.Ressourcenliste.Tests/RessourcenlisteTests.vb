@@ -1,0 +1,62 @@
+Imports System.Runtime.Serialization
+Imports Renlarex.OfficeLine.Engine
+Imports Renlarex.OfficeLine.Pps.Ressourcenliste
+Imports Renlarex.OfficeLine.Pps.Tool
+Imports Renlarex.OfficeLine.Shared
+
+Public Class RessourcenlisteTests
+
+    Private Shared Function Position(ByVal typ As String, ByVal nummer As String, ByVal extern As Integer) As RessourcenPosition
+        Dim p As New RessourcenPosition()
+        p.Init("KOPF", "1")
+        p.RessourceTyp = typ
+        p.RessourceNummer = nummer
+        p.PositionExtern = extern
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub PositionenAddedSortedAndFound()
+        Dim kopf As New RessourcenKopf()
+        kopf.Positionen.Add(Position("AG", "AG10", 30))
+        kopf.Positionen.Add(Position("MA", "M1", 10))
+        kopf.Positionen.Add(Position("WZ", "W1", 20))
+
+        kopf.Positionen.Sort(Enumerationen.SortOrderType.Ascending)
+
+        Assert.Equal({"M1", "W1", "AG10"}, kopf.Positionen.Select(Function(p) p.RessourceNummer).ToArray())
+        Assert.Equal({1, 2, 3}, kopf.Positionen.Select(Function(p) p.Position).ToArray())
+        Assert.Equal({90S, 93S, 95S}, kopf.Positionen.Select(Function(p) p.PositionTyp).ToArray())
+        Assert.True(kopf.Positionen.Exists(Function(p) p.RessourceTyp = "MA" AndAlso p.RessourceNummer = "M1"))
+        Assert.Single(kopf.Positionen.FindAll(Function(p) p.RessourceTyp = "WZ"))
+    End Sub
+
+    <Fact>
+    Public Sub NeuePositionIstKeineEinmalmenge()
+        ' The position stores the resource text for "no"; the tool part reads it back with CBool2.
+        Dim p = Position("MA", "M1", 10)
+        Assert.False(String.IsNullOrEmpty(p.IstEinmalmenge))
+        Assert.False(BasicFunctions.CBool2(p.IstEinmalmenge))
+    End Sub
+
+    <Fact>
+    Public Sub InitOhneLizenzLiefertFehler5927()
+        Dim mandant = DirectCast(FormatterServices.GetUninitializedObject(GetType(Mandant)), Mandant)
+        GC.SuppressFinalize(mandant)
+        Dim kopf As New RessourcenKopf()
+
+        Assert.False(kopf.Init(mandant, "A100", "1", 0))
+        Assert.Equal(5927, kopf.Errors.Cast(Of ApplicationStateInfoItem)().Single().Number)
+        Assert.Equal(String.Empty, kopf.Artikelnummer)
+    End Sub
+
+    <Fact>
+    Public Sub ZirkelbezugKopfAlsEigeneRessource()
+        Dim mandant = DirectCast(FormatterServices.GetUninitializedObject(GetType(Mandant)), Mandant)
+        GC.SuppressFinalize(mandant)
+
+        Assert.True(RessourcenTools.ZirkelbezugPruefen(mandant, "A100", 7, "A100", 7, "1"))
+        Assert.Throws(Of OfficeLineException)(Sub() RessourcenTools.ZirkelbezugPruefen(Nothing, "A100", 7, "A100", 7, "1"))
+    End Sub
+
+End Class
