@@ -128,7 +128,7 @@ Public Class LibraryExposed
                     If paramHashtable.ContainsKey(mySettingItem) Then
 
                         ReturnHashtable.Add(mySettingItem, sageOLApplicationHandler.GetAppSetting(mySettingItem))
-                        ReturnHashtable.Add("StatusCode", 0)
+                        ReturnHashtable("StatusCode") = 0
                         SettingFound = True
 
                     End If

@@ -69,7 +69,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' <summary>
     ''' Beinhaltet die ApplicationInfo des Control Centers.
     ''' </summary>
-    Public ReadOnly Property AppInfo As ApplicationContext
+    Public ReadOnly Property AppInfo As ApplicationContext Implements IHostPresenter.AppInfo
         Get
             Return _appInfo
         End Get
@@ -78,7 +78,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' <summary>
     ''' Export-Einstellungen; werden bei Bedarf aus der Datenbank geladen.
     ''' </summary>
-    Public ReadOnly Property ExportSettings As PrintAndExportSettings
+    Public ReadOnly Property ExportSettings As PrintAndExportSettings Implements IHostPresenter.ExportSettings
         Get
             ' Loaded on first access. If the core is unavailable or loading fails, the property
             ' returns Nothing and the next access tries again.
@@ -92,7 +92,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' <summary>
     ''' Aktuelles Fenster-Handle des Control Centers.
     ''' </summary>
-    Public Property AccessFormHandle As Integer
+    Public Property AccessFormHandle As Integer Implements IHostPresenter.AccessFormHandle
         Get
             Return _accessFormHandle
         End Get
@@ -292,7 +292,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' <summary>
     ''' Setzt alle Teilberichte aktiv, wird in der BHW vom Vorderen Code aufgerufen, Rückruf-Lösung für VB6 
     ''' </summary>
-    Public Overridable Sub ActivateAllParts()
+    Public Overridable Sub ActivateAllParts() Implements IHostPresenter.ActivateAllParts
         Activate()
     End Sub
 
@@ -300,7 +300,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' Aktivieren/Zurücksetzen der Zugriffe am Ende der Lightbox
     ''' Rückruf-Lösung
     ''' </summary>
-    Public Overridable Sub ActivateAfterLightBox()
+    Public Overridable Sub ActivateAfterLightBox() Implements IHostPresenter.ActivateAfterLightBox
         Activate()
     End Sub
 
@@ -308,11 +308,11 @@ Public MustInherit Class ControlCenterHostBase
     ''' Deaktivieren der Zugriffe bei Öffnen der Lightbox. 
     ''' Rückruf-Lösung
     ''' </summary>
-    Public Overridable Sub DeactivateAllParts()
+    Public Overridable Sub DeactivateAllParts() Implements IHostPresenter.DeactivateAllParts
         Deactivate()
     End Sub
 
-    Public Overridable Sub DeactivateBeforeLightBox()
+    Public Overridable Sub DeactivateBeforeLightBox() Implements IHostPresenter.DeactivateBeforeLightBox
         Deactivate()
     End Sub
 
@@ -323,7 +323,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' <param name="callerId">Die ID des Aufrufer-Teilberichts.</param>
     ''' <param name="title">Der Titel, welcher im Tooltip angezeigt werden soll.</param>
     ''' <remarks></remarks>
-    Public Sub UpdateDrilldownTitle(ByVal partName As String, ByVal callerId As String, ByVal title As String)
+    Public Sub UpdateDrilldownTitle(ByVal partName As String, ByVal callerId As String, ByVal title As String) Implements IHostPresenter.UpdateDrilldownTitle
         ' All three values are quoted so they reach the client as VBA string literals.
         Dim command As String = String.Format("gbControlCenterUpdateDrilldownTitle({0}, {1}, {2})", partName.FormatDoubleQuoted(), callerId.FormatDoubleQuoted(), title.FormatDoubleQuoted())
         CallApplicationFunction(command, Nothing)
@@ -340,7 +340,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' <param name="imagePath"></param>
     ''' <remarks></remarks>
     Public Sub CreatePrintPreview(ByVal mode As Short, ByVal partName As String, ByVal partId As String,
-    ByVal partTitle As String, ByVal partType As Short, ByVal imagePath As String, ByVal partServiceId As String)
+    ByVal partTitle As String, ByVal partType As Short, ByVal imagePath As String, ByVal partServiceId As String) Implements IHostPresenter.CreatePrintPreview
         ' The argument order must match the client function's parameters. mode and partType go
         ' unquoted, and the token sits between imagePath and partServiceId.
         Dim command As String = String.Format("gbOpenControlCenterPrintPreview({0}, {1}, {2}, {3}, {4}, {5}, {6} , {7})",
@@ -353,7 +353,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' Aktivieren/Einblenden der Druckvorschau
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub ShowPrintPreview()
+    Public Sub ShowPrintPreview() Implements IHostPresenter.ShowPrintPreview
         CallApplicationFunction("gbOpenControlCenterPrintPreviewShow()", Nothing)
     End Sub
 
@@ -361,7 +361,7 @@ Public MustInherit Class ControlCenterHostBase
     ''' Schließt die Druckvorschau im Control Center
     ''' </summary>
     ''' <remarks>Falls ein Druckvorschaufenster noch offen ist, zumindest als Client ausblenden</remarks>
-    Public Sub ClosePrintPreview()
+    Public Sub ClosePrintPreview() Implements IHostPresenter.ClosePrintPreview
         CallApplicationFunction("gbCloseControlCenterPrintPreview()", Nothing)
     End Sub
 
@@ -650,7 +650,7 @@ Public MustInherit Class ControlCenterHostBase
     End Function
 
 
-    Public Function GetApplicationMenuTree() As LinkTreeInfoItem
+    Public Function GetApplicationMenuTree() As LinkTreeInfoItem Implements IHostPresenter.GetApplicationMenuTree
         ' The tree is built once per instance and cached. Later changes to USysMenu, licences or
         ' permissions show only in a new instance.
         If _menuTree Is Nothing Then

@@ -10,7 +10,7 @@ Namespace VBA
     Public Interface _Collection
         Inherits System.Collections.IEnumerable
         <DispId(0)> Function Item(ByRef Index As Object) As Object
-        <DispId(1)> Sub Add(ByRef Item As Object, Optional ByRef Key As Object = Nothing, Optional ByRef Before As Object = Nothing, Optional ByRef After As Object = Nothing)
+        <DispId(1)> Sub Add(ByVal Item As Object, Optional ByVal Key As Object = Nothing, Optional ByVal Before As Object = Nothing, Optional ByVal After As Object = Nothing)
         <DispId(2)> Function Count() As Integer
         <DispId(3)> Sub Remove(ByRef Index As Object)
         <DispId(-4)> Shadows Function GetEnumerator() As System.Collections.IEnumerator
@@ -35,7 +35,7 @@ Namespace VBA
             Throw Unreachable()
         End Function
 
-        Public Sub Add(ByRef Item As Object, Optional ByRef Key As Object = Nothing, Optional ByRef Before As Object = Nothing, Optional ByRef After As Object = Nothing) Implements _Collection.Add
+        Public Sub Add(ByVal Item As Object, Optional ByVal Key As Object = Nothing, Optional ByVal Before As Object = Nothing, Optional ByVal After As Object = Nothing) Implements _Collection.Add
             Throw Unreachable()
         End Sub
 

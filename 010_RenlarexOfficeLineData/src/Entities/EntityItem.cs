@@ -46,6 +46,15 @@ namespace Renlarex.OfficeLine.Data
 		}
 
 		/// <summary>
+		/// The item's user-defined fields (columns named USER_…).
+		/// </summary>
+		[Browsable(false)]
+		public EntityUserDefinedFieldCollection UserDefinedFields
+		{
+			get { return new EntityUserDefinedFieldCollection(this); }
+		}
+
+		/// <summary>
 		/// Reads or writes a field value by its field id; writing records the change.
 		/// </summary>
 		public object this[string fieldId]

@@ -528,7 +528,7 @@ Public Class BasicFunctions
     Public Function gsGetFullPath(ByVal sFileName As String) As String Implements OLSysIInterop80._BasicFunctionsWrapper.gsGetFullPath
         Try
             ' Relative names are resolved against the process's current directory.
-            Return IO.Path.GetFullPath(sFileName)
+            Return System.IO.Path.GetFullPath(sFileName)
         Catch ex As Exception
             ' ex.ToString puts the exception type and stack trace into the message text, not just
             ' the message.

@@ -87,7 +87,7 @@ Namespace Interop80
             Catch ex As InvalidLicenseException
                 EngineV400.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
                 Throw
-            Catch ex As MultiUser.MultiUserException
+            Catch ex As Renlarex.Core.MultiUser.MultiUserException
                 EngineV400.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
                 Throw
             Catch ex As Internal.DatabaseUserManagerProxyException
@@ -178,7 +178,7 @@ Namespace Interop80
             Catch ex As InvalidLicenseException
                 EngineV400.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
                 Throw
-            Catch ex As MultiUser.MultiUserException
+            Catch ex As Renlarex.Core.MultiUser.MultiUserException
                 EngineV400.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
                 Throw
             Catch ex As EngineV400.SessionException
@@ -259,7 +259,7 @@ Namespace Interop80
             Call COMInteropHelper.HandleOptional(oClientCallback)
 
             ' Same sequence as oCreateMandant, but the session is opened by data source name.
-            Dim oSession As Session = oCreateSessionByDataSourceName(sDataSourceName, sAppName, sBenutzer, sPassword, hWnd, oClientCallback)
+            Dim oSession As Session = oCreateSessionByDataSourceName(sDataSourceName, sAppName, sBenutzer, sPassword, hWnd, oClientCallback, sServiceKey:=Nothing)
 
             Return oSession.oCreateMandant(nManID, False, oSecurity, oClientCallback)
         End Function
@@ -287,12 +287,12 @@ Namespace Interop80
 
             Try
                 EngineV400.ApplicationEngine.ValidateEnvironment(ApplicationToken.FromName(sAppName))
-            Catch ex As MultiUser.MultiUserException
+            Catch ex As Renlarex.Core.MultiUser.MultiUserException
                 ' Recorded, then rethrown, as in the session methods. Exceptions of other types
                 ' pass through unrecorded.
                 EngineV400.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
                 Throw
-            Catch ex As Settings.SettingsAccessException
+            Catch ex As Renlarex.Core.Settings.SettingsAccessException
                 EngineV400.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
                 Throw
             Catch ex As Licensing.OfficeLine.InvalidLicenseException

@@ -66,7 +66,7 @@ Public Class License
         ' A failed licence is still kept and reported through bError. The reason is appended only
         ' when oErrors was passed.
         If _realLicense.Failed AndAlso (currentErrors IsNot Nothing) Then
-            Dim st As ApplicationState = _licenseInfo.ReasonForFailure
+            Dim st As String = _realLicense.ReasonForFailure
             currentErrors.AppendError(ApplicationStateCodes.LicenseError, st)
         End If
 
@@ -74,7 +74,7 @@ Public Class License
 
     Public Function bAppClients(ByVal sApp As String) As Boolean Implements OLSysIInterop80.License.bAppClients
         HandleString(sApp)
-        Return Renlarex.Licensing.OfficeLine.LicenseService.LicenseInfo.ApplicationRequiresClients(ApplicationToken.FromName(sApp))
+        Return Renlarex.Licensing.OfficeLine.LicenseService.LicenseInfo.ApplicationRequiresClients(ApplicationToken.FromName(sApp), False)
     End Function
     Public ReadOnly Property bError() As Boolean Implements OLSysIInterop80.License.bError
         Get
@@ -86,7 +86,7 @@ Public Class License
     ''' </summary>
     Public ReadOnly Property lCustomerStatus() As OLSysIInterop80.enStatus Implements OLSysIInterop80.License.lCustomerStatus
         Get
-            Return _licenseInfo.CustomerInfo.CustomerStatus
+            Return CType(_licenseInfo.CustomerInfo.CustomerStatus, OLSysIInterop80.enStatus)
         End Get
     End Property
 
@@ -98,13 +98,13 @@ Public Class License
 
     Public Function bValid(Optional ByVal lOption As Integer = 0, Optional ByVal nCountry As Short = 0) As Boolean Implements OLSysIInterop80.License.bValid
         ' A negative lOption also sets the third argument: -1 passes True, while 0 passes False.
-        Return _realLicense.Validate(lOption, nCountry, lOption < 0)
+        Return _realLicense.Validate(lOption, nCountry, lOption < 0, False)
     End Function
 
     Public Function bValidEx(ByVal sApp As String, Optional ByVal lOption As Integer = 0, Optional ByVal nCountry As Short = 0) As Boolean Implements OLSysIInterop80.License.bValidEx
         HandleString(sApp)
 
-        Return _licenseInfo.Validate(ApplicationToken.FromName(sApp), lOption, nCountry, lOption < 0)
+        Return _licenseInfo.Validate(ApplicationToken.FromName(sApp), lOption, nCountry, lOption < 0, False)
     End Function
 
     Public Function colApps(Optional bAllUsers As Boolean = True, Optional bNegativeList As Boolean = False) As System.Array Implements OLSysIInterop80.License.colApps

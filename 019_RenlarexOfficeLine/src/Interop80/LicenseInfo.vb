@@ -30,7 +30,7 @@ Public Class LicenseInfo
 
     Public ReadOnly Property lStatus() As OLSysIInterop80.enStatus Implements OLSysIInterop80.LicenseInfo.lStatus
         Get
-            Return _licenseInfo.CustomerStatus
+            Return CType(_licenseInfo.CustomerStatus, OLSysIInterop80.enStatus)
         End Get
     End Property
     Public ReadOnly Property sKdNr() As String Implements OLSysIInterop80.LicenseInfo.sKdNr

@@ -308,7 +308,7 @@ Partial Public Class Mandant
         COMInteropHelper.HandleString(sAssemblyString)
         ' A managed task is created by the engine from a type name and an assembly string, unlike
         ' the COM task above, which takes only a ProgID.
-        Return New Task(Me, _realMandant.CreateTask(sType, sAssemblyString), True)
+        Return New Task(Me, DirectCast(_realMandant.CreateTask(sType, sAssemblyString), TaskBase), True)
     End Function
 
     Public Sub Dispose() Implements OLSysIInterop80.Mandant.Dispose

@@ -141,7 +141,7 @@ Public Class OLDCMDefLists
 
     Function bAddDCMDef(ByVal lDCMDefListID As OLSysIInterop80.DCMDefListID, ByVal oDCMDef As OLSysIInterop80.OLDCMDef) As Boolean Implements OLSysIInterop80.OLDCMDefLists.bAddDCMDef
 
-        Return OLDCMDefLists.bAddDCMDefInternal(Me._dcmDefinitionLists.Item(lDCMDefListID), oDCMDef)
+        Return OLDCMDefLists.bAddDCMDefInternal(Me._dcmDefinitionLists.Item(CType(lDCMDefListID, DcmDefinitionManager.DcmListId)), oDCMDef)
 
     End Function
 
@@ -157,7 +157,7 @@ Public Class OLDCMDefLists
     Function bDeleteDCMDef(ByVal lDCMDefListID As OLSysIInterop80.DCMDefListID, ByVal sDCMDefName As String) As Boolean Implements OLSysIInterop80.OLDCMDefLists.bDeleteDCMDef
 
         Call Tools.COMInteropHelper.HandleString(sDCMDefName)
-        Return Me._dcmDefinitionLists.Item(lDCMDefListID).Remove(sDCMDefName)
+        Return Me._dcmDefinitionLists.Item(CType(lDCMDefListID, DcmDefinitionManager.DcmListId)).Remove(sDCMDefName)
 
     End Function
 
@@ -170,7 +170,7 @@ Public Class OLDCMDefLists
 
     Function colGetDCMDefList(ByVal lDCMDefListID As OLSysIInterop80.DCMDefListID) As OLSysIInterop80.OLDCMDefCollection Implements OLSysIInterop80.OLDCMDefLists.colGetDCMDefList
 
-        Return OLDCMDefLists.colGetDCMDefList(Me._dcmDefinitionLists.Item(lDCMDefListID))
+        Return OLDCMDefLists.colGetDCMDefList(Me._dcmDefinitionLists.Item(CType(lDCMDefListID, DcmDefinitionManager.DcmListId)))
 
     End Function
 

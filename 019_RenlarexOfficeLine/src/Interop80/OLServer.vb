@@ -139,7 +139,7 @@ Partial Public Class OLServer
         HandleString(sName)
         HandleString(sAtom)
 
-        Return New Semaphore(Renlarex.Core.MultiUser.Semaphore.AquireSemaphore(SemaphoreProvider, sName, sAtom, nMode))
+        Return New Semaphore(Renlarex.Core.MultiUser.Semaphore.AquireSemaphore(SemaphoreProvider, sName, sAtom, CType(nMode, Renlarex.Core.MultiUser.SemaphoreLockMode)))
     End Function
 
     Public Function bSemaphoreLock(ByVal sSemaphore As String, ByVal sAtom As String, ByVal nMode As Short, ByVal bWaitOnLock As Boolean) As Boolean Implements OLSysIInterop80.OLServer.bSemaphoreLock
@@ -300,7 +300,7 @@ Partial Public Class OLServer
         If rc = RemoteRegistryResult.Success Then
             vntData = s
         Else
-            If rc = RemoteRegistryResult.InvalidValueType Then
+            If rc = RemoteRegistryResult.WrongDatatype Then
                 rc = _remoteRegistryProvider.ReadInt32Value(sKey, sValue, d)
                 If rc = RemoteRegistryResult.Success Then
                     vntData = d

@@ -104,15 +104,15 @@ Partial Public Class SecClients
 
     Public Function nValidate(nManId As Short, nRight As OLSysIInterop80.SecRightsEnum, sUser As String) As OLSysIInterop80.SecClientEnum Implements OLSysIInterop80.SecClients.nValidate
         COMInteropHelper.HandleString(sUser)
-        ' The enum casts keep the numeric value. SecRightsEnum must therefore match SecRights, and
+        ' The enum casts keep the numeric value. SecRightsEnum must therefore match UserRights, and
         ' the returned value must match SecClientEnum.
-        Return CType(_realCollection.ValidateUser(nManId, CType(nRight, SecRights), sUser),  _
+        Return CType(_realCollection.ValidateUser(nManId, CType(nRight, Security.UserRights), sUser),  _
                      OLSysIInterop80.SecClientEnum)
     End Function
 
     Public Function nValidateGroup(nManId As Short, nRight As OLSysIInterop80.SecRightsEnum, sGroup As String) As OLSysIInterop80.SecClientEnum Implements OLSysIInterop80.SecClients.nValidateGroup
         COMInteropHelper.HandleString(sGroup)
-        Return CType(_realCollection.ValidateGroup(nManId, CType(nRight, SecRights), sGroup),  _
+        Return CType(_realCollection.ValidateGroup(nManId, CType(nRight, Security.UserRights), sGroup),  _
                      OLSysIInterop80.SecClientEnum)
     End Function
 

@@ -71,6 +71,11 @@ namespace DevExpress.Xpf.Bars
     /// <summary>A menu or toolbar command.</summary>
     public class BarItem : FrameworkContentElement, IBarManagerControllerAction
     {
+        public System.Windows.Input.ICommand Command { get; set; }
+        public object CommandParameter { get; set; }
+        public System.Windows.Media.ImageSource Glyph { get; set; }
+        public object Hint { get; set; }
+
         private bool _isVisible = true;
 
         public object Content { get; set; }
@@ -133,5 +138,18 @@ namespace DevExpress.Xpf.Bars
     public class BarManager : ContentControl
     {
         public bool CreateStandardLayout { get; set; }
+    }
+}
+
+namespace DevExpress.Xpf.Bars
+{
+    public class BarItemSeparator : BarItem
+    {
+    }
+
+    public class PopupMenu : System.Windows.Controls.Primitives.Popup
+    {
+        public PopupMenu() { ItemLinks = new BarItemLinkCollection(); }
+        public BarItemLinkCollection ItemLinks { get; private set; }
     }
 }

@@ -81,6 +81,9 @@ namespace DevExpress.Xpf.Core.Serialization
 {
     public class AllowPropertyEventArgs : RoutedEventArgs
     {
+        public DependencyProperty DependencyProperty { get; set; }
+        public System.ComponentModel.PropertyDescriptor Property { get; set; }
+
         public string PropertyName { get; set; }
         public bool Allow { get; set; }
     }

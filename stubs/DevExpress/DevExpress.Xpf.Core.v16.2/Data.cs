@@ -93,6 +93,8 @@ namespace DevExpress.Data
 
     public class CustomSummaryEventArgs : EventArgs
     {
+        public bool IsTotalSummary { get; set; }
+
         public object Item { get; set; }
         public object FieldValue { get; set; }
         public object TotalValue { get; set; }

@@ -7,6 +7,7 @@
 using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
+using System.Linq;
 using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Markup;
@@ -26,6 +27,22 @@ namespace DevExpress.Xpf.Docking
 
     public class BaseLayoutItem : HeaderedContentControl
     {
+        public bool IsActive
+        {
+            get { return (bool)GetValue(IsActiveProperty); }
+            set { SetValue(IsActiveProperty, value); }
+        }
+
+        public LayoutGroup LogicalParent { get { return Parent; } }
+        public bool AllowClose { get; set; }
+        public object Caption { get; set; }
+        public string CaptionFormat { get; set; }
+
+        public DockLayoutManager GetDockLayoutManager()
+        {
+            return DockLayoutManager.GetDockLayoutManager(this);
+        }
+
         public static readonly DependencyProperty IsActiveProperty = Register("IsActive", typeof(bool), false);
         public static readonly DependencyProperty ShowCaptionProperty = Register("ShowCaption", typeof(bool), true);
         public static new readonly DependencyProperty MarginProperty = Register("Margin", typeof(Thickness), new Thickness());
@@ -86,6 +103,17 @@ namespace DevExpress.Xpf.Docking
     [ContentProperty("Items")]
     public class LayoutGroup : BaseLayoutItem
     {
+        public BaseLayoutItem this[int index] { get { return Items[index]; } }
+        public void Add(BaseLayoutItem item) { Items.Add(item); }
+        public bool Remove(BaseLayoutItem item) { return Items.Remove(item); }
+        public int GetChildrenCount() { return Items.Count; }
+        public GridLength ItemHeight { get; set; }
+        public int SelectedTabIndex { get; set; }
+        public BaseLayoutItem SelectedItem { get; set; }
+        public IEnumerable<BaseLayoutItem> VisiblePages { get { return Items.Where(i => i.Visibility == Visibility.Visible); } }
+        public event EventHandler LayoutChanged;
+        public event SelectedItemChangedEventHandler SelectedItemChanged;
+
         public static readonly DependencyProperty OrientationProperty =
             DependencyProperty.Register("Orientation", typeof(Orientation), typeof(LayoutGroup), new FrameworkPropertyMetadata(Orientation.Horizontal));
         public static readonly DependencyProperty GroupBorderStyleProperty =
@@ -113,16 +141,60 @@ namespace DevExpress.Xpf.Docking
 
     public class DocumentGroup : LayoutGroup { }
     public class ContentItem : BaseLayoutItem { }
-    public class LayoutPanel : ContentItem { }
+    public class LayoutPanel : ContentItem {
+        public string BindableName { get; set; }
+        public LayoutGroup Layout { get; set; }
+ }
     public class DocumentPanel : LayoutPanel { }
     public class LayoutControlItem : ContentItem { }
     public class FixedItem : BaseLayoutItem { }
     public class LabelItem : FixedItem { }
 
-    public interface ILayoutController { }
-
-    public class LayoutController : ILayoutController
+    public enum MoveType
     {
+        Left, Right, Top, Bottom, InsideGroup
+    }
+
+    public enum DockOperation
+    {
+        Close, Dock, Float, Hide, Move, Reorder, Restore, Resize
+    }
+
+    public interface IDockController
+    {
+        bool Activate(BaseLayoutItem item);
+    }
+
+    public interface ILayoutController
+    {
+        BaseLayoutItem ActiveItem { get; }
+        bool Activate(BaseLayoutItem item);
+        bool Group(BaseLayoutItem[] items);
+        bool Hide(BaseLayoutItem item);
+        bool Move(BaseLayoutItem item, BaseLayoutItem target, MoveType type, int insertIndex);
+        bool Ungroup(LayoutGroup group);
+    }
+
+    public class LayoutController : ILayoutController, IDockController
+    {
+        public BaseLayoutItem ActiveItem { get; private set; }
+
+        public bool Activate(BaseLayoutItem item)
+        {
+            ActiveItem = item;
+            return true;
+        }
+
+        public bool Group(BaseLayoutItem[] items) { return false; }
+        public bool Hide(BaseLayoutItem item) { item.Visibility = Visibility.Collapsed; return true; }
+
+        public bool Move(BaseLayoutItem item, BaseLayoutItem target, MoveType type, int insertIndex)
+        {
+            return false;
+        }
+
+        public bool Ungroup(LayoutGroup group) { return false; }
+
         public LayoutController(DockLayoutManager container)
         {
             Container = container;
@@ -158,9 +230,21 @@ namespace DevExpress.Xpf.Docking
 
         private LayoutGroup _layoutRoot;
 
+        private ILayoutController _layoutController;
+
         public DockLayoutManager()
         {
             SetValue(DockLayoutManagerProperty, this);
+        }
+
+        public ILayoutController LayoutController
+        {
+            get { return _layoutController ?? (_layoutController = CreateLayoutController()); }
+        }
+
+        public IDockController DockController
+        {
+            get { return (IDockController)LayoutController; }
         }
 
         public LayoutGroup LayoutRoot
@@ -198,6 +282,8 @@ namespace DevExpress.Xpf.Docking.Base
 {
     public class LayoutItemEndRenamingEventArgs : RoutedEventArgs
     {
+        public string NewCaption { get; set; }
+        public string OldCaption { get; set; }
         public BaseLayoutItem Item { get; set; }
     }
 
@@ -228,7 +314,7 @@ namespace DevExpress.Xpf.Docking.Base
 
     public delegate void DockItemActivatedEventHandler(object sender, DockItemActivatedEventArgs ea);
 
-    public class RequestUniqueNameEventArgs : RoutedEventArgs
+    public class RequestUniqueNameEventArgs : ItemEventArgs
     {
         public string Name { get; set; }
         public DependencyObject[] Targets { get; set; }
@@ -236,8 +322,27 @@ namespace DevExpress.Xpf.Docking.Base
 
     public delegate void RequestUniqueNameEventHandler(object sender, RequestUniqueNameEventArgs ea);
 
+    public class BaseLayoutElementMenu : DevExpress.Xpf.Bars.PopupMenu
+    {
+    }
+
+    public class ItemContextMenu : BaseLayoutElementMenu
+    {
+    }
+
+    public class SelectedItemChangedEventArgs : RoutedEventArgs
+    {
+        public BaseLayoutItem Item { get; set; }
+        public BaseLayoutItem PrevItem { get; set; }
+    }
+
+    public delegate void SelectedItemChangedEventHandler(object sender, SelectedItemChangedEventArgs e);
+
     public class ShowingMenuEventArgs : RoutedEventArgs
     {
+        public BaseLayoutElementMenu Menu { get; set; }
+        public bool Show { get; set; }
+        public UIElement TargetElement { get; set; }
         public DevExpress.Xpf.Bars.BarManagerActionCollection ActionList { get; set; }
     }
 
@@ -255,13 +360,22 @@ namespace DevExpress.Xpf.Docking.Base
     public class LayoutItemSelectionChangingEventArgs : ItemCancelEventArgs { }
     public delegate void LayoutItemSelectionChangingEventHandler(object sender, LayoutItemSelectionChangingEventArgs e);
 
-    public class DockItemDockingEventArgs : ItemCancelEventArgs { }
+    public class DockItemDockingEventArgs : ItemCancelEventArgs
+    {
+        public BaseLayoutItem DockTarget { get; set; }
+    }
     public delegate void DockItemDockingEventHandler(object sender, DockItemDockingEventArgs e);
 
-    public class DockOperationStartingEventArgs : ItemCancelEventArgs { }
+    public class DockOperationStartingEventArgs : ItemCancelEventArgs
+    {
+        public DockOperation DockOperation { get; set; }
+    }
     public delegate void DockOperationStartingEventHandler(object sender, DockOperationStartingEventArgs e);
 
-    public class DockOperationCompletedEventArgs : ItemEventArgs { }
+    public class DockOperationCompletedEventArgs : ItemEventArgs
+    {
+        public DockOperation DockOperation { get; set; }
+    }
     public delegate void DockOperationCompletedEventHandler(object sender, DockOperationCompletedEventArgs e);
 }
 

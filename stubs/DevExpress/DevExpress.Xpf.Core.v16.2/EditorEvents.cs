@@ -32,6 +32,8 @@ namespace DevExpress.Xpf.Editors
 
     public class ClosePopupEventArgs : RoutedEventArgs
     {
+        public PopupCloseMode CloseMode { get; set; }
+
         public object EditValue { get; set; }
     }
 

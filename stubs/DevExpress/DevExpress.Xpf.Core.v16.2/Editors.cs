@@ -2,6 +2,7 @@
 // edit value and edit mode, the text, button, popup, combo box, check, date and image editors,
 // their buttons, edit strategies, settings and event arguments. The values are dependency
 // properties, so bindings and templates set them; nothing is drawn and no popup opens here.
+using System;
 using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Media;
@@ -17,6 +18,18 @@ namespace DevExpress.Xpf.Editors
 
     public class BaseEdit : Control, IBaseEdit
     {
+        public static readonly DependencyProperty IsReadOnlyProperty =
+            DependencyProperty.Register("IsReadOnly", typeof(bool), typeof(BaseEdit), new FrameworkPropertyMetadata(false));
+        public bool IsReadOnly
+        {
+            get { return (bool)GetValue(IsReadOnlyProperty); }
+            set { SetValue(IsReadOnlyProperty, value); }
+        }
+        public string DisplayText { get; set; }
+        public bool IsEditorActive { get; set; }
+        public FrameworkElement EditCore { get; protected set; }
+        public void SelectAll() { }
+
         public static readonly DependencyProperty EditValueProperty =
             DependencyProperty.Register("EditValue", typeof(object), typeof(BaseEdit), new FrameworkPropertyMetadata(null));
 
@@ -57,6 +70,16 @@ namespace DevExpress.Xpf.Editors
 
     public class TextEditBase : BaseEdit
     {
+        public int CaretIndex { get; set; }
+        public string SelectedText { get; set; }
+        public int SelectionStart { get; set; }
+        public int SelectionLength { get; set; }
+        public bool ValidateOnTextInput { get; set; }
+        public string NullText { get; set; }
+        public object NullValue { get; set; }
+        public bool ShowNullText { get; set; }
+        public bool ShowNullTextForEmptyValue { get; set; }
+
         public static readonly DependencyProperty TextProperty =
             DependencyProperty.Register("Text", typeof(string), typeof(TextEditBase), new FrameworkPropertyMetadata(string.Empty));
 
@@ -97,10 +120,22 @@ namespace DevExpress.Xpf.Editors
 
     public class ButtonEdit : TextEdit
     {
+        public static readonly DependencyProperty NullValueButtonPlacementProperty =
+            DependencyProperty.Register("NullValueButtonPlacement", typeof(object), typeof(ButtonEdit), new FrameworkPropertyMetadata(null));
+        public ButtonEdit() { Buttons = new ButtonInfoCollection(); }
+        public ButtonInfoCollection Buttons { get; private set; }
+        public bool AllowDefaultButton { get; set; }
+
     }
 
     public class PopupBaseEdit : ButtonEdit
     {
+        public bool IsPopupOpen { get; set; }
+        public double PopupWidth { get; set; }
+        public void ShowPopup() { IsPopupOpen = true; }
+        public event RoutedEventHandler PopupOpened;
+        public event ClosePopupEventHandler PopupClosed;
+
         protected virtual bool CanShowPopupCore()
         {
             return true;
@@ -109,6 +144,20 @@ namespace DevExpress.Xpf.Editors
 
     public class LookUpEditBase : PopupBaseEdit
     {
+        public static readonly DependencyProperty ItemsSourceProperty =
+            DependencyProperty.Register("ItemsSource", typeof(object), typeof(LookUpEditBase), new FrameworkPropertyMetadata(null));
+        public object ItemsSource
+        {
+            get { return (object)GetValue(ItemsSourceProperty); }
+            set { SetValue(ItemsSourceProperty, value); }
+        }
+        public LookUpEditBase() { Items = new System.Collections.ObjectModel.ObservableCollection<object>(); }
+        public System.Collections.ObjectModel.ObservableCollection<object> Items { get; private set; }
+        public object SelectedItem { get; set; }
+        public int SelectedIndex { get; set; }
+        public bool AutoComplete { get; set; }
+        public bool IsTextEditable { get; set; }
+
     }
 
     public class ComboBoxEdit : LookUpEditBase
@@ -117,18 +166,55 @@ namespace DevExpress.Xpf.Editors
 
     public class DateEdit : PopupBaseEdit
     {
+        public static readonly DependencyProperty DateTimeProperty =
+            DependencyProperty.Register("DateTime", typeof(DateTime), typeof(DateEdit), new FrameworkPropertyMetadata(DateTime.MinValue));
+        public DateTime DateTime
+        {
+            get { return (DateTime)GetValue(DateTimeProperty); }
+            set { SetValue(DateTimeProperty, value); }
+        }
+
     }
 
     public class CheckEdit : BaseEdit
     {
+        public object Content { get; set; }
+
     }
 
     public class ButtonInfo : FrameworkContentElement
     {
+        public static readonly DependencyProperty CommandProperty =
+            DependencyProperty.Register("Command", typeof(System.Windows.Input.ICommand), typeof(ButtonInfo), new FrameworkPropertyMetadata(null));
+        public System.Windows.Input.ICommand Command
+        {
+            get { return (System.Windows.Input.ICommand)GetValue(CommandProperty); }
+            set { SetValue(CommandProperty, value); }
+        }
+        public object CommandParameter { get; set; }
+        public GlyphKind GlyphKind { get; set; }
+        public event RoutedEventHandler Click;
+
     }
 
     public class ComboBoxEditItem : ContentControl
     {
+        public bool IsSelected { get; set; }
+
+    }
+
+    public enum GlyphKind
+    {
+        None, User, DropDown, Regular, Search, Cancel, Apply, Edit
+    }
+
+    public class ButtonInfoCollection : System.Collections.ObjectModel.ObservableCollection<ButtonInfo>
+    {
+    }
+
+    public enum PopupCloseMode
+    {
+        Normal, Cancel
     }
 
     public class PopupBorderControl : ContentControl

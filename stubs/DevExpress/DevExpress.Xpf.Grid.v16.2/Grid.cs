@@ -6,6 +6,7 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
 using System.ComponentModel;
+using System.Linq;
 using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Markup;
@@ -31,6 +32,12 @@ namespace DevExpress.Xpf.Grid
 
     public class ColumnBase : BaseColumn
     {
+        public bool TabStop { get; set; }
+        public System.Windows.Data.BindingBase Binding { get; set; }
+        public bool HasTotalSummaries { get; set; }
+        public string TotalSummaryText { get; set; }
+        public object TotalSummaryTextInfo { get; set; }
+
         public static readonly DependencyProperty FieldNameProperty =
             DependencyProperty.Register("FieldName", typeof(string), typeof(ColumnBase), new FrameworkPropertyMetadata(null));
 
@@ -64,12 +71,35 @@ namespace DevExpress.Xpf.Grid
     {
     }
 
-    public class GridColumnCollection : ObservableCollection<GridColumn>
+    /// <summary>The columns of a grid; columns are also found by field name.</summary>
+    public class ColumnCollectionBase<T> : ObservableCollection<T> where T : ColumnBase
+    {
+        public T this[string fieldName] { get { return GetColumnByFieldName(fieldName); } }
+
+        public T GetColumnByFieldName(string fieldName)
+        {
+            foreach (T column in this)
+                if (column.FieldName == fieldName) return column;
+            return null;
+        }
+    }
+
+    public class GridColumnCollection : ColumnCollectionBase<GridColumn>
     {
     }
 
-    public class TreeListColumnCollection : ObservableCollection<TreeListColumn>
+    public class TreeListColumnCollection : ColumnCollectionBase<TreeListColumn>
     {
+    }
+
+    public enum GridSummaryItemAlignment { Default, Left, Right }
+
+    public enum DropTargetType { None, InsertRowsBefore, InsertRowsAfter, InsertRowsIntoNode, InsertRowsIntoGroup }
+
+    /// <summary>The grid menu's context (the column a column menu is shown for).</summary>
+    public class GridMenuInfo
+    {
+        public ColumnBase Column { get; set; }
     }
 
     public class SummaryItemBase : FrameworkContentElement
@@ -82,6 +112,10 @@ namespace DevExpress.Xpf.Grid
 
     public class GridSummaryItem : SummaryItemBase
     {
+        public GridSummaryItemAlignment Alignment { get; set; }
+        public string ShowInColumn { get; set; }
+        public bool Visible { get; set; }
+
     }
 
     public class GridSortInfo
@@ -102,6 +136,17 @@ namespace DevExpress.Xpf.Grid
 
     public abstract class DataViewBase : Control
     {
+        public static readonly DependencyProperty SearchStringProperty =
+            DependencyProperty.Register("SearchString", typeof(string), typeof(DataViewBase), new FrameworkPropertyMetadata(null));
+        public static readonly DependencyProperty ShowTotalSummaryProperty =
+            DependencyProperty.Register("ShowTotalSummary", typeof(bool), typeof(DataViewBase), new FrameworkPropertyMetadata(false));
+
+        public DevExpress.Xpf.Editors.BaseEdit ActiveEditor { get; protected set; }
+        public bool EnterMoveNextColumn { get; set; }
+        public void MoveNextCell() { }
+        public void ShowEditor(bool selectAll) { }
+        public void PostEditor() { }
+
         public DataViewBase()
         {
             RowCellMenuCustomizations = new BarManagerActionCollection();
@@ -149,6 +194,13 @@ namespace DevExpress.Xpf.Grid
 
     public class TableView : GridViewBase
     {
+        public static readonly DependencyProperty ShowAutoFilterRowProperty =
+            DependencyProperty.Register("ShowAutoFilterRow", typeof(bool), typeof(TableView), new FrameworkPropertyMetadata(false));
+
+        public bool AllowLeaveFocusOnTab { get; set; }
+        public GridControl Grid { get { return DataControl as GridControl; } }
+        public IList<GridColumn> VisibleColumns { get { return Grid != null ? Grid.Columns.Where(c => c.Visible).ToList() : new List<GridColumn>(); } }
+
         public bool AutoWidth { get; set; }
         public bool ShowAutoFilterRow { get; set; }
         public bool ShowTotalSummary { get; set; }
@@ -158,6 +210,9 @@ namespace DevExpress.Xpf.Grid
 
     public class TreeListView : GridDataViewBase
     {
+        public static readonly DependencyProperty ShowAutoFilterRowProperty =
+            DependencyProperty.Register("ShowAutoFilterRow", typeof(bool), typeof(TreeListView), new FrameworkPropertyMetadata(false));
+
         public string KeyFieldName { get; set; }
         public string ParentFieldName { get; set; }
         public TreeListNodeCollection Nodes { get; } = new TreeListNodeCollection();
@@ -166,6 +221,8 @@ namespace DevExpress.Xpf.Grid
 
     public class TreeListNode
     {
+        public bool HasChildren { get { return Nodes.Count > 0; } }
+
         public TreeListNode() { Nodes = new TreeListNodeCollection(); }
         public TreeListNode(object content) : this() { Content = content; }
         public object Content { get; set; }
@@ -181,6 +238,35 @@ namespace DevExpress.Xpf.Grid
 
     public abstract class DataControlBase : Control
     {
+        public const int AutoFilterRowHandle = -2147483646;
+
+        public static readonly DependencyProperty FilterStringProperty =
+            DependencyProperty.Register("FilterString", typeof(string), typeof(DataControlBase), new FrameworkPropertyMetadata(string.Empty));
+
+        public static bool AllowInfiniteGridSize { get; set; }
+
+        private readonly List<int> _selectedRowHandles = new List<int>();
+
+        public ColumnBase CurrentColumn { get; set; }
+
+        /// <summary>The row at a row handle; here row handles are list indexes.</summary>
+        public object GetRow(int rowHandle)
+        {
+            var list = ItemsSource as IList;
+            return list != null && rowHandle >= 0 && rowHandle < list.Count ? list[rowHandle] : null;
+        }
+
+        public void BeginSelection() { }
+        public void EndSelection() { }
+        public void SelectItem(int rowHandle) { if (!_selectedRowHandles.Contains(rowHandle)) _selectedRowHandles.Add(rowHandle); }
+        public void UnselectAll() { _selectedRowHandles.Clear(); }
+        public void SelectAll() { }
+        public int[] GetSelectedRowHandles() { return _selectedRowHandles.ToArray(); }
+        public void RefreshRow(int rowHandle) { }
+        public void UpdateTotalSummary() { }
+        public void SaveLayoutToStream(System.IO.Stream stream) { }
+        public void RestoreLayoutFromStream(System.IO.Stream stream) { }
+
         public const int InvalidRowHandle = int.MinValue;
         public const int NewItemRowHandle = -2147483647;
 
@@ -233,6 +319,18 @@ namespace DevExpress.Xpf.Grid
 
     public class GridControl : GridDataControlBase
     {
+        public object DataController { get; set; }
+        public int GroupCount { get; set; }
+        public int VisibleRowCount { get { var l = ItemsSource as IList; return l != null ? l.Count : 0; } }
+        public void ClearGrouping() { }
+        public object GetCellValue(int rowHandle, string fieldName) { return null; }
+        public int GetListIndexByRowHandle(int rowHandle) { return rowHandle; }
+        public int GetRowHandleByListIndex(int listIndex) { return listIndex; }
+        public int GetRowHandleByVisibleIndex(int visibleIndex) { return visibleIndex; }
+        public object GetTotalSummaryValue(GridSummaryItem item) { return null; }
+        public void ScrollToRow(int rowHandle) { }
+        public event GridSelectionChangedEventHandler SelectionChanged;
+
         public static readonly DependencyProperty ViewProperty =
             DependencyProperty.Register("View", typeof(DataViewBase), typeof(GridControl), new FrameworkPropertyMetadata(null));
 
@@ -268,6 +366,8 @@ namespace DevExpress.Xpf.Grid
 
     public class TreeListControl : DataControlBase
     {
+        public TreeListNode[] GetSelectedNodes() { return new TreeListNode[0]; }
+
         public static readonly DependencyProperty ViewProperty =
             DependencyProperty.Register("View", typeof(TreeListView), typeof(TreeListControl), new FrameworkPropertyMetadata(null));
 

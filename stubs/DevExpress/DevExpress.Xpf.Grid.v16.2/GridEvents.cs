@@ -65,6 +65,8 @@ namespace DevExpress.Xpf.Grid
 
     public class TreeListEditorEventArgs : RoutedEventArgs
     {
+        public int RowHandle { get; set; }
+
         public IBaseEdit Editor { get; set; }
         public ColumnBase Column { get; set; }
         public TreeListNode Node { get; set; }
@@ -72,6 +74,8 @@ namespace DevExpress.Xpf.Grid
 
     public class TreeListShowingEditorEventArgs : RoutedEventArgs
     {
+        public int RowHandle { get; set; }
+
         public bool Cancel { get; set; }
         public ColumnBase Column { get; set; }
         public TreeListNode Node { get; set; }
@@ -85,6 +89,8 @@ namespace DevExpress.Xpf.Grid
 
     public class GridMenuEventArgs : RoutedEventArgs
     {
+        public GridMenuInfo MenuInfo { get; set; }
+
         public GridMenuType MenuType { get; set; }
         public BarManagerActionCollection Customizations { get; set; }
     }
@@ -114,6 +120,8 @@ namespace DevExpress.Xpf.Grid
 
     public class RowData : DependencyObject
     {
+        public DataViewBase View { get; set; }
+
         public object Row { get; set; }
         public int RowHandle { get; set; }
     }
@@ -130,10 +138,17 @@ namespace DevExpress.Xpf.Grid
 
     public class EditGridCellData : DependencyObject
     {
+        public ColumnBase Column { get; set; }
+        public RowData RowData { get; set; }
+        public object Value { get; set; }
+        public DataViewBase View { get; set; }
+
     }
 
     public class CellEditor : ContentControl
     {
+        public ColumnBase Column { get; set; }
+
     }
 
     public class RowControl : Control
@@ -171,12 +186,16 @@ namespace DevExpress.Xpf.Grid.DragDrop
 
     public class TreeListStartDragEventArgs : RoutedEventArgs
     {
+        public TreeListNode Node { get; set; }
+
         public bool CanDrag { get; set; }
         public IList DraggedRows { get; set; }
     }
 
     public class TreeListDragOverEventArgs : RoutedEventArgs
     {
+        public DropTargetType DropTargetType { get; set; }
+
         public bool AllowDrop { get; set; }
         public TreeListNode TargetNode { get; set; }
         public IList DraggedRows { get; set; }
@@ -196,5 +215,7 @@ namespace DevExpress.Xpf.Grid.DragDrop
 
     public class DragLeaveEventArgs : RoutedEventArgs
     {
+        public object SourceManager { get; set; }
+
     }
 }

@@ -275,7 +275,7 @@ Namespace PartControls.Tree
             Return LoadData(cancellationToken, True, workerIn.DdParams, Nothing)
         End Function
 
-        Friend Function LoadData(cancellationToken As CancellationToken, ignoreHighResourcesFlag As Boolean, ddParams As DrilldownParameter, parentId As Object) As Object
+        Friend Overloads Function LoadData(cancellationToken As CancellationToken, ignoreHighResourcesFlag As Boolean, ddParams As DrilldownParameter, parentId As Object) As Object
             Dim dataQueryResult As DataQueryResult = Nothing
             Dim core = CoreFactory.GetCore()
             If core.IsInitialized AndAlso Not cancellationToken.IsCancellationRequested AndAlso Not cancellationToken.IsCancellationRequested AndAlso _

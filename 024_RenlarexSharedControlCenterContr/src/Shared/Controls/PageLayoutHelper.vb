@@ -10,7 +10,7 @@ Public NotInheritable Class PageLayoutHelper
     ''' Returns the summed content size of the first page area on all formatted pages, with X as
     ''' width and Y as height. For example, two pages of 600 by 800 give (1200, 1600).
     ''' </summary>
-    Public Shared Function GetInformationAboutPages(currentDocumentLayout As DocumentLayout) As Drawing.Point
+    Public Shared Function GetInformationAboutPages(currentDocumentLayout As DocumentLayout) As System.Drawing.Point
         Dim summary As String = ""
         Dim height As Double = 0
         Dim width As Double = 0
@@ -25,7 +25,7 @@ Public NotInheritable Class PageLayoutHelper
             width += pageAreaProperties.currentPageBounds.Width
         Next
 
-        Dim size As New Drawing.Point(CInt(width), CInt(height))
+        Dim size As New System.Drawing.Point(CInt(width), CInt(height))
         Return size
     End Function
 

@@ -23,7 +23,7 @@ Namespace PartControls.Link.View
 		Private _filterVisibility As System.Windows.Visibility = System.Windows.Visibility.Collapsed
 		Private _filterToolTip As String = String.Empty
 		Private _presenter As LinkPartControl = Nothing
-		Private _operatorsComplete As PartControls.FilterOperatorCollection
+		Private _operatorsComplete As FilterOperatorCollection
 #End Region '"Members"
 
 #Region "Constructor"

@@ -999,7 +999,7 @@ Friend Class FilterConfigurationViewModel
         Next
     End Sub
 
-    Private Sub FillFilterSettingsItems(namedFilters As FilterConfiguration)
+    Private Sub FillFilterSettingsItems(namedFilters As RealTimeData.Common.FilterConfiguration)
         Dim rowCount = 0
         If Not namedFilters Is Nothing Then
             For Each filterItem In namedFilters.Filters

@@ -427,7 +427,7 @@ Namespace [Shared].Controls.FilterConfiguration
         ''' An operator is set only when the row offers the saved type. Nothing or an empty
         ''' configuration still yields one empty row.
         ''' </summary>
-        Private Sub FillFilterSettingsItems(namedFilters As FilterConfiguration)
+        Private Sub FillFilterSettingsItems(namedFilters As RealTimeData.Common.FilterConfiguration)
             Dim i = 0
             If namedFilters IsNot Nothing Then
                 For Each fc In namedFilters.Filters
