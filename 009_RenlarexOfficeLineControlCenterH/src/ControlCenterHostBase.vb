@@ -411,7 +411,7 @@ Public MustInherit Class ControlCenterHostBase
         messageBoxInfo.Title = If(String.IsNullOrEmpty(title), defaultTitle, title)
         messageBoxInfo.Type = messageType
         ' A question box always gets a cancel button, whatever cancelButton says.
-        messageBoxInfo.HasCancelButton = If(messageType = MessageType.MessageTypeQuestion, True, cancelButton)
+        messageBoxInfo.HasCancelButton = If(messageType = MessageType.Confirmation2Buttons, True, cancelButton)
         ' An empty or null text keeps the view model's default button caption.
         messageBoxInfo.ButtonText1 = If(String.IsNullOrEmpty(button1Text), messageBoxInfo.ButtonText1, button1Text)
         messageBoxInfo.ButtonText2 = If(String.IsNullOrEmpty(button2Text), messageBoxInfo.ButtonText2, button2Text)
@@ -438,7 +438,7 @@ Public MustInherit Class ControlCenterHostBase
         messageBoxInfo.MessageFooter = messageFooter
         messageBoxInfo.Title = If(String.IsNullOrEmpty(title), defaultTitle, title)
         messageBoxInfo.Type = messageType
-        messageBoxInfo.HasCancelButton = If(messageType = MessageType.MessageTypeQuestion, True, cancelButton)
+        messageBoxInfo.HasCancelButton = If(messageType = MessageType.Confirmation2Buttons, True, cancelButton)
         messageBoxInfo.ButtonText1 = If(String.IsNullOrEmpty(button1Text), messageBoxInfo.ButtonText1, button1Text)
         messageBoxInfo.ButtonText2 = If(String.IsNullOrEmpty(button2Text), messageBoxInfo.ButtonText2, button2Text)
         messageBoxInfo.WithDarkening = withDarkening
@@ -805,7 +805,7 @@ Public MustInherit Class ControlCenterHostBase
 
             'Verarbeitet wird jeweils eine Liste unter dem Vater-Begriff
             'die Sichbarkeit bestimmt das Anzeigeelement, nicht die Zugriffsberechtigung
-            Dim stmt As String = "SELECT * FROM USysMenu WHERE Parent=" & parent.Name.ToSqlString() & " ORDER BY [Index]"
+            Dim stmt As String = "SELECT * FROM USysMenu WHERE Parent=" & SqlStrings.ToSqlString(parent.Name) & " ORDER BY [Index]"
 
             Using reader As IGenericReader = OpenApplicationDeviceReader(stmt)
                 ' With no rows the result stays 0, which makes the caller drop this node.
@@ -882,19 +882,19 @@ Public MustInherit Class ControlCenterHostBase
 
                             'Link-Typ entsprechend Bilderkennung festlegen
                             Select Case CType(reader.GetByte("Image"), MenutreeItemCategory)
-                                Case MenutreeItemCategory.FormularMenu, MenutreeItemCategory.PageMenu, MenutreeItemCategory.SeparatorMenu
-                                    link.Usage = LinkPartLinkUsageType.FormUsage
+                                Case MenutreeItemCategory.Edit, MenutreeItemCategory.Folder
+                                    link.Usage = LinkPartLinkUsageType.Edit
 
-                                Case MenutreeItemCategory.ReportMenu
-                                    link.Usage = LinkPartLinkUsageType.ReportUsage
-                                Case MenutreeItemCategory.ReportListMenu, MenutreeItemCategory.EvaluateMenu
-                                    link.Usage = LinkPartLinkUsageType.EvaluationUsage
+                                Case MenutreeItemCategory.Report
+                                    link.Usage = LinkPartLinkUsageType.Report
+                                Case MenutreeItemCategory.Works, MenutreeItemCategory.Work
+                                    link.Usage = LinkPartLinkUsageType.Processing
                             End Select
 
                             link.Refresh = -1
 
                             link.FunctionCall = New FunctionCall()
-                            link.FunctionCall.Type = FunctionCallType.VbaCallType
+                            link.FunctionCall.Type = FunctionCallType.Vba
 
                             Select Case mode
                                 Case -10002

@@ -566,11 +566,11 @@ Public Class ControlCenterPresenter
 
                 app.Open(Cockpit.GetView.ControlCenterGrid)
             Catch ex As ServerException
-                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Critical, "", "", "", False, True, False, Nothing)
+                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
             Catch ex As ClientException
-                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Critical, "", "", "", False, True, False, Nothing)
+                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
             Catch ex As Exception
-                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, My.Resources.InitializeMethodErrorBase, MessageType.Critical, "", "", "", False, True, False, Nothing)
+                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, My.Resources.InitializeMethodErrorBase, MessageType.Error, "", "", "", False, True, False, Nothing)
             End Try
         End If
     End Sub
@@ -714,12 +714,12 @@ Public Class ControlCenterPresenter
                 Return True
             End If
         Catch ex As ClientException
-            ShowCustomMessageBox(GetView, ex.Message, MessageType.Critical, "", "", "", False, True, False, Nothing)
+            ShowCustomMessageBox(GetView, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
         Catch ex As ServerException
-            ShowCustomMessageBox(GetView, ex.Message, MessageType.Critical, "", "", "", False, True, False, Nothing)
+            ShowCustomMessageBox(GetView, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
         Catch ex As Exception
             TraceLog.Logger.LogError(ex)
-            ShowCustomMessageBox(GetView, My.Resources.UpdateMethodErrorBase, MessageType.Critical, "", "", "", False, True, False, Nothing)
+            ShowCustomMessageBox(GetView, My.Resources.UpdateMethodErrorBase, MessageType.Error, "", "", "", False, True, False, Nothing)
         End Try
 
         Return False
@@ -867,7 +867,7 @@ Public Class ControlCenterPresenter
             Dim tmp As System.Windows.UIElement = Cockpit.GetView.ControlCenterGrid
 
             If tmp IsNot Nothing Then
-                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, _userWarningMessage, MessageType.Warning, "Control-Center", "Ok", "", False, True, False, Nothing)
+                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, _userWarningMessage, MessageType.Warning1Button, "Control-Center", "Ok", "", False, True, False, Nothing)
             End If
 
             _userWarningMessage = ""
@@ -1130,14 +1130,14 @@ Public Class ControlCenterPresenter
                     End If
                 End If
             Catch ex As ClientException
-                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Critical, "", "", "", False, True, False, Nothing)
+                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
             Catch ex As ServerBusyException
-                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Critical, "", "", "", False, True, False, Nothing)
+                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
             Catch ex As ServerException
-                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Critical, "", "", "", False, True, False, Nothing)
+                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
             Catch ex As Exception
                 TraceLog.Logger.LogError(ex)
-                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, My.Resources.UpdateMethodErrorBase, MessageType.Critical, "", "", "", False, True, False, Nothing)
+                ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, My.Resources.UpdateMethodErrorBase, MessageType.Error, "", "", "", False, True, False, Nothing)
             End Try
         End If
     End Sub

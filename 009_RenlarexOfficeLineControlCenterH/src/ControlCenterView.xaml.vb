@@ -244,7 +244,7 @@ Friend Class ControlCenterView
         vm.ButtonText2 = My.Resources.Resources.Close
         vm.MessageFooter = My.Resources.Resources.PartClosingMessage
         vm.Title = _presenter.AppInfo.ApplicationTitle
-        vm.Type = MessageType.Question
+        vm.Type = MessageType.Confirmation2Buttons
 
         AddHandler vm.StateChanged,
             Sub(s, e)
@@ -261,7 +261,7 @@ Friend Class ControlCenterView
         vm.ButtonText2 = My.Resources.Resources.Close
         vm.MessageFooter = My.Resources.Resources.CloseDrilldownChildren
         vm.Title = _presenter.AppInfo.ApplicationTitle
-        vm.Type = MessageType.Question
+        vm.Type = MessageType.Confirmation2Buttons
 
         AddHandler vm.StateChanged,
             Sub(s, e)
@@ -315,12 +315,12 @@ Friend Class ControlCenterView
         Catch ex As ServerException
             ' Server and client errors show their own message. Any other error is logged and shows
             ' a generic message.
-            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), ex.Message, MessageType.ServerError, "", "", "", False, True, False, Nothing)
+            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
         Catch ex As ClientException
-            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), ex.Message, MessageType.ServerError, "", "", "", False, True, False, Nothing)
+            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
         Catch ex As Exception
             TraceLog.Logger.LogError(ex, "HandlePanelClosing")
-            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), My.Resources.Resources.UpdateMethodErrorBase, MessageType.ServerError, "", "", "", False, True, False, Nothing)
+            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), My.Resources.Resources.UpdateMethodErrorBase, MessageType.Error, "", "", "", False, True, False, Nothing)
         Finally
             If (reactivate) Then
                 Me._presenter.Activate()

@@ -6,6 +6,12 @@ Imports Renlarex.Shared.RealTimeData.Common
 ''' </summary>
 Class InitializeServerDoWorkResult
 
+    ''' <summary>
+    ''' An empty result: no part found yet and no error.
+    ''' </summary>
+    Public Sub New()
+    End Sub
+
     Public Sub New(params As NamedParameters, part As Part)
         Me.Params = params
         Me.Part = part
@@ -13,4 +19,9 @@ Class InitializeServerDoWorkResult
 
     Public Property Part As Part
     Public Property Params As NamedParameters
+
+    ''' <summary>
+    ''' The error that ended the server initialization, or Nothing.
+    ''' </summary>
+    Public Property Oops As Exception
 End Class

@@ -43,9 +43,9 @@ Friend Class PartsPool
 	End Sub
 	Public Sub AddPart(part As IPartControl, page As Integer, inNewColumn As Boolean)
 		' Bindings keep panel title and icons in step with later changes on the part.
-		Dim title = New Data.Binding With {.Source = part, .UpdateSourceTrigger = Data.UpdateSourceTrigger.PropertyChanged, .Path = New PropertyPath(NameOf(IPartControl.Title))}
-		Dim icon = New Data.Binding With {.Source = part, .UpdateSourceTrigger = Data.UpdateSourceTrigger.PropertyChanged, .Path = New PropertyPath(NameOf(IPartControl.PartIcon))}
-		Dim overlay = New Data.Binding With {.Source = part, .UpdateSourceTrigger = Data.UpdateSourceTrigger.PropertyChanged, .Path = New PropertyPath(NameOf(IPartControl.PartIconOverlay))}
+		Dim title = New Windows.Data.Binding With {.Source = part, .UpdateSourceTrigger = Windows.Data.UpdateSourceTrigger.PropertyChanged, .Path = New PropertyPath(NameOf(IPartControl.Title))}
+		Dim icon = New Windows.Data.Binding With {.Source = part, .UpdateSourceTrigger = Windows.Data.UpdateSourceTrigger.PropertyChanged, .Path = New PropertyPath(NameOf(IPartControl.PartIcon))}
+		Dim overlay = New Windows.Data.Binding With {.Source = part, .UpdateSourceTrigger = Windows.Data.UpdateSourceTrigger.PropertyChanged, .Path = New PropertyPath(NameOf(IPartControl.PartIconOverlay))}
 
 		' Every call creates a new panel id, so adding the same part twice gives two panels.
 		Dim panel = New DragDockPanel(Guid.NewGuid())

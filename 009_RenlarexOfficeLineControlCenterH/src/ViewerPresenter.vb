@@ -415,30 +415,17 @@ Partial Public Class ViewerPresenter
         Try
             Dim start As Long = HighResolutionTimer.Now
 
-            Dim index As Integer
-            Dim serverPackage As Package
-            ' Server packages are tried in order, and the first one that returns a Part wins.
-            ' result is overwritten on each pass. If no package finds a part, or there are no
-            ' configurations, result.Part stays Nothing, and InitializeServerCompletion shows
-            ' LoadingPartError.
-            While index < _appInfo.ServerConfigurations.Count
-                serverPackage = _appInfo.ServerConfigurations(index)
+            ' The real-time core connects once; the part is then read from it. If no part is
+            ' found, LoadMetadataAsync throws and the error is returned as result.Oops.
+            Dim core = CoreFactory.GetCore()
+            If Not core.IsInitialized Then
+                Await core.InitializeAsync(AppInfo).ConfigureAwait(Not syncRun)
+            End If
 
-                'Partnerspezifisch
-                result = Await serverPackage.InitializeServerAsync(AppInfo.ServerInfo, params.Item1,
-                        Async Function(drillDownId)
-                            ' With syncRun the continuation stays on the calling context.
-                            ' Otherwise it may continue on a pool thread.
-                            Return Await LoadMetadataAsync(params.Item1, drillDownId, params.Item2, CancellationToken.None).ConfigureAwait(Not syncRun)
-                        End Function, progressReporter, syncRun).ConfigureAwait(Not syncRun)
-
-                'Wurde was gefunden?
-                If result.Part IsNot Nothing Then
-                    Exit While
-                End If
-
-                index += 1
-            End While
+            ' With syncRun the continuation stays on the calling context.
+            ' Otherwise it may continue on a pool thread.
+            Dim partMetadata = Await LoadMetadataAsync(params.Item1, String.Empty, params.Item2, CancellationToken.None).ConfigureAwait(Not syncRun)
+            result = New InitializeServerDoWorkResult(params.Item2, partMetadata)
 
             InitializeServerReportProgress(My.Resources.ConnectWithFormat(AppInfo.ServerInfo.Endpoint), progressReporter, syncRun)
 
@@ -514,7 +501,7 @@ Partial Public Class ViewerPresenter
                         ' shown again afterwards, whatever the result.
                         RaiseFormVisible(False)
                         Dim selFactory = New PartFactory(Me)
-                        Dim partControl As IPartControl = selFactory.CreatePartControl(selPartMetaData)
+                        Dim partControl As IPartControl = selFactory.CreatePartControl(selPartMetaData, False)
                         partControl.Initialize()
                         partControl.ShowSelectionDialogModal(modalParams)
                         RaiseFormVisible(True)
@@ -582,8 +569,8 @@ Partial Public Class ViewerPresenter
                 Dim reportMetadata As ReportPart = TryCast(partMetadata, ReportPart)
 
                 'Titel aus der ACCE Tabelle entnehmen
-                AddNamedParameter(reportMetadata.NamedParameters, AccessCaptionName, reportMetadata.Title, DataTypeSimple.MemoText)
-                SetNamedParameter(reportMetadata.NamedParameters, FollowUpQuestionName, reportMetadata.FollowUpQuestion, DataTypeSimple.MemoText)
+                AddNamedParameter(reportMetadata.NamedParameters, AccessCaptionName, reportMetadata.Title, DataTypeSimple.String)
+                SetNamedParameter(reportMetadata.NamedParameters, FollowUpQuestionName, reportMetadata.FollowUpQuestion, DataTypeSimple.String)
 
                 ' A report with no selection part of its own gets one built from
                 ' ReportSelectionPartNameOnTheFly, so the user can still choose printer and
@@ -610,7 +597,7 @@ Partial Public Class ViewerPresenter
 
                     RaiseFormVisible(False)
                     Dim selFactory = New PartFactory(Me)
-                    Dim partControl As IPartControl = selFactory.CreatePartControl(reportMetadata)
+                    Dim partControl As IPartControl = selFactory.CreatePartControl(reportMetadata, False)
                     partControl.Initialize()
                     partControl.ShowSelectionDialogModal(modalParams)
                     RaiseFormVisible(True)
@@ -645,7 +632,7 @@ Partial Public Class ViewerPresenter
                         ' set SuppressDefaultPrint.
                         Dim drwPrintDcm As New DcmContextReportBeforePrintRequest(reportMetadata.KeyValue, reportMetadata, reportMetadata.NamedParameters)
 
-                        _mandant.ExecuteDCM(DcmDefinitionManager.DcmListId.ReportBeforePrint, drwPrintDcm)
+                        _mandant.ExecuteDCM(DcmDefinitionManager.DcmListId.ReportBeforePrintRequest, drwPrintDcm)
 
                         SetNamedParameter(reportMetadata.NamedParameters, SuppressDefaultPrintName, drwPrintDcm.SuppressDefaultPrint.ToString(), DataTypeSimple.Boolean)
 
@@ -653,7 +640,7 @@ Partial Public Class ViewerPresenter
                             ' When the DCM hook suppresses the default print, $Preview is
                             ' forced to "0". The check below then takes the print branch
                             ' instead of opening the preview.
-                            SetNamedParameter(reportMetadata.NamedParameters, PreviewName, "0", DataTypeSimple.Int16)
+                            SetNamedParameter(reportMetadata.NamedParameters, PreviewName, "0", DataTypeSimple.Integer)
                         End If
 
                     End If
@@ -743,7 +730,7 @@ Partial Public Class ViewerPresenter
 
             Dim msgBoxText = String.Format(My.Resources.ReportOpenedInExternalWindow, displayCaption, Environment.NewLine)
 
-            Dim mBoxViewModel = ShowCustomMessageBox(View.ControlCenterGrid, msgBoxText, MessageType.YES_NO_UI_PREVIEW,
+            Dim mBoxViewModel = ShowCustomMessageBox(View.ControlCenterGrid, msgBoxText, MessageType.Confirmation2Buttons,
                                  My.Resources.Preview, My.Resources.ClosePreview, My.Resources.SwitchToPreview, False, True, False)
 
 
@@ -787,11 +774,11 @@ Partial Public Class ViewerPresenter
                 ' message is shown as a report error.
                 If (e.Ex.Message.Equals("NoDataAvailable")) Then
                     messageBoxText = ShowCustomMessageBox(View.ControlCenterGrid, My.Resources.NoDataAvailable,
-                                                                  MessageType.WARNING_UI_OK, My.Resources.InfoTitle,
+                                                                  MessageType.Warning1Button, My.Resources.InfoTitle,
                                                                   My.Resources.Hide, My.Resources.Close, True, True, False)
                 Else
                     messageBoxText = ShowCustomMessageBox(View.ControlCenterGrid, My.Resources.ErrorReportFormat(e.Ex.Message),
-                                                                  MessageType.ERROR_UI_OK, My.Resources.ErrorTitle,
+                                                                  MessageType.Error, My.Resources.ErrorTitle,
                                                                   My.Resources.Hide, My.Resources.Close, True, True, False)
                 End If
                 AddHandler messageBoxText.StateChanged, AddressOf ErrorMessageBoxOnClose
@@ -1276,7 +1263,7 @@ Partial Public Class ViewerPresenter
     Private Sub CheckLicenseForPartType()
         ' Only DataEditPart depends on a license option here. Other types always pass.
         If (
-            Not Renlarex.Licensing.OfficeLine.LicenseService.LicenseInfo.OptionAvailable(Renlarex.Licensing.OfficeLine.LicenseOptionsSystem.DataEditor) AndAlso
+            Not Renlarex.Licensing.OfficeLine.LicenseService.LicenseInfo.OptionAvailable(Renlarex.Licensing.OfficeLine.LicenseOptionsSystem.Sage100) AndAlso
             _requestedPartType = AuskunftPartType.DataEditPart) Then
 
             Throw New Exception(My.Resources.InvalidSage100License)
@@ -1500,7 +1487,7 @@ Partial Public Class ViewerPresenter
 
         ' Only the part is returned after this await, so continuing off the UI thread is
         ' acceptable.
-        Dim partMetadata As Part = Await _appInfo.DataAccess.GetPartAsync(partKey, AppInfo, token).ConfigureAwait(False)
+        Dim partMetadata As Part = Await CoreFactory.GetCore().GetPartWithChildrenAsync(partKey, configId, params, AppInfo, token).ConfigureAwait(False)
 
         ' A missing part becomes an ArgumentException. InitializeServerDoWorkAsync catches it
         ' and reports it as result.Oops.
@@ -1512,6 +1499,33 @@ Partial Public Class ViewerPresenter
 
         Return partMetadata
     End Function
+
+    ''' <summary>
+    ''' Creates the hosted part for the metadata. A part that can ask to close, maximize, minimize
+    ''' or resize its window is connected to the handlers that pass this on to the hosting form.
+    ''' </summary>
+    Private Sub CreatePartControl(ByVal partMetadata As Part)
+        HostedPart = New PartFactory(Me).CreatePartControl(partMetadata, False)
+
+        Dim masterDetailPart = TryCast(HostedPart, PartControls.MasterDetail.MasterDetailPartControl)
+        If masterDetailPart IsNot Nothing Then
+            AddHandler masterDetailPart.ClosePartProgrammatically, AddressOf OnClosePartProgrammatically
+            AddHandler masterDetailPart.MaximizePartProgrammatically, AddressOf OnMaximizePartProgrammatically
+            AddHandler masterDetailPart.MinimizePartProgrammatically, AddressOf OnMinimizePartProgrammatically
+        End If
+
+        Dim dataEditPart = TryCast(HostedPart, PartControls.DataEdit.DataEditPartControl)
+        If dataEditPart IsNot Nothing Then
+            AddHandler dataEditPart.ClosePartProgrammatically, AddressOf OnClosePartProgrammatically
+            AddHandler dataEditPart.MaximizePartProgrammatically, AddressOf OnMaximizePartProgrammatically
+            AddHandler dataEditPart.MinimizePartProgrammatically, AddressOf OnMinimizePartProgrammatically
+        End If
+
+        Dim selectionPart = TryCast(HostedPart, SelectionPartControl)
+        If selectionPart IsNot Nothing Then
+            AddHandler selectionPart.ResizeHostWindow, AddressOf OnResizeHostWindow
+        End If
+    End Sub
 
     Private Sub SetupHostedPart(ByVal params As NamedParameters)
         Dim start As Long = HighResolutionTimer.Now

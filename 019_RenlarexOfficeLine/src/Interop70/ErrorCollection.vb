@@ -1,5 +1,6 @@
 Imports Renlarex.OfficeLine.Shared
 Imports Renlarex.Core.Tools
+Imports Renlarex.Core.Tools.COMInteropHelper
 Imports System.Diagnostics.CodeAnalysis
 Imports System.Runtime.InteropServices
 
@@ -187,7 +188,7 @@ Optional ByVal vntArg11 As Object = Nothing, Optional ByVal vntArg12 As Object =
                 number = errRuntime
             End If
             ' Always stored as an error; the VBA error object carries no warning flag.
-            item = _realCollection.AppendVB6Error(number, errObj.Description, source)
+            item = _realCollection.AppendErrorWithSource(number, errObj.Description, source)
             Return New ErrorItem(item)
         End Function
 

@@ -205,7 +205,7 @@ Namespace Interop70
         Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Renlarex.OfficeLine.Engine.Periode
             Get
                 Call COMInteropHelper.HandleString(key)
-                Return _realCollection.Item(key)
+                Return _realCollection(CType(key, PeriodenWert))
             End Get
         End Property
 

@@ -244,7 +244,7 @@ Namespace Interop71
                 ' Using disposes the client even when Send throws.
                 Using oSmtpClient As New [Shared].SmtpClient(sServer, lPort, bUseSmtpOverTls, bUseAuthentication, Credential, bSkipCertValidation)
                     If colAttachments Is Nothing Then
-                        oSmtpClient.Send(sAbsender, sEmpfaenger, sCc, sBCc, sSubject, sBody, bIsBodyHTML)
+                        oSmtpClient.Send(sAbsender, sEmpfaenger, sCc, sBCc, sSubject, sBody, bIsBodyHTML, Nothing)
                     Else
                         ' Attachments must be passed as a VBStringList. Any other object makes the
                         ' CType fail, and that failure surfaces through the catch below.

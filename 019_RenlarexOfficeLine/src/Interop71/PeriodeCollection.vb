@@ -73,7 +73,7 @@ Namespace Interop71
 		Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Renlarex.OfficeLine.Engine.Periode
 			Get
 				HandleString(key)
-				Return _realCollection.Item(key)
+				Return _realCollection(CType(key, Renlarex.OfficeLine.Shared.PeriodenWert))
 			End Get
 		End Property
 

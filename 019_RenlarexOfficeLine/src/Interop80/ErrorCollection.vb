@@ -174,7 +174,7 @@ Partial Public Class ErrorCollection
         If nNumber >= 0 Then
             nNumber = errRuntime
         End If
-        stateItem = _realCollection.AppendVB6Error(nNumber, errObj.Description, source)
+        stateItem = _realCollection.AppendErrorWithSource(nNumber, errObj.Description, source)
         Return New ErrorItem(stateItem)
     End Function
 #End Region

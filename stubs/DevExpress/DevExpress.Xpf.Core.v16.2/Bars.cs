@@ -69,7 +69,7 @@ namespace DevExpress.Xpf.Bars
     }
 
     /// <summary>A menu or toolbar command.</summary>
-    public class BarItem : FrameworkContentElement, IBarManagerControllerAction
+    public class BarItem : FrameworkContentElement, IBarManagerControllerAction, IBarItem
     {
         public System.Windows.Input.ICommand Command { get; set; }
         public object CommandParameter { get; set; }
@@ -149,7 +149,36 @@ namespace DevExpress.Xpf.Bars
 
     public class PopupMenu : System.Windows.Controls.Primitives.Popup
     {
-        public PopupMenu() { ItemLinks = new BarItemLinkCollection(); }
+        public PopupMenu()
+        {
+            ItemLinks = new BarItemLinkCollection();
+            Items = new ObservableCollection<IBarItem>();
+        }
+
         public BarItemLinkCollection ItemLinks { get; private set; }
+        public ObservableCollection<IBarItem> Items { get; private set; }
+    }
+}
+
+namespace DevExpress.Xpf.Bars
+{
+    public interface IBarItem
+    {
+    }
+
+    public class BarItemLinkSeparator : FrameworkContentElement, IBarManagerControllerAction, IBarItem
+    {
+    }
+
+    /// <summary>Removes the bar item named ItemName from a menu.</summary>
+    public class RemoveBarItemAction : CollectionAction
+    {
+        public RemoveBarItemAction() { Kind = CollectionActionKind.Remove; }
+        public string ItemName { get; set; }
+    }
+
+    /// <summary>Removes the bar item named ItemName and its links from a menu.</summary>
+    public class RemoveBarItemAndLinkAction : RemoveBarItemAction
+    {
     }
 }

@@ -294,3 +294,48 @@ namespace DevExpress.Xpf.NavBar
         public NavBarViewBase View { get; set; }
     }
 }
+
+namespace DevExpress.Xpf.Core
+{
+    public class WaitIndicatorContainer : ContentControl { }
+    public class FloatingWindowContainer
+    {
+        public object Caption { get; set; }
+    }
+
+    public class WindowContentHolder : Window
+    {
+        public FloatingWindowContainer Container { get; set; }
+    }
+}
+
+namespace DevExpress.Xpf.Core.ConditionalFormatting
+{
+    public enum ThresholdComparisonType { Greater, GreaterOrEqual }
+    public enum ConditionalFormattingValueType { Percent, Number }
+    public enum ConditionRule { None, Between, NotBetween, Equal, NotEqual, Greater, Less, GreaterOrEqual, LessOrEqual, Expression }
+
+    public class IconSetElement
+    {
+        public ImageSource Icon { get; set; }
+        public double Threshold { get; set; }
+        public ThresholdComparisonType ThresholdComparisonType { get; set; }
+    }
+
+    public class IconSetElementCollection : ObservableCollection<IconSetElement>
+    {
+    }
+
+    public class IconSetFormat
+    {
+        public IconSetFormat() { Elements = new IconSetElementCollection(); }
+        public IconSetElementCollection Elements { get; set; }
+        public DevExpress.Export.Xl.XlCondFmtIconSetType IconSetType { get; set; }
+        public ConditionalFormattingValueType ElementThresholdType { get; set; }
+    }
+}
+
+namespace DevExpress.Export.Xl
+{
+    public enum XlCondFmtIconSetType { TrafficLights3 }
+}

@@ -30,6 +30,10 @@ namespace DevExpress.Data.Filtering
 
     public abstract class CriteriaOperator
     {
+        public static CriteriaOperator operator &(CriteriaOperator left, CriteriaOperator right) { return GroupOperator.Combine(GroupOperatorType.And, left, right); }
+        public static CriteriaOperator operator |(CriteriaOperator left, CriteriaOperator right) { return GroupOperator.Combine(GroupOperatorType.Or, left, right); }
+        public static CriteriaOperator operator !(CriteriaOperator operand) { return new UnaryOperator(UnaryOperatorType.Not, operand); }
+
         public abstract T Accept<T>(ICriteriaVisitor<T> visitor);
 
         /// <summary>Joins the non-null operands with And; one operand is returned as is, none gives null.</summary>
@@ -174,6 +178,14 @@ namespace DevExpress.Data.Filtering
 
     public class GroupOperator : CriteriaOperator
     {
+        /// <summary>Joins the operands that are not null with the operator; one operand is returned as is.</summary>
+        public static CriteriaOperator Combine(GroupOperatorType operatorType, CriteriaOperator left, CriteriaOperator right)
+        {
+            if (ReferenceEquals(left, null)) return right;
+            if (ReferenceEquals(right, null)) return left;
+            return new GroupOperator(operatorType, left, right);
+        }
+
         private readonly CriteriaOperatorCollection _operands = new CriteriaOperatorCollection();
 
         public GroupOperator() { }

@@ -33,7 +33,7 @@ namespace DevExpress.Xpf.Docking
             set { SetValue(IsActiveProperty, value); }
         }
 
-        public LayoutGroup LogicalParent { get { return Parent; } }
+        public DependencyObject LogicalParent { get { return Parent; } }
         public bool AllowClose { get; set; }
         public object Caption { get; set; }
         public string CaptionFormat { get; set; }
@@ -112,7 +112,7 @@ namespace DevExpress.Xpf.Docking
         public BaseLayoutItem SelectedItem { get; set; }
         public IEnumerable<BaseLayoutItem> VisiblePages { get { return Items.Where(i => i.Visibility == Visibility.Visible); } }
         public event EventHandler LayoutChanged;
-        public event SelectedItemChangedEventHandler SelectedItemChanged;
+        public event RoutedEventHandler SelectedItemChanged;
 
         public static readonly DependencyProperty OrientationProperty =
             DependencyProperty.Register("Orientation", typeof(Orientation), typeof(LayoutGroup), new FrameworkPropertyMetadata(Orientation.Horizontal));
@@ -163,6 +163,10 @@ namespace DevExpress.Xpf.Docking
     public interface IDockController
     {
         bool Activate(BaseLayoutItem item);
+        bool Activate(BaseLayoutItem item, bool focus);
+        bool Close(BaseLayoutItem item);
+        bool RemovePanel(LayoutPanel panel);
+        LayoutPanel[] GetPanels(bool includeClosed);
     }
 
     public interface ILayoutController
@@ -183,6 +187,38 @@ namespace DevExpress.Xpf.Docking
         {
             ActiveItem = item;
             return true;
+        }
+
+        public bool Activate(BaseLayoutItem item, bool focus) { return Activate(item); }
+
+        public bool Close(BaseLayoutItem item)
+        {
+            item.Visibility = Visibility.Collapsed;
+            return true;
+        }
+
+        public bool RemovePanel(LayoutPanel panel)
+        {
+            return panel.Parent != null && panel.Parent.Remove(panel);
+        }
+
+        /// <summary>The panels below the manager's layout root (closed ones too when includeClosed).</summary>
+        public LayoutPanel[] GetPanels(bool includeClosed)
+        {
+            var result = new List<LayoutPanel>();
+            Collect(Container.LayoutRoot, includeClosed, result);
+            return result.ToArray();
+        }
+
+        private static void Collect(LayoutGroup group, bool includeClosed, List<LayoutPanel> result)
+        {
+            if (group == null) return;
+            foreach (BaseLayoutItem item in group.Items)
+            {
+                var panel = item as LayoutPanel;
+                if (panel != null && (includeClosed || panel.Visibility == Visibility.Visible)) result.Add(panel);
+                Collect(item as LayoutGroup, includeClosed, result);
+            }
         }
 
         public bool Group(BaseLayoutItem[] items) { return false; }
@@ -330,14 +366,6 @@ namespace DevExpress.Xpf.Docking.Base
     {
     }
 
-    public class SelectedItemChangedEventArgs : RoutedEventArgs
-    {
-        public BaseLayoutItem Item { get; set; }
-        public BaseLayoutItem PrevItem { get; set; }
-    }
-
-    public delegate void SelectedItemChangedEventHandler(object sender, SelectedItemChangedEventArgs e);
-
     public class ShowingMenuEventArgs : RoutedEventArgs
     {
         public BaseLayoutElementMenu Menu { get; set; }
@@ -384,6 +412,28 @@ namespace DevExpress.Xpf.Docking.Platform
     using DevExpress.Xpf.Layout.Core;
 
     public enum ContextAction { }
+    public enum DropType { }
+
+    public interface IDockLayoutElement : ILayoutElement
+    {
+        BaseLayoutItem Item { get; }
+    }
+
+    /// <summary>Where a dragged element would be dropped; nothing is dragged here, so there is no target.</summary>
+    public class DockLayoutElementDragInfo
+    {
+        public DockLayoutElementDragInfo(IView view, Point point, ILayoutElement element) { }
+        public BaseLayoutItem Target { get { return null; } }
+        public DropType DropType { get { return default(DropType); } }
+    }
+
+    public class LayoutViewRegularDragListener { }
+    public class LayoutViewFloatingDragListener { }
+    public class LayoutViewReorderingListener { }
+    public class LayoutViewNonClientDraggingListener { }
+    public class LayoutViewUIInteractionListener { }
+    public class LayoutViewSelectionListener { }
+    public class LayoutViewActionListener { }
 
     public class LayoutView : IView
     {
@@ -404,4 +454,33 @@ namespace DevExpress.Xpf.Docking.Platform
         protected bool ScrollNextCore(BaseLayoutItem item) { return false; }
         protected bool ScrollPrevCore(BaseLayoutItem item) { return false; }
     }
+}
+
+namespace DevExpress.Xpf.Docking
+{
+    public enum LayoutItemType { }
+
+    public class EmptySpaceItem : FixedItem { }
+    public class SeparatorItem : FixedItem { }
+
+    public static class FixedItemFactory
+    {
+        public static BaseLayoutItem CreateFixedItem(LayoutItemType type) { return new FixedItem(); }
+    }
+
+    public class HiddenItemContextMenu : Base.BaseLayoutElementMenu { }
+    public class ItemsSelectorMenu : Base.BaseLayoutElementMenu { }
+    public class LayoutControlItemCustomizationMenu : Base.BaseLayoutElementMenu { }
+}
+
+namespace DevExpress.Xpf.Docking.VisualElements
+{
+    public class DocumentPaneItem : ContentControl
+    {
+        public BaseLayoutItem LayoutItem { get; set; }
+    }
+
+    public class GroupPanel : Panel { }
+    public class TreeItem : ContentControl { }
+    public class CustomizationControl : Control { }
 }

@@ -18,6 +18,8 @@ namespace DevExpress.Xpf.Editors
 
     public class BaseEdit : Control, IBaseEdit
     {
+        protected EditStrategyBase EditStrategy { get; private set; }
+
         public static readonly DependencyProperty IsReadOnlyProperty =
             DependencyProperty.Register("IsReadOnly", typeof(bool), typeof(BaseEdit), new FrameworkPropertyMetadata(false));
         public bool IsReadOnly
@@ -240,5 +242,18 @@ namespace DevExpress.Xpf.Editors
             get { return (Stretch)GetValue(StretchProperty); }
             set { SetValue(StretchProperty, value); }
         }
+    }
+}
+
+namespace DevExpress.Xpf.Editors
+{
+    public class CheckEditBox : ContentControl
+    {
+        public bool? IsChecked { get; set; }
+    }
+
+    public class SearchControl : Control
+    {
+        public bool ShowCloseButton { get; set; }
     }
 }

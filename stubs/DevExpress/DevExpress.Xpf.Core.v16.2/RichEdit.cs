@@ -113,6 +113,7 @@ namespace DevExpress.XtraRichEdit.API.Native
         }
 
         public DocumentPosition Start { get; private set; }
+        public DocumentPosition End { get { return new DocumentPosition(Start.ToInt() + Length) { Document = Start.Document }; } }
         public int Length { get; private set; }
     }
 
@@ -212,6 +213,7 @@ namespace DevExpress.XtraRichEdit.Mouse
 {
     public class RichEditMouseHandlerService : DevExpress.Services.IMouseHandlerService
     {
+        public void OnMouseUp(System.Windows.Forms.MouseEventArgs e) { }
     }
 }
 
@@ -231,10 +233,21 @@ namespace DevExpress.Xpf.RichEdit
         public DevExpress.XtraRichEdit.DocumentCapability InlinePictures { get; set; }
     }
 
+    public class RichEditBehaviorOptions
+    {
+        public DevExpress.XtraRichEdit.DocumentCapability Zooming { get; set; }
+    }
+
     public class RichEditControlOptions
     {
-        public RichEditControlOptions() { DocumentCapabilities = new DocumentCapabilitiesOptions(); }
+        public RichEditControlOptions()
+        {
+            DocumentCapabilities = new DocumentCapabilitiesOptions();
+            Behavior = new RichEditBehaviorOptions();
+        }
+
         public DocumentCapabilitiesOptions DocumentCapabilities { get; private set; }
+        public RichEditBehaviorOptions Behavior { get; private set; }
     }
 
     public class RichEditView

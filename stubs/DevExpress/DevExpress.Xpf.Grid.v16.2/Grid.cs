@@ -63,8 +63,10 @@ namespace DevExpress.Xpf.Grid
         public AutoFilterCondition AutoFilterCondition { get; set; }
     }
 
-    public class GridColumn : ColumnBase
+    public class GridColumn : GridColumnBase
     {
+        public object HeaderCaption { get { return Header; } }
+
     }
 
     public class TreeListColumn : ColumnBase
@@ -100,6 +102,7 @@ namespace DevExpress.Xpf.Grid
     public class GridMenuInfo
     {
         public ColumnBase Column { get; set; }
+        public DevExpress.Xpf.Bars.PopupMenu Menu { get; set; }
     }
 
     public class SummaryItemBase : FrameworkContentElement
@@ -136,6 +139,8 @@ namespace DevExpress.Xpf.Grid
 
     public abstract class DataViewBase : Control
     {
+        public void HideEditor() { }
+
         public static readonly DependencyProperty SearchStringProperty =
             DependencyProperty.Register("SearchString", typeof(string), typeof(DataViewBase), new FrameworkPropertyMetadata(null));
         public static readonly DependencyProperty ShowTotalSummaryProperty =
@@ -194,6 +199,10 @@ namespace DevExpress.Xpf.Grid
 
     public class TableView : GridViewBase
     {
+        private readonly FormatConditionCollection _formatConditions = new FormatConditionCollection();
+        public FormatConditionCollection FormatConditions { get { return _formatConditions; } }
+        public void AddFormatCondition(FormatConditionBase condition) { _formatConditions.Add(condition); }
+
         public static readonly DependencyProperty ShowAutoFilterRowProperty =
             DependencyProperty.Register("ShowAutoFilterRow", typeof(bool), typeof(TableView), new FrameworkPropertyMetadata(false));
 
@@ -319,6 +328,9 @@ namespace DevExpress.Xpf.Grid
 
     public class GridControl : GridDataControlBase
     {
+        public void CopySelectedItemsToClipboard() { }
+        public void CopyRowsToClipboard(IEnumerable<int> rowHandles) { }
+
         public object DataController { get; set; }
         public int GroupCount { get; set; }
         public int VisibleRowCount { get { var l = ItemsSource as IList; return l != null ? l.Count : 0; } }

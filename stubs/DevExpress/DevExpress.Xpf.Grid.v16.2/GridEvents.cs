@@ -4,6 +4,7 @@
 using System;
 using System.Collections;
 using System.Collections.Generic;
+using System.Collections.ObjectModel;
 using System.ComponentModel;
 using System.Windows;
 using System.Windows.Controls;
@@ -49,8 +50,8 @@ namespace DevExpress.Xpf.Grid
 
     public class EditorEventArgs : RoutedEventArgs
     {
-        public IBaseEdit Editor { get; set; }
-        public ColumnBase Column { get; set; }
+        public BaseEdit Editor { get; set; }
+        public GridColumn Column { get; set; }
         public object Row { get; set; }
         public int RowHandle { get; set; }
     }
@@ -58,7 +59,7 @@ namespace DevExpress.Xpf.Grid
     public class ShowingEditorEventArgs : RoutedEventArgs
     {
         public bool Cancel { get; set; }
-        public ColumnBase Column { get; set; }
+        public GridColumn Column { get; set; }
         public object Row { get; set; }
         public int RowHandle { get; set; }
     }
@@ -67,8 +68,8 @@ namespace DevExpress.Xpf.Grid
     {
         public int RowHandle { get; set; }
 
-        public IBaseEdit Editor { get; set; }
-        public ColumnBase Column { get; set; }
+        public BaseEdit Editor { get; set; }
+        public TreeListColumn Column { get; set; }
         public TreeListNode Node { get; set; }
     }
 
@@ -77,7 +78,7 @@ namespace DevExpress.Xpf.Grid
         public int RowHandle { get; set; }
 
         public bool Cancel { get; set; }
-        public ColumnBase Column { get; set; }
+        public TreeListColumn Column { get; set; }
         public TreeListNode Node { get; set; }
     }
 
@@ -217,5 +218,99 @@ namespace DevExpress.Xpf.Grid.DragDrop
     {
         public object SourceManager { get; set; }
 
+    }
+}
+
+namespace DevExpress.Xpf.Grid
+{
+    public class GridCellData : EditGridCellData { }
+    public class GridTotalSummaryData : DependencyObject
+    {
+        public ColumnBase Column { get; set; }
+        public SummaryItemBase Item { get; set; }
+    }
+
+    public class GridSummaryDisplayData : DependencyObject
+    {
+        public SummaryItemBase Item { get; set; }
+    }
+
+    public class DragDropViewInfo
+    {
+        public DataViewBase View { get; set; }
+        public IList DraggingRows { get; set; }
+    }
+    public class DataControlPopupMenu : PopupMenu { }
+    public class GridColumnBase : ColumnBase
+    {
+        public Type FieldType { get; set; }
+    }
+
+    public abstract class FormatConditionBase : DependencyObject
+    {
+        public string FieldName { get; set; }
+        public bool Fixed { get; set; }
+        public string PredefinedFormatName { get; set; }
+    }
+
+    public class FormatConditionCollection : ObservableCollection<FormatConditionBase>
+    {
+    }
+
+    public class FormatCondition : FormatConditionBase
+    {
+        public string Expression { get; set; }
+        public bool ApplyToRow { get; set; }
+        public DevExpress.Xpf.Core.ConditionalFormatting.ConditionRule ValueRule { get; set; }
+        public object Value1 { get; set; }
+        public object Value2 { get; set; }
+        public DevExpress.Xpf.Core.ConditionalFormatting.Format Format { get; set; }
+    }
+
+    public class IconSetFormatCondition : FormatConditionBase
+    {
+        public DevExpress.Xpf.Core.ConditionalFormatting.IconSetFormat Format { get; set; }
+    }
+}
+
+namespace DevExpress.Xpf.Grid.Native
+{
+    public class GridControlColumnProviderBase
+    {
+        public GridControlColumnProviderBase() { Columns = new List<GridColumnBase>(); }
+        public IList<GridColumnBase> Columns { get; private set; }
+    }
+}
+
+namespace DevExpress.Xpf.Grid.LookUp
+{
+    public class LookUpEditStyleSettings { }
+    public class MultiSelectLookUpEditStyleSettings : LookUpEditStyleSettings { }
+}
+
+namespace DevExpress.Xpf.Grid.LookUp
+{
+    public class LookUpEdit : DevExpress.Xpf.Editors.LookUpEditBase
+    {
+        public System.Windows.Controls.ControlTemplate PopupContentTemplate { get; set; }
+    }
+}
+
+namespace DevExpress.Xpf.Grid.DragDrop
+{
+    public delegate void TreeListStartDragEventHandler(object sender, TreeListStartDragEventArgs e);
+    public delegate void TreeListDragOverEventHandler(object sender, TreeListDragOverEventArgs e);
+    public delegate void TreeListDropEventHandler(object sender, TreeListDropEventArgs e);
+    public delegate void TreeListDroppedEventHandler(object sender, TreeListDroppedEventArgs e);
+    public delegate void DragLeaveEventHandler(object sender, DragLeaveEventArgs e);
+
+    /// <summary>The drag-and-drop behavior of a tree list; no drag operation starts here.</summary>
+    public class TreeListDragDropManager : DevExpress.Mvvm.UI.Interactivity.Behavior<DevExpress.Xpf.Grid.TreeListControl>
+    {
+        public event TreeListStartDragEventHandler StartDrag;
+        public event TreeListDragOverEventHandler DragOver;
+        public event DragLeaveEventHandler DragLeave;
+        public event TreeListDropEventHandler Drop;
+        public event TreeListDroppedEventHandler Dropped;
     }
 }

@@ -545,7 +545,7 @@ Partial Friend Class ListPartView
         AddHandler _configurator.BeforeUpdatePart, AddressOf OnTrafficLightConfiguratorBeforeUpdatePart
     End Sub
 
-    Private Sub OnTrafficLightConfiguratorBeforeUpdatePart(sender As Object, e As Dialogs.TrafficLightConfiguration.BeforeUpdatePartEventArgs)
+    Private Sub OnTrafficLightConfiguratorBeforeUpdatePart(sender As Object, e As [Shared].Dialogs.TrafficLightConfiguration.BeforeUpdatePartEventArgs)
         Dim _configurator = TryCast(sender, Dialogs.TrafficLightConfiguration.TrafficLightConfigurator)
         If _configurator Is Nothing Then
             Return
