@@ -130,8 +130,8 @@ Public Class SerienNummer
     Public Shared Function SeriennummernZuordnungspflicht(mandant As Mandant, belegHandleFA As Integer) As Boolean
 
         ' hat der FA-Kopf einen Artikel mit der entsprechen Nachweispflicht?
-        Dim sqlString As String = "SELECT BelId FROM ELBELORPpsFaBelege AS FA WITH(Readuncommitted) " & _
-                             "INNER JOIN ELBELORArtikel AS Art WITH(Readuncommitted) ON FA.Mandant = Art.Mandant AND Fa.Artikelnummer = Art.Artikelnummer " & _
+        Dim sqlString As String = "SELECT BelId FROM KHKPpsFaBelege AS FA WITH(Readuncommitted) " & _
+                             "INNER JOIN KHKArtikel AS Art WITH(Readuncommitted) ON FA.Mandant = Art.Mandant AND Fa.Artikelnummer = Art.Artikelnummer " & _
                              "WHERE Art.Nachweispflicht = 3 AND FA.BelId = " & belegHandleFA & " AND FA.Mandant = " & mandant.Id
 
         Using rdr As IGenericReader = mandant.MainDevice.GenericConnection.ExecuteReader(sqlString)
@@ -144,7 +144,7 @@ Public Class SerienNummer
         ' es gibt zumindest den FA-Kopf mit der entsprechender Nachweisart,
         ' nun die aktiven Materialpositionen mit dieser Nachweispflicht suchen
         sqlString = "SELECT BelPosId FROM ELBELORPpsFaBelegePositionen AS Pos WITH(Readuncommitted) " & _
-                    "INNER JOIN ELBELORArtikel AS Art WITH(Readuncommitted) ON Pos.Mandant = Art.Mandant AND Pos.Ressourcenummer = Art.Artikelnummer " & _
+                    "INNER JOIN KHKArtikel AS Art WITH(Readuncommitted) ON Pos.Mandant = Art.Mandant AND Pos.Ressourcenummer = Art.Artikelnummer " & _
                     "WHERE Art.Nachweispflicht = 3 AND Pos.BelId = " & belegHandleFA & " AND Pos.Ressourcetyp = " & SqlStrings.ToSqlString("MA") & _
                     " AND Pos.Aktiv = -1 AND Pos.Mandant = " & mandant.Id
 
@@ -182,11 +182,11 @@ Public Class SerienNummer
             " ARTEN.IstIFAuftrag, " & _
             " LB.Artikelnummer, LB.AuspraegungID, " & _
             " LBSN.Seriennummer "
-        strSqlSelect = strSqlSelect & " FROM ELBELORLagerplatzbuchungen AS LB WITH(ReadUncommitted)" & _
+        strSqlSelect = strSqlSelect & " FROM KHKLagerplatzbuchungen AS LB WITH(ReadUncommitted)" & _
             " INNER JOIN ELBELORLagerplatzbuchungenSerienNr AS LBSN WITH(ReadUncommitted) " & _
             "   ON LB.BuchungsID = LBSN.BuchungsID " & _
             "   AND LB.Mandant = LBSN.Mandant " & _
-            " INNER JOIN ELBELORLagerbewegungsarten AS ARTEN WITH(ReadUncommitted) " & _
+            " INNER JOIN KHKLagerbewegungsarten AS ARTEN WITH(ReadUncommitted) " & _
             "   ON LB.Bewegungsart = ARTEN.Bewegungsart " & _
             " WHERE LB.Artikelnummer=" & SqlStrings.ToSqlString(artikelnummer) & " AND LB.Mandant= " & mandant.Id & " AND LBSN.Seriennummer IN (" & seriennummernList.ToString() & ")"
         strSqlSelect = strSqlSelect & " ORDER BY LBSN.Seriennummer"

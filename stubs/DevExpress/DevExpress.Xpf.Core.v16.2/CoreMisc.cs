@@ -271,6 +271,8 @@ namespace DevExpress.Xpf.NavBar
 
     public class NavBarGroup : HeaderedContentControl
     {
+        public bool IsExpanded { get; set; }
+
         public DisplaySource DisplaySource { get; set; }
     }
 

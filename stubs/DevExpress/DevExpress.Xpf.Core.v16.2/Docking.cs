@@ -251,6 +251,33 @@ namespace DevExpress.Xpf.Docking
 
     public class DockLayoutManager : Control
     {
+        public bool AllowCustomization
+        {
+            get { return (bool)GetValue(AllowCustomizationProperty); }
+            set { SetValue(AllowCustomizationProperty, value); }
+        }
+
+        /// <summary>Every layout item below the layout root.</summary>
+        public List<BaseLayoutItem> GetItems()
+        {
+            var result = new List<BaseLayoutItem>();
+            var pending = new Stack<LayoutGroup>();
+            if (LayoutRoot != null) pending.Push(LayoutRoot);
+            while (pending.Count > 0)
+            {
+                foreach (BaseLayoutItem item in pending.Pop().Items)
+                {
+                    result.Add(item);
+                    var group = item as LayoutGroup;
+                    if (group != null) pending.Push(group);
+                }
+            }
+            return result;
+        }
+
+        public void BeginCustomization() { }
+        public void EndCustomization() { }
+
         public static readonly DependencyProperty FloatingModeProperty =
             DependencyProperty.Register("FloatingMode", typeof(object), typeof(DockLayoutManager), new FrameworkPropertyMetadata(null));
         public static readonly DependencyProperty DockingStyleProperty =

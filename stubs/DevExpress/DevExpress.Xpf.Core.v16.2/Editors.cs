@@ -72,6 +72,8 @@ namespace DevExpress.Xpf.Editors
 
     public class TextEditBase : BaseEdit
     {
+        public TextBox EditBox { get; protected set; }
+
         public int CaretIndex { get; set; }
         public string SelectedText { get; set; }
         public int SelectionStart { get; set; }
@@ -132,6 +134,8 @@ namespace DevExpress.Xpf.Editors
 
     public class PopupBaseEdit : ButtonEdit
     {
+        public void ClosePopup() { IsPopupOpen = false; }
+
         public bool IsPopupOpen { get; set; }
         public double PopupWidth { get; set; }
         public void ShowPopup() { IsPopupOpen = true; }
@@ -146,6 +150,8 @@ namespace DevExpress.Xpf.Editors
 
     public class LookUpEditBase : PopupBaseEdit
     {
+        public object ItemsProvider { get; protected set; }
+
         public static readonly DependencyProperty ItemsSourceProperty =
             DependencyProperty.Register("ItemsSource", typeof(object), typeof(LookUpEditBase), new FrameworkPropertyMetadata(null));
         public object ItemsSource

@@ -272,6 +272,8 @@ namespace DevExpress.Xpf.RichEdit
     /// <summary>The rich text editor; its document holds no text here and nothing is rendered.</summary>
     public class RichEditControl : Control
     {
+        public bool ReadOnly { get; set; }
+
         private readonly Dictionary<Type, object> _services = new Dictionary<Type, object>();
 
         public RichEditControl()

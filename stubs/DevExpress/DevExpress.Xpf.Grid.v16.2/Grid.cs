@@ -98,6 +98,19 @@ namespace DevExpress.Xpf.Grid
 
     public enum DropTargetType { None, InsertRowsBefore, InsertRowsAfter, InsertRowsIntoNode, InsertRowsIntoGroup }
 
+    public enum ClipboardCopyMode { Default, None, ExcludeHeader, IncludeHeader }
+
+    /// <summary>What lies under a point of a view.</summary>
+    public class GridViewHitInfoBase
+    {
+        public int RowHandle { get; set; }
+        public bool InRow { get; set; }
+        public bool InRowCell { get; set; }
+    }
+
+    public class TableViewHitInfo : GridViewHitInfoBase { }
+    public class TreeListViewHitInfo : GridViewHitInfoBase { }
+
     /// <summary>The grid menu's context (the column a column menu is shown for).</summary>
     public class GridMenuInfo
     {
@@ -139,6 +152,22 @@ namespace DevExpress.Xpf.Grid
 
     public abstract class DataViewBase : Control
     {
+        public bool AllowLeaveFocusOnTab { get; set; }
+        public bool IsEditing { get; protected set; }
+        public ScrollBarVisibility VerticalScrollbarVisibility { get; set; }
+        public ScrollBarVisibility HorizontalScrollbarVisibility { get; set; }
+        public DevExpress.Xpf.Core.IColumnChooserFactory ColumnChooserFactory { get; set; }
+
+        public string SearchString
+        {
+            get { return (string)GetValue(SearchStringProperty); }
+            set { SetValue(SearchStringProperty, value); }
+        }
+
+        public void ScrollIntoView(int rowHandle) { }
+        public void MovePrevCell() { }
+        public bool CommitEditing() { return true; }
+
         public void HideEditor() { }
 
         public static readonly DependencyProperty SearchStringProperty =
@@ -199,6 +228,11 @@ namespace DevExpress.Xpf.Grid
 
     public class TableView : GridViewBase
     {
+        public bool ShowCheckBoxSelectorColumn { get; set; }
+        public bool RetainSelectionOnClickOutsideCheckBoxSelector { get; set; }
+        public void MoveFocusedRow(int visibleIndex) { }
+        public TableViewHitInfo CalcHitInfo(DependencyObject d) { return new TableViewHitInfo { RowHandle = DataControlBase.InvalidRowHandle }; }
+
         private readonly FormatConditionCollection _formatConditions = new FormatConditionCollection();
         public FormatConditionCollection FormatConditions { get { return _formatConditions; } }
         public void AddFormatCondition(FormatConditionBase condition) { _formatConditions.Add(condition); }
@@ -206,7 +240,6 @@ namespace DevExpress.Xpf.Grid
         public static readonly DependencyProperty ShowAutoFilterRowProperty =
             DependencyProperty.Register("ShowAutoFilterRow", typeof(bool), typeof(TableView), new FrameworkPropertyMetadata(false));
 
-        public bool AllowLeaveFocusOnTab { get; set; }
         public GridControl Grid { get { return DataControl as GridControl; } }
         public IList<GridColumn> VisibleColumns { get { return Grid != null ? Grid.Columns.Where(c => c.Visible).ToList() : new List<GridColumn>(); } }
 
@@ -219,6 +252,23 @@ namespace DevExpress.Xpf.Grid
 
     public class TreeListView : GridDataViewBase
     {
+        public bool ShowNodeImages { get; set; }
+        public TreeListNodeImageSelector NodeImageSelector { get; set; }
+        public TreeListViewHitInfo CalcHitInfo(Point point) { return new TreeListViewHitInfo { RowHandle = DataControlBase.InvalidRowHandle }; }
+
+        /// <summary>The node (at any depth) whose Content is content, or null.</summary>
+        public TreeListNode GetNodeByContent(object content)
+        {
+            var pending = new Stack<TreeListNode>(Nodes);
+            while (pending.Count > 0)
+            {
+                TreeListNode node = pending.Pop();
+                if (Equals(node.Content, content)) return node;
+                foreach (TreeListNode child in node.Nodes) pending.Push(child);
+            }
+            return null;
+        }
+
         public static readonly DependencyProperty ShowAutoFilterRowProperty =
             DependencyProperty.Register("ShowAutoFilterRow", typeof(bool), typeof(TreeListView), new FrameworkPropertyMetadata(false));
 
@@ -247,6 +297,10 @@ namespace DevExpress.Xpf.Grid
 
     public abstract class DataControlBase : Control
     {
+        public int VisibleRowCount { get { var l = ItemsSource as IList; return l != null ? l.Count : 0; } }
+        public int GetRowVisibleIndexByHandle(int rowHandle) { return rowHandle; }
+        public string GetCellDisplayText(int rowHandle, ColumnBase column) { return null; }
+
         public const int AutoFilterRowHandle = -2147483646;
 
         public static readonly DependencyProperty FilterStringProperty =
@@ -328,12 +382,13 @@ namespace DevExpress.Xpf.Grid
 
     public class GridControl : GridDataControlBase
     {
+        public ClipboardCopyMode ClipboardCopyMode { get; set; }
+
         public void CopySelectedItemsToClipboard() { }
         public void CopyRowsToClipboard(IEnumerable<int> rowHandles) { }
 
         public object DataController { get; set; }
         public int GroupCount { get; set; }
-        public int VisibleRowCount { get { var l = ItemsSource as IList; return l != null ? l.Count : 0; } }
         public void ClearGrouping() { }
         public object GetCellValue(int rowHandle, string fieldName) { return null; }
         public int GetListIndexByRowHandle(int rowHandle) { return rowHandle; }

@@ -117,6 +117,7 @@ namespace DevExpress.Xpf.Grid
 
     public class GridControlBand : FrameworkContentElement
     {
+        public FixedStyle Fixed { get; set; }
     }
 
     public class RowData : DependencyObject
@@ -148,6 +149,7 @@ namespace DevExpress.Xpf.Grid
 
     public class CellEditor : ContentControl
     {
+        public EditGridCellData CellData { get; set; }
         public ColumnBase Column { get; set; }
 
     }
