@@ -608,6 +608,14 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// StringList.
 			/// </summary>
 			StringList = 900,
+
+			// Names of another version (024, 026).
+			None = Undefined,
+			Text = 17,
+			Oid = 18,
+			GridLabel = 19,
+			Enumeration = 20,
+			MoneyCH = 24,
 		}
 		/// <summary>
 		/// Simple data type of a <see cref="DataRecord">data record field</see>.
@@ -1975,6 +1983,18 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// Columns which are used to filter only
 			/// </summary>
 			OnlyForFiltering = 4,
+
+			// Names of another version (024, 026): the areas of the pivot grid and the field kinds
+			// of the pivot chart.
+			RowArea = RowCaption,
+			ColArea = ColumnCaption,
+			DataArea = PivotValue,
+			FilterArea = OnlyForFiltering,
+			Calculated = 5,
+			Classification = 6,
+			Dimension = 7,
+			Measure = 8,
+			XAxis = 9,
 
 		}
 

@@ -4,6 +4,8 @@ Imports System.ServiceProcess
 Imports System.Threading
 Imports RemotingInterface
 
+' One collection: the installer test rewrites PriveTor.exe.config, which the service fixtures copy.
+<Collection("PriveTor")>
 Public Class RemotingTests
     Implements IClassFixture(Of ServiceHost)
 
@@ -52,6 +54,7 @@ Public Class RemotingTests
     End Sub
 End Class
 
+<Collection("PriveTor")>
 Public Class FolderWatchTests
     Implements IClassFixture(Of ServiceHost)
 
@@ -79,6 +82,7 @@ Public Class FolderWatchTests
     End Sub
 End Class
 
+<Collection("PriveTor")>
 Public Class ProjectInstallerTests
 
     <Fact>

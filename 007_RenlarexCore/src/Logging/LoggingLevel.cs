@@ -12,6 +12,8 @@ namespace Renlarex.Core.Logging
         Warning     = 3,
         Information = 4,
         Verbose     = 5,
-        LogAlways   = 255
+        LogAlways   = 255,
+        Normal      = Information,
+        Debug       = Verbose
     }
 }

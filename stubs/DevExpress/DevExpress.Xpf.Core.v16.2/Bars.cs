@@ -1,7 +1,8 @@
-// Stand-in for DevExpress.Xpf.Bars (DevExpress WPF 16.2, bars and popup menus): bar items, the
-// item-link collections of a sub-item, the controller actions that customize menus and
-// toolbars, and the BarManager that hosts them. No menu is shown here: the items and actions are
-// kept in their collections for the code that reads them.
+// Stand-in for DevExpress.Xpf.Bars (DevExpress WPF 16.2, bars and popup menus): bar items and
+// separators, the item-link collections of a sub-item, popup menus, the controller actions that
+// customize menus and toolbars (insert, remove, replace, remove bar item), and the BarManager that
+// hosts them. No menu is shown here: the items and actions are kept in their collections for the code
+// that reads them.
 using System;
 using System.Collections.ObjectModel;
 using System.Windows;

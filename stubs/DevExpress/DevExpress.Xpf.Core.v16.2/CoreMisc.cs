@@ -1,9 +1,10 @@
-// Stand-in for DevExpress.Xpf.Core (themes, DXBorder, routed cancel arguments, wait indicator
-// types), DevExpress.Xpf.Core.Serialization (the layout serializer's attached events and handler
-// registration), DevExpress.Xpf.Core.Native.LayoutHelper (visual tree search), DevExpress.Mvvm
-// (DelegateCommand and the interactivity behaviors) and DevExpress.Xpf.NavBar (DevExpress WPF
-// 16.2). Themes are registered by name only; no layout is ever saved or restored here, so the
-// serializer's events are never raised.
+// Stand-in for DevExpress.Xpf.Core (themes, column chooser contracts, DXBorder, routed cancel
+// arguments, wait indicator container, floating window holder), DevExpress.Xpf.Core.ConditionalFormatting
+// (formats and icon sets), DevExpress.Export.Xl (icon set type), DevExpress.Xpf.Core.Serialization (the
+// layout serializer's attached events and handler registration), DevExpress.Xpf.Core.Native.LayoutHelper
+// and DevExpress.Mvvm.UI.LayoutTreeHelper (visual tree search), DevExpress.Mvvm (DelegateCommand and the
+// interactivity behaviors) and DevExpress.Xpf.NavBar (DevExpress WPF 16.2). Themes are registered by name
+// only; no layout is ever saved or restored here, so the serializer's events are never raised.
 using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
@@ -186,7 +187,6 @@ namespace DevExpress.Mvvm
 
         public bool CanExecute(object parameter) { return _canExecute == null || _canExecute(); }
         public void Execute(object parameter) { _execute(); }
-        public void RaiseCanExecuteChanged() { CanExecuteChanged?.Invoke(this, EventArgs.Empty); }
     }
 }
 
@@ -241,7 +241,7 @@ namespace DevExpress.Mvvm.UI.Interactivity
 
     public static class Interaction
     {
-        private static readonly DependencyProperty BehaviorsProperty =
+        public static readonly DependencyProperty BehaviorsProperty =
             DependencyProperty.RegisterAttached("BehaviorsInternal", typeof(BehaviorCollection), typeof(Interaction), new PropertyMetadata(null));
 
         public static BehaviorCollection GetBehaviors(DependencyObject d)
@@ -314,8 +314,8 @@ namespace DevExpress.Xpf.Core
 namespace DevExpress.Xpf.Core.ConditionalFormatting
 {
     public enum ThresholdComparisonType { Greater, GreaterOrEqual }
-    public enum ConditionalFormattingValueType { Percent, Number }
-    public enum ConditionRule { None, Between, NotBetween, Equal, NotEqual, Greater, Less, GreaterOrEqual, LessOrEqual, Expression }
+    public enum ConditionalFormattingValueType { Number }
+    public enum ConditionRule { GreaterOrEqual }
 
     public class IconSetElement
     {
@@ -340,4 +340,36 @@ namespace DevExpress.Xpf.Core.ConditionalFormatting
 namespace DevExpress.Export.Xl
 {
     public enum XlCondFmtIconSetType { TrafficLights3 }
+}
+
+namespace DevExpress.Mvvm.UI
+{
+    using System.Collections.Generic;
+
+    public static class LayoutTreeHelper
+    {
+        /// <summary>The visual ancestors of element, nearest first.</summary>
+        public static IEnumerable<DependencyObject> GetVisualParents(DependencyObject element)
+        {
+            DependencyObject parent = element == null ? null : VisualTreeHelper.GetParent(element);
+            while (parent != null)
+            {
+                yield return parent;
+                parent = VisualTreeHelper.GetParent(parent);
+            }
+        }
+
+        /// <summary>The visual descendants of element, depth first.</summary>
+        public static IEnumerable<DependencyObject> GetVisualChildren(DependencyObject element)
+        {
+            int count = VisualTreeHelper.GetChildrenCount(element);
+            for (int i = 0; i < count; i++)
+            {
+                DependencyObject child = VisualTreeHelper.GetChild(element, i);
+                yield return child;
+                foreach (DependencyObject descendant in GetVisualChildren(child))
+                    yield return descendant;
+            }
+        }
+    }
 }

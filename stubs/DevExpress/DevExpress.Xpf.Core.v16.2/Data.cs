@@ -12,9 +12,7 @@ using DevExpress.Data.Filtering;
 namespace DevExpress.Utils
 {
     public enum DefaultBoolean
-    {
-        True, False, Default
-    }
+    { True, False }
 }
 
 namespace DevExpress.Data
@@ -25,9 +23,7 @@ namespace DevExpress.Data
     }
 
     public enum ColumnSortOrder
-    {
-        None, Ascending, Descending
-    }
+    { None, Ascending }
 
     public class ServerModeOrderDescriptor
     {
@@ -55,10 +51,6 @@ namespace DevExpress.Data
 
     public class ListSourceGroupInfo
     {
-        public object GroupValue { get; set; }
-        public int Level { get; set; }
-        public int ChildDataRowCount { get; set; }
-        public List<object> Summary { get; set; }
     }
 
     public class ServerModeExceptionThrownEventArgs : EventArgs
@@ -96,14 +88,10 @@ namespace DevExpress.Data
         public bool IsTotalSummary { get; set; }
 
         public object Item { get; set; }
-        public object FieldValue { get; set; }
         public object TotalValue { get; set; }
-        public bool TotalValueReady { get; set; }
         public CustomSummaryProcess SummaryProcess { get; set; }
     }
 
     public enum CustomSummaryProcess
-    {
-        Start, Calculate, Finalize
-    }
+    { Start, Calculate, Finalize }
 }

@@ -56,9 +56,7 @@ namespace DevExpress.Data.Filtering
     }
 
     public enum UnaryOperatorType
-    {
-        BitwiseNot, Plus, Minus, Not, IsNull
-    }
+    { Not, IsNull }
 
     public enum GroupOperatorType
     {
@@ -66,17 +64,15 @@ namespace DevExpress.Data.Filtering
     }
 
     public enum Aggregate
-    {
-        Exists, Count, Max, Min, Avg, Sum, Single
-    }
+    { Count, Max, Min, Avg, Sum, Single }
 
     public enum FunctionOperatorType
     {
-        None, Custom, IsNullOrEmpty, StartsWith, EndsWith, Contains,
+        Custom, IsNullOrEmpty, StartsWith, EndsWith, Contains,
         LocalDateTimeThisYear, LocalDateTimeThisMonth, LocalDateTimeLastWeek, LocalDateTimeThisWeek, LocalDateTimeYesterday,
-        LocalDateTimeToday, LocalDateTimeNow, LocalDateTimeTomorrow, LocalDateTimeDayAfterTomorrow, LocalDateTimeNextWeek,
+        LocalDateTimeToday, LocalDateTimeTomorrow, LocalDateTimeDayAfterTomorrow, LocalDateTimeNextWeek,
         LocalDateTimeTwoWeeksAway, LocalDateTimeNextMonth, LocalDateTimeNextYear, LocalDateTimeTwoMonthsAway,
-        LocalDateTimeTwoYearsAway, LocalDateTimeLastMonth, LocalDateTimeLastYear, LocalDateTimeYearBeforeToday,
+        LocalDateTimeTwoYearsAway, LocalDateTimeLastMonth, LocalDateTimeLastYear,
         IsOutlookIntervalBeyondThisYear, IsOutlookIntervalLaterThisYear, IsOutlookIntervalLaterThisMonth,
         IsOutlookIntervalNextWeek, IsOutlookIntervalLaterThisWeek, IsOutlookIntervalTomorrow, IsOutlookIntervalToday,
         IsOutlookIntervalYesterday, IsOutlookIntervalEarlierThisWeek, IsOutlookIntervalLastWeek,
@@ -92,12 +88,6 @@ namespace DevExpress.Data.Filtering
         public override T Accept<T>(ICriteriaVisitor<T> visitor) { return visitor.Visit(this); }
     }
 
-    public class ConstantValue : OperandValue
-    {
-        public ConstantValue() { }
-        public ConstantValue(object value) : base(value) { }
-    }
-
     public class OperandProperty : CriteriaOperator
     {
         public OperandProperty() { }
@@ -108,17 +98,11 @@ namespace DevExpress.Data.Filtering
 
     public class AggregateOperand : CriteriaOperator
     {
-        public OperandProperty CollectionProperty { get; set; }
-        public CriteriaOperator AggregatedExpression { get; set; }
-        public Aggregate AggregateType { get; set; }
-        public CriteriaOperator Condition { get; set; }
         public override T Accept<T>(ICriteriaVisitor<T> visitor) { return ((IClientCriteriaVisitor<T>)visitor).Visit(this); }
     }
 
     public class JoinOperand : CriteriaOperator
     {
-        public string JoinTypeName { get; set; }
-        public CriteriaOperator Condition { get; set; }
         public override T Accept<T>(ICriteriaVisitor<T> visitor) { return ((IClientCriteriaVisitor<T>)visitor).Visit(this); }
     }
 
@@ -133,6 +117,7 @@ namespace DevExpress.Data.Filtering
             OperatorType = type;
         }
 
+        /// <summary>propertyName compared with value.</summary>
         public BinaryOperator(string propertyName, object value, BinaryOperatorType type)
             : this(new OperandProperty(propertyName), new OperandValue(value), type)
         {
@@ -223,6 +208,12 @@ namespace DevExpress.Data.Filtering
         {
         }
 
+        /// <summary>propertyName In (values), each value an OperandValue.</summary>
+        public InOperator(string propertyName, System.Collections.IEnumerable values)
+            : this(new OperandProperty(propertyName), values.Cast<object>().Select(v => (CriteriaOperator)new OperandValue(v)))
+        {
+        }
+
         public CriteriaOperator LeftOperand { get; set; }
         public CriteriaOperatorCollection Operands { get { return _operands; } }
         public override T Accept<T>(ICriteriaVisitor<T> visitor) { return visitor.Visit(this); }
@@ -257,24 +248,21 @@ namespace DevExpress.Data.Filtering.Helpers
 
     public enum ClauseType
     {
-        Equals, DoesNotEqual, Greater, GreaterOrEqual, Less, LessOrEqual, Between, NotBetween, Contains,
-        DoesNotContain, BeginsWith, EndsWith, Like, NotLike, IsNull, IsNotNull, AnyOf, NoneOf
+        Like, NotLike
     }
 
     public static class EvalHelpers
     {
-        /// <summary>The local date (or, for LocalDateTimeNow, the moment) that a LocalDateTime* function stands for.</summary>
+        /// <summary>The local date that a LocalDateTime* function stands for.</summary>
         public static DateTime EvaluateLocalDateTime(FunctionOperatorType type)
         {
-            DateTime now = DateTime.Now;
-            DateTime today = now.Date;
+            DateTime today = DateTime.Today;
             DayOfWeek first = CultureInfo.CurrentCulture.DateTimeFormat.FirstDayOfWeek;
             DateTime thisWeek = today.AddDays(-(((int)today.DayOfWeek - (int)first + 7) % 7));
             DateTime thisMonth = new DateTime(today.Year, today.Month, 1);
             DateTime thisYear = new DateTime(today.Year, 1, 1);
             switch (type)
             {
-                case FunctionOperatorType.LocalDateTimeNow: return now;
                 case FunctionOperatorType.LocalDateTimeToday: return today;
                 case FunctionOperatorType.LocalDateTimeYesterday: return today.AddDays(-1);
                 case FunctionOperatorType.LocalDateTimeTomorrow: return today.AddDays(1);
@@ -291,7 +279,6 @@ namespace DevExpress.Data.Filtering.Helpers
                 case FunctionOperatorType.LocalDateTimeLastYear: return thisYear.AddYears(-1);
                 case FunctionOperatorType.LocalDateTimeNextYear: return thisYear.AddYears(1);
                 case FunctionOperatorType.LocalDateTimeTwoYearsAway: return thisYear.AddYears(2);
-                case FunctionOperatorType.LocalDateTimeYearBeforeToday: return today.AddYears(-1);
                 default: throw new ArgumentException("Not a LocalDateTime function: " + type, "type");
             }
         }

@@ -1,9 +1,10 @@
 // Stand-in for DevExpress.Xpf.Docking, DevExpress.Xpf.Docking.Base, .Platform, .VisualElements and
 // DevExpress.Xpf.Layout.Core (DevExpress WPF 16.2 dock layout manager): the manager with its layout
-// root, the layout items and groups with their dependency properties, the layout controller and
-// layout view (with their overridable factory methods and UI service listeners), and the event
-// arguments of the manager's events. Items are kept in their groups; no docking, dragging or
-// drawing happens here.
+// root, hidden items and closed panels, the layout items and groups with their dependency properties,
+// fixed items, context menus, the layout and dock controllers (activate, hide, close, find panels), the
+// layout view with its overridable factory methods and UI service listeners, naming helpers and the
+// event arguments of the manager's events. Items are kept in their groups; no docking, dragging or
+// drawing happens here, and the manager raises none of its events.
 using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
@@ -23,7 +24,7 @@ namespace DevExpress.Xpf.Layout.Core
 
 namespace DevExpress.Xpf.Docking
 {
-    public enum GroupBorderStyle { NoBorder, Group, GroupBox, Tabbed }
+    public enum GroupBorderStyle { NoBorder, GroupBox }
 
     public class BaseLayoutItem : HeaderedContentControl
     {
@@ -103,6 +104,9 @@ namespace DevExpress.Xpf.Docking
     [ContentProperty("Items")]
     public class LayoutGroup : BaseLayoutItem
     {
+        public static readonly DependencyProperty ItemHeaderTemplateProperty =
+            DependencyProperty.Register("ItemHeaderTemplate", typeof(DataTemplate), typeof(LayoutGroup), new FrameworkPropertyMetadata(null));
+
         public BaseLayoutItem this[int index] { get { return Items[index]; } }
         public void Add(BaseLayoutItem item) { Items.Add(item); }
         public bool Remove(BaseLayoutItem item) { return Items.Remove(item); }
@@ -139,7 +143,13 @@ namespace DevExpress.Xpf.Docking
         }
     }
 
-    public class DocumentGroup : LayoutGroup { }
+    public class DocumentGroup : LayoutGroup
+    {
+        public static readonly DependencyProperty TabsHorizontalAlignmentProperty =
+            DependencyProperty.Register("TabsHorizontalAlignment", typeof(HorizontalAlignment), typeof(DocumentGroup), new FrameworkPropertyMetadata(HorizontalAlignment.Stretch));
+        public static readonly DependencyProperty ShowTabForSinglePageProperty =
+            DependencyProperty.Register("ShowTabForSinglePage", typeof(bool), typeof(DocumentGroup), new FrameworkPropertyMetadata(true));
+    }
     public class ContentItem : BaseLayoutItem { }
     public class LayoutPanel : ContentItem {
         public string BindableName { get; set; }
@@ -151,14 +161,10 @@ namespace DevExpress.Xpf.Docking
     public class LabelItem : FixedItem { }
 
     public enum MoveType
-    {
-        Left, Right, Top, Bottom, InsideGroup
-    }
+    { InsideGroup }
 
     public enum DockOperation
-    {
-        Close, Dock, Float, Hide, Move, Reorder, Restore, Resize
-    }
+    { Close, Restore }
 
     public interface IDockController
     {
@@ -249,8 +255,14 @@ namespace DevExpress.Xpf.Docking
         string Resolve(DockLayoutManager owner, object viewModel);
     }
 
+    [ContentProperty("LayoutRoot")]
     public class DockLayoutManager : Control
     {
+        private readonly List<BaseLayoutItem> _hiddenItems = new List<BaseLayoutItem>();
+        private readonly List<LayoutPanel> _closedPanels = new List<LayoutPanel>();
+        public List<BaseLayoutItem> HiddenItems { get { return _hiddenItems; } }
+        public List<LayoutPanel> ClosedPanels { get { return _closedPanels; } }
+
         public bool AllowCustomization
         {
             get { return (bool)GetValue(AllowCustomizationProperty); }
@@ -346,7 +358,6 @@ namespace DevExpress.Xpf.Docking.Base
     public class LayoutItemEndRenamingEventArgs : RoutedEventArgs
     {
         public string NewCaption { get; set; }
-        public string OldCaption { get; set; }
         public BaseLayoutItem Item { get; set; }
     }
 
@@ -510,4 +521,26 @@ namespace DevExpress.Xpf.Docking.VisualElements
     public class GroupPanel : Panel { }
     public class TreeItem : ContentControl { }
     public class CustomizationControl : Control { }
+}
+
+namespace DevExpress.Xpf.Docking
+{
+    public static class LayoutItemsHelper
+    {
+        public static DockLayoutManager GetDockLayoutManager(DependencyObject item)
+        {
+            return DockLayoutManager.GetDockLayoutManager(item);
+        }
+    }
+
+    public static class UniqueNameHelper
+    {
+        /// <summary>prefix followed by the first number from startIndex on that no existing name uses.</summary>
+        public static string GetUniqueName(string prefix, IList<string> existingNames, int startIndex)
+        {
+            int i = startIndex;
+            while (existingNames.Contains(prefix + i)) i++;
+            return prefix + i;
+        }
+    }
 }

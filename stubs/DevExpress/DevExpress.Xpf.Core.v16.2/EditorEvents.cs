@@ -1,5 +1,6 @@
-// Stand-in for the event arguments, edit strategies and text input settings of DevExpress.Xpf.Editors
-// (DevExpress WPF 16.2).
+// Stand-in for the event arguments, edit strategies (DevExpress.Xpf.Editors.EditStrategy), value
+// container, text input settings and items-provider arguments (DevExpress.Xpf.Editors.Helpers) of the
+// DevExpress WPF 16.2 editors.
 using System;
 using System.Windows;
 using DevExpress.Xpf.Editors.Helpers;
@@ -74,10 +75,34 @@ namespace DevExpress.Xpf.Editors
 
 namespace DevExpress.Xpf.Editors
 {
+    /// <summary>Holds an editor's edit value while it is being edited.</summary>
+    public class EditorValueContainer
+    {
+        private readonly BaseEdit _editor;
+        public EditorValueContainer(BaseEdit editor) { _editor = editor; }
+        public void SetEditValue(object editValue, UpdateEditorSource updateSource) { _editor.EditValue = editValue; }
+    }
+
+    public interface IEditBox
+    {
+        void AfterAcceptPopupValue();
+
+        void BeforeAcceptPopupValue();
+    }
+
     public class EditStrategyBase
     {
-        public EditStrategyBase(BaseEdit editor) { Editor = editor; }
+        public EditStrategyBase(BaseEdit editor)
+        {
+            Editor = editor;
+            ValueContainer = new EditorValueContainer(editor);
+        }
+
         protected BaseEdit Editor { get; private set; }
+        protected EditorValueContainer ValueContainer { get; private set; }
+        protected IEditBox EditBox { get; set; }
+        public virtual void UpdateDisplayText() { }
+        public virtual void SelectAll() { }
     }
 }
 

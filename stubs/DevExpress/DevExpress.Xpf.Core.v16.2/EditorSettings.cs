@@ -1,7 +1,5 @@
-// Stand-in for DevExpress.Xpf.Editors.Settings, .EditStrategy, .Helpers and the editors' event
-// arguments (DevExpress WPF 16.2): editor settings that are applied to an editor, the edit
-// strategies behind editors, the text input settings that a date editor creates, and the event
-// argument classes of the editors' events.
+// Stand-in for DevExpress.Xpf.Editors.Settings (DevExpress WPF 16.2): editor settings that are applied
+// to an editor, the provider that registers user editors, and the editors' UpdateEditorSource.
 using System;
 using System.Windows;
 using System.Windows.Controls;
@@ -9,20 +7,22 @@ using System.Windows.Controls;
 namespace DevExpress.Xpf.Editors
 {
     public enum UpdateEditorSource
-    {
-        DontValidate, EditValueChanged, TextInput, LostFocus, ValueChanging
-    }
+    { ValueChanging }
 }
 
 namespace DevExpress.Xpf.Editors.Settings
 {
     public enum EditSettingsHorizontalAlignment
-    {
-        Default, Left, Right, Center, Stretch
-    }
+    { Default, Left, Right, Center }
 
     public class BaseEditSettings : DependencyObject
     {
+        /// <summary>Runs setter when the property has a local value on the settings.</summary>
+        protected void SetValueFromSettings(DependencyProperty property, Action setter)
+        {
+            if (ReadLocalValue(property) != DependencyProperty.UnsetValue) setter();
+        }
+
         /// <summary>Copies the settings to an editor.</summary>
         protected virtual void AssignToEditCore(IBaseEdit edit)
         {
@@ -47,5 +47,22 @@ namespace DevExpress.Xpf.Editors.Settings
 
     public class ComboBoxEditSettings : LookUpEditSettingsBase
     {
+    }
+}
+
+namespace DevExpress.Xpf.Editors.Settings
+{
+    /// <summary>Registers the editor and settings types the grid creates for a user editor.</summary>
+    public class EditorSettingsProvider
+    {
+        private static readonly EditorSettingsProvider DefaultInstance = new EditorSettingsProvider();
+        private readonly System.Collections.Generic.Dictionary<Type, Type> _settingsByEditor = new System.Collections.Generic.Dictionary<Type, Type>();
+
+        public static EditorSettingsProvider Default { get { return DefaultInstance; } }
+
+        public void RegisterUserEditor(Type editorType, Type editSettingsType, Func<IBaseEdit> createEditor, Func<BaseEditSettings> createEditSettings)
+        {
+            _settingsByEditor[editorType] = editSettingsType;
+        }
     }
 }

@@ -1,7 +1,7 @@
 // Stand-in for DevExpress.Xpf.Editors (DevExpress WPF 16.2 data editors): the base editor with its
-// edit value and edit mode, the text, button, popup, combo box, check, date and image editors,
-// their buttons, edit strategies, settings and event arguments. The values are dependency
-// properties, so bindings and templates set them; nothing is drawn and no popup opens here.
+// edit value and edit mode, the text, button, popup, combo box, check, date and image editors, their
+// buttons and combo box items, the check box and search control. The values the XAML binds are
+// dependency properties; nothing is drawn, no popup opens and no editor event is raised here.
 using System;
 using System.Windows;
 using System.Windows.Controls;
@@ -11,9 +11,7 @@ namespace DevExpress.Xpf.Editors
 {
     public enum EditMode
     {
-        Standalone,
-        InplaceActive,
-        InplaceInactive
+        Standalone, InplaceInactive
     }
 
     public class BaseEdit : Control, IBaseEdit
@@ -58,6 +56,10 @@ namespace DevExpress.Xpf.Editors
             get { return (bool)GetValue(ShowBorderProperty); }
             set { SetValue(ShowBorderProperty, value); }
         }
+
+        public event EditValueChangedEventHandler EditValueChanged;
+        public event EditValueChangingEventHandler EditValueChanging;
+        public event CustomDisplayTextEventHandler CustomDisplayText;
 
         protected virtual EditStrategyBase CreateEditStrategy()
         {
@@ -115,19 +117,22 @@ namespace DevExpress.Xpf.Editors
         }
 
         public MaskType MaskType { get; set; }
+        public bool MaskUseAsDisplayFormat { get; set; }
+        public Type EditValueType { get; set; }
+        public bool AcceptsReturn { get; set; }
+        public TextWrapping TextWrapping { get; set; }
     }
 
     public enum MaskType
-    {
-        None, Simple, Regular, RegEx, Numeric, DateTime, DateTimeAdvancingCaret, TimeSpan
-    }
+    { None, Numeric }
 
     public class ButtonEdit : TextEdit
     {
         public static readonly DependencyProperty NullValueButtonPlacementProperty =
             DependencyProperty.Register("NullValueButtonPlacement", typeof(object), typeof(ButtonEdit), new FrameworkPropertyMetadata(null));
         public ButtonEdit() { Buttons = new ButtonInfoCollection(); }
-        public ButtonInfoCollection Buttons { get; private set; }
+        public ButtonInfoCollection Buttons { get; set; }
+        public ControlTemplate EditTemplate { get; set; }
         public bool AllowDefaultButton { get; set; }
 
     }
@@ -139,6 +144,15 @@ namespace DevExpress.Xpf.Editors
         public bool IsPopupOpen { get; set; }
         public double PopupWidth { get; set; }
         public void ShowPopup() { IsPopupOpen = true; }
+        public static readonly RoutedEvent PopupOpeningEvent =
+            EventManager.RegisterRoutedEvent("PopupOpening", RoutingStrategy.Direct, typeof(OpenPopupEventHandler), typeof(PopupBaseEdit));
+
+        public event OpenPopupEventHandler PopupOpening
+        {
+            add { AddHandler(PopupOpeningEvent, value); }
+            remove { RemoveHandler(PopupOpeningEvent, value); }
+        }
+
         public event RoutedEventHandler PopupOpened;
         public event ClosePopupEventHandler PopupClosed;
 
@@ -150,6 +164,8 @@ namespace DevExpress.Xpf.Editors
 
     public class LookUpEditBase : PopupBaseEdit
     {
+        public event ProcessNewValueEventHandler ProcessNewValue;
+
         public object ItemsProvider { get; protected set; }
 
         public static readonly DependencyProperty ItemsSourceProperty =
@@ -212,18 +228,14 @@ namespace DevExpress.Xpf.Editors
     }
 
     public enum GlyphKind
-    {
-        None, User, DropDown, Regular, Search, Cancel, Apply, Edit
-    }
+    { None, Regular, Apply }
 
     public class ButtonInfoCollection : System.Collections.ObjectModel.ObservableCollection<ButtonInfo>
     {
     }
 
     public enum PopupCloseMode
-    {
-        Normal, Cancel
-    }
+    { Normal, Cancel }
 
     public class PopupBorderControl : ContentControl
     {

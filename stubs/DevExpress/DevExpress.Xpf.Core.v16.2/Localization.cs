@@ -1,8 +1,8 @@
 // Stand-in for the DevExpress 16.2 localizers (DevExpress.Utils.Localization.XtraLocalizer<T> and
 // the pivot grid, printing, preview and document viewer localizers with their string ids). A
 // localizer holds a table from string id to text: PopulateStringTable fills it (the stand-ins
-// hold no built-in texts) and AddString sets one entry. Each string id enum holds only the ids the
-// program uses.
+// hold no built-in texts) and AddString sets one entry; Active is the localizer in use. Each
+// string id enum holds only the ids the program uses.
 using System;
 using System.Collections.Generic;
 
@@ -27,13 +27,6 @@ namespace DevExpress.Utils.Localization
         protected virtual void AddString(T id, string str)
         {
             _stringTable[id] = str;
-        }
-
-        /// <summary>The text for id, or an empty string when the table holds none.</summary>
-        public virtual string GetLocalizedString(T id)
-        {
-            string text;
-            return _stringTable.TryGetValue(id, out text) ? text : string.Empty;
         }
     }
 }

@@ -33,9 +33,7 @@ namespace DevExpress.Xpf.PivotGrid.Printing
 {
     public enum PrintLayoutMode
     {
-        Auto,
-        Compact,
-        NonCompact
+        Auto, Compact
     }
 }
 

@@ -69,12 +69,6 @@ namespace DevExpress.Xpf.Printing
 
     public class CreateAreaEventArgs : EventArgs
     {
-        public CreateAreaEventArgs(int detailIndex)
-        {
-            DetailIndex = detailIndex;
-        }
-
-        public int DetailIndex { get; private set; }
         public object Data { get; set; }
     }
 
@@ -109,10 +103,7 @@ namespace DevExpress.Xpf.Printing
     {
         public PrintableControlLink(IPrintableControl printableControl)
         {
-            PrintableControl = printableControl;
         }
-
-        public IPrintableControl PrintableControl { get; private set; }
     }
 
     public class SimpleLink : TemplatedLink
@@ -124,15 +115,12 @@ namespace DevExpress.Xpf.Printing
 
     public enum TargetType
     {
-        None,
-        Text,
-        PageNumber
+        None, Text, PageNumber
     }
 
     public enum PageNumberKind
     {
-        Number,
-        NumberOfTotal
+        Number, NumberOfTotal
     }
 
     /// <summary>How an element of a print template is exported.</summary>

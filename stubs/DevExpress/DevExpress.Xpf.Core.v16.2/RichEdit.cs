@@ -31,9 +31,7 @@ namespace DevExpress.Office.Utils
 namespace DevExpress.Office
 {
     public enum DocumentUnit
-    {
-        Document, Inch, Millimeter, Centimeter, Point
-    }
+    { Document }
 }
 
 namespace DevExpress.Office.Services
@@ -67,9 +65,7 @@ namespace DevExpress.Services
 namespace DevExpress.XtraRichEdit
 {
     public enum DocumentCapability
-    {
-        Default, Disabled, Enabled, Hidden
-    }
+    { Default, Disabled, Hidden }
 }
 
 namespace DevExpress.XtraRichEdit.API.Native
@@ -272,6 +268,8 @@ namespace DevExpress.Xpf.RichEdit
     /// <summary>The rich text editor; its document holds no text here and nothing is rendered.</summary>
     public class RichEditControl : Control
     {
+        public void RemoveShortcutKey(System.Windows.Forms.Keys key, System.Windows.Forms.Keys modifier) { }
+
         public bool ReadOnly { get; set; }
 
         private readonly Dictionary<Type, object> _services = new Dictionary<Type, object>();

@@ -1,6 +1,7 @@
 // Stand-in for DevExpress.Xpf.Grid (DevExpress WPF 16.2 data grid and tree list): the grid and tree
-// list controls with their views, columns, nodes, summaries, menus and event arguments. The
-// controls keep their items source, columns, selection and settings; no rows are laid out or drawn.
+// list controls with their views, columns (found by field name too), nodes, summaries and settings.
+// The controls keep their items source, columns, nodes and selected row handles (row handles are list
+// indexes here); no rows are laid out, grouped, sorted, filtered or drawn, and no event is raised.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -17,13 +18,13 @@ using DevExpress.Xpf.Editors.Settings;
 
 namespace DevExpress.Xpf.Grid
 {
-    public enum FixedStyle { None, Left, Right }
-    public enum FilterPopupMode { Default, List, CheckedList, Date }
-    public enum GridMenuType { Column, TotalSummary, GroupPanel, RowCell, GroupSummary }
-    public enum GridViewNavigationStyle { Row, Cell, None }
-    public enum MultiSelectMode { None, Row, Cell }
-    public enum NewItemRowPosition { None, Top, Bottom }
-    public enum AutoFilterCondition { Default, Like, Equals, Contains }
+    public enum FixedStyle { None, Left }
+    public enum FilterPopupMode { Default, CheckedList, Date }
+    public enum GridMenuType { Column }
+    public enum GridViewNavigationStyle { Row, Cell }
+    public enum MultiSelectMode { None, Row }
+    public enum NewItemRowPosition { None, Bottom }
+    public enum AutoFilterCondition { Default }
 
     public class BaseColumn : FrameworkContentElement
     {
@@ -53,12 +54,10 @@ namespace DevExpress.Xpf.Grid
         public bool Visible { get; set; }
         public int VisibleIndex { get; set; }
         public FixedStyle Fixed { get; set; }
-        public BaseEditSettings EditSettings { get; set; }
         public bool ReadOnly { get; set; }
         public bool AllowEditing { get; set; }
         public ColumnSortOrder SortOrder { get; set; }
         public int SortIndex { get; set; }
-        public int GroupIndex { get; set; }
         public FilterPopupMode FilterPopupMode { get; set; }
         public AutoFilterCondition AutoFilterCondition { get; set; }
     }
@@ -76,6 +75,9 @@ namespace DevExpress.Xpf.Grid
     /// <summary>The columns of a grid; columns are also found by field name.</summary>
     public class ColumnCollectionBase<T> : ObservableCollection<T> where T : ColumnBase
     {
+        public void BeginUpdate() { }
+        public void EndUpdate() { }
+
         public T this[string fieldName] { get { return GetColumnByFieldName(fieldName); } }
 
         public T GetColumnByFieldName(string fieldName)
@@ -94,11 +96,11 @@ namespace DevExpress.Xpf.Grid
     {
     }
 
-    public enum GridSummaryItemAlignment { Default, Left, Right }
+    public enum GridSummaryItemAlignment { Default }
 
-    public enum DropTargetType { None, InsertRowsBefore, InsertRowsAfter, InsertRowsIntoNode, InsertRowsIntoGroup }
+    public enum DropTargetType { None, InsertRowsIntoNode }
 
-    public enum ClipboardCopyMode { Default, None, ExcludeHeader, IncludeHeader }
+    public enum ClipboardCopyMode { Default, None, ExcludeHeader }
 
     /// <summary>What lies under a point of a view.</summary>
     public class GridViewHitInfoBase
@@ -123,7 +125,6 @@ namespace DevExpress.Xpf.Grid
         public string FieldName { get; set; }
         public SummaryItemType SummaryType { get; set; }
         public string DisplayFormat { get; set; }
-        public object Tag2 { get; set; }
     }
 
     public class GridSummaryItem : SummaryItemBase
@@ -184,16 +185,13 @@ namespace DevExpress.Xpf.Grid
         public DataViewBase()
         {
             RowCellMenuCustomizations = new BarManagerActionCollection();
-            ColumnMenuCustomizations = new BarManagerActionCollection();
         }
 
         public BarManagerActionCollection RowCellMenuCustomizations { get; set; }
-        public BarManagerActionCollection ColumnMenuCustomizations { get; set; }
         public DataControlBase DataControl { get; internal set; }
         public int FocusedRowHandle { get; set; }
         public object FocusedRow { get; set; }
         public bool AllowEditing { get; set; }
-        public bool ShowSearchPanel { get; set; }
         public GridViewNavigationStyle NavigationStyle { get; set; }
 
         protected virtual object GetAutoFilterValue(ColumnBase column, CriteriaOperator op)
@@ -244,8 +242,6 @@ namespace DevExpress.Xpf.Grid
         public IList<GridColumn> VisibleColumns { get { return Grid != null ? Grid.Columns.Where(c => c.Visible).ToList() : new List<GridColumn>(); } }
 
         public bool AutoWidth { get; set; }
-        public bool ShowAutoFilterRow { get; set; }
-        public bool ShowTotalSummary { get; set; }
         public NewItemRowPosition NewItemRowPosition { get; set; }
         public MultiSelectMode MultiSelectMode { get; set; }
     }
@@ -273,7 +269,6 @@ namespace DevExpress.Xpf.Grid
             DependencyProperty.Register("ShowAutoFilterRow", typeof(bool), typeof(TreeListView), new FrameworkPropertyMetadata(false));
 
         public string KeyFieldName { get; set; }
-        public string ParentFieldName { get; set; }
         public TreeListNodeCollection Nodes { get; } = new TreeListNodeCollection();
         public TreeListNode FocusedNode { get; set; }
     }
@@ -367,9 +362,7 @@ namespace DevExpress.Xpf.Grid
 
         public MultiSelectMode SelectionMode { get; set; }
         public CriteriaOperator FilterCriteria { get; set; }
-        public string FilterString { get; set; }
         public object CurrentItem { get; set; }
-        public int CurrentColumnIndex { get; set; }
 
         public void BeginDataUpdate() { }
         public void EndDataUpdate() { }
@@ -382,6 +375,9 @@ namespace DevExpress.Xpf.Grid
 
     public class GridControl : GridDataControlBase
     {
+        private readonly ObservableCollection<GridControlBand> _bands = new ObservableCollection<GridControlBand>();
+        public ObservableCollection<GridControlBand> Bands { get { return _bands; } }
+
         public ClipboardCopyMode ClipboardCopyMode { get; set; }
 
         public void CopySelectedItemsToClipboard() { }
@@ -406,7 +402,6 @@ namespace DevExpress.Xpf.Grid
             Columns = new GridColumnCollection();
             SortInfo = new GridSortInfoCollection();
             TotalSummary = new ObservableCollection<GridSummaryItem>();
-            GroupSummary = new ObservableCollection<GridSummaryItem>();
         }
 
         public DataViewBase View
@@ -418,7 +413,6 @@ namespace DevExpress.Xpf.Grid
         public GridColumnCollection Columns { get; set; }
         public GridSortInfoCollection SortInfo { get; private set; }
         public ObservableCollection<GridSummaryItem> TotalSummary { get; private set; }
-        public ObservableCollection<GridSummaryItem> GroupSummary { get; private set; }
 
         public event RoutedEventHandler AutoGeneratedColumns;
         public event RoutedEventHandler StartGrouping;
@@ -433,6 +427,8 @@ namespace DevExpress.Xpf.Grid
 
     public class TreeListControl : DataControlBase
     {
+        public void SelectItem(TreeListNode node) { SelectItem(node.RowHandle); }
+
         public TreeListNode[] GetSelectedNodes() { return new TreeListNode[0]; }
 
         public static readonly DependencyProperty ViewProperty =

@@ -1,6 +1,8 @@
-// Stand-in for the event arguments and helper elements of DevExpress.Xpf.Grid, .TreeList,
-// .DragDrop and .Native (DevExpress WPF 16.2): selection, editing, menu, clipboard, display-text and
-// tree drag-and-drop event arguments, cell editors, row data and the search control.
+// Stand-in for the event arguments and helper elements of DevExpress.Xpf.Grid, .Native, .LookUp and
+// .DragDrop (DevExpress WPF 16.2): selection, editing, menu, clipboard and display-text event arguments,
+// cell editors, cell, row and summary data, format conditions, bands, the search control, the lookup
+// editor, and the tree list's drag-and-drop manager with its event arguments. No drag operation starts
+// and no event is raised here.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -38,7 +40,6 @@ namespace DevExpress.Xpf.Grid
 
     public class CurrentColumnChangedEventArgs : RoutedEventArgs
     {
-        public ColumnBase OldColumn { get; set; }
         public ColumnBase NewColumn { get; set; }
     }
 
@@ -117,6 +118,8 @@ namespace DevExpress.Xpf.Grid
 
     public class GridControlBand : FrameworkContentElement
     {
+        public GridControlBand() { Columns = new GridColumnCollection(); }
+        public GridColumnCollection Columns { get; private set; }
         public FixedStyle Fixed { get; set; }
     }
 
@@ -149,6 +152,8 @@ namespace DevExpress.Xpf.Grid
 
     public class CellEditor : ContentControl
     {
+        public bool IsEditorVisible { get; set; }
+
         public EditGridCellData CellData { get; set; }
         public ColumnBase Column { get; set; }
 
