@@ -56,12 +56,12 @@ Module Constants
     Public WildcardAnySingleChar As String = "_"
 
     ''' <summary>
-    ''' NameOf keeps these strings equal to the type names when the types are renamed. The two
+    ''' These strings equal the names of the configuration functions. The two
     ''' literals below are matched by their exact text.
     ''' </summary>
-    Public Const Functionname_CacheViewInMemoryConfiguration As String = NameOf(CacheViewInMemoryConfiguration)
-    Public Const Functionname_FieldTabConfiguration As String = NameOf(FieldTabConfiguration)
-    Public Const Functionname_ButtonDefinition As String = NameOf(ButtonDefinition)
+    Public Const Functionname_CacheViewInMemoryConfiguration As String = "CacheViewInMemoryConfiguration"
+    Public Const Functionname_FieldTabConfiguration As String = "FieldTabConfiguration"
+    Public Const Functionname_ButtonDefinition As String = "ButtonDefinition"
     Public Const Functionname_ListConfiguration As String = "ListConfigration"
     Public Const Functionname_ListColumnConfiguration As String = "ListColumnConfigration"
 
@@ -94,13 +94,13 @@ Module Constants
     ''' <summary>
     ''' Each value equals the LayoutGroup member name, for example "LayoutRoot".
     ''' </summary>
-    Public Const LayoutGroupName_DataEdit_DocumentGroup_LayoutRoot As String = NameOf(LayoutGroup.LayoutRoot)
-    Public Const LayoutGroupName_DataEdit_DocumentGroup_LayoutRootGroup As String = NameOf(LayoutGroup.LayoutRootGroup)
+    Public Const LayoutGroupName_DataEdit_DocumentGroup_LayoutRoot As String = "LayoutRoot"
+    Public Const LayoutGroupName_DataEdit_DocumentGroup_LayoutRootGroup As String = "LayoutRootGroup"
 
-    Public Const LayoutGroupName_DataEdit_Page_MainGroup As String = NameOf(LayoutGroup.MainGroup)
-    Public Const LayoutGroupName_DataEdit_Page_DetailGroup As String = NameOf(LayoutGroup.DetailGroup)
-    Public Const LayoutGroupName_DataEdit_Page_DetailSplitterGroup As String = NameOf(LayoutGroup.DetailSplitterGroup)
-    Public Const LayoutGroupName_DataEdit_Page_DetailSplitterItem As String = NameOf(LayoutGroup.DetailSplitterItem)
+    Public Const LayoutGroupName_DataEdit_Page_MainGroup As String = "MainGroup"
+    Public Const LayoutGroupName_DataEdit_Page_DetailGroup As String = "DetailGroup"
+    Public Const LayoutGroupName_DataEdit_Page_DetailSplitterGroup As String = "DetailSplitterGroup"
+    Public Const LayoutGroupName_DataEdit_Page_DetailSplitterItem As String = "DetailSplitterItem"
 
 #End Region
 

@@ -20,4 +20,23 @@ Public Interface IPartControl
     Sub SearchInMessageBus(searchText As String)
     Property SharedParts As IEnumerable(Of Part)
     Function UpdateAsync(detailed As Boolean, refresh As Boolean) As Task
+    ' The part as hosts, dialogs and export reach it.
+    ReadOnly Property Metadata As Part
+    ReadOnly Property Host As IHost
+    ReadOnly Property Title As String
+    ReadOnly Property ServiceGuid As Guid
+    Sub Initialize()
+    Sub Prepare(Optional ignoreHighResourcesFlag As Boolean = False)
+    Sub Activate()
+    Sub Deactivate()
+    Sub Release()
+    Sub Notify(token As String)
+    ReadOnly Property CanEditProperties As Boolean
+    Sub OpenProperties()
+    ReadOnly Property CanClosePart As Boolean
+    ReadOnly Property CanMinimizePanel As Boolean
+    ReadOnly Property CanMaximizePanel As Boolean
+    ReadOnly Property CanSwitchView As Boolean
+    Sub SwitchView()
+    Function GetSpecificAppContext() As ApplicationContext
 End Interface

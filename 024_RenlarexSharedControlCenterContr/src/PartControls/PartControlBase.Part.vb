@@ -19,12 +19,35 @@ Namespace PartControls
             _host = host
             Me.Metadata = metadata
             Me.IsPreview = isPreview
+            ServiceManager.Current.Add(_serviceGuid, New [Shared].BasePartService() With {.Metadata = metadata})
         End Sub
+
+        Private ReadOnly _serviceGuid As Guid = Guid.NewGuid()
+
+        ''' <summary>
+        ''' The key of the part's BasePartService in the ServiceManager.
+        ''' </summary>
+        Public ReadOnly Property ServiceGuid As Guid Implements IPartControl.ServiceGuid
+            Get
+                Return _serviceGuid
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The service key of the part this part is the detail of (master-detail, data search).
+        ''' </summary>
+        Public Property ParentServiceGuid As Guid
+
+        Private ReadOnly Property PartMetadata As Part Implements IPartControl.Metadata
+            Get
+                Return Me.Metadata
+            End Get
+        End Property
 
         ''' <summary>
         ''' The host the part is shown in.
         ''' </summary>
-        Public ReadOnly Property Host As IHost
+        Public ReadOnly Property Host As IHost Implements IPartControl.Host
             Get
                 Return _host
             End Get
@@ -33,7 +56,7 @@ Namespace PartControls
         ''' <summary>
         ''' The title of the part, from its metadata.
         ''' </summary>
-        Public Overridable ReadOnly Property Title As String
+        Public Overridable ReadOnly Property Title As String Implements IPartControl.Title
             Get
                 Return If(Me.Metadata IsNot Nothing, Me.Metadata.Title, String.Empty)
             End Get
@@ -73,64 +96,65 @@ Namespace PartControls
 
         Public Sub Dispose() Implements IDisposable.Dispose
             Me.Release()
+            ServiceManager.Current.Remove(_serviceGuid)
         End Sub
 
 #End Region
 
 #Region "Overridable steps"
 
-        Public Overridable Sub Initialize()
+        Public Overridable Sub Initialize() Implements IPartControl.Initialize
         End Sub
 
-        Public Overridable Sub Release()
+        Public Overridable Sub Release() Implements IPartControl.Release
         End Sub
 
-        Public Overridable Sub Activate()
+        Public Overridable Sub Activate() Implements IPartControl.Activate
         End Sub
 
-        Public Overridable Sub Deactivate()
+        Public Overridable Sub Deactivate() Implements IPartControl.Deactivate
         End Sub
 
-        Public Overridable Sub Prepare(Optional ignoreHighResourcesFlag As Boolean = False)
+        Public Overridable Sub Prepare(Optional ignoreHighResourcesFlag As Boolean = False) Implements IPartControl.Prepare
         End Sub
 
-        Public Overridable Sub Notify(token As String)
+        Public Overridable Sub Notify(token As String) Implements IPartControl.Notify
         End Sub
 
-        Public Overridable ReadOnly Property CanEditProperties As Boolean
+        Public Overridable ReadOnly Property CanEditProperties As Boolean Implements IPartControl.CanEditProperties
             Get
                 Return False
             End Get
         End Property
 
-        Public Overridable Sub OpenProperties()
+        Public Overridable Sub OpenProperties() Implements IPartControl.OpenProperties
         End Sub
 
-        Public Overridable ReadOnly Property CanClosePart As Boolean
+        Public Overridable ReadOnly Property CanClosePart As Boolean Implements IPartControl.CanClosePart
             Get
                 Return True
             End Get
         End Property
 
-        Public Overridable ReadOnly Property CanMinimizePanel As Boolean
+        Public Overridable ReadOnly Property CanMinimizePanel As Boolean Implements IPartControl.CanMinimizePanel
             Get
                 Return True
             End Get
         End Property
 
-        Public Overridable ReadOnly Property CanMaximizePanel As Boolean
+        Public Overridable ReadOnly Property CanMaximizePanel As Boolean Implements IPartControl.CanMaximizePanel
             Get
                 Return True
             End Get
         End Property
 
-        Public Overridable ReadOnly Property CanSwitchView As Boolean
+        Public Overridable ReadOnly Property CanSwitchView As Boolean Implements IPartControl.CanSwitchView
             Get
                 Return False
             End Get
         End Property
 
-        Public Overridable Sub SwitchView()
+        Public Overridable Sub SwitchView() Implements IPartControl.SwitchView
         End Sub
 
         Public Overridable Sub CloseDialog()
@@ -168,7 +192,7 @@ Namespace PartControls
         ''' <summary>
         ''' The application context of the host, which parts with their own context replace.
         ''' </summary>
-        Public Overridable Function GetSpecificAppContext() As ApplicationContext
+        Public Overridable Function GetSpecificAppContext() As ApplicationContext Implements IPartControl.GetSpecificAppContext
             Return If(Me.Host IsNot Nothing, Me.Host.AppInfo, Nothing)
         End Function
 
@@ -215,6 +239,20 @@ Namespace PartControls
 
         Protected Overridable Function LoadDataAsync(workerIn As WorkerIn, cancellationToken As CancellationToken, progress As IProgress(Of PartControlProgress)) As Task(Of Object)
             Return Task.FromResult(LoadData(workerIn, cancellationToken, progress))
+        End Function
+
+        ''' <summary>
+        ''' Loads the data of the part, reloading cached references when refresh is set.
+        ''' </summary>
+        Protected Overridable Function LoadDataAsync(workerIn As WorkerIn, cancellationToken As CancellationToken, refresh As Boolean) As Task(Of Object)
+            Return LoadDataAsync(workerIn, cancellationToken, CType(Nothing, IProgress(Of PartControlProgress)))
+        End Function
+
+        ''' <summary>
+        ''' Loads the data again and rebuilds the view.
+        ''' </summary>
+        Public Overridable Function UpdateViewAsync() As Task
+            Return UpdateViewAsync(True, CancellationToken.None)
         End Function
 
         Protected Overridable Function PrecreatePartViewAsync(cancellationToken As CancellationToken) As Task(Of Object)

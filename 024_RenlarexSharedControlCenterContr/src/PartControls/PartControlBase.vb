@@ -1,5 +1,6 @@
 #Region " Usings "
 Imports MarkupConverter
+Imports DataField = Renlarex.Shared.RealTimeData.Common.DataPartField
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.IO

@@ -76,7 +76,7 @@ Namespace PartControls.Tree
             End Get
         End Property
 
-        Property SelectionViewModel As List.View.ListPartSelectionViewModel Implements INavigationPartControl.SelectionViewModel
+        Friend Property SelectionViewModel As List.View.ListPartSelectionViewModel Implements INavigationPartControl.SelectionViewModel
             Get
                 Return _SelectionViewModel
             End Get

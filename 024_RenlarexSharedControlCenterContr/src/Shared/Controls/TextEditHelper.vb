@@ -2,7 +2,6 @@ Imports System.Windows
 Imports System.Windows.Controls
 Imports DevExpress.Xpf.Editors
 Imports DevExpress.Xpf.Grid
-Imports TextChangedEventHandler = System.Windows.Controls.TextChangedEventHandler
 
 Namespace [Shared].Controls
     ''' <summary>

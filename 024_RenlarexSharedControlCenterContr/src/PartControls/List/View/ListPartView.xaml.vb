@@ -23,7 +23,6 @@ Imports Renlarex.Shared.Presentation.Infrastructure.Facade
 
 Namespace PartControls.List.View
 
-    <Microsoft.VisualBasic.CompilerServices.DesignerGenerated>
     Partial Friend Class ListPartView
         Inherits UserControl
         Implements IDisposable, IListPartView, System.Windows.Markup.IComponentConnector
@@ -93,7 +92,6 @@ Namespace PartControls.List.View
         Friend WithEvents CtlColumnChooser As ListColumnChooserControl
         Friend WithEvents NotificationPane As ContentControl
 
-        Private _contentLoaded As Boolean
 
 #End Region
 
@@ -187,7 +185,7 @@ Namespace PartControls.List.View
             GC.SuppressFinalize(Me)
         End Sub
 
-        Public ReadOnly Property ViewModel() As ListPartViewModel
+        Public ReadOnly Property ViewModel() As ListPartViewModel Implements IListPartView.ViewModel
             Get
                 Return TryCast(Me.DataContext, ListPartViewModel)
             End Get

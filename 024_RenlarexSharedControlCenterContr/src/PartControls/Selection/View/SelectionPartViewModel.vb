@@ -273,7 +273,7 @@ Namespace PartControls.Selection.View
         ''' A missing parameter is created with the given type. An existing one keeps its type and
         ''' only gets the new value.
         ''' </summary>
-        Private Shared Sub SetParameterValue(parameters As NamedParameters, parameterName As String, parameterValue As String, Optional parameterType As DataTypeSimple = DataTypeSimple.Char)
+        Private Shared Sub SetParameterValue(parameters As NamedParameters, parameterName As String, parameterValue As String, Optional parameterType As DataTypeSimple = DataTypeSimple.String)
             Dim namedParameter = GetParameter(parameters, parameterName)
             If namedParameter Is Nothing Then
                 namedParameter = New NamedParameter With {.Name = parameterName, .DataType = parameterType}
