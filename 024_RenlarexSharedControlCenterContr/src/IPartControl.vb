@@ -39,4 +39,21 @@ Public Interface IPartControl
     ReadOnly Property CanSwitchView As Boolean
     Sub SwitchView()
     Function GetSpecificAppContext() As ApplicationContext
+    ' The links between master, detail, data search and data edit parts.
+    Event AsyncLoadCompleted As AsyncLoadCompletedHandler
+    Event ItemSelected As ItemSelectedHandler
+    Event ItemSelectionChanging As ItemSelectionChangingHandler
+    Property IsActive As Boolean
+    Property ParentServiceGuid As Guid
+    Property MdeServiceGuid As Guid
+    Property DataSearchServiceGuid As Guid
+    Property DataEditServiceGuid As Guid
+    Property HasMasterSelectedData As Boolean
+    Property IsIndependentDetail As Boolean
+    Function GetCoreWithException() As IRealTimeDataCore
+    Sub Update(detailed As Boolean, Optional refresh As Boolean = False)
+    Sub SaveConfiguration()
+    Property TitleAddon As String
+    Property PartIcon As System.Windows.Media.ImageSource
+    Property StayInitialized As Boolean
 End Interface

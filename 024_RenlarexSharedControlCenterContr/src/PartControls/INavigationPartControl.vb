@@ -34,6 +34,13 @@ Namespace PartControls
         Sub NotifyRefreshData(removeSelIfSelItemNotFound As Boolean, useAsync As Boolean)
         Property SelectionViewModel As List.View.ListPartSelectionViewModel
         Sub UpdateNavControlConfigButtons(modelButton As ButtonBar2.Button, searchCtlVisible As Boolean)
+        Event ViewInitialized As EventHandler
+        Event ShouldParentUpdateButtonBar As ShouldParentUpdateButtonBarHandler
+        Event ShouldParentShowSearchControl As ShouldParentShowSearchControlHandler
+        Event MacroCommandViaDataEditEvent As MacroCommandViaDataEditEventHandler
+        Event GetDataPart As GetDataPartHandler
+        Property IsDeferredRefresh As Boolean
+        Property HasDataEditParent As Boolean
     End Interface
 
 End Namespace

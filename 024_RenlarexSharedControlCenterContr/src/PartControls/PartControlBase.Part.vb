@@ -36,7 +36,7 @@ Namespace PartControls
         ''' <summary>
         ''' The service key of the part this part is the detail of (master-detail, data search).
         ''' </summary>
-        Public Property ParentServiceGuid As Guid
+        Public Property ParentServiceGuid As Guid Implements IPartControl.ParentServiceGuid
 
         Private ReadOnly Property PartMetadata As Part Implements IPartControl.Metadata
             Get
@@ -54,11 +54,11 @@ Namespace PartControls
         End Property
 
         ''' <summary>
-        ''' The title of the part, from its metadata.
+        ''' The title of the part, from its metadata, after the container's TitleAddon.
         ''' </summary>
         Public Overridable ReadOnly Property Title As String Implements IPartControl.Title
             Get
-                Return If(Me.Metadata IsNot Nothing, Me.Metadata.Title, String.Empty)
+                Return TitleAddon & If(Me.Metadata IsNot Nothing, Me.Metadata.Title, String.Empty)
             End Get
         End Property
 

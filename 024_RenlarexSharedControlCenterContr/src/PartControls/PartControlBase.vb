@@ -265,7 +265,7 @@ Namespace PartControls
             Await Me.UpdatePartialAsync(sender, CancellationToken.None).ConfigureAwait(True)
         End Function
 
-        Public Sub SaveChildConfigurations(serverCore As ICore, withUi As Boolean) Implements IPartControl.SaveChildConfigurations
+        Public Overridable Sub SaveChildConfigurations(serverCore As ICore, withUi As Boolean) Implements IPartControl.SaveChildConfigurations
             For Each child In GetAllChildControls()
                 ' Each child prepares before its metadata is customized, so the customization sees
                 ' the prepared state.
@@ -298,7 +298,7 @@ Namespace PartControls
             Return TaskConstants.Completed
         End Function
 
-        Public Sub PartConfigurationSaved(config As PartMetadata) Implements IPartControl.PartConfigurationSaved
+        Public Overridable Sub PartConfigurationSaved(config As PartMetadata) Implements IPartControl.PartConfigurationSaved
             Me.NotifyPartSaved(config)
         End Sub
 

@@ -153,7 +153,7 @@ Namespace PartControls
         Public Sub New(ByVal presenter As PartControlBase,
                        ByVal metadata As Part,
                        ByVal parentPartViewModel As PartViewModelBase,
-                       ByVal parentDataFieldViewModel As DataFieldMultiEdit.DataFieldMultiEditViewModel)
+                       ByVal parentDataFieldViewModel As DataFieldMultiEditViewModel)
             '! Aufgeteilt in New und ReInit, um die Initialisierung auch zur Laufzeit
             '! (ohne Neuinstanziierung) ausführen zu können.
             ReInit(presenter, metadata, parentPartViewModel, parentDataFieldViewModel)
@@ -165,7 +165,7 @@ Namespace PartControls
         Public Sub ReInit(ByVal newPresenter As PartControlBase,
                           ByVal newMetadata As Part,
                           ByVal newParentPartViewModel As PartViewModelBase,
-                          ByVal newParentDataFieldViewModel As DataFieldMultiEdit.DataFieldMultiEditViewModel)
+                          ByVal newParentDataFieldViewModel As DataFieldMultiEditViewModel)
             ' Handlers are detached from the old collection before it is replaced, so the
             ' discarded DialogDataFields no longer calls into this view model.
             If DataFields IsNot Nothing Then
@@ -339,16 +339,16 @@ Namespace PartControls
             End Set
         End Property
 
-        Public Property ParentDataFieldViewModel() As DataFieldMultiEdit.DataFieldMultiEditViewModel
+        Public Property ParentDataFieldViewModel() As DataFieldMultiEditViewModel
             Get
                 Return _parentDataFieldViewModel
             End Get
-            Set(ByVal value As DataFieldMultiEdit.DataFieldMultiEditViewModel)
-                SetValue(Of DataFieldMultiEdit.DataFieldMultiEditViewModel)(_parentDataFieldViewModel, value, "ParentDataFieldViewModel")
+            Set(ByVal value As DataFieldMultiEditViewModel)
+                SetValue(Of DataFieldMultiEditViewModel)(_parentDataFieldViewModel, value, "ParentDataFieldViewModel")
             End Set
         End Property
 
-        Private _parentDataFieldViewModel As DataFieldMultiEdit.DataFieldMultiEditViewModel
+        Private _parentDataFieldViewModel As DataFieldMultiEditViewModel
         Private _model As DataContainer
 
         ''' <summary>Hier werden alle Daten der Dialog-Karteikarten (aber nicht Grid) verwaltet.</summary>

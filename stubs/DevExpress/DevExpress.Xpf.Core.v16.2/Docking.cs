@@ -312,6 +312,9 @@ namespace DevExpress.Xpf.Docking
             SetValue(DockLayoutManagerProperty, this);
         }
 
+        public void SaveLayoutToStream(System.IO.Stream stream) { }
+        public void RestoreLayoutFromStream(System.IO.Stream stream) { }
+
         public ILayoutController LayoutController
         {
             get { return _layoutController ?? (_layoutController = CreateLayoutController()); }
@@ -521,6 +524,7 @@ namespace DevExpress.Xpf.Docking.VisualElements
     public class GroupPanel : Panel { }
     public class TreeItem : ContentControl { }
     public class CustomizationControl : Control { }
+    public class ButtonsPanel : Control { }
 }
 
 namespace DevExpress.Xpf.Docking

@@ -165,6 +165,8 @@ namespace DevExpress.Xpf.Editors
     public class LookUpEditBase : PopupBaseEdit
     {
         public event ProcessNewValueEventHandler ProcessNewValue;
+        public event RoutedEventHandler SelectedIndexChanged;
+        public event SelectionChangedEventHandler PopupContentSelectionChanged;
 
         public object ItemsProvider { get; protected set; }
 

@@ -226,6 +226,7 @@ namespace DevExpress.Xpf.Grid
 
     public class TableView : GridViewBase
     {
+        public event RowDoubleClickEventHandler RowDoubleClick;
         public bool ShowCheckBoxSelectorColumn { get; set; }
         public bool RetainSelectionOnClickOutsideCheckBoxSelector { get; set; }
         public void MoveFocusedRow(int visibleIndex) { }
@@ -379,6 +380,7 @@ namespace DevExpress.Xpf.Grid
         public ObservableCollection<GridControlBand> Bands { get { return _bands; } }
 
         public ClipboardCopyMode ClipboardCopyMode { get; set; }
+        public event PastingFromClipboardEventHandler PastingFromClipboard;
 
         public void CopySelectedItemsToClipboard() { }
         public void CopyRowsToClipboard(IEnumerable<int> rowHandles) { }

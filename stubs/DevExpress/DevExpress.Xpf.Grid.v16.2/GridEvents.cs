@@ -49,6 +49,8 @@ namespace DevExpress.Xpf.Grid
     {
     }
 
+    public delegate void RowDoubleClickEventHandler(object sender, RowDoubleClickEventArgs e);
+
     public class EditorEventArgs : RoutedEventArgs
     {
         public BaseEdit Editor { get; set; }
@@ -116,6 +118,13 @@ namespace DevExpress.Xpf.Grid
     {
     }
 
+    public delegate void PastingFromClipboardEventHandler(object sender, PastingFromClipboardEventArgs e);
+
+    public enum RowAnimationKind
+    {
+        None
+    }
+
     public class GridControlBand : FrameworkContentElement
     {
         public GridControlBand() { Columns = new GridColumnCollection(); }
@@ -163,8 +172,10 @@ namespace DevExpress.Xpf.Grid
     {
     }
 
-    public class GridSearchControlBase : Control
+    public class GridSearchControlBase : DevExpress.Xpf.Editors.SearchControl
     {
+        public DataViewBase View { get; set; }
+
         protected virtual void UpdateFilterCriteria()
         {
         }

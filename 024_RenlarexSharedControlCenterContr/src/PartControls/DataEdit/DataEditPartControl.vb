@@ -620,7 +620,7 @@ Namespace PartControls.DataEdit
 		Protected Overrides Sub PrepareForSaving()
 		End Sub
 
-		Protected Overrides Sub SaveChildConfigurations(core As IRealTimeDataCore, withUi As Boolean)
+		Public Overrides Sub SaveChildConfigurations(core As IRealTimeDataCore, withUi As Boolean)
 			If Not _view Is Nothing AndAlso Not _view.ViewModel Is Nothing AndAlso Not _view.ViewModel.NavigationPartControl Is Nothing Then
 				_view.ViewModel.NavigationPartControl.SaveConfiguration()
 			End If
@@ -1107,7 +1107,7 @@ Namespace PartControls.DataEdit
 		End Function
 
 
-		Protected Overrides Sub PartConfigurationSaved(part As Part)
+		Public Overrides Sub PartConfigurationSaved(part As Part)
 			_changedConfigProperties.Clear()
 			MyBase.PartConfigurationSaved(part)
 		End Sub

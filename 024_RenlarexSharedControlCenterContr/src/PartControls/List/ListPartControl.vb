@@ -60,7 +60,7 @@ Namespace PartControls.List
 		End Property
 
 			Private _isDeferredRefresh As Boolean
-		Public Property IsDeferredRefresh() As Boolean
+		Public Property IsDeferredRefresh() As Boolean Implements INavigationPartControl.IsDeferredRefresh
 			Set(value As Boolean)
                 ' Acts only on a real change. Setting True just records the flag. Going back to
                 ' False triggers one async refresh that also removes the selection if the selected
@@ -77,18 +77,18 @@ Namespace PartControls.List
 			End Get
 		End Property
 
-        Friend Property SelectionViewModel As View.ListPartSelectionViewModel
+        Friend Property SelectionViewModel As View.ListPartSelectionViewModel Implements INavigationPartControl.SelectionViewModel
 
         Friend Property SelectionView As ListPartSelectionView
 
 		''' <summary> Indicates whether the parent is a DataEdit or not </summary>
-		Public Property HasDataEditParent As Boolean
+		Public Property HasDataEditParent As Boolean Implements IDataSearchHandler.HasDataEditParent, INavigationPartControl.HasDataEditParent
 
 		''' <summary> Indicates whether the parent is a DataSearch or not </summary>
 		Public Property HasDataSearchParent As Boolean Implements IDataSearchHandler.HasDataSearchParent
 
 		''' <summary> Indicates whether the parent is a multiselect DataSearch or not </summary>
-		Public Property IsMultiSelect As Boolean Implements IDataSearchHandler.IsMultiSelect
+		Public Property IsMultiSelect As Boolean Implements IDataSearchHandler.IsMultiSelect, INavigationPartControl.IsMultiSelect
 
 		''' <summary> Liefert den Key des Controls, welches dieses Part hostet (per Event dem Part mitgeteilt; über NavigationControl.ParentKey geliefert)</summary>
 		Public Property ParentKey As String Implements IDataSearchHandler.ParentKey,
@@ -501,7 +501,7 @@ Namespace PartControls.List
 		'''Ruft das Aktualisieren eines spezifischen Eintrags auf. Der Pfad der aktualisierenden Datenhaltung ist zuvor anzugeben
 		'''<param name="primKeySegments">Enthält die Primärschlüsselsegmente des zu aktualisierenden Listeneinitrags</param>
 		'''*
-		Friend Sub NotifyUpdateSelectedItem(primKeySegments As NamedParameters) Implements INavigationPartControl.NotifyUpdateSelectedItem
+		Friend Sub NotifyUpdateSelectedItem(primKeySegments As NamedParameters) Implements INavigationPartControl.NotifyUpdateSelectedItem, IDataSearchHandler.NotifyUpdateSelectedItem
 			Dim view = TryGetListPartView()
 			If view Is Nothing Then
 				Return
@@ -525,7 +525,7 @@ Namespace PartControls.List
 			End If
 		End Sub
 
-		Friend Function NotifySelectItem(row As DataContainer, silent As Boolean) As Boolean Implements INavigationPartControl.NotifySelectItem
+		Friend Function NotifySelectItem(row As DataContainer, silent As Boolean) As Boolean Implements INavigationPartControl.NotifySelectItem, IDataSearchHandler.NotifySelectItem
 			Dim view = TryCast(Content, IListPartView)
 			If view Is Nothing Then
 				Return False
@@ -533,7 +533,7 @@ Namespace PartControls.List
 			Return view.SelectItemManual(row, silent)
 		End Function
 
-		Friend Sub NotifyGotoField(fieldName As String, ByRef handled As Boolean) Implements INavigationPartControl.NotifyGotoField
+		Friend Sub NotifyGotoField(fieldName As String, ByRef handled As Boolean) Implements INavigationPartControl.NotifyGotoField, IDataSearchHandler.NotifyGotoField
 			Dim view = TryCast(Content, ListPartView)
 			If view Is Nothing Then
                 Return
@@ -541,7 +541,7 @@ Namespace PartControls.List
             view.NotifyGotoField(fieldName, handled)
 		End Sub
 
-		Friend Sub NotifyDiscardSelectedItem(primKeySegments As NamedParameters) Implements INavigationPartControl.NotifyDiscardSelectedItem
+		Friend Sub NotifyDiscardSelectedItem(primKeySegments As NamedParameters) Implements INavigationPartControl.NotifyDiscardSelectedItem, IDataSearchHandler.NotifyDiscardSelectedItem
 			Dim view = TryCast(Content, IListPartView)
 			If view Is Nothing Then
 				Return
@@ -563,7 +563,7 @@ Namespace PartControls.List
 			End If
 		End Sub
 
-		Friend Sub NotifyInsertNewItem(primKeySegments As NamedParameters) Implements INavigationPartControl.NotifyInsertNewItem
+		Friend Sub NotifyInsertNewItem(primKeySegments As NamedParameters) Implements INavigationPartControl.NotifyInsertNewItem, IDataSearchHandler.NotifyInsertNewItem
 			Dim view = TryCast(Content, IListPartView)
 			If view Is Nothing Then
 				LogWarning(TraceLog.Logger, "Current Content is no ListPartView")
@@ -587,7 +587,7 @@ Namespace PartControls.List
 			End If
 		End Sub
 
-		Friend Sub NotifyItemDeleted(primKeySegments As NamedParameters) Implements INavigationPartControl.NotifyItemDeleted
+		Friend Sub NotifyItemDeleted(primKeySegments As NamedParameters) Implements INavigationPartControl.NotifyItemDeleted, IDataSearchHandler.NotifyItemDeleted
             Dim view = TryCast(Content, IListPartView)
             If view Is Nothing Then
                 Return
@@ -621,10 +621,10 @@ Namespace PartControls.List
 		''' <summary>
 		''' The default keeps the selection even if the selected item is missing after the refresh.
 		''' </summary>
-		Public Sub NotifyRefreshData()
+		Public Sub NotifyRefreshData() Implements INavigationPartControl.NotifyRefreshData
 			NotifyRefreshData(False, True)
 		End Sub
-        Public Sub NotifyRefreshData(removeSelIfSelItemNotFound As Boolean, useAsync As Boolean)
+        Public Sub NotifyRefreshData(removeSelIfSelItemNotFound As Boolean, useAsync As Boolean) Implements INavigationPartControl.NotifyRefreshData
             Dim view = TryCast(Content, IListPartView)
             If view Is Nothing Then
                 Return
@@ -672,7 +672,7 @@ Namespace PartControls.List
             Me.RaiseEvent(newEvent)
         End Sub
 
-        Public Event ViewInitialized As EventHandler
+        Public Event ViewInitialized As EventHandler Implements INavigationPartControl.ViewInitialized
 
         Private Sub RaiseViewInitialized()
             Dim e = New EventArgs()
@@ -782,17 +782,17 @@ Namespace PartControls.List
             End If
 		End Sub
 
-		Public Event ShouldParentUpdateButtonBar As ShouldParentUpdateButtonBarHandler
+		Public Event ShouldParentUpdateButtonBar As ShouldParentUpdateButtonBarHandler Implements INavigationPartControl.ShouldParentUpdateButtonBar
 		Public Sub RaiseShouldParentUpdateButtonBar(e As System.EventArgs)
 			RaiseEvent ShouldParentUpdateButtonBar(Me, e)
         End Sub
 
-        Public Event ShouldParentShowSearchControl As ShouldParentShowSearchControlHandler
+        Public Event ShouldParentShowSearchControl As ShouldParentShowSearchControlHandler Implements INavigationPartControl.ShouldParentShowSearchControl
 		Public Sub RaiseShouldParentShowSearchControl(e As System.EventArgs)
 			RaiseEvent ShouldParentShowSearchControl(Me, e)
 		End Sub
 
-        Public Event GetDataPart As GetDataPartHandler
+        Public Event GetDataPart As GetDataPartHandler Implements INavigationPartControl.GetDataPart
 
         Public Sub RaiseGetDataPart(e As GetDataPartEventArgs)
             RaiseEvent GetDataPart(Me, e)
@@ -844,7 +844,7 @@ Namespace PartControls.List
             handled = e.Handled
         End Sub
 
-        Public Event MacroCommandViaDataEditEvent As MacroCommandViaDataEditEventHandler
+        Public Event MacroCommandViaDataEditEvent As MacroCommandViaDataEditEventHandler Implements INavigationPartControl.MacroCommandViaDataEditEvent
 		Public Sub MacroCommandViaDataEdit(args As MacroCallbackArgs, macroFieldname As String)
 			RaiseEvent MacroCommandViaDataEditEvent(Me, New MacroCommandViaDataEditEventArgs With {
 				.Args = args,

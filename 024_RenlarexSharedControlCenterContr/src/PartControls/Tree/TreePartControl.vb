@@ -55,7 +55,7 @@ Namespace PartControls.Tree
             AllowDrop = True
         End Sub
 
-        Public Property ParentKey As String
+        Public Property ParentKey As String Implements IDataSearchHandler.ParentKey, INavigationPartControl.ParentKey
             Get
                 Return _ParentKey
             End Get
@@ -85,7 +85,7 @@ Namespace PartControls.Tree
             End Set
         End Property
 
-        Public Property IsDeferredRefresh As Boolean
+        Public Property IsDeferredRefresh As Boolean Implements INavigationPartControl.IsDeferredRefresh
             Get
                 Return False ' Option currently not supported
             End Get
@@ -196,26 +196,26 @@ Namespace PartControls.Tree
             Me.RaiseEvent(args)
         End Sub
 
-        Public Event ViewInitialized As EventHandler
+        Public Event ViewInitialized As EventHandler Implements INavigationPartControl.ViewInitialized
 
         Private Sub RaiseViewInitialized()
             Dim e As New EventArgs
             RaiseEvent ViewInitialized(Me, e)
         End Sub
 
-        Public Event ShouldParentUpdateButtonBar As ShouldParentUpdateButtonBarHandler
+        Public Event ShouldParentUpdateButtonBar As ShouldParentUpdateButtonBarHandler Implements INavigationPartControl.ShouldParentUpdateButtonBar
 
         Public Sub RaiseShouldParentUpdateButtonBar(e As EventArgs)
             RaiseEvent ShouldParentUpdateButtonBar(Me, e)
         End Sub
 
-        Public Event ShouldParentShowSearchControl As ShouldParentShowSearchControlHandler
+        Public Event ShouldParentShowSearchControl As ShouldParentShowSearchControlHandler Implements INavigationPartControl.ShouldParentShowSearchControl
 
         Public Sub RaiseShouldParentShowSearchControl(e As EventArgs)
             RaiseEvent ShouldParentShowSearchControl(Me, e)
         End Sub
 
-        Public Event GetDataPart As GetDataPartHandler
+        Public Event GetDataPart As GetDataPartHandler Implements INavigationPartControl.GetDataPart
 
         Public Sub RaiseGetDataPart(e As GetDataPartEventArgs)
             RaiseEvent GetDataPart(Me, e)
@@ -451,7 +451,7 @@ Namespace PartControls.Tree
             Return TaskUtils.Empty()
         End Function
 
-        Public Sub UpdateRequestFromView()
+        Public Sub UpdateRequestFromView() Implements IDataSearchHandler.UpdateRequestFromView
             UpdateView(True, False, False)
         End Sub
 
@@ -502,7 +502,7 @@ Namespace PartControls.Tree
             Return treeView.ViewModel
         End Function
 
-        Public Property HasDataEditParent As Boolean Implements IDataSearchHandler.HasDataEditParent
+        Public Property HasDataEditParent As Boolean Implements IDataSearchHandler.HasDataEditParent, INavigationPartControl.HasDataEditParent
 
         Public Property HasDataSearchParent As Boolean Implements IDataSearchHandler.HasDataSearchParent
 
@@ -533,7 +533,7 @@ Namespace PartControls.Tree
             Return Nothing
         End Function
 
-        Public Function SelectRow(values As Dictionary(Of String, String)) As Boolean
+        Public Function SelectRow(values As Dictionary(Of String, String)) As Boolean Implements IDataSearchHandler.SelectRow
             Dim treeView As TreePartView = TryGetTreePartView()
             If treeView Is Nothing Then Return False
             If values Is Nothing Then Return False
@@ -558,7 +558,7 @@ Namespace PartControls.Tree
             RaiseEvent CanAcceptRowWithEnter(Me, e)
         End Sub
 
-        Public Event MacroCommandViaDataEditEvent As MacroCommandViaDataEditEventHandler
+        Public Event MacroCommandViaDataEditEvent As MacroCommandViaDataEditEventHandler Implements INavigationPartControl.MacroCommandViaDataEditEvent
 
         '# LOADSINGLERECORD #######################################################################################
         Friend Function LoadSingleRecord(primKeySegments As RealTimeData.Common.NamedParameters) As DataQueryResult
@@ -683,7 +683,7 @@ Namespace PartControls.Tree
             treeView.DeleteItemManual()
         End Sub
 
-        Public Sub NotifyGotoField(fieldName As String, ByRef handled As Boolean) Implements IDataSearchHandler.NotifyGotoField
+        Public Sub NotifyGotoField(fieldName As String, ByRef handled As Boolean) Implements IDataSearchHandler.NotifyGotoField, INavigationPartControl.NotifyGotoField
             Dim treeView As TreePartView = TryGetTreePartView()
             If treeView Is Nothing Then Return
             treeView.NotifyGotoField(fieldName, handled)
@@ -725,13 +725,13 @@ Namespace PartControls.Tree
             treeViewModel.UpdateListConfigButtons(modelButton, searchCtlVisible)
         End Sub
 
-        Public Sub NavigationPartMacroCallback(args As MacroInterpreter.MacroCallbackArgs, index As Integer)
+        Public Sub NavigationPartMacroCallback(args As MacroInterpreter.MacroCallbackArgs, index As Integer) Implements INavigationPartControl.NavigationPartMacroCallback
             Dim treeViewModel As TreePartViewModel = TryGetTreePartViewModel()
             If treeViewModel Is Nothing Then Return
             treeViewModel.NavigationPartMacroCallback(args, index)
         End Sub
 
-        Public Sub NavigationSelectionMacroCallback(args As MacroInterpreter.MacroCallbackArgs, macroFieldname As String)
+        Public Sub NavigationSelectionMacroCallback(args As MacroInterpreter.MacroCallbackArgs, macroFieldname As String) Implements INavigationPartControl.NavigationSelectionMacroCallback
             Dim treeViewModel As TreePartViewModel = TryGetTreePartViewModel()
             If treeViewModel Is Nothing Then Return
             treeViewModel.NavigationSelectionMacroCallback(args, macroFieldname)

@@ -20,7 +20,7 @@ Namespace PartControls.DataEdit.View
         ''' Runs at most once per pending task: the task is cleared after it completes, so a later
         ''' call does nothing.
         ''' </summary>
-        Private Async Sub CreateDataControlAsync() Implements IAsyncInitializedViewModel.InitializeAsync
+        Private Async Sub CreateDataControlAsync()
             If _createDataControlTask IsNot Nothing Then
                 Dim dataFieldControlLocal = Await _createDataControlTask
 

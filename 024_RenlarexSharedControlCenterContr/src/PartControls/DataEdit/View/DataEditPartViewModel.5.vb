@@ -595,7 +595,7 @@ Namespace PartControls.DataEdit.View
             OpenFailurePopup = True
         End Sub
 
-        Private Sub AddFailure(severity As DataActionResultMessageSeverity, message As String, fieldnameRef As String, detailText As String)
+        Friend Sub AddFailure(severity As DataActionResultMessageSeverity, message As String, fieldnameRef As String, detailText As String)
 
             Dim errorItem As DialogErrorItem = Nothing
 

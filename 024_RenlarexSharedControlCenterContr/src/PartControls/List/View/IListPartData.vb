@@ -17,6 +17,7 @@ Namespace PartControls.List.View
     ''' rows by their key values.
     ''' </summary>
     Public Interface IListPartData
+        Inherits IList(Of Row)
         Event BeginLoadingData As EventHandler
         Event EndLoadingData As EventHandler
         Event DataLoaded As DataQueryLoadedHandler
