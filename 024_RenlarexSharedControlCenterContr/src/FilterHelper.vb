@@ -145,7 +145,7 @@ Friend Class FilterHelper
         ' Hidden keeps the control's layout space. Fields whose FilterType is None never reach
         ' here, so this applies only when the stored ad-hoc filter has type None.
         If filterKind = FilterType.None Then
-            ctrl.Visibility = Visibility.Hidden
+            ctrl.Visibility = Windows.Visibility.Hidden
         End If
     End Sub
 

@@ -20,6 +20,9 @@ Public Interface IPartControl
     Sub SearchInMessageBus(searchText As String)
     Property SharedParts As IEnumerable(Of Part)
     Function UpdateAsync(detailed As Boolean, refresh As Boolean) As Task
+    Function UpdateAsync(cancellationToken As System.Threading.CancellationToken, refresh As Boolean, detailed As Boolean) As Task
+    Function UpdateAsync(withData As Boolean, cancellationToken As System.Threading.CancellationToken, ignoreHighResourcesFlag As Boolean, deleteFilters As Boolean) As Task
+    Function UpdateAsync(searchText As String, autoSearch As Boolean, cancellationToken As System.Threading.CancellationToken) As Task
     ' The part as hosts, dialogs and export reach it.
     ReadOnly Property Metadata As Part
     ReadOnly Property Host As IHost
@@ -56,4 +59,18 @@ Public Interface IPartControl
     Property TitleAddon As String
     Property PartIcon As System.Windows.Media.ImageSource
     Property StayInitialized As Boolean
+    ' What configuration dialogs and field view models ask of the part.
+    Function YesNoQuestion(messageText As String, Optional yesText As String = "", Optional noText As String = "", Optional withDarkening As Boolean = True, Optional showInNewDesign As Boolean = False) As [Shared].Controls.MessageYesNoCancelEnum
+    Sub ErrorMessage(host As IHost, messageText As String, Optional showInNewDesign As Boolean = False)
+    Sub ResetTimer()
+    Sub SetKeyboardFocus()
+    Sub Refresh()
+    Sub RefreshView()
+    Sub ShowWaitGraphic()
+    Sub DeleteConfiguration()
+    Sub LoadMetadata()
+    Property Data As Object
+    Function GetDataFromDataReference(field As DataPartField, context As String, expression As Renlarex.Core.Expressions.IExpression, Optional useCache As Boolean = True) As System.Collections.ObjectModel.ObservableCollection(Of [Shared].Controls.DataFieldComboBoxEntry)
+    Function GetDataFromDataReferenceAsync(field As DataPartField, context As String, expression As Renlarex.Core.Expressions.IExpression, Optional useCache As Boolean = True) As Task(Of System.Collections.ObjectModel.ObservableCollection(Of [Shared].Controls.DataFieldComboBoxEntry))
+    Function GetDataFromDataReference(dataReference As DataReference, context As String, expression As Renlarex.Core.Expressions.IExpression) As DataTable
 End Interface

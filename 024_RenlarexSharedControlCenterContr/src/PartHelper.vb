@@ -1493,4 +1493,76 @@ Friend NotInheritable Class PartHelper
         Return rP
     End Function
 
+    ''' <summary>
+    ''' Whether a function of a part's menu or button bar can run on the current selection.
+    ''' isHidden tells a function that needs an activation the part does not give (it is not
+    ''' shown at all); deactivationTooltip tells the user why a function is off when its
+    ''' activation field says so. A function that takes its state from another function of
+    ''' the set gets that function's state.
+    ''' </summary>
+    Public Shared Function ShouldEnableContextMenuItem(fields As DataContainerSet,
+                                                       functions As Functions,
+                                                       func As [Function],
+                                                       keyFields As List(Of String),
+                                                       selectedItems As IList,
+                                                       selectionUnit As ContextMenuManager.SelectionUnit,
+                                                       partType As Enumerations.PartType,
+                                                       functionSetActivations As FunctionSetActivations,
+                                                       ByRef isHidden As Boolean,
+                                                       ByRef deactivationTooltip As String,
+                                                       isNewRowSelected As Boolean) As Boolean
+        isHidden = False
+        deactivationTooltip = String.Empty
+        If func Is Nothing Then Return False
+
+        If func.NeedsExplicitActivation AndAlso
+            (functionSetActivations Is Nothing OrElse functionSetActivations.TryGetItem(func.Name) Is Nothing) Then
+            isHidden = True
+            Return False
+        End If
+
+        If Not String.IsNullOrEmpty(func.ActivationDefinedByFunction) AndAlso functions IsNot Nothing Then
+            Dim definingFunction = functions.TryGetItem(func.ActivationDefinedByFunction)
+            If definingFunction IsNot Nothing AndAlso definingFunction IsNot func Then
+                Return ShouldEnableContextMenuItem(fields, functions, definingFunction, keyFields, selectedItems, selectionUnit, partType, functionSetActivations, isHidden, deactivationTooltip, isNewRowSelected)
+            End If
+        End If
+
+        Dim selectionCount = If(selectedItems Is Nothing, 0, selectedItems.Count)
+        If (selectionUnit = ContextMenuManager.SelectionUnit.MultiSelection OrElse selectionCount > 1) AndAlso Not func.IsMultiselectSupported Then
+            Return False
+        End If
+        If isNewRowSelected AndAlso Not func.IsActiveInNewLines Then
+            Return False
+        End If
+
+        ' Every selected record must switch the function on through its activation field; a
+        ' record without that field does not decide.
+        If Not String.IsNullOrEmpty(func.ActiveDefinedByField) AndAlso selectionCount > 0 Then
+            For Each item In selectedItems
+                Dim data As DataContainer = If(TypeOf item Is PartViewModelBase, DirectCast(item, PartViewModelBase).Model, TryCast(item, DataContainer))
+                If data IsNot Nothing AndAlso data.ContainsField(func.ActiveDefinedByField) AndAlso Not IsActivationValueSet(data(func.ActiveDefinedByField)) Then
+                    deactivationTooltip = If(func.ActiveDefinedByFieldTooltipp, String.Empty)
+                    Return False
+                End If
+            Next
+        End If
+
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' True for True, a number other than 0, or a text that reads as either.
+    ''' </summary>
+    Private Shared Function IsActivationValueSet(value As Object) As Boolean
+        If value Is Nothing OrElse TypeOf value Is DBNull Then Return False
+        If TypeOf value Is Boolean Then Return DirectCast(value, Boolean)
+        Dim text = Convert.ToString(value, Globalization.CultureInfo.InvariantCulture).Trim()
+        Dim flag As Boolean
+        If Boolean.TryParse(text, flag) Then Return flag
+        Dim number As Decimal
+        If Decimal.TryParse(text, Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture, number) Then Return number <> 0
+        Return False
+    End Function
+
 End Class

@@ -216,7 +216,12 @@ namespace Renlarex.Shared.RealTimeData.Common
         public enum DataObjectTypeEnum
         {
             DataRecord,
-            DataStructure
+            DataStructure,
+            // Names of another version (024).
+            None = -1,
+            M = 2,
+            S = 3,
+            DatafieldDirectory = 4
         }
 
         /// <summary>

@@ -31,7 +31,9 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Center alignment of the text.
 			/// </summary>
-			Center = 2
+			Center = 2,
+			// Names of another version (024).
+			None = -1
 		}
 
 		/// <summary>
@@ -111,6 +113,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// The field is the title of the category axis.
 			/// </summary>
 			TitleCategoryAxis = 5,
+			// Names of another version (024).
+			Serie = Value,
+			SerieTitle = TitleColumn,
+			TrafficLightValue = 6,
+			Color = 7
 		}
 
 		/// <summary>
@@ -187,7 +194,14 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// A doughnut chart.
 			/// </summary>
-			Doughnut = 9
+			Doughnut = 9,
+			// Names of another version (024).
+			BarHorizontal = Bar,
+			BarHorizontalStacked = StackedBar,
+			BarVertical = Column,
+			BarVerticalStacked = StackedColumn,
+			Point = 10,
+			Area = 11
 		}
 
 		/// <summary>
@@ -345,7 +359,13 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Stammdatenservice
 			/// </summary>
-			StammdatenDataService = 11
+			StammdatenDataService = 11,
+			// Names of another version (024).
+			Create = Erfassung,
+			InputFDF = Erfassung,
+			ERPFDF = Stammdaten,
+			CustomFDF = StammdatenDataService,
+			View = 20
 		}
 
 		/// <summary>
@@ -532,6 +552,64 @@ namespace Renlarex.Shared.RealTimeData.Common
 			Filename = 17,
 			Code = 18,
 			MacroString = 19,
+			// Names of another version (024); the new kinds take the numbers DataTypeExtended gives them.
+			Bool = Boolean,
+			Int = Integer,
+			Int16 = Integer,
+			Int32 = Integer,
+			Int64 = Integer,
+			Integer32 = Integer,
+			Integer64 = Integer,
+			Byte = Integer,
+			Number10 = Integer,
+			Double = Decimal,
+			Double64 = Decimal,
+			Float = Decimal,
+			Real = Decimal,
+			Number = Decimal,
+			CHAR = String,
+			Char20 = String,
+			Char60 = String,
+			ShortText = String,
+			AltText = String,
+			Memo = LongText,
+			DatePicker = Date,
+			DayTime = Time,
+			WeekTime = Time,
+			TimeSpan = Duration,
+			Indexed = IndexedString,
+			IndexedText = IndexedString,
+			IndexedInfoType = IndexedString,
+			List = IndexedString,
+			ListBoxStatic = IndexedString,
+			IndexedImageString = IndexedImage,
+			ImageStrip = IndexedImage,
+			DataClass = DataClassKey,
+			DataClassSegment = DataClassKey,
+			DataClassDataField = DataClassKey,
+			Class_ = DataClassKey,
+			Class_Key2 = DataClassKeyExtension,
+			DataClassDataFieldMatchcode = DataClassMatchCode,
+			Unknown = Undefined,
+			Enum = 20,
+			Binary = 30,
+			Binary2 = Binary,
+			BinaryBuffer = Binary,
+			Blob = Binary,
+			ShortBlob = Binary,
+			Image = 33,
+			Multilist = 45,
+			Language = 46,
+			DataRecord = 47,
+			DataReference = 56,
+			PlaceHolder = 57,
+			PrimaryKey = 58,
+			RowTimeStamp = 59,
+			Special = 61,
+			Vektor = 62,
+			UdcAdmissionSelection = 63,
+			UdcDischargeSelection = 64,
+			TB = 65
 		}
 
 		/// <summary>
@@ -616,6 +694,77 @@ namespace Renlarex.Shared.RealTimeData.Common
 			GridLabel = 19,
 			Enumeration = 20,
 			MoneyCH = 24,
+			Bool = Boolean,
+			Boolean_Boolean = Boolean,
+			DataTypeBoolean = Boolean,
+			CheckBox = Boolean,
+			Flag_Binary = Binary,
+			Int = Integer,
+			Int16 = Integer,
+			Int32 = Integer,
+			TinyInt = Integer,
+			Byte = Integer,
+			DataTypeInt = Integer,
+			Number_Integer = Integer,
+			Double = Decimal,
+			Float = Decimal,
+			Single = Decimal,
+			Number = Decimal,
+			Numeric = Decimal,
+			Number_Float = Decimal,
+			DataTypeDouble = Decimal,
+			Datum = Date,
+			PureDate = Date,
+			DataTypeDate = Date,
+			File_Simple = Date,
+			DataTypeDateTime = DateTime,
+			Time_Simple = Time,
+			String_String = String,
+			DataTypeText = String,
+			MultiString = StringList,
+			Memo = Text,
+			Currency_Currency = Currency,
+			Enum = Enumeration,
+			DataTypeEnumeration = Enumeration,
+			ComboBox = Enumeration,
+			DataTypeSelection = Enumeration,
+			IndexedText = IndexedString,
+			List = IndexedString,
+			IndexedImageString = IndexedImage,
+			ImageData = IndexedImage,
+			Unknown = Undefined,
+			Null_Null = Undefined,
+			X = Undefined,
+			Html = 12,
+			Binary = 30,
+			Binary_Binary = Binary,
+			Image = 33,
+			Pictures = Image,
+			Color = 34,
+			DataTypeColor = Color,
+			Shape = 35,
+			DataTypeShape = Shape,
+			Percentage = 36,
+			Percentage_Number = Percentage,
+			PercentOrValue = 37,
+			CalculatedString = 38,
+			CalculatedInteger = 39,
+			CalculatedFloat = 40,
+			CalculatedCurrency = 41,
+			CalculatedDateTime = 42,
+			EnumExtended = 43,
+			Multilingual = 44,
+			Multilist = 45,
+			Language = 46,
+			DataRecord = 47,
+			Relation = 48,
+			Dimension = 49,
+			DimensionMember = 50,
+			ConnectionId = 51,
+			Group = 52,
+			Exception = 53,
+			UnitScaling = 54,
+			Zip = 201
 		}
 		/// <summary>
 		/// Simple data type of a <see cref="DataRecord">data record field</see>.
@@ -666,7 +815,9 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Time span.
 			/// </summary>
-			Duration = 8
+			Duration = 8,
+			// Names of another version (024).
+			Record = 9
 		}
 
 		/// <summary>
@@ -762,6 +913,17 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// The field is a partial match and belongs to no key.
 			/// </summary>
 			Partial = 4,
+			// Names of another version (024).
+			Llkey = PrimaryKey,
+			Editor = 10,
+			Write = Editor,
+			BoldEditor = 11,
+			Readonly = 12,
+			Selection = 13,
+			AdHocFilter = 14,
+			PermanentFilter = 15,
+			FilterSettings = 16,
+			ExtensionName = 17
 		}
 
 		/// <summary>
@@ -883,7 +1045,63 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Not like.
 			/// </summary>
-			NotLike = 17
+			NotLike = 17,
+			// Names of another version (024).
+			None = Disabled,
+			NoFilter = Disabled,
+			NotActive = Disabled,
+			StandardDataDefault = Disabled,
+			Undefined = Unavailable,
+			Unknown = Unavailable,
+			NotFilterable = Unavailable,
+			Eq = Equal,
+			EqualsOrNull = Equal,
+			DefaultDoesEqual = Equal,
+			NotEquals = Unequal,
+			WithoutClipper = Unequal,
+			GreaterThan = Greater,
+			GreaterOrEqualThan = GreaterOrEqual,
+			EqualOrGreater = GreaterOrEqual,
+			SmallerThan = Less,
+			Lower = Less,
+			SmallerOrEqualThan = LessOrEqual,
+			LowerOrEqual = LessOrEqual,
+			EqualOrLess = LessOrEqual,
+			StringBegins = BeginsWith,
+			LikeStartsWith = BeginsWith,
+			DefaultStartsWith = BeginsWith,
+			ContainsMatchStart = BeginsWith,
+			IndexedString = BeginsWith,
+			StringEndsWith = EndsWith,
+			LikeEndsWith = EndsWith,
+			ContainsMatchEnd = EndsWith,
+			IndexedFootString = EndsWith,
+			IsBetween = Between,
+			DefaultBetween = Between,
+			LikeBetween = Between,
+			Interval = Between,
+			Calculate = Calculation,
+			CalcProofing = Calculation,
+			CalculationPlacedOnRangeTo = Calculation,
+			FilterMultiSelect = Multiselect,
+			MultivalueFilter = Multiselect,
+			In = Multiselect,
+			IsInList = Multiselect,
+			ReferenceList = Multiselect,
+			DateList = Multiselect,
+			Beinhaltet = Contains,
+			StringWith = Contains,
+			StringWithout = ContainsNot,
+			WithoutText = IsEmpty,
+			IsNull = IsEmpty,
+			ItemChecked = IsEmpty,
+			WithText = IsNotEmpty,
+			IsNotNull = IsNotEmpty,
+			ItemUnchecked = IsNotEmpty,
+			IsLike = Like,
+			IsNotLike = NotLike,
+			ReferenceListGroupFalseReverse = 18,
+			ReferenceListGroupTrueReverse = 19
 		}
 
 		/// <summary>
@@ -906,6 +1124,10 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// HTML format, display-only - no editing!
 			/// </summary>
 			HTML = 2,
+			// Names of another version (024).
+			PlainText = No,
+			ContentRtf = RTF,
+			ContentHtml = HTML
 		}
 
 		/// <summary>
@@ -933,6 +1155,19 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// The function is a dynamic function.
 			/// </summary>
 			Dynamic = 3,
+			// Names of another version (024).
+			Normal = Regular,
+			Neutral = Regular,
+			None = Regular,
+			Null = Regular,
+			Application = Default,
+			Container = Cascaded,
+			ProgressDropDown = Cascaded,
+			FourEyes = 4,
+			Bookmark = 5,
+			DataReference = 6,
+			OtherButtons = 7,
+			Link = 8
 		}
 
 		/// <summary>
@@ -1024,6 +1259,27 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// AppLibraryExecute.
 			/// </summary>
 			AppLibraryExecute = 19,
+			// Names of another version (024).
+			eVba = Vba,
+			Application = Vba,
+			ApplicationCustom = Vba,
+			Hyperlink = Internet,
+			MainLink = Internet,
+			DragDrop = Drag,
+			NewDataSet = New,
+			SaveEntity = Save,
+			DeleteEntity = Delete,
+			MacroCommand = ExecuteMacro,
+			ApplicationMacroSimple = ExecuteMacro,
+			Script = ExecuteMacro,
+			ServiceExecute = DataServiceExecute,
+			ExecuteScript = DataServiceExecute,
+			AppService = AppServiceExecute,
+			CloseOrSave = 20,
+			SaveFieldAssignments = 21,
+			Custom = 22,
+			ExtensionMethodCall = 23,
+			StaticMethodCall = 24
 		}
 
 		/// <summary>
@@ -1279,7 +1535,9 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// DELETE
 			/// </summary>
-			Delete = 30 + 2
+			Delete = 30 + 2,
+			// Names of another version (024).
+			DEFAULT = None
 		}
 
 		/// <summary>
@@ -1346,7 +1604,9 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Unicode character string.
 			/// </summary>
-			String = 5
+			String = 5,
+			// Names of another version (024).
+			None = Undefined
 		}
 		/// <summary>
 		/// A simple key of a relation (primary or foreign).
@@ -1371,7 +1631,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// TAN.
 			/// </summary>
-			TAN = 200
+			TAN = 200,
+			// Names of another version (024).
+			Numeric = Integer,
+			TB = 201,
+			NewEntry = 202
 		}
 
 		/// <summary>
@@ -1397,7 +1661,10 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Internet.
 			/// </summary>
-			Internet = 3
+			Internet = 3,
+			// Names of another version (024).
+			Admin = Processing,
+			MANAGEMENTCENTER = 4
 		}
 
 		/// <summary>
@@ -1418,7 +1685,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Symbols.
 			/// </summary>
-			Symbols = 2
+			Symbols = 2,
+			// Names of another version (024).
+			Liste = List,
+			Button = Buttons,
+			Symbol = Symbols
 		}
 
 		/// <summary>
@@ -1439,7 +1710,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// The list part is editable via the grid.
 			/// </summary>
-			WithoutDetails = 2
+			WithoutDetails = 2,
+			// Names of another version (024).
+			ReadOnly = None,
+			EditDialogAtTopLevel = WithDetails,
+			LightWeight = WithoutDetails
 		}
 
 		/// <summary>
@@ -1460,7 +1735,13 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Data will be loaded via the look ahead buffer.
 			/// </summary>
-			ServerSide = 2
+			ServerSide = 2,
+			// Names of another version (024).
+			NotSet = None,
+			Clientmode = ClientSide,
+			Servermode = ServerSide,
+			Auswahl = ClientSide,
+			Auskunft = ServerSide
 		}
 
 		/// <summary>
@@ -1673,6 +1954,10 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// Extension.
 			/// </summary>
 			Extension = 4,
+			// Names of another version (024).
+			Standard = MasterDetail,
+			MasterMultiDetail = 5,
+			MasterDetailComplex = 6
 		}
 
 		/// <summary>
@@ -1805,6 +2090,21 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// Confirmation 3 buttons.
 			/// </summary>
 			Confirmation3Buttons = 43,
+			// Names of another version (024).
+			ErrorMessage = Error,
+			Error_Ok = Error,
+			Fehler = Error,
+			PopupError = Error,
+			ErrorEventLogModal = Error,
+			ErrorEventLogModalYes = Error,
+			Warning = Warning1Button,
+			Question = Confirmation2Buttons,
+			Frage = Confirmation2Buttons,
+			InfoEventLogModalYesNo = Confirmation2Buttons,
+			QuestionYesNo = Confirmation3Buttons,
+			JaNeinStop = Confirmation3Buttons,
+			UserHelp = 51,
+			UserHelpYesNo = 52
 		}
 
 		/// <summary>
@@ -1825,7 +2125,10 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// The last section of a group, which usually contains some sums. 
 			/// </summary>
-			GroupFooter = 2
+			GroupFooter = 2,
+			// Names of another version (024).
+			Header = GroupHeader,
+			Footer = GroupFooter
 		}
 
 		/// <summary>
@@ -1847,6 +2150,17 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// SQL: ORDER BY desc.
 			/// </summary>
 			Descending = 2
+		}
+
+		/// <summary>
+		/// Kind of a traffic light parameter (named by the traffic light dialog of another version, 024).
+		/// </summary>
+		public enum ParameterType
+		{
+			/// <summary>
+			/// The parameter is a constant value.
+			/// </summary>
+			Constant = 0
 		}
 
 		/// <summary>
@@ -1924,6 +2238,25 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// MultiDataEdit.
 			/// </summary>
 			MultiDataEdit = 13,
+			// Names of another version (024).
+			ListPart = List,
+			ChartPart = Chart,
+			BrowserPart = Browser,
+			LinkPart = Link,
+			Links = Link,
+			MasterDetailPart = MasterDetail,
+			DataEditPart = DataEdit,
+			DataInfoPart = DataInfo,
+			DataSearchPart = DataSearch,
+			TreePart = Tree,
+			SelectionPart = Selection,
+			PivotPart = Pivot,
+			ReportPart = Report,
+			Cockpit = 14,
+			CockpitPart = Cockpit,
+			WatchlistPart = 15,
+			DataWebEdit = 16,
+			DataField = 17
 		}
 
 		/// <summary>
@@ -1995,6 +2328,8 @@ namespace Renlarex.Shared.RealTimeData.Common
 			Dimension = 7,
 			Measure = 8,
 			XAxis = 9,
+			UnUsed = OtherFields,
+			Lookup = 10
 
 		}
 
@@ -2097,6 +2432,8 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// A common report
 			/// </summary>
 			CommonReport = 99,
+			// Names of another version (024).
+			ReportForm = Correspondence
 		}
 
 		/// <summary>
@@ -2249,7 +2586,10 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Aggregate found column
 			/// </summary>
-			Aggregate = 2
+			Aggregate = 2,
+			// Names of another version (024).
+			Normal = Aggregate,
+			Info = 3
 		}
 
 		/// <summary>
@@ -2312,7 +2652,31 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Color the cell background
 			/// </summary>
-			AsCellBackground = 5
+			AsCellBackground = 5,
+			// Names of another version (024).
+			None = Disabled,
+			NoTrafficLight = Disabled,
+			Undefined = Disabled,
+			NotAvailable = Unavailable,
+			Before = BeforeValue,
+			After = AfterValue,
+			CellBackGround = AsCellBackground,
+			IsAvailable = BeforeValue,
+			TrafficLightColors = AsValue,
+			BackgroundColorOfText = ColouredValue,
+			BackgroundColorOfHeader = AsCellBackground,
+			Cell = BeforeValue,
+			CellOnlyImage = AsValue,
+			CellOnlyText = ColouredValue,
+			Row = 6,
+			RowForeground = 7,
+			Lamp = 8,
+			LampList = 9,
+			Light = 10,
+			ArrowUp = 11,
+			ArrowDown = 12,
+			OverallStrict = 13,
+			OverallNotSafe = 14
 		}
 
 		/// <summary>
@@ -2338,7 +2702,24 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// Evaluate via SQL and return -1, 0 or 1.
 			/// -1 = red, 0 = no traffic light, 1 = green
 			/// </summary>
-			Sql = 3
+			Sql = 3,
+			// Names of another version (024).
+			None = Undefined,
+			NotValuated = Undefined,
+			Maximal = BigRed,
+			ShouldBeGreaterThanZero = BigRed,
+			Positive = BigRed,
+			HigherIsBetterForTrue = BigRed,
+			Minimal = SmallRed,
+			LowerIsBetter = SmallRed,
+			Negative = SmallRed,
+			Inverted = SmallRed,
+			FalseIsBetter = SmallRed,
+			ByValueSql = Sql,
+			Formula = Sql,
+			ConsiderTrafficLightField = Sql,
+			ValueRange = Sql,
+			USes = Sql
 		}
 
 		/// <summary>
@@ -2364,7 +2745,12 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// This a user interface field that lists its childs.
 			/// </summary>
-			FixedValueFromParent = 3
+			FixedValueFromParent = 3,
+			// Names of another version (024).
+			Display = Field,
+			Hidden = 4,
+			Key = 5,
+			BusinessLink = 6
 		}
 
 		/// <summary>
@@ -2385,7 +2771,17 @@ namespace Renlarex.Shared.RealTimeData.Common
 			/// <summary>
 			/// Forbidden.
 			/// </summary>
-			Forbidden = 2
+			Forbidden = 2,
+			// Names of another version (024).
+			Always = Visible,
+			Normal = Visible,
+			Shown = Visible,
+			Never = Hidden,
+			HiddenByUser = Hidden,
+			Invisible = Hidden,
+			Collapsed = Hidden,
+			Disabled = Forbidden,
+			Automatic = Forbidden
 		}
 
 		/// <summary>

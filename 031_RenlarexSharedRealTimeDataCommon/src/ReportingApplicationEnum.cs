@@ -8,6 +8,8 @@ namespace Renlarex.Shared.RealTimeData.Common
         None = 0,
         OfficeLine = 1,
         AppDesigner = 2,
-        ReportDesignerStandalone = 3
+        ReportDesignerStandalone = 3,
+        // Names of another version (024).
+        ControlCenterReports = 4
     }
 }

@@ -15,7 +15,10 @@ namespace Renlarex.Core.Data
 		Existing = 1,
 		New = 2,
 		Deleted = 3,
-		ReadOnly = 4
+		ReadOnly = 4,
+		// Names of another version (024).
+		Added = New,
+		Modified = 5
 	}
     /// <summary>
     /// Values follow HTTP status codes, except PrimaryKeyViolation 4091 and FieldTruncated 4222,

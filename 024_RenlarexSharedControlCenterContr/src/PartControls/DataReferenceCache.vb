@@ -28,10 +28,13 @@ Namespace PartControls
             End Set
         End Property
 
-        Public Async Function GetDataAsync(dataReference As DataReference, drilldown As String, refresh As Boolean, cancellationToken As CancellationToken) As Task(Of RowSet)
+        ''' <summary>
+        ''' A filtered load (expression given) is neither taken from nor put into the cache.
+        ''' </summary>
+        Public Async Function GetDataAsync(dataReference As DataReference, drilldown As String, refresh As Boolean, cancellationToken As CancellationToken, Optional expression As Renlarex.Core.Expressions.IExpression = Nothing) As Task(Of RowSet)
             Dim key = dataReference.KeyValue & "|" & drilldown
             Dim rows As RowSet = Nothing
-            If Not refresh AndAlso _rows.TryGetValue(key, rows) Then
+            If expression Is Nothing AndAlso Not refresh AndAlso _rows.TryGetValue(key, rows) Then
                 Return rows
             End If
 
@@ -43,15 +46,22 @@ Namespace PartControls
             Await gate.WaitAsync(cancellationToken).ConfigureAwait(False)
             Try
                 ' The core completes the missing application context itself.
-                rows = Await CoreFactory.GetCore().GetDataFromDataReferenceAsync(dataReference.KeyValue, Nothing, Nothing, cancellationToken).ConfigureAwait(False)
+                rows = Await CoreFactory.GetCore().GetDataFromDataReferenceAsync(dataReference.KeyValue, Nothing, expression, cancellationToken).ConfigureAwait(False)
             Finally
                 gate.Release()
             End Try
-            If rows IsNot Nothing Then
+            If rows IsNot Nothing AndAlso expression Is Nothing Then
                 _rows(key) = rows
             End If
             Return rows
         End Function
+
+        ''' <summary>
+        ''' Forgets all cached rows, so the next request loads them again.
+        ''' </summary>
+        Public Sub Clear()
+            _rows.Clear()
+        End Sub
 
     End Class
 

@@ -1,4 +1,4 @@
-#Region " Usings "
+﻿#Region " Usings "
 Imports MarkupConverter
 Imports DataField = Renlarex.Shared.RealTimeData.Common.DataPartField
 Imports System.Collections.ObjectModel
@@ -127,6 +127,21 @@ Namespace PartControls
                 End Set
             End Property
 
+            ''' <summary>
+            ''' The failure of the load, Nothing when it succeeded.
+            ''' </summary>
+            Public Property [Error] As Exception
+
+            ''' <summary>
+            ''' The drill-down the load ran with.
+            ''' </summary>
+            Public Property DrillDownKey As String
+
+            ''' <summary>
+            ''' The callback of the update's WorkerIn.
+            ''' </summary>
+            Public Property Callback As Action
+
         End Class
 
         ''' <summary>
@@ -167,6 +182,42 @@ Namespace PartControls
             ''' UpdateTicks from the class initialization
             ''' </summary>
             Public Property UpdateTicks As Long
+
+            ''' <summary>
+            ''' A prepare of the part with the drill-down parameters of its metadata.
+            ''' </summary>
+            Public Sub New(ByVal updateTicks As Long, ByVal ddParams As DrilldownParameter)
+                Me.UpdateTicks = updateTicks
+                Me.DdParams = ddParams
+            End Sub
+
+            ''' <summary>
+            ''' An update of the part with the drill-down parameters of its metadata.
+            ''' </summary>
+            Public Sub New(ByVal ignoreHighResourcesFlag As Boolean, ByVal ddParams As DrilldownParameter)
+                Me.IgnoreHighResourcesFlag = ignoreHighResourcesFlag
+                Me.DdParams = ddParams
+            End Sub
+
+            ''' <summary>
+            ''' An update after which the callback runs on the part's thread, when it succeeded.
+            ''' </summary>
+            Public Sub New(ByVal callback As Action, ByVal ddParams As DrilldownParameter)
+                Me.Callback = callback
+                Me.DdParams = ddParams
+            End Sub
+
+            ''' <summary>
+            ''' The drill-down parameters the data is loaded with.
+            ''' </summary>
+            Public Property DdParams As DrilldownParameter
+
+            ''' <summary>
+            ''' Loads the data even when the part is marked as needing high resources.
+            ''' </summary>
+            Public Property IgnoreHighResourcesFlag As Boolean
+
+            Public Property Callback As Action
 
         End Class
 
@@ -237,7 +288,7 @@ Namespace PartControls
         ''' <summary>
         ''' Refreshes the Current Selection
         ''' </summary>
-        Public Async Function UpdateAsync(ByVal cancellationToken As CancellationToken, ByVal refresh As Boolean, ByVal detailed As Boolean) As Task
+        Public Async Function UpdateAsync(ByVal cancellationToken As CancellationToken, ByVal refresh As Boolean, ByVal detailed As Boolean) As Task Implements IPartControl.UpdateAsync
             Dim startTime = HighResolutionTimer.Now()
 
             ' With no metadata the conditional access yields Nothing, which If treats as False.
@@ -264,6 +315,20 @@ Namespace PartControls
         Public Async Function UpdatePartialAsync(ByVal sender As Object) As Task
             Await Me.UpdatePartialAsync(sender, CancellationToken.None).ConfigureAwait(True)
         End Function
+
+        ''' <summary>
+        ''' Loads the data for the given WorkerIn again as the part's current async action.
+        ''' </summary>
+        Public Function UpdatePartialAsync(ByVal sender As Object, ByVal cancellationToken As CancellationToken) As Task
+            Return Me.ExecuteAsyncAction(Function(token) Me.UpdatePartialInternalAsync(sender, token), cancellationToken)
+        End Function
+
+        ''' <summary>
+        ''' Starts UpdatePartialAsync from code that does not await it; failures are logged.
+        ''' </summary>
+        Protected Sub UpdatePartial(ByVal sender As Object)
+            Me.UpdatePartialAsync(sender).VoidAwaitLogError("UpdatePartial")
+        End Sub
 
         Public Overridable Sub SaveChildConfigurations(serverCore As ICore, withUi As Boolean) Implements IPartControl.SaveChildConfigurations
             For Each child In GetAllChildControls()
@@ -295,7 +360,7 @@ Namespace PartControls
         ''' <param name="metadata"></param>
         Public Function ApplyNewMetadata(metadata As IPartMetadata) As Task Implements IPartControl.ApplyNewMetadata
             Me.NotifyPartChanged(metadata)
-            Return TaskConstants.Completed
+            Return Renlarex.Core.SystemUtilities.TaskUtils.Empty()
         End Function
 
         Public Overridable Sub PartConfigurationSaved(config As PartMetadata) Implements IPartControl.PartConfigurationSaved
@@ -368,11 +433,11 @@ Namespace PartControls
         ''' True = reload values via channel</param>
         ''' <param name="cancellationToken">cancellationToken</param>
         Protected Overridable Function UpdateViewAsync(ByVal loadData As Boolean, ByVal cancellationToken As CancellationToken, Optional ByVal refresh As Boolean = False, Optional ByVal detailed As Boolean = False) As Task
-            Return TaskConstants.Completed
+            Return Renlarex.Core.SystemUtilities.TaskUtils.Empty()
         End Function
 
         Protected Overridable Function ApplySearchPhraseInternalAsync(searchString As String) As Task
-            Return TaskConstants.Completed
+            Return Renlarex.Core.SystemUtilities.TaskUtils.Empty()
         End Function
 
         ''' <summary>
@@ -438,7 +503,7 @@ Namespace PartControls
         ''' Loads Data For Part
         ''' </summary>
         Protected Overridable Function LoadPartDataAsync() As Task
-            Return TaskConstants.Completed
+            Return Renlarex.Core.SystemUtilities.TaskUtils.Empty()
         End Function
 
         ''' <summary>
@@ -489,7 +554,7 @@ Namespace PartControls
         ''' <summary>
         ''' Loads the combobox entries for a data reference
         ''' </summary>
-        Protected Async Function GetDataFromDataReferenceAsync(ByVal dataReference As DataReference, ByVal selectedKey As String, ByVal refresh As Boolean, ByVal drilldown As String, ByVal cancellationToken As CancellationToken) As Task(Of ObservableCollection(Of DataFieldComboBoxEntry))
+        Protected Async Function GetDataFromDataReferenceAsync(ByVal dataReference As DataReference, ByVal selectedKey As String, ByVal refresh As Boolean, ByVal drilldown As String, ByVal cancellationToken As CancellationToken, Optional ByVal expression As Renlarex.Core.Expressions.IExpression = Nothing) As Task(Of ObservableCollection(Of DataFieldComboBoxEntry))
             Dim entries As New ObservableCollection(Of DataFieldComboBoxEntry)()
             If dataReference Is Nothing Then
                 Return entries
@@ -503,7 +568,7 @@ Namespace PartControls
             Try
                 Dim core = CoreFactory.GetCore()
                 If core.IsInitialized Then
-                    Dim rows = Await Me.DataReferenceStore.GetDataAsync(dataReference, drilldown, refresh, cancellationToken).ConfigureAwait(False)
+                    Dim rows = Await Me.DataReferenceStore.GetDataAsync(dataReference, drilldown, refresh, cancellationToken, expression).ConfigureAwait(False)
                     If rows Is Nothing Then
                         Return entries
                     End If
@@ -638,6 +703,20 @@ Namespace PartControls
             End Try
 
             TraceLog.Logger.LogTime("PartControlBase_SaveConfiguration", startTime, String.Format("{0} - WithUi:{1}", Me.ObjLoggingInfo, withUi), String.Empty)
+        End Function
+
+        ''' <summary>
+        ''' Saves the customized configuration of one child part, as SaveConfigurationPrivate does
+        ''' for the part itself; a child without changes is not saved.
+        ''' </summary>
+        Private Shared Function SaveChildConfigurationsPrivateAsync(ByVal core As ICore, ByVal child As PartControlBase, ByVal childMetadata As PartMetadata, ByVal withUi As Boolean) As Task
+            If child.IsPreview OrElse childMetadata Is Nothing OrElse Not child.ShouldSaveConfiguration() Then
+                Return Renlarex.Core.SystemUtilities.TaskUtils.Empty()
+            End If
+            ' Runs on the caller's thread: SaveChildConfigurations waits for each child in turn.
+            core.SavePart(childMetadata, child.GetSpecificAppContext())
+            child.PartConfigurationSaved(childMetadata)
+            Return Renlarex.Core.SystemUtilities.TaskUtils.Empty()
         End Function
 
 #End Region
@@ -829,7 +908,7 @@ Namespace PartControls
                     debugInfo = workResult.Item2
                 End If
 
-                Return New WorkerOut() With {.CancelWorker = cancelWorker, .DebugInfo = debugInfo, .Data = resultData}
+                Return New WorkerOut() With {.CancelWorker = cancelWorker, .DebugInfo = debugInfo, .Data = resultData, .DrillDownKey = GetDrillDownKey(TryCast(sender, WorkerIn)), .Callback = If(TypeOf sender Is WorkerIn, DirectCast(sender, WorkerIn).Callback, Nothing)}
             Finally
                 ' The time is logged on every path, including exceptions.
                 TraceLog.Logger.LogTime("PartControlBase_Worker_DoWork_Update", startTime, Me.ObjLoggingInfo, String.Empty)

@@ -975,6 +975,35 @@ Namespace PartControls
             ExecuteMacro(macros, title, False, cancel)
         End Sub
 
+        Public Sub ExecuteMacro(ByVal macros As Macros, ByVal title As String)
+            ExecuteMacro(macros, title, False, False)
+        End Sub
+
+        ''' <summary>
+        ''' Runs the part's macros under the given title (e.g. "PartName.AfterInsert"); their
+        ''' callbacks go to this part. A failure is shown and cancels.
+        ''' </summary>
+        Public Sub ExecuteMacro(ByVal macros As Macros, ByVal title As String, ByVal isRecordInsert As Boolean, ByRef cancel As Boolean)
+            cancel = False
+            If macros Is Nothing OrElse macros.Count = 0 Then Return
+            Try
+                Dim handler As New MacroHandler(NormalMacroCallback(Nothing), False, isRecordInsert)
+                handler.ExecuteMacros(macros, title, cancel)
+            Catch ex As Exception
+                ShowException(New UserFriendlyClientException(PartHelper.ExecuteMacroErrorMessage(title), ex.Message, ex, TryGetAppContext()))
+                cancel = True
+            End Try
+        End Sub
+
+        ''' <summary>
+        ''' The callback of macros run for a field of this part (or for the part itself when the
+        ''' field is Nothing).
+        ''' </summary>
+        Private Function NormalMacroCallback(ByVal dataField As DataFieldViewModel) As MacroHandler.MacroCallback
+            Dim fieldName = If(dataField IsNot Nothing, dataField.Name, Nothing)
+            Return Sub(args) OnMacroCallbackFromField(args, fieldName)
+        End Function
+
         Public Function TryGetAppContext() As ApplicationContext
             If Presenter IsNot Nothing AndAlso Presenter.Host IsNot Nothing AndAlso Presenter.Host.AppInfo IsNot Nothing Then
                 Return Presenter.Host.AppInfo
@@ -1606,7 +1635,7 @@ Namespace PartControls
                     Case CallbackType.SetFieldActiveState ' Setzen eines Aktiv-Status
                         field.IsEnabled = args.SetFieldActiveStateParams.State
                     Case CallbackType.SetFieldVisibilityState ' Setzen eines Sichtbarkeits-Status
-                        field.Visibility = If(args.SetFieldVisibilityStateParams.State, Visibility.Visible, Visibility.Collapsed)
+                        field.Visibility = If(args.SetFieldVisibilityStateParams.State, Windows.Visibility.Visible, Windows.Visibility.Collapsed)
                     Case CallbackType.SetFieldReadOnlyState ' Setzen eines ReadOnly-Status
                         field.IsReadOnly = args.SetFieldReadOnlyStateParams.State
                 End Select
@@ -1653,7 +1682,7 @@ Namespace PartControls
                         Case CallbackType.SetFieldActiveState ' Setzen eines Aktiv-Status
                             field.IsEnabled = args.SetFieldActiveStateParams.State
                         Case CallbackType.SetFieldVisibilityState ' Setzen eines Sichtbarkeits-Status
-                            field.Visibility = If(args.SetFieldVisibilityStateParams.State, Visibility.Visible, Visibility.Collapsed)
+                            field.Visibility = If(args.SetFieldVisibilityStateParams.State, Windows.Visibility.Visible, Windows.Visibility.Collapsed)
                         Case CallbackType.SetFieldReadOnlyState ' Setzen eines ReadOnly-Status
                             field.IsReadOnly = args.SetFieldReadOnlyStateParams.State
                         ' SetFieldValueFormatEx ignores the supplied value and always clears the
@@ -1667,7 +1696,7 @@ Namespace PartControls
                         Case CallbackType.GetFieldUiState ' Abrufen eines Aktiv-Status
                             args.GetFieldUiStateParams.State = field.IsEnabled
                         Case CallbackType.GetFieldVisibilityStatus ' Abrufen eines Sichtbarkeits-Status
-                            args.GetFieldUiStateParams.State = (field.Visibility = Visibility.Visible)
+                            args.GetFieldUiStateParams.State = (field.Visibility = Windows.Visibility.Visible)
                         Case CallbackType.GetFieldReadonlyStatus ' Abrufen eines ReadOnly-Status
                             args.GetFieldUiStateParams.State = field.IsReadOnly
                         Case CallbackType.GetFieldItemCount
@@ -1783,13 +1812,13 @@ Namespace PartControls
                             Case CallbackType.SetFieldActiveState ' Setzen eines Aktiv-Status
                                 field.IsEnabled = args.SetFieldActiveStateParams.State
                             Case CallbackType.SetFieldVisibilityState ' Setzen eines Sichtbarkeits-Status
-                                field.Visibility = If(args.SetFieldVisibilityStateParams.State, Visibility.Visible, Visibility.Collapsed)
+                                field.Visibility = If(args.SetFieldVisibilityStateParams.State, Windows.Visibility.Visible, Windows.Visibility.Collapsed)
                             Case CallbackType.SetFieldReadOnlyState ' Setzen eines ReadOnly-Status
                                 field.IsReadOnly = args.SetFieldReadOnlyStateParams.State
                             Case CallbackType.GetFieldUiState ' Abrufen eines Aktiv-Status
                                 args.GetFieldUiStateParams.State = field.IsEnabled
                             Case CallbackType.GetFieldVisibilityStatus ' Abrufen eines Sichtbarkeits-Status
-                                args.GetFieldUiStateParams.State = (field.Visibility = Visibility.Visible)
+                                args.GetFieldUiStateParams.State = (field.Visibility = Windows.Visibility.Visible)
                             Case CallbackType.GetFieldReadonlyStatus ' Abrufen eines ReadOnly-Status
                                 args.GetFieldUiStateParams.State = field.IsReadOnly
                             Case CallbackType.GetFieldItemCount

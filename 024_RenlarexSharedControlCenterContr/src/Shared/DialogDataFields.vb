@@ -189,7 +189,7 @@ Namespace [Shared]
             If filters Is Nothing Then
                 Return
             End If
-            For Each filter In filters
+            For Each filter As FieldFilter In filters
                 Dim field As DataFieldViewModel = Nothing
                 If filter IsNot Nothing AndAlso Me.TryGetValue(filter.FieldName, field) Then
                     field.LoadData(filter.FilterValue1)

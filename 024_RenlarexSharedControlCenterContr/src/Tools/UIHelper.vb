@@ -374,7 +374,7 @@ Namespace Tools
 
             ' Uses FindAllVisualChildsByType, so a T nested inside another T is never checked for
             ' errors.
-            Dim firstElementWithValidationError As T = FindAllVisualChildsByType(Of T)(parent).FirstOrDefault(Function(e) e.GetValue(Validation.HasErrorProperty))
+            Dim firstElementWithValidationError As T = FindAllVisualChildsByType(Of T)(parent).FirstOrDefault(Function(e) e.GetValue(System.Windows.Controls.Validation.HasErrorProperty))
 
             If firstElementWithValidationError IsNot Nothing Then
                 firstElementWithValidationError.Focus()

@@ -38,7 +38,30 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
         GetFieldItemCount,
         GetDataRefValue,
         RefreshDataReference,
-        AddRecentListEntry
+        AddRecentListEntry,
+        // Names of another version (024).
+        Field_GetFieldValue = GetFieldValue,
+        Field_SetFieldValue = SetFieldValue,
+        Field_SetFieldActiveState = SetFieldActiveState,
+        Field_SetFieldVisibilityState = SetFieldVisibilityState,
+        Field_DelFieldValue = SetFieldEmpty,
+        SetFieldValueFormatEx = SetFieldEmpty,
+        Field_GetFieldUiState_Enabled = GetFieldActiveState,
+        GetFieldUiState = GetFieldActiveState,
+        Field_GetFieldUiState_Visible = GetFieldVisibleState,
+        GetFieldVisibilityStatus = GetFieldVisibleState,
+        GetFieldReadonlyStatus = GetFieldReadOnlyState,
+        List_GetItemCount = GetFieldItemCount,
+        ErrorMessage = Error,
+        DialogCheckMessage = MessageField,
+        GetMessage = GetMessageFromMetadata,
+        SearchDataRecordByParams = SetAdHocFilterSearch,
+        SetAdditionalSearchFilterValue = SetAdHocFilterSearch,
+        OpenContextMenu = CallContextMenu,
+        SearchDataRecordByFunction = SearchDataRecord,
+        CommitData = SaveDataRecord,
+        LoadDataRecordByKeyNamed = LoadDataRecord,
+        ShowSelectionDialog = OpenSelectionDialog
 	}
 
     /// <summary>
@@ -51,6 +74,10 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
         Button1 = 1,
         Button2,
         Button3,
-        Aborted = -1
+        Aborted = -1,
+        // Names of another version (024).
+        Cancel = Button1,
+        Retry = Button2,
+        Closed = Aborted
     }
 }

@@ -36,6 +36,9 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
 			Unmodified = 0,
 			SQL = 1,
 			VBA = 2,
+			// Names of another version (024).
+			VbaCall = VBA,
+			InsertPlaceholder = Unmodified
 		}
 
 		#region Methoden

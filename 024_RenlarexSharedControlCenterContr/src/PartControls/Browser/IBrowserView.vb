@@ -1,4 +1,4 @@
-Namespace PartControls.Browser
+Namespace PartControls.Browser.View
 
     ''' <summary>
     ''' The view of a browser part (web page or RSS reader).

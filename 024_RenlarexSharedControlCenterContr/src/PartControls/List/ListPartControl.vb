@@ -10,6 +10,7 @@ Imports Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 Imports Renlarex.Shared.ControlCenter.Controller.PartControls.List
 Imports System.ComponentModel
 Imports Renlarex.Core.Logging
+Imports Renlarex.Core.Logging.ILoggerExtension
 Imports System.Windows
 Imports Renlarex.Core.Tools
 Imports System.Windows.Controls
@@ -924,7 +925,7 @@ Namespace PartControls.List
             ' All ad hoc filters are cleared first, then the stored originals are put back as
             ' clones, so later edits to the fields do not change the stored filters. Filters whose
             ' field no longer exists are skipped.
-            For Each filter In Me._orignalAdHocFilters
+            For Each filter As FieldFilter In Me._orignalAdHocFilters
                 Dim field = MyMetadata.Fields.TryGetItem(filter.FieldName)
                 If field IsNot Nothing Then
                     field.AdHocFilter = filter.Clone(Of FieldFilter)()

@@ -197,7 +197,7 @@ Namespace [Shared].Behaviors
                     End Function).LastOrDefault()
             If c IsNot Nothing Then
                 If TypeOf c Is WaitIndicatorContainer Then
-                    Return LayoutTreeHelper.GetVisualChildren(item).OfType(Of DataFieldMultiEdit.DataFieldMultiEdit).LastOrDefault()
+                    Return LayoutTreeHelper.GetVisualChildren(item).OfType(Of Controls.DataFieldMultiEdit.DataFieldMultiEdit).LastOrDefault()
                 End If
 
                 Dim c2 = TryCast(c, KeyCodeConverter)
@@ -258,8 +258,8 @@ Namespace [Shared].Behaviors
                         Return c1.Focusable
                     End Function).FirstOrDefault()
             If c IsNot Nothing Then
-                If TypeOf c Is WaitIndicatorContainer OrElse (TypeOf c Is Button AndAlso CType(c, Button).Name = "HamburgerButton") Then
-                    Return LayoutTreeHelper.GetVisualChildren(item).OfType(Of DataFieldMultiEdit.DataFieldMultiEdit).LastOrDefault()
+                If TypeOf c Is WaitIndicatorContainer OrElse (TypeOf c Is System.Windows.Controls.Button AndAlso CType(c, System.Windows.Controls.Button).Name = "HamburgerButton") Then
+                    Return LayoutTreeHelper.GetVisualChildren(item).OfType(Of Controls.DataFieldMultiEdit.DataFieldMultiEdit).LastOrDefault()
 
                 End If
 
@@ -355,7 +355,7 @@ Namespace [Shared].Behaviors
             Dim lastitem = GetLastItem(AssociatedObject)
             Dim table = TryCast(lastitem, TableView)
             If table Is Nothing Then
-                Dim multiedit = TryCast(lastitem, DataFieldMultiEdit.DataFieldMultiEdit)
+                Dim multiedit = TryCast(lastitem, Controls.DataFieldMultiEdit.DataFieldMultiEdit)
                 If multiedit IsNot Nothing Then
                     table = CType(multiedit.dataGrid1.View, TableView)
                 End If
@@ -380,9 +380,9 @@ Namespace [Shared].Behaviors
             If UIHelper.IsTabPressed(e) OrElse
                 UIHelper.IsShiftTabPressed(e) OrElse
                 UseEnter AndAlso e.Key = Key.Enter AndAlso Not Keyboard.Modifiers.HasFlag(ModifierKeys.Shift) Then
-                If TypeOf sender Is DataFieldMultiEdit.DataFieldMultiEdit Then
+                If TypeOf sender Is Controls.DataFieldMultiEdit.DataFieldMultiEdit Then
                     Dim c As DataFieldViewModel
-                    Dim multiEditControl = CType(sender, DataFieldMultiEdit.DataFieldMultiEdit)
+                    Dim multiEditControl = CType(sender, Controls.DataFieldMultiEdit.DataFieldMultiEdit)
                     c = CType(multiEditControl.DataContext, DataFieldViewModel)
                     If multiEditControl.dataGrid1 IsNot Nothing AndAlso
                        multiEditControl.dataGrid1.View IsNot Nothing AndAlso

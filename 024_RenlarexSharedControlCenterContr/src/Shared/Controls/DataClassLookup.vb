@@ -111,8 +111,8 @@ Namespace [Shared].Controls
                 Dim fullName = If(String.IsNullOrEmpty(dataClassFullName), DataClassFullNameOf(_dataClass), dataClassFullName)
                 Dim response = Await core.GetRecentListAsync(recentListPartname, recentListFieldname, fullName, filterValues, _partControl.GetSpecificAppContext(), cancellationToken).ConfigureAwait(False)
                 If response IsNot Nothing AndAlso response.Suggestions IsNot Nothing Then
-                    For Each item In response.Suggestions
-                        entries.Suggestions.Add(New KeyValuePair(Of String, TempLookUpEntry)(item.Key, New TempLookUpEntry() With {.TextSpalten = Descriptions(item.Info1A, item.Info1B, item.Info2A, item.Info2B)}))
+                    For Each recentEntry In response.Suggestions
+                        entries.Suggestions.Add(New KeyValuePair(Of String, TempLookUpEntry)(recentEntry.Key, New TempLookUpEntry() With {.TextSpalten = Descriptions(recentEntry.Info1A, recentEntry.Info1B, recentEntry.Info2A, recentEntry.Info2B)}))
                     Next
                 End If
                 Return entries

@@ -161,7 +161,7 @@ Namespace ControlCenter.Dialogs.AddPartDialog
             End If
 
             ' A validation error on the title blocks the add and moves focus to the text box.
-            If _view IsNot Nothing AndAlso CBool(_view.TextBoxPartTitle.GetValue(Validation.HasErrorProperty)) Then
+            If _view IsNot Nothing AndAlso CBool(_view.TextBoxPartTitle.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                 _view.TextBoxPartTitle.Focus()
                 Return
             End If

@@ -447,13 +447,13 @@ Namespace PartControls.List.View
                     Dim summaryType As ListPartSummaryType
 
                     Select Case summaryDescriptor.SummaryType
-                        Case Aggregate.Avg
+                        Case DevExpress.Data.Filtering.Aggregate.Avg
                             summaryType = ListPartSummaryType.Avg
 
                         ' For a Count aggregate, the type may come from DoQueryTotalSummaries at
                         ' the same position. It is only used if that entry's property name matches
                         ' this column; otherwise it stays a plain Count.
-                        Case Aggregate.Count
+                        Case DevExpress.Data.Filtering.Aggregate.Count
 
                             Dim result As Tuple(Of String, ListPartSummaryType) = Nothing
                             If soloValues IsNot Nothing AndAlso soloValues.Count > valueCount Then
@@ -466,16 +466,16 @@ Namespace PartControls.List.View
                                 summaryType = ListPartSummaryType.Count
                             End If
 
-                        Case Aggregate.Max
+                        Case DevExpress.Data.Filtering.Aggregate.Max
                             summaryType = ListPartSummaryType.Max
 
-                        Case Aggregate.Min
+                        Case DevExpress.Data.Filtering.Aggregate.Min
                             summaryType = ListPartSummaryType.Min
 
-                        Case Aggregate.Single
+                        Case DevExpress.Data.Filtering.Aggregate.Single
                             summaryType = ListPartSummaryType.SingleValue
 
-                        Case Aggregate.Sum
+                        Case DevExpress.Data.Filtering.Aggregate.Sum
                             summaryType = ListPartSummaryType.Sum
 
                         ' Aggregates not listed above are calculated as Sum.

@@ -334,6 +334,23 @@ Partial Friend Class ListPartView
         ExecuteFunction(funcArgs.Value)
     End Sub
 
+    ''' <summary>
+    ''' Runs the function in the application with the keys of the selected rows (all of them when
+    ''' the function takes a multiple selection), and reloads the list when its call asks for it.
+    ''' </summary>
+    Private Sub ExecuteFunction(func As Global.Renlarex.Shared.RealTimeData.Common.[Function])
+        If func Is Nothing OrElse _presenter.AppFunctionManager Is Nothing OrElse _presenter.MyMetadata Is Nothing Then Return
+        Dim metadata = _presenter.MyMetadata
+        Dim dataSource = metadata.DataSource
+        _presenter.AppFunctionManager.CallApplicationFunction(func, metadata.ConfigurationId, dataSource,
+                                                              If(dataSource IsNot Nothing, dataSource.Drilldown, Nothing),
+                                                              If(dataSource IsNot Nothing, dataSource.NamedParameters, Nothing),
+                                                              GetKeyFieldValues(func.IsMultiselectSupported), Nothing, Nothing, Nothing, 0)
+        If func.FunctionCall IsNot Nothing AndAlso func.FunctionCall.RefreshAutomatically Then
+            _presenter.UpdateRequestFromView()
+        End If
+    End Sub
+
 #End Region
 
 #Region "public methods"
@@ -507,7 +524,7 @@ Partial Friend Class ListPartView
 
                 End Using
 
-                Dim _searchVisibility As Visibility = Visibility.Collapsed
+                Dim _searchVisibility As Windows.Visibility = Windows.Visibility.Collapsed
 
                 If ViewModel.ShowSearchControl Then
                     _searchVisibility = Visibility.Visible

@@ -166,7 +166,7 @@ Namespace PartControls.Selection.View
             ' again, the default margins return, and a DataClassViewModel gets its own title
             ' margin.
             If e.PropertyName = "Visibility" Then
-                If CType(sender, DataFieldViewModel).Visibility = Visibility.Collapsed Then
+                If CType(sender, DataFieldViewModel).Visibility = Windows.Visibility.Collapsed Then
                     ' Ist die quelle nicht sichtbar, wird auch eine Titelmargin gesetzt
                     Me.ContentMargin = New Thickness(0)
                     Me.TitleMargin = New Thickness(0)

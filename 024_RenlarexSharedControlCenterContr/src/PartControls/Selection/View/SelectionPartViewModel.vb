@@ -1046,7 +1046,7 @@ Namespace PartControls.Selection.View
             Dim savedFilter As FilterConfiguration = Nothing
             Dim selPart As SelectionPart = DirectCast(Presenter.Metadata, SelectionPart)
             If (selPart IsNot Nothing) AndAlso (selPart.NamedFilters IsNot Nothing) Then
-                For Each filter In selPart.NamedFilters
+                For Each filter As FilterConfiguration In selPart.NamedFilters
                     If EditedUserSetting.Equals(filter.Name) Then
                         savedFilter = filter
                     End If
@@ -1102,7 +1102,7 @@ Namespace PartControls.Selection.View
             If (selPart IsNot Nothing) AndAlso (selPart.NamedFilters IsNot Nothing) Then
                 ' The index counts up to the first matching name. Exit For keeps it pointing at
                 ' that filter.
-                For Each filter In selPart.NamedFilters
+                For Each filter As FilterConfiguration In selPart.NamedFilters
                     If EditedUserSetting.Equals(filter.Name) Then
                         deleteFilter = True
                         Exit For
@@ -1190,7 +1190,7 @@ Namespace PartControls.Selection.View
                 ' The preset list is rebuilt only when the part has named filters. Otherwise the
                 ' previous list stays in place.
                 UserSettings = New ObservableCollection(Of String)
-                For Each filter In selPart.NamedFilters
+                For Each filter As FilterConfiguration In selPart.NamedFilters
                     UserSettings.Add(filter.Name)
                 Next
                 Me.SortUserSettings()
@@ -1238,7 +1238,7 @@ Namespace PartControls.Selection.View
             Dim selPart As SelectionPart = DirectCast(Presenter.Metadata, SelectionPart)
             If (selPart IsNot Nothing) AndAlso (selPart.NamedFilters IsNot Nothing) AndAlso (selPart.Fields IsNot Nothing) Then
 
-                For Each filter In selPart.NamedFilters
+                For Each filter As FilterConfiguration In selPart.NamedFilters
                     If filter.Name.Equals(Me.CurrentUserSetting) Then
                         ' _canSaveSettings is reset after the values are applied, so a freshly
                         ' loaded preset starts unchanged.

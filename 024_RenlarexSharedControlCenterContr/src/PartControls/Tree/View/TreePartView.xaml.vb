@@ -1184,6 +1184,24 @@ Namespace PartControls.Tree.View
             ExecuteFunction(funcArgs.Value)
         End Sub
 
+        ''' <summary>
+        ''' Runs the function in the application with the keys of the selected nodes, and reloads
+        ''' the tree when its call asks for it.
+        ''' </summary>
+        Private Sub ExecuteFunction(func As [Function])
+            If func Is Nothing OrElse _presenter.AppFunctionManager Is Nothing OrElse _presenter.MyMetadata Is Nothing Then Return
+            Dim metadata = _presenter.MyMetadata
+            Dim dataSource = metadata.DataSource
+            Dim keyFieldValues = GetKeyFieldValues()
+            _presenter.AppFunctionManager.CallApplicationFunction(func, metadata.ConfigurationId, dataSource,
+                                                                  If(dataSource IsNot Nothing, dataSource.Drilldown, Nothing),
+                                                                  If(dataSource IsNot Nothing, dataSource.NamedParameters, Nothing),
+                                                                  If(keyFieldValues IsNot Nothing, keyFieldValues.ToList(), Nothing), Nothing, Nothing, Nothing, 0)
+            If func.FunctionCall IsNot Nothing AndAlso func.FunctionCall.RefreshAutomatically Then
+                _presenter.UpdateRequestFromView()
+            End If
+        End Sub
+
         Private Function GetKeyFieldValues() As IEnumerable(Of KeyFieldValues)
             Try
                 If ViewModel Is Nothing Then

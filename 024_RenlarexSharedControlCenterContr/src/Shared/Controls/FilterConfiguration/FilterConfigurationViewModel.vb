@@ -378,7 +378,7 @@ Friend Class FilterConfigurationViewModel
         If Not service Is Nothing Then
             If Not IsRemoving Then
                 Dim filterConfig As FilterConfigurations = Nothing
-                Dim currentFilter = New FilterConfiguration()
+                Dim currentFilter = New RealTimeData.Common.FilterConfiguration()
                 currentFilter.Name = EditedUserFilter
                 currentFilter.Filters = New FieldFilters()
 
@@ -895,7 +895,7 @@ Friend Class FilterConfigurationViewModel
 
     Private Sub SaveCustomFilter()
         Dim filterConfig As FilterConfigurations = Nothing
-        Dim currentFilter = New FilterConfiguration()
+        Dim currentFilter = New RealTimeData.Common.FilterConfiguration()
 
         If String.IsNullOrEmpty(EditedUserFilter) Then
             Exit Sub
@@ -958,7 +958,7 @@ Friend Class FilterConfigurationViewModel
 
         ' Rebuilt from the model's saved sets only, sorted with the default string comparer; the
         ' default name added by the parameterless Initialize is not kept.
-        For Each filter In (From p In filterConfig Order By p.Name)
+        For Each filter As RealTimeData.Common.FilterConfiguration In (From p In filterConfig Order By p.Name)
             UserFilters.Add(filter.Name)
         Next
         OnPropertyChanged("UserFilters")

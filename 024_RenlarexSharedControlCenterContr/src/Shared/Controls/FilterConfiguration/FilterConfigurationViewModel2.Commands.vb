@@ -49,7 +49,7 @@ Namespace [Shared].Controls.FilterConfiguration
         ''' </summary>
         Private Sub SaveCustomFilter(messageResult As Boolean)
             Dim namedFilters As FilterConfigurations = Nothing
-            Dim newUserFilter = New FilterConfiguration()
+            Dim newUserFilter = New RealTimeData.Common.FilterConfiguration()
             If Not messageResult Then
                 Return
             End If
@@ -381,7 +381,7 @@ Namespace [Shared].Controls.FilterConfiguration
                     namedFilters = CType(Model, PivotPart).NamedFilters
             End Select
 
-            For Each fc As FilterConfiguration In namedFilters.OrderBy(Function(p) p.Name)
+            For Each fc As RealTimeData.Common.FilterConfiguration In namedFilters.OrderBy(Function(p) p.Name)
                 UserFilters.Add(New UserFilterEntry(fc.Name))
             Next
 

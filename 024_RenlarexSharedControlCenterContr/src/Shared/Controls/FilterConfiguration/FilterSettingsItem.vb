@@ -127,7 +127,7 @@ Namespace [Shared].Controls.FilterConfiguration
             DataReferenceSettings = New DataReferenceComboBoxViewModel(_parent.Presenter,
                                                                                       New DataPartField(CurrentField),
                                                                                       CurrentField.FilterValue1)
-            DataReferenceSettings.Visibility = Visibility.Visible
+            DataReferenceSettings.Visibility = Windows.Visibility.Visible
             DataReferenceSettings.ServiceGuid = _parent.Presenter.ServiceGuid
             AddHandler DataReferenceSettings.SelectionChanged, AddressOf OnDataReferenceSettingsChanged
             UpdateDataReferenceSettings()

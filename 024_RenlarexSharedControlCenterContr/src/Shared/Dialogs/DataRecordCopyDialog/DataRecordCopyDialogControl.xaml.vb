@@ -38,29 +38,29 @@ Namespace [Shared].Dialogs.DataRecordCopyDialog
                     Items.IsArtikelRecordCopy = True
                 End If
 
-                For Each Item As DataCopyOption In DirectCast(_metadata.DataCopyOptions, DataCopyOptionsSet)
+                For Each Item As DataCopyOption In DirectCast(_metadata.DataCopyOptions, DataCopyOptions)
                     ' Each entry maps the option index to a pair of label and ActiveByIndex.
                     ' OnCopy sends back only the index of each checked entry.
                     Items.Add(New KeyValuePair(Of Integer, KeyValuePair(Of String, String))(Item.Index, New KeyValuePair(Of String, String)(Item.Value, Item.ActiveByIndex)))
                 Next
             End If
             If TypeOf (_metadata) Is DataEditPart Then
-                Me.PrimaryKeyField1 = DirectCast(DirectCast(_metadata, DataEditPart).Fields, DataEditPartFieldsSet).TryGetItem(_metadata.PrimaryKeyField1)
+                Me.PrimaryKeyField1 = DirectCast(DirectCast(_metadata, DataEditPart).Fields, DataEditPartFields).TryGetItem(_metadata.PrimaryKeyField1)
                 If Not String.IsNullOrEmpty(_metadata.PrimaryKeyField2) Then
-                    Me.PrimaryKeyField2 = DirectCast(DirectCast(_metadata, DataEditPart).Fields, DataEditPartFieldsSet).TryGetItem(_metadata.PrimaryKeyField2)
+                    Me.PrimaryKeyField2 = DirectCast(DirectCast(_metadata, DataEditPart).Fields, DataEditPartFields).TryGetItem(_metadata.PrimaryKeyField2)
                 End If
                 If Not String.IsNullOrEmpty(_metadata.PrimaryKeyField3) Then
-                    Me.PrimaryKeyField3 = DirectCast(DirectCast(_metadata, DataEditPart).Fields, DataEditPartFieldsSet).TryGetItem(_metadata.PrimaryKeyField3)
+                    Me.PrimaryKeyField3 = DirectCast(DirectCast(_metadata, DataEditPart).Fields, DataEditPartFields).TryGetItem(_metadata.PrimaryKeyField3)
                 End If
             ElseIf TypeOf (_metadata) Is MultiDataEditPart Then
                 ' Multi edit parts take their key fields from the first template only, so
                 ' Templates(0) must exist.
-                Me.PrimaryKeyField1 = DirectCast(DirectCast(_metadata, MultiDataEditPart).Templates(0).Fields, MultiDataEditPartFieldsSet).TryGetItem(_metadata.PrimaryKeyField1)
+                Me.PrimaryKeyField1 = DirectCast(DirectCast(_metadata, MultiDataEditPart).Templates(0).Fields, MultiDataEditPartFields).TryGetItem(_metadata.PrimaryKeyField1)
                 If Not String.IsNullOrEmpty(_metadata.PrimaryKeyField2) Then
-                    Me.PrimaryKeyField2 = DirectCast(DirectCast(_metadata, MultiDataEditPart).Templates(0).Fields, MultiDataEditPartFieldsSet).TryGetItem(_metadata.PrimaryKeyField2)
+                    Me.PrimaryKeyField2 = DirectCast(DirectCast(_metadata, MultiDataEditPart).Templates(0).Fields, MultiDataEditPartFields).TryGetItem(_metadata.PrimaryKeyField2)
                 End If
                 If Not String.IsNullOrEmpty(_metadata.PrimaryKeyField3) Then
-                    Me.PrimaryKeyField3 = DirectCast(DirectCast(_metadata, MultiDataEditPart).Templates(0).Fields, MultiDataEditPartFieldsSet).TryGetItem(_metadata.PrimaryKeyField3)
+                    Me.PrimaryKeyField3 = DirectCast(DirectCast(_metadata, MultiDataEditPart).Templates(0).Fields, MultiDataEditPartFields).TryGetItem(_metadata.PrimaryKeyField3)
                 End If
             End If
 

@@ -257,22 +257,22 @@ Namespace [Shared].Dialogs.PartConfiguration
         Friend Overrides Function HasValidationErrors() As Boolean
 
 
-            If CBool(_view.TextBoxTitle.GetValue(Validation.HasErrorProperty)) Then
+            If CBool(_view.TextBoxTitle.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                 _view.TextBoxTitle.Focus()
                 Return True
             End If
 
-            If _model.IsSqlTopVisible AndAlso CBool(_view.TextBoxSqlTop.GetValue(Validation.HasErrorProperty)) Then
+            If _model.IsSqlTopVisible AndAlso CBool(_view.TextBoxSqlTop.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                 _view.TextBoxSqlTop.Focus()
                 Return True
             End If
 
-            If _model.IsRefreshVisible AndAlso CBool(_view.TextBoxRefresh.GetValue(Validation.HasErrorProperty)) Then
+            If _model.IsRefreshVisible AndAlso CBool(_view.TextBoxRefresh.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                 _view.TextBoxRefresh.Focus()
                 Return True
             End If
 
-            If CBool(_view.ColumnsSelector.TextBoxFrozenColumnCount.GetValue(Validation.HasErrorProperty)) Then
+            If CBool(_view.ColumnsSelector.TextBoxFrozenColumnCount.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                 ' The tab is switched before Focus so the box sits on the selected tab when it
                 ' receives focus.
                 _view.SelectorsTab.SelectedIndex = 1
@@ -290,7 +290,7 @@ Namespace [Shared].Dialogs.PartConfiguration
 
         Public Function HasChartSpecificValidationErrors() As Boolean
             'ChartSpecific:
-            If _model.ChartSpecific IsNot Nothing AndAlso _model.ChartSpecific.IsNumberOfCategoriesVisible AndAlso CBool(_view.ChartSpecific.TextBoxNumberOfCategories.GetValue(Validation.HasErrorProperty)) Then
+            If _model.ChartSpecific IsNot Nothing AndAlso _model.ChartSpecific.IsNumberOfCategoriesVisible AndAlso CBool(_view.ChartSpecific.TextBoxNumberOfCategories.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                 _view.SelectChartGeneralTab()
                 _view.ChartSpecific.TextBoxNumberOfCategories.Focus()
                 Return True
@@ -301,13 +301,13 @@ Namespace [Shared].Dialogs.PartConfiguration
         Private Function HasTrafficLightValidationErrors() As Boolean
 
             ' Green is checked before yellow. Only the first failing box gets focus.
-            If CBool(_trafficLightConfiguratorView.TextBoxLimitGreen.GetValue(Validation.HasErrorProperty)) Then
+            If CBool(_trafficLightConfiguratorView.TextBoxLimitGreen.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                 _view.SelectTrafficLightTab()
                 _trafficLightConfiguratorView.TextBoxLimitGreen.Focus()
                 Return True
             End If
 
-            If CBool(_trafficLightConfiguratorView.TextBoxLimitYellow.GetValue(Validation.HasErrorProperty)) Then
+            If CBool(_trafficLightConfiguratorView.TextBoxLimitYellow.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                 _view.SelectTrafficLightTab()
                 _trafficLightConfiguratorView.TextBoxLimitYellow.Focus()
                 Return True

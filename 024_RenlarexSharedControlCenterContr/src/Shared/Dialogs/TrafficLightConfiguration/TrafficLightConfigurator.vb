@@ -277,21 +277,21 @@ Namespace [Shared].Dialogs.TrafficLightConfiguration
             ' Only visible boxes are checked, in the order green, yellow, parameter 1, parameter
             ' 2; the first box with an error gets focus.
             If _model.IsLimitsVisible Then
-                If CBool(_view.TextBoxLimitGreen.GetValue(Validation.HasErrorProperty)) Then
+                If CBool(_view.TextBoxLimitGreen.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                     _view.TextBoxLimitGreen.Focus()
                     Return True
                 End If
-                If CBool(_view.TextBoxLimitYellow.GetValue(Validation.HasErrorProperty)) Then
+                If CBool(_view.TextBoxLimitYellow.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                     _view.TextBoxLimitYellow.Focus()
                     Return True
                 End If
             End If
             If _model.IsParametersVisible Then
-                If _model.IsParameterVisible AndAlso CBool(_view.TextBoxParameter.GetValue(Validation.HasErrorProperty)) Then
+                If _model.IsParameterVisible AndAlso CBool(_view.TextBoxParameter.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                     _view.TextBoxParameter.Focus()
                     Return True
                 End If
-                If _model.IsParameter2Visible AndAlso CBool(_view.TextBoxParameter2.GetValue(Validation.HasErrorProperty)) Then
+                If _model.IsParameter2Visible AndAlso CBool(_view.TextBoxParameter2.GetValue(System.Windows.Controls.Validation.HasErrorProperty)) Then
                     _view.TextBoxParameter2.Focus()
                     Return True
                 End If

@@ -76,7 +76,7 @@ Friend Class LinkInfoItemGroup
     ''' <param name="newGroupName">new groupName</param>
     ''' <remarks></remarks>
     Public Sub ChangeName(newGroupName As String)
-        For Each link In _links
+        For Each link As LinkInfoItem In _links
             link.GroupTitle = newGroupName
         Next
 

@@ -520,7 +520,7 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
 			If _metadata.ConfiguredLinks IsNot Nothing Then
 				' Selected links are shown in Position order. OrderBy is stable, so links with
 				' equal positions keep their configured order.
-				For Each link In _metadata.ConfiguredLinks.OrderBy( _
+				For Each link As LinkPartLink In _metadata.ConfiguredLinks.OrderBy( _
 					Function(ByVal sortLink As LinkPartLink) As Integer
 						Return sortLink.Position
 					End Function)

@@ -329,7 +329,7 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
         End Function
 
         Public Sub AdjustBetweenFilter()
-            For Each link In _selectedLinksList
+            For Each link As LinkInfoItem In _selectedLinksList
                 ' Every field must be a FilterFieldPresenter, or the loop throws
                 ' InvalidCastException.
                 For Each filterField As FilterFieldPresenter In link.Fields
@@ -354,7 +354,7 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
             ' If one deletion fails, the rest of the group's links are skipped, but the group
             ' itself is still deleted below.
             Try
-                For Each link In links
+                For Each link As LinkInfoItem In links
                     DeleteLink(link)
                 Next
             Catch ex As Exception
@@ -414,7 +414,7 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
                 ' With no configured links there is nothing to remove, and the queued deletions
                 ' are ignored.
                 If Not (_part.ConfiguredLinks Is Nothing) Then
-                    For Each link In _deletedLinksList
+                    For Each link As LinkInfoItem In _deletedLinksList
                         ' Removal is by the metadata KeyValue, not by object identity.
                         _part.ConfiguredLinks.Remove(link.Metadata.KeyValue)
                     Next
@@ -430,7 +430,7 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
 
         Public Sub UpdateSettings()
             If _selectedLinksList.Count > 0 Then
-                For Each link In _selectedLinksList
+                For Each link As LinkInfoItem In _selectedLinksList
                     link.UpdateSettings()
                 Next
             End If

@@ -5,6 +5,7 @@ Imports Renlarex.Shared.RealTimeData.Common
 Imports Renlarex.Shared.RealTimeData.Common.Exceptions
 Imports Renlarex.Shared.ControlCenter.Controller.Shared.LightBox
 Imports Renlarex.Core.Logging
+Imports Renlarex.Core.Logging.ILoggerExtension
 
 Namespace PartControls.List.Dialogs.ListPartConfiguration
 
