@@ -70,7 +70,7 @@ Public Interface IPartControl
     Sub DeleteConfiguration()
     Sub LoadMetadata()
     Property Data As Object
-    Function GetDataFromDataReference(field As DataPartField, context As String, expression As Renlarex.Core.Expressions.IExpression, Optional useCache As Boolean = True) As System.Collections.ObjectModel.ObservableCollection(Of [Shared].Controls.DataFieldComboBoxEntry)
-    Function GetDataFromDataReferenceAsync(field As DataPartField, context As String, expression As Renlarex.Core.Expressions.IExpression, Optional useCache As Boolean = True) As Task(Of System.Collections.ObjectModel.ObservableCollection(Of [Shared].Controls.DataFieldComboBoxEntry))
+    Function GetDataFromDataReference(field As DataPartField, context As String, Optional expression As Renlarex.Core.Expressions.IExpression = Nothing, Optional useCache As Boolean = True) As System.Collections.ObjectModel.ObservableCollection(Of [Shared].Controls.DataFieldComboBoxEntry)
+    Function GetDataFromDataReferenceAsync(field As DataPartField, context As String, Optional expression As Renlarex.Core.Expressions.IExpression = Nothing, Optional useCache As Boolean = True) As Task(Of System.Collections.ObjectModel.ObservableCollection(Of [Shared].Controls.DataFieldComboBoxEntry))
     Function GetDataFromDataReference(dataReference As DataReference, context As String, expression As Renlarex.Core.Expressions.IExpression) As DataTable
 End Interface

@@ -243,7 +243,7 @@ Friend NotInheritable Class PartHelper
             endGroupFunction.BeginGroup = True
         End If
 
-        If addExportItemsToHamburgerMenu Then AddExportItemsToHamburgerMenu(functionSetKeyValue, buttonBar.ViewModel)
+        If addExportItemsToHamburgerMenu Then PartHelper.AddExportItemsToHamburgerMenu(functionSetKeyValue, buttonBar.ViewModel)
 
         buttonBar.ViewModel.ParentSelectionState = selectionState
     End Sub
@@ -1448,7 +1448,7 @@ Friend NotInheritable Class PartHelper
             Dim fields As IEnumerable(Of FieldElement) = GetFields(aMetadata, False)
             If fields IsNot Nothing Then
                 For Each field In fields
-                    If field.FilterType <> FilterTypes.NoFilter Then
+                    If field.FilterType <> FilterType.NoFilter Then
                         If requestConfiguration.Filters Is Nothing Then requestConfiguration.Filters = New FieldFilters
                         Dim filter As New FieldFilter() With {
                             .FieldName = field.Name,

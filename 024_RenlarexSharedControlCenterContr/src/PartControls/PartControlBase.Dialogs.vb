@@ -46,6 +46,10 @@ Namespace PartControls
             ModalMessageBoxes.InfoMessage(host, Me, messageText, showInNewDesign)
         End Sub
 
+        Public Sub WarningMessage(host As IHost, messageText As String, Optional showInNewDesign As Boolean = False)
+            ModalMessageBoxes.WarningMessage(host, Me, messageText, showInNewDesign)
+        End Sub
+
         Public Sub ErrorMessage(host As IHost, messageText As String, Optional showInNewDesign As Boolean = False) Implements IPartControl.ErrorMessage
             ModalMessageBoxes.ErrorMessage(host, Me, messageText, showInNewDesign)
         End Sub
@@ -258,13 +262,24 @@ Namespace PartControls
         ''' multi-line field) is the drill-down of the list; without it the part's own drill-down
         ''' applies. A filter expression is always loaded from the server.
         ''' </summary>
-        Public Function GetDataFromDataReference(field As DataPartField, context As String, expression As IExpression, Optional useCache As Boolean = True) As ObservableCollection(Of DataFieldComboBoxEntry) Implements IPartControl.GetDataFromDataReference
+        Public Function GetDataFromDataReference(field As DataPartField, context As String, Optional expression As IExpression = Nothing, Optional useCache As Boolean = True) As ObservableCollection(Of DataFieldComboBoxEntry) Implements IPartControl.GetDataFromDataReference
             Return GetDataFromDataReferenceAsync(field, context, expression, useCache).GetAwaiter().GetResult()
         End Function
 
-        Public Function GetDataFromDataReferenceAsync(field As DataPartField, context As String, expression As IExpression, Optional useCache As Boolean = True) As Task(Of ObservableCollection(Of DataFieldComboBoxEntry)) Implements IPartControl.GetDataFromDataReferenceAsync
-            If field Is Nothing Then Return Task.FromResult(New ObservableCollection(Of DataFieldComboBoxEntry)())
-            Return GetDataFromDataReferenceAsync(field.DataReference, Nothing, Not useCache, If(String.IsNullOrEmpty(context), Me.Metadata.Drilldown, context), CancellationToken.None, expression)
+        Public Function GetDataFromDataReferenceAsync(field As DataPartField, context As String, Optional expression As IExpression = Nothing, Optional useCache As Boolean = True) As Task(Of ObservableCollection(Of DataFieldComboBoxEntry)) Implements IPartControl.GetDataFromDataReferenceAsync
+            Return GetReferenceEntriesAsync(If(field IsNot Nothing, field.DataReference, Nothing), context, expression, useCache)
+        End Function
+
+        ''' <summary>
+        ''' The entries of the selection list of a list column, as for a field.
+        ''' </summary>
+        Public Function GetDataFromDataReference(field As FieldElement, context As String, Optional expression As IExpression = Nothing, Optional useCache As Boolean = True) As ObservableCollection(Of DataFieldComboBoxEntry)
+            Return GetReferenceEntriesAsync(If(field IsNot Nothing, field.DataReference, Nothing), context, expression, useCache).GetAwaiter().GetResult()
+        End Function
+
+        Private Function GetReferenceEntriesAsync(dataReference As DataReference, context As String, expression As IExpression, useCache As Boolean) As Task(Of ObservableCollection(Of DataFieldComboBoxEntry))
+            If dataReference Is Nothing Then Return Task.FromResult(New ObservableCollection(Of DataFieldComboBoxEntry)())
+            Return GetDataFromDataReferenceAsync(dataReference, Nothing, Not useCache, If(String.IsNullOrEmpty(context), Me.Metadata.Drilldown, context), CancellationToken.None, expression)
         End Function
 
         ''' <summary>

@@ -12,7 +12,7 @@ Namespace PartControls
     ''' </summary>
     Partial Public MustInherit Class PartControlBase
 
-        Private ReadOnly _host As IHost
+        Private _host As IHost
 
         Public Sub New(host As IHost, metadata As Part, isPreview As Boolean)
             Me.New()
@@ -47,10 +47,14 @@ Namespace PartControls
         ''' <summary>
         ''' The host the part is shown in.
         ''' </summary>
-        Public ReadOnly Property Host As IHost Implements IPartControl.Host
+        Public Property Host As IHost Implements IPartControl.Host
             Get
                 Return _host
             End Get
+            Protected Set(value As IHost)
+                ' Parts clear it when they are released.
+                _host = value
+            End Set
         End Property
 
         ''' <summary>

@@ -38,6 +38,20 @@ Namespace PartControls
         Public Property DataSearchServiceGuid As Guid Implements IPartControl.DataSearchServiceGuid
         Public Property DataEditServiceGuid As Guid Implements IPartControl.DataEditServiceGuid
 
+        ''' <summary>
+        ''' A part that loads in the background tells the recent list update to wait for it.
+        ''' </summary>
+        Protected Sub NotifyAsyncLoading()
+            IsLoadingAsync = True
+        End Sub
+
+        ''' <summary>
+        ''' The load ended normally.
+        ''' </summary>
+        Protected Sub NotifyAsyncLoadCompleted()
+            NotifyAsyncLoadCompleted(False, False)
+        End Sub
+
         Protected Sub NotifyAsyncLoadCompleted(isCanceled As Boolean, isError As Boolean)
             RaiseEvent AsyncLoadCompleted(Me, New AsyncLoadCompletedEventArgs(isCanceled, isError))
         End Sub

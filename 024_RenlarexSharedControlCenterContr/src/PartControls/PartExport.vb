@@ -570,7 +570,7 @@ Namespace PartControls
         Private Sub CopyFonts(ByVal fonts() As String)
             If fonts IsNot Nothing AndAlso fonts.Length > 0 Then
                 For Each font As String In fonts
-                    Dim UsersFontPath As String = IO.Path.Combine(Tools.GetFontPath, font)
+                    Dim UsersFontPath As String = IO.Path.Combine(Global.Renlarex.Shared.ControlCenter.Export.Tools.GetFontPath, font)
                     TraceLog.Logger.LogVerbose("UsersFontPath = {0}", UsersFontPath)
                     ' An existing user font is never overwritten. File.Copy throws when the system
                     ' font is missing.

@@ -126,7 +126,7 @@ Namespace [Shared]
         ''' </summary>
         Public ReadOnly Property HasNewRow As Boolean
             Get
-                Return Me.Values.OfType(Of DataFieldMultiEdit.DataFieldMultiEditViewModel)().Any(Function(grid) grid.HasNewRow)
+                Return Me.Values.OfType(Of Controls.DataFieldMultiEdit.DataFieldMultiEditViewModel)().Any(Function(grid) grid.HasNewRow)
             End Get
         End Property
 

@@ -32,6 +32,17 @@ Friend Module CollectionExtensions
     End Function
 
     ''' <summary>
+    ''' Adds the items one after the other; Nothing adds none.
+    ''' </summary>
+    <Extension()>
+    Public Sub AddRange(Of T)(ByVal collection As ObjectModel.Collection(Of T), ByVal items As IEnumerable(Of T))
+        If items Is Nothing Then Return
+        For Each item In items.ToList()
+            collection.Add(item)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Adds a task that still has to be awaited; Nothing and finished tasks are skipped.
     ''' </summary>
     <Extension()>

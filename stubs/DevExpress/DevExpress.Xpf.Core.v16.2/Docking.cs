@@ -258,6 +258,8 @@ namespace DevExpress.Xpf.Docking
     [ContentProperty("LayoutRoot")]
     public class DockLayoutManager : Control
     {
+        public void BeginUpdate() { }
+        public void EndUpdate() { }
         private readonly List<BaseLayoutItem> _hiddenItems = new List<BaseLayoutItem>();
         private readonly List<LayoutPanel> _closedPanels = new List<LayoutPanel>();
         public List<BaseLayoutItem> HiddenItems { get { return _hiddenItems; } }

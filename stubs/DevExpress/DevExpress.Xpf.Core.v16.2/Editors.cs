@@ -140,6 +140,7 @@ namespace DevExpress.Xpf.Editors
     public class PopupBaseEdit : ButtonEdit
     {
         public void ClosePopup() { IsPopupOpen = false; }
+        public void ClosePopup(PopupCloseMode closeMode) { IsPopupOpen = false; }
 
         public bool IsPopupOpen { get; set; }
         public double PopupWidth { get; set; }
@@ -275,5 +276,7 @@ namespace DevExpress.Xpf.Editors
     public class SearchControl : Control
     {
         public bool ShowCloseButton { get; set; }
+        public string SearchText { get; set; }
+        public DevExpress.Data.Filtering.CriteriaOperator FilterCriteria { get; set; }
     }
 }

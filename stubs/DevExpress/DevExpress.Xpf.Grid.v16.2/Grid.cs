@@ -168,6 +168,12 @@ namespace DevExpress.Xpf.Grid
         public void ScrollIntoView(int rowHandle) { }
         public void MovePrevCell() { }
         public bool CommitEditing() { return true; }
+        public bool CommitEditing(bool forceCommit) { return true; }
+        public void CloseEditor() { }
+        public void MoveFirstRow() { }
+        public void MoveLastRow() { }
+        public void ShowColumnChooser() { }
+        public void HideColumnChooser() { }
 
         public void HideEditor() { }
 
@@ -179,6 +185,7 @@ namespace DevExpress.Xpf.Grid
         public DevExpress.Xpf.Editors.BaseEdit ActiveEditor { get; protected set; }
         public bool EnterMoveNextColumn { get; set; }
         public void MoveNextCell() { }
+        public void ShowEditor() { }
         public void ShowEditor(bool selectAll) { }
         public void PostEditor() { }
 

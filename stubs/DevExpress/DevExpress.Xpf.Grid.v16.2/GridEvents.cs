@@ -175,6 +175,7 @@ namespace DevExpress.Xpf.Grid
     public class GridSearchControlBase : DevExpress.Xpf.Editors.SearchControl
     {
         public DataViewBase View { get; set; }
+        public object ColumnProvider { get; set; }
 
         protected virtual void UpdateFilterCriteria()
         {

@@ -122,7 +122,7 @@ Namespace PartControls.Chart
                 Return
             End If
 
-            Dim configurator = New Dialogs.PartConfiguration.PartConfigurator(Me)
+            Dim configurator = New [Shared].Dialogs.PartConfiguration.PartConfigurator(Me)
         End Sub
 
 #Region "Part control loading"

@@ -172,7 +172,7 @@ Namespace PartControls.List
                 Return
             End If
 
-            Dim conf As New Dialogs.PartConfiguration.PartConfigurator(Me)
+            Dim conf As New [Shared].Dialogs.PartConfiguration.PartConfigurator(Me)
         End Sub
 
 #Region "PartControlBase"

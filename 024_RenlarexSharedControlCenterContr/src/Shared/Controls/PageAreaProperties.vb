@@ -7,8 +7,8 @@ Public Class PageAreaProperties
 
     Public currentColumnIndex As Integer = 0
     Public columnCount As Integer = 0
-    Public currentColumnBounds As System.Drawing.Rectangle = Drawing.Rectangle.Empty
-    Public currentPageBounds As System.Drawing.Rectangle = Drawing.Rectangle.Empty
+    Public currentColumnBounds As System.Drawing.Rectangle = System.Drawing.Rectangle.Empty
+    Public currentPageBounds As System.Drawing.Rectangle = System.Drawing.Rectangle.Empty
 
 End Class
 End Namespace

@@ -524,7 +524,7 @@ Namespace [Shared].Controls
             edit.Options.Behavior.Zooming = DevExpress.XtraRichEdit.DocumentCapability.Disabled
 
             Dim actView = edit.ActiveView
-            actView.BackColor = Drawing.Color.Transparent
+            actView.BackColor = System.Drawing.Color.Transparent
             ' Layout values read later are converted with DocumentsToPixels, which matches this
             ' unit.
             edit.Unit = DevExpress.Office.DocumentUnit.Document
@@ -561,7 +561,7 @@ Namespace [Shared].Controls
             edit.BeginInvoke(New Action(Sub()
                                             Dim subDocument As DevExpress.XtraRichEdit.API.Native.SubDocument = document.CaretPosition.BeginUpdateDocument()
 
-                                            Dim pagesInfo As Drawing.Point = PageLayoutHelper.GetInformationAboutPages(documentLayout)
+                                            Dim pagesInfo As System.Drawing.Point = PageLayoutHelper.GetInformationAboutPages(documentLayout)
                                             Dim size = DevExpress.Office.Utils.Units.DocumentsToPixels(pagesInfo, edit.DpiX, edit.DpiY)
 
                                             ' The height is the content height in pixels plus 8.

@@ -430,7 +430,7 @@ Namespace PartControls.DataEdit.View
                         ' handler.
                         Try
                             If ContextMenuManager.SelectedItems IsNot Nothing AndAlso ContextMenuManager.SelectedItems.Count > 0 Then
-                                Dim selectedItem = TryCast(ContextMenuManager.SelectedItems(0), DataFieldMultiEdit.RowViewModel)
+                                Dim selectedItem = TryCast(ContextMenuManager.SelectedItems(0), [Shared].Controls.DataFieldMultiEdit.RowViewModel)
                                 If selectedItem IsNot Nothing Then
                                     ' When a multi-edit row is selected, the macro runs in that
                                     ' row's context instead of the dialog's.

@@ -558,12 +558,12 @@ Partial Friend Class ListPartView
             Return
         End If
 
-        Dim _configurator As New Dialogs.TrafficLightConfiguration.TrafficLightConfigurator(_presenter, [field])
+        Dim _configurator As New [Shared].Dialogs.TrafficLightConfiguration.TrafficLightConfigurator(_presenter, [field])
         AddHandler _configurator.BeforeUpdatePart, AddressOf OnTrafficLightConfiguratorBeforeUpdatePart
     End Sub
 
     Private Sub OnTrafficLightConfiguratorBeforeUpdatePart(sender As Object, e As [Shared].Dialogs.TrafficLightConfiguration.BeforeUpdatePartEventArgs)
-        Dim _configurator = TryCast(sender, Dialogs.TrafficLightConfiguration.TrafficLightConfigurator)
+        Dim _configurator = TryCast(sender, [Shared].Dialogs.TrafficLightConfiguration.TrafficLightConfigurator)
         If _configurator Is Nothing Then
             Return
         End If

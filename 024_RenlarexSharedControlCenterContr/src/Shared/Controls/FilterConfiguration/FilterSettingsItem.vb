@@ -126,7 +126,8 @@ Namespace [Shared].Controls.FilterConfiguration
             End If
             DataReferenceSettings = New DataReferenceComboBoxViewModel(_parent.Presenter,
                                                                                       New DataPartField(CurrentField),
-                                                                                      CurrentField.FilterValue1)
+                                                                                      CurrentField.FilterValue1,
+                                                                                      _parent.Presenter.ServiceGuid)
             DataReferenceSettings.Visibility = Windows.Visibility.Visible
             DataReferenceSettings.ServiceGuid = _parent.Presenter.ServiceGuid
             AddHandler DataReferenceSettings.SelectionChanged, AddressOf OnDataReferenceSettingsChanged

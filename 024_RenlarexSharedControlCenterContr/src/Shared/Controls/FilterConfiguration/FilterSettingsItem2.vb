@@ -279,7 +279,7 @@ Namespace [Shared].Controls.FilterConfiguration
         Me.CurrentField.IsFilterActive = True
 
         ' The field's current FilterValue1 is passed in as the initial selection.
-        Me.DataReferenceSettings = New DataReferenceComboBoxViewModel2(Me._parent.Presenter, New DataPartField(Me.CurrentField), Me.CurrentField.FilterValue1)
+        Me.DataReferenceSettings = New DataReferenceComboBoxViewModel2(Me._parent.Presenter, New DataPartField(Me.CurrentField), Me.CurrentField.FilterValue1, Me._parent.Presenter.ServiceGuid)
 
         Me.DataReferenceSettings.Visibility = Windows.Visibility.Visible
         Me.DataReferenceSettings.ServiceGuid = Me._parent.Presenter.ServiceGuid
@@ -396,7 +396,7 @@ Namespace [Shared].Controls.FilterConfiguration
     Private Sub FillMultiFilterSettings()
         If Me.CurrentField Is Nothing Then Exit Sub
         If Me.CurrentField.DataReference Is Nothing Then
-            Dim elementExplorer As Renlarex.Shared.Presentation.Infrastructure.IHost = If(Me._parent IsNot Nothing AndAlso Me._parent.Presenter IsNot Nothing, Me._parent.Presenter.Host, Nothing)
+            Dim elementExplorer As IHost = If(Me._parent IsNot Nothing AndAlso Me._parent.Presenter IsNot Nothing, Me._parent.Presenter.Host, Nothing)
 
             FilterHelper.CreateMultiFilterSettings(Me.MultiFilterSettings, currentField.DataType, currentField.DataTypeIndexedInfos, CurrentField.FilterValue1, elementExplorer, Me._parent.Presenter.ServiceGuid)
         End If

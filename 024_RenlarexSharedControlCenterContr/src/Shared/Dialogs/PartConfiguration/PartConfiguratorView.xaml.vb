@@ -68,7 +68,7 @@ Namespace [Shared].Dialogs.PartConfiguration
 
     Private Sub TextBox_GotFocus(sender As Object, e As RoutedEventArgs)
       ' Attach only to TextBox controls; any other sender makes the cast throw.
-      Dim textBox = CType(sender, Controls.TextBox)
+      Dim textBox = CType(sender, System.Windows.Controls.TextBox)
       textBox.SelectAll()
     End Sub
 

@@ -4,8 +4,8 @@ Namespace [Shared].Hooks.Erfassung
 Partial Class TitleDetail
 
     Private Sub ListViewSizeChanged(sender As Object, e As SizeChangedEventArgs)
-        If TypeOf sender Is Controls.ListView Then
-            Dim listView = DirectCast(sender, Controls.ListView)
+        If TypeOf sender Is System.Windows.Controls.ListView Then
+            Dim listView = DirectCast(sender, System.Windows.Controls.ListView)
             Dim listViewWidth As Double = listView.ActualWidth
             ' Widths are set only above 70, so they never go negative; a 300-wide list gives each
             ' text block 230.

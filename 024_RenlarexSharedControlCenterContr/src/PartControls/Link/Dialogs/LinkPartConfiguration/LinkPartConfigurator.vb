@@ -276,7 +276,7 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
 
 			_metadata.Presentation = _model.SelectedLinkPartStyle.Style
 			' The refresh interval is stored as a 16-bit value.
-			_metadata.Refresh = ToInt16(_model.RefreshInterval)
+			_metadata.Refresh = Convert.ToInt16(_model.RefreshInterval)
 			_metadata.HasChanges = True
 
 			' Settings, groups, added links, deleted links and the between filter are pushed to
