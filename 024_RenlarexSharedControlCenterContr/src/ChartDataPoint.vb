@@ -60,7 +60,7 @@ Class ChartDataPoint
             _Type = TrafficLightHelper.DetectTrafficLight(field.DataType, param, trafficLightValue, True)
         End If
 
-        ' A new dictionary is loaded on every call, which means once for every data point that
+        ' A new dictionary is created on every call, which means once for every data point that
         ' has a field.
         Dim resource = New SharedResourceDictionary()
         resource.Source = New Uri("/Renlarex.Shared.ControlCenter.Controller;component/PartControls/Chart/View/TrafficLightBrushes.xaml", UriKind.Relative)

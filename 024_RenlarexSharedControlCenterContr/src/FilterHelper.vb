@@ -123,7 +123,7 @@ Friend Class FilterHelper
             Case FilterType.SmallerOrEqualThan : pickerOperator = Renlarex.Shared.ControlCenter.Theme.SilverGreen.Controls.SageDatePicker.FilterOperator.LessThanOrEqual
             Case FilterType.GreaterThan : pickerOperator = Renlarex.Shared.ControlCenter.Theme.SilverGreen.Controls.SageDatePicker.FilterOperator.GreaterThan
             Case FilterType.GreaterOrEqualThan : pickerOperator = Renlarex.Shared.ControlCenter.Theme.SilverGreen.Controls.SageDatePicker.FilterOperator.GreaterThanOrEqual
-            Case FilterType.Equals : pickerOperator = Renlarex.Shared.ControlCenter.Theme.SilverGreen.Controls.SageDatePicker.FilterOperator.Equal
+            Case FilterType.Equal : pickerOperator = Renlarex.Shared.ControlCenter.Theme.SilverGreen.Controls.SageDatePicker.FilterOperator.Equal
             Case FilterType.NotEquals : pickerOperator = Renlarex.Shared.ControlCenter.Theme.SilverGreen.Controls.SageDatePicker.FilterOperator.NotEqual
         End Select
 
@@ -179,7 +179,7 @@ Friend Class FilterHelper
     ''' type defaults to LikeStartsWith.
     ''' </summary>
     Private Shared Function GetDefaultFilterType(ByVal dataType As DataTypeSimple) As FilterType
-        If dataType = DataTypeSimple.StringData Then
+        If dataType = DataTypeSimple.String Then
             Return FilterType.Like
         End If
 
@@ -818,7 +818,7 @@ Friend Class FilterHelper
         Dim fieldName As String = columnNamePrefix & fieldFilter.FieldName
         Select Case fieldFilter.FilterType
 
-            Case FilterType.Equals
+            Case FilterType.Equal
                 Return New DevExpress.Data.Filtering.BinaryOperator(fieldName,
                                                                     GetDevExpressCriteriaOperatorValueFromFieldFilterValue(fieldFilter.FilterValue1, dataType),
                                                                     DevExpress.Data.Filtering.BinaryOperatorType.Equal)
@@ -943,7 +943,7 @@ Friend Class FilterHelper
 
         End If
 
-        Return Conversion.Convert(value, DataTypeSimple.StringData, False)
+        Return Conversion.Convert(value, DataTypeSimple.String, False)
     End Function
 
     Public Shared Function GetFormatedFieldFilterValue(ByVal value As Object) As String

@@ -114,7 +114,7 @@ Public Class HostBase : Implements IHost, IDisposable
     ''' The base host reports that in-place drilldown is unavailable, and both InplaceDrilldown
     ''' overloads here do nothing. A host that implements them should override this too.
     ''' </summary>
-    Public Overridable ReadOnly Property IsInplaceDrilldownPossible As Boolean
+    Public Overridable ReadOnly Property IsInplaceDrilldownPossible As Boolean Implements IHost.IsInplaceDrilldownPossible
         Get
             Return False
         End Get

@@ -30,6 +30,7 @@ Public Interface IHost
     Function GetInternetCallFormat() As String
     Function HasPart(partId As String) As Boolean
     Function InitializePdfPrinter(ByRef path As String, description As String, autoOpen As Boolean) As String
+    ReadOnly Property IsInplaceDrilldownPossible As Boolean
     Sub InplaceDrilldown(partName As String, parameter As DrilldownParameter)
     Sub InplaceDrilldown(partName As String, parameter As DrilldownParameter, newDrillDownId As String)
     Sub RaiseFormClose()

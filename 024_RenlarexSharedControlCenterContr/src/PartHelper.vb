@@ -150,7 +150,7 @@ Friend NotInheritable Class PartHelper
                 Continue For
             End If
             For Each executedMacro As Macro In checkingFunction.ExecuteMacro
-                If executedMacro.Command <> MacroCommand.CallPartFunction Then
+                If executedMacro.Command <> MacroCommand.CallContextMenu Then
                     Continue For
                 End If
                 If executedMacro.Parameters.Count = 0 Then
@@ -176,11 +176,11 @@ Friend NotInheritable Class PartHelper
             Select Case dataType
                 Case DataTypeSimple.Time
                     Return Not (String.IsNullOrEmpty(value.ToString) OrElse value.ToString.Equals("00:00:00"))
-                Case DataTypeSimple.Bool
+                Case DataTypeSimple.Boolean
                     Return Convert.ToBoolean(value, System.Globalization.CultureInfo.InvariantCulture)
-                Case DataTypeSimple.Currency, DataTypeSimple.Int, DataTypeSimple.Decimal
+                Case DataTypeSimple.Decimal, DataTypeSimple.Integer, DataTypeSimple.Decimal
                     Return Convert.ToInt32(value, System.Globalization.CultureInfo.InvariantCulture) > 0
-                Case DataTypeSimple.Date, DataTypeSimple.Timestamp
+                Case DataTypeSimple.Date, DataTypeSimple.DateTime
                     Dim dtValue As Date = Convert.ToDateTime(value, System.Globalization.CultureInfo.InvariantCulture)
                     Return Not DateTimeHelper.IsValidDate(dtValue) = False
                 Case Else
@@ -814,7 +814,7 @@ Friend NotInheritable Class PartHelper
         Select Case dataType
             Case DataTypeSimple.Date
                 mask = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern
-            Case DataTypeSimple.Timestamp
+            Case DataTypeSimple.DateTime
                 mask = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern + " " + System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.LongTimePattern
         End Select
         Return mask
@@ -1315,10 +1315,10 @@ Friend NotInheritable Class PartHelper
         ElseIf isPrinted Then
             _isPrinted = "-1"
         End If
-        SetReportEventParameter(parameters, "$IsError", _isError, DataTypeSimple.Int)
-        SetReportEventParameter(parameters, "$IsEmail", _isEmail, DataTypeSimple.Int)
-        SetReportEventParameter(parameters, "$IsDMS", _isDms, DataTypeSimple.Int)
-        SetReportEventParameter(parameters, "$IsPrinted", _isPrinted, DataTypeSimple.Int)
+        SetReportEventParameter(parameters, "$IsError", _isError, DataTypeSimple.Integer)
+        SetReportEventParameter(parameters, "$IsEmail", _isEmail, DataTypeSimple.Integer)
+        SetReportEventParameter(parameters, "$IsDMS", _isDms, DataTypeSimple.Integer)
+        SetReportEventParameter(parameters, "$IsPrinted", _isPrinted, DataTypeSimple.Integer)
     End Sub
 
     Public Shared Sub ShowWebsite(uri As Uri, host As IHost)

@@ -19,7 +19,9 @@ namespace Renlarex.Shared.ControlCenter.Export
         BeforeValue,    //Ampel vor dem Wert
         AfterValue,     //Ampel nach dem Wert
         AsValue,        //Ampel als Wert (ersetzt den Wert)
-        ColoredValue    //Color des Wertes ist die Ampelfarbe
+        ColoredValue,   //Color des Wertes ist die Ampelfarbe
+        // The name 024 ListPartExport gives both lamp kinds (another version): a light before the value.
+        TrafficLight = BeforeValue
     }
 
     public enum WertelistenType

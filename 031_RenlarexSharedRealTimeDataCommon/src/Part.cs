@@ -63,6 +63,17 @@ namespace Renlarex.Shared.RealTimeData.Common {
         #region Class methods
 
         /// <summary>
+        /// Gives a configuration built from a shown part (024 PartControlBase.BuildConfig) that part's
+        /// key and configuration id, so it stands for the same part.
+        /// </summary>
+        public void Initialize(Part source)
+        {
+            foreach (var name in Part._keyElements)
+                this[name] = source[name];
+            this.ConfigurationId = source.ConfigurationId;
+        }
+
+        /// <summary>
         /// Sets the key and the default values of a new part: a list part 300 high with a minimum
         /// of 120, no refresh, no product area, all countries and no license option flags.
         /// </summary>
@@ -259,6 +270,14 @@ namespace Renlarex.Shared.RealTimeData.Common {
         {
             get { return this.GetValue<bool>("NeedsSingleRefresh"); }
             set { this["NeedsSingleRefresh"] = value; }
+        }
+        /// <summary>
+        /// Set when the part must not be refreshed; 024 copies it from a changed part onto the shown one.
+        /// </summary>
+        public bool NoRefresh
+        {
+            get { return this.GetValue<bool>("NoRefresh"); }
+            set { this["NoRefresh"] = value; }
         }
         public DrilldownParameter Drilldown
         {

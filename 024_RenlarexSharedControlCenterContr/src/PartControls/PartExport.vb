@@ -645,6 +645,29 @@ Namespace PartControls
         End Sub
 
         ''' <summary>
+        ''' Settings changed in the preview go back to the host's print and export settings (the
+        ''' reverse of GetExportSettings), so the next export starts from them.
+        ''' </summary>
+        Private Sub OnConfigurationChanged(ByVal sender As Object, ByVal e As ConfigurationChangedArgs)
+            If e Is Nothing OrElse e.Settings Is Nothing OrElse Me._host.ExportSettings Is Nothing Then Return
+            With Me._host.ExportSettings
+                .CopyCount = e.Settings.CopyCount
+                .PrinterName = e.Settings.PrinterName
+                .Fit2Height = e.Settings.Fit2Height
+                .UseFixedColumnWidths = e.Settings.FixedColumnWidths
+                .FontSize = e.Settings.FontSize
+                .HasAlternatingRows = e.Settings.HasAlternatingRows
+                .HasColumnLines = e.Settings.HasColumnLines
+                .HasRowLines = e.Settings.HasRowLines
+                .ValueList = CShort(e.Settings.WerteListe)
+                .PageOrientation = CShort(e.Settings.PageOrientation)
+                .OpenFile = e.Settings.OpenFile
+            End With
+            _openPdfFile = e.Settings.OpenFile
+            _printerName = e.Settings.PrinterName
+        End Sub
+
+        ''' <summary>
         ''' In e-mail mode the preview stays open until OnRequestEmail closes it.
         ''' </summary>
         Private Sub OnStartedPrinting(ByVal sender As Object, ByVal e As EventArgs)

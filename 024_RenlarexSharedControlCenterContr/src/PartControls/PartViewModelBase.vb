@@ -1571,7 +1571,7 @@ Namespace PartControls
                     vm = TryCast(Me, DataEditPartViewModel)
                 End If
                 If vm IsNot Nothing Then
-                    args.GetFieldValueParams.DataType = DataTypeSimple.String16
+                    args.GetFieldValueParams.DataType = DataTypeSimple.String
                     args.GetFieldValueParams.Result = vm.State.ToString
                 End If
                 Return True
@@ -1607,7 +1607,7 @@ Namespace PartControls
             ElseIf "AppYear".Equals(fieldname, StringComparison.OrdinalIgnoreCase) Then
                 Dim appContext = TryGetAppContext()
                 If appContext IsNot Nothing Then
-                    args.GetFieldValueParams.DataType = DataTypeSimple.Integer32
+                    args.GetFieldValueParams.DataType = DataTypeSimple.Integer
                     args.GetFieldValueParams.Result = Conversion.ToString(appContext.ApplicationYear, False, args.GetFieldValueParams.DataType)
                 End If
                 Return True
@@ -1845,7 +1845,7 @@ Namespace PartControls
                     ' row or none. With no rows the list is empty.
                     If index <= 0 AndAlso args.Type = CallbackType.GetFieldValue Then
                         ' bei ValueList wird die Liste als Result angegeben
-                        args.GetFieldValueParams.DataType = DataTypeSimple.String16
+                        args.GetFieldValueParams.DataType = DataTypeSimple.String
                         ' The list replaces the single Result as the answer, so callers must read
                         ' ResultList when IsValueList is True.
                         args.GetFieldValueParams.IsValueList = True
@@ -2107,7 +2107,7 @@ Namespace PartControls
                 .Name = actionName,
                 .Title = actionName,
                 .TitleShort = actionName,
-                .Type = FunctionBehavior.DataServiceExecute,
+                .Type = FunctionBehavior.Regular,
                 .FunctionCall = callDataService}
             Return calledFunction
 

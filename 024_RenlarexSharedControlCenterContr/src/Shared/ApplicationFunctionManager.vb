@@ -452,12 +452,12 @@ Namespace [Shared]
         Case DataTypeSimple.DateTime
           typedValue = value.ToString()
 
-        Case DataTypeSimple.Numeric
+        Case DataTypeSimple.Decimal
           ' Numerics use the invariant culture, so the decimal separator is always ".". DateTime
           ' and Variant use plain ToString.
           typedValue = CDec(value).ToString(CultureInfo.InvariantCulture)
 
-        Case DataTypeSimple.Variant
+        Case DataTypeSimple.Undefined
           typedValue = value.ToString()
 
         Case DataTypeSimple.[String]

@@ -91,7 +91,7 @@ Namespace [Shared]
 
                 If ((valueFrom.Length > 0) And (valueInvariantTo.Length > 0)) Then
                     Try
-                        ValidationHelper.CompareValues(Title, _metadataField.DataType, valueFrom, valueInvariantTo, ComparerEnum.LessOrEqual)
+                        ValidationHelper.CompareValues(Title, _metadataField.DataType, valueFrom, valueInvariantTo, ComparerEnum.CompareLessEqual)
                     Catch ex As ValidationException
                         result = My.Resources.FromToInvalid
                     Catch ex As System.Exception

@@ -15,6 +15,18 @@ Namespace [Shared]
         Public Property FieldTitle As String = String.Empty
         Public Property Message As String = String.Empty
         Public Property Severity As DataActionResultMessageSeverity
+        ''' <summary>
+        ''' What the item reports on: set by the Create functions below.
+        ''' </summary>
+        Public Property Type As DialogErrorItemType
+        ''' <summary>
+        ''' True for errors (Error and Fatal); infos, warnings and transient faults are not.
+        ''' </summary>
+        Public ReadOnly Property IsError As Boolean
+            Get
+                Return Severity = DataActionResultMessageSeverity.Error OrElse Severity = DataActionResultMessageSeverity.Fatal
+            End Get
+        End Property
         Public Property DetailText As String = String.Empty
         ''' <summary>
         ''' For a macro error: the position of the wrong character in the macro text.
@@ -38,19 +50,19 @@ Namespace [Shared]
         End Function
 
         Public Shared Function CreateDialogError(message As String, severity As DataActionResultMessageSeverity, detailText As String) As DialogErrorItem
-            Return New DialogErrorItem With {.Message = message, .Severity = severity, .DetailText = detailText}
+            Return New DialogErrorItem With {.Type = DialogErrorItemType.DialogAction, .Message = message, .Severity = severity, .DetailText = detailText}
         End Function
 
         Public Shared Function CreateRowError(subPartName As String, uuid As String, message As String, severity As DataActionResultMessageSeverity, detailText As String) As DialogErrorItem
-            Return New DialogErrorItem With {.SubPartName = subPartName, .Uuid = uuid, .Message = message, .Severity = severity, .DetailText = detailText}
+            Return New DialogErrorItem With {.Type = DialogErrorItemType.TableRow, .SubPartName = subPartName, .Uuid = uuid, .Message = message, .Severity = severity, .DetailText = detailText}
         End Function
 
         Public Shared Function CreateFieldError(subPartName As String, uuid As String, fieldName As String, fieldTitle As String, message As String, severity As DataActionResultMessageSeverity, detailText As String) As DialogErrorItem
-            Return New DialogErrorItem With {.SubPartName = subPartName, .Uuid = uuid, .FieldName = fieldName, .FieldTitle = fieldTitle, .Message = message, .Severity = severity, .DetailText = detailText}
+            Return New DialogErrorItem With {.Type = DialogErrorItemType.SingleField, .SubPartName = subPartName, .Uuid = uuid, .FieldName = fieldName, .FieldTitle = fieldTitle, .Message = message, .Severity = severity, .DetailText = detailText}
         End Function
 
         Public Shared Function CreateMacroError(fieldName As String, fieldTitle As String, message As String, severity As DataActionResultMessageSeverity, position As Integer) As DialogErrorItem
-            Return New DialogErrorItem With {.FieldName = fieldName, .FieldTitle = fieldTitle, .Message = message, .Severity = severity, .Position = position}
+            Return New DialogErrorItem With {.Type = DialogErrorItemType.Macro, .FieldName = fieldName, .FieldTitle = fieldTitle, .Message = message, .Severity = severity, .Position = position}
         End Function
 
         ''' <summary>
@@ -100,6 +112,24 @@ Namespace [Shared]
 
         Public Sub AddOnTop(item As DialogErrorItem)
             Me.Insert(0, item)
+        End Sub
+
+        ''' <summary>
+        ''' Removes the errors of the field.
+        ''' </summary>
+        Public Overloads Sub Remove(fieldName As String)
+            For Each errorItem In Me.Where(Function(i) i.FieldName = fieldName).ToList()
+                MyBase.Remove(errorItem)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Removes the errors of the field in the given row (uuid) of the given sub-part.
+        ''' </summary>
+        Public Overloads Sub Remove(subPartName As String, uuid As String, fieldName As String)
+            For Each errorItem In Me.Where(Function(i) i.SubPartName = subPartName AndAlso i.Uuid = uuid AndAlso i.FieldName = fieldName).ToList()
+                MyBase.Remove(errorItem)
+            Next
         End Sub
 
     End Class

@@ -32,6 +32,29 @@ Friend Module CollectionExtensions
     End Function
 
     ''' <summary>
+    ''' The index of the first item the predicate accepts, or -1 (for sequences without an index).
+    ''' </summary>
+    <Extension()>
+    Public Function IndexOf(Of T)(ByVal items As IEnumerable(Of T), ByVal match As Func(Of T, Boolean)) As Integer
+        Dim i = 0
+        For Each item In items
+            If match(item) Then Return i
+            i += 1
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' The item at the index, or False when the list is shorter.
+    ''' </summary>
+    <Extension()>
+    Public Function TryGetValue(Of T)(ByVal items As IList(Of T), ByVal index As Integer, ByRef value As T) As Boolean
+        If index < 0 OrElse index >= items.Count Then Return False
+        value = items(index)
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Adds the items one after the other; Nothing adds none.
     ''' </summary>
     <Extension()>

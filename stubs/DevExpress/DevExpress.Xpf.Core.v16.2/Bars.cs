@@ -119,6 +119,12 @@ namespace DevExpress.Xpf.Bars
             Add(link);
             return link;
         }
+
+        /// <summary>Adds a separator: a link without an item.</summary>
+        public BarItemLink Add(BarItemLinkSeparator separator)
+        {
+            return Add((BarItem)null);
+        }
     }
 
     /// <summary>A submenu. Items declared in XAML and items added through ItemLinks both show in it.</summary>
@@ -176,6 +182,13 @@ namespace DevExpress.Xpf.Bars
     {
         public RemoveBarItemAction() { Kind = CollectionActionKind.Remove; }
         public string ItemName { get; set; }
+    }
+
+    /// <summary>The base of the actions on item links; ItemLinkIndex is where an inserted item goes.</summary>
+    public abstract class BarItemLinkActionBase : FrameworkContentElement
+    {
+        public static readonly DependencyProperty ItemLinkIndexProperty =
+            DependencyProperty.RegisterAttached("ItemLinkIndex", typeof(int), typeof(BarItemLinkActionBase), new FrameworkPropertyMetadata(-1));
     }
 
     /// <summary>Removes the bar item named ItemName and its links from a menu.</summary>

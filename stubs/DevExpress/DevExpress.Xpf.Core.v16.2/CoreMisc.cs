@@ -1,7 +1,8 @@
 // Stand-in for DevExpress.Xpf.Core (themes, column chooser contracts, DXBorder, routed cancel
 // arguments, wait indicator container, floating window holder), DevExpress.Xpf.Core.ConditionalFormatting
 // (formats and icon sets), DevExpress.Export.Xl (icon set type), DevExpress.Xpf.Core.Serialization (the
-// layout serializer's attached events and handler registration), DevExpress.Xpf.Core.Native.LayoutHelper
+// layout serializer's attached events and handler registration), DevExpress.Xpf.Core.Native.LayoutHelper,
+// DependencyObjectExtensions
 // and DevExpress.Mvvm.UI.LayoutTreeHelper (visual tree search), DevExpress.Mvvm (DelegateCommand and the
 // interactivity behaviors) and DevExpress.Xpf.NavBar (DevExpress WPF 16.2). Themes are registered by name
 // only; no layout is ever saved or restored here, so the serializer's events are never raised.
@@ -16,6 +17,12 @@ using System.Windows.Media;
 
 namespace DevExpress.Xpf.Core
 {
+    /// <summary>The grid's data controller; only its switch for the threading check is used (024 UIHelper).</summary>
+    public static class DXGridDataController
+    {
+        public static bool DisableThreadingProblemsDetection { get; set; }
+    }
+
     public class Theme
     {
         private static readonly Dictionary<string, Theme> Themes = new Dictionary<string, Theme>();
@@ -163,6 +170,17 @@ namespace DevExpress.Xpf.Core.Native
         public static FrameworkElement FindElementByName(FrameworkElement root, string name)
         {
             return FindElement(root, e => e.Name == name);
+        }
+    }
+
+    /// <summary>Visual tree search from any dependency object (024: a named element in an item container).</summary>
+    public static class DependencyObjectExtensions
+    {
+        /// <summary>The element named name below obj, or null (also for a null obj).</summary>
+        public static FrameworkElement GetElementByName(this DependencyObject obj, string name)
+        {
+            var root = obj as FrameworkElement;
+            return root == null ? null : LayoutHelper.FindElementByName(root, name);
         }
     }
 }

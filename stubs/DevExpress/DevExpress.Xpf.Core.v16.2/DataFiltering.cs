@@ -236,6 +236,14 @@ namespace DevExpress.Data.Filtering
         {
         }
 
+        /// <summary>A custom function: its name is the first operand, as a value.</summary>
+        public FunctionOperator(string customFunctionName, params CriteriaOperator[] operands)
+        {
+            OperatorType = FunctionOperatorType.Custom;
+            _operands.Add(new OperandValue(customFunctionName));
+            _operands.AddRange(operands);
+        }
+
         public CriteriaOperatorCollection Operands { get { return _operands; } }
         public FunctionOperatorType OperatorType { get; set; }
         public override T Accept<T>(ICriteriaVisitor<T> visitor) { return visitor.Visit(this); }

@@ -181,6 +181,7 @@ namespace DevExpress.Xpf.Docking
         bool Activate(BaseLayoutItem item);
         bool Group(BaseLayoutItem[] items);
         bool Hide(BaseLayoutItem item);
+        bool Rename(BaseLayoutItem item);
         bool Move(BaseLayoutItem item, BaseLayoutItem target, MoveType type, int insertIndex);
         bool Ungroup(LayoutGroup group);
     }
@@ -196,6 +197,9 @@ namespace DevExpress.Xpf.Docking
         }
 
         public bool Activate(BaseLayoutItem item, bool focus) { return Activate(item); }
+
+        /// <summary>Starts editing the item's caption; nothing is shown here.</summary>
+        public bool Rename(BaseLayoutItem item) { return item != null; }
 
         public bool Close(BaseLayoutItem item)
         {

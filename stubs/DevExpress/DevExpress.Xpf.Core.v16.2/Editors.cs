@@ -139,6 +139,8 @@ namespace DevExpress.Xpf.Editors
 
     public class PopupBaseEdit : ButtonEdit
     {
+        private System.Windows.Controls.Primitives.Popup _popup = new System.Windows.Controls.Primitives.Popup();
+        internal System.Windows.Controls.Primitives.Popup Popup { get { return _popup; } }
         public void ClosePopup() { IsPopupOpen = false; }
         public void ClosePopup(PopupCloseMode closeMode) { IsPopupOpen = false; }
 
@@ -209,7 +211,24 @@ namespace DevExpress.Xpf.Editors
 
     }
 
-    public class ButtonInfo : FrameworkContentElement
+    /// <summary>The base of the editor buttons; its Visibility is bound by 024.</summary>
+    public class ButtonInfoBase : FrameworkContentElement
+    {
+        public static readonly DependencyProperty VisibilityProperty =
+            DependencyProperty.Register("Visibility", typeof(Visibility), typeof(ButtonInfoBase), new FrameworkPropertyMetadata(Visibility.Visible));
+    }
+
+    /// <summary>Where an editor shows an element (024: the clear button).</summary>
+    public enum EditorPlacement
+    { None, EditBox, Popup }
+
+    /// <summary>Gives the popup of a popup editor.</summary>
+    public static class PopupBaseEditHelper
+    {
+        public static System.Windows.Controls.Primitives.Popup GetPopup(PopupBaseEdit edit) { return edit == null ? null : edit.Popup; }
+    }
+
+    public class ButtonInfo : ButtonInfoBase
     {
         public static readonly DependencyProperty CommandProperty =
             DependencyProperty.Register("Command", typeof(System.Windows.Input.ICommand), typeof(ButtonInfo), new FrameworkPropertyMetadata(null));

@@ -14,11 +14,17 @@ namespace DevExpress.Office.Utils
 {
     public class OfficeImage
     {
-        public Uri Uri { get; set; }
+        public string Uri { get; set; }
     }
 
     public static class Units
     {
+        /// <summary>Converts a point in document units (1/300 inch) to pixels at the given resolution.</summary>
+        public static System.Drawing.Point DocumentsToPixels(System.Drawing.Point value, float dpiX, float dpiY)
+        {
+            return new System.Drawing.Point((int)(value.X * dpiX / 300f), (int)(value.Y * dpiY / 300f));
+        }
+
         /// <summary>Converts a rectangle in document units (1/300 inch) to pixels at the given resolution.</summary>
         public static System.Drawing.Rectangle DocumentsToPixels(System.Drawing.Rectangle value, float dpiX, float dpiY)
         {

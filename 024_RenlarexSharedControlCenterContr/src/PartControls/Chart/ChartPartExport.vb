@@ -88,7 +88,7 @@ Namespace PartControls.Chart
                     .Title = fieldTitle
                     ' For print every column is typed Integer. Only CSV asks GetColumnType for the
                     ' field's own type.
-                    .Type = If(forCsv, GetColumnType(field, forCsv), Enumerations.ColumnType.Integer)
+                    .Type = If(forCsv, GetColumnType(field, forCsv), Export.ColumnType.Integer)
                     .IsVisible = field.Visibility = Enumerations.Visibility.Visible
                     .Alignment = If(field.Type = Enumerations.ChartFieldType.Serie, Enumerations.Alignment.Left, Enumerations.Alignment.Right)
                     If field.IsFilterActive Then

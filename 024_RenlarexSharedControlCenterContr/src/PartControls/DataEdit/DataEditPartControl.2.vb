@@ -233,7 +233,7 @@ Namespace PartControls.DataEdit
                     Else
                         ' A missing response becomes an error result, so callers of the action
                         ' path always get a result object.
-                        result.Status = DataActionResultStatus.ErrorUnspecified
+                        result.Status = DataActionResultStatus.UnknownError
                     End If
                     Return result
                 End If
@@ -244,7 +244,7 @@ Namespace PartControls.DataEdit
                     ' template.
                     If MyMetadata.Drilldown IsNot Nothing AndAlso MyMetadata.Drilldown.NewRow IsNot Nothing Then
                         result1 = New DataActionResult(Of DataContainer)
-                        result1.Status = DataActionResultStatus.Information
+                        result1.Status = DataActionResultStatus.Success
                         result1.Data = MyMetadata.Drilldown.NewRow
                     Else
                         ' With DataObjectType None no template is fetched and the method returns

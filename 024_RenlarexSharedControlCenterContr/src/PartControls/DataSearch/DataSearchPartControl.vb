@@ -126,7 +126,7 @@ Namespace PartControls.DataSearch
             ' ReturnToCallerArgs as they stand.
             If ReturnToCaller IsNot Nothing Then
                 ' Rückmeldung an Caller
-                ReturnToCaller(ReturnToCallerArgs)
+                ReturnToCaller.Invoke(ReturnToCallerArgs)
             ElseIf _rowsAccepted IsNot Nothing Then
                 ' Zeilen-Füllung beim Caller über Restservice
                 DataRowToCaller(_rowsAccepted)
@@ -445,7 +445,7 @@ Namespace PartControls.DataSearch
             If ReturnToCaller IsNot Nothing Then
                 RaiseEvent ClosePartProgrammatically(Me, New EventArgs)
                 ReturnToCallerArgs.Cancel = True
-                ReturnToCaller(ReturnToCallerArgs)
+                ReturnToCaller.Invoke(ReturnToCallerArgs)
                 ReturnToCaller = Nothing
                 LightBox.Close()
             Else
@@ -475,7 +475,7 @@ Namespace PartControls.DataSearch
                 ReturnToCallerArgs.Key1Value = DataSearchToParameters(MyMetadata.KeyField, rows.First)
                 ReturnToCallerArgs.Key2Value = DataSearchToParameters(MyMetadata.KeyField2, rows.First)
                 ReturnToCallerArgs.Key3Value = DataSearchToParameters(MyMetadata.KeyField3, rows.First)
-                ReturnToCaller(ReturnToCallerArgs)
+                ReturnToCaller.Invoke(ReturnToCallerArgs)
                 ReturnToCaller = Nothing
                 LightBox.Close()
             Else

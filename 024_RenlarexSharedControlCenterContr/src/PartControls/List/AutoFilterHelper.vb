@@ -108,7 +108,7 @@ Namespace PartControls.List
                 If column.EditField.DataType = DataTypeDataRecord.Multilist AndAlso Not IsNothing(column.EditField.DataTypeIndexedInfos) Then
                     Return True
                 End If
-                If column.EditField.DataType = DataTypeExtendedEx.ListMember AndAlso Not IsNothing(column.EditField.DataTypeIndexedInfos) Then
+                If column.EditField.DataType = DataTypeExtended.List AndAlso Not IsNothing(column.EditField.DataTypeIndexedInfos) Then
                     Return True
                 End If
                 If column.EditField.DataReference IsNot Nothing Then
@@ -122,7 +122,7 @@ Namespace PartControls.List
                 If column.DisplayField.DataType = DataTypeExtended.Multilist AndAlso Not IsNothing(column.DisplayField.DataTypeIndexedInfos) Then
                     Return True
                 End If
-                If column.DisplayField.DataType = DataTypeExtendedEx.ListMember AndAlso Not IsNothing(column.DisplayField.DataTypeIndexedInfos) Then
+                If column.DisplayField.DataType = DataTypeExtended.List AndAlso Not IsNothing(column.DisplayField.DataTypeIndexedInfos) Then
                     Return True
                 End If
                 If column.DisplayField.DataReference IsNot Nothing Then

@@ -57,7 +57,7 @@ Namespace PartControls.List
                 With col
                     .Name = field.Name
                     .Title = field.Title
-                    .Type = ListPartExport.GetColumnType(field, forCsv)
+                    .Type = GetColumnType(field, forCsv)
                     .IsVisible = (field.Visibility = Enumerations.Visibility.Visible)
                     ' Every alignment other than None and Right is exported as Justify.
                     .Alignment =

@@ -702,6 +702,20 @@ Namespace PartControls.MasterDetail
             End Get
         End Property
 
+        ''' <summary>
+        ''' The detail title with the master's drilldown key values put in for their placeholders; the
+        ''' text is returned as it is without drilldown keys.
+        ''' </summary>
+        Friend Function ReplaceDrilldownParameters(text As String, drilldown As DrilldownParameter) As String
+            If String.IsNullOrEmpty(text) Then
+                Return String.Empty
+            End If
+            If drilldown IsNot Nothing AndAlso drilldown.Keys IsNot Nothing Then
+                PlaceholderResolution.ResolveParentKeyFields(drilldown.Keys, PlaceholderResolution.ResolutionMode.Unmodified, text)
+            End If
+            Return text
+        End Function
+
     End Class
 
 End Namespace

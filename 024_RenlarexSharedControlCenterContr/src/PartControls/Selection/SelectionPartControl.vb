@@ -168,7 +168,7 @@ Namespace PartControls.Selection
             Dim rpMetadata = TryCast(_callerService.Metadata, ReportPart)
             ' rpMetadata is Nothing when the caller's metadata is not a ReportPart.
             _viewModel = New SelectionPartViewModel(Me, rpMetadata)
-            _view = New SelectionPartView With {.ViewModel = _viewModel}
+            _view = New SelectionPartView With {.DataContext = _viewModel}
 
             ' if exists, restore SelParameters from form for first execute
             Dim inParams = _previousSelectedParameters
@@ -351,7 +351,7 @@ Namespace PartControls.Selection
                     reportParamPreview = New NamedParameter()
                     With reportParamPreview
                         .Name = "$Preview"
-                        .DataType = Renlarex.Shared.RealTimeData.Common.Enumerations.DataTypeSimple.Integral
+                        .DataType = Renlarex.Shared.RealTimeData.Common.Enumerations.DataTypeSimple.Integer
                     End With
                     masterdetailparam.Add(reportParamPreview)
                 End If

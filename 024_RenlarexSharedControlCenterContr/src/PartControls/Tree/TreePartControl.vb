@@ -452,7 +452,7 @@ Namespace PartControls.Tree
         End Function
 
         Public Sub UpdateRequestFromView() Implements IDataSearchHandler.UpdateRequestFromView
-            UpdateView(True, False, False)
+            UpdateViewAsync(True, False, False).VoidAwait()
         End Sub
 
         Protected Overrides Sub PrepareForSaving()
@@ -585,7 +585,7 @@ Namespace PartControls.Tree
                 ' The SingleRecord parameter with value -1 marks the request as a single-record
                 ' fetch.
                 request.RequestConfiguration.NamedParameters.Add( _
-                    New NamedParameter() With {.Name = "SingleRecord", .DataType = Enumerations.DataTypeSimple.Int32, .Value = "-1"})
+                    New NamedParameter() With {.Name = "SingleRecord", .DataType = Enumerations.DataTypeSimple.Integer, .Value = "-1"})
                 ' (Nur einzelnen Datensatz holen)
                 dataQueryResult = core.GetDataFromPart(MyMetadata.KeyValue, MyMetadata.DataSourceFullName, request, False, GetSpecificAppContext)
             End If

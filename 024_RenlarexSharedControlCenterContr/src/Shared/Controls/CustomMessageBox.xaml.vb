@@ -9,7 +9,7 @@ Namespace [Shared].Controls
         Public Sub New()
             ' Theme resources are added before InitializeComponent, so lookups made while the XAML
             ' loads can find them.
-            ControlCenter.Theme.SilverGreen.Resources.ApplyControlCenterSilverGreenTheme(Me)
+            Renlarex.Shared.ControlCenter.Theme.SilverGreen.Resources.ApplyControlCenterSilverGreenTheme(Me)
             Me.InitializeComponent()
         End Sub
 

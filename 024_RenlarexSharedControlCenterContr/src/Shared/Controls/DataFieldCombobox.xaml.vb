@@ -284,7 +284,7 @@ Namespace [Shared].Controls
         End If
       Else
         ' Without a data reference service the entries are reloaded instead of filtered.
-        VoidAwait(ViewModel.RefreshEntriesAsync(False, True, Nothing))
+        ViewModel.RefreshEntriesAsync(False, True, Nothing).VoidAwait()
       End If
 
 

@@ -339,7 +339,7 @@ Namespace [Shared].Controls
         End Function
 
         Public Async Function RefreshEntriesAsync(Optional ByVal ignoreFilteredReferences As Boolean = False, Optional ByVal tryRefreshCache As Boolean = True, Optional ByVal dynamicFilterMacroViewModelHandler As DataFieldViewModel = Nothing) As Task
-            Await RefreshEntriesAsyncCommon(dynamicFilterMacroViewModelHandler, ignoreFilteredReferences, tryRefreshCache)
+            Await LoadEntriesAsync(TryCast(dynamicFilterMacroViewModelHandler, IMacroHandler), ignoreFilteredReferences, tryRefreshCache)
         End Function
 
         Public Sub LoadDataReferencesWithFilter(ByVal expression As IExpression)
@@ -411,7 +411,7 @@ Namespace [Shared].Controls
                 ' normalized key occurs once. Counting down keeps RemoveAt from shifting indices
                 ' not yet visited.
                 For i = entries.Count - 1 To newEntries.Count Step -1
-                    If entries(i).IsExtensibleEntry = False OrElse entries.Count(Function(g) String.Equals(g.IndexedNormalizedKey, entries(i).IndexedNormalizedKey, StringComparison.InvariantCultureIgnoreCase)) > 1 Then
+                    If entries(i).IsExtensibleEntry = False OrElse Enumerable.Count(entries, Function(g) String.Equals(g.IndexedNormalizedKey, entries(i).IndexedNormalizedKey, StringComparison.InvariantCultureIgnoreCase)) > 1 Then
                         entries.RemoveAt(i)
                         countChanged = True
                     End If

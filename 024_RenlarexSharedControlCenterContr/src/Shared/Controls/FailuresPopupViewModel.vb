@@ -40,12 +40,12 @@ Friend Class FailuresPopupViewModel
             Dim resultText As String = My.Resources.Resources.MeldungenVorhanden & " ("
             ' Empty severity counts as an error. For example, two errors and one hint give
             ' MeldungenVorhanden, then " (2 ", Fehler, ", 1 ", Hinweis and ")".
-            Dim countFehler = Me.ErrorItems.Where(Function(e) e.Severity = Renlarex.Core.Data.DataActionResultMessageSeverity.Error OrElse e.Severity = Renlarex.Core.Data.DataActionResultMessageSeverity.Empty).Count
+            Dim countFehler = Me.ErrorItems.Where(Function(e) e.Severity = Renlarex.Core.Data.DataActionResultMessageSeverity.Error OrElse e.Severity = Renlarex.Core.Data.DataActionResultMessageSeverity.Fatal).Count
             If (countFehler > 0) Then
                 resultText &= countFehler.ToString(Globalization.CultureInfo.CurrentCulture) & " " & My.Resources.Resources.Fehler
             End If
 
-            Dim countHinweis = Me.ErrorItems.Where(Function(e) e.Severity <> Renlarex.Core.Data.DataActionResultMessageSeverity.Error AndAlso e.Severity <> Renlarex.Core.Data.DataActionResultMessageSeverity.Empty).Count
+            Dim countHinweis = Me.ErrorItems.Where(Function(e) e.Severity <> Renlarex.Core.Data.DataActionResultMessageSeverity.Error AndAlso e.Severity <> Renlarex.Core.Data.DataActionResultMessageSeverity.Fatal).Count
             If (countFehler > 0 AndAlso countHinweis > 0) Then
                 resultText &= ", "
             End If

@@ -49,6 +49,11 @@ Namespace [Shared].Controls
         ''' </summary>
         Public Property ServiceGuid As Guid
 
+        ''' <summary>
+        ''' The ad-hoc filter's tag, which FilterHelper sets here instead of on the control.
+        ''' </summary>
+        Public Property Tag As Object
+
         Public Property IsOpen As Boolean
             Get
                 Return _isOpen

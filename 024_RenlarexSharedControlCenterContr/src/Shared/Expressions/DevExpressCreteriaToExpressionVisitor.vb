@@ -60,7 +60,7 @@ Namespace [Shared].Expressions
                 Case FunctionOperatorType.IsNullOrEmpty
                     Return GetIsNullOrEmptyExpression(theOperator.Operands(0).Accept(Me))
                 Case FunctionOperatorType.Contains
-                    Return New LikeExpression(theOperator.Operands(0).Accept(Me), DirectCast(CType(theOperator.Operands(1), OperandValue).Value, String), LikeMatchmode.Contains)
+                    Return New LikeExpression(theOperator.Operands(0).Accept(Me), DirectCast(CType(theOperator.Operands(1), OperandValue).Value, String), LikeMatchmode.Any)
                 Case FunctionOperatorType.StartsWith
                     Return New LikeExpression(theOperator.Operands(0).Accept(Me), DirectCast(CType(theOperator.Operands(1), OperandValue).Value, String), LikeMatchmode.StartsWith)
                 Case FunctionOperatorType.EndsWith
@@ -68,7 +68,7 @@ Namespace [Shared].Expressions
                 Case FunctionOperatorType.Custom
                     ' The pattern is read from the third operand here, not the second, and is
                     ' always matched as Contains.
-                    Return New LikeExpression(theOperator.Operands(0).Accept(Me), DirectCast(CType(theOperator.Operands(2), OperandValue).Value, String), LikeMatchmode.Contains)
+                    Return New LikeExpression(theOperator.Operands(0).Accept(Me), DirectCast(CType(theOperator.Operands(2), OperandValue).Value, String), LikeMatchmode.Any)
                 ' Each period boundary is computed once, while translating, and stored as a
                 ' literal. The resulting expression keeps that moment's dates, so it must be
                 ' translated again for a later day.

@@ -20,6 +20,23 @@ Namespace [Shared].RecentList
             Return _resourceList.GetOrAdd(name, Function(key) New RecentListCacheResource())
         End Function
 
+        ''' <summary>
+        ''' Stores the list under its part and name, in place of a list already there, and marks
+        ''' whether it was read from the server; the stored list is returned.
+        ''' </summary>
+        Friend Function AddOrUpdateItem(item As RecentListCacheItem, isReadFromServer As Boolean) As RecentListCacheItem
+            item.IsReadFromServer = isReadFromServer
+            Dim resource = GetOrAddResource(item.Resource)
+            Do
+                Dim current = resource.TryGetItem(item.Name)
+                If current Is Nothing Then
+                    If resource.TryAdd(item.Name, item) Then Return item
+                ElseIf resource.TryUpdate(item.Name, item, current) Then
+                    Return item
+                End If
+            Loop
+        End Function
+
         Public Function GetRecentLists(Optional ByVal partName As String = Nothing) As IEnumerable(Of RecentListCacheItem)
             ' With a part name, that part is registered if it is new. Without one, the items of
             ' all parts are copied into one new list.

@@ -96,8 +96,8 @@ Namespace [Shared].RecentList
 		End Function
 
 		Private Async Function GetOrAddRecentListInternAsync(resourceName As String, key As String, dataClassFilterValues As String, getRecentList As Func(Of Task(Of List(Of KeyValuePair(Of String, List(Of String)))))) As Task(Of RecentListCacheItem)
-			' DisposableAction lowers the counter on exit, also when the loader throws.
-			Using New DisposableAction(AddressOf _isLoadingRecentlist.Inc, AddressOf _isLoadingRecentlist.Dec)
+			' The guard lowers the counter on exit, also when the loader throws.
+			Using _isLoadingRecentlist.EnterWithSafeDisposable()
 				Dim recentLists = Await getRecentList()
 				If recentLists Is Nothing OrElse Not recentLists.Any() Then
 					Return Nothing

@@ -591,7 +591,7 @@ Namespace PartControls.DataEdit.View
             ' Exceptions always go to the main popup with severity Exception and open it.
             ' AddFailure with a severity does not open it.
             NormalException(ex, msg, detail)
-            FailuresPopupVM.ErrorItems.AddOnTop(DialogErrorItem.CreateDialogError(msg, DataActionResultMessageSeverity.Exception, detail))
+            FailuresPopupVM.ErrorItems.AddOnTop(DialogErrorItem.CreateDialogError(msg, DataActionResultMessageSeverity.Fatal, detail))
             OpenFailurePopup = True
         End Sub
 
@@ -625,7 +625,7 @@ Namespace PartControls.DataEdit.View
                             ' Error and Exception show as an error on the field. Every other
                             ' severity shows as info.
                             If severity = DataActionResultMessageSeverity.[Error] _
-                                Or severity = DataActionResultMessageSeverity.Exception Then
+                                Or severity = DataActionResultMessageSeverity.Fatal Then
                                 field.SetErrorMessageAsync(message, detailText)
                             Else
                                 field.SetInfoMessageAsync(message, detailText)

@@ -201,8 +201,8 @@ Namespace PartControls.DataEdit.View
 
                     ' RecordNotFound is handled like success, because the record is gone either
                     ' way and the dialog moves on to a new one.
-                    If deleteResult.Status = DataActionResultStatus.Succeeded _
-                        OrElse deleteResult.Status = DataActionResultStatus.RecordNotFound Then
+                    If deleteResult.Status = DataActionResultStatus.Success _
+                        OrElse deleteResult.Status = DataActionResultStatus.NotFound Then
 
                         ExecuteMacro(
                             Metadata.AfterDelete,

@@ -605,7 +605,7 @@ Namespace PartControls.DataEdit.View
                 If Not OpenMode = DialogOpenMode.DependentChild Then function1.ActiveDefinedByField = "([_IsDirty]=True)"
                 function1.ExecuteMacro = New Macros
                 ' The Save function runs the Finish macro command through the macro-start call.
-                function1.ExecuteMacro.Add(New Macro(MacroCommand.Finish))
+                function1.ExecuteMacro.Add(New Macro(MacroCommand.SaveDataRecord))
                 function1.Parent = ""
                 function1.OrderPosition = 1S
                 function1.ButtonPosition = 2
@@ -621,7 +621,7 @@ Namespace PartControls.DataEdit.View
                     .PackageId = "System"
                 }
                 functioncall.KeyValue = Renlarex.Shared.RealTimeData.Common.Utilities.Formatting.BuildMetadataSolutionKey(functioncall.Id, functioncall.PartnerId, functioncall.PackageId)
-                functioncall.Type = FunctionCallType.Normal
+                functioncall.Type = FunctionCallType.ExecuteMacro
                 function1.FunctionCall = functioncall
                 _presenter.MyMetadata.FunctionSet.Functions.Add(function1)
             End If

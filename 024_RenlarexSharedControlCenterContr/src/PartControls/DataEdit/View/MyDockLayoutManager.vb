@@ -150,6 +150,22 @@ Partial Class MyDockLayoutManager
         Return TryGetItem(Of DocumentGroup)(LayoutRoot.Items, "LayoutDetailGroup")
     End Function
 
+    ''' <summary>
+    ''' The item of the given type and name among the items, or Nothing.
+    ''' </summary>
+    Private Shared Function TryGetItem(Of T As BaseLayoutItem)(items As BaseLayoutItemCollection, name As String) As T
+        Return items.OfType(Of T)().FirstOrDefault(Function(item) item.Name = name)
+    End Function
+
+    ''' <summary>
+    ''' The item of the given type and name among the items; throws when the layout has none.
+    ''' </summary>
+    Private Shared Function GetItem(Of T As BaseLayoutItem)(items As BaseLayoutItemCollection, name As String) As T
+        Dim item = TryGetItem(Of T)(items, name)
+        If item Is Nothing Then Throw New Exception(name & " not found.")
+        Return item
+    End Function
+
 #Region "Configuration Mode"
     Private Sub MyDockLayoutManager_IsCustomizationChanged(sender As Object, e As IsCustomizationChangedEventArgs) Handles MyBase.IsCustomizationChanged
         ' Config mode can also end from the framework's own customization UI. This keeps
@@ -404,11 +420,11 @@ Partial Class MyDockLayoutManager
         ' The rename is posted at Render priority so it starts only after the activated panel has
         ' been laid out. The panel is looked up again inside the callback; this throws if the page
         ' is not in the main edit group.
-        Me.Dispatcher.BeginInvoke(
+        Me.Dispatcher.BeginInvoke(New Action(
             Sub()
                 Dim Panel As DocumentPanel = GetMainPanelByPage(NewPage)
                 LayoutController.Rename(Panel)
-            End Sub, Windows.Threading.DispatcherPriority.Render)
+            End Sub), Windows.Threading.DispatcherPriority.Render)
     End Sub
 
     ''' <summary>
@@ -486,7 +502,7 @@ Partial Class MyDockLayoutManager
     Private Iterator Function TryGetPanelsEnumerable(page As DataEditPage, Optional checkClosedPanels As Boolean = False) As IEnumerable(Of DocumentPanel)
         ' This is an iterator, so the log line runs when enumeration starts, not when the function
         ' is called.
-        Infrastructure.Logging.LoggerCore.LogDebug("GetMainPanelsByPage {0}  Page: {1}", page.IsCustomPage, page.Name)
+        TraceLog.Logger.LogVerbose("GetMainPanelsByPage {0}  Page: {1}", page.IsCustomPage, page.Name)
         For Each LayoutDocumentPanel As DocumentPanel In DockController.GetPanels(checkClosedPanels)
             If Object.ReferenceEquals(LayoutDocumentPanel.DataContext, page) Then
                 Yield LayoutDocumentPanel

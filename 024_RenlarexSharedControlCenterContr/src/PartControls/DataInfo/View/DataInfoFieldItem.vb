@@ -58,6 +58,15 @@ Namespace PartControls.DataInfo.View
         Private _itemTextWidth As Double
         Private _itemContentWidth As Double
 
+        ''' <summary>
+        ''' One field of a group; Initialize builds its control later.
+        ''' </summary>
+        Public Sub New(metadata As DataInfoPartField, mainViewModel As DataInfoPartViewModel, groupViewModel As DataInfoGroupItem)
+            _metadata = metadata
+            _mainViewModel = mainViewModel
+            _groupViewModel = groupViewModel
+        End Sub
+
         Public Property Host As IHost
             Get
                 Return _host

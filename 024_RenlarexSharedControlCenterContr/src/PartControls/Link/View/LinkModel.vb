@@ -118,7 +118,7 @@ Namespace PartControls.Link.View
 					Try
 						' Only the first row is read. A missing row or column, or a formatting
 						' failure, falls through to a neutral value.
-						value = RealTimeData.Common.Utilities.Formatting.Format(queryResult.Rows(0)(mField.Name), mField.DataType, mField.DecimalPlaces)
+						value = RealTimeData.Common.Utilities.Formatting.Format(queryResult.Rows(0)(mField.Name), mField.DataType, mField.DecimalPlaces, True)
 
 					Catch ex As Exception
 						valueForError = String.Empty
@@ -129,7 +129,7 @@ Namespace PartControls.Link.View
 							Case 1, 2, 3
 								valueForError = 0
 						End Select
-						value = RealTimeData.Common.Utilities.Formatting.Format(valueForError, mField.DataType, mField.DecimalPlaces)
+						value = RealTimeData.Common.Utilities.Formatting.Format(valueForError, mField.DataType, mField.DecimalPlaces, True)
 					Finally
 						' In Finally so the counter also advances for failing fields. The Nth
 						' field always fills "$[ParameterValue(N)]"; for example, the second field
@@ -179,7 +179,7 @@ Namespace PartControls.Link.View
 			If Me._metadata.Fields IsNot Nothing Then
 				For Each field As RealTimeData.Common.LinkPartLinkField In Me._metadata.Fields
 					' Only the first field with a traffic light set drives the colour.
-					If field.TrafficLight > RealTimeData.Common.Enumerations.TrafficLight.NotSet Then
+					If field.TrafficLight > RealTimeData.Common.Enumerations.TrafficLightType.Disabled Then
 						trafficLightField = field
 						Exit For
 					End If

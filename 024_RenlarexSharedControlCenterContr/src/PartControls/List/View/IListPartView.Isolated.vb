@@ -28,7 +28,7 @@ Namespace PartControls.List.View
         ''' The IListPartView uses the <see cref="ListPartViewModel"/> as ViewModel
         ''' </summary>
         ''' <exception cref="ArgumentException">Thrown when ViewModel property is set to another type than <see cref="ListPartViewModel"/></exception>
-        ReadOnly Property ViewModel As ListPartViewModel
+        Property ViewModel As ListPartViewModel
 
         ''' <summary>
         ''' Access to the items source containing current data sent to the data grid

@@ -64,15 +64,15 @@ Namespace PartControls.List.View
                     ' This branch switches on DataTypeSimple, while the display branch switches on
                     ' DataType. Values not listed fall back to TextTemplate.
                     Select Case given.EditField.DataTypeSimple
-                        Case DataTypeSimple.File_Simple
+                        Case DataTypeSimple.Date
                             result = Me.DateTemplate
-                        Case DataTypeSimple.Time_Simple
+                        Case DataTypeSimple.Time
                             result = Me.DateTemplate
-                        Case DataTypeSimple.Text_Boolean
+                        Case DataTypeSimple.Boolean
                             result = Me.CheckboxTemplate
-                        Case DataTypeSimple.Number_Float
+                        Case DataTypeSimple.Decimal
                             result = Me.NumericTemplate
-                        Case DataTypeSimple.Text_String
+                        Case DataTypeSimple.String
                             ' Any IsFormattedText value greater than zero selects the rich text
                             ' template.
                             If given.EditField.IsFormattedText > 0 Then result = Me.RtfTemplate Else result = Me.TextTemplate
@@ -131,7 +131,7 @@ Namespace PartControls.List.View
         ''' a plain string. Reads EditField unchecked, so callers must ensure it is set.
         ''' </summary>
         Private Function IsFixForStringRefencesInLightweightFilterNeeded(column As ListColumnViewModel) As Boolean
-            Return (column.EditPart Is Nothing OrElse column.EditPart.NavigationPartEditMode = ListPartEditMode.LightWeight) AndAlso column.EditField.DataTypeSimple = DataTypeSimple.Text_String
+            Return (column.EditPart Is Nothing OrElse column.EditPart.NavigationPartEditMode = ListPartEditMode.LightWeight) AndAlso column.EditField.DataTypeSimple = DataTypeSimple.String
         End Function
     End Class
 End Namespace

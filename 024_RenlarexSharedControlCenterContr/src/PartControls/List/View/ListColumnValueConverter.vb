@@ -56,9 +56,9 @@ Namespace PartControls.List.View
         ''' </summary>
         Friend Shared Function GetMask(dataTypeSimple As DataTypeSimple, decimalPlaces As Int16) As String
             Select Case dataTypeSimple
-                Case DataTypeSimple.Number_Integer, DataTypeSimple.Ref_Column
+                Case DataTypeSimple.Integer, DataTypeSimple.Integer
                     Return "##############0"
-                Case DataTypeSimple.Number_Float
+                Case DataTypeSimple.Decimal
                     Return Tools.UIHelper.BuildNumericMask(decimalPlaces, False)
                 Case Else
                     Return String.Empty

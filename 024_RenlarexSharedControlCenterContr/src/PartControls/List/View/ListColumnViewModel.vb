@@ -307,7 +307,7 @@ Public Class ListColumnViewModel
                 Return Conversion.DataTypeExtendedToSimple(Me._displayField.DataType)
             End If
 
-            Return Enumerations.DataTypeSimple.Char
+            Return Enumerations.DataTypeSimple.String
         End Get
     End Property
 

@@ -88,7 +88,7 @@ Namespace PartControls.List.View
         Public Overrides Sub Clear()
             If Items Is Nothing Then Return
             ' Views are notified through the set's own reset event, which is forwarded here.
-            DirectCast(Items, DataContainerSet).ClearWithCollectionResetEvent()
+            DirectCast(Items, DataContainerSet).Clear()
         End Sub
 
         Public Overrides Sub Insert(ByVal index As Integer, ByVal row As RealTimeData.Common.Row)

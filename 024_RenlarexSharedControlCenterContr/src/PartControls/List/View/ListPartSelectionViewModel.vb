@@ -239,7 +239,7 @@ Namespace PartControls.List.View
                             ExecuteMacro(func.ExecuteMacro, "Function: " & func.Name, cancelOperation)
                             Return Not cancelOperation
 
-                        Case FunctionCallType.Normal
+                        Case FunctionCallType.ExecuteMacro
 
                             ' When the activation starts with "$Parent" (ordinal, case-sensitive),
                             ' the function is handed on by name to the parent view model if there
@@ -366,7 +366,7 @@ Namespace PartControls.List.View
         ''' Information.
         ''' </summary>
         Friend Overrides Function ExecuteMacroFunction(parameters As InfoToMessageListParameters) As Boolean
-            AddFailure(DataActionResultMessageSeverity.Information, parameters.Message, parameters.Fieldname, parameters.DetailText)
+            AddFailure(DataActionResultMessageSeverity.Info, parameters.Message, parameters.Fieldname, parameters.DetailText)
             Return True
         End Function
 

@@ -383,8 +383,8 @@ Partial Friend Class ListPartView
         'gleiche Funktion wie ColumnChooserRibbonGroup.IsFrozen
 
         Dim _frozenFields As List(Of ListPartField) = _presenter.MyMetadata.Fields _
-            .Where(Function(c) c.IsColumnVisible) _
-            .OrderBy(Function(c) c.ColumnIndex).ToList
+            .Where(Function(c) c.Visibility = Enumerations.Visibility.Visible) _
+            .OrderBy(Function(c) c.Position).ToList
 
         If (_frozenFields.Count > _presenter.MyMetadata.FrozenColumnCount) Then
             ' Only the first FrozenColumnCount visible fields, ordered by ColumnIndex, count as
@@ -431,6 +431,8 @@ Partial Friend Class ListPartView
         Me.Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Normal, New UpdateViewDispatcherCallback(AddressOf UpdateViewDispatcher))
     End Sub
 
+    Private Delegate Sub UpdateViewDispatcherCallback()
+    
     Private Sub UpdateViewDispatcher()
         _presenter.UpdateRequestFromView()
     End Sub

@@ -313,6 +313,8 @@ Partial Class ListPartView
         End Try
     End Sub
 
+    Private Delegate Sub SelectedItemsSummaryAfterSummariesChangedDelegate(summaryItems As IEnumerable(Of GridSummaryItem))
+    
     Private Sub HandleSelectedItemsSummaryAfterSummariesChanged(summaryItems As IEnumerable(Of GridSummaryItem))
         Try
             Dim prefixAll = ApplicationContextProvider.CurrentUserConfig.QueryValueString(TagTotalSummaries, TagTotal, DefaultPrefixAll)
@@ -643,7 +645,7 @@ Partial Class ListPartView
             ' Only the view model's current selection becomes the grid's current item. Other
             ' values only refresh the button bar and totals.
             If Object.ReferenceEquals(e.Value, ViewModel.SelectedItemInternal) Then
-                ListPartHelper.LogListExtendedVerbose(TraceLog.Logger.WithFuncCtx("OnVmSelectedItemChanged"), 1, "Set current item: {0}", e.Value)
+                ListPartHelper.LogListExtendedVerbose(TraceLog.Logger.WithFuncCtx("OnVmSelectedItemChanged"), ListPartHelper.ListLoggingType.SelectedItem, "Set current item: {0}", e.Value)
                 Me.ListGridControl.CurrentItem = e.Value
             End If
             Me.UpdateButtonBar()

@@ -138,7 +138,7 @@ Partial Friend Class ListPartView
 					e.Customizations.Add(New RemoveBarItemAndLinkAction With {.ItemName = DefaultColumnMenuItemNames.GroupColumn})
 				End If
 
-				If columnViewModel IsNot Nothing AndAlso columnViewModel.DisplayField IsNot Nothing AndAlso columnViewModel.DisplayField.TrafficLight <> Enumerations.TrafficLight.NotSet Then
+				If columnViewModel IsNot Nothing AndAlso columnViewModel.DisplayField IsNot Nothing AndAlso columnViewModel.DisplayField.TrafficLight <> TrafficLightType.Disabled Then
 					' The name is matched in OnMenuClosed to detach the click handler. Tag carries
 					' the column view model for OnEditTrafficLight.
 					Dim editTrafficLight As BarButtonItem = New BarButtonItem() With {.Name = "EditTrafficLight", .Content = My.Resources.TrafficLightProperties, .Tag = columnViewModel}
@@ -340,7 +340,7 @@ Partial Friend Class ListPartView
 	''' 2: At close of the Form this SelectonChange will be trigerd again with a Nothing Parameter, because this.ListTableView.IsFocusedRowInEditing returns tru but SelectedItemInternal is nothing and this erase the last Line from Focus
 	''' </summary>
 	Private Sub ListGridControl_OnSelectedItemChanged(sender As Object, e As SelectedItemChangedEventArgs)
-		ListPartHelper.LogListExtendedVerbose(TraceLog.Logger.WithFuncCtx(), ListPartHelper.ListLoggingType.List, "ViewModel{0}", If(ViewModel Is Nothing, " is Nothing", " IgnoreSelectionChangesFromSelectedItemInternal " & ViewModel.IgnoreImplicietSelectionChanges))
+		ListPartHelper.LogListExtendedVerbose(TraceLog.Logger.WithFuncCtx(), ListPartHelper.ListLoggingType.SelectedItem, "ViewModel{0}", If(ViewModel Is Nothing, " is Nothing", " IgnoreSelectionChangesFromSelectedItemInternal " & ViewModel.IgnoreImplicietSelectionChanges))
 		' While implicit selection changes are ignored, focus is moved to the invalid handle if
 		' the handle has this special value or the view model has no selected item. This keeps the
 		' grid from focusing a row the view model has not selected.
@@ -374,6 +374,30 @@ Partial Friend Class ListPartView
 
 		' This guard is held until OnAsyncOperationCompleted releases it at Input priority.
 		_ignoreSelectionWhileAsyncOperationCompletedGuard = ViewModel.BeginIgnoreImplicietSelectionChanges(False)
+	End Sub
+
+	''' <summary>
+	''' While the part initializes (BeginInitialize), the grid batches its data updates.
+	''' </summary>
+	Private Sub OnIsInitBegin()
+		ListGridControl.BeginDataUpdate()
+	End Sub
+
+	Private Sub OnIsInitEnd()
+		ListGridControl.EndDataUpdate()
+	End Sub
+
+	''' <summary>
+	''' Row animation is switched off for the first guard and the previous kind is restored after
+	''' the last one.
+	''' </summary>
+	Private Sub OnDisableListRowAnimationBegin()
+		_oldRowAnimationKind = ListTableView.RowAnimationKind
+		ListTableView.RowAnimationKind = RowAnimationKind.None
+	End Sub
+
+	Private Sub OnDisableListRowAnimationEnd()
+		ListTableView.RowAnimationKind = _oldRowAnimationKind
 	End Sub
 
 	Private Sub DisableRowAnimationTemporaly(Optional ByVal priority As DispatcherPriority = DispatcherPriority.Loaded)

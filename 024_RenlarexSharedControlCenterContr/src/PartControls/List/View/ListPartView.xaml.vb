@@ -185,10 +185,56 @@ Namespace PartControls.List.View
             GC.SuppressFinalize(Me)
         End Sub
 
-        Public ReadOnly Property ViewModel() As ListPartViewModel Implements IListPartView.ViewModel
+        ''' <summary>
+        ''' The view model is the DataContext. Setting it moves the view's handlers from the old view
+        ''' model's events to the new one's.
+        ''' </summary>
+        Public Property ViewModel() As ListPartViewModel Implements IListPartView.ViewModel
             Get
                 Return TryCast(Me.DataContext, ListPartViewModel)
             End Get
+            Set(value As ListPartViewModel)
+                Dim oldViewModel = Me.ViewModel
+                If oldViewModel IsNot Nothing Then
+                    RemoveHandler oldViewModel.QueryRecordCount, AddressOf OnVmQueryRecordCount
+                    RemoveHandler oldViewModel.QueryTotalSummaries, AddressOf OnVmQueryTotalSummaries
+                    RemoveHandler oldViewModel.EditDataLoading, AddressOf OnVmEditDataLoading
+                    RemoveHandler oldViewModel.EditDataLoaded, AddressOf OnVmEditDataLoaded
+                    RemoveHandler oldViewModel.EditDataFieldValueChanged, AddressOf OnVmEditDataFieldValueChanged
+                    RemoveHandler oldViewModel.SelectedItemsChanged, AddressOf OnVmSelectedItemsChanged
+                    RemoveHandler oldViewModel.SelectedItemChanged, AddressOf OnVmSelectedItemChanged
+                    RemoveHandler oldViewModel.SelectedItemCanceled, AddressOf OnVmSelectedItemCanceled
+                    RemoveHandler oldViewModel.GetColumnInfos, AddressOf OnVmGetColumnInfos
+                    RemoveHandler oldViewModel.NeedsRefreshTotalLine, AddressOf OnVmNeedsTotalLineRefresh
+                    RemoveHandler oldViewModel.NeedsRefresh, AddressOf OnVmNeedsRefresh
+                    RemoveHandler oldViewModel.NeedsRefreshSelection, AddressOf OnVmNeedsRefreshSelection
+                    RemoveHandler oldViewModel.NeedsRefreshScrollPosition, AddressOf OnVmNeedsRefreshScrollPosition
+                    RemoveHandler oldViewModel.ShouldIgnoreSelectionChange, AddressOf OnVmShouldIgnoreSelectionChange
+                    RemoveHandler oldViewModel.DataLoaded, AddressOf OnVmDataLoaded
+                    RemoveHandler oldViewModel.ExceptionOccured, AddressOf OnVmExceptionOccured
+                    RemoveHandler oldViewModel.PropertyChanged, AddressOf OnVmPropertyChanged
+                End If
+                Me.DataContext = value
+                If value IsNot Nothing Then
+                    AddHandler value.QueryRecordCount, AddressOf OnVmQueryRecordCount
+                    AddHandler value.QueryTotalSummaries, AddressOf OnVmQueryTotalSummaries
+                    AddHandler value.EditDataLoading, AddressOf OnVmEditDataLoading
+                    AddHandler value.EditDataLoaded, AddressOf OnVmEditDataLoaded
+                    AddHandler value.EditDataFieldValueChanged, AddressOf OnVmEditDataFieldValueChanged
+                    AddHandler value.SelectedItemsChanged, AddressOf OnVmSelectedItemsChanged
+                    AddHandler value.SelectedItemChanged, AddressOf OnVmSelectedItemChanged
+                    AddHandler value.SelectedItemCanceled, AddressOf OnVmSelectedItemCanceled
+                    AddHandler value.GetColumnInfos, AddressOf OnVmGetColumnInfos
+                    AddHandler value.NeedsRefreshTotalLine, AddressOf OnVmNeedsTotalLineRefresh
+                    AddHandler value.NeedsRefresh, AddressOf OnVmNeedsRefresh
+                    AddHandler value.NeedsRefreshSelection, AddressOf OnVmNeedsRefreshSelection
+                    AddHandler value.NeedsRefreshScrollPosition, AddressOf OnVmNeedsRefreshScrollPosition
+                    AddHandler value.ShouldIgnoreSelectionChange, AddressOf OnVmShouldIgnoreSelectionChange
+                    AddHandler value.DataLoaded, AddressOf OnVmDataLoaded
+                    AddHandler value.ExceptionOccured, AddressOf OnVmExceptionOccured
+                    AddHandler value.PropertyChanged, AddressOf OnVmPropertyChanged
+                End If
+            End Set
         End Property
 
         Private Sub OnVmQueryRecordCount(sender As Object, e As EventArgs(Of Integer))
@@ -211,6 +257,8 @@ Namespace PartControls.List.View
             Me.Dispatcher.Invoke(New QueryTotalSummariesDelegate(AddressOf QueryTotalSummaries), e.Value)
         End Sub
 
+        Private Delegate Sub QueryTotalSummariesDelegate(list As List(Of Tuple(Of String, ListPartSummaryType)))
+        
         Private Sub QueryTotalSummaries(list As List(Of Tuple(Of String, ListPartSummaryType)))
             Dim col As GridSummaryItemCollection
             If ListGridControl IsNot Nothing Then
@@ -443,7 +491,7 @@ Namespace PartControls.List.View
                 If Me.ViewModel Is Nothing Then Exit Sub
                 ' The field must exist both as a DbName in the view model and as a column Name in
                 ' the grid. If either is missing, handled keeps the caller's value.
-                If Not Me.ViewModel.Columns.Any(Function(e) e.DbName = fieldName) Then Exit Sub
+                If Not Me.ViewModel.Columns.Any(Function(e) e.Name = fieldName) Then Exit Sub
                 If Me.ListGridControl.Columns Is Nothing Then Exit Sub
                 If Not Me.ListGridControl.Columns.Any(Function(e) e.Name = fieldName) Then Exit Sub
 

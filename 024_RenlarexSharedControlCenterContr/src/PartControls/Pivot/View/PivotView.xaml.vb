@@ -370,7 +370,7 @@ Namespace PartControls.Pivot.View
                         ' The row count uses N0 with the invariant culture, so 12345 rows show as
                         ' "12,345" even under German culture. The count is left out if there is no
                         ' data or the DataRowCount resource is missing.
-                        retString = retString & " " & String.Format(CultureInfo.InvariantCulture, My.Resources.Resources.ResourceManager.GetString("DataRowCount", CultureInfo.CurrentCulture), _partControl.Data.Rows.Count.ToString("N0", CultureInfo.InvariantCulture))
+                        retString = retString & " " & String.Format(CultureInfo.InvariantCulture, My.Resources.Resources.ResourceManager.GetString("DataRowCount", CultureInfo.CurrentCulture), CInt(_partControl.Data.Rows.Count).ToString("N0", CultureInfo.InvariantCulture))
                     End If
                     Return retString
                 Else

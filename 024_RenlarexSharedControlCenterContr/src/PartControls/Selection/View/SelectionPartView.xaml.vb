@@ -12,7 +12,7 @@ Namespace PartControls.Selection.View
         Inherits UserControl
 
         Public Sub New()
-            ControlCenter.Theme.SilverGreen.Resources.ApplyControlCenterSilverGreenTheme(Me)
+            Renlarex.Shared.ControlCenter.Theme.SilverGreen.Resources.ApplyControlCenterSilverGreenTheme(Me)
 
             ' Dieser Aufruf ist für den Designer erforderlich.
             InitializeComponent()

@@ -361,15 +361,15 @@ Namespace PartControls.Selection.View
                     SetParameterValue(parameters, PaperBin2PrinterName, report.Drucker2)
                     SetParameterValue(parameters, PaperBin3PrinterName, report.Drucker3)
 
-                    SetParameterValue(parameters, PaperBin1Name, report.Papierschacht1, DataTypeSimple.Int)
-                    SetParameterValue(parameters, PaperBin2Name, report.Papierschacht2, DataTypeSimple.Int)
-                    SetParameterValue(parameters, PaperBin3Name, report.Papierschacht3, DataTypeSimple.Int)
+                    SetParameterValue(parameters, PaperBin1Name, report.Papierschacht1, DataTypeSimple.Integer)
+                    SetParameterValue(parameters, PaperBin2Name, report.Papierschacht2, DataTypeSimple.Integer)
+                    SetParameterValue(parameters, PaperBin3Name, report.Papierschacht3, DataTypeSimple.Integer)
 
-                    SetParameterValue(parameters, CopiesName, report.Kopien.ToString(), DataTypeSimple.Int)
-                    SetParameterValue(parameters, TopMarginName, Utilities.Conversion.ToString(report.RandOben, False), DataTypeSimple.Dec)
-                    SetParameterValue(parameters, BottomMarginName, Utilities.Conversion.ToString(report.RandUnten, False), DataTypeSimple.Dec)
-                    SetParameterValue(parameters, LeftMarginName, Utilities.Conversion.ToString(report.RandLinks, False), DataTypeSimple.Dec)
-                    SetParameterValue(parameters, RightMarginName, Utilities.Conversion.ToString(report.RandRechts, False), DataTypeSimple.Dec)
+                    SetParameterValue(parameters, CopiesName, report.Kopien.ToString(), DataTypeSimple.Integer)
+                    SetParameterValue(parameters, TopMarginName, Utilities.Conversion.ToString(report.RandOben, False), DataTypeSimple.Decimal)
+                    SetParameterValue(parameters, BottomMarginName, Utilities.Conversion.ToString(report.RandUnten, False), DataTypeSimple.Decimal)
+                    SetParameterValue(parameters, LeftMarginName, Utilities.Conversion.ToString(report.RandLinks, False), DataTypeSimple.Decimal)
+                    SetParameterValue(parameters, RightMarginName, Utilities.Conversion.ToString(report.RandRechts, False), DataTypeSimple.Decimal)
                 End If
 
                 ' Tray lists are filled only for concrete printers. The standard placeholder keeps
@@ -424,7 +424,7 @@ Namespace PartControls.Selection.View
 
             If printerParameter IsNot Nothing Then
                 If paperBinParameter Is Nothing Then
-                    paperBinParameter = New NamedParameter With {.Name = paperBinParameterName, .Value = DefaultPaperBin, .DataType = DataTypeSimple.Int}
+                    paperBinParameter = New NamedParameter With {.Name = paperBinParameterName, .Value = DefaultPaperBin, .DataType = DataTypeSimple.Integer}
                     parameters.Add(paperBinParameter)
                 Else
                     If String.IsNullOrEmpty(paperBinParameter.Value) Then
@@ -1697,7 +1697,7 @@ Namespace PartControls.Selection.View
             Dim message As String = Nothing
             Dim detailText As String = Nothing
             Me.NormalException(ex, message, detailText)
-            FailuresPopupVm.ErrorItems.AddOnTop(DialogErrorItem.CreateDialogError(message, DataActionResultMessageSeverity.Failure, detailText))
+            FailuresPopupVm.ErrorItems.AddOnTop(DialogErrorItem.CreateDialogError(message, DataActionResultMessageSeverity.Error, detailText))
             OpenFailurePopup = True
         End Sub
 
@@ -1719,7 +1719,7 @@ Namespace PartControls.Selection.View
                     If dataField Is Nothing Then
                         item = DialogErrorItem.CreateDialogError(message, severity, detailText)
                     Else
-                        If (severity = DataActionResultMessageSeverity.Error) Or (severity = DataActionResultMessageSeverity.Failure) Then
+                        If (severity = DataActionResultMessageSeverity.Error) Or (severity = DataActionResultMessageSeverity.Error) Then
                             dataField.SetErrorMessageAsync(message, detailText)
 
                         Else

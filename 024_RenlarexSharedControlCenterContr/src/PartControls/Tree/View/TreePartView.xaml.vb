@@ -1573,7 +1573,7 @@ Namespace PartControls.Tree.View
                 ' A default sort is applied only when the restored layout sorts no visible column:
                 ' the first visible column, ascending. LoadConfig runs first, so a saved sort
                 ' always wins.
-                If treeListControl?.Columns IsNot Nothing AndAlso Not treeListControl.Columns.Any(Of DevExpress.Xpf.Grid.TreeListColumn)(Function(col As DevExpress.Xpf.Grid.TreeListColumn) col.VisibleIndex > -1 And col.SortIndex > -1) Then
+                If treeListControl?.Columns IsNot Nothing AndAlso Not treeListControl.Columns.Any(Function(col As DevExpress.Xpf.Grid.TreeListColumn) col.VisibleIndex > -1 And col.SortIndex > -1) Then
                     ' Sortieren der sichtbaren Spalten
                     Dim firstColumn = treeListControl.Columns.FirstOrDefault(Function(col As DevExpress.Xpf.Grid.TreeListColumn) col.VisibleIndex > -1)
                     If firstColumn IsNot Nothing Then

@@ -172,18 +172,18 @@ Namespace [Shared].Controls.DataFieldMultiEdit
 
             ' Both date/time types, with and without seconds, share DateTemplate.
             Select Case column.DataTypeSimple
-                Case DataTypeSimple.ZoneDateHeure
+                Case DataTypeSimple.Date
                     Return DateTemplate
-                Case DataTypeSimple.ZoneDateHeureSeconde
+                Case DataTypeSimple.DateTime
                     Return DateTemplate
-                Case DataTypeSimple.ZoneLogique
+                Case DataTypeSimple.Boolean
                     Return CheckboxTemplate
                 ' Integer and decimal columns share one template; the decimal places are not
                 ' decided here.
-                Case DataTypeSimple.ZoneNumerique,
-                     DataTypeSimple.ZoneNumeriqueDecimal
+                Case DataTypeSimple.Integer,
+                     DataTypeSimple.Decimal
                     Return NumericTemplate
-                Case DataTypeSimple.ZoneString
+                Case DataTypeSimple.String
                     ' A string column uses the RTF editor only when IsFormattedText is True.
                     If column.IsFormattedText = True Then
                         Return RtfTemplate
@@ -258,7 +258,7 @@ Namespace [Shared].Controls.DataFieldMultiEdit
             ' Date/time and decimal columns bind through ValueObject, all others through Value.
             ' For example, decimal "Price" gives "Price.ValueObject" and string "Code" gives
             ' "Code.Value".
-            If column.DataTypeSimple = DataTypeSimple.ZoneDateHeure OrElse column.DataTypeSimple = DataTypeSimple.ZoneDateHeureSeconde OrElse column.DataTypeSimple = DataTypeSimple.ZoneNumeriqueDecimal Then
+            If column.DataTypeSimple = DataTypeSimple.Date OrElse column.DataTypeSimple = DataTypeSimple.DateTime OrElse column.DataTypeSimple = DataTypeSimple.Decimal Then
                 binding.Path = New PropertyPath(fieldName & ".ValueObject")
             Else
                 binding.Path = New PropertyPath(fieldName & ".Value")

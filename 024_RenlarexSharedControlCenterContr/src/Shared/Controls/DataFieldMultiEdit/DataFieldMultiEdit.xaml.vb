@@ -306,16 +306,16 @@ Partial Friend Class DataFieldMultiEdit
     End Sub
 
     Private Sub OnFocusToCell(ByVal rowVm As RowViewModel, ByVal columnName As String)
-        ' rowVm.Index is used as a list index, then converted to a row handle and finally to a
+        ' rowVm's position in Items is used as a list index, then converted to a row handle and finally to a
         ' visible index. MoveFocusedRow expects the visible index.
-        Me.Dispatcher.BeginInvoke(Sub()
+        Me.Dispatcher.BeginInvoke(New Action(Sub()
                                       UIHelper.ActivateDocumentPanel(Me)
                                       dataGrid1.Focus()
-                                      Dim rowIndex As Integer = dataGrid1.GetRowVisibleIndexByHandle(dataGrid1.GetRowHandleByListIndex(rowVm.Index))
+                                      Dim rowIndex As Integer = dataGrid1.GetRowVisibleIndexByHandle(dataGrid1.GetRowHandleByListIndex(ViewModel.Items.IndexOf(rowVm)))
                                       tableView1.MoveFocusedRow(rowIndex)
                                       FocusToColumn(columnName)
                                       tableView1.ShowEditor()
-                                  End Sub, Windows.Threading.DispatcherPriority.Input, New Object() {})
+                                  End Sub), Windows.Threading.DispatcherPriority.Input)
     End Sub
 
     ''' <summary>
@@ -750,7 +750,7 @@ Partial Friend Class DataFieldMultiEdit
                     ViewModel.AddFailure(infoMessage, functionException)
                 Else
                     If Not String.IsNullOrEmpty(infoMessage) Then
-                        ViewModel.AddFailure(Global.Renlarex.Core.Data.DataActionResultMessageSeverity.Information, infoMessage, String.Empty, String.Empty)
+                        ViewModel.AddFailure(Global.Renlarex.Core.Data.DataActionResultMessageSeverity.Info, infoMessage, String.Empty, String.Empty)
                     End If
                 End If
             End If
@@ -761,7 +761,7 @@ Partial Friend Class DataFieldMultiEdit
                     ViewModel.AddFailure(infoMessage, functionException)
                 Else
                     If Not String.IsNullOrEmpty(infoMessage) Then
-                        ViewModel.AddFailure(Global.Renlarex.Core.Data.DataActionResultMessageSeverity.Information, infoMessage, String.Empty, String.Empty)
+                        ViewModel.AddFailure(Global.Renlarex.Core.Data.DataActionResultMessageSeverity.Info, infoMessage, String.Empty, String.Empty)
                     End If
                 End If
             End If
@@ -853,7 +853,7 @@ Partial Friend Class DataFieldMultiEdit
                         End If
                     Else
                         If Not String.IsNullOrEmpty(message) Then
-                            ViewModel.AddFailure(Global.Renlarex.Core.Data.DataActionResultMessageSeverity.Information, message, String.Empty, String.Empty)
+                            ViewModel.AddFailure(Global.Renlarex.Core.Data.DataActionResultMessageSeverity.Info, message, String.Empty, String.Empty)
                         End If
                     End If
                 End If

@@ -205,9 +205,9 @@ Namespace [Shared].Controls.DataFieldMultiEdit
             Select Case dataType
                 Case RealTimeData.Common.Enumerations.DataTypeSimple.Boolean
                     sb.Append("vertical-align:bottom;text-align:center;")
-                Case RealTimeData.Common.Enumerations.DataTypeSimple.Decimal, RealTimeData.Common.Enumerations.DataTypeSimple.Int
+                Case RealTimeData.Common.Enumerations.DataTypeSimple.Decimal, RealTimeData.Common.Enumerations.DataTypeSimple.Integer
                     sb.Append("vertical-align:bottom;text-align:right;")
-                Case RealTimeData.Common.Enumerations.DataTypeSimple.Text, RealTimeData.Common.Enumerations.DataTypeSimple.String, RealTimeData.Common.Enumerations.DataTypeSimple.Listing, RealTimeData.Common.Enumerations.DataTypeSimple.DateTime, RealTimeData.Common.Enumerations.DataTypeSimple.Date
+                Case RealTimeData.Common.Enumerations.DataTypeSimple.String, RealTimeData.Common.Enumerations.DataTypeSimple.String, RealTimeData.Common.Enumerations.DataTypeSimple.String, RealTimeData.Common.Enumerations.DataTypeSimple.DateTime, RealTimeData.Common.Enumerations.DataTypeSimple.Date
                     sb.Append("vertical-align:bottom;text-align:left;")
 
                 Case Else

@@ -234,6 +234,19 @@ Partial Friend Class MyGridControl
         End If
     End Sub
 
+    ''' <summary>
+    ''' The deferred button bar update after keyboard selection changes. The timer runs on a pool
+    ''' thread and fires once per start; the update goes to the dispatcher.
+    ''' </summary>
+    Private Sub OnTimedEvent(sender As Object, e As ElapsedEventArgs)
+        _keypressTimer.Stop()
+        Dispatcher.BeginInvoke(New Action(Sub()
+                                              If ParentView IsNot Nothing Then
+                                                  ParentView.UpdateButtonBar()
+                                              End If
+                                          End Sub))
+    End Sub
+
     Private Sub MyGridControl_PreviewKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.PreviewKeyDown
         ' Preview events run before the grid handles the key, so these flags are set before it
         ' raises CurrentItemChanged or SelectionChanged.

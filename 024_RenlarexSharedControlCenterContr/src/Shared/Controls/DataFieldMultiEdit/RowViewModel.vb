@@ -285,7 +285,7 @@ Namespace [Shared].Controls.DataFieldMultiEdit
                                     ' Any IsFormattedText value above Unbekannt picks the RTF
                                     ' editor. This applies only to the text and number types
                                     ' listed above.
-                                    If templateField.IsFormattedText > IsFormattedText.Unbekannt Then
+                                    If templateField.IsFormattedText > FormattedTextEnum.No Then
                                         dataField = New DataFieldRtfBoxViewModel(templateField, Template, ParentPartViewModel)
                                         dataField.GetFunctionButtonTitle = AddressOf GetFunctionButtonTitle
                                     Else

@@ -203,7 +203,7 @@ Namespace [Shared].Controls.DataFieldMultiEdit
                     result = XmlSpreadSheetDataType.Boolean
 
                 Case RealTimeData.Common.Enumerations.DataTypeSimple.Decimal,
-                     RealTimeData.Common.Enumerations.DataTypeSimple.Int
+                     RealTimeData.Common.Enumerations.DataTypeSimple.Integer
                     result = XmlSpreadSheetDataType.Number
 
                 Case RealTimeData.Common.Enumerations.DataTypeSimple.Date,
@@ -223,7 +223,7 @@ Namespace [Shared].Controls.DataFieldMultiEdit
                 Case RealTimeData.Common.Enumerations.DataTypeSimple.Boolean
                     result = Xml.XmlConvert.ToString(RealTimeData.Common.Utilities.Conversion.ToBoolean(valueInvariant))
 
-                Case RealTimeData.Common.Enumerations.DataTypeSimple.Int
+                Case RealTimeData.Common.Enumerations.DataTypeSimple.Integer
                     result = Xml.XmlConvert.ToString(RealTimeData.Common.Utilities.Conversion.ToInt32(valueInvariant))
 
                 Case RealTimeData.Common.Enumerations.DataTypeSimple.Decimal

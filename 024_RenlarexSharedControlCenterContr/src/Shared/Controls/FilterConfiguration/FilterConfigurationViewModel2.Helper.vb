@@ -137,7 +137,7 @@ Namespace [Shared].Controls.FilterConfiguration
             If fields IsNot Nothing Then
 
                 'Presenter has no filter settings, filter control will be filled with default values
-                fieldElements = fields.Where(Function(p) p.FilterType <> FilterOperatorType.None AndAlso p.FilterType <> FilterType.NotFilterable)
+                fieldElements = fields.Where(Function(p) p.FilterType <> FilterType.Disabled AndAlso p.FilterType <> FilterType.NotFilterable)
 
                 For Each fieldElement In fieldElements
                     Dim filterSettingsItem = New FilterSettingsItem2(fieldElement, Me)

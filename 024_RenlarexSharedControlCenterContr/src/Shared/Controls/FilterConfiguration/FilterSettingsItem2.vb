@@ -312,8 +312,8 @@ Namespace [Shared].Controls.FilterConfiguration
 
         ' Plain entry is shown for every operator except these four, which have their own editors.
         Me.IsPlain = Me.CurrentOperator.Key <> FilterType.Calculation And
-                     Me.CurrentOperator.Key <> FilterType.Equal2 And
-                     Me.CurrentOperator.Key <> FilterType.IndexedBool And
+                     Me.CurrentOperator.Key <> FilterType.ReferenceListGroupFalseReverse And
+                     Me.CurrentOperator.Key <> FilterType.ReferenceListGroupTrueReverse And
                      Me.CurrentOperator.Key <> FilterType.FilterMultiSelect
 
         Me.IsFilterBetween = Me.CurrentOperator.Key = FilterType.Between

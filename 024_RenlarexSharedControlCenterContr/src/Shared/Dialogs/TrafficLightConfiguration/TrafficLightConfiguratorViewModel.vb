@@ -296,7 +296,7 @@ Namespace [Shared].Dialogs.TrafficLightConfiguration
                 OnPropertyChanged("ParameterDataType")
             End Set
         End Property
-        Private _parameterDataType As DataTypeSimple = DataTypeSimple.Unknown
+        Private _parameterDataType As DataTypeSimple = DataTypeSimple.Undefined
 
         Public Property ParameterDecimalPlaces As Int32
             Get
@@ -359,7 +359,7 @@ Namespace [Shared].Dialogs.TrafficLightConfiguration
                 OnPropertyChanged("Parameter2DataType")
             End Set
         End Property
-        Private _parameter2DataType As DataTypeSimple = DataTypeSimple.Unknown
+        Private _parameter2DataType As DataTypeSimple = DataTypeSimple.Undefined
 
         Public Property Parameter2DecimalPlaces As Int32
             Get

@@ -130,7 +130,7 @@ Friend Class ClientPrinters
                 ' The source name is used as both Name and Value.
                 param.Name = paperSource.IndexedValue
                 param.Value = paperSource.IndexedValue
-                param.DataType = Enumerations.DataTypeSimple.Text
+                param.DataType = Enumerations.DataTypeSimple.String
                 collection.Add(param)
             Next
         End If
