@@ -1,7 +1,8 @@
 ' Stand-in for VBA (the COM interop assembly of the Visual Basic for Applications runtime library): the
 ' Collection and ErrObject interfaces with the members their callers use, under the real names. There is
 ' no COM runtime here, so creating the Collection co-class fails the way it does on a machine where the
-' class is not registered: with a COMException carrying REGDB_E_CLASSNOTREG.
+' class is not registered: with a COMException carrying REGDB_E_CLASSNOTREG. Collection.Add takes its arguments
+' by value, so callers under Option Strict On can pass typed variables.
 Imports System.Runtime.InteropServices
 
 Namespace VBA

@@ -39,7 +39,7 @@ Namespace Interop70
         End Sub
 
         <System.Runtime.InteropServices.ComVisible(False)>
-        Public ReadOnly Property GetRealObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchDefinition
+        Public ReadOnly Property GetRealObject As Engine.AdvancedSearch.AdvancedSearchDefinition
             Get
                 Return Me._realObject
             End Get

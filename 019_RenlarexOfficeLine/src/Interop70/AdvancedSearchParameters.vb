@@ -14,7 +14,7 @@ Namespace Interop70
     Public Class AdvancedSearchParameters
         Implements OLSysIInterop70.AdvancedSearchParams
 
-        Private _realObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchParameterCollection
+        Private _realObject As Engine.AdvancedSearch.AdvancedSearchParameterCollection
         Private _errorMessage As String = String.Empty
 
         ''' <summary>
@@ -24,13 +24,13 @@ Namespace Interop70
 
         End Sub
 
-        Public Sub New(realObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchParameterCollection)
+        Public Sub New(realObject As Engine.AdvancedSearch.AdvancedSearchParameterCollection)
 
             Me._realObject = realObject
         End Sub
 
         <System.Runtime.InteropServices.ComVisible(False)>
-        Public ReadOnly Property GetRealObject As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchParameterCollection
+        Public ReadOnly Property GetRealObject As Engine.AdvancedSearch.AdvancedSearchParameterCollection
             Get
                 Return Me._realObject
             End Get
@@ -52,7 +52,7 @@ Namespace Interop70
             Try
                 ' definition must be this assembly's AdvancedSearchDefinition, or the cast throws.
                 ' minLength is passed on unchanged.
-                Me._realObject = New Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchParameterCollection(text, CType(definition, AdvancedSearchDefinition).GetRealObject, minLength)
+                Me._realObject = New Engine.AdvancedSearch.AdvancedSearchParameterCollection(text, CType(definition, AdvancedSearchDefinition).GetRealObject, minLength)
             Catch ex As AdvancedSearchException
                 Me._errorMessage = ex.Message
 

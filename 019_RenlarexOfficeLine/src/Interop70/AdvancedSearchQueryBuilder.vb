@@ -18,7 +18,7 @@ Namespace Interop70
 
             ' Both arguments must be this assembly's wrapper types. parameters needs a successful
             ' bCreate first, or Nothing reaches the engine.
-            Return Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchQueryBuilder.GetQuery(CType(parameters, AdvancedSearchParameters).GetRealObject, CType(definition, AdvancedSearchDefinition).GetRealObject, masterQuery)
+            Return Engine.AdvancedSearch.AdvancedSearchQueryBuilder.GetQuery(CType(parameters, AdvancedSearchParameters).GetRealObject, CType(definition, AdvancedSearchDefinition).GetRealObject, masterQuery)
         End Function
 
         Public Function vntUniversal70(lngFunction As Integer, ByRef rvntParams As Array) As Object Implements OLSysIInterop70.AdvancedSearchQuery.vntUniversal70

@@ -20,14 +20,14 @@ Namespace Interop70
         ''' Only the constructor assigns this field, so a wrapper stays bound to one engine account
         ''' for its whole life.
         ''' </summary>
-        Private _realKonto As Renlarex.OfficeLine.Engine.Konto
+        Private _realKonto As Engine.Konto
 
         ''' <summary>
         ''' The wrapper holds a reference to the engine object and takes no copy, and Nothing is not
         ''' rejected. Every member dereferences _realKonto, so a wrapper built with Nothing fails on
         ''' its first use.
         ''' </summary>
-        Public Sub New(ByVal realKonto As Renlarex.OfficeLine.Engine.Konto)
+        Public Sub New(ByVal realKonto As Engine.Konto)
             _realKonto = realKonto
         End Sub
 
@@ -36,7 +36,7 @@ Namespace Interop70
         ''' assembly unwraps a wrapper through it, the same way ReadAkz unwraps the Mandant wrapper.
         ''' </summary>
         <System.Runtime.InteropServices.ComVisible(False)>
-        Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Konto
+        Public ReadOnly Property GetRealObject() As Engine.Konto
             Get
                 Return _realKonto
             End Get
@@ -317,7 +317,7 @@ Namespace Interop70
         Public Function oClone(ByVal oMandant As OLSysIInterop70.Mandant, ByVal nErloescode As Short) As OLSysIInterop70.Konto Implements OLSysIInterop70._Konto.oClone
             ' The clone gets a new wrapper of its own, so changes made through it go to the cloned
             ' engine object and not to this one.
-            Dim newKonto As Renlarex.OfficeLine.Engine.Konto = _realKonto.Clone(nErloescode)
+            Dim newKonto As Engine.Konto = _realKonto.Clone(nErloescode)
 
             ' A wrapper around Nothing would throw on its first member access, so a failed engine
             ' clone reaches the COM client as Nothing.
@@ -329,7 +329,7 @@ Namespace Interop70
         End Function
 
         Public Function oClone2() As OLSysIInterop70.Konto Implements OLSysIInterop70._Konto.oClone2
-            Dim newKonto As Renlarex.OfficeLine.Engine.Konto = _realKonto.Clone()
+            Dim newKonto As Engine.Konto = _realKonto.Clone()
 
             ' Same rule as oClone: no wrapper is built around a missing clone, and the client gets
             ' Nothing.

@@ -13,21 +13,21 @@ Namespace Interop70
     <ClassInterface(ClassInterfaceType.None)> _
     <ComDefaultInterface(GetType(OLSysIInterop70._MandantCollection))> _
     Partial Public Class MandantCollection
-        Inherits VBOrderedCollectionBase(Of Mandant, Renlarex.OfficeLine.Engine.Mandant)
+        Inherits VBOrderedCollectionBase(Of Mandant, Engine.Mandant)
         Implements IEnumerable
         Implements OLSysIInterop70.MandantCollection
 
 #Region "Constructor"
         Public Sub New()
             ' Starts with an empty engine company collection.
-            _realCollection = New Renlarex.OfficeLine.Engine.MandantCollection
+            _realCollection = New Engine.MandantCollection
         End Sub
 
         ''' <summary>
         ''' Friend, so only code in this assembly can wrap an existing engine collection; COM
         ''' clients get the empty one.
         ''' </summary>
-        Friend Sub New(ByVal realCollection As Renlarex.OfficeLine.Engine.MandantCollection)
+        Friend Sub New(ByVal realCollection As Engine.MandantCollection)
             _realCollection = realCollection
         End Sub
 #End Region
@@ -71,7 +71,7 @@ Namespace Interop70
         ''' Hidden from COM so VBA clients cannot reach the engine collection itself.
         ''' </summary>
         <ComVisible(False)> _
-        Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.MandantCollection
+        Public ReadOnly Property GetRealObject() As Engine.MandantCollection
             Get
                 Return _realCollection
             End Get
@@ -85,7 +85,7 @@ Namespace Interop70
             End Get
         End Property
 
-        Protected Overrides ReadOnly Property GetRealOrderedItem(ByVal key As String) As Renlarex.OfficeLine.Engine.Mandant
+        Protected Overrides ReadOnly Property GetRealOrderedItem(ByVal key As String) As Engine.Mandant
             Get
                 Return _realCollection.Item(key)
             End Get

@@ -19,7 +19,7 @@ Namespace Interop70
 #Enable Warning BC42105 ' Funktion erreicht nicht immer einen Wert
         Implements OLSysIInterop70.Session
 
-        Private _realSession As Renlarex.OfficeLine.Engine.Session
+        Private _realSession As Engine.Session
         Private _externalLicense As License
 
         Private _devices As OLDataSourceCollection
@@ -27,7 +27,7 @@ Namespace Interop70
         Private _hwnd As Int32
 
         ' Wird innerhalt dieser Assembly instantiiert
-        Friend Sub New(ByVal realSession As Renlarex.OfficeLine.Engine.Session, ByVal hwnd As Int32)
+        Friend Sub New(ByVal realSession As Engine.Session, ByVal hwnd As Int32)
             _realSession = realSession
             ' The device collection is wrapped once here, and oDevices returns this same object on
             ' every read. _realSession.Devices must already be set when this constructor runs.
@@ -41,7 +41,7 @@ Namespace Interop70
         ''' Gibt das korrespondiere Objekt aus Renlarex.OfficeLine.Engine.dll zurück.
         ''' </summary>
         <ComVisible(False)> _
-        Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Session Implements OLSysIInterop70.Session.GetRealObject
+        Public ReadOnly Property GetRealObject() As Engine.Session Implements OLSysIInterop70.Session.GetRealObject
             Get
                 Return _realSession
             End Get
@@ -57,7 +57,7 @@ Namespace Interop70
         Function oCreateBenutzer(ByVal sName As String) As OLSysIInterop70.Benutzer Implements OLSysIInterop70.Session.oCreateBenutzer
             Call COMInteropHelper.HandleString(sName)
             ' Each call builds a new engine user on the main device, and nothing is cached here.
-            Return New Benutzer(New Renlarex.OfficeLine.Engine.Benutzer(sName, Me._realSession.Devices.Main))
+            Return New Benutzer(New Engine.Benutzer(sName, Me._realSession.Devices.Main))
         End Function
 
         ''' <summary>
@@ -93,7 +93,7 @@ Namespace Interop70
                 realSecurity = CType(oSecurity, OLSecurity).GetRealObject
             End If
 
-            Dim realMandant As Renlarex.OfficeLine.Engine.Mandant
+            Dim realMandant As Engine.Mandant
             ' Keep the Catch order: VB tests the clauses from top to bottom, so the general
             ' Exception clause must stay last. Both engine exception types are recorded in
             ' ApplicationStateInfo before being rethrown, while other exceptions are rethrown
@@ -102,14 +102,14 @@ Namespace Interop70
                 realMandant = _realSession.CreateMandant(nManId, bExclusive, realSecurity)
                 Return New Mandant(realMandant, _hwnd)
 
-            Catch mex As Renlarex.OfficeLine.Engine.MandantException
-                Call Renlarex.OfficeLine.Engine.ApplicationEngine.ApplicationStateInfo.AppendException(mex)
+            Catch mex As Engine.MandantException
+                Call Engine.ApplicationEngine.ApplicationStateInfo.AppendException(mex)
                 ' do "nothing" -> handled in Engine.Mandant:
                 ' LiefereMandant.logEx %0004
                 ' LiefereMandant.exclusiveLock %0006
                 Throw
             Catch mex As Renlarex.Core.MultiUser.MultiUserException
-                Call Renlarex.OfficeLine.Engine.ApplicationEngine.ApplicationStateInfo.AppendException(mex)
+                Call Engine.ApplicationEngine.ApplicationStateInfo.AppendException(mex)
                 ' -> handled in Engine.private Engine.Session.CreateMandantInternal
                 Throw
 

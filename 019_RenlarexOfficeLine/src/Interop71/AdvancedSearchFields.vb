@@ -82,7 +82,7 @@ Public Class AdvancedSearchFields
 	''' Zugriff auf einzelne Feldwerte, basierend auf die Tabelle.
 	''' </summary>
 	''' <param name="key">Schlüssel als String, welches das Feld erklärt</param>
-	Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField
+	Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Engine.AdvancedSearch.AdvancedSearchField
 		Get
 			' The key gets the COM string handling before the name lookup. What an unknown name
 			' yields is decided by GetFieldByName.
@@ -94,7 +94,7 @@ Public Class AdvancedSearchFields
 	''' <summary>
 	''' Gib die zugrundeliegende List zurück.
 	''' </summary>
-	Protected Overrides ReadOnly Property GetRealList As System.Collections.Generic.IList(Of Renlarex.OfficeLine.Engine.AdvancedSearch.AdvancedSearchField)
+	Protected Overrides ReadOnly Property GetRealList As System.Collections.Generic.IList(Of Engine.AdvancedSearch.AdvancedSearchField)
 		Get
 			Return _realObject
 		End Get

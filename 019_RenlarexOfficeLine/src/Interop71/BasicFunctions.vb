@@ -20,7 +20,7 @@ Namespace Interop71
         ''' Gibt das aktuelle DebugMode-Flag zurück.
         ''' </summary>
         Public Overrides Function gbDebug() As Boolean
-            Return Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.IsDebugMode
+            Return Settings.OfficeLine.ConfigurationService.CommonSettings.IsDebugMode
         End Function
 
         Public Overrides Function gcRound(ByVal c As Decimal, ByVal nDecimals As Short) As Decimal
@@ -175,40 +175,40 @@ Namespace Interop71
         End Function
 
         Public Overrides Function gbIsManagedService() As Boolean
-            Return Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.IsManagedService
+            Return Settings.OfficeLine.ConfigurationService.CommonSettings.IsManagedService
         End Function
 
         Public Overrides Function gbIsSOOE() As Boolean
-            Return Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.IsSOOE
+            Return Settings.OfficeLine.ConfigurationService.CommonSettings.IsSOOE
         End Function
 
         Public Overrides Property gbIsTestModeActivated() As Boolean
             Get
-                Return Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.IsTestModeActivated
+                Return Settings.OfficeLine.ConfigurationService.CommonSettings.IsTestModeActivated
             End Get
             Set(value As Boolean)
-                Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.IsTestModeActivated = value
+                Settings.OfficeLine.ConfigurationService.CommonSettings.IsTestModeActivated = value
             End Set
         End Property
 
         Public Overrides ReadOnly Property gbIsTestModeQuestionAnswered() As Boolean
             Get
-                Return Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.IsTestModeQuestionAnswered
+                Return Settings.OfficeLine.ConfigurationService.CommonSettings.IsTestModeQuestionAnswered
             End Get
         End Property
 
         Public Overrides Property gbIsActivationDelayed() As Boolean
             Get
-                Return Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.IsActivationDelayed
+                Return Settings.OfficeLine.ConfigurationService.CommonSettings.IsActivationDelayed
             End Get
             Set(value As Boolean)
-                Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.IsActivationDelayed = value
+                Settings.OfficeLine.ConfigurationService.CommonSettings.IsActivationDelayed = value
             End Set
         End Property
 
         Public Overrides ReadOnly Property gbUseTestModeForPrinting() As Boolean
             Get
-                Return Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.UseTestModeForPrinting
+                Return Settings.OfficeLine.ConfigurationService.CommonSettings.UseTestModeForPrinting
             End Get
         End Property
 
@@ -244,7 +244,7 @@ Namespace Interop71
                 ' Using disposes the client even when Send throws.
                 Using oSmtpClient As New [Shared].SmtpClient(sServer, lPort, bUseSmtpOverTls, bUseAuthentication, Credential, bSkipCertValidation)
                     If colAttachments Is Nothing Then
-                        oSmtpClient.Send(sAbsender, sEmpfaenger, sCc, sBCc, sSubject, sBody, bIsBodyHTML, Nothing)
+                        oSmtpClient.Send(sAbsender, sEmpfaenger, sCc, sBCc, sSubject, sBody, bIsBodyHTML)
                     Else
                         ' Attachments must be passed as a VBStringList. Any other object makes the
                         ' CType fail, and that failure surfaces through the catch below.
@@ -280,7 +280,7 @@ Namespace Interop71
         End Property
 
         Public Overrides Function gsGetBuildInfoVersion() As String
-            Dim oVInfo As Core.Tools.VersionInfo = Renlarex.Settings.OfficeLine.ConfigurationService.CommonSettings.VersionInfo
+            Dim oVInfo As Core.Tools.VersionInfo = Settings.OfficeLine.ConfigurationService.CommonSettings.VersionInfo
             If oVInfo Is Nothing Then Return String.Empty
             ' For major 7, minor 1 and revision 3 this gives "7.1.3 (" followed by the build date
             ' as day.month.year and ")". The dots are literal in the format, so they do not depend
@@ -291,7 +291,7 @@ Namespace Interop71
         Public Overrides Function gsGetRemoteRegistryPath() As String
             ' Only works when RemoteRegistry is a RemoteRegistryAccess; any other implementation
             ' throws InvalidCastException.
-            Return DirectCast(Renlarex.Settings.OfficeLine.ConfigurationService.ConfigurationAccess.RemoteRegistry, Renlarex.Core.Settings.RemoteRegistryAccess).RemoteRegistryProvider.SubKey
+            Return DirectCast(Settings.OfficeLine.ConfigurationService.ConfigurationAccess.RemoteRegistry, Renlarex.Core.Settings.RemoteRegistryAccess).RemoteRegistryProvider.SubKey
         End Function
 
         Public Overrides Function gbCheckPasswordPolicy(ByVal sPassword As String, ByRef sMessages As String) As Boolean
@@ -317,7 +317,7 @@ Namespace Interop71
             COMInteropHelper.HandleString(sNew)
             ' Only works when ConfigurationAccess is the concrete ConfigurationAccess type;
             ' otherwise the DirectCast throws InvalidCastException.
-            Return DirectCast(Renlarex.Settings.OfficeLine.ConfigurationService.ConfigurationAccess, Renlarex.Settings.OfficeLine.ConfigurationAccess).RemoteRegistryService.SetInfrastructurePassword(sOld, sNew, sErrorText)
+            Return DirectCast(Settings.OfficeLine.ConfigurationService.ConfigurationAccess, Renlarex.Settings.OfficeLine.ConfigurationAccess).RemoteRegistryService.SetInfrastructurePassword(sOld, sNew, sErrorText)
         End Function
 
         Public Overrides Function gbSEOSStartProgram(ByVal sURL As String) As Boolean

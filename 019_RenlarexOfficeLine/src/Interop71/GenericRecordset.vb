@@ -1,6 +1,5 @@
 Imports System.Runtime.InteropServices
 Imports Renlarex.Core.Tools
-Imports System.Reflection
 Imports Renlarex.OfficeLine.Data.Schema
 
 Namespace Interop71

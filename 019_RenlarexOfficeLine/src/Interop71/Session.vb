@@ -18,19 +18,19 @@ Namespace Interop71
 		''' hwnd is kept and handed to every Mandant this session creates. Devices are wrapped once
 		''' here, so oDevices returns the same wrapper on every read.
 		''' </summary>
-		Friend Sub New(ByVal realSession As Renlarex.OfficeLine.Engine.Session, ByVal hwnd As Integer)
+		Friend Sub New(ByVal realSession As Engine.Session, ByVal hwnd As Integer)
 			_realSession = realSession
 			_devices = New OLDataSourceCollection(_realSession.Devices.DevicesCollection)
 			_hwnd = hwnd
 		End Sub
 
-		Private _realSession As Renlarex.OfficeLine.Engine.Session
+		Private _realSession As Engine.Session
 		Private _externalLicense As License
 		Private _devices As OLDataSourceCollection
 		Private _hwnd As Integer
 
 		<ComVisible(False)>
-		Public ReadOnly Property GetRealObject() As Renlarex.OfficeLine.Engine.Session
+		Public ReadOnly Property GetRealObject() As Engine.Session
 			Get
 				Return _realSession
 			End Get
@@ -45,7 +45,7 @@ Namespace Interop71
 
 		Public Function oCreateBenutzer(ByVal sName As String) As OLSysIInterop71.Benutzer Implements OLSysIInterop71.Session.oCreateBenutzer
 			HandleString(sName)
-			Return New Benutzer(New Renlarex.OfficeLine.Engine.Benutzer(sName, _realSession.Devices.Main))
+			Return New Benutzer(New Engine.Benutzer(sName, _realSession.Devices.Main))
 		End Function
 
 		Public Function oCreateMandant(
@@ -81,13 +81,13 @@ Namespace Interop71
 				'SNA-Sicherheit::IGNORE
 				Dim mand = _realSession.CreateMandant(nManId, bExclusive, realOLSecurity)
 				Return New Mandant(mand, _hwnd)
-			Catch ex As Renlarex.OfficeLine.Engine.MandantException
+			Catch ex As Engine.MandantException
 				' Mandant and multi-user failures are recorded in the application state before
 				' being rethrown to the COM caller.
-				Renlarex.OfficeLine.Engine.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
+				Engine.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
 				Throw
 			Catch ex As Core.MultiUser.MultiUserException
-				Renlarex.OfficeLine.Engine.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
+				Engine.ApplicationEngine.ApplicationStateInfo.AppendException(ex)
 				Throw
 			Catch ex As Exception
 				Throw

@@ -1164,9 +1164,11 @@ Namespace Global.OLSysIInterop70
    End Interface
 
    Public Interface __OLSecurity
+      Sub AfterLoadUserGroups()
    End Interface
 
    Public Interface __Waehrung
+      Sub QueryRate(ByVal lPeriode As Integer, ByVal nMode As Short, ByRef dRate As Double)
    End Interface
 
    Public Interface __Waehrung_Event

@@ -1117,6 +1117,7 @@ Namespace Global.OLSysIInterop71
    End Interface
 
    Public Interface __OLSecurity
+      Sub AfterLoadUserGroups()
    End Interface
 
    Public Interface __OLSecurity_Event
@@ -1124,6 +1125,16 @@ Namespace Global.OLSysIInterop71
    End Interface
 
    Public Interface __Task
+      Sub DoBeep()
+      Sub GetValue(ByVal sName As String, ByVal sPrompt As String, ByRef vntValue As Object, ByRef bCancel As Boolean)
+      Sub Message(ByVal nTemplate As Short, ByVal sPrompt As String, ByRef nAnswer As Short)
+      Sub Message2(ByVal nTemplate As Short, ByVal sPrompt As String, ByRef nAnswer As Short, ByVal MessageCode As Integer)
+      Sub MeterInit(ByVal sMessage As String, ByVal lMax As Integer)
+      Sub MeterRemove()
+      Sub MeterUpdate(ByVal lCurrent As Integer, ByRef bCancel As Boolean)
+      Sub StatusIdle(ByRef bCancel As Boolean)
+      Sub StatusReset()
+      Sub StatusSet(ByVal sMessage As String)
    End Interface
 
    Public Interface __Task_Event
@@ -1140,6 +1151,7 @@ Namespace Global.OLSysIInterop71
    End Interface
 
    Public Interface __Waehrung
+      Sub QueryRate( ByVal lPeriode As Integer, ByVal nMode As Short, ByRef dRate As Double)
    End Interface
 
    Public Interface __Waehrung_Event

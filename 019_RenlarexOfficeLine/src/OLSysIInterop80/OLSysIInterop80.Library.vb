@@ -366,27 +366,43 @@ Namespace Global.OLSysIInterop80
    Public Delegate Sub __Task_StatusResetEventHandler()
    Public Delegate Sub __Task_StatusSetEventHandler(ByVal sMessage As String)
 
+   ' Base of the 8.0 facade class OLSecurity, which derives from it and offers its members through its
+   ' own public members; the default interface _OLSecurity names them for COM.
    Public MustInherit Class OLSecurity
    End Class
 
+   ' Base of the 8.0 facade class SecClient, which derives from it and offers its members through its
+   ' own public members; the default interface _SecClient names them for COM.
    Public MustInherit Class SecClient
    End Class
 
+   ' Base of the 8.0 facade class SecFormOption, which derives from it and offers its members through its
+   ' own public members; the default interface _SecFormOption names them for COM.
    Public MustInherit Class SecFormOption
    End Class
 
+   ' Base of the 8.0 facade class SecFormPermission, which derives from it and offers its members through its
+   ' own public members; the default interface _SecFormPermission names them for COM.
    Public MustInherit Class SecFormPermission
    End Class
 
+   ' Base of the 8.0 facade class SecMethods, which derives from it and offers its members through its
+   ' own public members; the default interface _SecMethods names them for COM.
    Public MustInherit Class SecMethods
    End Class
 
+   ' Base of the 8.0 facade class SecOption, which derives from it and offers its members through its
+   ' own public members; the default interface _SecOption names them for COM.
    Public MustInherit Class SecOption
    End Class
 
+   ' Base of the 8.0 facade class SecParameter, which derives from it and offers its members through its
+   ' own public members; the default interface _SecParameter names them for COM.
    Public MustInherit Class SecParameter
    End Class
 
+   ' Base of the 8.0 facade class SecPermission, which derives from it and offers its members through its
+   ' own public members; the default interface _SecPermission names them for COM.
    Public MustInherit Class SecPermission
    End Class
 
@@ -1738,9 +1754,20 @@ Namespace Global.OLSysIInterop80
    End Interface
 
    Public Interface __OLSecurity
+      Sub AfterLoadUserGroups()
    End Interface
 
    Public Interface __Task
+      Sub DoBeep()
+      Sub GetValue(ByVal sName As String, ByVal sPrompt As String, ByRef vntValue As Object, ByRef bCancel As Boolean)
+      Sub Message(ByVal nTemplate As Short, ByVal sPrompt As String, ByRef nAnswer As Short)
+      Sub Message2(ByVal nTemplate As Short, ByVal sPrompt As String, ByRef nAnswer As Short, ByVal MessageCode As Integer)
+      Sub MeterInit(ByVal sMessage As String, ByVal lMax As Integer)
+      Sub MeterRemove()
+      Sub MeterUpdate(ByVal lCurrent As Integer, ByRef bCancel As Boolean)
+      Sub StatusIdle(ByRef bCancel As Boolean)
+      Sub StatusReset()
+      Sub StatusSet(ByVal sMessage As String)
    End Interface
 
    Public Interface __Task_Event
@@ -1757,6 +1784,7 @@ Namespace Global.OLSysIInterop80
    End Interface
 
    Public Interface __Waehrung
+      Sub QueryRate(lPeriode As Integer, nMode As Short, ByRef dRate As Double)
    End Interface
 
    Public Interface __Waehrung_Event
