@@ -64,6 +64,14 @@ namespace Renlarex.OfficeLine.Security
 
         public SecFormPermissions FormPermissions => _formPermissions;
 
+        /// <summary>
+        /// True if the user has the read right on the option of the permission in the mandant.
+        /// </summary>
+        public bool ValidateUserPrivilegeRead(string permissionName, string optionName, string userName, short mandantId)
+        {
+            return _permissions[permissionName].Options[optionName].ValidateUser(mandantId, UserRights.Read, userName);
+        }
+
         public SecLightClientUserCollection LightClientUsers => _lightClientUsers;
 
         public ApplicationStateInfo Errors => _errors;

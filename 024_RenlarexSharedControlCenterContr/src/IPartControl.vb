@@ -59,6 +59,13 @@ Public Interface IPartControl
     Property TitleAddon As String
     Property PartIcon As System.Windows.Media.ImageSource
     Property StayInitialized As Boolean
+    ' What the host asks when it opens, caches and reopens parts.
+    Property Parameters As NamedParameters
+    ReadOnly Property IsBusy As Boolean
+    Sub CloseMainLightbox()
+    Function PrepareToGetCachedForEmptyReopen() As Boolean
+    Sub PrepareReopenFinished()
+    Sub ShowSelectionDialogModal(parameters As SelectionDialogModalParameters)
     ' What configuration dialogs and field view models ask of the part.
     Function YesNoQuestion(messageText As String, Optional yesText As String = "", Optional noText As String = "", Optional withDarkening As Boolean = True, Optional showInNewDesign As Boolean = False) As [Shared].Controls.MessageYesNoCancelEnum
     Sub ErrorMessage(host As IHost, messageText As String, Optional showInNewDesign As Boolean = False)

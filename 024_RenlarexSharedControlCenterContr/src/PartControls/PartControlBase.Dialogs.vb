@@ -106,7 +106,7 @@ Namespace PartControls
         ''' through this part's service (CallerGuid) and writes Success, OutParams and SelControl
         ''' back into them; closing the box without accepting gives Success False.
         ''' </summary>
-        Public Sub ShowSelectionDialogModal(parameters As SelectionDialogModalParameters)
+        Public Sub ShowSelectionDialogModal(parameters As SelectionDialogModalParameters) Implements IPartControl.ShowSelectionDialogModal
             If parameters Is Nothing OrElse String.IsNullOrEmpty(parameters.PartFullname) Then Return
             Dim service = ServiceManager.Current.GetService(Of BasePartService)(Me.ServiceGuid)
             If service Is Nothing Then Return

@@ -69,7 +69,7 @@ Namespace PartControls
         ''' <summary>
         ''' The named parameters the part was opened with (drill-down, data edit actions).
         ''' </summary>
-        Public Property Parameters As NamedParameters
+        Public Property Parameters As NamedParameters Implements IPartControl.Parameters
 
 #Region "Interfaces of the part control"
 
@@ -170,7 +170,7 @@ Namespace PartControls
         Public Overridable Sub MinimizeDialog()
         End Sub
 
-        Public Overridable Sub CloseMainLightbox()
+        Public Overridable Sub CloseMainLightbox() Implements IPartControl.CloseMainLightbox
         End Sub
 
         Public Overridable Sub ShowWindowsNotification(text As String)
@@ -182,7 +182,7 @@ Namespace PartControls
             End Get
         End Property
 
-        Public Overridable Function PrepareToGetCachedForEmptyReopen() As Boolean
+        Public Overridable Function PrepareToGetCachedForEmptyReopen() As Boolean Implements IPartControl.PrepareToGetCachedForEmptyReopen
             Return False
         End Function
 
@@ -190,7 +190,7 @@ Namespace PartControls
             Return Task.FromResult(True)
         End Function
 
-        Public Overridable Sub PrepareReopenFinished()
+        Public Overridable Sub PrepareReopenFinished() Implements IPartControl.PrepareReopenFinished
         End Sub
 
         ''' <summary>

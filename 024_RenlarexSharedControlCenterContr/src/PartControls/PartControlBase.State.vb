@@ -41,7 +41,7 @@ Namespace PartControls
         ''' True while at least one operation started with BusyIncrement has not called
         ''' BusyDecrement.
         ''' </summary>
-        Public ReadOnly Property IsBusy As Boolean
+        Public ReadOnly Property IsBusy As Boolean Implements IPartControl.IsBusy
             Get
                 Return Volatile.Read(_busyCount) > 0
             End Get

@@ -22,6 +22,7 @@ Public Class NamedMemoryCache(Of T)
             If Not _caches.TryGetValue(name, cache) Then
                 cache = New NamedMemoryCache(Of T)()
                 _caches.Add(name, cache)
+                MemoryCache.Register(AddressOf cache.Clear)
             End If
             Return cache
         End SyncLock
@@ -55,6 +56,13 @@ Public Class NamedMemoryCache(Of T)
             Return item
         End SyncLock
     End Function
+
+    Public Sub Clear()
+        SyncLock _syncRoot
+            _keys.Clear()
+            _items.Clear()
+        End SyncLock
+    End Sub
 
     ''' <summary>
     ''' A snapshot of the items in the order they were added.

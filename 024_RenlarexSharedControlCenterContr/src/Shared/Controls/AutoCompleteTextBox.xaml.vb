@@ -400,10 +400,10 @@ Namespace [Shared].Controls
             GetRecentlistParameters()
 
             ' GetRecentListAsyncAction must be assigned before a recent list is requested.
-            recentListDictionary = Await GetRecentListAsyncAction(New DataClassEditInput With {.Fieldname = _recentListFieldname,
-                      .FieldnamePart = _recentListPartname,
-                      .DataClassnamePart = _dataClassFullName,
-                      .Text = Me.Text}, cancellationToken)
+            recentListDictionary = Await GetRecentListAsyncAction(New DataClassEditInput With {.RecentListFieldname = _recentListFieldname,
+                      .RecentListPartname = _recentListPartname,
+                      .DataClassFullName = _dataClassFullName,
+                      .InputText = Me.Text}, cancellationToken)
             ViewModel.UpdateCollectionWithTempLookUp(recentListDictionary)
 
             ' The collection update above runs even when cancelled. This check only keeps a stale

@@ -99,6 +99,20 @@ Namespace [Shared].Controls
          MyBase.New()
       End Sub
 
+      ''' <summary>
+      ''' Takes the recent list entries as the suggestions shown in the drop-down (none when the
+      ''' list is Nothing).
+      ''' </summary>
+      Public Sub UpdateCollectionWithTempLookUp(entries As TempLookUpEntries)
+         If entries Is Nothing Then
+            Suggestions = Nothing
+            Return
+         End If
+         ColumnCount = entries.ColumnCount
+         Suggestions = entries.Suggestions
+         CompleteResult = entries.CompleteResult
+      End Sub
+
 
       ''' <summary>
       ''' Event to inform the View to set keyboard focus for the entered element.

@@ -162,7 +162,7 @@ Namespace [Shared].Controls
 		''' <param name="dataClassInput">The data class input.</param>
 		''' <param name="cancellationToken">The CancellationToken</param>
 		Private Async Function AutoRecentListAsync(dataClassInput As DataClassEditInput, cancellationToken As CancellationToken) As Task(Of TempLookUpEntries)
-			Return Await ViewModel.GetRecentListAsync(dataClassInput, cancellationToken)
+			Return Await ViewModel.GetRecentListAsync(dataClassInput, cancellationToken, ViewModel.ParentViewModel)
 		End Function
 
 

@@ -1044,7 +1044,7 @@ Namespace [Shared].Controls
 		End Sub
 
 		Public Async Function GetAutoCompleteEntriesAsync(e As GetAutoCompleteEntriesEventArgs, cancellationToken As CancellationToken, parentViewModelIn As PartViewModelBase) As Task
-			Await _lookup.QueryEntriesAsync(e.QueryText, e.PreviousPartName, cancellationToken, ParentViewModel, parentViewModelIn)
+			Await _lookup.QueryEntriesAsync(e.InputText, e.PreviousPartName, cancellationToken, ParentViewModel, parentViewModelIn)
 		End Function
 
 		Private Shared Function GetDataClassFilterValues(parentViewModelIn As PartViewModelBase) As String

@@ -13,6 +13,11 @@ Namespace [Shared].Controls
 
       Public Property InputText As String
 
+      ''' <summary>
+      ''' The part the entries were last queried for (empty unless set).
+      ''' </summary>
+      Public Property PreviousPartName As String
+
       Public Property ReturnText As String
 
       Public Property ColumnCount As Integer

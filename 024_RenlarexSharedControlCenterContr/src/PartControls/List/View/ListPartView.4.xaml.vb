@@ -602,6 +602,28 @@ Partial Class ListPartView
         End If
     End Sub
 
+    ''' <summary>
+    ''' Shows the error message the data query returned; False when it returned none.
+    ''' </summary>
+    Private Function ShowDataLoadingError(result As DataQueryResult) As Boolean
+        If result Is Nothing OrElse String.IsNullOrEmpty(result.ErrorMessage) Then Return False
+        ShowNotification(New [Shared].Graphics.ErrorGraphic(result.ErrorMessage))
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Shows the failure of a data load in place of the grid.
+    ''' </summary>
+    Private Sub ShowLoadDataException(ex As Exception)
+        If TypeOf ex Is Renlarex.Shared.RealTimeData.Common.Exceptions.InvalidLicenseException Then
+            TraceLog.Logger.LogWarning(My.Resources.MissingLicense)
+            ShowNotification(New [Shared].Graphics.ErrorGraphic(My.Resources.MissingLicense))
+        Else
+            TraceLog.Logger.LogError(ex)
+            ShowNotification(New [Shared].Graphics.ErrorGraphic(ex.Message))
+        End If
+    End Sub
+
     Private Sub ShowWaitGraphic()
         ' The wait graphic replaces any notification in the shared pane.
         ListPartControlGrid.Visibility = Visibility.Collapsed

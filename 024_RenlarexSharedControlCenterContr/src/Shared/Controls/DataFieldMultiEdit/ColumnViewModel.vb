@@ -453,7 +453,7 @@ Namespace [Shared].Controls.DataFieldMultiEdit
             ' Marks the event handled, then delegates with Nothing as the routed args. The other
             ' overload never reads e.
             handled = True
-            OnContextMenuMenuClick(sender, Nothing)
+            OnContextMenuMenuClick(sender, CType(Nothing, RoutedEventArgs))
         End Sub
         Private Sub OnContextMenuMenuClick(sender As Object, e As RoutedEventArgs)
             If _multiEditViewModel Is Nothing Then

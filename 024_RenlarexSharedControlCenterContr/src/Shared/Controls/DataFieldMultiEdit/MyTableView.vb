@@ -15,6 +15,19 @@ Namespace [Shared].Controls.DataFieldMultiEdit
         End Function
 
         ''' <summary>
+        ''' Hides the forbidden columns again (a restored layout may have made them visible).
+        ''' </summary>
+        Public Sub RefreshColumnVisibility()
+            If Me.Grid Is Nothing Then Return
+            For Each col As GridColumn In Me.Grid.Columns
+                Dim cvm As ColumnViewModel = TryCast(col.DataContext, ColumnViewModel)
+                If cvm IsNot Nothing AndAlso cvm.IsForbidden Then
+                    col.Visible = False
+                End If
+            Next
+        End Sub
+
+        ''' <summary>
         ''' Reloads the column's entries and shows them in the opened combo box.
         ''' </summary>
         Public Async Sub LoadDynamicDataReference(columnViewModel As ColumnViewModel, comboEdit As ComboBoxEdit)
