@@ -242,7 +242,7 @@ Public MustInherit Class ControlCenterHostBase
     End Property
 
 
-    Public Function CallApplicationLibrary(func As [Function], ByRef data As DataContainer, customParam As String, ByRef tarnsferContainer As Dictionary(Of String, Object)) As String
+    Public Function CallApplicationLibrary(func As [Function], ByRef data As DataContainer, customParam As String, ByRef tarnsferContainer As Dictionary(Of String, Object)) As String Implements IHostPresenter.CallApplicationLibrary
         If func Is Nothing Then Throw New ArgumentNullException("func")
 
         Dim executed As Boolean

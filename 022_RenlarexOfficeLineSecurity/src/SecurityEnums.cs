@@ -36,7 +36,9 @@ namespace Renlarex.OfficeLine.Security
         Read = 1,
         Insert = 2,
         Update = 4,
-        Delete = 8
+        Delete = 8,
+        // The Control Center's configuration right is the Read entry of its form option (024 reads the same).
+        Configure = Read
     }
 
     /// <summary>

@@ -7,6 +7,8 @@ Imports Renlarex.Shared.RealTimeData.Common
 Imports Renlarex.Shared.RealTimeData.Common.Enumerations
 Imports Renlarex.Shared.RealTimeData.Common.Utilities
 
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Renlarex.Shared.ControlCenter.Controller.Tests")>
+
 Friend Class FilterHelper
 
     ''' <summary>

@@ -58,6 +58,9 @@ Public Interface IPartControl
     Sub SaveConfiguration()
     Property TitleAddon As String
     Property PartIcon As System.Windows.Media.ImageSource
+    Property PartIconOverlay As System.Windows.Media.ImageSource
+    Property IsControlBoxVisible As Boolean
+    Sub Highlight()
     Property StayInitialized As Boolean
     ' What the host asks when it opens, caches and reopens parts.
     Property Parameters As NamedParameters

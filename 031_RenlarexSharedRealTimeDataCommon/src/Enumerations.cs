@@ -2256,7 +2256,10 @@ namespace Renlarex.Shared.RealTimeData.Common
 			CockpitPart = Cockpit,
 			WatchlistPart = 15,
 			DataWebEdit = 16,
-			DataField = 17
+			DataField = 17,
+			// Drill-down hosts of another version (009).
+			Dialog = 18,
+			Window = 19
 		}
 
 		/// <summary>

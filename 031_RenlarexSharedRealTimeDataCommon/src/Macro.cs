@@ -152,6 +152,27 @@ namespace Renlarex.Shared.RealTimeData.Common
             set { SetChild( value, "Parameters" ); }
         }
 
+
+        /// <summary>
+        /// Gets or sets the name of the macro (e.g. "RecordSaved").
+        /// </summary>
+        [MetadataProperty]
+        public string Name
+        {
+            get { return GetValue<string>( "Name" ); }
+            set { this[ "Name" ] = value; }
+        }
+
+        /// <summary>
+        /// Gets or sets the condition of the macro; null when the macro always runs.
+        /// </summary>
+        [MetadataProperty]
+        public string Condition
+        {
+            get { return GetValue<string>( "Condition" ); }
+            set { this[ "Condition" ] = value; }
+        }
+
         #endregion Properties
 
         #region Methods

@@ -532,6 +532,30 @@ namespace Renlarex.Shared.RealTimeData.Common
 
         #region properties
 
+        /// <summary>
+        /// True for a field that lives only in the dialog, not in the record; its value is kept in Value under CustomName.
+        /// </summary>
+        [MetadataProperty]
+        public bool IsLocal
+        {
+            get { return GetValue<bool>("IsLocal"); }
+            set { this["IsLocal"] = value; }
+        }
+
+        [MetadataProperty]
+        public object Value
+        {
+            get { return this["Value"]; }
+            set { this["Value"] = value; }
+        }
+
+        [MetadataProperty]
+        public string CustomName
+        {
+            get { return GetValue<string>("CustomName"); }
+            set { this["CustomName"] = value; }
+        }
+
         [MetadataProperty]
         public string SubPartPartnerId
         {

@@ -1,6 +1,3 @@
-' The task wrapper of the 8.0 facade (ProgId OLSysIInterop80.Task) that Mandant.oCreateTask,
-' oCreateManagedTask and oCreatePeriodenanlage(Planung) hand out. It follows the 7.1 facade's Task
-' (Interop71/Task.cls.vb) member for member, on the 8.0 interfaces.
 Imports System.Reflection
 Imports System.Runtime.InteropServices
 Imports Renlarex.OfficeLine.Engine
@@ -13,7 +10,7 @@ Namespace Interop80
 <ClassInterface(ClassInterfaceType.None)>
 <ComDefaultInterface(GetType(OLSysIInterop80._Task))>
 <ComSourceInterfaces(GetType(OLSysIInterop80.__Task))>
-<Guid("81f81574-947b-4634-985c-b75de0402222")>
+<Guid("b5336840-4fbc-4991-a18a-69c1ee2127e1")>
 <ProgId("OLSysIInterop80.Task")>
 Partial Public Class Task
 	Implements OLSysIInterop80.Task

@@ -245,6 +245,14 @@ Namespace PartControls
             Return UIHelper.FindAllVisualChildsByType(Of PartControlBase)(Me).Where(Function(c) c IsNot Me).ToArray()
         End Function
 
+        ''' <summary>
+        ''' Starts loading the rows of a data reference into the DataReferenceStore, where the selection
+        ''' lists find them; keyFilterValue is the drill-down (the sub part's key) they are loaded for.
+        ''' </summary>
+        Protected Sub PreloadDataReference(dataReference As DataReference, keyFilterValue As String)
+            Renlarex.Core.Tools.TaskExtensions.VoidAwaitLogError(Me.DataReferenceStore.GetDataAsync(dataReference, keyFilterValue, False, CancellationToken.None), "PreloadDataReference")
+        End Sub
+
         Protected Sub ClearDataReferenceStore()
             Me.DataReferenceStore.Clear()
         End Sub
@@ -411,7 +419,6 @@ Namespace PartControls
                     result.CancelWorker = True
                 ElseIf Me.Metadata.HasReadPermission Then
                     Me.StopTimer()
-                    Await Me.InitializeCoreAsync().ConfigureAwait(False)
                     result.Data = Await Me.LoadDataAsync(workerIn, cancellationToken, progress).ConfigureAwait(False)
                 End If
             Catch ex As OperationCanceledException
@@ -476,7 +483,7 @@ Namespace PartControls
             Return workerIn.Drilldown
         End Function
 
-        Private Sub ShowLoadError(ex As Exception)
+        Protected Sub ShowLoadError(ex As Exception)
             If TypeOf ex Is InvalidLicenseException Then
                 TraceLog.Logger.LogWarning(My.Resources.MissingLicense)
                 MyBase.Content = New ErrorGraphic(My.Resources.MissingLicense)

@@ -200,6 +200,38 @@ Namespace PartControls
             Return If(Me.Host IsNot Nothing, Me.Host.AppInfo, Nothing)
         End Function
 
+        ''' <summary>
+        ''' True when the host and its application context are there.
+        ''' </summary>
+        Friend Function IsAppInfoAvailable() As Boolean
+            Return Me.Host IsNot Nothing AndAlso Me.Host.AppInfo IsNot Nothing
+        End Function
+
+        ''' <summary>
+        ''' The correlation id of the host's application context for log entries; empty without one.
+        ''' </summary>
+        Friend Function TryGetAppInfoCorrelationId() As String
+            Return If(IsAppInfoAvailable(), Me.Host.AppInfo.CorrelationId, "")
+        End Function
+
+        ''' <summary>
+        ''' Loads the data again on the calling thread and hands it to UpdateSynchronousCompleted.
+        ''' </summary>
+        Public Sub UpdateSynchronous()
+            Dim token = CancellationToken.None
+            UpdateSynchronousCompleted(LoadData(New WorkerIn(Me.LastUpdatedTicks, Me.Metadata.Drilldown), token, Nothing))
+        End Sub
+
+        ''' <summary>
+        ''' Opens the report part with the given key with the given parameters (macro OpenReport).
+        ''' </summary>
+        Public Sub OpenReport(partKey As String, inParameters As NamedParameters, suppressSelectionDialog As Boolean)
+            Dim factory As New PartFactory(Me.Host)
+            Dim reportMetadata = CType(factory.GetPartMetadata(partKey), ReportPart)
+            reportMetadata.NamedParameters = inParameters
+            CType(factory.CreatePartControl(reportMetadata, False), Report.ReportPartControl).OpenReport()
+        End Sub
+
         Public Overridable Function GetMasterDetailParameters() As NamedParameters
             Return Nothing
         End Function

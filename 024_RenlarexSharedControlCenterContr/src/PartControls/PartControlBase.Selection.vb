@@ -18,6 +18,7 @@ Namespace PartControls
         Public Event AsyncLoadCompleted As AsyncLoadCompletedHandler Implements IPartControl.AsyncLoadCompleted
         Public Event ItemSelected As ItemSelectedHandler Implements IPartControl.ItemSelected
         Public Event ItemSelectionChanging As ItemSelectionChangingHandler Implements IPartControl.ItemSelectionChanging
+        Public Event AsyncLoading As EventHandler
 
         ''' <summary>
         ''' The last action started by ExecuteAsyncAction and the source that cancels it.
@@ -43,6 +44,7 @@ Namespace PartControls
         ''' </summary>
         Protected Sub NotifyAsyncLoading()
             IsLoadingAsync = True
+            RaiseEvent AsyncLoading(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>

@@ -134,6 +134,44 @@ Namespace PartControls
         End Property
 
         ''' <summary>
+        ''' The small icon the panel header lays over the part's icon.
+        ''' </summary>
+        Public Property PartIconOverlay As System.Windows.Media.ImageSource Implements IPartControl.PartIconOverlay
+            Get
+                Return _partIconOverlay
+            End Get
+            Set(value As System.Windows.Media.ImageSource)
+                _partIconOverlay = value
+                NotifyPropertyChanged("PartIconOverlay")
+            End Set
+        End Property
+        Private _partIconOverlay As System.Windows.Media.ImageSource
+
+        ''' <summary>
+        ''' Whether the part shows its own close, maximize and minimize buttons (the host sets it
+        ''' while its window is maximized).
+        ''' </summary>
+        Public Property IsControlBoxVisible As Boolean Implements IPartControl.IsControlBoxVisible
+            Get
+                Return _isControlBoxVisible
+            End Get
+            Set(value As Boolean)
+                _isControlBoxVisible = value
+                NotifyPropertyChanged("IsControlBoxVisible")
+            End Set
+        End Property
+        Private _isControlBoxVisible As Boolean
+
+        ''' <summary>
+        ''' Brings the part into view and gives it the keyboard focus (after the host opened or
+        ''' found it).
+        ''' </summary>
+        Public Sub Highlight() Implements IPartControl.Highlight
+            BringIntoView()
+            SetKeyboardFocus()
+        End Sub
+
+        ''' <summary>
         ''' A part shown in a configuration light box that is kept alive after the box closes
         ''' (instead of being deactivated and released).
         ''' </summary>

@@ -798,6 +798,19 @@ Namespace PartControls
         End Function
 
         ''' <summary>
+        ''' As ExecuteAsyncAction. With skipInitializeTask the action is the part's initialization itself:
+        ''' it runs at once, beside the running prepare or action, which it neither cancels nor awaits.
+        ''' actionName names the action in the log.
+        ''' </summary>
+        Protected Function ExecuteAsyncAction(ByVal taskFactory As Func(Of CancellationToken, Task), ByVal cancellationToken As CancellationToken, ByVal actionName As String, ByVal skipInitializeTask As Boolean) As Task
+            If Not skipInitializeTask Then
+                Return Me.ExecuteAsyncAction(taskFactory, cancellationToken)
+            End If
+            TraceLog.Logger.LogVerbose("Execute {0}", actionName)
+            Return taskFactory.Invoke(cancellationToken)
+        End Function
+
+        ''' <summary>
         ''' Cancels the last async action and waits for it
         ''' </summary>
         Protected Async Function CancelAsyncActionAsync() As Task

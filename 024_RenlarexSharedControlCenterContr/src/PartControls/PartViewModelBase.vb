@@ -854,6 +854,25 @@ Namespace PartControls
             Return ResetDataAsync(cancellationToken, False)
         End Function
 
+        ''' <summary>
+        ''' Sets the fields back to their defaults. synchronous marks the blocking path of ResetData;
+        ''' the reset runs on the calling thread either way.
+        ''' </summary>
+        Private Function ResetDataAsync(cancellationToken As CancellationToken, synchronous As Boolean) As Task
+            If DataFields IsNot Nothing Then
+                DataFields.ResetData()
+            End If
+            Return Task.FromResult(True)
+        End Function
+
+        ''' <summary>
+        ''' Loads the record template into the model; the base part has none, parts with templates
+        ''' (data edit) override it. synchronous marks the blocking path of GetRecordTemplate.
+        ''' </summary>
+        Protected Overridable Function GetRecordTemplateAsync(cancellationToken As CancellationToken, synchronous As Boolean) As Task
+            Return Task.FromResult(True)
+        End Function
+
         Private Sub GetRecordTemplate()
             GetRecordTemplateAsync(CancellationToken.None, True).GetResultAndUnwrapException()
         End Sub

@@ -106,6 +106,7 @@ namespace DevExpress.Xpf.Docking
     {
         public static readonly DependencyProperty ItemHeaderTemplateProperty =
             DependencyProperty.Register("ItemHeaderTemplate", typeof(DataTemplate), typeof(LayoutGroup), new FrameworkPropertyMetadata(null));
+        public DataTemplate ItemHeaderTemplate { get { return (DataTemplate)GetValue(ItemHeaderTemplateProperty); } set { SetValue(ItemHeaderTemplateProperty, value); } }
 
         public BaseLayoutItem this[int index] { get { return Items[index]; } }
         public void Add(BaseLayoutItem item) { Items.Add(item); }
@@ -149,6 +150,8 @@ namespace DevExpress.Xpf.Docking
             DependencyProperty.Register("TabsHorizontalAlignment", typeof(HorizontalAlignment), typeof(DocumentGroup), new FrameworkPropertyMetadata(HorizontalAlignment.Stretch));
         public static readonly DependencyProperty ShowTabForSinglePageProperty =
             DependencyProperty.Register("ShowTabForSinglePage", typeof(bool), typeof(DocumentGroup), new FrameworkPropertyMetadata(true));
+        public HorizontalAlignment TabsHorizontalAlignment { get { return (HorizontalAlignment)GetValue(TabsHorizontalAlignmentProperty); } set { SetValue(TabsHorizontalAlignmentProperty, value); } }
+        public bool ShowTabForSinglePage { get { return (bool)GetValue(ShowTabForSinglePageProperty); } set { SetValue(ShowTabForSinglePageProperty, value); } }
     }
     public class ContentItem : BaseLayoutItem { }
     public class LayoutPanel : ContentItem {
@@ -268,6 +271,7 @@ namespace DevExpress.Xpf.Docking
         private readonly List<LayoutPanel> _closedPanels = new List<LayoutPanel>();
         public List<BaseLayoutItem> HiddenItems { get { return _hiddenItems; } }
         public List<LayoutPanel> ClosedPanels { get { return _closedPanels; } }
+        public bool AutoDestroyFloatWindows { get; set; }
 
         public bool AllowCustomization
         {

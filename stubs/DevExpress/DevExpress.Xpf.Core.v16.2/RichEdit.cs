@@ -309,6 +309,7 @@ namespace DevExpress.Xpf.RichEdit
         public event EventHandler DocumentLoaded;
         public event EventHandler ModifiedChanged;
         public event PopupMenuShowingEventHandler PopupMenuShowing;
+        public event EventHandler SelectionChanged;
 
         public void BeginInvoke(Action method) { Dispatcher.BeginInvoke(method); }
 
@@ -340,5 +341,14 @@ namespace DevExpress.Xpf.RichEdit
     public class PopupMenuShowingEventArgs : RoutedEventArgs
     {
         public RichEditPopupMenu Menu { get; set; }
+    }
+}
+
+namespace DevExpress.XtraRichEdit.API.Layout
+{
+    /// <summary>Walks the layout elements of a page; the stand-in visits nothing.</summary>
+    public abstract class LayoutVisitor
+    {
+        public void Visit(LayoutPage page) { }
     }
 }

@@ -490,6 +490,12 @@ Friend Module Resources
         End Get
     End Property
 
+    Friend ReadOnly Property CriticalZone() As String
+        Get
+            Return ResourceManager.GetString("CriticalZone", _resourceCulture)
+        End Get
+    End Property
+
     Friend ReadOnly Property CsvExport() As String
         Get
             Return ResourceManager.GetString("CsvExport", _resourceCulture)
@@ -3299,6 +3305,18 @@ Friend Module Resources
         End Get
     End Property
 
+    Friend ReadOnly Property ListPartPageSize() As String
+        Get
+            Return ResourceManager.GetString("ListPartPageSize", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property ListPartPageSizeToolTip() As String
+        Get
+            Return ResourceManager.GetString("ListPartPageSizeToolTip", _resourceCulture)
+        End Get
+    End Property
+
     Friend ReadOnly Property ListType() As String
         Get
             Return ResourceManager.GetString("ListType", _resourceCulture)
@@ -3398,6 +3416,12 @@ Friend Module Resources
     Friend ReadOnly Property MissingLicense() As String
         Get
             Return ResourceManager.GetString("MissingLicense", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property Mode() As String
+        Get
+            Return ResourceManager.GetString("Mode", _resourceCulture)
         End Get
     End Property
 
@@ -3689,6 +3713,30 @@ Friend Module Resources
         End Get
     End Property
 
+    Friend ReadOnly Property Parameter() As String
+        Get
+            Return ResourceManager.GetString("Parameter", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property Parameter2() As String
+        Get
+            Return ResourceManager.GetString("Parameter2", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property Parameter2Type() As String
+        Get
+            Return ResourceManager.GetString("Parameter2Type", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property ParameterType() As String
+        Get
+            Return ResourceManager.GetString("ParameterType", _resourceCulture)
+        End Get
+    End Property
+
     Friend ReadOnly Property PartDescriptionLabel() As String
         Get
             Return ResourceManager.GetString("PartDescriptionLabel", _resourceCulture)
@@ -3812,6 +3860,18 @@ Friend Module Resources
     Friend ReadOnly Property Refresh() As String
         Get
             Return ResourceManager.GetString("Refresh", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property Refresh0() As String
+        Get
+            Return ResourceManager.GetString("Refresh0", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property RefreshHelp() As String
+        Get
+            Return ResourceManager.GetString("RefreshHelp", _resourceCulture)
         End Get
     End Property
 
@@ -4100,6 +4160,18 @@ Friend Module Resources
     Friend ReadOnly Property SingleRefreshTooltip() As String
         Get
             Return ResourceManager.GetString("SingleRefreshTooltip", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property SqlTop() As String
+        Get
+            Return ResourceManager.GetString("SqlTop", _resourceCulture)
+        End Get
+    End Property
+
+    Friend ReadOnly Property SqlTopHelp() As String
+        Get
+            Return ResourceManager.GetString("SqlTopHelp", _resourceCulture)
         End Get
     End Property
 

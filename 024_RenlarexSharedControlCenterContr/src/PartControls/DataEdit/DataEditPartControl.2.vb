@@ -21,6 +21,12 @@ Namespace PartControls.DataEdit
 
 #Region "Properties"
 
+        ''' <summary>
+        ''' The view model of the part this dialog is opened from as a dependent child; it takes the
+        ''' model and the dirty state from there. Nothing for a dialog of its own.
+        ''' </summary>
+        Friend Property ParentPartControl As PartViewModelBase
+
 #End Region
 
 
@@ -65,7 +71,7 @@ Namespace PartControls.DataEdit
                 Dim fields As New Dictionary(Of String, DataEditField)
                 Dim ambigousFields As New List(Of DataEditField)
                 Dim tasks As New List(Of Task)
-                For Each page In MyMetadata.Pages.OrderBy(Function(v) v.OrderNo)
+                For Each page In MyMetadata.Pages.OrderBy(Function(v) v.Position)
 
                     Dim dataEditPage = view.ViewModel.CreatePage(page)
                     view.ViewModel.AddPage(dataEditPage, fields, ambigousFields, Me.Dispatcher, hiddenFields, tasks)
@@ -98,7 +104,7 @@ Namespace PartControls.DataEdit
 
                 view.Initialize()
                 view.RemoveListPanelFromDockLayoutManager()
-                view.ViewModel.ReLoadData(forcedDataFieldPath:=Nothing, doClearUpdateLocking:=False, doClearLocalSearchTextOrFilterExpression:=False, sourceId:="Init DetailView")
+                view.ViewModel.ReLoadData(Nothing, False, False, "Init DetailView")
             End If
 
             Content = view
@@ -206,7 +212,7 @@ Namespace PartControls.DataEdit
 
                     ' After ConfigureAwait(False) the rest may run off the UI thread, so nothing
                     ' that follows may touch UI elements.
-                    Return Await coreEx.GetRecordAsync(Renlarex.Shared.RealTimeData.Common.DataActionRequest.ReadRequest(Me.MyMetadata.DataFullName, PrimaryKey, True), GetSpecificAppContext, AsyncParameter).ConfigureAwait(False)
+                    Return Await coreEx.GetRecordAsync(Renlarex.Shared.RealTimeData.Common.DataActionRequest.ReadRequest(Me.MyMetadata.DataFullName, PrimaryKey, True), GetSpecificAppContext, System.Threading.CancellationToken.None).ConfigureAwait(False)
 
                 ElseIf action Then
 
@@ -224,7 +230,7 @@ Namespace PartControls.DataEdit
                     request.AutoCorrect = False
                     request.Data = New Row
                     request.NamedParameters = MyBase.Parameters
-                    Dim instance = Await PartHelper.ExecuteDataServiceAsync(request, appContext, AsyncParameter).ConfigureAwait(False)
+                    Dim instance = Await PartHelper.ExecuteDataServiceAsync(request, appContext, System.Threading.CancellationToken.None).ConfigureAwait(False)
                     Dim result = New DataActionResult(Of DataContainer)
                     If instance IsNot Nothing Then
                         result.Status = instance.Status
@@ -250,7 +256,7 @@ Namespace PartControls.DataEdit
                         ' With DataObjectType None no template is fetched and the method returns
                         ' Nothing.
                         If MyMetadata.DataObjectType <> DataPart.DataObjectTypeEnum.None Then
-                            result1 = Await coreEx.GetRecordTemplateAsync(Renlarex.Shared.RealTimeData.Common.DataActionRequest.ReadRequest(Me.MyMetadata.DataFullName, PrimaryKey, True), GetSpecificAppContext, AsyncParameter).ConfigureAwait(False)
+                            result1 = Await coreEx.GetRecordTemplateAsync(Renlarex.Shared.RealTimeData.Common.DataActionRequest.ReadRequest(Me.MyMetadata.DataFullName, PrimaryKey, True), GetSpecificAppContext, System.Threading.CancellationToken.None).ConfigureAwait(False)
                         End If
 
                     End If
@@ -288,7 +294,7 @@ Namespace PartControls.DataEdit
 
                     ' ConfigureAwait(True) returns to the UI thread, which the view model update
                     ' needs.
-                    Await UpdatePartialAsync(New WorkerIn(Sub() _view.ViewModel.UpdateDetailPart(), Nothing)).ConfigureAwait(True)
+                    Await UpdatePartialAsync(New WorkerIn(Sub() UpdateDetailPart(), Nothing)).ConfigureAwait(True)
                 Else
                     ShowWindowsNotification(PartHelperPublic.GetMessageBusy(MyMetadata))
                 End If

@@ -103,13 +103,13 @@ Namespace PartControls.DataEdit
 			' the error view is shown and nothing else runs.
 			Dim partInitializeControl As PartInitializeControl = CType(precreatePartViewResult, PartInitializeControl)
 			If partInitializeControl.Exception IsNot Nothing Then
-				Await InitializeViewErrorAsync(partInitializeControl.Exception)
+				ShowLoadError(partInitializeControl.Exception)
 				Return
 			End If
 
-			' With a single task only the actions are passed on, and the precreate data is not
-			' read.
-			If TaskCount = 1 Then
+			' Without precreate data only the actions are run (they take the place of the
+			' dialog).
+			If partInitializeControl.Data Is Nothing Then
 				Await InitializeViewAsyncReady(partInitializeControl.Actions)
 				Return
 			End If
@@ -196,15 +196,16 @@ Namespace PartControls.DataEdit
 			'Fertigstellung der View wird durch den Threadfreien PostInitializeAfterRenderingFinishedTask verfolgt.
 			'Als Folge dürfen wir hier nur mit Commandos arbeiten, die via Dispatcher ausgeführt werden, also Mutlithread- und Threadsafe sind.
 			Dim renderTask = ExecuteAfterRenderingFinishedAsync(Function()
-																														' InitFromUI runs only once rendering is finished,
+																														' The deferred field controls are created only once rendering is finished,
 																														' when the bindings are in place.
-																														viewModel.InitFromUI()
+																														viewModel.PostInitializeAfterRenderingFinished()
 																														'Führt eine Loadaction mit Cache aus, aber lässt sie erst wirken wenn das Rendering abgeschlossen ist
 																														Return postInitializeTask
 																													End Function)
 			Return renderTask
 		End Function
 
+#If False Then ' Straggler of another version, called from nowhere: SelectedItem, CurrentDataFields, InitializeDataFields and DrilldownParameter.IsProgrammaticalDrilldown exist nowhere.
 		Friend Async Function InitializeDetailView(selectedItem As RowViewModel) As Task
 
 			'An asynchronen Calls erwischen wir häufig zuerst einen anderen Part
@@ -222,6 +223,7 @@ Namespace PartControls.DataEdit
 			End If
 
 		End Function
+#End If
 		''' <summary>
 		'''     verarbeitet beim Erzeugen den Event, um die Daten zu laden und zu initialisieren. Dieser Task läuft schon mal in einem anderen Thraed, der dann während der Initialisierung mit dem UI Thraed synchronisiert wird.
 		''' </summary>
@@ -266,7 +268,7 @@ Namespace PartControls.DataEdit
 				' Im Standardfahl ist es falsch den Task erst während des Ladens zu starten und die Condition in 1. Linie anzuzweifen.
 				' Es geht um den Fall, dass man eine Erfassung neu öffnet.
 
-				Dim actions As WaitingTaskCollection = Nothing
+				Dim actions As New WaitingTaskCollection
 				Dim viewTask = CreateViewAwaitTaskAsync(
 					Function() InitializeViewModelAsync(Nothing, Nothing),
 					Sub()
@@ -279,7 +281,7 @@ Namespace PartControls.DataEdit
 
 
 				' in der InitializeView-Sub wird mittles LoadData( ) der Event initialisiert, um allfällige notwendige Loadactions auszuführen
-				Return Task.FromResult(Of Object)(New PrecreatePartViewResult With {.View = viewTask, .ViewModel = task1})
+				Return Task.FromResult(Of Object)(New PartInitializeControl(actions) With {.Data = New PrecreatePartViewResult With {.View = viewTask, .ViewModel = _view.ViewModel}})
 
 			Catch e As Exception
 				' Any failure is rethrown from Finally, so no PartInitializeControl is returned
@@ -294,14 +296,15 @@ Namespace PartControls.DataEdit
 		End Function
 
 		<DebuggerStepThrough()>
-		Private Function CreateViewAwaitTaskAsync(createViewTask As Task(Of View.DataEditPartView), initDockManagerTask As Task) As Task(Of View.DataEditPartView)
+		Private Function CreateViewAwaitTaskAsync(createViewTask As Func(Of Task), initDockManagerTask As Action, view As View.DataEditPartView, actions As WaitingTaskCollection, cancellationToken As CancellationToken) As Task(Of View.DataEditPartView)
 			' Creating the continuation is serialized with other users of TaskObject.
 			SyncLock TaskObject
 				TraceLog.Logger.LogTime("Init DataEditPart in DataEditPartControl.InitializeView", HighResolutionTimer.Now, Function() $"Create initialization view task. Wait for initialization task/Create view task '{Metadata.Name}'", TryGetAppInfoCorrelationId)
-				Dim nextTask = createViewTask.Unwrap.ContinueWith(Of View.DataEditPartView)(
-					Function(t As Task(Of View.DataEditPartView))
-						Dim v As View.DataEditPartView = t.Result
+				Dim nextTask = createViewTask().ContinueWith(Of View.DataEditPartView)(
+					Function(t As Task)
+						Dim v As View.DataEditPartView = If(view, _view)
 						If Not t.Exception Is Nothing Then Throw t.Exception
+						initDockManagerTask()
 						' This is a synchronous no-op on the dispatcher, so the view is returned
 						' only after the UI thread has taken a call, and this pool thread blocks
 						' until then.
@@ -332,7 +335,7 @@ Namespace PartControls.DataEdit
 
 			Dim startTime As Long = HighResolutionTimer.Now
 			Dim initializeTask As Task = ExecuteAsyncAction(
-													Function(t As CancellationToken) InitializeAsync(t), CancellationToken, $"Init DataEditPart to execute {NameOf(InitializeAsync)}", skipInitializeTask:=True)
+													Function(t As CancellationToken) InitializeCoreAsync(), CancellationToken.None, $"Init DataEditPart to execute {NameOf(InitializeCoreAsync)}", skipInitializeTask:=True)
 
 
 			' ContinueWith without options runs even when initializeTask faulted or was canceled.
@@ -341,7 +344,7 @@ Namespace PartControls.DataEdit
 				Function(t As Task)
 					TraceLog.Logger.LogTime("Init DataEditPart in InitializeViewModelAsync", startTime, Function() $"Initialize part '{Metadata.Name}'", TryGetAppInfoCorrelationId)
 					Return PostinitializeViewModelAfterInitializedAsync(viewModel, customActionBeforeAwaitPostInitializingTasks)
-				End Function, CancellationToken).Unwrap
+				End Function, CancellationToken.None).Unwrap
 			Return initializedAfterInitialized
 		End Function
 
@@ -363,7 +366,7 @@ Namespace PartControls.DataEdit
 			' are shown and the model is left as it was. A concurrency error still loads the
 			' returned data. A null result takes the success branch with an empty Row.
 			If Not dataActionResult Is Nothing AndAlso
-				 dataActionResult.Status <> DataActionResultCode.OK AndAlso dataActionResult.Status <> DataActionResultCode.ConcurrencyError Then
+				 dataActionResult.Status <> DataActionResultStatus.Success AndAlso dataActionResult.Status <> DataActionResultStatus.ConcurrencyError Then
 
 				If Not viewModel.NavigationPartControl Is Nothing Then
 					viewModel.NavigationPartControl.EditDataLoadedWithoutChanges()
@@ -451,7 +454,8 @@ Namespace PartControls.DataEdit
 
 		Private Async Function OnMasterItemSelectionChangingInternalAsync(sender As Object, e As ItemSelectionChangingEventArgs) As Task
 
-			If Not Await e.ExecuteAfterTasksAsync() Then
+			Await e.AwaitTasks()
+			If e.Cancel Then
 				Return
 			End If
 			If sender Is Nothing Then
@@ -597,7 +601,7 @@ Namespace PartControls.DataEdit
 			Dim appInfoCorrelationID = TryGetAppInfoCorrelationId()
 
 
-			Return Await MyBase.LoadDataAsync(workerIn, cancellationToken, progress)
+			Return Await GetMacroRecordCreateInfoAsync()
 
 		End Function
 
@@ -967,7 +971,7 @@ Namespace PartControls.DataEdit
 
 			' Reopening reruns view-model initialization, with the master load completion invoked
 			' on the UI thread before the post-init tasks are awaited.
-			Await InitializeViewModelAsync(viewModel, Function() UIHelper.InkoveAsync(Dispatcher, AddressOf view.OnMasterAsyncLoadCompleted))
+			Await InitializeViewModelAsync(viewModel, Function() Dispatcher.InvokeAsync(AddressOf view.OnMasterAsyncLoadCompleted).Task)
 
 		End Function
 
@@ -1116,6 +1120,95 @@ Namespace PartControls.DataEdit
 		''' Keys changed since the last configuration save.
 		''' </summary>
 		Private ReadOnly _changedConfigProperties As New List(Of String)
+
+		''' <summary>
+		''' Serializes the creation of the view task continuations (CreateViewAwaitTaskAsync).
+		''' </summary>
+		Private ReadOnly TaskObject As New Object
+
+		''' <summary>
+		''' The application context of the part as it stood when the rendering had finished.
+		''' </summary>
+		Private AppInfoTask As Task(Of ApplicationContext)
+
+		Private Function GetAppInfoTask() As Task(Of ApplicationContext)
+			Return Task.FromResult(GetSpecificAppContext())
+		End Function
+
+		''' <summary>
+		''' Loads the rows of the data references of the dialog into the cache (PreloadDataReferenceCache),
+		''' so a selection list opened for the first time does not load them again.
+		''' </summary>
+		Private Function PostInitializeAfterRenderingFinishedAsync() As Task
+			Return Task.Run(Sub() PreloadDataReferenceCache(CancellationToken.None))
+		End Function
+
+		''' <summary>
+		''' Runs the function on the UI thread once the rendering has finished (after the Render priority)
+		''' and completes with the task it returns.
+		''' </summary>
+		Private Function ExecuteAfterRenderingFinishedAsync(func As Func(Of Task)) As Task
+			Return Dispatcher.InvokeAsync(func, DispatcherPriority.Loaded).Task.Unwrap()
+		End Function
+
+		''' <summary>
+		''' Runs the actions that take the place of the dialog (closing or deleting at once).
+		''' </summary>
+		Private Function InitializeViewAsyncReady(actions As WaitingTaskCollection) As Task
+			Return actions.ExecuteAsync(CancellationToken.None)
+		End Function
+
+		''' <summary>
+		''' Shows the loaded record (Data) in the view created meanwhile.
+		''' </summary>
+		Private Async Function InitializeViewAsyncReady(precreateResult As PrecreatePartViewResult) As Task
+			Dim view = Await precreateResult.View
+			SetViewModelProperties(view.ViewModel, CType(Data, DataActionResult(Of DataContainer)))
+		End Function
+
+		''' <summary>
+		''' The actions that close an empty dialog at once instead of showing it; Nothing, as no request
+		''' of this version asks for it.
+		''' </summary>
+		Private Function CloseDialogTaskEmptyOpenTransactionAsync() As WaitingTaskCollection
+			Return Nothing
+		End Function
+
+		''' <summary>
+		''' The actions that delete the record at once instead of showing the dialog; Nothing, as no request
+		''' of this version asks for it.
+		''' </summary>
+		Private Function DeleteDialogAwaitLoadDataAsync(loadDataAwaitable As Task(Of WorkerOut), cancellationToken As CancellationToken) As WaitingTaskCollection
+			Return Nothing
+		End Function
+
+		''' <summary>
+		''' The error that closes an empty dialog once its view model is initialized; Nothing, as no request
+		''' of this version asks for it.
+		''' </summary>
+		Private Function CloseDialogEmptyOpenTransactionAfterInitializeViewModel(loadData As WorkerOut) As Exception
+			Return Nothing
+		End Function
+
+		''' <summary>
+		''' Runs the custom action first, then waits until the controls of the view model's fields have
+		''' finished their initialization.
+		''' </summary>
+		Private Async Function PostinitializeViewModelAfterInitializedAsync(viewModel As View.DataEditPartViewModel, customActionBeforeAwaitPostInitializingTasks As Func(Of Task)) As Task
+			If customActionBeforeAwaitPostInitializingTasks IsNot Nothing Then
+				Await customActionBeforeAwaitPostInitializingTasks()
+			End If
+			If viewModel IsNot Nothing Then
+				Await viewModel.FinishControlInitsAsync()
+			End If
+		End Function
+
+		''' <summary>
+		''' Clears the entries of the parked dialog, so they are not shown when it is opened again.
+		''' </summary>
+		Private Function PostCreateCleanUp(cancellationToken As CancellationToken) As Task
+			Return _view.ViewModel.ResetDataAsync(cancellationToken)
+		End Function
 
 		Private Class PrecreatePartViewResult
 			Public View As Task(Of DataEditPartView)

@@ -332,6 +332,21 @@ Namespace PartControls.Link
             End If
         End Sub
 
+        ''' <summary>
+        ''' Replaces $[FilterType(n)], $[FilterValue(n)] and $[FilterValue2(n)] with the filter of
+        ''' the link field whose FilterIndex is n: the filter type as its number, the values
+        ''' formatted for a VBA call.
+        ''' </summary>
+        Private Sub ReplaceFilterPlaceholders(ByRef functionCall As String, model As LinkModel)
+            If model.Metadata.Fields Is Nothing Then Return
+            For Each field As LinkPartLinkField In model.Metadata.Fields
+                Dim index = field.FilterIndex.ToString(Globalization.CultureInfo.InvariantCulture) & ")]"
+                Utilities.PlaceholderResolution.Resolve(MetadataPlaceholders.FilterType & index, CInt(field.FilterType).ToString(Globalization.CultureInfo.InvariantCulture), functionCall)
+                Utilities.PlaceholderResolution.Resolve(MetadataPlaceholders.FilterValue & index, Utilities.PlaceholderResolution.FormatReplacementValue(field.FilterValue1, field.DataType, Utilities.PlaceholderResolution.ResolutionMode.VBA), functionCall)
+                Utilities.PlaceholderResolution.Resolve(MetadataPlaceholders.FilterValue2 & index, Utilities.PlaceholderResolution.FormatReplacementValue(field.FilterValue2, field.DataType, Utilities.PlaceholderResolution.ResolutionMode.VBA), functionCall)
+            Next
+        End Sub
+
         Protected Overrides Function UpdateViewAsync(ByVal withData As Boolean, ByVal cancellationToken As System.Threading.CancellationToken, Optional ByVal ignoreHighResourcesFlag As Boolean = False, Optional ByVal deleteFilters As Boolean = False) As Task
             ' Work runs synchronously in Prepare, so the returned task is already complete.
             Call Prepare(ignoreHighResourcesFlag)

@@ -1034,6 +1034,57 @@ Namespace PartControls.List
             End If
         End Sub
 #End Region
+
+#Region "Drag & Drop"
+
+        ''' <summary>
+        ''' The drag data of the drag this list started; Nothing when no drag runs.
+        ''' </summary>
+        Private _dragData As PartDragData
+
+        ''' <summary>
+        ''' Drags the given rows with one drag contract per drag-drop function and row. A function
+        ''' set without a drag-drop function starts no drag.
+        ''' </summary>
+        Friend Sub StartDragDrop(appFunctionManager As ApplicationFunctionManager, functionSet As FunctionSet, configId As String, dataSource As DataSource, keyFields As List(Of KeyFieldValues))
+            _dragData = appFunctionManager.GetDragData(functionSet, configId, dataSource, keyFields)
+            If _dragData Is Nothing Then Return
+            System.Windows.DragDrop.DoDragDrop(Me, New DataObject(GetType(PartDragData), _dragData), DragDropEffects.Move)
+        End Sub
+
+        ''' <summary>
+        ''' A drop is accepted when the dragged data carries a contract of the same name as one of
+        ''' the function set's drop functions.
+        ''' </summary>
+        Friend Function CanDrop(data As IDataObject, functionSet As FunctionSet) As Boolean
+            Return GetDropFunctions(data, functionSet).Any()
+        End Function
+
+        ''' <summary>
+        ''' Calls each matching drop function with the key fields of the target row and the sender
+        ''' fields of the dragged contracts of its name.
+        ''' </summary>
+        Friend Sub ExecuteDrop(data As IDataObject, appFunctionManager As ApplicationFunctionManager, functionSet As FunctionSet, configId As String, dataSource As DataSource, keyFields As List(Of KeyFieldValues))
+            Dim dragData = TryCast(data.GetData(GetType(PartDragData)), PartDragData)
+            For Each func In GetDropFunctions(data, functionSet).ToList()
+                appFunctionManager.CallApplicationFunctionDragDrop(func, configId, dataSource, keyFields, dragData.Where(Function(c) c.Name = func.Name).Select(Function(c) c.GetSenderFields()).ToList())
+            Next
+            If dragData IsNot Nothing AndAlso dragData.RefreshAutomatically Then
+                NotifyRefreshData(True, True)
+            End If
+        End Sub
+
+        Friend Sub ResetDragDrop()
+            _dragData = Nothing
+        End Sub
+
+        Private Shared Function GetDropFunctions(data As IDataObject, functionSet As FunctionSet) As IEnumerable(Of [Function])
+            Dim dragData = If(data Is Nothing, Nothing, TryCast(data.GetData(GetType(PartDragData)), PartDragData))
+            If dragData Is Nothing OrElse functionSet Is Nothing Then Return Enumerable.Empty(Of [Function])()
+            Return functionSet.Functions.Where(Function(f) f.FunctionCall IsNot Nothing AndAlso f.FunctionCall.Type = FunctionCallType.Drop AndAlso dragData.Any(Function(c) c.Name = f.Name))
+        End Function
+
+#End Region
     End Class
 
 End Namespace

@@ -10,7 +10,7 @@ Partial Friend Class DataClassControl
     ''' </summary>
     Private Async Function GetRecentListAsync(usage As String, count As Integer) As Task(Of TempLookUpEntries)
         If ViewModel IsNot Nothing Then
-            Return Await ViewModel.GetRecentListAsync(count, usage, ViewModel.ParentViewModel).ConfigureAwait(False)
+            Return Await ViewModel.GetRecentListAsync(New DataClassEditInput With {.Usage = CType([Enum].Parse(GetType(FieldUsage), usage), FieldUsage)}, Threading.CancellationToken.None, ViewModel.ParentViewModel).ConfigureAwait(False)
         End If
 
         Return Nothing
@@ -27,7 +27,7 @@ Partial Friend Class DataClassViewModel
     Public Async Function GetDynamicAutoCompleteEntries(ByVal dataClassName As String, ByVal e As GetAutoCompleteEntriesEventArgs, ByVal dataClassFilter As String) As Task
         Me.PreviousInputText = e.InputText
 
-        Dim dyanmicFilterValue As String = GetDataClassFilterValues(dataClassFilter)
+        Dim dyanmicFilterValue As String = DataClassHelper.GetDataClassFilterValues(dataClassFilter, ParentViewModel)
 
         ' ConfigureAwait(False) means the assignments to e may run off the UI thread.
         Dim entries As TempLookUpEntries = Await _lookup.QueryEntriesAsync(

@@ -1047,7 +1047,7 @@ Namespace [Shared].Controls
 			Await _lookup.QueryEntriesAsync(e.InputText, e.PreviousPartName, cancellationToken, ParentViewModel, parentViewModelIn)
 		End Function
 
-		Private Shared Function GetDataClassFilterValues(parentViewModelIn As PartViewModelBase) As String
+		Friend Shared Function GetDataClassFilterValues(parentViewModelIn As PartViewModelBase) As String
 			Dim filterValues As String = String.Empty
 			Dim editPart = TryCast(parentViewModelIn.Metadata, DataEditPart)
 			Dim selEditPart As MultiDataEditPart

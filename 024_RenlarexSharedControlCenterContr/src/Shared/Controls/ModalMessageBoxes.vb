@@ -397,6 +397,14 @@ Namespace [Shared].Controls
             Button1
             Button2
             Aborted
+            ' Names of another version (009): None is the open box; Ok/ButtonOk and Close are the
+            ' first button, ButtonCancel and Activate the second.
+            None = Waiting
+            Ok = Button1
+            ButtonOk = Button1
+            ButtonCancel = Button2
+            Close = Button1
+            Activate = Button2
         End Enum
 
         Sub New(ByVal newState As CustomMessageBoxState)

@@ -409,10 +409,56 @@ Namespace PartControls.DataEdit.View
             Return result
         End Function
 
+        ''' <summary>
+        ''' Builds the field's data field view model, which also joins the main view model's
+        ''' DataFields (and MultiDataEditFields for a table), and the function that creates its
+        ''' control: a table for a sub part, a selection list for a data reference or an indexed
+        ''' string, a check box, a date picker, else a text box. A field hidden in the layout gets
+        ''' its control only when the rendering is finished (DeffredDataFieldControlCreationIfRequired);
+        ''' the others get it at once.
+        ''' </summary>
+        Private Sub Initialize(uiDispatcher As Dispatcher, hiddenFieldsInDxConfig As HashSet(Of String))
+            _myDataFields = New List(Of DataFieldViewModel)
+            Position = _metadata.Position
+            Dim partControl = _mainViewModel.Presenter
+            If _metadata.SubPart IsNot Nothing Then
+                Dim table As New [Shared].Controls.DataFieldMultiEdit.DataFieldMultiEditViewModel(partControl, _metadata, _mainViewModel)
+                _mainViewModel.MultiDataEditFields.Add(table)
+                _myDataFields.Add(table)
+                _createDataControlFunc = Function() New [Shared].Controls.DataFieldMultiEdit.DataFieldMultiEdit() With {.ViewModel = table}
+            ElseIf _metadata.DataReference IsNot Nothing OrElse _metadata.DataType = DataTypeDataRecord.IndexedString Then
+                Dim combo As New DataFieldComboboxViewModel(partControl, _metadata, _mainViewModel)
+                _myDataFields.Add(combo)
+                _createDataControlFunc = Function() New DataFieldCombobox() With {.ViewModel = combo}
+            ElseIf _metadata.DataType = DataTypeDataRecord.Boolean Then
+                Dim checkBox As New DataFieldCheckBoxViewModel(_metadata, _mainViewModel)
+                _myDataFields.Add(checkBox)
+                _createDataControlFunc = Function() New DataFieldCheckBox() With {.ViewModel = checkBox}
+            ElseIf _metadata.DataType = DataTypeDataRecord.Date OrElse _metadata.DataType = DataTypeDataRecord.DateTime OrElse _metadata.DataType = DataTypeDataRecord.Time Then
+                Dim datePicker As New DataFieldDatePickerViewModel(_metadata, _mainViewModel)
+                _myDataFields.Add(datePicker)
+                _createDataControlFunc = Function() New DataFieldDatePicker() With {.ViewModel = datePicker}
+            Else
+                Dim textBox As New DataFieldTextBoxViewModel(_metadata, _mainViewModel)
+                _myDataFields.Add(textBox)
+                _createDataControlFunc = Function() New DataFieldTextBox() With {.ViewModel = textBox}
+            End If
+
+            For Each dataField In _myDataFields
+                AddHandler dataField.PropertyChanged, AddressOf OnDataFieldPropertyChanged
+                _mainViewModel.DataFields.Add(dataField)
+                AddAsyncPostInitializeTaskIfRequired(dataField.AsyncPostInitializeTask)
+            Next
+
+            _shouldCreateControlDeffred = hiddenFieldsInDxConfig IsNot Nothing AndAlso hiddenFieldsInDxConfig.Contains(_metadata.Name)
+            If Not _shouldCreateControlDeffred Then
+                uiDispatcher.Invoke(AddressOf CreateDataFieldControlIfNotCreated)
+            End If
+        End Sub
+
         Public Async Function FinalizePrecreateControlIfRequiredAsync() As Task
-            ' A post-initialize task must have been registered first. Awaiting Nothing throws
-            ' NullReferenceException.
-            Await _asyncPostInitializeTask
+            ' Without a registered post-initialize task there is nothing to wait for.
+            If _asyncPostInitializeTask IsNot Nothing Then Await _asyncPostInitializeTask
         End Function
 
         ''' <summary>

@@ -277,7 +277,7 @@ Partial Friend Class DataEditPartViewModel
         If dockLayoutXml Is Nothing Then
             'Es gibt kein Visibility-Layout => Hole mir alle fehlenden Felder aus den Metadaten
             For Each field In Metadata.Fields.Where(
-                            Function(f) f.UserInterfaceType <> UserInterfaceFieldType.Hidden AndAlso
+                            Function(f) f.Type <> UserInterfaceFieldType.Hidden AndAlso
                                         f.Type <> UserInterfaceFieldType.Hidden AndAlso
                                         f.Type <> UserInterfaceFieldType.BusinessLink AndAlso
                                         f.Type <> UserInterfaceFieldType.Key AndAlso

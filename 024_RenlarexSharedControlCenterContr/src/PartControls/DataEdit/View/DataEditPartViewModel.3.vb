@@ -32,8 +32,8 @@ Partial Friend Class DataEditPartViewModel
 
 
     ''' <summary>
-    ''' With a separate collection active, its items are shown as they are. Otherwise only level-2
-    ''' items of the main popup are copied into a new list, and the main list is left unchanged.
+    ''' With a separate collection active, its items are shown as they are. Otherwise only the
+    ''' warnings of the main popup are copied into a new list, and the main list is left unchanged.
     ''' Returns True only for Yes; No and Cancel both give False.
     ''' </summary>
     Friend Function ShowMessageWithWarnings(messageText As String, yesText As String, noText As String, Optional withDarkening As Boolean = True) As Boolean
@@ -41,7 +41,7 @@ Partial Friend Class DataEditPartViewModel
         If FailuresPopup2VM IsNot Nothing Then
             errorItems = FailuresPopup2VM.ErrorItems
         Else
-            Dim warnings = From item In FailuresPopupVM.ErrorItems Where item.FailureLevel = 2
+            Dim warnings = From item In FailuresPopupVM.ErrorItems Where item.Severity = DataActionResultMessageSeverity.Warning
             errorItems = New [Shared].DialogErrorItems
             For Each warning In warnings
                 errorItems.Add(warning)
@@ -61,11 +61,11 @@ Partial Friend Class DataEditPartViewModel
     ''' where the async overload passes False.
     ''' </summary>
     Public Sub LoadRecordTemplate()
-        LoadRecordTemplateAsync(CancellationToken.None, True).GetResultAndUnwrapException()
+        BeginDataCreate(True, CancellationToken.None).GetResultAndUnwrapException()
     End Sub
 
     Public Function LoadRecordTemplateAsync(cancellationToken As CancellationToken) As Task
-        Return LoadRecordTemplateAsync(cancellationToken, False)
+        Return BeginDataCreate(False, cancellationToken)
     End Function
 
 #End Region ' Load
@@ -436,7 +436,7 @@ Partial Friend Class DataEditPartViewModel
             Dim mainPartViewModel = GetMainPartViewModel()
             If mainPartViewModel IsNot Nothing Then
                 mainPartViewModel.Model = StoredModel
-                mainPartViewModel.ReLoadData()
+                mainPartViewModel.ReLoadData(False)
                 mainPartViewModel.IsDialogDirty = StoredIsDialogDirty
                 found = True
             End If
@@ -736,7 +736,7 @@ Partial Friend Class DataEditPartViewModel
     ''' Blocks until the asynchronous menu load completes.
     ''' </summary>
     Friend Function GetMenu(functionName As String) As FunctionSet
-        Return TaskHelper.RunSync(Function() GetMenuAsync(functionName))
+        Return TaskHelper.RunSync(Function() CallDynamicMenu(Nothing, functionName))
     End Function
 
 #End Region 'Menu
@@ -786,7 +786,7 @@ Partial Friend Class DataEditPartViewModel
 #End Region 'CallMenu
 
     Friend Overrides Function ExecuteMacroFunction(parameters As MacroInterpreter.SaveDataRecordParameters) As Boolean
-        Dim result As Boolean = CloseOrSave(parameters.ShowQuestion, parameters.Buttons)
+        Dim result As Boolean = SaveRecord(parameters.ShowQuestion, parameters.Buttons, False)
         ' Cancel mirrors the result, so a failed close or save reports as cancelled to the macro
         ' caller.
         parameters.Cancel = Not result

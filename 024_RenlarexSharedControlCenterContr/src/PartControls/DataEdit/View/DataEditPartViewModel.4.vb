@@ -165,7 +165,7 @@ Namespace PartControls.DataEdit.View
                         Case RealTimeData.Common.Enumerations.FunctionCallType.DiscardChanges
                             Return DiscardChanges(Utilities.Conversion.ToBoolean(func.FunctionCallParameter1))
                         Case RealTimeData.Common.Enumerations.FunctionCallType.CloseOrSave
-                            Return CloseOrSave(Utilities.Conversion.ToBoolean(func.FunctionCallParameter1), 0)
+                            Return SaveRecord(Utilities.Conversion.ToBoolean(func.FunctionCallParameter1), 0, False)
 
                         Case RealTimeData.Common.Enumerations.FunctionCallType.[New]
                             Return NewRecord()

@@ -553,28 +553,6 @@ Namespace PartControls.DataEdit.View
             Return Renlarex.Core.Tools.TaskExtensions.GetResultAndUnwrapException(GetRecordTemplateDataAsync(core, Threading.CancellationToken.None, True))
         End Function
 
-        Private Async Function GetRecordTemplateDataAsync _
-            (core As IRealTimeDataCore,
-             cancellationToken As Threading.CancellationToken,
-             Optional executeSync As Boolean = False) As Task(Of DataContainer)
-
-            Dim serverResult = Presenter.GetSpecificAppContext()
-            ' Both requests start before either Result is waited on, so they run concurrently.
-            ' Model.KeyValue is read here, so Model must not be Nothing.
-            Dim parentResultAsync = core.DataRecordGetParentAsync _
-                (Metadata.DataRecordFullName, cancellationToken, executeSync)
-
-            Dim templateResultAsync = core.GetRecordTemplateAsync _
-                (Metadata.DataFullName, Model.KeyValue, Nothing, serverResult, cancellationToken, executeSync,
-                 IdentifierConstants.RecordHandlerRewe.Type1, False)
-
-            Dim parentResult = parentResultAsync.Result
-            Dim templateResult = templateResultAsync.Result
-
-            Return CType(templateResult, DataContainer)
-
-        End Function
-
         ''' <summary>
         ''' Gegebenenfalls den Focus zurücksetzen, so dass der Benutzer sieht, 
         ''' wo der Fehler aufgetreten ist.
@@ -622,7 +600,7 @@ Namespace PartControls.DataEdit.View
             Return clearOldMessages
         End Function
 
-        Public Sub LoadData(messages As DataActionResultMessages, callerInfo As String)
+        Public Overloads Sub LoadData(messages As DataActionResultMessages, callerInfo As String)
             ' Failures are cleared before loading, so the popup afterwards holds only the messages
             ' passed in.
             FailuresPopupVM.ErrorItems.Clear()
@@ -658,7 +636,7 @@ Namespace PartControls.DataEdit.View
             End If
         End Sub
 
-        Public Sub ReLoadData _
+        Public Overloads Sub ReLoadData _
             (messages As DataActionResultMessages, clearOldMessages As Boolean,
              computeIsDirtyAutomatically As Boolean, callerInfo As String)
 

@@ -42,13 +42,13 @@ Namespace PartControls.DataEdit.View
         ''' When checkState is True, the synchronous ResetData and GetRecordTemplateData are used
         ''' instead of the async versions.
         ''' </summary>
-        Private Async Sub BeginDataCreate(ByVal checkState As Boolean, cancellationToken As CancellationToken)
+        Private Async Function BeginDataCreate(ByVal checkState As Boolean, cancellationToken As CancellationToken) As Task
             FailuresPopupVM.ErrorItems.Clear()
             OpenFailurePopup = False
 
-            ' Defined object types fetch no server template: data is only reset and loaded, and
+            ' Defined (M) object types fetch no server template: data is only reset and loaded, and
             ' RaiseDataCreate is not raised on this path.
-            If DirectCast(Metadata, DataPart).DataObjectType = DataPart.DataObjectTypeEnum.Defined Then
+            If DirectCast(Metadata, DataPart).DataObjectType = DataPart.DataObjectTypeEnum.M Then
                 State = DialogState.Create
                 If checkState Then
                     ResetData()
@@ -82,12 +82,12 @@ Namespace PartControls.DataEdit.View
 
             LoadData(Nothing, "Load Template")
             RaiseDataCreate(Me, New EventArgs())
-        End Sub
+        End Function
 
         ''' <summary>
         ''' Logs and returns Nothing when the name is not among the metadata functions.
         ''' </summary>
-        Private Async Function CallDynamicMenu(functions As Collections.Generic.IEnumerable(Of FunctionSet.FunctionRefType), name As String) As Task(Of FunctionSet)
+        Private Async Function CallDynamicMenu(functions As Collections.Generic.IEnumerable(Of [Function]), name As String) As Task(Of FunctionSet)
 
             Dim foundFunction As [Function] = Nothing
             If Metadata.FunctionSet IsNot Nothing AndAlso Metadata.FunctionSet.Functions IsNot Nothing Then
@@ -98,7 +98,7 @@ Namespace PartControls.DataEdit.View
                 Return Nothing
             End If
 
-            Dim ctx As Element = Nothing
+            Dim ctx As NamedParameters = Nothing
             Dim contextName As String = String.Empty
             Dim functionName As String = String.Empty
 
@@ -115,7 +115,7 @@ Namespace PartControls.DataEdit.View
         ''' When synchronous is True, the blocking GetRecordTemplate is called and nothing is
         ''' actually awaited.
         ''' </summary>
-        Private Async Function GetRecordTemplateDataAsync(dataService As IDataService, cancellationToken As CancellationToken, synchronous As Boolean) As Task(Of DataContainer)
+        Private Async Function GetRecordTemplateDataAsync(dataService As IRealTimeDataCore, cancellationToken As CancellationToken, synchronous As Boolean) As Task(Of DataContainer)
             Dim data As DataContainer = Nothing
             Dim request = DataActionRequest.TemplateRequest(DirectCast(Metadata, DataPart).DataFullName)
 

@@ -708,6 +708,36 @@ Partial Friend Class DataEditPartViewModel
         Return New DataEditPage(pageMetadata, Me)
     End Function
 
+    ''' <summary>
+    ''' Adds the page and builds its groups from the metadata, in the order of their positions:
+    ''' level-0 groups side by side in page rows (a group with StartNewRow opens a new row), the
+    ''' other levels in the detail area. Fields with a sub part join SubParts.
+    ''' </summary>
+    Public Sub AddPage(page As DataEditPage, checkFieldCaptions As Dictionary(Of String, DataEditField), doubleFieldCaptions As List(Of DataEditField), uiDispatcher As Dispatcher, hiddenFieldsInDxConfig As HashSet(Of String), asyncPostInitializeTasks As IList(Of Task))
+        Pages.Add(page)
+        Dim pageRow As DataEditPageRow = Nothing
+        For Each group In Metadata.FieldGroups.Where(Function(g) g.PageName = page.Name).OrderBy(Function(g) g.Position)
+            Dim groupName = group.Name
+            Dim fields = Metadata.Fields.Where(Function(f) f.GroupName = groupName).OrderBy(Function(f) f.Position)
+            If group.Level > 0 Then
+                page.AddDetailGroup(group, fields, checkFieldCaptions, doubleFieldCaptions, SubPartsIntern, uiDispatcher, hiddenFieldsInDxConfig, asyncPostInitializeTasks)
+            Else
+                If pageRow Is Nothing OrElse group.StartNewRow Then
+                    pageRow = New DataEditPageRow(Me, page, page.PageRows.Count + 1)
+                    page.PageRows.Add(pageRow)
+                End If
+                pageRow.AddGroup(group, fields, checkFieldCaptions, doubleFieldCaptions, SubPartsIntern, uiDispatcher, hiddenFieldsInDxConfig, asyncPostInitializeTasks)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Waits until the controls of the fields of all pages have finished their initialization.
+    ''' </summary>
+    Public Function FinishControlInitsAsync() As Task
+        Return Task.WhenAll(Pages.Select(AddressOf FinalizePrecreateControlsAsync))
+    End Function
+
 #End Region
 
 #Region "Members"

@@ -600,6 +600,25 @@ Namespace PartControls.DataEdit.View
             End Set
         End Property
 
+        ''' <summary>
+        ''' The fields of all groups of the page: those of the page rows, then those of the detail area.
+        ''' </summary>
+        Public ReadOnly Property Fields As IEnumerable(Of DataEditField)
+            Get
+                Return PageRows.SelectMany(Function(row) row.Groups).Concat(DetailGroups).SelectMany(Function(group) group.Fields)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Pages with a position above zero are shown and keep their detail visibility in the
+        ''' configuration (see DataEditPartControl.SetDetailsState).
+        ''' </summary>
+        Public ReadOnly Property ShowInConfig As Boolean
+            Get
+                Return Position > 0
+            End Get
+        End Property
+
         Private _detailVisible As Boolean
         Public Property DetailVisible() As Boolean
             Get

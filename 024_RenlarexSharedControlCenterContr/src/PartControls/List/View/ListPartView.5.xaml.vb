@@ -482,9 +482,8 @@ Namespace PartControls.List.View
 				Return
 			End If
 
-			' Dragging is considered only when the function set contains a drag-drop condition
-			' script.
-			If Not _presenter.MyMetadata.FunctionSet.Functions.Any(Function(fn) fn.Kind = FunctionTypeEnum.RunDragDropConditionScript) Then
+			' Dragging is considered only when the function set contains a drag-drop function.
+			If Not _presenter.MyMetadata.FunctionSet.Functions.Any(Function(fn) fn.FunctionCall IsNot Nothing AndAlso fn.FunctionCall.Type = FunctionCallType.DragDrop) Then
 				Return
 			End If
 
@@ -508,12 +507,12 @@ Namespace PartControls.List.View
 					Return
 				End If
 
-				' Dragging several rows also needs an operation script with action output. Without
-				' one the drag is disarmed and an error box is shown.
+				' Dragging several rows also needs a drag-drop function that supports multiselect.
+				' Without one the drag is disarmed and an error box is shown.
 				If selectedkfvs.Count > 1 Then
 
 
-					If Not _presenter.MyMetadata.FunctionSet.Functions.Any(Function(fn) fn.Kind = FunctionTypeEnum.RunDragDropOperationScriptWithActionOutput) Then
+					If Not _presenter.MyMetadata.FunctionSet.Functions.Any(Function(fn) fn.FunctionCall IsNot Nothing AndAlso fn.FunctionCall.Type = FunctionCallType.DragDrop AndAlso fn.IsMultiselectSupported) Then
 
 						_hasClickedForDragging = False
 						_presenter.Host.ShowCustomMessageBox(Me, My.Resources.Resources.NoDragDropMultiSelect, MessageType.Error_Ok, "", "", "", False, True, False, Nothing)

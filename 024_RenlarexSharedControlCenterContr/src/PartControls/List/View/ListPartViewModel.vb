@@ -65,6 +65,7 @@ Namespace PartControls.List.View
             _dataEditPart = dataEditPart
             _dataEditPartViewModel = dataEditPartViewModel
             _presenter = partControl
+            _workIn = workIn
 
             _selectedIndex = -1
             _selectedIndexes = New List(Of Integer)
@@ -658,6 +659,7 @@ Namespace PartControls.List.View
 
         Private _lastCanceled As DateTime = DateTime.MinValue
         Private ReadOnly _presenter As ListPartControl
+        Private ReadOnly _workIn As PartControlBase.WorkerIn
         Private ReadOnly _oldRows As New Dictionary(Of String, Dictionary(Of String, Object))
         Private ReadOnly _mappedDataSourceKeyFields As New List(Of String)
 
@@ -2486,6 +2488,19 @@ Namespace PartControls.List.View
         End Sub
 
 #Region "Summary Computation"
+
+        ''' <summary>
+        ''' The list's data request for the given fetch factor and page size. A given search result
+        ''' travels along as FilteredData, which the export then uses instead of a new query. The
+        ''' request is also stored at the part's BasePartService, where the export reads it.
+        ''' </summary>
+        Public Function CreateRequestParam(fetchFactor As Integer, data As DataQueryResult, pageSize As Integer, cancellationToken As CancellationToken) As AppConfigRequest
+            Dim request = PartHelper.BuildRequestParams(_metadata, fetchFactor, _presenter.GetMasterDetailParameters(), _metadata.DataSourceFullName, _workIn.IgnoreHighResourcesFlag, _workIn.DdParams, _metadata.DataSource, False, AddressOf UseColumnForGetData)
+            request.ExtendedPaging = pageSize
+            request.FilteredData = data
+            PartHelper.SetRequestParamsToBasePartService(request, _presenter.ServiceGuid)
+            Return request
+        End Function
 
         Public Function UpdateRequestParams(data As DataQueryResult) As AppConfigRequest
             ' The client source is taken first. The constructor creates only one of the two.

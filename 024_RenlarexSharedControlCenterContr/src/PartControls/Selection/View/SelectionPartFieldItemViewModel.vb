@@ -46,6 +46,18 @@ Namespace PartControls.Selection.View
 
 #End Region
 
+#Region " Constructor "
+
+        Public Sub New(mainViewModel As PartViewModelBase, metadata As SelectionPartField, tabOrder As Integer)
+            _mainViewModel = mainViewModel
+            _metadata = metadata
+            _tabOrder = tabOrder
+            _myDataFields = New List(Of DataFieldViewModel)
+            Initialize()
+        End Sub
+
+#End Region
+
 #Region " Properties "
 
         Public ReadOnly Property MyDataFields As List(Of DataFieldViewModel)
@@ -86,6 +98,51 @@ Namespace PartControls.Selection.View
 
             CreateUIField()
 
+        End Sub
+
+        ''' <summary>
+        ''' Builds the field's control and its data fields, which also join the main view model's
+        ''' DataFields: a from/to field gets two (named ...Von and ...Bis), every other field one.
+        ''' Data types without an input control get none, and the callers then leave the field out.
+        ''' </summary>
+        Private Sub CreateUIField()
+            Dim partControl = _mainViewModel.Presenter
+            If _metadata.IsFromTo Then
+                Dim between As New BetweenControl() With {.ViewModel = New BetweenViewModel(partControl, _metadata, _mainViewModel)}
+                _myDataFields.Add(between.ViewModel.ViewModel1)
+                _myDataFields.Add(between.ViewModel.ViewModel2)
+                DataFieldControl = between
+            ElseIf _metadata.DataClass IsNot Nothing Then
+                Dim dataClass As New DataClassControl(partControl, _metadata, Nothing, FieldUsage.Selection, _metadata.DefaultValue, _mainViewModel)
+                _myDataFields.Add(dataClass.ViewModel)
+                DataFieldControl = dataClass
+            ElseIf _metadata.DataReference IsNot Nothing OrElse _metadata.DataType = DataTypeDataRecord.IndexedString Then
+                Dim combo As New DataFieldCombobox() With {.ViewModel = New DataFieldComboboxViewModel(partControl, _metadata, _metadata.DefaultValue, _mainViewModel)}
+                _myDataFields.Add(combo.ViewModel)
+                DataFieldControl = combo
+            Else
+                Select Case _metadata.DataType
+                    Case DataTypeDataRecord.Binary, DataTypeDataRecord.Unknown
+                        TraceLog.Logger.Error("Datentyp " & _metadata.DataType.ToString & " nicht zulässig.")
+                    Case DataTypeDataRecord.Boolean
+                        Dim checkBox As New DataFieldCheckBox() With {.ViewModel = New DataFieldCheckBoxViewModel(_metadata, _mainViewModel)}
+                        _myDataFields.Add(checkBox.ViewModel)
+                        DataFieldControl = checkBox
+                    Case DataTypeDataRecord.Date, DataTypeDataRecord.DateTime, DataTypeDataRecord.Time
+                        Dim datePicker As New DataFieldDatePicker() With {.ViewModel = New DataFieldDatePickerViewModel(_metadata, _metadata.DefaultValue, _mainViewModel)}
+                        _myDataFields.Add(datePicker.ViewModel)
+                        DataFieldControl = datePicker
+                    Case Else
+                        Dim textBox As New DataFieldTextBox() With {.ViewModel = New DataFieldTextBoxViewModel(_metadata, _metadata.DefaultValue, _mainViewModel)}
+                        _myDataFields.Add(textBox.ViewModel)
+                        DataFieldControl = textBox
+                End Select
+            End If
+
+            For Each dataField In _myDataFields
+                AddHandler dataField.PropertyChanged, AddressOf OnDataFieldPropertyChanged
+                _mainViewModel.DataFields.Add(dataField)
+            Next
         End Sub
 
 #End Region
