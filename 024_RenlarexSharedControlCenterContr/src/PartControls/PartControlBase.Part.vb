@@ -218,8 +218,7 @@ Namespace PartControls
         ''' Loads the data again on the calling thread and hands it to UpdateSynchronousCompleted.
         ''' </summary>
         Public Sub UpdateSynchronous()
-            Dim token = CancellationToken.None
-            UpdateSynchronousCompleted(LoadData(New WorkerIn(Me.LastUpdatedTicks, Me.Metadata.Drilldown), token, Nothing))
+            UpdateSynchronousCompleted(LoadData(New WorkerIn(Me.LastUpdatedTicks, Me.Metadata.Drilldown), CancellationToken.None, Nothing))
         End Sub
 
         ''' <summary>

@@ -1057,7 +1057,7 @@ Namespace PartControls.List
         ''' the function set's drop functions.
         ''' </summary>
         Friend Function CanDrop(data As IDataObject, functionSet As FunctionSet) As Boolean
-            Return GetDropFunctions(data, functionSet).Any()
+            Return GetDropFunctions(ReadDragData(data), functionSet).Any()
         End Function
 
         ''' <summary>
@@ -1065,8 +1065,8 @@ Namespace PartControls.List
         ''' fields of the dragged contracts of its name.
         ''' </summary>
         Friend Sub ExecuteDrop(data As IDataObject, appFunctionManager As ApplicationFunctionManager, functionSet As FunctionSet, configId As String, dataSource As DataSource, keyFields As List(Of KeyFieldValues))
-            Dim dragData = TryCast(data.GetData(GetType(PartDragData)), PartDragData)
-            For Each func In GetDropFunctions(data, functionSet).ToList()
+            Dim dragData = ReadDragData(data)
+            For Each func In GetDropFunctions(dragData, functionSet).ToList()
                 appFunctionManager.CallApplicationFunctionDragDrop(func, configId, dataSource, keyFields, dragData.Where(Function(c) c.Name = func.Name).Select(Function(c) c.GetSenderFields()).ToList())
             Next
             If dragData IsNot Nothing AndAlso dragData.RefreshAutomatically Then
@@ -1078,8 +1078,11 @@ Namespace PartControls.List
             _dragData = Nothing
         End Sub
 
-        Private Shared Function GetDropFunctions(data As IDataObject, functionSet As FunctionSet) As IEnumerable(Of [Function])
-            Dim dragData = If(data Is Nothing, Nothing, TryCast(data.GetData(GetType(PartDragData)), PartDragData))
+        Private Shared Function ReadDragData(data As IDataObject) As PartDragData
+            Return If(data Is Nothing, Nothing, TryCast(data.GetData(GetType(PartDragData)), PartDragData))
+        End Function
+
+        Private Shared Function GetDropFunctions(dragData As PartDragData, functionSet As FunctionSet) As IEnumerable(Of [Function])
             If dragData Is Nothing OrElse functionSet Is Nothing Then Return Enumerable.Empty(Of [Function])()
             Return functionSet.Functions.Where(Function(f) f.FunctionCall IsNot Nothing AndAlso f.FunctionCall.Type = FunctionCallType.Drop AndAlso dragData.Any(Function(c) c.Name = f.Name))
         End Function

@@ -87,7 +87,7 @@ Namespace PartControls.Chart.View
                     Dim value = If(ViewModel.MaxValue > 0, Math.Max(point.YValue, 0), 0)
                     Dim bar = New Grid With {.Height = 12, .ToolTip = point.YValue}
                     bar.ColumnDefinitions.Add(New ColumnDefinition With {.Width = New GridLength(value, GridUnitType.Star)})
-                    bar.ColumnDefinitions.Add(New ColumnDefinition With {.Width = New GridLength(Math.Max(ViewModel.MaxValue, 0) - value, GridUnitType.Star)})
+                    bar.ColumnDefinitions.Add(New ColumnDefinition With {.Width = New GridLength(ViewModel.MaxValue - value, GridUnitType.Star)})
                     bar.Children.Add(New Rectangle With {.Fill = If(point.Color, SystemColors.HighlightBrush)})
                     bars.Children.Add(bar)
                 Next

@@ -278,7 +278,6 @@ Partial Friend Class DataEditPartViewModel
             'Es gibt kein Visibility-Layout => Hole mir alle fehlenden Felder aus den Metadaten
             For Each field In Metadata.Fields.Where(
                             Function(f) f.Type <> UserInterfaceFieldType.Hidden AndAlso
-                                        f.Type <> UserInterfaceFieldType.Hidden AndAlso
                                         f.Type <> UserInterfaceFieldType.BusinessLink AndAlso
                                         f.Type <> UserInterfaceFieldType.Key AndAlso
                                         f.Name IsNot Nothing)
