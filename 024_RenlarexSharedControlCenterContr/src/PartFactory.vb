@@ -179,9 +179,16 @@ Public Class PartFactory
         ' control only.
         watch = HighResolutionTimer.Now
 
+        ' A drill-down window or dialog shows the part its metadata is (a ListPart as a list part,
+        ' and so on); the type keeps its value in the metadata.
+        Dim partType As Enumerations.PartType = metadata.Type.Value
+        If partType = Enumerations.PartType.Dialog OrElse partType = Enumerations.PartType.Window Then
+            [Enum].TryParse(metadata.GetType().Name, partType)
+        End If
+
         ' A type without a case here leaves partControl as Nothing. That is still logged (with
         ' an empty title) and returned, not thrown.
-        Select Case metadata.Type
+        Select Case partType
 
             Case Enumerations.PartType.ListPart
                 partControl = New PartControls.List.ListPartControl(_host, CType(metadata, ListPart), asPreview)

@@ -35,7 +35,12 @@ namespace Renlarex.Shared.ReportViewerControl
         public ReportProgessInfo(Stream data, string location)
         {
             Type = ReportProgessInfoTypeEnum.PreviewDataType;
-            Data = data;
+            // A copy: the viewer disposes the response stream when it resets its request, before
+            // the receiver reads the document.
+            var copy = new MemoryStream();
+            data.CopyTo(copy);
+            copy.Position = 0;
+            Data = copy;
             Location = location;
         }
 

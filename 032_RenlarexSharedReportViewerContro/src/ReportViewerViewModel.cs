@@ -152,6 +152,9 @@ namespace Renlarex.Shared.ReportViewerControl
             _viewer.OnReadChanged += ViewerOnReadChanged;
             _viewer.OnReadComplete += ViewerOnReadComplete;
             _viewer.Open(_endpoint, _user, _password, ApplicationId, ReportName, ReportNamedParameters, _language, _useGlobal, isPreview, true, isInitial, trackingId);
+            // A run that was only started is polled by a second open with its tracking id.
+            if (isInitial == true && !HasErrors)
+                _viewer.Open(_endpoint, _user, _password, ApplicationId, ReportName, ReportNamedParameters, _language, _useGlobal, isPreview, true, false, _viewer.TrackingId);
         }
 
         /// <summary>Runs the report again with the current parameters.</summary>

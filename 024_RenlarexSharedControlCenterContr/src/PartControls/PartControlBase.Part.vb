@@ -119,7 +119,21 @@ Namespace PartControls
         Public Overridable Sub Deactivate() Implements IPartControl.Deactivate
         End Sub
 
+        ''' <summary>
+        ''' Loads the part's data and builds its view (PrepareAsync); a part that asked for it
+        ''' (ReloadMetadataOnPrepare) first reads its metadata again with its parameters.
+        ''' </summary>
         Public Overridable Sub Prepare(Optional ignoreHighResourcesFlag As Boolean = False) Implements IPartControl.Prepare
+            If ReloadMetadataOnPrepare Then
+                ReloadMetadataOnPrepare = False
+                Dim reloaded = GetCoreWithException().GetPartWithChildren(Me.Metadata.KeyValue, Me.Metadata.Type, Me.Metadata.ConfigurationId, Me.Metadata.NamedParameters, Me.GetSpecificAppContext())
+                If reloaded IsNot Nothing Then
+                    reloaded.Title = Me.Metadata.Title
+                    Me.Metadata = CType(reloaded, PartMetadata)
+                End If
+            End If
+            Me.LastUpdatedTicks = Date.Now.Ticks
+            Renlarex.Core.Tools.TaskExtensions.VoidAwaitLogError(Me.PrepareAsync(Me.LastUpdatedTicks, ignoreHighResourcesFlag), "Prepare")
         End Sub
 
         Public Overridable Sub Notify(token As String) Implements IPartControl.Notify
@@ -296,9 +310,15 @@ Namespace PartControls
 
         ''' <summary>
         ''' Builds the view while the data loads; parts that need no data for it ignore the load task.
+        ''' A part that builds its view only in InitializeView (it does not support the overload
+        ''' without the load task) gets Nothing.
         ''' </summary>
         Protected Overridable Function PrecreatePartViewAsync(loadDataAwaitable As Task(Of WorkerOut), cancellationToken As CancellationToken) As Task(Of Object)
-            Return PrecreatePartViewAsync(cancellationToken)
+            Try
+                Return PrecreatePartViewAsync(cancellationToken)
+            Catch ex As NotSupportedException
+                Return Task.FromResult(Of Object)(Nothing)
+            End Try
         End Function
 
         Protected Overridable Sub InitializeView(dataIn As Object)

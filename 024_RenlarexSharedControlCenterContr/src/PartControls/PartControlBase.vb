@@ -941,7 +941,7 @@ Namespace PartControls
         ''' <summary>
         ''' Loads the data and creates the view of the part
         ''' </summary>
-        Public Async Function PrepareAsync(ByVal updateTicks As Long) As Task
+        Public Async Function PrepareAsync(ByVal updateTicks As Long, Optional ByVal ignoreHighResourcesFlag As Boolean = False) As Task
             Try
                 TraceLog.LogUIThreadContext(TraceLog.Logger, "Start")
 
@@ -961,7 +961,7 @@ Namespace PartControls
                 ' of 4 gives 3 worker tasks.
                 Me.DataReferenceStore.WorkerTasks = LocalConfigSettings.MaxSyncAppServerRequestsParallel - 1
 
-                Dim prepareTask = Me.PrepareBackgroundWorkAsync(New WorkerIn(updateTicks, Me.Metadata.Drilldown), cancellationToken, Me.WorkerProgress)
+                Dim prepareTask = Me.PrepareBackgroundWorkAsync(New WorkerIn(updateTicks, Me.Metadata.Drilldown) With {.IgnoreHighResourcesFlag = ignoreHighResourcesFlag}, cancellationToken, Me.WorkerProgress)
                 ' The continuation is attached whether the background work succeeds, fails or is
                 ' cancelled, because ContinueWith runs on every outcome by default.
                 prepareTask.ContinueWith(AddressOf OnPrepareBackgroundWorkCompleted).VoidAwait()

@@ -1167,27 +1167,51 @@ Namespace PartControls.DataEdit
 		End Function
 
 		''' <summary>
-		''' The actions that close an empty dialog at once instead of showing it; Nothing, as no request
-		''' of this version asks for it.
+		''' The actions that close an empty dialog at once instead of showing it: a part that only
+		''' edits existing data opened for a new record. Nothing when the dialog is to be shown.
 		''' </summary>
 		Private Function CloseDialogTaskEmptyOpenTransactionAsync() As WaitingTaskCollection
-			Return Nothing
+			If Not IsEmptyOpen() Then Return Nothing
+			Return New WaitingTaskCollection From {Function(ct As CancellationToken)
+														  CloseDialog()
+														  Return Task.FromResult(True)
+													  End Function}
 		End Function
 
 		''' <summary>
-		''' The actions that delete the record at once instead of showing the dialog; Nothing, as no request
-		''' of this version asks for it.
+		''' The actions that delete the record at once instead of showing the dialog, when the part was
+		''' opened with the action Delete: the load runs it on the data service; its failure is shown,
+		''' then the dialog closes. Nothing for any other opening.
 		''' </summary>
 		Private Function DeleteDialogAwaitLoadDataAsync(loadDataAwaitable As Task(Of WorkerOut), cancellationToken As CancellationToken) As WaitingTaskCollection
+			Dim action = If(Parameters IsNot Nothing, Parameters.TryGetItem("Action"), Nothing)
+			If action Is Nothing OrElse action.Value <> MetadataConstants.DataServiceDelete Then Return Nothing
+			Return New WaitingTaskCollection From {Async Function(ct As CancellationToken)
+														  Dim loaded = Await loadDataAwaitable
+														  Dim result = TryCast(loaded.Data, DataActionResult(Of DataContainer))
+														  If result IsNot Nothing AndAlso Not result.Success AndAlso result.Messages IsNot Nothing Then
+															  ErrorMessage(Host, String.Join(Environment.NewLine, result.Messages.Select(Function(m) m.Message)))
+														  End If
+														  CloseDialog()
+													  End Function}
+		End Function
+
+		''' <summary>
+		''' Closes the dialog once its view model is initialized when the load found no record for a
+		''' part that only edits existing data (it fell back to a new record). The failure of the
+		''' load, if any, is returned; the part shows it.
+		''' </summary>
+		Private Function CloseDialogEmptyOpenTransactionAfterInitializeViewModel(loadData As WorkerOut) As Exception
+			If loadData Is Nothing OrElse loadData.Error IsNot Nothing OrElse loadData.CancelWorker Then Return If(loadData Is Nothing, Nothing, loadData.Error)
+			If IsEmptyOpen() Then Dispatcher.BeginInvoke(New Action(AddressOf CloseDialog))
 			Return Nothing
 		End Function
 
 		''' <summary>
-		''' The error that closes an empty dialog once its view model is initialized; Nothing, as no request
-		''' of this version asks for it.
+		''' A part that only edits existing data has nothing to show for a new record.
 		''' </summary>
-		Private Function CloseDialogEmptyOpenTransactionAfterInitializeViewModel(loadData As WorkerOut) As Exception
-			Return Nothing
+		Private Function IsEmptyOpen() As Boolean
+			Return MyMetadata IsNot Nothing AndAlso MyMetadata.EditOnlyExistingData AndAlso State = View.DialogState.Create
 		End Function
 
 		''' <summary>
