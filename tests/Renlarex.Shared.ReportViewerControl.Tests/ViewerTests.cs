@@ -130,6 +130,37 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
         }
 
         [Fact]
+        public void ViewModelOpenReport_PollsTheStartedRunUntilTheReportEngineRefusesTheDocument()
+        {
+            var pdf = Encoding.ASCII.GetBytes("%PDF-1.4 test");
+            using (var server = new Server(r =>
+            {
+                if (r.Method == "POST")
+                    return Tuple.Create(202, "application/xml", Tracking(10), (string)null);
+                if (r.Method == "GET")
+                    return Tuple.Create(200, "application/pdf", pdf, (string)null);
+                return Tuple.Create(200, "text/plain", new byte[0], (string)null);
+            }))
+            using (var viewModel = new ReportViewerViewModel())
+            {
+                Exception error = null;
+                var failed = new ManualResetEventSlim();
+                viewModel.OnError += (s, e) => { error = e.Value; failed.Set(); };
+
+                // As the report part opens its preview: the run is only started (isInitial true).
+                viewModel.OpenReport(ReportingApplicationEnum.ControlCenterReports, server.Endpoint, "anna", Password(), "CC", true, "RPT1", new NamedParameters(), "de", false, true, string.Empty);
+
+                Assert.True(failed.Wait(10000));
+                Assert.Equal(new[] { "POST", "GET" }, server.Requests.Select(q => q.Method).Take(2));
+                Assert.Contains("/$service/ExecuteReport('", Uri.UnescapeDataString(server.Requests.ElementAt(1).Url));
+                Assert.IsType<NotSupportedException>(error);
+                Assert.Contains("Stimulsoft report engine", error.Message);
+                Assert.True(viewModel.HasErrors);
+                Assert.False(viewModel.ReadyForPrinting);
+            }
+        }
+
+        [Fact]
         public void Open_ReportsTheServersDiagnosisWhenTheRunIsRefused()
         {
             var diagnoses = "<diagnoses xmlns=\"" + Sdata + "\"><diagnosis><severity>error</severity><message>Bericht RPT1 fehlt</message></diagnosis></diagnoses>";
