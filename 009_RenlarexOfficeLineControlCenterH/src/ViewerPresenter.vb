@@ -415,17 +415,30 @@ Partial Public Class ViewerPresenter
         Try
             Dim start As Long = HighResolutionTimer.Now
 
-            ' The real-time core connects once; the part is then read from it. If no part is
-            ' found, LoadMetadataAsync throws and the error is returned as result.Oops.
-            Dim core = CoreFactory.GetCore()
-            If Not core.IsInitialized Then
-                Await core.InitializeAsync(AppInfo).ConfigureAwait(Not syncRun)
-            End If
+            Dim index As Integer
+            Dim serverPackage As Package
+            ' Server packages are tried in order, and the first one that returns a Part wins.
+            ' result is overwritten on each pass. If no package finds a part, or there are no
+            ' configurations, result.Part stays Nothing, and InitializeServerCompletion shows
+            ' LoadingPartError.
+            While index < _appInfo.ServerConfigurations.Count
+                serverPackage = _appInfo.ServerConfigurations(index)
 
-            ' With syncRun the continuation stays on the calling context.
-            ' Otherwise it may continue on a pool thread.
-            Dim partMetadata = Await LoadMetadataAsync(params.Item1, String.Empty, params.Item2, CancellationToken.None).ConfigureAwait(Not syncRun)
-            result = New InitializeServerDoWorkResult(params.Item2, partMetadata)
+                'Partnerspezifisch
+                result = Await serverPackage.InitializeServerAsync(AppInfo.ServerInfo, params.Item1,
+                        Async Function(drillDownId)
+                            ' With syncRun the continuation stays on the calling context.
+                            ' Otherwise it may continue on a pool thread.
+                            Return Await LoadMetadataAsync(params.Item1, drillDownId, params.Item2, CancellationToken.None).ConfigureAwait(Not syncRun)
+                        End Function, progressReporter, syncRun).ConfigureAwait(Not syncRun)
+
+                'Wurde was gefunden?
+                If result.Part IsNot Nothing Then
+                    Exit While
+                End If
+
+                index += 1
+            End While
 
             InitializeServerReportProgress(My.Resources.ConnectWithFormat(AppInfo.ServerInfo.Endpoint), progressReporter, syncRun)
 
@@ -1487,7 +1500,13 @@ Partial Public Class ViewerPresenter
 
         ' Only the part is returned after this await, so continuing off the UI thread is
         ' acceptable.
-        Dim partMetadata As Part = Await CoreFactory.GetCore().GetPartWithChildrenAsync(partKey, configId, params, AppInfo, token).ConfigureAwait(False)
+        ' The real-time core connects once, on the first part read.
+        Dim core = CoreFactory.GetCore()
+        If Not core.IsInitialized Then
+            Await core.InitializeAsync(AppInfo).ConfigureAwait(False)
+        End If
+
+        Dim partMetadata As Part = Await core.GetPartWithChildrenAsync(partKey, configId, params, AppInfo, token).ConfigureAwait(False)
 
         ' A missing part becomes an ArgumentException. InitializeServerDoWorkAsync catches it
         ' and reports it as result.Oops.

@@ -17,6 +17,14 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 {
     internal class ClientContext
     {
+        /// <summary>
+        /// The schema (contract) names that resource requests are made for, as ContractNames holds them.
+        /// </summary>
+        internal static class SchemaName
+        {
+            public const string ControlCenterMetadata = ContractNames.Metadata;
+        }
+
         [NotNull] private readonly object _lockObj = new object();
         [NotNull] private readonly string _contractName;
         [NotNull] private readonly SemaphoreSlim _clientSendSemaphore;

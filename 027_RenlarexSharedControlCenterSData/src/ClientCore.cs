@@ -731,14 +731,22 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
         public async Task<Part> GetPartAsync(string partKey, string configId, ApplicationContext context, CancellationToken cancellationToken)
         {
             string key = CreatePartInstanceKey(partKey, configId);
-            // Without a part type the part is read from the "Part" resource, as the typed
-            // GetPartAsync does.
+            // Without a part type, all part resource catalogs are queried under the same key. The
+            // same list is repeated in GetPartWithChildrenAsync, and the two lists must stay in
+            // step.
+            string[] resourceNames = {
+                "MasterDetailPart",
+                "ReportPart",
+                "OverviewPart",
+                "SelectionPart",
+                "ContactMixPart"
+            };
 
             Part result = await MetadataContext
                           .ExecuteAsync(
                               s =>
                               {
-                                  Part part = ServiceAdapter.GetItem<Part>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "Part", key, null, context), context);
+                                  Part part = ServiceAdapter.GetItem<Part>(s, ClientContext.SchemaName.ControlCenterMetadata, resourceNames, key, context);
                                   return Task.FromResult(part);
                               },
                               context,

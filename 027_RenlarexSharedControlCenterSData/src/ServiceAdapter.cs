@@ -1401,6 +1401,27 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             throw SDataClientDiagnosesException.FromResponse(response);
         }
+
+        /// <summary>
+        /// Reads the item under the key from the first of the resources, in the given order, that
+        /// holds it; a resource that answers 404 Not Found is passed over. Null when none holds it.
+        /// </summary>
+        public static T GetItem<T>(SDataContract service, string schemaName, string[] resourceNames, string key, ApplicationContext context)
+            where T : DataContainer, new()
+        {
+            foreach (var resourceName in resourceNames)
+            {
+                try
+                {
+                    return GetItem<T>(service, new ResourceStoreItemIdentifier(schemaName, resourceName, key, null, context), context);
+                }
+                catch (SDataClientDiagnosesException ex) when (ex.Response.HttpStatusCode == System.Net.HttpStatusCode.NotFound)
+                {
+                }
+            }
+
+            return null;
+        }
         #endregion
 
         #region PostItem with LZEASYHK170-95 Reduce Communication

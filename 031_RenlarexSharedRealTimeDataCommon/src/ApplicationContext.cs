@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.ComponentModel.Design;
 
 namespace Renlarex.Shared.RealTimeData.Common
@@ -34,6 +35,12 @@ namespace Renlarex.Shared.RealTimeData.Common
 		public string[] Includes { get; set; } //globaly in out query useable joins
 
 		public IAppServerContext ServerInfo { get; set; } //ApplicationServer
+
+		/// <summary>
+		/// The server packages the part viewer tries in order; each reads the part from the server
+		/// of ServerInfo. A clone shares the list.
+		/// </summary>
+		public List<Package> ServerConfigurations { get; set; } = new List<Package>();
 
 		public bool SecDatenexport { get; set; } //Nutzer ist für Datenexport autorisiert
 
