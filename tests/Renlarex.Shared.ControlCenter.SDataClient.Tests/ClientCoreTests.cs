@@ -161,6 +161,20 @@ namespace Renlarex.Shared.ControlCenter.SDataClient.Tests
             }
         }
 
+        [Fact]
+        public void GetPart_WithoutType_ReadsTheFirstPartCatalogueThatHoldsTheKey()
+        {
+            using (var server = new TestServer(r => r.Url.Contains("/OverviewPart(") ? new Reply { Body = "{\"$key\":\"Umsatz:\",\"Title\":\"Umsatz je Monat\"}" } : new Reply { Status = 404 }))
+            {
+                var context = Context(new AppServerContext(), server.Endpoint);
+                var part = Core(context).GetPart("Umsatz", null, context);
+
+                Assert.Equal(new[] { "MasterDetailPart", "ReportPart", "OverviewPart" },
+                             server.Requests.Select(r => Uri.UnescapeDataString(r.Url)).Select(u => u.Substring(u.LastIndexOf('/') + 1)).Select(u => u.Substring(0, u.IndexOf("('Umsatz:')"))));
+                Assert.Equal("Umsatz je Monat", part.Title);
+            }
+        }
+
         /// <summary>An app server context that finds the given server when asked for another.</summary>
         private class FailoverServerContext : AppServerContext
         {
