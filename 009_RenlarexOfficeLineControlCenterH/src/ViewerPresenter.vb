@@ -1498,14 +1498,14 @@ Partial Public Class ViewerPresenter
                                              ByVal token As CancellationToken) As Task(Of Part)
         Dim start As Long = HighResolutionTimer.Now
 
-        ' Only the part is returned after this await, so continuing off the UI thread is
-        ' acceptable.
         ' The real-time core connects once, on the first part read.
         Dim core = CoreFactory.GetCore()
         If Not core.IsInitialized Then
             Await core.InitializeAsync(AppInfo).ConfigureAwait(False)
         End If
 
+        ' Only the part is returned after this await, so continuing off the UI thread is
+        ' acceptable.
         Dim partMetadata As Part = Await core.GetPartWithChildrenAsync(partKey, configId, params, AppInfo, token).ConfigureAwait(False)
 
         ' A missing part becomes an ArgumentException. InitializeServerDoWorkAsync catches it
