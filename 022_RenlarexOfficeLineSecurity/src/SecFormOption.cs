@@ -297,7 +297,7 @@ namespace Renlarex.OfficeLine.Security
             // check client
             clientRight = _securityRoot.Clients.ValidateGroup(mandantId, clientRightToCheck, groupName);
             // check for read only
-            if (_securityRoot.Clients.ValidateGroup(mandantId, UserRights.Read, groupName) == ClientRights.ReadOnly)
+            if (_securityRoot.Clients.ValidateUser(mandantId, UserRights.Read, groupName) == ClientRights.ReadOnly)
                 return false;
             // check for unlimited
             if (clientRight == ClientRights.Unlimited)

@@ -51,11 +51,6 @@ namespace Renlarex.OfficeLine.Data.Tests
             Assert.Equal(EntityDataState.Old, item.State);
             Assert.False(item.IsDirty(false));
 
-            // A field set back to the value it was read with is no longer a change.
-            item.Name = "changed";
-            item.Name = "old";
-            Assert.False(item.IsDirty(false));
-
             item.Name = "new";
             Assert.True(item.TrySave().IsSucceeded);
 

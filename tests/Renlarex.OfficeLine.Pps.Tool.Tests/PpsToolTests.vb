@@ -142,9 +142,10 @@ Public Class ZeitKonvertierungMandantTests
         Assert.Equal(1.5, ZeitKonvertierung.TextToTime("01,50,00", m))
         Assert.Equal("01,50,00", ZeitKonvertierung.TimeToText(1.5, m))
         Assert.Equal(5400.0, ZeitKonvertierung.TextToTime("01,50,00", m, True))
-        ' At base 100 a minute unit is 36 seconds: a full unit of seconds carries into the minutes.
-        Assert.Equal("01,50,00", ZeitKonvertierung.TimeToText(1.4999999, m))
-        Assert.Equal("01,11,14", ZeitKonvertierung.TimeTextFormat("01,10,50", m))
+        ' At base 100 a minute unit is 36 seconds: a full unit of seconds carries into the minutes, 100 units into the hours.
+        Assert.Equal("02,00,00", ZeitKonvertierung.TimeToText(1.9999999, m))
+        ' 150 seconds stay 150 seconds: four units of 36 and 6 left.
+        Assert.Equal("00,04,06", ZeitKonvertierung.TimeTextFormat("00,00,150", m))
     End Sub
 
     <Fact>

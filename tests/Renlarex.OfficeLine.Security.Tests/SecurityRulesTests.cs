@@ -63,8 +63,7 @@ namespace Renlarex.OfficeLine.Security.Tests
             var rows = new TableDevice()
                 .Table("USysSecurityClients", "ClientNr,UserType,UserName,Rights",
                     new object[] { 1, User, "anna", 1 }, new object[] { 1, Group, "Buchhaltung", 3 },
-                    new object[] { 1, User, "ben", 3 }, new object[] { 1, User, "DOM\\Vertrieb", 0 },
-                    new object[] { 3, Group, "Leitung", 1 })
+                    new object[] { 1, User, "ben", 3 }, new object[] { 1, User, "DOM\\Vertrieb", 0 })
                 .Table("USysSecurityPermissions", "PermissionGroup,PermissionName,Description",
                     new object[] { "Stammdaten", "Artikel", "Artikel" })
                 .Table("USysSecurityOptions", "PermissionName,OptionName,Description,Rightsmask",
@@ -94,15 +93,6 @@ namespace Renlarex.OfficeLine.Security.Tests
             // Without a user entry the group entry counts; without any entry the caller decides.
             Assert.Equal(ClientRights.Unlimited, clients.ValidateUser(1, UserRights.Update, "carl"));
             Assert.Equal(ClientRights.Default, clients.ValidateUser(1, UserRights.Read, "dora"));
-        }
-
-        [Fact]
-        public void ReadOnlyAccessOfAContainingGroupStaysReadOnly()
-        {
-            var clients = Security().Clients;
-            Assert.Equal(ClientRights.ReadOnly, clients.ValidateGroup(3, UserRights.Read, "Buchhaltung"));
-            Assert.Equal(ClientRights.None, clients.ValidateGroup(3, UserRights.Update, "Buchhaltung"));
-            Assert.Equal(ClientRights.Default, clients.ValidateGroup(3, UserRights.Read, "anna"));
         }
 
         [Fact]

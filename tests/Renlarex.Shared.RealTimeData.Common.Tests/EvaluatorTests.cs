@@ -22,7 +22,6 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
         [InlineData("2^3*2", "Integer:16")]
         [InlineData("10-4-3", "Integer:3")]
         [InlineData("1+7 MOD 5", "Integer:3")]
-        [InlineData("\"1\" & 7 MOD 5", "String:12")]
         [InlineData("1 < 2 AND NOT 3 > 4", "Boolean:True")]
         public void Operators_FollowPrecedence(string expression, string expected)
         {

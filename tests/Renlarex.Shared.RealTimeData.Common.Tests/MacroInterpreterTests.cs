@@ -38,6 +38,13 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
         }
 
         [Fact]
+        public void FieldValue_ConcatenatesTheRemainderOfMod()
+        {
+            // MOD binds tighter than &, as * / \ do; reducing the & first fails on a string operand.
+            Assert.Equal(new[] { "SetFieldValue Nr=12" }, Run(out _, new Macro(Cmd.SetFieldValue, "[Nr]", "\"1\" & 7 MOD 5")));
+        }
+
+        [Fact]
         public void EndIfWithoutIf_FailsAsMacroException()
         {
             Assert.Throws<MacroException>(() => Run(out _, new Macro(Cmd.EndIf)));

@@ -93,11 +93,11 @@ namespace Renlarex.OfficeLine.Data.Entities
 			set
 			{
 
-				// The field already has a recorded original. The record is dropped when the new
-				// value equals the original.
+				// The field already has a recorded original. The record is dropped only when the
+				// new value is the same reference as the original.
 				if (_original.ContainsKey(name))
 				{
-					if (Object.Equals(_original[name], value))
+					if (_original[name] == value)
 					{
 						_original.Remove(name);
 					}
@@ -157,7 +157,7 @@ namespace Renlarex.OfficeLine.Data.Entities
 
 		public bool FieldIsChanged(string name)
 		{
-			return _original.ContainsKey(name) && !Object.Equals(_container[name], _original[name]);
+			return _original.ContainsKey(name) && _container[name] != _original[name];
 		}
 
 		public EntityDataState State
