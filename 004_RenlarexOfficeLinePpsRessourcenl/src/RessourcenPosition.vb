@@ -1185,7 +1185,6 @@ Public Class RessourcenPosition
 
                 Case "AG"
                     SetRessourceArbeitsgang(ressourceNummer)
-                    returnValue = True
                 Case "WZ"
                     returnValue = SetRessourceWerkzeug(ressourceNummer)
 

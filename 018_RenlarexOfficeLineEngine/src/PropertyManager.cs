@@ -107,7 +107,7 @@ namespace Renlarex.OfficeLine.Engine
 
         public object GetValue(int property, object defaultValue, short fiscalyear, bool forAllUsers)
         {
-            return this.GetValue(property, defaultValue, fiscalyear, PropertyManager._defaultPartnerId, forAllUsers);
+            return this.GetValue(property, defaultValue, fiscalyear, PropertyManager._defaultPartnerId, true);
         }
 
         public object GetValue(int property, object defaultValue, short fiscalyear)

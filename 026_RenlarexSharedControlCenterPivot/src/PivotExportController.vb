@@ -37,6 +37,7 @@ Public Class PivotExportController
 								' Embedded quotes are doubled so Excel reads them inside a
 								' quoted field.
 								Dim itmStrForExcel As String = itmStr.Replace("""", """""")
+								' A line break is written as a line feed, which Excel keeps inside the cell.
 								itmStrForExcel = itmStrForExcel.Replace(Environment.NewLine, vbLf)
 								sw.Write("""" & itmStrForExcel & """")
 							Else

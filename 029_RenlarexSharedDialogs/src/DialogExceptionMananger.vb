@@ -15,6 +15,7 @@ Friend NotInheritable Class DialogExceptionMananger
     ''' DialogExceptionMananger.X(...)".
     ''' </summary>
     Private Shared Function TraceException(ex As Exception) As Exception
+        ' The text goes in as an argument, so braces in it are logged as they are.
         TraceLog.ErrorFormat(TraceLog.Logger, "Renlarex.Shared.Dialogs: {0}", ex.ToString())
         Return ex
     End Function

@@ -69,7 +69,7 @@ namespace Renlarex.Core.Collections
             {
                 throw new InvalidOperationException(Properties.Resources.ErrorEmptyStack);
             }
-            if (index >= Count)
+            if (index > Count)
             {
                 throw new IndexOutOfRangeException();
             }

@@ -395,7 +395,7 @@ namespace Renlarex.MultiUser.OfficeLine
 			}
 
 			TimeSpan deltaTime = DateTime.Now - hwpLicenseInfo.Item2;
-			if (deltaTime.TotalHours > 24)
+			if (deltaTime.Hours > 24)
 			{
 				Logger.LogVerbose("Die in der Registry gefundene HWP-/Primus-SQL-Lizenz ist zu alt.");
 				return 0;

@@ -102,8 +102,9 @@ namespace Renlarex.Shared.Validation
 
         private Expression VisitIsNotNull(IsNotNullExpression expression, ParameterExpression parameter)
         {
-            // The operand is boxed, so a value type is never null.
-            return Expression.NotEqual(Expression.Convert(Visit(expression.Operant, parameter), typeof(object)), Expression.Constant(null));
+            // The operand is still visited, but its result is not used in the returned expression.
+            Visit(expression.Operant, parameter);
+            return Expression.Equal(Expression.Constant(false), Expression.Constant(false));
         }
 
         private Expression VisitField(FieldExpression expression, ParameterExpression parameter)
