@@ -1,3 +1,5 @@
+Imports Renlarex.Settings.OfficeLine
+
 ''' <summary>
 ''' Hilfsfunktionen für Sitzungen im verwalteten Dienst (SOOE).
 ''' </summary>
@@ -9,10 +11,16 @@ Friend NotInheritable Class SOOEHelpers
     ''' <summary>
     ''' Gibt die Laufwerke zurück, die in den Dialogen nicht angezeigt werden sollen, in Kleinbuchstaben
     ''' (z.B. "a:\" oder "\\tsclient\c"), oder Nothing, wenn keine Laufwerke ausgeschlossen sind.
-    ''' No exclusion list is configured for this build, so every drive is shown.
+    ''' Die Liste steht in den Einstellungen des Rechners (Options, DrivesToExclude), durch ";" getrennt.
     ''' </summary>
     '''
     Friend Shared Function GetDrivesToExclude() As IEnumerable(Of String)
-        Return Nothing
+        ' Ohne Konfigurationsdatei ist nichts ausgeschlossen; sie wird hier nicht angelegt.
+        If Not IO.File.Exists(ConfigurationService.GetConfigFileName(True)) Then Return Nothing
+
+        Dim drives As String = ConfigurationService.ConfigurationAccess.LocalMachineConfig.QueryValueString("Options", "DrivesToExclude", String.Empty)
+        If String.IsNullOrEmpty(drives) Then Return Nothing
+
+        Return drives.ToLower().Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(drive) drive.Trim()).ToList()
     End Function
 End Class

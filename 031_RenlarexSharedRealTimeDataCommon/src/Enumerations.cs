@@ -1070,11 +1070,9 @@ namespace Renlarex.Shared.RealTimeData.Common
 			StringBegins = BeginsWith,
 			LikeStartsWith = BeginsWith,
 			DefaultStartsWith = BeginsWith,
-			ContainsMatchStart = BeginsWith,
 			IndexedString = BeginsWith,
 			StringEndsWith = EndsWith,
 			LikeEndsWith = EndsWith,
-			ContainsMatchEnd = EndsWith,
 			IndexedFootString = EndsWith,
 			IsBetween = Between,
 			DefaultBetween = Between,
@@ -1101,7 +1099,9 @@ namespace Renlarex.Shared.RealTimeData.Common
 			IsLike = Like,
 			IsNotLike = NotLike,
 			ReferenceListGroupFalseReverse = 18,
-			ReferenceListGroupTrueReverse = 19
+			ReferenceListGroupTrueReverse = 19,
+			ContainsMatchStart = 20,
+			ContainsMatchEnd = 21
 		}
 
 		/// <summary>

@@ -42,6 +42,24 @@ Public Class FilterHelperTests
         Assert.Equal(value, Filter(listPart, "Name").FilterValue1)
     End Sub
 
+    <Theory>
+    <InlineData(FilterType.ContainsMatchStart, "%or%")>
+    <InlineData(FilterType.ContainsMatchEnd, "%er%")>
+    Public Sub GridLikeFilterIsAppliedAsTheGridsLikeAndStoredBackUnchanged(kind As FilterType, value As String)
+        Dim listPart = Part("Name")
+        Dim applied As New FieldFilter() With {.FieldName = "Name", .FilterType = kind, .FilterValue1 = value}
+        Dim criteria = FilterHelper.GetDevExpressCriteriaFromFieldFilter(applied, DataTypeExtended.String, "")
+
+        ' The grid's Like function, negated for ContainsMatchEnd.
+        Dim negated = TryCast(criteria, UnaryOperator)
+        Assert.Equal(kind = FilterType.ContainsMatchEnd, negated IsNot Nothing)
+        Assert.Equal(FunctionOperatorType.Custom, DirectCast(If(negated Is Nothing, criteria, negated.Operand), FunctionOperator).OperatorType)
+
+        FilterHelper.StoreFilterCriteriaInListPart(criteria, listPart)
+        Assert.Equal(kind, Filter(listPart, "Name").FilterType)
+        Assert.Equal(value, Filter(listPart, "Name").FilterValue1)
+    End Sub
+
     <Fact>
     Public Sub AndGroupGivesEachFieldItsFirstConditionAndClearsTheRest()
         Dim listPart = Part("Name", "Amount", "City", "Zip")

@@ -81,6 +81,36 @@ Public Class DialogsTests
     End Sub
 
     <Fact>
+    Public Sub DrivesToExcludeInTheMachineSettingsAreNotListed()
+        ' The ERP's machine config file (options/DrivesToExclude) is written here and put back as it was.
+        Dim file As String = Renlarex.Settings.OfficeLine.ConfigurationService.GetConfigFileName(True)
+        Dim existed As Boolean = IO.File.Exists(file)
+        Dim content As String = If(existed, IO.File.ReadAllText(file), Nothing)
+        Dim written As Date = If(existed, IO.File.GetLastWriteTime(file), Nothing)
+        Dim created As String = Nothing
+        Dim folder As String = Path.GetDirectoryName(file)
+        Do While Not IO.Directory.Exists(folder)
+            created = folder
+            folder = Path.GetDirectoryName(folder)
+        Loop
+        Dim drive As String = DriveInfo.GetDrives()(0).Name
+        Try
+            IO.Directory.CreateDirectory(Path.GetDirectoryName(file))
+            IO.File.WriteAllText(file, "<?xml version=""1.0""?><configuration><OfficeLine><options><add name=""DrivesToExclude"" value="" " & drive.ToUpper() & "; "" type=""string"" /></options></OfficeLine></configuration>")
+            IO.File.SetLastWriteTime(file, New Date(2000, 1, 1))
+            Assert.False(New Renlarex.Shared.Dialogs.DriveCollection().Contains(drive))
+        Finally
+            If existed Then
+                IO.File.WriteAllText(file, content)
+                IO.File.SetLastWriteTime(file, written)
+            Else
+                IO.File.Delete(file)
+                If created IsNot Nothing Then IO.Directory.Delete(created, True)
+            End If
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Directory_ReturnsStartFolder()
         Dim start As String = Path.Combine(_dir.FullName, "sub")
         Dim result = RunDialog(Function() Renlarex.Shared.Dialogs.Dialogs.GetDirectory(Nothing, "", "Ordner", start), AddressOf Accept)

@@ -593,9 +593,9 @@ namespace Renlarex.Licensing.OfficeLine
 
       /// <summary>
       /// Marks an application licence of a subscription customer (set by the policy, never read
-      /// from the licence). Bit 29 is used by no module's options.
+      /// from the licence). Bit 9 is used by no module's options.
       /// </summary>
-      IsSubscription = 1 << 29
+      IsSubscription = 1 << 9
   }
 
   [Flags]
