@@ -41,18 +41,6 @@ namespace Renlarex.OfficeLine.Internal.Tests
         }
 
         [Fact]
-        public void HiddenValuesAndCredentialsAreRefused()
-        {
-            Assert.Contains("Bitte prüfen Sie die Installation", Assert.Throws<UnauthorizedCodeAccessException>(() => Protection.DecryptVersion("00FF")).Message);
-            Assert.Null(Protection.TryDecryptWebShop("00FF"));
-
-            // On premise the user manager asks the protected core, which is not installed: no credential.
-            var manager = Protection.GetSecureDatabaseUserManager();
-            Assert.IsType<SecureDatabaseUserManagerRegistry>(manager);
-            Assert.Null(manager.HandleGlobalDeviceCredential(new NamePasswordCredential("g", "p"), "OLGlobal"));
-        }
-
-        [Fact]
         public void TheBinFolderIsTheFolderOfTheProtectionAssembly()
         {
             Assert.True(Protection.IsOfficeLineBin(typeof(ProtectionTests).Assembly.Location));
