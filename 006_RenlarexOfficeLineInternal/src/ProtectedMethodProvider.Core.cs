@@ -1,3 +1,6 @@
+// Stand-in for the protected core of 006: the native protected-methods library and the protected
+// core assembly, which are not in the tree. It encrypts, decrypts and hashes nothing and finds no
+// credential; only the managed half (Bin folder check, user manager, life cycle) works.
 namespace Renlarex.OfficeLine.Internal
 {
   using System;

@@ -1,3 +1,6 @@
+// Stand-in for the maker's binary serializer of data containers (SData library), which is not in
+// the tree: it writes and reads a container format of its own, so rows written by a real server
+// don't read.
 using System;
 using System.Collections.Generic;
 using System.IO;
