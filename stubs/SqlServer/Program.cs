@@ -1,6 +1,8 @@
 // Stand-in for Microsoft SQL Server, which can't be had here: a TDS server for the ERP's SqlClient connections
 // (MARS included) whose statements run on SQLite, one database file per database name in the data folder.
-//   mono SqlServer.exe [-port:1433] [-data:folder] [-scripts:folder]... [-login:user:password]...
+// A script folder holds one subfolder of .sql scripts per database (or is given as Database=folder); a new
+// database runs its scripts. Logins come from the command line (role sysadmin: server administrator).
+//   mono SqlServer.exe [-port:1433] [-data:folder] [-scripts:folder]... [-login:user:password[:role,...]]...
 // It listens on 127.0.0.1 and serves every connection on its own thread.
 using System;
 using System.Collections.Generic;
@@ -20,7 +22,7 @@ namespace SqlServerStandIn
             int port = 1433;
             string data = "data";
             var scripts = new List<string>();
-            var logins = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+            var logins = new List<string>();
             foreach (var arg in args)
             {
                 int colon = arg.IndexOf(':');
@@ -30,23 +32,14 @@ namespace SqlServerStandIn
                     case "port": port = int.Parse(value); break;
                     case "data": data = value; break;
                     case "scripts": scripts.Add(value); break;
-                    case "login":
-                        int split = value.IndexOf(':');
-                        logins[split < 0 ? value : value.Substring(0, split)] = split < 0 ? "" : value.Substring(split + 1);
-                        break;
+                    case "login": logins.Add(value); break;
                     default:
-                        Console.Error.WriteLine("usage: SqlServer.exe [-port:1433] [-data:folder] [-scripts:folder]... [-login:user:password]...");
+                        Console.Error.WriteLine("usage: SqlServer.exe [-port:1433] [-data:folder] [-scripts:folder]... [-login:user:password[:role,...]]...");
                         return 2;
                 }
             }
             Directory.CreateDirectory(data);
-            var server = new Server(Path.GetFullPath(data), scripts);
-            // a login given on the command line, or one the server's own scripts made
-            Func<string, string, bool> checkLogin = (user, password) =>
-            {
-                string known;
-                return logins.TryGetValue(user, out known) ? known == password : server.CheckLogin(user, password);
-            };
+            var server = new Server(Path.GetFullPath(data), scripts, logins);
             var listener = new TcpListener(IPAddress.Loopback, port);
             listener.Start();
             Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:" + port);
@@ -54,7 +47,7 @@ namespace SqlServerStandIn
             {
                 var client = listener.AcceptTcpClient();
                 client.NoDelay = true;
-                var connection = new TdsConnection(client, server, checkLogin);
+                var connection = new TdsConnection(client, server);
                 new Thread(connection.Run) { IsBackground = true }.Start();
             }
         }

@@ -19,7 +19,6 @@ namespace SqlServerStandIn.Tds
         private readonly TcpClient _client;
         private readonly Stream _stream;
         private readonly Server _server;
-        private readonly Func<string, string, bool> _checkLogin;
         private readonly int _spid = Interlocked.Increment(ref _lastSpid);
         private readonly Dictionary<ushort, SmuxSession> _sessions = new Dictionary<ushort, SmuxSession>();
         private readonly Dictionary<int, string[]> _prepared = new Dictionary<int, string[]>();
@@ -36,12 +35,11 @@ namespace SqlServerStandIn.Tds
             public byte Type, Status;
         }
 
-        public TdsConnection(TcpClient client, Server server, Func<string, string, bool> checkLogin)
+        public TdsConnection(TcpClient client, Server server)
         {
             _client = client;
             _stream = client.GetStream();
             _server = server;
-            _checkLogin = checkLogin;
         }
 
         public void Run()
@@ -219,7 +217,7 @@ namespace SqlServerStandIn.Tds
             string user, password, database;
             TdsReader.Login7(data, out version, out packetSize, out user, out password, out database);
             var w = new TdsWriter();
-            if (!_checkLogin(user, password))
+            if (!_server.CheckLogin(user, password))
             {
                 Refuse(w, 18456, "Login failed for user '" + user + "'.", 14);
                 return false;
