@@ -521,6 +521,7 @@ namespace SqlServerStandIn.Engine
             public List<string> Names = new List<string>();
             public List<string> Tables = new List<string>();
             public List<string> Origins = new List<string>();
+            public List<string> Databases = new List<string>();
             public List<object[]> Rows = new List<object[]>();
             public int Changes;
         }
@@ -556,6 +557,7 @@ namespace SqlServerStandIn.Engine
                     q.Names.Add(raw.sqlite3_column_name(st, i).utf8_to_string());
                     q.Tables.Add(raw.sqlite3_column_table_name(st, i).utf8_to_string());
                     q.Origins.Add(raw.sqlite3_column_origin_name(st, i).utf8_to_string());
+                    q.Databases.Add(raw.sqlite3_column_database_name(st, i).utf8_to_string());
                 }
                 int rc;
                 while ((rc = raw.sqlite3_step(st)) == raw.SQLITE_ROW)
@@ -582,7 +584,10 @@ namespace SqlServerStandIn.Engine
                 var col = new Column { Name = q.Names[i], Nullable = true };
                 SqlType type = null;
                 TableInfo ti = q.Tables[i] != null ? (q.Tables[i].StartsWith("__inserted_", StringComparison.Ordinal) ? null : TableOf(q.Tables[i])) : null;
+                if (q.Databases[i] == "sys") ti = null;
                 var ci = ti?.Col(q.Origins[i]);
+                var vc = SysTables.View(q.Databases[i], q.Tables[i])?.Col(q.Origins[i]);
+                if (vc != null) type = vc.Type;
                 if (ci != null)
                 {
                     type = ci.Type;
@@ -592,7 +597,7 @@ namespace SqlServerStandIn.Engine
                     col.BaseColumn = ci.Name;
                     col.IsKey = ti.KeyCols.Contains(ci.Name, StringComparer.OrdinalIgnoreCase);
                 }
-                else if (itemsMatch)
+                else if (itemsMatch && type == null)
                 {
                     type = TypeOf(t, items[i].Item1, items[i].Item2, sc);
                     if (NoAlias(t, items[i])) col.Name = "";

@@ -72,15 +72,9 @@ namespace SqlServerStandIn.Engine
         {
             Dictionary<string, List<string>> members;
             var ps = Principals(s.Server, out members);
-            Catalog.Exec(db,
-                "DROP TABLE IF EXISTS sys.database_principals; DROP TABLE IF EXISTS sys.sysusers; DROP TABLE IF EXISTS sys.schemas;" +
-                "DROP TABLE IF EXISTS sys.objects; DROP TABLE IF EXISTS sys.tables; DROP TABLE IF EXISTS sys.database_role_members;" +
-                "CREATE TABLE sys.database_principals (name TEXT COLLATE NOCASE, principal_id INT, type TEXT COLLATE NOCASE, type_desc TEXT, default_schema_name TEXT, sid BLOB, is_fixed_role INT, owning_principal_id INT);" +
-                "CREATE TABLE sys.database_role_members (role_principal_id INT, member_principal_id INT);" +
-                "CREATE TABLE sys.sysusers (uid INT, name TEXT COLLATE NOCASE, sid BLOB, isntname INT, isntgroup INT, isntuser INT, issqluser INT, issqlrole INT, islogin INT, hasdbaccess INT);" +
-                "CREATE TABLE sys.schemas (name TEXT COLLATE NOCASE, schema_id INT, principal_id INT);" +
-                "CREATE TABLE sys.objects (name TEXT COLLATE NOCASE, object_id INT, schema_id INT, type TEXT, type_desc TEXT);" +
-                "CREATE TABLE sys.tables (name TEXT COLLATE NOCASE, object_id INT, schema_id INT, type TEXT, type_desc TEXT);");
+            foreach (var kv in Views)
+                Catalog.Exec(db, "DROP TABLE IF EXISTS sys." + kv.Key + "; CREATE TABLE sys." + kv.Key + " (" +
+                                 string.Join(", ", kv.Value.Cols.Select(c => "\"" + c.Name + "\" " + c.Type.Affinity + (c.Type.IsString ? " COLLATE NOCASE" : ""))) + ")");
             foreach (var p in ps)
             {
                 Catalog.Exec(db, "INSERT INTO sys.database_principals VALUES (?, ?, ?, ?, ?, ?, ?, ?)", p.Name, p.Id, p.Type, p.TypeDesc,
@@ -106,6 +100,34 @@ namespace SqlServerStandIn.Engine
             }
             foreach (var m in s.Database.Modules(db))
                 Catalog.Exec(db, "INSERT INTO sys.objects VALUES (?, ?, 1, ?, ?)", m.Name, id++, m.Kind, m.Kind == "P" ? "SQL_STORED_PROCEDURE" : "SQL_TRIGGER");
+        }
+
+        static readonly Dictionary<string, TableInfo> Views = new Dictionary<string, TableInfo>(StringComparer.OrdinalIgnoreCase)
+        {
+            { "database_principals", View("name sysname, principal_id int, type char(1), type_desc nvarchar(60), default_schema_name sysname, sid varbinary(85), is_fixed_role bit, owning_principal_id int") },
+            { "database_role_members", View("role_principal_id int, member_principal_id int") },
+            { "sysusers", View("uid smallint, name sysname, sid varbinary(85), isntname int, isntgroup int, isntuser int, issqluser int, issqlrole int, islogin int, hasdbaccess int") },
+            { "schemas", View("name sysname, schema_id int, principal_id int") },
+            { "objects", View("name sysname, object_id int, schema_id int, type char(2), type_desc nvarchar(60)") },
+            { "tables", View("name sysname, object_id int, schema_id int, type char(2), type_desc nvarchar(60)") },
+        };
+
+        static TableInfo View(string cols)
+        {
+            var t = new TableInfo();
+            foreach (var c in cols.Split(','))
+            {
+                var p = c.Trim().Split(new[] { ' ' }, 2);
+                t.Cols.Add(new ColInfo { Name = p[0], Type = SqlType.Parse(p[1]), Nullable = true });
+            }
+            return t;
+        }
+
+        /// <summary>The columns of a catalog view, or null.</summary>
+        public static TableInfo View(string database, string table)
+        {
+            TableInfo t;
+            return database == "sys" && table != null && Views.TryGetValue(table, out t) ? t : null;
         }
 
         static readonly HashSet<string> Procs = new HashSet<string>(StringComparer.OrdinalIgnoreCase)

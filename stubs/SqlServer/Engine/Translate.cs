@@ -132,11 +132,20 @@ namespace SqlServerStandIn.Engine
                     case TK.Ident:
                         o = sc.Inserted != null && k.V.Equals("inserted", StringComparison.OrdinalIgnoreCase) ? Quote(sc.Inserted) : Quote(k.V);
                         break;
-                    case TK.Str: o = Literal(k.V); break;
+                    case TK.Str:
+                        o = Literal(k.V);
+                        // T-SQL converts the string to the number it is compared with
+                        double num;
+                        if (NumberAcross(t, i, s, e, sc) && double.TryParse(k.V.Trim(), NumberStyles.Float, CultureInfo.InvariantCulture, out num)) o = Literal(num);
+                        break;
                     case TK.Num:
                         o = k.V.StartsWith("0x", StringComparison.OrdinalIgnoreCase) ? "X'" + (k.V.Length % 2 == 1 ? "0" : "") + k.V.Substring(2) + "'" : k.V;
                         break;
-                    case TK.Var: o = VarSql(k.V, sc); break;
+                    case TK.Var:
+                        o = VarSql(k.V, sc);
+                        Var sv;
+                        if (sc.Vars.TryGetValue(k.V, out sv) && sv.Type.IsString && NumberAcross(t, i, s, e, sc)) o = "CAST(" + o + " AS NUMERIC)";
+                        break;
                     case TK.Op: o = k.V == "+" && stringy ? "||" : k.V; break;
                     default: o = k.V; break;
                 }
@@ -144,6 +153,20 @@ namespace SqlServerStandIn.Engine
             }
             if (limit != null) sb.Append(" LIMIT ").Append(limit);
             return sb.ToString();
+        }
+
+        static readonly HashSet<string> Comparisons = new HashSet<string> { "=", "<>", "!=", "<", ">", "<=", ">=" };
+
+        /// <summary>True when t[i] is compared with a number (a numeric literal or variable) on the other side.</summary>
+        bool NumberAcross(List<Tok> t, int i, int s, int e, Scope sc)
+        {
+            Tok other = null;
+            if (i + 2 < e && t[i + 1].K == TK.Op && Comparisons.Contains(t[i + 1].V)) other = t[i + 2];
+            else if (i - 2 >= s && t[i - 1].K == TK.Op && Comparisons.Contains(t[i - 1].V)) other = t[i - 2];
+            if (other == null) return false;
+            if (other.K == TK.Num) return !other.V.StartsWith("0x", StringComparison.OrdinalIgnoreCase);
+            Var v;
+            return other.K == TK.Var && sc.Vars.TryGetValue(other.V, out v) && v.Type.IsNumeric;
         }
 
         string VarSql(string name, Scope sc)
