@@ -588,6 +588,7 @@ namespace SqlServerStandIn.Engine
                 var ci = ti?.Col(q.Origins[i]);
                 var vc = SysTables.View(q.Databases[i], q.Tables[i])?.Col(q.Origins[i]);
                 if (vc != null) type = vc.Type;
+                if (itemsMatch && (ci != null || vc != null) && NoAliasName(t, items[i]) != null) col.Name = NoAliasName(t, items[i]);
                 if (ci != null)
                 {
                     type = ci.Type;
@@ -619,6 +620,14 @@ namespace SqlServerStandIn.Engine
                 rows.Add(o);
             }
             return Tuple.Create(cols, rows);
+        }
+
+        /// <summary>The name as written of a plain column reference without alias (SQL Server echoes it), or null.</summary>
+        static string NoAliasName(List<Tok> t, Tuple<int, int> item)
+        {
+            int e = item.Item2;
+            if (e < t.Count && (t[e].Is("AS") || (t[e].IsName && !NotAlias.Contains(t[e].V)))) return null;
+            return t[e - 1].IsName && (e - item.Item1 == 1 || t[e - 2].K == TK.Dot) ? t[e - 1].V : null;
         }
 
         bool NoAlias(List<Tok> t, Tuple<int, int> item)

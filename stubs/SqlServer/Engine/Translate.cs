@@ -225,7 +225,7 @@ namespace SqlServerStandIn.Engine
                 case "SUSER_SNAME": case "SUSER_NAME": case "USER_NAME": case "ORIGINAL_LOGIN":
                     return c == a ? Literal(name == "USER_NAME" ? UserName(_login) : _login) : null;
                 case "SUSER_SID":
-                    return c == a ? Literal(Server.Sid(_login)) : null;
+                    return c == a ? Literal(Server.Sid(_login)) : "tsql_suser_sid(" + Emit(t, a, c, sc) + ")";
                 case "SCOPE_IDENTITY": return Literal(sc.ScopeIdentity);
                 case "DB_NAME": return c == a ? Literal(Database.Name) : null;
                 case "HOST_NAME": case "APP_NAME": return Literal("");
@@ -400,7 +400,15 @@ namespace SqlServerStandIn.Engine
             {
                 terms.Add(Tuple.Create(start, e));
                 SqlType best = null;
-                foreach (var term in terms) best = SqlType.Higher(best, TypeOf(t, term.Item1, term.Item2, sc));
+                int size = 0;
+                foreach (var term in terms)
+                {
+                    var ty = TypeOf(t, term.Item1, term.Item2, sc);
+                    best = SqlType.Higher(best, ty);
+                    if (ty != null && ty.IsString) size = size < 0 || ty.Size < 0 ? -1 : size + ty.Size;
+                }
+                if (best != null && best.IsString && best.Size > 0)
+                    best = SqlType.Of(best.Db, size < 0 || size > 8000 ? (size < 0 ? -1 : 8000) : size);
                 return best;
             }
             var f = t[s];
@@ -428,6 +436,9 @@ namespace SqlServerStandIn.Engine
                 if (f.Is("SYSTEM_USER") || f.Is("CURRENT_USER")) return SqlType.Of(SqlDbType.NVarChar, 128);
             }
             if ((f.Is("-") || f.IsOp("-") || f.IsOp("+")) && e - s > 1) return TypeOf(t, s + 1, e, sc);
+            if (f.K == TK.LBrace) return SqlType.Of(SqlDbType.DateTime);
+            if (f.K == TK.Word && s + 1 < e && t[s + 1].K == TK.LParen && Close(t, s + 1) + 1 < e && t[Close(t, s + 1) + 1].Is("OVER"))
+                return TypeOf(t, s, Close(t, s + 1) + 1, sc);
             if (f.Is("CASE"))
             {
                 for (int i = s + 1; i < e; i++)
