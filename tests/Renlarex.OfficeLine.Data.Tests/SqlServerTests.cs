@@ -28,8 +28,8 @@ namespace Renlarex.OfficeLine.Data.Tests
             listener.Stop();
             Directory.CreateDirectory(Path.Combine(folder, "OLTest"));
             File.WriteAllText(Path.Combine(folder, "OLTest", "1.sql"),
-                "CREATE TABLE [dbo].[T] ([ID] int NOT NULL PRIMARY KEY, [Name] varchar(50) NULL, [Timestamp] timestamp NOT NULL)\nGO\n" +
-                "INSERT INTO [dbo].[T] ([ID], [Name]) VALUES (1, 'old')\nGO\n");
+                "CREATE TABLE dbo.T (ID int NOT NULL PRIMARY KEY, Name varchar(50) NULL, [Timestamp] timestamp NOT NULL)\nGO\n" +
+                "INSERT INTO dbo.T (ID, Name) VALUES (1, 'old')\nGO\n");
 
             // tests/X/bin/<configuration>/net48 -> stubs/SqlServer/bin/<configuration>/net48
             var bin = new DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory.TrimEnd('/', '\\'));
@@ -49,7 +49,7 @@ namespace Renlarex.OfficeLine.Data.Tests
             try
             {
                 var settings = new DataSourceSettings { Name = "OLTest", ServerName = "127.0.0.1," + port, DatabaseName = "OLTest", ServerVersion = DataServerVersion.MsSql110 };
-                using (var device = new GenericDevice(settings, new DataConnectionSettings()))
+                using (var device = new GenericDevice(settings, new DataConnectionSettings(), DeviceBehavior.Server))
                 {
                     Assert.True(device.Open(new NamePasswordCredential("ol", "pw")));
                     Assert.IsType<AdoNetConnection>(device.GenericConnection);
