@@ -255,6 +255,17 @@ namespace SqlServerStandIn.Engine
                                   "UPDATE __tsql_meta SET v = v + " + idDef.Increment + " WHERE k = " + key + "; " +
                                   "UPDATE " + tq + " SET " + q + " = (SELECT v FROM __tsql_meta WHERE k = " + key + ") WHERE rowid = NEW.rowid; END");
             }
+            var dates = defs.Where(d => d.Col.Type.IsDate).Select(d => d.Col).ToList();
+            if (dates.Count > 0)
+            {
+                // dates are kept as 'yyyy-MM-dd HH:mm:ss.fff' text, so that they compare right; other forms are rewritten
+                string tq = Quote(name);
+                string when = string.Join(" OR ", dates.Select(c => "(NEW." + Quote(c.Name) + " IS NOT NULL AND (typeof(NEW." + Quote(c.Name) + ") <> 'text' OR length(NEW." + Quote(c.Name) + ") <> 23))"));
+                string body = " BEGIN UPDATE " + tq + " SET " + string.Join(", ", dates.Select(c => Quote(c.Name) + " = tsql_convert(" + Literal(c.Type.ToString()) + ", " + Quote(c.Name) + ")")) +
+                              " WHERE rowid = NEW.rowid; END";
+                Catalog.Exec(_db, "CREATE TRIGGER " + Quote("__date_i_" + name) + " AFTER INSERT ON " + tq + " WHEN " + when + body);
+                Catalog.Exec(_db, "CREATE TRIGGER " + Quote("__date_u_" + name) + " AFTER UPDATE ON " + tq + " WHEN " + when + body);
+            }
             var rv = defs.FirstOrDefault(d => d.Col.Type.Db == SqlDbType.Timestamp);
             if (rv != null)
             {

@@ -335,7 +335,7 @@ namespace SqlServerStandIn.Engine
                 case "TRANSACTION": case "XACT_ABORT": case "ANSI_NULLS": case "QUOTED_IDENTIFIER": case "ANSI_WARNINGS": case "ANSI_PADDING":
                 case "ARITHABORT": case "CONCAT_NULL_YIELDS_NULL": case "DATEFORMAT": case "LANGUAGE": case "TEXTSIZE": case "LOCK_TIMEOUT":
                 case "DEADLOCK_PRIORITY": case "IMPLICIT_TRANSACTIONS": case "CURSOR_CLOSE_ON_COMMIT": case "ANSI_NULL_DFLT_ON": case "DATEFIRST":
-                case "NUMERIC_ROUNDABORT": case "ANSI_DEFAULTS": case "CONTEXT_INFO": case "STATISTICS": case "SHOWPLAN_ALL": case "ROWCOUNT":
+                case "NUMERIC_ROUNDABORT": case "ANSI_DEFAULTS": case "IDENTITY_INSERT": case "CONTEXT_INFO": case "STATISTICS": case "SHOWPLAN_ALL": case "ROWCOUNT":
                     break;
                 default: throw Fail(195, "'" + opt + "' is not a recognized SET option.");
             }
