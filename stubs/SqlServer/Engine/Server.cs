@@ -62,6 +62,8 @@ namespace SqlServerStandIn.Engine
             {
                 Database db;
                 if (_databases.TryGetValue(name, out db)) return db;
+                if (string.IsNullOrWhiteSpace(name) || name.Contains("..") || name.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0)
+                    throw new ArgumentException("Invalid database name '" + name + "'.");
                 string path = Path.Combine(_dataFolder, name.ToLowerInvariant() + ".db");
                 bool create = !File.Exists(path);
                 db = new Database(this, name, path);
@@ -85,7 +87,7 @@ namespace SqlServerStandIn.Engine
                     }
                     catch
                     {
-                        File.Delete(path);
+                        foreach (var f in new[] { path, path + "-wal", path + "-shm" }) File.Delete(f);
                         throw;
                     }
                 }

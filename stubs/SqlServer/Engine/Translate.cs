@@ -93,6 +93,14 @@ namespace SqlServerStandIn.Engine
                     if (c == i + 2 && t[i + 1].K == TK.Word && Hints.Contains(t[i + 1].V) && i > s && t[i - 1].IsName) { i = c; continue; }
                     if (c == i + 1 && i + 4 < e && t[i + 2].Is("VALUES") && t[i + 3].K == TK.LParen && t[i + 4].K == TK.RParen)
                     { sb.Append(" DEFAULT VALUES"); i += 4; continue; }
+                    int fx = c - 6;
+                    if (fx > i + 1 && t[i + 1].Is("SELECT") && t[fx].Is("FOR") && t[fx + 1].Is("XML") && t[fx + 2].Is("PATH") && t[fx + 4].K == TK.Str)
+                    {
+                        // (SELECT x AS [text()] FROM ... FOR XML PATH('')): the values joined into one string
+                        sb.Append(" (SELECT group_concat(\"text()\", '') FROM (").Append(Emit(t, i + 1, fx, sc)).Append("))");
+                        i = c;
+                        continue;
+                    }
                     sb.Append(" (").Append(Emit(t, i + 1, c, sc)).Append(")");
                     i = c;
                     continue;
