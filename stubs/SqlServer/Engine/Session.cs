@@ -86,6 +86,10 @@ namespace SqlServerStandIn.Engine
             {
                 results.Add(new Result { Error = f.Error });
             }
+            catch (Exception x) when (!(x is OutOfMemoryException))
+            {
+                results.Add(new Result { Error = new SqlError { Number = 50000, Message = x.Message } });
+            }
             return results;
         }
 
@@ -115,6 +119,10 @@ namespace SqlServerStandIn.Engine
             catch (SqlFail f)
             {
                 results.Add(new Result { Error = f.Error, IsProc = true });
+            }
+            catch (Exception x) when (!(x is OutOfMemoryException))
+            {
+                results.Add(new Result { Error = new SqlError { Number = 50000, Message = x.Message }, IsProc = true });
             }
             return results;
         }
@@ -268,7 +276,15 @@ namespace SqlServerStandIn.Engine
                     sc.Returned = true;
                     return;
                 case "PRINT": return;
-                case "USE": Open(_server.GetDatabase(t[1].V)); return;
+                case "USE":
+                {
+                    Database target;
+                    try { target = _server.GetDatabase(t[1].V); }
+                    catch (Exception x) when (x is ArgumentException || x is InvalidOperationException || x is System.IO.IOException)
+                    { throw Fail(911, "Database '" + t[1].V + "' does not exist. Make sure that the name is entered correctly. " + x.Message); }
+                    Open(target);
+                    return;
+                }
                 case "BEGIN":
                     if (t.Count > 1 && (t[1].Is("TRAN") || t[1].Is("TRANSACTION"))) { BeginTransaction(); return; }
                     break;

@@ -129,7 +129,10 @@ namespace SqlServerStandIn.Engine
                 switch (k.K)
                 {
                     case TK.Word:
-                        if (i + 1 < e && t[i + 1].K == TK.Dot && (k.Is("dbo") || (i + 2 < e && t[i + 2].K == TK.Dot))) { i += (k.Is("dbo") ? 1 : 2); continue; }
+                    case TK.Ident when i + 1 < e && t[i + 1].K == TK.Dot:
+                        if (i + 1 < e && t[i + 1].K == TK.Dot && (k.V.Equals("dbo", StringComparison.OrdinalIgnoreCase) || (i + 2 < e && t[i + 2].K == TK.Dot)))
+                        { i += (t[i + 2].K == TK.Dot ? 2 : 1); continue; }
+                        if (k.K == TK.Ident) { o = sc.Inserted != null && k.V.Equals("inserted", StringComparison.OrdinalIgnoreCase) ? Quote(sc.Inserted) : Quote(k.V); break; }
                         if (k.Is("CURRENT_TIMESTAMP")) o = "tsql_getdate()";
                         else if (k.Is("SYSTEM_USER") || k.Is("CURRENT_USER") || k.Is("SESSION_USER")) o = Literal(_login);
                         else if (k.Is("COLLATE")) { o = "COLLATE NOCASE"; i++; }
