@@ -24,7 +24,6 @@ namespace SqlServerStandIn.Tds
         private readonly Dictionary<int, string[]> _prepared = new Dictionary<int, string[]>();
         private int _lastHandle;
         private Session _session;
-        private Database _loginDatabase;
         private int _packetSize = 4096;
         private long _transaction;
 
@@ -225,8 +224,7 @@ namespace SqlServerStandIn.Tds
             if (database.Length == 0) database = "master";
             try
             {
-                _loginDatabase = _server.GetDatabase(database);
-                _session = new Session(_server, _loginDatabase, user);
+                _session = new Session(_server, _server.GetDatabase(database), user);
             }
             catch (Exception ex)
             {

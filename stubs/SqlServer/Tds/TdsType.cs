@@ -68,9 +68,9 @@ namespace SqlServerStandIn.Tds
                 case SqlDbType.DateTime: return Make(DateTimeN, 8);
                 case SqlDbType.SmallDateTime: return Make(DateTimeN, 4);
                 case SqlDbType.Date: return Make(DateN, 3);
-                case SqlDbType.Time: return Make(TimeN, 5, 0, ScaleOf(scale, size));
-                case SqlDbType.DateTime2: return Make(DateTime2N, 8, 0, ScaleOf(scale, size));
-                case SqlDbType.DateTimeOffset: return Make(DateTimeOffsetN, 10, 0, ScaleOf(scale, size));
+                case SqlDbType.Time: return Make(TimeN, 5, 0, ScaleOf(scale));
+                case SqlDbType.DateTime2: return Make(DateTime2N, 8, 0, ScaleOf(scale));
+                case SqlDbType.DateTimeOffset: return Make(DateTimeOffsetN, 10, 0, ScaleOf(scale));
                 case SqlDbType.UniqueIdentifier: return Make(Guid, 16);
                 case SqlDbType.Char: return Make(BigChar, size > 0 && size <= 8000 ? size : 8000);
                 case SqlDbType.VarChar: return Make(BigVarChar, size > 0 && size <= 8000 ? size : 0xFFFF);
@@ -85,7 +85,7 @@ namespace SqlServerStandIn.Tds
             }
         }
 
-        private static byte ScaleOf(byte scale, int size)
+        private static byte ScaleOf(byte scale)
         {
             return scale > 0 && scale <= 7 ? scale : (byte)7;
         }

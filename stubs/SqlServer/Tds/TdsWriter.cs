@@ -29,14 +29,10 @@ namespace SqlServerStandIn.Tds
         }
 
         public byte[] ToArray() { return _stream.ToArray(); }
-        public long Length { get { return _stream.Length; } }
 
         public void Byte(byte b) { _w.Write(b); }
         public void Bytes(byte[] b) { _w.Write(b); }
-        public void UShort(int v) { _w.Write((ushort)v); }
         public void Int(int v) { _w.Write(v); }
-        public void UInt(uint v) { _w.Write(v); }
-        public void Long(long v) { _w.Write(v); }
 
         public void BVarChar(string s)
         {
