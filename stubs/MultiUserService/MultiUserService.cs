@@ -124,8 +124,8 @@ namespace MultiUserService
         #region Locks
 
         /// <summary>
-        /// Read locks of several connections stand together, a write lock stands beside read
-        /// locks only, an exclusive lock stands alone. A connection's own locks never refuse it.
+        /// Read locks of several connections stand together; a write or exclusive lock stands
+        /// alone. A connection's own locks never refuse it.
         /// </summary>
         public bool SetLock(int serviceId, string name, string atom, SemaphoreLockMode mode, out string lockUser, out string lockStation)
         {
@@ -159,8 +159,7 @@ namespace MultiUserService
 
         private static bool Conflicts(SemaphoreLockMode held, SemaphoreLockMode wanted)
         {
-            if (held == SemaphoreLockMode.Exclusive || wanted == SemaphoreLockMode.Exclusive) return true;
-            return held == SemaphoreLockMode.Write && wanted == SemaphoreLockMode.Write;
+            return held != SemaphoreLockMode.Read || wanted != SemaphoreLockMode.Read;
         }
 
         #endregion Locks
