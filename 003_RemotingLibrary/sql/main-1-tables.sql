@@ -2,8 +2,9 @@
 -- service's jobs (article clone, BOM import into resource lists, archive filing) read or write. Each table has
 -- exactly the columns of its table description in part 017 (MainEntityTableInfo*.cs), named as the code names it:
 -- AddColumn(name, ordinal, isReadOnly, maxLength, allowDBNull, isPrimaryKey, ..., isRowVersion, ..., type) gives
--- varchar(maxLength) (varchar(max) for long or unsized text), smallint/int/money/float/datetime/bit, timestamp for
--- the row version, NOT NULL where allowDBNull is false, and the primary key columns.
+-- varchar(maxLength) (varchar(max) for long or unsized text), smallint, int, money (decimal, which the data layer
+-- sends as currency), datetime, varbinary(maxLength), timestamp for the row version, IDENTITY for an auto-increment
+-- column, NOT NULL where allowDBNull is false, and the primary key columns.
 -- The history tables of the BOM import are in history-tables.sql.
 
 -- KHKMandanten: 017 MainEntityTableInfo.32.cs
