@@ -86,6 +86,10 @@ namespace SqlServerStandIn.Engine
             {
                 results.Add(new Result { Error = f.Error });
             }
+            catch (Exception x) when (!(x is OutOfMemoryException))
+            {
+                results.Add(new Result { Error = new SqlError { Number = 50000, Message = x.Message } });
+            }
             return results;
         }
 
@@ -115,6 +119,10 @@ namespace SqlServerStandIn.Engine
             catch (SqlFail f)
             {
                 results.Add(new Result { Error = f.Error, IsProc = true });
+            }
+            catch (Exception x) when (!(x is OutOfMemoryException))
+            {
+                results.Add(new Result { Error = new SqlError { Number = 50000, Message = x.Message }, IsProc = true });
             }
             return results;
         }
@@ -268,7 +276,15 @@ namespace SqlServerStandIn.Engine
                     sc.Returned = true;
                     return;
                 case "PRINT": return;
-                case "USE": Open(_server.GetDatabase(t[1].V)); return;
+                case "USE":
+                {
+                    Database target;
+                    try { target = _server.GetDatabase(t[1].V); }
+                    catch (Exception x) when (x is ArgumentException || x is InvalidOperationException || x is System.IO.IOException)
+                    { throw Fail(911, "Database '" + t[1].V + "' does not exist. Make sure that the name is entered correctly. " + x.Message); }
+                    Open(target);
+                    return;
+                }
                 case "BEGIN":
                     if (t.Count > 1 && (t[1].Is("TRAN") || t[1].Is("TRANSACTION"))) { BeginTransaction(); return; }
                     break;
@@ -335,7 +351,7 @@ namespace SqlServerStandIn.Engine
                 case "TRANSACTION": case "XACT_ABORT": case "ANSI_NULLS": case "QUOTED_IDENTIFIER": case "ANSI_WARNINGS": case "ANSI_PADDING":
                 case "ARITHABORT": case "CONCAT_NULL_YIELDS_NULL": case "DATEFORMAT": case "LANGUAGE": case "TEXTSIZE": case "LOCK_TIMEOUT":
                 case "DEADLOCK_PRIORITY": case "IMPLICIT_TRANSACTIONS": case "CURSOR_CLOSE_ON_COMMIT": case "ANSI_NULL_DFLT_ON": case "DATEFIRST":
-                case "NUMERIC_ROUNDABORT": case "ANSI_DEFAULTS": case "CONTEXT_INFO": case "STATISTICS": case "SHOWPLAN_ALL": case "ROWCOUNT":
+                case "NUMERIC_ROUNDABORT": case "ANSI_DEFAULTS": case "IDENTITY_INSERT": case "CONTEXT_INFO": case "STATISTICS": case "SHOWPLAN_ALL": case "ROWCOUNT":
                     break;
                 default: throw Fail(195, "'" + opt + "' is not a recognized SET option.");
             }
@@ -521,6 +537,7 @@ namespace SqlServerStandIn.Engine
             public List<string> Names = new List<string>();
             public List<string> Tables = new List<string>();
             public List<string> Origins = new List<string>();
+            public List<string> Databases = new List<string>();
             public List<object[]> Rows = new List<object[]>();
             public int Changes;
         }
@@ -556,6 +573,7 @@ namespace SqlServerStandIn.Engine
                     q.Names.Add(raw.sqlite3_column_name(st, i).utf8_to_string());
                     q.Tables.Add(raw.sqlite3_column_table_name(st, i).utf8_to_string());
                     q.Origins.Add(raw.sqlite3_column_origin_name(st, i).utf8_to_string());
+                    q.Databases.Add(raw.sqlite3_column_database_name(st, i).utf8_to_string());
                 }
                 int rc;
                 while ((rc = raw.sqlite3_step(st)) == raw.SQLITE_ROW)
@@ -582,7 +600,11 @@ namespace SqlServerStandIn.Engine
                 var col = new Column { Name = q.Names[i], Nullable = true };
                 SqlType type = null;
                 TableInfo ti = q.Tables[i] != null ? (q.Tables[i].StartsWith("__inserted_", StringComparison.Ordinal) ? null : TableOf(q.Tables[i])) : null;
+                if (q.Databases[i] == "sys") ti = null;
                 var ci = ti?.Col(q.Origins[i]);
+                var vc = SysTables.View(q.Databases[i], q.Tables[i])?.Col(q.Origins[i]);
+                if (vc != null) type = vc.Type;
+                if (itemsMatch && (ci != null || vc != null) && NoAliasName(t, items[i]) != null) col.Name = NoAliasName(t, items[i]);
                 if (ci != null)
                 {
                     type = ci.Type;
@@ -592,7 +614,7 @@ namespace SqlServerStandIn.Engine
                     col.BaseColumn = ci.Name;
                     col.IsKey = ti.KeyCols.Contains(ci.Name, StringComparer.OrdinalIgnoreCase);
                 }
-                else if (itemsMatch)
+                else if (itemsMatch && type == null)
                 {
                     type = TypeOf(t, items[i].Item1, items[i].Item2, sc);
                     if (NoAlias(t, items[i])) col.Name = "";
@@ -614,6 +636,14 @@ namespace SqlServerStandIn.Engine
                 rows.Add(o);
             }
             return Tuple.Create(cols, rows);
+        }
+
+        /// <summary>The name as written of a plain column reference without alias (SQL Server echoes it), or null.</summary>
+        static string NoAliasName(List<Tok> t, Tuple<int, int> item)
+        {
+            int e = item.Item2;
+            if (e < t.Count && (t[e].Is("AS") || (t[e].IsName && !NotAlias.Contains(t[e].V)))) return null;
+            return t[e - 1].IsName && (e - item.Item1 == 1 || t[e - 2].K == TK.Dot) ? t[e - 1].V : null;
         }
 
         bool NoAlias(List<Tok> t, Tuple<int, int> item)

@@ -93,6 +93,14 @@ namespace SqlServerStandIn.Engine
                     if (c == i + 2 && t[i + 1].K == TK.Word && Hints.Contains(t[i + 1].V) && i > s && t[i - 1].IsName) { i = c; continue; }
                     if (c == i + 1 && i + 4 < e && t[i + 2].Is("VALUES") && t[i + 3].K == TK.LParen && t[i + 4].K == TK.RParen)
                     { sb.Append(" DEFAULT VALUES"); i += 4; continue; }
+                    int fx = c - 6;
+                    if (fx > i + 1 && t[i + 1].Is("SELECT") && t[fx].Is("FOR") && t[fx + 1].Is("XML") && t[fx + 2].Is("PATH") && t[fx + 4].K == TK.Str)
+                    {
+                        // (SELECT x AS [text()] FROM ... FOR XML PATH('')): the values joined into one string
+                        sb.Append(" (SELECT group_concat(\"text()\", '') FROM (").Append(Emit(t, i + 1, fx, sc)).Append("))");
+                        i = c;
+                        continue;
+                    }
                     sb.Append(" (").Append(Emit(t, i + 1, c, sc)).Append(")");
                     i = c;
                     continue;
@@ -121,7 +129,10 @@ namespace SqlServerStandIn.Engine
                 switch (k.K)
                 {
                     case TK.Word:
-                        if (i + 1 < e && t[i + 1].K == TK.Dot && (k.Is("dbo") || (i + 2 < e && t[i + 2].K == TK.Dot))) { i += (k.Is("dbo") ? 1 : 2); continue; }
+                    case TK.Ident when i + 1 < e && t[i + 1].K == TK.Dot:
+                        if (i + 1 < e && t[i + 1].K == TK.Dot && (k.V.Equals("dbo", StringComparison.OrdinalIgnoreCase) || (i + 2 < e && t[i + 2].K == TK.Dot)))
+                        { i += (t[i + 2].K == TK.Dot ? 2 : 1); continue; }
+                        if (k.K == TK.Ident) { o = sc.Inserted != null && k.V.Equals("inserted", StringComparison.OrdinalIgnoreCase) ? Quote(sc.Inserted) : Quote(k.V); break; }
                         if (k.Is("CURRENT_TIMESTAMP")) o = "tsql_getdate()";
                         else if (k.Is("SYSTEM_USER") || k.Is("CURRENT_USER") || k.Is("SESSION_USER")) o = Literal(_login);
                         else if (k.Is("COLLATE")) { o = "COLLATE NOCASE"; i++; }
@@ -132,11 +143,20 @@ namespace SqlServerStandIn.Engine
                     case TK.Ident:
                         o = sc.Inserted != null && k.V.Equals("inserted", StringComparison.OrdinalIgnoreCase) ? Quote(sc.Inserted) : Quote(k.V);
                         break;
-                    case TK.Str: o = Literal(k.V); break;
+                    case TK.Str:
+                        o = Literal(k.V);
+                        // T-SQL converts the string to the number it is compared with
+                        double num;
+                        if (NumberAcross(t, i, s, e, sc) && double.TryParse(k.V.Trim(), NumberStyles.Float, CultureInfo.InvariantCulture, out num)) o = Literal(num);
+                        break;
                     case TK.Num:
                         o = k.V.StartsWith("0x", StringComparison.OrdinalIgnoreCase) ? "X'" + (k.V.Length % 2 == 1 ? "0" : "") + k.V.Substring(2) + "'" : k.V;
                         break;
-                    case TK.Var: o = VarSql(k.V, sc); break;
+                    case TK.Var:
+                        o = VarSql(k.V, sc);
+                        Var sv;
+                        if (sc.Vars.TryGetValue(k.V, out sv) && sv.Type.IsString && NumberAcross(t, i, s, e, sc)) o = "CAST(" + o + " AS NUMERIC)";
+                        break;
                     case TK.Op: o = k.V == "+" && stringy ? "||" : k.V; break;
                     default: o = k.V; break;
                 }
@@ -144,6 +164,20 @@ namespace SqlServerStandIn.Engine
             }
             if (limit != null) sb.Append(" LIMIT ").Append(limit);
             return sb.ToString();
+        }
+
+        static readonly HashSet<string> Comparisons = new HashSet<string> { "=", "<>", "!=", "<", ">", "<=", ">=" };
+
+        /// <summary>True when t[i] is compared with a number (a numeric literal or variable) on the other side.</summary>
+        bool NumberAcross(List<Tok> t, int i, int s, int e, Scope sc)
+        {
+            Tok other = null;
+            if (i + 2 < e && t[i + 1].K == TK.Op && Comparisons.Contains(t[i + 1].V)) other = t[i + 2];
+            else if (i - 2 >= s && t[i - 1].K == TK.Op && Comparisons.Contains(t[i - 1].V)) other = t[i - 2];
+            if (other == null) return false;
+            if (other.K == TK.Num) return !other.V.StartsWith("0x", StringComparison.OrdinalIgnoreCase);
+            Var v;
+            return other.K == TK.Var && sc.Vars.TryGetValue(other.V, out v) && v.Type.IsNumeric;
         }
 
         string VarSql(string name, Scope sc)
@@ -202,7 +236,7 @@ namespace SqlServerStandIn.Engine
                 case "SUSER_SNAME": case "SUSER_NAME": case "USER_NAME": case "ORIGINAL_LOGIN":
                     return c == a ? Literal(name == "USER_NAME" ? UserName(_login) : _login) : null;
                 case "SUSER_SID":
-                    return c == a ? Literal(Server.Sid(_login)) : null;
+                    return c == a ? Literal(Server.Sid(_login)) : "tsql_suser_sid(" + Emit(t, a, c, sc) + ")";
                 case "SCOPE_IDENTITY": return Literal(sc.ScopeIdentity);
                 case "DB_NAME": return c == a ? Literal(Database.Name) : null;
                 case "HOST_NAME": case "APP_NAME": return Literal("");
@@ -377,7 +411,15 @@ namespace SqlServerStandIn.Engine
             {
                 terms.Add(Tuple.Create(start, e));
                 SqlType best = null;
-                foreach (var term in terms) best = SqlType.Higher(best, TypeOf(t, term.Item1, term.Item2, sc));
+                int size = 0;
+                foreach (var term in terms)
+                {
+                    var ty = TypeOf(t, term.Item1, term.Item2, sc);
+                    best = SqlType.Higher(best, ty);
+                    if (ty != null && ty.IsString) size = size < 0 || ty.Size < 0 ? -1 : size + ty.Size;
+                }
+                if (best != null && best.IsString && best.Size > 0)
+                    best = SqlType.Of(best.Db, size < 0 || size > 8000 ? (size < 0 ? -1 : 8000) : size);
                 return best;
             }
             var f = t[s];
@@ -405,6 +447,9 @@ namespace SqlServerStandIn.Engine
                 if (f.Is("SYSTEM_USER") || f.Is("CURRENT_USER")) return SqlType.Of(SqlDbType.NVarChar, 128);
             }
             if ((f.Is("-") || f.IsOp("-") || f.IsOp("+")) && e - s > 1) return TypeOf(t, s + 1, e, sc);
+            if (f.K == TK.LBrace) return SqlType.Of(SqlDbType.DateTime);
+            if (f.K == TK.Word && s + 1 < e && t[s + 1].K == TK.LParen && Close(t, s + 1) + 1 < e && t[Close(t, s + 1) + 1].Is("OVER"))
+                return TypeOf(t, s, Close(t, s + 1) + 1, sc);
             if (f.Is("CASE"))
             {
                 for (int i = s + 1; i < e; i++)
