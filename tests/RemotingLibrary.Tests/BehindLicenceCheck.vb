@@ -92,7 +92,8 @@ Friend Module BehindLicenceCheck
         If Not created Then Throw New InvalidOperationException("OLSecurity.Create failed: " & security.Errors.GetDescriptionSummary())
         SetField(mandant, "_security", security)
         mandant.ApplicationStateInfo.Attach(session.ApplicationStateInfo)
-        CType(GetField(GetField(session, "_mandantManager"), "_mandanten"), IDictionary).Add(mandantId.ToString(CultureInfo.InvariantCulture), mandant)
+        Dim mandanten As Object = GetField(GetField(session, "_mandantManager"), "_mandanten")
+        mandanten.Add(mandantId.ToString(CultureInfo.InvariantCulture), mandant)
         Return mandant
     End Function
 

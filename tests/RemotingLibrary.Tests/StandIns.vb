@@ -1,0 +1,126 @@
+Imports System.Data.SqlClient
+Imports System.Diagnostics
+Imports System.Net
+Imports System.Net.Sockets
+
+' Each test class changes PriveTor.exe.config beside the library and the ERP's config file: one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The ERP the jobs run on: the SQL Server stand-in on a free port with a new data folder, its databases made by
+''' the shipped scripts (003_RemotingLibrary/sql), the multi-user service stand-in on the shipped remote registry
+''' with the data sources on that port, and the shipped OfficeLine.Config in the common application data folder.
+''' Everything is put back as it was when the tests are done.
+''' </summary>
+Public NotInheritable Class StandIns
+    Implements IDisposable
+
+    Public ReadOnly Port As Integer
+    Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "erp-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _sqlServer As Process
+    Private ReadOnly _multiUserService As Process
+    Private ReadOnly _configFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Contoso", "OfficeLine", "8.0", "OfficeLine.Config")
+    Private ReadOnly _configBefore As String
+    Private ReadOnly _newFolder As String
+    Private ReadOnly _userFolderBefore As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+
+    Public Shared ReadOnly Property Bin As String = AppDomain.CurrentDomain.BaseDirectory
+    ' tests/RemotingLibrary.Tests/bin/<configuration>/net48 -> the tree's root
+    Private Shared ReadOnly BinFolder As New DirectoryInfo(Bin.TrimEnd("/"c, "\"c))
+    Public Shared ReadOnly Property Root As String = BinFolder.Parent.Parent.Parent.Parent.Parent.FullName
+
+    Public Sub New()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Port = CType(listener.LocalEndpoint, IPEndPoint).Port
+        listener.Stop()
+
+        Dim exe As String = Path.Combine(Root, "stubs", "SqlServer", "bin", BinFolder.Parent.Name, BinFolder.Name, "SqlServer.exe")
+        Dim scripts As String = Path.Combine(Root, "003_RemotingLibrary", "sql")
+        Directory.CreateDirectory(_folder)
+        _sqlServer = Start("mono", $"""{exe}"" -port:{Port} ""-data:{Path.Combine(_folder, "data")}"" ""-scripts:OLDemoMain={scripts}"" ""-scripts:{scripts}"" -login:pdm:")
+
+        Dim registry As String = Path.Combine(_folder, "RemoteRegistry.txt")
+        File.WriteAllText(registry, File.ReadAllText(Path.Combine(Bin, "RemoteRegistry.txt")).Replace("ServerName=127.0.0.1", "ServerName=127.0.0.1," & Port))
+        _multiUserService = Start("mono", $"""{Path.Combine(Bin, "MultiUserService.exe")}"" ""{registry}""")
+
+        _configBefore = If(File.Exists(_configFile), File.ReadAllText(_configFile), Nothing)
+        _newFolder = Path.GetDirectoryName(_configFile)
+        Do Until Directory.Exists(Path.GetDirectoryName(_newFolder))
+            _newFolder = Path.GetDirectoryName(_newFolder)
+        Loop
+        If Directory.Exists(_newFolder) Then _newFolder = Nothing
+        Directory.CreateDirectory(Path.GetDirectoryName(_configFile))
+        File.Copy(Path.Combine(Bin, "OfficeLine.Config"), _configFile, True)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(_folder, "user"))
+    End Sub
+
+    Private Shared Function Start(fileName As String, arguments As String) As Process
+        Dim p As Process = Process.Start(New ProcessStartInfo(fileName, arguments) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        ' The first line comes once the port is bound.
+        If p.StandardOutput.ReadLine() Is Nothing Then Throw New InvalidOperationException(arguments & ": " & p.StandardError.ReadToEnd())
+        Return p
+    End Function
+
+    ''' <summary>A connection to a database of the stand-in, to put in the test's data and to read what the job wrote.</summary>
+    Public Function Connect(Optional database As String = "OLDemoMain") As SqlConnection
+        Dim connection As New SqlConnection($"Data Source=127.0.0.1,{Port};Initial Catalog={database};User ID=pdm;Password=;Encrypt=False")
+        connection.Open()
+        Return connection
+    End Function
+
+    Public Function Scalar(sql As String, ParamArray values() As Object) As Object
+        Using connection = Connect(), command As New SqlCommand(sql, connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return command.ExecuteScalar()
+        End Using
+    End Function
+
+    Public Sub Execute(sql As String, ParamArray values() As Object)
+        Using connection = Connect(), command As New SqlCommand(sql, connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>PriveTor.exe.config beside the library, as GetAppSetting reads it: the shipped one with the given values.</summary>
+    Public Sub Settings(ParamArray keysAndValues() As String)
+        Dim config As New Xml.XmlDocument()
+        config.LoadXml(File.ReadAllText(Path.Combine(Root, "001_PriveTor", "src", "App.config")))
+        Dim values As New Dictionary(Of String, String) From {{"SQLServerName", "127.0.0.1," & Port}}
+        For i As Integer = 0 To keysAndValues.Length - 1 Step 2
+            values(keysAndValues(i)) = keysAndValues(i + 1)
+        Next
+        For Each pair In values
+            CType(config.SelectSingleNode($"/configuration/appSettings/add[@key='{pair.Key}']"), Xml.XmlElement).SetAttribute("value", pair.Value)
+        Next
+        config.Save(Path.Combine(Bin, "PriveTor.exe.config"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SqlConnection.ClearAllPools()
+        For Each p As Process In {_multiUserService, _sqlServer}
+            If Not p.HasExited Then p.Kill()
+            p.WaitForExit()
+        Next
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _userFolderBefore)
+        If _configBefore IsNot Nothing Then
+            File.WriteAllText(_configFile, _configBefore)
+        ElseIf _newFolder IsNot Nothing Then
+            Directory.Delete(_newFolder, True)
+        Else
+            File.Delete(_configFile)
+        End If
+        Directory.Delete(_folder, True)
+    End Sub
+End Class
+
+<CollectionDefinition("ERP")>
+Public Class ErpCollection
+    Implements ICollectionFixture(Of StandIns)
+End Class
