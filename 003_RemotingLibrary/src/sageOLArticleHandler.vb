@@ -156,10 +156,10 @@ Public Class sageOLArticleHandler
 
             ' Neue Artikelnummer ermitteln.
             sSQL += " DECLARE @ItemNumber AS INT = (SELECT TOP(1) Temp.NextItemNumber"
-            ' Row_Number plus @StartNumber gives the number each row would hold if the range had
+            ' Row_Number plus @StartNumber - 1 gives the number each row would hold if the range had
             ' no gaps. The first row whose real number is higher marks a gap. Example: start 1000
-            ' with 1001, 1002 and 1004 in use gives 1003.
-            sSQL += " FROM (SELECT Row_Number() OVER(ORDER BY CAST(Artikelnummer AS INT)) + @StartNumber AS NextItemNumber, Artikelnummer"
+            ' with 1000, 1001 and 1003 in use gives 1002.
+            sSQL += " FROM (SELECT Row_Number() OVER(ORDER BY CAST(Artikelnummer AS INT)) + @StartNumber - 1 AS NextItemNumber, Artikelnummer"
             ' READUNCOMMITTED does not wait for locks, so rows from inserts that are not yet
             ' committed are counted as taken.
             sSQL += " FROM KHKArtikel WITH (READUNCOMMITTED)"
@@ -257,9 +257,11 @@ Public Class sageOLArticleHandler
             Dim userField As String
             For i As Integer = 0 To ArticleItem.UserDefinedFields.Count - 1
                 userField = ArticleItem.UserDefinedFields(i).Name
-                ' User fields take their overrides from defaultValuesStandard as well, matched by
-                ' field name.
-                If defaultValuesStandard.ContainsKey(userField) Then
+                ' User fields take their overrides from defaultValuesUser, or else from
+                ' defaultValuesStandard, matched by field name.
+                If defaultValuesUser.ContainsKey(userField) Then
+                    itemArtikelCopy.UserDefinedFields(userField).Value = defaultValuesUser(userField)
+                ElseIf defaultValuesStandard.ContainsKey(userField) Then
                     itemArtikelCopy.UserDefinedFields(userField).Value = defaultValuesStandard(userField)
                 Else
                     itemArtikelCopy.UserDefinedFields(ArticleItem.UserDefinedFields(i).Name).Value = ArticleItem.UserDefinedFields(i).Value

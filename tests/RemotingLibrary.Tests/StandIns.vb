@@ -53,6 +53,28 @@ Public NotInheritable Class StandIns
         Directory.CreateDirectory(Path.GetDirectoryName(_configFile))
         File.Copy(Path.Combine(Bin, "OfficeLine.Config"), _configFile, True)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(_folder, "user"))
+
+        ' The articles' user field the tests give values to (customizing of the ERP: column and its definition).
+        Execute("ALTER TABLE KHKArtikel ADD USER_Farbe varchar(20) NULL")
+        Execute("INSERT INTO USysClassFields (Class, Field, Description, Type, Size, MultiLine, Locked, Readonly, Nullable, ComboBoxLimitToList, WSIstAktiv, WSIstSichtbar, WSIstGeaendert) " &
+                "VALUES ('Artikel', 'USER_Farbe', 'Farbe', 10, 20, 0, 0, 0, -1, 0, 0, 0, 0)")
+        Execute("INSERT INTO USysSetup (Tree, Token, Property, Value) VALUES ('UserFields', 'Artikel', 'KHKArtikel', NULL)")
+    End Sub
+
+    ''' <summary>A handler of the jobs, logged in behind the licence check with the shipped login.</summary>
+    Public Function LoggedIn() As RemotingLibrary.sageOLApplicationHandler
+        Dim core As New RemotingLibrary.sageOLApplicationHandler()
+        BehindLicenceCheck.LogIn(core.LoginHandler, BehindLicenceCheck.OpenMandant("OLDemo", "pdm", "", 1))
+        Return core
+    End Function
+
+    ''' <summary>An article of company 1 (its variant 0 comes from the database's trigger).</summary>
+    Public Sub Article(number As String, bezeichnung1 As String, bezeichnung2 As String, farbe As String)
+        Execute("INSERT INTO KHKArtikel (Artikelnummer, Mandant, Bezeichnung1, Bezeichnung2, Matchcode, USER_Farbe, IstEinmalartikel, IstProvisionierbar, " &
+                "Lagerfuehrung, Lagerplatzzuordnung, IstBestellartikel, IstVerkaufsartikel, IstKundenkartei, IstLieferantenkartei, IstRabattfaehig, " &
+                "IstFavorit, IstVorlage, Aktiv, IstFertigungsartikel, IstUnterbaugruppe, IstErsatzteil, IstVerschleissteil, Schwundart, Schwund, " &
+                "PKonfigIstKonfigArtikel, IstFremdleistung, KalkulationsLosgroesse, DezimalstellenPreis, Verbrauchsteuer, Besteuerungsart, IstSkontierfaehig) " &
+                "VALUES (@p0, 1, @p1, @p2, @p1, @p3, 0, 0, 0, 0, -1, -1, 0, 0, 0, 0, 0, -1, 0, 0, 0, 0, 0, 0, 0, 0, 1, 2, 0, 0, -1)", number, bezeichnung1, bezeichnung2, farbe)
     End Sub
 
     Private Shared Function Start(fileName As String, arguments As String) As Process
