@@ -165,7 +165,7 @@ Imports Renlarex.OfficeLine.Data.Entities.Main
             Dim fileName As String = Path.GetFileNameWithoutExtension(fullpath)
             ' The name must split into exactly three parts. Example with "_": "SYS_ABC_part" gives
             ' code "ABC", while "SYS_ABC_my_part" throws.
-            Dim SysSplit As String() = fileName.Split(Seperator)
+            Dim SysSplit As String() = Split(fileName, Seperator)
             If Not SysSplit.GetUpperBound(0) = 2 Then Throw New ApplicationException(String.Format("Dateiname {0} entspricht nicht den Vorgaben", fileName))
             Dim processingCode As String = SysSplit(1)
             Return processingCode
@@ -177,7 +177,7 @@ Imports Renlarex.OfficeLine.Data.Entities.Main
             ' Unlike GetProcessingCodeFromFile, this keeps the extension: "SYS_ABC_part.dxf" gives
             ' "part.dxf".
             Dim fileName As String = Path.GetFileName(fileFullPath)
-            Dim SysSplit As String() = fileName.Split(Seperator)
+            Dim SysSplit As String() = Split(fileName, Seperator)
             If Not SysSplit.GetUpperBound(0) = 2 Then Throw New ApplicationException(String.Format("Dateiname {0} entspricht nicht den Vorgaben", fileName))
             Dim restName As String = SysSplit(2)
             Return restName
