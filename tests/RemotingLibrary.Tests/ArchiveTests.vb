@@ -37,8 +37,8 @@ Public Class ArchiveTests
 
     <Fact>
     Public Sub AFileIsFiledToEachArticleItNamesAndFiledAgainOnlyUpdatesTheEntries()
-        _erp.Article("A-4711", "ZNR100", "", "")
-        _erp.Article("A-4712", "ZNR100", "", "")
+        _erp.Article("AR-4711", "ZNR100", "", "")
+        _erp.Article("AR-4712", "ZNR100", "", "")
         Dim target As String = Path.Combine(_folder, "pdf", "ZNR100_Blatt1.pdf")
 
         Assert.True(_core.SammelmappenHandler.ProcessFile(Deliver("ZNR100_Blatt1.pdf", "first")))
@@ -49,7 +49,7 @@ Public Class ArchiveTests
         Using connection = _erp.Connect(), command As New SqlClient.SqlCommand(
             "SELECT Schluessel, Titel, Quelle, Mappe, Typ FROM KHKSammelmappen WHERE Mandant = 1 AND Titel = 'ZNR100_Blatt1.pdf' ORDER BY Schluessel", connection)
             Using reader = command.ExecuteReader()
-                For Each article In {"A-4711", "A-4712"}
+                For Each article In {"AR-4711", "AR-4712"}
                     Assert.True(reader.Read())
                     Assert.Equal(New Object() {article, "ZNR100_Blatt1.pdf", target, 1S, 2S}, {reader(0), reader(1), reader(2), reader(3), reader(4)})
                 Next
@@ -73,7 +73,7 @@ Public Class ArchiveTests
     ''' <summary>The script of the processing code (beside the library, as PriveTor ships it) is compiled and run with its RunContext.</summary>
     <Fact>
     Public Sub TheScriptOfTheProcessingCodeRunsOnTheDatabase()
-        _erp.Article("A-4713", "ZNR300", "", "")
+        _erp.Article("AR-4713", "ZNR300", "", "")
         Dim script As String = Path.Combine(StandIns.Bin, "TST.vb")
         File.WriteAllText(script,
             "Public Class ScriptClass" & vbLf &
@@ -85,11 +85,11 @@ Public Class ArchiveTests
             "    End Sub" & vbLf &
             "End Class" & vbLf)
         Try
-            Dim file As String = Deliver("PDM__TST__A-4713.txt", "content")
+            Dim file As String = Deliver("PDM__TST__AR-4713.txt", "content")
 
             Assert.True(_core.SammelmappenHandler.ProcessFile(file))
 
-            Assert.Equal("vom Skript", _erp.Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'A-4713' AND Mandant = 1"))
+            Assert.Equal("vom Skript", _erp.Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'AR-4713' AND Mandant = 1"))
             Assert.True(IO.File.Exists(file))
         Finally
             File.Delete(script)

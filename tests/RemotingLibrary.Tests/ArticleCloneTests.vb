@@ -15,11 +15,7 @@ Public Class ArticleCloneTests
     Public Sub New(erp As StandIns)
         _erp = erp
         _erp.Settings()
-        If _erp.Scalar("SELECT COUNT(*) FROM KHKArtikel WHERE Artikelnummer = 'VORLAGE'").Equals(0) Then
-            _erp.Article("VORLAGE", "Vorlage", "aus der Vorlage", "grün")
-            _erp.Execute("UPDATE KHKArtikelVarianten SET Gewicht = 2.5 WHERE Artikelnummer = 'VORLAGE'")
-            _erp.Execute("INSERT INTO ELBELORArtikelLieferant (Lieferant, Artikelnummer, Mandant, AuspraegungID, Bestellnummer) VALUES ('70001', 'VORLAGE', 1, 0, 'B-17')")
-        End If
+        _erp.Template()
     End Sub
 
     Private Function SetData(values As Hashtable) As Hashtable
@@ -50,6 +46,7 @@ Public Class ArticleCloneTests
 
     <Fact>
     Public Sub TheCloneTakesTheNextNumberOfTheMask()
+        ' The mask of the company is six characters (main-3-setup.sql): no other test makes numbers of six.
         _erp.Article("004711", "vorhanden", "", "")
 
         Dim answer = SetData(New Hashtable From {{"ItemTemplateFieldValue", "VORLAGE"}, {"STANDARD_Bezeichnung1", "Geklont"}, {"USER_USER_Farbe", "rot"}})

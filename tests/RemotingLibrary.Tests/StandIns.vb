@@ -65,8 +65,19 @@ Public NotInheritable Class StandIns
     Public Function LoggedIn() As RemotingLibrary.sageOLApplicationHandler
         Dim core As New RemotingLibrary.sageOLApplicationHandler()
         BehindLicenceCheck.LogIn(core.LoginHandler, BehindLicenceCheck.OpenMandant("OLDemo", "pdm", "", 1))
+        ' Its constructor logs in (refused above, at the licence check) before it reads its settings: made again now.
+        core.RessourceListHandler = New RemotingLibrary.SageOLRessourceListHandler(core)
         Return core
     End Function
+
+    ''' <summary>The template article (sageOLDefaultArticleTemplate) with a variant value and a supplier.</summary>
+    Public Sub Template()
+        If Scalar("SELECT COUNT(*) FROM KHKArtikel WHERE Artikelnummer = 'VORLAGE'").Equals(0) Then
+            Article("VORLAGE", "Vorlage", "aus der Vorlage", "grün")
+            Execute("UPDATE KHKArtikelVarianten SET Gewicht = 2.5 WHERE Artikelnummer = 'VORLAGE'")
+            Execute("INSERT INTO ELBELORArtikelLieferant (Lieferant, Artikelnummer, Mandant, AuspraegungID, Bestellnummer) VALUES ('70001', 'VORLAGE', 1, 0, 'B-17')")
+        End If
+    End Sub
 
     ''' <summary>An article of company 1 (its variant 0 comes from the database's trigger).</summary>
     Public Sub Article(number As String, bezeichnung1 As String, bezeichnung2 As String, farbe As String)
@@ -82,6 +93,11 @@ Public NotInheritable Class StandIns
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         ' The first line comes once the port is bound.
         If p.StandardOutput.ReadLine() Is Nothing Then Throw New InvalidOperationException(arguments & ": " & p.StandardError.ReadToEnd())
+        ' What it writes later is read away, so a full pipe never stops it.
+        For Each stream As StreamReader In {p.StandardOutput, p.StandardError}
+            Dim reader As New Threading.Thread(Sub() stream.ReadToEnd()) With {.IsBackground = True}
+            reader.Start()
+        Next
         Return p
     End Function
 
@@ -99,6 +115,22 @@ Public NotInheritable Class StandIns
             Next
             Return command.ExecuteScalar()
         End Using
+    End Function
+
+    ''' <summary>The rows of a query, each as its values joined with "|".</summary>
+    Public Function Rows(sql As String, ParamArray values() As Object) As List(Of String)
+        Dim result As New List(Of String)
+        Using connection = Connect(), command As New SqlCommand(sql, connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Using reader = command.ExecuteReader()
+                While reader.Read()
+                    result.Add(String.Join("|", Enumerable.Range(0, reader.FieldCount).Select(Function(i) Convert.ToString(reader(i), Globalization.CultureInfo.InvariantCulture))))
+                End While
+            End Using
+        End Using
+        Return result
     End Function
 
     Public Sub Execute(sql As String, ParamArray values() As Object)

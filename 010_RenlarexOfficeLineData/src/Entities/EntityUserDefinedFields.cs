@@ -29,8 +29,8 @@ namespace Renlarex.OfficeLine.Data
 	}
 
 	/// <summary>
-	/// The user-defined fields an entity item holds. By name, any USER_ field can be reached, also
-	/// one the item has not read yet; another name gives null.
+	/// The user-defined fields an entity item holds. By name, a USER_ field of the item's table can be
+	/// reached, also one the item has not read yet; another name gives null.
 	/// </summary>
 	public class EntityUserDefinedFieldCollection : ReadOnlyCollection<EntityUserDefinedField>
 	{
@@ -46,7 +46,8 @@ namespace Renlarex.OfficeLine.Data
 
 		public EntityUserDefinedField this[string name]
 		{
-			get { return IsUserDefined(name) ? new EntityUserDefinedField(_item, name) : null; }
+			get { return IsUserDefined(name) && (_item.Container.FieldNames.Contains(name, StringComparer.OrdinalIgnoreCase) ||
+				(_item.Adapter as Entities.EntityDeviceAdapter)?.GetTableInfo(_item.EntityType).Columns.Contains(name) == true) ? new EntityUserDefinedField(_item, name) : null; }
 		}
 
 		private static bool IsUserDefined(string name)

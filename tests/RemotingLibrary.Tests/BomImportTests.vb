@@ -1,0 +1,85 @@
+Imports RemotingLibrary
+
+''' <summary>
+''' The bill-of-material import of the XML folder (SageOLRessourceListHandler.parseXML as PriveTor calls it for each
+''' file), begun behind the licence check.
+''' </summary>
+<Collection("ERP")>
+Public Class BomImportTests
+    Implements IDisposable
+
+    Private ReadOnly _erp As StandIns
+    Private ReadOnly _file As String = Path.Combine(Path.GetTempPath(), "bom-" & Guid.NewGuid().ToString("N") & ".xml")
+    Private ReadOnly _core As sageOLApplicationHandler
+
+    Public Sub New(erp As StandIns)
+        _erp = erp
+        _erp.Settings()
+        _erp.Template()
+        _core = _erp.LoggedIn()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _core.LoginHandler.Logout()
+        File.Delete(_file)
+    End Sub
+
+    ''' <summary>A bom of the given rows (row 0 the main article), each of cells in the header's order.</summary>
+    Private Sub WriteBom(header As String(), ParamArray rows As String()())
+        Dim xml As New Text.StringBuilder("<xml><transactions><transaction><bom config_name=""Default""><bomheader>")
+        For i As Integer = 0 To header.Length - 1
+            xml.AppendFormat("<c col_no=""{0}"" name=""{1}""/>", i + 1, header(i))
+        Next
+        xml.Append("</bomheader>")
+        For r As Integer = 0 To rows.Length - 1
+            xml.AppendFormat("<bomrow row_no=""{0}"">", r)
+            For i As Integer = 0 To rows(r).Length - 1
+                xml.AppendFormat("<bomcell col_no=""{0}"" value=""{1}""/>", i + 1, Security.SecurityElement.Escape(rows(r)(i)))
+            Next
+            xml.Append("</bomrow>")
+        Next
+        File.WriteAllText(_file, xml.Append("</bom></transaction></transactions></xml>").ToString())
+    End Sub
+
+    Private Function Scalar(sql As String, ParamArray values() As Object) As Object
+        Return _erp.Scalar(sql, values)
+    End Function
+
+    ''' <summary>
+    ''' A part (a bom of row 0 alone): the new article is cloned from the template, then takes the file's fields, its
+    ''' text of a language and its supplier; a second file updates it. Each step leaves its history row.
+    ''' </summary>
+    <Fact>
+    Public Sub APartIsCreatedFromTheTemplateAndThenUpdated()
+        If Scalar("SELECT COUNT(*) FROM KHKKontokorrent WHERE Kto = '70002'").Equals(0) Then
+            _erp.Execute("INSERT INTO KHKKontokorrent (Kto, Mandant, Matchcode, WKz, Sammelkto, Besteuerung, EUDreiecksgeschaeft, Zahlungsavis, " &
+                         "IstGesperrt, Provisionsfaehig, Preiskennzeichen, Teillieferungen, Aktiv, AwvMeldungTeilnahme, AwvMeldeformularOeffnen, " &
+                         "WSIstNeukunde, WSIstGeaendert, ZUGFeRD) VALUES ('70002', 1, 'Lieferant 2', 'EUR', 0, 0, 0, 0, 0, 0, 0, 0, -1, 0, 0, 0, 0, 0)")
+        End If
+        Dim header = {"Artikelnummer", "Menge", "Bezeichnung1", "B_EN_Bezeichnung1", "L_0_Lieferant", "L_0_Bestellnummer"}
+
+        WriteBom(header, {"P-500", "1", "Blech", "sheet", "70002", "LB-1"})
+        Assert.True(_core.RessourceListHandler.parseXML(_file))
+        WriteBom(header, {"P-500", "1", "Blech gekantet", "bent sheet", "70002", "LB-2"})
+        Assert.True(_core.RessourceListHandler.parseXML(_file))
+
+        Assert.Equal("Blech gekantet", Scalar("SELECT Bezeichnung1 FROM KHKArtikel WHERE Artikelnummer = 'P-500' AND Mandant = 1"))
+        Assert.Equal("aus der Vorlage", Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'P-500' AND Mandant = 1"))
+        Assert.Equal("bent sheet", Scalar("SELECT Bezeichnung1 FROM KHKArtikelBezeichnung WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Sprache = 'EN'"))
+        Assert.Equal("LB-2", Scalar("SELECT Bestellnummer FROM ELBELORArtikelLieferant WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Lieferant = '70002'"))
+        Assert.Equal("B-17", Scalar("SELECT Bestellnummer FROM ELBELORArtikelLieferant WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Lieferant = '70001'"))
+        Assert.Equal({"0", "1"}, _erp.Rows("SELECT AKTION FROM DPSARTIKELHISTORIE WHERE ARTNUMMER = 'P-500' AND XMLDATEI = @p0 ORDER BY DATUM, AKTION", Path.GetFileName(_file)))
+    End Sub
+
+    <Fact>
+    Public Sub AMalformedFileFailsAndWritesNothing()
+        Dim articles As Object = Scalar("SELECT COUNT(*) FROM KHKArtikel")
+        Dim history As Object = Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE")
+        File.WriteAllText(_file, "<xml><transactions><transaction><bom config_name=""Default""><bomheader><c col_no=""1"" name=""Artikelnummer""/></bomheader><bomrow row_no=""0""><bomcell col_no=""1"" value=""P-600""/></bomrow>")
+
+        Assert.Throws(Of Xml.XmlException)(Function() _core.RessourceListHandler.parseXML(_file))
+
+        Assert.Equal(articles, Scalar("SELECT COUNT(*) FROM KHKArtikel"))
+        Assert.Equal(history, Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE"))
+    End Sub
+End Class
