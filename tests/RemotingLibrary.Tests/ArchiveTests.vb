@@ -35,7 +35,7 @@ Public Class ArchiveTests
         Return file
     End Function
 
-    <Fact>
+    <Fact(Skip:=StandIns.Waiting)>
     Public Sub AFileIsFiledToEachArticleItNamesAndFiledAgainOnlyUpdatesTheEntries()
         _erp.Article("AR-4711", "ZNR100", "", "")
         _erp.Article("AR-4712", "ZNR100", "", "")
@@ -58,7 +58,7 @@ Public Class ArchiveTests
         End Using
     End Sub
 
-    <Fact>
+    <Fact(Skip:=StandIns.Waiting)>
     Public Sub ANameAgainstTheRulesIsReportedAndNothingWritten()
         Dim file As String = Deliver("PDM__Blatt.pdf", "content")
         Dim entries As Object = _erp.Scalar("SELECT COUNT(*) FROM KHKSammelmappen")
@@ -71,7 +71,7 @@ Public Class ArchiveTests
     End Sub
 
     ''' <summary>The script of the processing code (beside the library, as PriveTor ships it) is compiled and run with its RunContext.</summary>
-    <Fact>
+    <Fact(Skip:=StandIns.Waiting)>
     Public Sub TheScriptOfTheProcessingCodeRunsOnTheDatabase()
         _erp.Article("AR-4713", "ZNR300", "", "")
         Dim script As String = Path.Combine(StandIns.Bin, "TST.vb")
