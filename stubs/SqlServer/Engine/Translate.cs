@@ -93,6 +93,14 @@ namespace SqlServerStandIn.Engine
                     if (c == i + 2 && t[i + 1].K == TK.Word && Hints.Contains(t[i + 1].V) && i > s && t[i - 1].IsName) { i = c; continue; }
                     if (c == i + 1 && i + 4 < e && t[i + 2].Is("VALUES") && t[i + 3].K == TK.LParen && t[i + 4].K == TK.RParen)
                     { sb.Append(" DEFAULT VALUES"); i += 4; continue; }
+                    int fx = c - 6;
+                    if (fx > i + 1 && t[i + 1].Is("SELECT") && t[fx].Is("FOR") && t[fx + 1].Is("XML") && t[fx + 2].Is("PATH") && t[fx + 4].K == TK.Str)
+                    {
+                        // (SELECT x AS [text()] FROM ... FOR XML PATH('')): the values joined into one string
+                        sb.Append(" (SELECT group_concat(\"text()\", '') FROM (").Append(Emit(t, i + 1, fx, sc)).Append("))");
+                        i = c;
+                        continue;
+                    }
                     sb.Append(" (").Append(Emit(t, i + 1, c, sc)).Append(")");
                     i = c;
                     continue;
@@ -121,7 +129,10 @@ namespace SqlServerStandIn.Engine
                 switch (k.K)
                 {
                     case TK.Word:
-                        if (i + 1 < e && t[i + 1].K == TK.Dot && (k.Is("dbo") || (i + 2 < e && t[i + 2].K == TK.Dot))) { i += (k.Is("dbo") ? 1 : 2); continue; }
+                    case TK.Ident when i + 1 < e && t[i + 1].K == TK.Dot:
+                        if (i + 1 < e && t[i + 1].K == TK.Dot && (k.V.Equals("dbo", StringComparison.OrdinalIgnoreCase) || (i + 2 < e && t[i + 2].K == TK.Dot)))
+                        { i += (t[i + 2].K == TK.Dot ? 2 : 1); continue; }
+                        if (k.K == TK.Ident) { o = sc.Inserted != null && k.V.Equals("inserted", StringComparison.OrdinalIgnoreCase) ? Quote(sc.Inserted) : Quote(k.V); break; }
                         if (k.Is("CURRENT_TIMESTAMP")) o = "tsql_getdate()";
                         else if (k.Is("SYSTEM_USER") || k.Is("CURRENT_USER") || k.Is("SESSION_USER")) o = Literal(_login);
                         else if (k.Is("COLLATE")) { o = "COLLATE NOCASE"; i++; }
