@@ -4,7 +4,8 @@
 -- AddColumn(name, ordinal, isReadOnly, maxLength, allowDBNull, isPrimaryKey, ..., isRowVersion, ..., type) gives
 -- varchar(maxLength) (varchar(max) for long or unsized text), smallint, int, money (decimal, which the data layer
 -- sends as currency), datetime, varbinary(maxLength), timestamp for the row version, IDENTITY for an auto-increment
--- column, NOT NULL where allowDBNull is false, and the primary key columns.
+-- column, NOT NULL where allowDBNull is false (DEFAULT 0 where 004's INSERTs leave such a flag or quantity out), and
+-- the primary key columns.
 -- The history tables of the BOM import are in history-tables.sql.
 
 -- KHKMandanten: 017 MainEntityTableInfo.32.cs
@@ -518,6 +519,32 @@ CREATE TABLE [ELBELORArtikelLieferant] (
 );
 GO
 
+-- ELBELORArtikelLieferantPreise: 017 MainEntityTableInfo.11.cs
+CREATE TABLE [ELBELORArtikelLieferantPreise] (
+    [Lieferant] varchar(20) NOT NULL,
+    [Artikelnummer] varchar(31) NOT NULL,
+    [Mandant] smallint NOT NULL,
+    [AuspraegungID] int NOT NULL,
+    [AbMenge] money NOT NULL,
+    [Einzelpreis] money NULL,
+    [Timestamp] timestamp NOT NULL,
+    PRIMARY KEY ([Lieferant], [Artikelnummer], [Mandant], [AuspraegungID], [AbMenge])
+);
+GO
+
+-- ELBELORArtikelLieferantRabatte: 017 MainEntityTableInfo.11.cs
+CREATE TABLE [ELBELORArtikelLieferantRabatte] (
+    [Lieferant] varchar(20) NOT NULL,
+    [Artikelnummer] varchar(31) NOT NULL,
+    [Mandant] smallint NOT NULL,
+    [AuspraegungID] int NOT NULL,
+    [AbMenge] money NOT NULL,
+    [Rabattsatz] money NULL,
+    [Timestamp] timestamp NOT NULL,
+    PRIMARY KEY ([Lieferant], [Artikelnummer], [Mandant], [AuspraegungID], [AbMenge])
+);
+GO
+
 -- KHKSammelmappen: 017 MainEntityTableInfo.51.cs
 CREATE TABLE [KHKSammelmappen] (
     [ID] int NOT NULL,
@@ -679,7 +706,7 @@ CREATE TABLE [KHKPpsRessourcenkopf] (
     [BisMenge] money NULL,
     [VonDatum] datetime NULL,
     [BisDatum] datetime NULL,
-    [IstOffen] smallint NOT NULL,
+    [IstOffen] smallint NOT NULL DEFAULT 0,
     [Klassenummer] varchar(31) NULL,
     [IstFremdfertigung] smallint NOT NULL,
     [KundenKto] varchar(20) NULL,
@@ -739,7 +766,7 @@ CREATE TABLE [KHKPpsRessourcenPositionen] (
     [PlatzID] int NULL,
     [BelPosID] int NOT NULL,
     [IstGeloescht] smallint NOT NULL,
-    [IstOffen] smallint NOT NULL,
+    [IstOffen] smallint NOT NULL DEFAULT 0,
     [PositionExtern] int NULL,
     [PositionExternPraefix] varchar(9) NULL,
     [PositionExternSuffix] varchar(9) NULL,
@@ -766,7 +793,7 @@ CREATE TABLE [KHKPpsRessourcenPositionen] (
     [RessourceNummerAg] varchar(31) NULL,
     [PositionExternAnzeige] varchar(11) NULL,
     [KapazAnzahlMax] smallint NOT NULL,
-    [MindestmengeAG] money NOT NULL,
+    [MindestmengeAG] money NOT NULL DEFAULT 0,
     [Timestamp] timestamp NOT NULL,
     PRIMARY KEY ([Mandant], [BelPosID])
 );

@@ -17,10 +17,9 @@ Public Class ArchiveTests
         For Each name In {"in", "pdf", "dxf"}
             Directory.CreateDirectory(Path.Combine(_folder, name))
         Next
-        _erp.Settings("sageOLSammelmappenField", "Matchcode", "sageOLSammelmappenFieldSeperator", "_",
-                      "sageOLSammelmappenTargetFolderExtensions", "pdf;dxf",
+        _erp.Settings("sageOLSammelmappenField", "Matchcode",
                       "sageOLSammelmappenTargetFolders", Path.Combine(_folder, "pdf") & ";" & Path.Combine(_folder, "dxf"),
-                      "sageOLSammelmappenTargetFolderTabs", "1;2", "sageOLSammelmappenOverwriteFile", "1")
+                      "sageOLSammelmappenOverwriteFile", "1")
         _core = _erp.LoggedIn()
     End Sub
 
@@ -35,7 +34,7 @@ Public Class ArchiveTests
         Return file
     End Function
 
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub AFileIsFiledToEachArticleItNamesAndFiledAgainOnlyUpdatesTheEntries()
         _erp.Article("AR-4711", "ZNR100", "", "")
         _erp.Article("AR-4712", "ZNR100", "", "")
@@ -58,7 +57,7 @@ Public Class ArchiveTests
         End Using
     End Sub
 
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub ANameAgainstTheRulesIsReportedAndNothingWritten()
         Dim file As String = Deliver("PDM__Blatt.pdf", "content")
         Dim entries As Object = _erp.Scalar("SELECT COUNT(*) FROM KHKSammelmappen")
@@ -71,7 +70,7 @@ Public Class ArchiveTests
     End Sub
 
     ''' <summary>The script of the processing code (beside the library, as PriveTor ships it) is compiled and run with its RunContext.</summary>
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub TheScriptOfTheProcessingCodeRunsOnTheDatabase()
         _erp.Article("AR-4713", "ZNR300", "", "")
         Dim script As String = Path.Combine(StandIns.Bin, "TST.vb")

@@ -44,7 +44,7 @@ Public Class ArticleCloneTests
         End Using
     End Sub
 
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub TheCloneTakesTheNextNumberOfTheMask()
         ' The mask of the company is six characters (main-3-setup.sql): no other test makes numbers of six.
         _erp.Article("004711", "vorhanden", "", "")
@@ -56,7 +56,7 @@ Public Class ArticleCloneTests
         AssertClonedFromTemplate("4712")
     End Sub
 
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub TheCloneTakesTheFirstFreeNumberOfTheRange()
         For Each number In {"1000100", "1000101", "1000103"}
             _erp.Article(number, "vorhanden", "", "")
@@ -69,7 +69,7 @@ Public Class ArticleCloneTests
         AssertClonedFromTemplate("1000102")
     End Sub
 
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub AMissingTemplateIsAnsweredWithItsMessage()
         Dim count As Object = _erp.Scalar("SELECT COUNT(*) FROM KHKArtikel")
 

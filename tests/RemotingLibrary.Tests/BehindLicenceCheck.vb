@@ -20,7 +20,8 @@ Imports Renlarex.Settings.OfficeLine
 ''' the licence lines (the licence language and subscription checks, the licence's validity, code
 ''' security, named users, the country licence and the metadata licence). Where the connectors take
 ''' the credentials of the protection code, which this tree can't supply, the test login is handed
-''' instead. No class of the main code is changed for it.
+''' instead; where the multi-user contexts take the licence's seat count, one station is asked for
+''' (the multi-user service still counts it). No class of the main code is changed for it.
 ''' </summary>
 Friend Module BehindLicenceCheck
 
@@ -80,7 +81,16 @@ Friend Module BehindLicenceCheck
 
         ' Session.CreateMandant → MandantManager.CreateMandant → new Mandant, Mandant.InternalOpen
         Dim mandant = CType(Activator.CreateInstance(GetType(Mandant), Instance, Nothing, New Object() {session, mandantId}, CultureInfo.InvariantCulture), Mandant)
-        GetType(Mandant).GetMethod("MultiUserOpen", Instance).Invoke(mandant, New Object() {False})
+        ' Mandant.MultiUserOpen(False), its steps, with one station asked for: the licence's seat count is left out with
+        ' the licence lines (the tree's licence counts 0), and the multi-user stand-in still counts the one station.
+        SetField(mandant, "_isExclusive", False)
+        Dim multiUser As New MultiUserSession(session.License, session.Benutzer.Name, CommonSettings.Version)
+        SetField(mandant, "_multiUserSession", multiUser)
+        OpenContext(multiUser, "_mainContext", "Main", "\\" & mandant.MainDevice.GUID, mandantId)
+        OpenContext(multiUser, "_mainMandantIndependentContext", "MainMandantIndependent", "\\" & mandant.MainDevice.GUID, 32767)
+        GetType(Mandant).GetMethod("AquireLocks", Instance).Invoke(mandant, Nothing)
+        GetType(Mandant).GetMethod("SetNotifications", Instance).Invoke(mandant, Nothing)
+        OpenContext(multiUser, "_globalContext", "Global", "\\OLGlobal", 0)
         SetField(mandant, "_objectFactory", New ObjectFactory(mandant.MainDevice, mandantId, session.Benutzer, mandant.ApplicationStateInfo,
                                                                session.License, mandant.MultiUserServiceMain, Nothing))
         If mandant.CountryId = 0 Then Throw New InvalidOperationException("Mandant " & mandantId & " does not exist.")
@@ -96,6 +106,17 @@ Friend Module BehindLicenceCheck
         mandanten.Add(mandantId.ToString(CultureInfo.InvariantCulture), mandant)
         Return mandant
     End Function
+
+    ''' <summary>MultiUserSession.Open*Context, with one station in place of the licence's seat count.</summary>
+    Private Sub OpenContext(multiUser As MultiUserSession, field As String, name As String, databaseName As String, clientId As Short)
+        Dim configuration As New MultiUserContextConfiguration(name, CType(GetField(multiUser, "_license"), ILicense), CStr(GetField(multiUser, "_userName")),
+                                                               CStr(GetField(multiUser, "_serverName")), databaseName, clientId, CStr(GetField(multiUser, "_applicationVersion")))
+        configuration.GetConnectionParameters().MaxStations = 1
+        Dim context As New MultiUserContext(configuration)
+        context.Open()
+        SetField(multiUser, field, context)
+        GetField(multiUser, "_contextCollection").Add(context)
+    End Sub
 
     ''' <summary>
     ''' Hands the Mandant and its Session to the login handler as its logged-in session (the

@@ -49,7 +49,7 @@ Public Class BomImportTests
     ''' A part (a bom of row 0 alone): the new article is cloned from the template, then takes the file's fields, its
     ''' text of a language and its supplier; a second file updates it. Each step leaves its history row.
     ''' </summary>
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub APartIsCreatedFromTheTemplateAndThenUpdated()
         If Scalar("SELECT COUNT(*) FROM KHKKontokorrent WHERE Kto = '70002'").Equals(0) Then
             _erp.Execute("INSERT INTO KHKKontokorrent (Kto, Mandant, Matchcode, WKz, Sammelkto, Besteuerung, EUDreiecksgeschaeft, Zahlungsavis, " &
@@ -71,7 +71,7 @@ Public Class BomImportTests
         Assert.Equal({"0", "1"}, _erp.Rows("SELECT AKTION FROM DPSARTIKELHISTORIE WHERE ARTNUMMER = 'P-500' AND XMLDATEI = @p0 ORDER BY DATUM, AKTION", Path.GetFileName(_file)))
     End Sub
 
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub AMalformedFileFailsAndWritesNothing()
         Dim articles As Object = Scalar("SELECT COUNT(*) FROM KHKArtikel")
         Dim history As Object = Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE")

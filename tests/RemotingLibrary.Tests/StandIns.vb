@@ -15,10 +15,6 @@ Imports System.Net.Sockets
 Public NotInheritable Class StandIns
     Implements IDisposable
 
-    ''' <summary>What the job tests wait for in the stand-ins and scripts they run on (they pass with it).</summary>
-    Public Const Waiting As String = "Waits on: a seat of the multi-user service stand-in for the licence as the tree reads it (0 clients); " &
-        "int + varchar as addition in the SQL Server stand-in; tables ELBELORArtikelLieferantPreise/-Rabatte in the main database scripts."
-
     Public ReadOnly Port As Integer
     Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "erp-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _sqlServer As Process

@@ -261,7 +261,10 @@ namespace SqlServerStandIn.Engine
             return "tsql_convert(" + Literal(type.ToString()) + "," + expr + (style != null ? "," + style : "") + ")";
         }
 
-        /// <summary>True when '+' at this level joins strings (a string literal, or a string variable or column beside it).</summary>
+        /// <summary>
+        /// True when '+' at this level joins strings (a string literal, or a string variable or column beside it), and no
+        /// number stands beside it: by T-SQL's type precedence a number makes the string beside it a number (1 + '1' = 2).
+        /// </summary>
         bool IsStringConcat(List<Tok> t, int s, int e, Scope sc)
         {
             int d = 0;
@@ -271,10 +274,50 @@ namespace SqlServerStandIn.Engine
                 else if (t[i].K == TK.RParen) d--;
                 else if (d == 0 && t[i].IsOp("+"))
                 {
-                    if (IsStringOperand(t, i - 1, s, sc, true) || IsStringOperand(t, i + 1, e, sc, false)) return true;
+                    if ((IsStringOperand(t, i - 1, s, sc, true) || IsStringOperand(t, i + 1, e, sc, false)) &&
+                        !IsNumericOperand(t, i - 1, s, sc, true) && !IsNumericOperand(t, i + 1, e, sc, false)) return true;
                 }
             }
             return false;
+        }
+
+        /// <summary>True when the operand ending (left) or beginning (right) at t[i] is of a numeric type.</summary>
+        bool IsNumericOperand(List<Tok> t, int i, int bound, Scope sc, bool left)
+        {
+            if (left ? i < bound : i >= bound) return false;
+            int a = i, b = i + 1;
+            if (left)
+            {
+                if (t[i].K == TK.RParen)
+                {
+                    a = Open(t, i, bound);
+                    // f(...) OVER(...)
+                    if (a - 2 >= bound && t[a - 1].Is("OVER") && t[a - 2].K == TK.RParen) a = Open(t, a - 2, bound);
+                    if (a - 1 >= bound && t[a - 1].K == TK.Word) a--;
+                }
+                else while (a - 2 >= bound && t[a - 1].K == TK.Dot) a -= 2;
+            }
+            else
+            {
+                if (t[i].K == TK.Word && i + 1 < bound && t[i + 1].K == TK.LParen)
+                {
+                    b = Close(t, i + 1) + 1;
+                    if (b + 1 < bound && t[b].Is("OVER") && t[b + 1].K == TK.LParen) b = Close(t, b + 1) + 1;
+                }
+                else if (t[i].K == TK.LParen) b = Close(t, i) + 1;
+                else while (b + 1 < bound && t[b].K == TK.Dot) b += 2;
+            }
+            if (a < bound || (!left && b > bound)) return false;
+            var ty = TypeOf(t, a, b, sc);
+            return ty != null && ty.IsNumeric && !ty.IsString;
+        }
+
+        /// <summary>The '(' that the ')' at t[i] closes (bound when not found).</summary>
+        static int Open(List<Tok> t, int i, int bound)
+        {
+            int d = 0;
+            for (int j = i; j >= bound; j--) { if (t[j].K == TK.RParen) d++; else if (t[j].K == TK.LParen && --d == 0) return j; }
+            return bound;
         }
 
         bool IsStringOperand(List<Tok> t, int i, int bound, Scope sc, bool left)
