@@ -82,4 +82,29 @@ Public Class BomImportTests
         Assert.Equal(articles, Scalar("SELECT COUNT(*) FROM KHKArtikel"))
         Assert.Equal(history, Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE"))
     End Sub
+    ''' <summary>
+    ''' An assembly (row 0 with two children): its resource list stays behind its own licence check. The main article is
+    ''' cloned and written as for a part; then RessourcenKopf.Init refuses the new header for want of the production
+    ''' option (5927) and leaves it without its variant, so the header's save fails and the import ends there: no
+    ''' resource list, no position, no child article, no BOM history. The check stays in force.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAssemblyStopsAtTheLicenceCheckOfItsResourceList()
+        _erp.Article("T-701", "Schraube", "", "")
+        WriteBom({"Artikelnummer", "Menge", "Bezeichnung1", "Position"},
+                 {"BG-100", "1", "Baugruppe", "0"}, {"T-701", "4", "Schraube", "1"}, {"T-702", "2", "Winkel", "2"})
+
+        Dim refused As Exception = Assert.ThrowsAny(Of Exception)(Function() _core.RessourceListHandler.parseXML(_file))
+
+        Assert.StartsWith("Fehler: Ressourcenkopf BG-100 konnte nicht gespeichert werden.", refused.Message)
+        Dim header As New Renlarex.OfficeLine.Pps.Ressourcenliste.RessourcenKopf()
+        Assert.False(header.Init(_core.LoginHandler.Mandant, "BG-100", "1", 0))
+        Assert.Equal(5927, header.Errors.GetError(0).Number)
+        Assert.Equal("aus der Vorlage", Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'BG-100' AND Mandant = 1"))
+        Assert.Equal({"0"}, _erp.Rows("SELECT AKTION FROM DPSARTIKELHISTORIE WHERE ARTNUMMER = 'BG-100'"))
+        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenkopf WHERE Artikelnummer = 'BG-100'"))
+        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenPositionen WHERE Artikelnummer = 'BG-100'"))
+        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKArtikel WHERE Artikelnummer = 'T-702'"))
+        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM DPSBOMHISTORIE"))
+    End Sub
 End Class
