@@ -49,7 +49,7 @@ Public Class BomImportTests
     ''' A part (a bom of row 0 alone): the new article is cloned from the template, then takes the file's fields, its
     ''' text of a language and its supplier; a second file updates it. Each step leaves its history row.
     ''' </summary>
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub APartIsCreatedFromTheTemplateAndThenUpdated()
         If Scalar("SELECT COUNT(*) FROM KHKKontokorrent WHERE Kto = '70002'").Equals(0) Then
             _erp.Execute("INSERT INTO KHKKontokorrent (Kto, Mandant, Matchcode, WKz, Sammelkto, Besteuerung, EUDreiecksgeschaeft, Zahlungsavis, " &
@@ -71,7 +71,7 @@ Public Class BomImportTests
         Assert.Equal({"0", "1"}, _erp.Rows("SELECT AKTION FROM DPSARTIKELHISTORIE WHERE ARTNUMMER = 'P-500' AND XMLDATEI = @p0 ORDER BY DATUM, AKTION", Path.GetFileName(_file)))
     End Sub
 
-    <Fact(Skip:=StandIns.Waiting)>
+    <Fact>
     Public Sub AMalformedFileFailsAndWritesNothing()
         Dim articles As Object = Scalar("SELECT COUNT(*) FROM KHKArtikel")
         Dim history As Object = Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE")
@@ -81,5 +81,30 @@ Public Class BomImportTests
 
         Assert.Equal(articles, Scalar("SELECT COUNT(*) FROM KHKArtikel"))
         Assert.Equal(history, Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE"))
+    End Sub
+    ''' <summary>
+    ''' An assembly (row 0 with two children): its resource list stays behind its own licence check. The main article is
+    ''' cloned and written as for a part; then RessourcenKopf.Init refuses the new header for want of the production
+    ''' option (5927) and leaves it without its variant, so the header's save fails and the import ends there: no
+    ''' resource list, no position, no child article, no BOM history. The check stays in force.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAssemblyStopsAtTheLicenceCheckOfItsResourceList()
+        _erp.Article("T-701", "Schraube", "", "")
+        WriteBom({"Artikelnummer", "Menge", "Bezeichnung1", "Position"},
+                 {"BG-100", "1", "Baugruppe", "0"}, {"T-701", "4", "Schraube", "1"}, {"T-702", "2", "Winkel", "2"})
+
+        Dim refused As Exception = Assert.ThrowsAny(Of Exception)(Function() _core.RessourceListHandler.parseXML(_file))
+
+        Assert.StartsWith("Fehler: Ressourcenkopf BG-100 konnte nicht gespeichert werden.", refused.Message)
+        Dim header As New Renlarex.OfficeLine.Pps.Ressourcenliste.RessourcenKopf()
+        Assert.False(header.Init(_core.LoginHandler.Mandant, "BG-100", "1", 0))
+        Assert.Equal(5927, header.Errors.GetError(0).Number)
+        Assert.Equal("aus der Vorlage", Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'BG-100' AND Mandant = 1"))
+        Assert.Equal({"0"}, _erp.Rows("SELECT AKTION FROM DPSARTIKELHISTORIE WHERE ARTNUMMER = 'BG-100'"))
+        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenkopf WHERE Artikelnummer = 'BG-100'"))
+        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenPositionen WHERE Artikelnummer = 'BG-100'"))
+        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKArtikel WHERE Artikelnummer = 'T-702'"))
+        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM DPSBOMHISTORIE"))
     End Sub
 End Class
