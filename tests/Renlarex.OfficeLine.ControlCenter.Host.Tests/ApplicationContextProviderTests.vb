@@ -64,11 +64,19 @@ Public Class ApplicationContextProviderTests
     Public Sub GetApplicationInfo_BuildsTheCompanysContextOnItsSDataDatasetAndTheViewersServerStartNeedsAnEndpoint()
         Dim original As Byte() = If(File.Exists(ConfigFile), File.ReadAllBytes(ConfigFile), Nothing)
         If original IsNot Nothing Then File.Delete(ConfigFile)
+        ' The settings write an empty config file, and its folders, when they find none.
+        Dim newFolder As String = Path.GetDirectoryName(ConfigFile)
+        Do Until Directory.Exists(Path.GetDirectoryName(newFolder))
+            newFolder = Path.GetDirectoryName(newFolder)
+        Loop
+        If Directory.Exists(newFolder) Then newFolder = Nothing
         Try
             BuildContextAndStartTheServerPackage()
         Finally
             If original IsNot Nothing Then
                 File.WriteAllBytes(ConfigFile, original)
+            ElseIf newFolder IsNot Nothing Then
+                If Directory.Exists(newFolder) Then Directory.Delete(newFolder, True)
             ElseIf File.Exists(ConfigFile) Then
                 File.Delete(ConfigFile)
             End If
