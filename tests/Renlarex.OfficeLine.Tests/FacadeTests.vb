@@ -2,6 +2,10 @@ Imports Renlarex.Core.MultiUser
 Imports Renlarex.OfficeLine.Engine
 Imports Xunit
 
+' The facade is used from the desktop client's one thread; Mono 6.8 crashes natively (SIGSEGV) now and then when
+' its classes are made by CreateObject on several test threads at once: one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' The 8.0 facade as the desktop client uses it: classes made by CreateObject from their ProgIds,
 ''' on a machine with no database, no multi-user service and no licence.
