@@ -41,17 +41,13 @@ Public Class BomImportTests
         File.WriteAllText(_file, xml.Append("</bom></transaction></transactions></xml>").ToString())
     End Sub
 
-    Private Function Scalar(sql As String, ParamArray values() As Object) As Object
-        Return _erp.Scalar(sql, values)
-    End Function
-
     ''' <summary>
     ''' A part (a bom of row 0 alone): the new article is cloned from the template, then takes the file's fields, its
     ''' text of a language and its supplier; a second file updates it. Each step leaves its history row.
     ''' </summary>
     <Fact>
     Public Sub APartIsCreatedFromTheTemplateAndThenUpdated()
-        If Scalar("SELECT COUNT(*) FROM KHKKontokorrent WHERE Kto = '70002'").Equals(0) Then
+        If _erp.Scalar("SELECT COUNT(*) FROM KHKKontokorrent WHERE Kto = '70002'").Equals(0) Then
             _erp.Execute("INSERT INTO KHKKontokorrent (Kto, Mandant, Matchcode, WKz, Sammelkto, Besteuerung, EUDreiecksgeschaeft, Zahlungsavis, " &
                          "IstGesperrt, Provisionsfaehig, Preiskennzeichen, Teillieferungen, Aktiv, AwvMeldungTeilnahme, AwvMeldeformularOeffnen, " &
                          "WSIstNeukunde, WSIstGeaendert, ZUGFeRD) VALUES ('70002', 1, 'Lieferant 2', 'EUR', 0, 0, 0, 0, 0, 0, 0, 0, -1, 0, 0, 0, 0, 0)")
@@ -63,24 +59,24 @@ Public Class BomImportTests
         WriteBom(header, {"P-500", "1", "Blech gekantet", "bent sheet", "70002", "LB-2"})
         Assert.True(_core.RessourceListHandler.parseXML(_file))
 
-        Assert.Equal("Blech gekantet", Scalar("SELECT Bezeichnung1 FROM KHKArtikel WHERE Artikelnummer = 'P-500' AND Mandant = 1"))
-        Assert.Equal("aus der Vorlage", Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'P-500' AND Mandant = 1"))
-        Assert.Equal("bent sheet", Scalar("SELECT Bezeichnung1 FROM KHKArtikelBezeichnung WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Sprache = 'EN'"))
-        Assert.Equal("LB-2", Scalar("SELECT Bestellnummer FROM ELBELORArtikelLieferant WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Lieferant = '70002'"))
-        Assert.Equal("B-17", Scalar("SELECT Bestellnummer FROM ELBELORArtikelLieferant WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Lieferant = '70001'"))
+        Assert.Equal("Blech gekantet", _erp.Scalar("SELECT Bezeichnung1 FROM KHKArtikel WHERE Artikelnummer = 'P-500' AND Mandant = 1"))
+        Assert.Equal("aus der Vorlage", _erp.Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'P-500' AND Mandant = 1"))
+        Assert.Equal("bent sheet", _erp.Scalar("SELECT Bezeichnung1 FROM KHKArtikelBezeichnung WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Sprache = 'EN'"))
+        Assert.Equal("LB-2", _erp.Scalar("SELECT Bestellnummer FROM ELBELORArtikelLieferant WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Lieferant = '70002'"))
+        Assert.Equal("B-17", _erp.Scalar("SELECT Bestellnummer FROM ELBELORArtikelLieferant WHERE Artikelnummer = 'P-500' AND Mandant = 1 AND Lieferant = '70001'"))
         Assert.Equal({"0", "1"}, _erp.Rows("SELECT AKTION FROM DPSARTIKELHISTORIE WHERE ARTNUMMER = 'P-500' AND XMLDATEI = @p0 ORDER BY DATUM, AKTION", Path.GetFileName(_file)))
     End Sub
 
     <Fact>
     Public Sub AMalformedFileFailsAndWritesNothing()
-        Dim articles As Object = Scalar("SELECT COUNT(*) FROM KHKArtikel")
-        Dim history As Object = Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE")
+        Dim articles As Object = _erp.Scalar("SELECT COUNT(*) FROM KHKArtikel")
+        Dim history As Object = _erp.Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE")
         File.WriteAllText(_file, "<xml><transactions><transaction><bom config_name=""Default""><bomheader><c col_no=""1"" name=""Artikelnummer""/></bomheader><bomrow row_no=""0""><bomcell col_no=""1"" value=""P-600""/></bomrow>")
 
         Assert.Throws(Of Xml.XmlException)(Function() _core.RessourceListHandler.parseXML(_file))
 
-        Assert.Equal(articles, Scalar("SELECT COUNT(*) FROM KHKArtikel"))
-        Assert.Equal(history, Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE"))
+        Assert.Equal(articles, _erp.Scalar("SELECT COUNT(*) FROM KHKArtikel"))
+        Assert.Equal(history, _erp.Scalar("SELECT COUNT(*) FROM DPSARTIKELHISTORIE"))
     End Sub
     ''' <summary>
     ''' An assembly (row 0 with two children): its resource list stays behind its own licence check. The main article is
@@ -100,11 +96,11 @@ Public Class BomImportTests
         Dim header As New Renlarex.OfficeLine.Pps.Ressourcenliste.RessourcenKopf()
         Assert.False(header.Init(_core.LoginHandler.Mandant, "BG-100", "1", 0))
         Assert.Equal(5927, header.Errors.GetError(0).Number)
-        Assert.Equal("aus der Vorlage", Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'BG-100' AND Mandant = 1"))
+        Assert.Equal("aus der Vorlage", _erp.Scalar("SELECT Bezeichnung2 FROM KHKArtikel WHERE Artikelnummer = 'BG-100' AND Mandant = 1"))
         Assert.Equal({"0"}, _erp.Rows("SELECT AKTION FROM DPSARTIKELHISTORIE WHERE ARTNUMMER = 'BG-100'"))
-        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenkopf WHERE Artikelnummer = 'BG-100'"))
-        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenPositionen WHERE Artikelnummer = 'BG-100'"))
-        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM KHKArtikel WHERE Artikelnummer = 'T-702'"))
-        Assert.Equal(0, Scalar("SELECT COUNT(*) FROM DPSBOMHISTORIE"))
+        Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenkopf WHERE Artikelnummer = 'BG-100'"))
+        Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenPositionen WHERE Artikelnummer = 'BG-100'"))
+        Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM KHKArtikel WHERE Artikelnummer = 'T-702'"))
+        Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM DPSBOMHISTORIE"))
     End Sub
 End Class
