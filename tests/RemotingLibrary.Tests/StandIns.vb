@@ -108,11 +108,17 @@ Public NotInheritable Class StandIns
         Return connection
     End Function
 
+    ''' <summary>A command of the SQL with the values as its parameters @p0, @p1, ...</summary>
+    Private Shared Function ParameterizedCommand(connection As SqlConnection, sql As String, values() As Object) As SqlCommand
+        Dim result As New SqlCommand(sql, connection)
+        For i As Integer = 0 To values.Length - 1
+            result.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Return result
+    End Function
+
     Public Function Scalar(sql As String, ParamArray values() As Object) As Object
-        Using connection = Connect(), command As New SqlCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("@p" & i, values(i))
-            Next
+        Using connection = Connect(), command = ParameterizedCommand(connection, sql, values)
             Return command.ExecuteScalar()
         End Using
     End Function
@@ -120,10 +126,7 @@ Public NotInheritable Class StandIns
     ''' <summary>The rows of a query, each as its values joined with "|".</summary>
     Public Function Rows(sql As String, ParamArray values() As Object) As List(Of String)
         Dim result As New List(Of String)
-        Using connection = Connect(), command As New SqlCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("@p" & i, values(i))
-            Next
+        Using connection = Connect(), command = ParameterizedCommand(connection, sql, values)
             Using reader = command.ExecuteReader()
                 While reader.Read()
                     result.Add(String.Join("|", Enumerable.Range(0, reader.FieldCount).Select(Function(i) Convert.ToString(reader(i), Globalization.CultureInfo.InvariantCulture))))
@@ -134,10 +137,7 @@ Public NotInheritable Class StandIns
     End Function
 
     Public Sub Execute(sql As String, ParamArray values() As Object)
-        Using connection = Connect(), command As New SqlCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("@p" & i, values(i))
-            Next
+        Using connection = Connect(), command = ParameterizedCommand(connection, sql, values)
             command.ExecuteNonQuery()
         End Using
     End Sub
