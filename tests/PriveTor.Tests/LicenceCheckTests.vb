@@ -22,14 +22,8 @@ Public Class LicenceCheckTests
     <Fact>
     Public Sub TheLoginOfTheShippedConfigurationIsRefusedAtTheLicenceCheck()
         Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim configFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData),
-                                                "Contoso", "OfficeLine", "8.0", "OfficeLine.Config")
-        Dim configBefore As String = If(File.Exists(configFile), File.ReadAllText(configFile), Nothing)
-        Dim newFolder As String = Path.GetDirectoryName(configFile)
-        Do Until Directory.Exists(Path.GetDirectoryName(newFolder))
-            newFolder = Path.GetDirectoryName(newFolder)
-        Loop
-        If Directory.Exists(newFolder) Then newFolder = Nothing
+        Dim config As New ErpConfigFile()
+        Dim configFile As String = config.Path
         Dim userFolderBefore As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
         Dim userFolder As String = Path.Combine(Path.GetTempPath(), "licence-" & Guid.NewGuid().ToString("N"))
         Dim service As Process = Nothing
@@ -65,13 +59,7 @@ Public Class LicenceCheckTests
                 service.WaitForExit()
             End If
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", userFolderBefore)
-            If configBefore IsNot Nothing Then
-                File.WriteAllText(configFile, configBefore)
-            ElseIf newFolder IsNot Nothing Then
-                Directory.Delete(newFolder, True)
-            Else
-                File.Delete(configFile)
-            End If
+            config.Restore()
             If Directory.Exists(userFolder) Then Directory.Delete(userFolder, True)
         End Try
     End Sub

@@ -15,18 +15,9 @@ Public Class ServiceHost
     Public ReadOnly Port As Integer
     Private ReadOnly _service As Process
     ' The ERP's config file, which the service writes when it is missing: put back on Dispose.
-    Private ReadOnly _configFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData),
-                                                          "Contoso", "OfficeLine", "8.0", "OfficeLine.Config")
-    Private ReadOnly _configBefore As String
-    Private ReadOnly _newConfigFolder As String
+    Private ReadOnly _configFile As New ErpConfigFile()
 
     Public Sub New()
-        _configBefore = If(IO.File.Exists(_configFile), IO.File.ReadAllText(_configFile), Nothing)
-        _newConfigFolder = Path.GetDirectoryName(_configFile)
-        Do Until Directory.Exists(Path.GetDirectoryName(_newConfigFolder))
-            _newConfigFolder = Path.GetDirectoryName(_newConfigFolder)
-        Loop
-        If Directory.Exists(_newConfigFolder) Then _newConfigFolder = Nothing
         Directory.CreateDirectory(Folder)
         For Each file As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
             IO.File.Copy(file, Path.Combine(Folder, Path.GetFileName(file)))
@@ -93,13 +84,7 @@ Public Class ServiceHost
         End Try
         If Not _service.HasExited Then _service.Kill()
         _service.WaitForExit()
-        If _configBefore IsNot Nothing Then
-            IO.File.WriteAllText(_configFile, _configBefore)
-        ElseIf _newConfigFolder IsNot Nothing Then
-            If Directory.Exists(_newConfigFolder) Then Directory.Delete(_newConfigFolder, True)
-        ElseIf IO.File.Exists(_configFile) Then
-            IO.File.Delete(_configFile)
-        End If
+        _configFile.Restore()
         Directory.Delete(Folder, True)
     End Sub
 End Class
