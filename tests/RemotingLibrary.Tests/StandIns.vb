@@ -19,9 +19,7 @@ Public NotInheritable Class StandIns
     Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "erp-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _sqlServer As Process
     Private ReadOnly _multiUserService As Process
-    Private ReadOnly _configFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Contoso", "OfficeLine", "8.0", "OfficeLine.Config")
-    Private ReadOnly _configBefore As String
-    Private ReadOnly _newFolder As String
+    Private ReadOnly _configFile As New ErpConfigFile()
     Private ReadOnly _userFolderBefore As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
 
     Public Shared ReadOnly Property Bin As String = AppDomain.CurrentDomain.BaseDirectory
@@ -44,14 +42,8 @@ Public NotInheritable Class StandIns
         File.WriteAllText(registry, File.ReadAllText(Path.Combine(Bin, "RemoteRegistry.txt")).Replace("ServerName=127.0.0.1", "ServerName=127.0.0.1," & Port))
         _multiUserService = Start("mono", $"""{Path.Combine(Bin, "MultiUserService.exe")}"" ""{registry}""")
 
-        _configBefore = If(File.Exists(_configFile), File.ReadAllText(_configFile), Nothing)
-        _newFolder = Path.GetDirectoryName(_configFile)
-        Do Until Directory.Exists(Path.GetDirectoryName(_newFolder))
-            _newFolder = Path.GetDirectoryName(_newFolder)
-        Loop
-        If Directory.Exists(_newFolder) Then _newFolder = Nothing
-        Directory.CreateDirectory(Path.GetDirectoryName(_configFile))
-        File.Copy(Path.Combine(Bin, "OfficeLine.Config"), _configFile, True)
+        Directory.CreateDirectory(Path.GetDirectoryName(_configFile.Path))
+        File.Copy(Path.Combine(Bin, "OfficeLine.Config"), _configFile.Path, True)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(_folder, "user"))
 
         ' The articles' user field the tests give values to (customizing of the ERP: column and its definition).
@@ -163,13 +155,7 @@ Public NotInheritable Class StandIns
             p.WaitForExit()
         Next
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _userFolderBefore)
-        If _configBefore IsNot Nothing Then
-            File.WriteAllText(_configFile, _configBefore)
-        ElseIf _newFolder IsNot Nothing Then
-            Directory.Delete(_newFolder, True)
-        Else
-            File.Delete(_configFile)
-        End If
+        _configFile.Restore()
         Directory.Delete(_folder, True)
     End Sub
 End Class
