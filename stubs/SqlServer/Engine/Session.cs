@@ -63,7 +63,7 @@ namespace SqlServerStandIn.Engine
 
         internal string Login => _login;
         internal SQLitePCL.sqlite3 Handle => _db;
-        static string UserName(string login) => login.Equals("sa", StringComparison.OrdinalIgnoreCase) ? "dbo" : login;
+        internal static string UserName(string login) => login.Equals("sa", StringComparison.OrdinalIgnoreCase) ? "dbo" : login;
         internal Server Server => _server;
 
         // ---- the API the protocol calls ----

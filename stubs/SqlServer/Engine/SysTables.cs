@@ -26,8 +26,6 @@ namespace SqlServerStandIn.Engine
             public bool Fixed;
         }
 
-        static string UserOf(string login) => login.Equals("sa", StringComparison.OrdinalIgnoreCase) ? "dbo" : login;
-
         static List<Principal> Principals(Server server, out Dictionary<string, List<string>> members)
         {
             var list = new List<Principal>
@@ -56,7 +54,7 @@ namespace SqlServerStandIn.Engine
                 {
                     if (r.Equals("sysadmin", StringComparison.OrdinalIgnoreCase)) continue;
                     if (!members.ContainsKey(r)) { members[r] = new List<string>(); custom.Add(r); }
-                    if (!members[r].Contains(UserOf(l.Name), StringComparer.OrdinalIgnoreCase)) members[r].Add(UserOf(l.Name));
+                    if (!members[r].Contains(Session.UserName(l.Name), StringComparer.OrdinalIgnoreCase)) members[r].Add(Session.UserName(l.Name));
                 }
             foreach (var r in custom)
             {
