@@ -329,8 +329,7 @@ namespace SqlServerStandIn.Engine
             if (left && k.K == TK.RParen)
             {
                 // CAST(... AS varchar) + or CONVERT(varchar, ...) +
-                int d = 0, j = i;
-                for (; j >= bound; j--) { if (t[j].K == TK.RParen) d++; else if (t[j].K == TK.LParen && --d == 0) break; }
+                int j = Open(t, i, bound);
                 if (j > bound && (t[j - 1].Is("CAST") || t[j - 1].Is("CONVERT")))
                 {
                     var ty = TypeOf(t, j - 1, i + 1, sc);
