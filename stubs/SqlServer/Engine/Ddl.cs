@@ -58,9 +58,8 @@ namespace SqlServerStandIn.Engine
                     }
                     var existing = Database.Module(_db, name);
                     if (existing != null && !alter) throw Fail(2714, "There is already an object named '" + name + "' in the database.");
-                    var def = new List<Tok>(t);
                     Catalog.Exec(_db, "INSERT OR REPLACE INTO __tsql_modules (name, kind, tbl, definition) VALUES (?, ?, ?, ?)",
-                        name, what == "TRIGGER" ? "TR" : "P", table, Tok.Join(def));
+                        name, what == "TRIGGER" ? "TR" : "P", table, Tok.Join(t));
                     Database.Invalidate();
                     return;
                 }
@@ -379,10 +378,9 @@ namespace SqlServerStandIn.Engine
         }
 
         /// <summary>SELECT ... INTO: a new table with the result's columns.</summary>
-        void CreateTableFrom(string name, Tuple<List<Column>, List<object[]>> built, List<object[]> rawRows)
+        void CreateTableFrom(string name, Tuple<List<Column>, List<object[]>> built)
         {
             var cols = built.Item1;
-            var toks = new List<Tok>();
             var sb = new StringBuilder("CREATE TABLE " + (name.StartsWith("#", StringComparison.Ordinal) ? name : "[" + name + "]") + " (");
             sb.Append(string.Join(", ", cols.Select((c, k) => "[" + (string.IsNullOrEmpty(c.Name) ? "Column" + k : c.Name) + "] " +
                 SqlType.Of(c.Type, c.Size, c.Precision, c.Scale) + " NULL")));

@@ -15,7 +15,7 @@ namespace SqlServerStandIn.Engine
         int _nextHandle = 1;
 
         /// <summary>EXEC [@rc =] name args / EXEC (string): t from index s.</summary>
-        void ExecStatement(List<Tok> t, int s, Scope sc, List<Result> results, object unused)
+        void ExecStatement(List<Tok> t, int s, Scope sc, List<Result> results)
         {
             if (t[s].K == TK.LParen)
             {

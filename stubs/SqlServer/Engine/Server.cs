@@ -72,7 +72,7 @@ namespace SqlServerStandIn.Engine
                     var scripts = ScriptsOf(name);
                     try
                     {
-                        using (var s = new Session(this, db, "sa", true))
+                        using (var s = new Session(this, db, "sa"))
                         {
                             foreach (var file in scripts)
                             {

@@ -31,11 +31,7 @@ namespace SqlServerStandIn.Engine
         int _nextTemp;
         readonly Dictionary<string, TableInfo> _temp = new Dictionary<string, TableInfo>(StringComparer.OrdinalIgnoreCase);
 
-        public Session(Server server, Database database, string login) : this(server, database, login, false)
-        {
-        }
-
-        internal Session(Server server, Database database, string login, bool creating)
+        public Session(Server server, Database database, string login)
         {
             _server = server;
             _login = login;
@@ -270,7 +266,7 @@ namespace SqlServerStandIn.Engine
                 case "INSERT": case "UPDATE": case "DELETE": Dml(t, sc, results); return;
                 case "DECLARE": Declare(t, sc); return;
                 case "SET": Set(t, sc); return;
-                case "EXEC": case "EXECUTE": ExecStatement(t, 1, sc, results, null); return;
+                case "EXEC": case "EXECUTE": ExecStatement(t, 1, sc, results); return;
                 case "RETURN":
                     sc.Return = t.Count > 1 ? System.Convert.ToInt32(SqlType.Of(SqlDbType.Int).ToClr(Scalar(Translate(t.GetRange(1, t.Count - 1), sc), sc))) : 0;
                     sc.Returned = true;
@@ -377,7 +373,7 @@ namespace SqlServerStandIn.Engine
                 var rest = t.GetRange(0, into); rest.AddRange(t.GetRange(into + 2, t.Count - into - 2));
                 var q0 = Query(Translate(rest, sc), sc, true);
                 var built = Columns(q0, rest, sc);
-                CreateTableFrom(target, built, q0.Rows);
+                CreateTableFrom(target, built);
                 _rowCount = q0.Rows.Count;
                 if (!_noCount) results.Add(new Result { RowsAffected = q0.Rows.Count });
                 return;
@@ -516,7 +512,7 @@ namespace SqlServerStandIn.Engine
         void InsertExec(List<Tok> t, int exec, string table, Scope sc, List<Result> results)
         {
             var inner = new List<Result>();
-            ExecStatement(t, exec + 1, sc, inner, null);
+            ExecStatement(t, exec + 1, sc, inner);
             var err = inner.FirstOrDefault(r => r.Error != null);
             if (err != null) throw new SqlFail(err.Error, false);
             var rows = inner.Where(r => r.Columns != null).SelectMany(r => r.Rows).ToList();
@@ -524,7 +520,7 @@ namespace SqlServerStandIn.Engine
             int cl = 3;
             if (t[cl].K == TK.LParen) cols = " (" + Emit(t, cl + 1, Close(t, cl), sc) + ")";
             foreach (var row in rows)
-                Query("INSERT INTO " + (table.StartsWith("#", StringComparison.Ordinal) ? Quote(table) : Quote(table)) + cols + " VALUES (" +
+                Query("INSERT INTO " + Quote(table) + cols + " VALUES (" +
                       string.Join(",", row.Select(Literal)) + ")", sc, false);
             _rowCount = rows.Count;
             results.Add(new Result { RowsAffected = _noCount ? -1 : rows.Count });

@@ -27,8 +27,6 @@ namespace SqlServerStandIn.Engine
             {"rowversion", SqlDbType.Timestamp}, {"timestamp", SqlDbType.Timestamp}, {"xml", SqlDbType.Xml},
         };
 
-        public static bool IsTypeName(string name) => Names.ContainsKey(name);
-
         public static SqlType Of(SqlDbType db, int size = 0, byte prec = 0, byte scale = 0)
         {
             var t = new SqlType { Db = db, Size = size, Precision = prec, Scale = scale, Name = db.ToString().ToLowerInvariant() };
@@ -46,7 +44,6 @@ namespace SqlServerStandIn.Engine
             SqlDbType db;
             if (!Names.TryGetValue(name, out db)) return null;
             i++;
-            if (name.Equals("double", StringComparison.OrdinalIgnoreCase)) { }
             var t = new SqlType { Name = name.ToLowerInvariant(), Db = db };
             if (t.Name == "sysname") t.Size = 128;
             if (i < toks.Count && toks[i].K == TK.LParen)
@@ -56,7 +53,7 @@ namespace SqlServerStandIn.Engine
                 else
                 {
                     int a = int.Parse(toks[i].V, CultureInfo.InvariantCulture);
-                    if (db == SqlDbType.Decimal) t.Precision = (byte)a; else if (db == SqlDbType.Float) t.Size = a; else t.Size = a;
+                    if (db == SqlDbType.Decimal) t.Precision = (byte)a; else t.Size = a;
                 }
                 i++;
                 if (toks[i].K == TK.Comma) { t.Scale = byte.Parse(toks[i + 1].V, CultureInfo.InvariantCulture); i += 2; }
@@ -187,7 +184,6 @@ namespace SqlServerStandIn.Engine
         {
             if (v == null || v is DBNull) return DBNull.Value;
             var inv = CultureInfo.InvariantCulture;
-            if (v is string s0 && IsNumeric && !IsString) s0 = s0.Trim();
             switch (Db)
             {
                 case SqlDbType.BigInt: return Convert.ToInt64(Num(v), inv);

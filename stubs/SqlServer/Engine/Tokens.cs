@@ -207,7 +207,7 @@ namespace SqlServerStandIn.Engine
             if (t.Is("SELECT") && first.Is("SET") && prev != null && prev.IsOp("=")) return true;
             if (first.Is("BEGIN") && cur.Count == 1 && (t.Is("TRAN") || t.Is("TRANSACTION"))) return true;
             if ((first.Is("COMMIT") || first.Is("ROLLBACK")) && cur.Count == 1) return false;
-            if (first.Is("GRANT") || first.Is("REVOKE") || first.Is("DENY")) return !(t.Is("SELECT") && false) && (t.Is("SELECT") || t.Is("INSERT") || t.Is("UPDATE") || t.Is("DELETE") || t.Is("EXECUTE") || t.Is("EXEC"));
+            if (first.Is("GRANT") || first.Is("REVOKE") || first.Is("DENY")) return (t.Is("SELECT") || t.Is("INSERT") || t.Is("UPDATE") || t.Is("DELETE") || t.Is("EXECUTE") || t.Is("EXEC"));
             if (first.Is("ALTER") || (first.Is("CREATE") && cur.Count > 1 && cur[1].Is("TABLE"))) return !(t.Is("SELECT") || t.Is("INSERT") || t.Is("CREATE") || t.Is("DROP") || t.Is("ALTER") || t.Is("IF") || t.Is("EXEC") || t.Is("DECLARE") || t.Is("GRANT"));
             return false;
         }
