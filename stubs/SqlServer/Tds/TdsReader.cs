@@ -148,7 +148,7 @@ namespace SqlServerStandIn.Tds
                     p.Type = code == TdsType.TimeN ? SqlDbType.Time : code == TdsType.DateTime2N ? SqlDbType.DateTime2 : SqlDbType.DateTimeOffset;
                     int len = Byte();
                     if (len == 0) return;
-                    int timeLen = p.Scale <= 2 ? 3 : p.Scale <= 4 ? 4 : 5;
+                    int timeLen = TdsWriter.TimeLength(p.Scale);
                     var tb = Concat(Bytes(timeLen), new byte[8 - timeLen]);
                     long ticks = BitConverter.ToInt64(tb, 0) * (long)Math.Pow(10, 7 - p.Scale);
                     if (code == TdsType.TimeN) { p.Value = new TimeSpan(ticks); return; }

@@ -358,7 +358,7 @@ namespace SqlServerStandIn.Tds
                 DateTimeStyles.AllowWhiteSpaces);
         }
 
-        private static int TimeLength(byte scale) { return scale <= 2 ? 3 : scale <= 4 ? 4 : 5; }
+        internal static int TimeLength(byte scale) { return scale <= 2 ? 3 : scale <= 4 ? 4 : 5; }
 
         private void Time(long ticks, byte scale)
         {
