@@ -211,10 +211,9 @@ namespace SqlServerStandIn.Tds
 
         private bool Login(byte[] data)
         {
-            uint version;
             int packetSize;
             string user, password, database;
-            TdsReader.Login7(data, out version, out packetSize, out user, out password, out database);
+            TdsReader.Login7(data, out packetSize, out user, out password, out database);
             var w = new TdsWriter();
             if (!_server.CheckLogin(user, password))
             {

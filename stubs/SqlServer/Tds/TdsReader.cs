@@ -43,9 +43,8 @@ namespace SqlServerStandIn.Tds
         public string Rest() { return Encoding.Unicode.GetString(_data, Position, _data.Length - Position); }
 
         // LOGIN7: user, password, database and packet size.
-        public static void Login7(byte[] d, out uint tdsVersion, out int packetSize, out string user, out string password, out string database)
+        public static void Login7(byte[] d, out int packetSize, out string user, out string password, out string database)
         {
-            tdsVersion = BitConverter.ToUInt32(d, 4);
             packetSize = BitConverter.ToInt32(d, 8);
             Func<int, string> field = at =>
             {
