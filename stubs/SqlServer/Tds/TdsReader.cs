@@ -43,9 +43,8 @@ namespace SqlServerStandIn.Tds
         public string Rest() { return Encoding.Unicode.GetString(_data, Position, _data.Length - Position); }
 
         // LOGIN7: user, password, database and packet size.
-        public static void Login7(byte[] d, out uint tdsVersion, out int packetSize, out string user, out string password, out string database)
+        public static void Login7(byte[] d, out int packetSize, out string user, out string password, out string database)
         {
-            tdsVersion = BitConverter.ToUInt32(d, 4);
             packetSize = BitConverter.ToInt32(d, 8);
             Func<int, string> field = at =>
             {
@@ -148,7 +147,7 @@ namespace SqlServerStandIn.Tds
                     p.Type = code == TdsType.TimeN ? SqlDbType.Time : code == TdsType.DateTime2N ? SqlDbType.DateTime2 : SqlDbType.DateTimeOffset;
                     int len = Byte();
                     if (len == 0) return;
-                    int timeLen = p.Scale <= 2 ? 3 : p.Scale <= 4 ? 4 : 5;
+                    int timeLen = TdsWriter.TimeLength(p.Scale);
                     var tb = Concat(Bytes(timeLen), new byte[8 - timeLen]);
                     long ticks = BitConverter.ToInt64(tb, 0) * (long)Math.Pow(10, 7 - p.Scale);
                     if (code == TdsType.TimeN) { p.Value = new TimeSpan(ticks); return; }
