@@ -149,12 +149,13 @@ namespace SqlServerStandIn.Engine
             Catalog.Exec(_db, "ROLLBACK");
         }
 
-        /// <summary>RESETCONNECTION: rolls back, drops temp tables and resets the SET options.</summary>
+        /// <summary>RESETCONNECTION: rolls back, drops temp tables and prepared statements and resets the SET options.</summary>
         public void Reset()
         {
             if (_tranCount > 0) { _tranCount = 0; try { Catalog.Exec(_db, "ROLLBACK"); } catch (InvalidOperationException) { } }
             foreach (var name in _temp.Keys.ToList()) Catalog.Exec(_db, "DROP TABLE IF EXISTS temp." + Quote(name));
             _temp.Clear();
+            _prepared.Clear();
             _noCount = _fmtOnly = _browse = false;
             _identity = DBNull.Value;
             _rowCount = 0;

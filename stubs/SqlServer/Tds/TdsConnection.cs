@@ -21,8 +21,6 @@ namespace SqlServerStandIn.Tds
         private readonly Server _server;
         private readonly int _spid = Interlocked.Increment(ref _lastSpid);
         private readonly Dictionary<ushort, SmuxSession> _sessions = new Dictionary<ushort, SmuxSession>();
-        private readonly Dictionary<int, string[]> _prepared = new Dictionary<int, string[]>();
-        private int _lastHandle;
         private Session _session;
         private int _packetSize = 4096;
         private long _transaction;
@@ -267,7 +265,6 @@ namespace SqlServerStandIn.Tds
                 // RESETCONNECTION: the session is as after the login
                 var before = _session.Database;
                 _session.Reset();
-                _prepared.Clear();
                 w.EnvChange(18, new byte[0], new byte[0]);
                 if (_session.Database != before) w.EnvChange(1, _session.Database.Name, before.Name);
             }
@@ -351,54 +348,19 @@ namespace SqlServerStandIn.Tds
 
         private byte[] Descriptor() { return BitConverter.GetBytes(_transaction); }
 
-        // A prepared statement (sp_prepexec/sp_execute, handles kept per connection) runs as sp_executesql.
-        private List<Result> Execute(string[] statement, List<Parameter> values)
-        {
-            var call = new List<Parameter>();
-            foreach (var text in statement)
-                call.Add(new Parameter { Name = "", Type = System.Data.SqlDbType.NVarChar, Size = -1, Value = text });
-            call.AddRange(values);
-            return _session.ExecuteRpc("sp_executesql", call);
-        }
-
-        // RPC: sp_executesql, the prepared-statement procedures or a procedure by name; RETURNSTATUS and output parameters before DONEPROC.
+        // RPC: sp_executesql, the prepared-statement procedures or a procedure by name (all run by the engine); RETURNSTATUS and output parameters before DONEPROC.
         private void Rpc(TdsWriter w, TdsReader r, Database database, bool inTransaction)
         {
             string name = r.RpcName();
             r.UShort(); // option flags
             var parameters = r.RpcParameters();
-            Parameter handle = null;
-            List<Result> results;
-            string[] statement;
-            switch (name)
-            {
-                case "sp_prepexec":
-                case "sp_prepare":
-                    handle = parameters[0];
-                    handle.Value = ++_lastHandle;
-                    _prepared[_lastHandle] = statement = new[] { Convert.ToString(parameters[2].Value), Convert.ToString(parameters[1].Value) };
-                    results = name == "sp_prepare" ? new List<Result>() : Execute(statement, parameters.GetRange(3, parameters.Count - 3));
-                    break;
-                case "sp_execute":
-                    results = _prepared.TryGetValue(Convert.ToInt32(parameters[0].Value), out statement)
-                        ? Execute(statement, parameters.GetRange(1, parameters.Count - 1))
-                        : new List<Result> { new Result { Error = new SqlError { Number = 8179, Message = "Could not find prepared statement with handle " + parameters[0].Value + "." } } };
-                    break;
-                case "sp_unprepare":
-                    _prepared.Remove(Convert.ToInt32(parameters[0].Value));
-                    results = new List<Result>();
-                    break;
-                default:
-                    results = _session.ExecuteRpc(name, parameters);
-                    break;
-            }
+            var results = _session.ExecuteRpc(name, parameters);
             ushort status, cmd;
             long rows;
             bool error = false;
             Results(w, results, 0xFF, true, out status, out cmd, out rows, ref error);
             int? returnStatus = null;
             var outputs = new List<Parameter>();
-            if (handle != null) outputs.Add(handle);
             foreach (var result in results)
             {
                 if (result.ReturnStatus.HasValue) returnStatus = result.ReturnStatus;
