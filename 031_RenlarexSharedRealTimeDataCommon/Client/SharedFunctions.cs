@@ -69,7 +69,7 @@ namespace Renlarex.OfficeLine.Shared.RealTimeData.Client
             if (bag.ExistParameter("AccountingYear"))
                 context.ApplicationYear = bag.ShortValues["AccountingYear"];
 
-            context.ServerConfigurations.Add(new Package { PartnerId = "*", PackageId = "*" });
+            context.ServerConfigurations.Add(new Package());
             return context;
         }
     }

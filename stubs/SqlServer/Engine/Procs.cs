@@ -245,7 +245,6 @@ namespace SqlServerStandIn.Engine
             var sc = new Scope { Inserted = insertedTable };
             var results = new List<Result>();
             bool noCount = _noCount;
-            int rowCount = _rowCount;
             try
             {
                 Run(proc.Body, sc, results);
@@ -253,7 +252,6 @@ namespace SqlServerStandIn.Engine
             finally
             {
                 _noCount = noCount;
-                _rowCount = rowCount;
             }
             var err = results.FirstOrDefault(r => r.Error != null);
             if (err != null) throw new SqlFail(err.Error, true);

@@ -28,7 +28,6 @@ namespace SqlServerStandIn.Engine
         internal readonly Dictionary<string, Login> Logins = new Dictionary<string, Login>(StringComparer.OrdinalIgnoreCase);
         internal readonly HashSet<string> CustomRoles = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
         internal readonly object Sync = new object();
-        int _nextSpid = 51;
 
         static Server()
         {
@@ -124,11 +123,6 @@ namespace SqlServerStandIn.Engine
                 Login l;
                 return login != null && Logins.TryGetValue(login, out l) && l.Password == (password ?? "");
             }
-        }
-
-        internal int NextSpid()
-        {
-            lock (Sync) return _nextSpid++;
         }
 
         internal bool IsSysAdmin(string login)

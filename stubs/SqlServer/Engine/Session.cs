@@ -22,11 +22,10 @@ namespace SqlServerStandIn.Engine
     {
         readonly Server _server;
         readonly string _login;
-        readonly int _spid;
         SqliteConnection _conn;
         sqlite3 _db;
         object _identity = DBNull.Value;
-        int _rowCount, _tranCount;
+        int _tranCount;
         bool _noCount, _fmtOnly, _browse;
         int _nextTemp;
         readonly Dictionary<string, TableInfo> _temp = new Dictionary<string, TableInfo>(StringComparer.OrdinalIgnoreCase);
@@ -35,7 +34,6 @@ namespace SqlServerStandIn.Engine
         {
             _server = server;
             _login = login;
-            _spid = server.NextSpid();
             Open(database);
         }
 
@@ -158,7 +156,6 @@ namespace SqlServerStandIn.Engine
             _prepared.Clear();
             _noCount = _fmtOnly = _browse = false;
             _identity = DBNull.Value;
-            _rowCount = 0;
         }
 
         public void Dispose()
@@ -375,13 +372,11 @@ namespace SqlServerStandIn.Engine
                 var q0 = Query(Translate(rest, sc), sc, true);
                 var built = Columns(q0, rest, sc);
                 CreateTableFrom(target, built);
-                _rowCount = q0.Rows.Count;
                 if (!_noCount) results.Add(new Result { RowsAffected = q0.Rows.Count });
                 return;
             }
             var q = Query(Translate(t, sc), sc, true);
             var cols = Columns(q, t, sc);
-            _rowCount = q.Rows.Count;
             var result = new Result { Columns = cols.Item1, Rows = _fmtOnly ? new List<object[]>() : cols.Item2, KeyInfo = _browse };
             result.RowsAffected = _noCount || _fmtOnly ? -1 : result.Rows.Count;
             results.Add(result);
@@ -417,7 +412,6 @@ namespace SqlServerStandIn.Engine
             var q = Query(Translate(nt, sc), sc, true);
             foreach (var row in q.Rows)
                 for (int k = 0; k < targets.Count; k++) targets[k].Value = ConvertTo(targets[k].Type, row[k]);
-            _rowCount = q.Rows.Count;
         }
 
         // ---- INSERT / UPDATE / DELETE ----
@@ -480,7 +474,6 @@ namespace SqlServerStandIn.Engine
                 changes = Query(sql, sc, false).Changes;
                 if (kw == "INSERT" && info != null) AfterInsert(info, sc, changes);
             }
-            _rowCount = changes;
             results.Add(new Result { RowsAffected = _noCount ? -1 : changes });
         }
 
@@ -523,7 +516,6 @@ namespace SqlServerStandIn.Engine
             foreach (var row in rows)
                 Query("INSERT INTO " + Quote(table) + cols + " VALUES (" +
                       string.Join(",", row.Select(Literal)) + ")", sc, false);
-            _rowCount = rows.Count;
             results.Add(new Result { RowsAffected = _noCount ? -1 : rows.Count });
         }
 

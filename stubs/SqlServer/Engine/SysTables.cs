@@ -131,7 +131,7 @@ namespace SqlServerStandIn.Engine
         static readonly HashSet<string> Procs = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
         {
             "sp_helprolemember", "sp_helpntgroup", "sp_helpuser", "sp_helpsrvrolemember", "sp_addrolemember", "sp_droprolemember",
-            "sp_addrole", "sp_droprole", "sp_password", "sp_grantlogin", "sp_change_users_login", "xp_logininfo", "sp_grantdbaccess",
+            "sp_addrole", "sp_droprole", "sp_password", "sp_grantlogin", "sp_change_users_login", "xp_logininfo",
         };
 
         public static bool IsSystemProc(string name) => Procs.Contains(name);
@@ -252,7 +252,7 @@ namespace SqlServerStandIn.Engine
                     string acct = Arg(args, 0, "@acctname");
                     throw Session.Fail(15404, "Could not obtain information about Windows NT group/user '" + acct + "', error code 0x534.", true);
                 }
-                default:   // sp_grantlogin, sp_change_users_login, sp_grantdbaccess: every login is a user already
+                default:   // sp_grantlogin, sp_change_users_login: every login is a user already
                     return 0;
             }
         }

@@ -187,13 +187,6 @@ namespace SqlServerStandIn.Engine
                 switch (name.ToUpperInvariant())
                 {
                     case "@@IDENTITY": return Literal(_identity);
-                    case "@@ROWCOUNT": return _rowCount.ToString(CultureInfo.InvariantCulture);
-                    case "@@TRANCOUNT": return _tranCount.ToString(CultureInfo.InvariantCulture);
-                    case "@@SPID": return _spid.ToString(CultureInfo.InvariantCulture);
-                    case "@@ERROR": return "0";
-                    case "@@FETCH_STATUS": return "-1";
-                    case "@@SERVERNAME": return Literal(Environment.MachineName);
-                    case "@@VERSION": return Literal("Microsoft SQL Server 2012 - 11.0 (stand-in on SQLite)");
                     default: throw Fail(137, "Must declare the scalar variable \"" + name + "\".");
                 }
             }
