@@ -1276,7 +1276,7 @@ Partial Public Class ViewerPresenter
     Private Sub CheckLicenseForPartType()
         ' Only DataEditPart depends on a license option here. Other types always pass.
         If (
-            Not Renlarex.Licensing.OfficeLine.LicenseService.LicenseInfo.OptionAvailable(Renlarex.Licensing.OfficeLine.LicenseOptionsSystem.Sage100) AndAlso
+            Not Renlarex.Licensing.OfficeLine.LicenseService.LicenseInfo.OptionAvailable(Renlarex.Licensing.OfficeLine.LicenseOptionsSystem.DataEditor) AndAlso
             _requestedPartType = AuskunftPartType.DataEditPart) Then
 
             Throw New Exception(My.Resources.InvalidSage100License)

@@ -536,6 +536,11 @@ namespace Renlarex.Licensing.OfficeLine
       /// </summary>
       Kennzahlensystem = 1 << 2,
 
+      /// <summary>
+      /// Data edit parts of the Control Center. Bit 3 is used by no other member.
+      /// </summary>
+      DataEditor = 1 << 3,
+
       Subscription = 1 << 10,
 
       Sage100 = 1 << 11,
