@@ -129,6 +129,8 @@ Namespace PartControls
                 Dim reloaded = GetCoreWithException().GetPartWithChildren(Me.Metadata.KeyValue, Me.Metadata.Type, Me.Metadata.ConfigurationId, Me.Metadata.NamedParameters, Me.GetSpecificAppContext())
                 If reloaded IsNot Nothing Then
                     reloaded.Title = Me.Metadata.Title
+                    reloaded.Drilldown = Me.Metadata.Drilldown
+                    reloaded.Layout = Me.Metadata.Layout
                     Me.Metadata = CType(reloaded, PartMetadata)
                 End If
             End If
