@@ -523,7 +523,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Messages result = null;
 
             ResourceStoreItemIdentifier resourceStoreItemIdentifier = new ResourceStoreItemIdentifier
-                                                                      (ContractNames.Metadata,
+                                                                      (ClientContext.SchemaName.ControlCenterMetadata,
                                                                           "Message",
                                                                           null,
                                                                           expression,
@@ -550,7 +550,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Message result = null;
 
             MetadataContext.Execute<Message>(
-                s => result = ServiceAdapter.GetItem<Message>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "Message", key, null, context), context),
+                s => result = ServiceAdapter.GetItem<Message>(s, ClientContext.SchemaName.ControlCenterMetadata, "Message", key, context),
                 context);
 
             return result;
@@ -571,7 +571,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
         {
             MenuDefinitionItems result = null;
             var resourceStoreItemIdentifier = new ResourceStoreItemIdentifier(
-                ContractNames.Metadata,
+                ClientContext.SchemaName.ControlCenterMetadata,
                 "MenuDefinitionItem",
                 null,
                 expression,
@@ -599,7 +599,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             // An empty key selects the whole group collection of the resource, not a single group.
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "PartGroup", "", null, context), context),
+                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ClientContext.SchemaName.ControlCenterMetadata, "PartGroup", "", null, context), context),
                 context);
 
             return result;
@@ -615,7 +615,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Groups result = null;
 
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "ReportGroup", "", null, context), context),
+                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ClientContext.SchemaName.ControlCenterMetadata, "ReportGroup", "", null, context), context),
                 context);
 
             return result;
@@ -631,7 +631,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Groups result = null;
 
             MetadataContext.Execute<Groups>(
-                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "LinkGroup", "", null, context), context),
+                s => result = ServiceAdapter.GetList<Groups>(s, new ResourceStoreItemIdentifier(ClientContext.SchemaName.ControlCenterMetadata, "LinkGroup", "", null, context), context),
                 context);
 
             return result;
@@ -648,7 +648,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Group result = null;
 
             MetadataContext.Execute<Group>(
-                s => result = ServiceAdapter.GetItem<Group>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, "PartGroup", groupKey, null, context), context),
+                s => result = ServiceAdapter.GetItem<Group>(s, ClientContext.SchemaName.ControlCenterMetadata, "PartGroup", groupKey, context),
                 context);
 
             return result;
@@ -711,7 +711,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
             Part result = null;
             MetadataContext.Execute<Part>(
-                s => result = ServiceAdapter.PostItem(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, resourceName, key, null, context), part, context),
+                s => result = ServiceAdapter.CreateResource(s, ClientContext.SchemaName.ControlCenterMetadata, resourceName, key, part, context),
                 context);
 
             return result;
@@ -789,7 +789,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Part result = await MetadataContext.ExecuteAsync(
                               s =>
                               {
-                                  var part = ServiceAdapter.GetItem<Part>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, GetResourceNameByPartType(partType), key, null, context), context);
+                                  var part = ServiceAdapter.GetItem<Part>(s, ClientContext.SchemaName.ControlCenterMetadata, GetResourceNameByPartType(partType), key, context);
                                   return Task.FromResult(part);
                               },
                               context, cancellationToken).ConfigureAwait(false);
@@ -826,7 +826,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                             {
                                 var part = await ServiceAdapter.GetItemAsync(
                                                s,
-                                               ContractNames.Metadata,
+                                               ClientContext.SchemaName.ControlCenterMetadata,
                                                new[] { "MasterDetailPart", "ReportPart", "OverviewPart", "SelectionPart", "ContactMixPart" },
                                                key,
                                                parameters,
@@ -885,7 +885,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             var result = await MetadataContext.ExecuteAsync(
                 async s =>
                 {
-                    var part = await ServiceAdapter.GetItemAsync(s, ContractNames.Metadata, GetResourceNameByPartType(partType), key, parameters, context, cancellationToken)
+                    var part = await ServiceAdapter.GetItemAsync(s, ClientContext.SchemaName.ControlCenterMetadata, GetResourceNameByPartType(partType), key, parameters, context, cancellationToken)
                                                    .ConfigureAwait(false);
                     ((SDataResourceSet)part).Resolve(s);
                     foreach (var child in ((SDataResourceSet)part))
@@ -916,7 +916,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             Parts result = null;
 
             var resourceStoreItemIdentifier = new ResourceStoreItemIdentifier
-                                              (ContractNames.Metadata,
+                                              (ClientContext.SchemaName.ControlCenterMetadata,
                                                   "Part",
                                                   null,
                                                   expression,
@@ -939,7 +939,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             UserParts result = null;
 
             var resourceStoreItemIdentifier = new ResourceStoreItemIdentifier
-                                              (ContractNames.Metadata,
+                                              (ClientContext.SchemaName.ControlCenterMetadata,
                                                   "UserPart",
                                                   null,
                                                   expression,
@@ -992,7 +992,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                 s =>
                 {
                     // PutItem writes to the resource of the part's type under the instance key.
-                    result = ServiceAdapter.PutItem<Part>(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, resourceName, key, null, context),
+                    result = ServiceAdapter.PutItem<Part>(s, new ResourceStoreItemIdentifier(ClientContext.SchemaName.ControlCenterMetadata, resourceName, key, null, context),
                                                           part, context);
 
                     // Changesstatus ist abhänizig von einem reload auf der Businesslogik
@@ -1025,7 +1025,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             string resourceName = GetResourceNameByPartType(partType);
 
             MetadataContext.Execute<bool>(
-                s => result = ServiceAdapter.DeleteItem(s, new ResourceStoreItemIdentifier(ContractNames.Metadata, resourceName, key, null, context), context),
+                s => result = ServiceAdapter.DeleteResource(s, ClientContext.SchemaName.ControlCenterMetadata, resourceName, key, context),
                 context);
 
             return result;

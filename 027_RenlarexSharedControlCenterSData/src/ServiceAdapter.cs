@@ -1402,6 +1402,12 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             throw SDataClientDiagnosesException.FromResponse(response);
         }
 
+        public static T GetItem<T>(SDataContract service, string schemaName, string resourceName, string key, ApplicationContext context)
+            where T : DataContainer, new()
+        {
+            return GetItem<T>(service, new ResourceStoreItemIdentifier(schemaName, resourceName, key, null, context), context);
+        }
+
         /// <summary>
         /// Reads the item under the key from the first of the resources, in the given order, that
         /// holds it; a resource that answers 404 Not Found is passed over. Null when none holds it.
@@ -1474,6 +1480,12 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             }
 
             throw SDataClientDiagnosesException.FromResponse(response);
+        }
+
+        public static T CreateResource<T>(SDataContract service, string schemaName, string resourceName, string key, T item, ApplicationContext context)
+            where T : DataContainer, new()
+        {
+            return PostItem(service, new ResourceStoreItemIdentifier(schemaName, resourceName, key, null, context), item, context);
         }
         #endregion
 
@@ -1564,6 +1576,11 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             }
 
             throw SDataClientDiagnosesException.FromResponse(response);
+        }
+
+        public static bool DeleteResource(SDataContract service, string schemaName, string resourceName, string key, ApplicationContext context)
+        {
+            return DeleteItem(service, new ResourceStoreItemIdentifier(schemaName, resourceName, key, null, context), context);
         }
 
         #endregion
