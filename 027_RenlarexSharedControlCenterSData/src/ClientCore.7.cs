@@ -1,4 +1,5 @@
 using Renlarex.Core.Expressions;
+using Renlarex.Core.Data;
 using Renlarex.Shared.RealTimeData.Common;
 using System;
 using System.Threading;
@@ -34,7 +35,10 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
                     new ResourceStoreItemIdentifier("ControlCenterMetadata", "Part", key), context, cancellationToken).ConfigureAwait(false);
             }, context, cancellationToken).ConfigureAwait(false);
 
-            return result;
+            // The catalogue "Part" holds parts of every type and names no class of them: the part
+            // comes back as the 031 class that one of its type's names names (ReportPart for
+            // Report), the class PartFactory reads the type back from.
+            return (Part)result.CastAs(ServiceAdapter.ResourceClass<Part>(Array.FindAll(Enum.GetNames(typeof(Enumerations.PartType)), name => Equals(Enum.Parse(typeof(Enumerations.PartType), name), partType))));
         }
 
         /// <summary>

@@ -1389,17 +1389,27 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             // touching the cached copy.
             if (response.HttpStatusCode == System.Net.HttpStatusCode.NotModified)
             {
-                return cachedItem.Data.Clone<T>();
+                return (T)cachedItem.Data.Clone(ResourceClass<T>(identifier.ResourceName));
             }
 
             if (response.HttpStatusCode == System.Net.HttpStatusCode.OK)
             {
-                // A 200 returns the response data cast to T, not a clone; a 304 needs the cache
-                // entry, a 200 does not.
-                return response.Data.CastAs<T>();
+                // A 200 returns the response data cast to the resource's class, not a clone; a 304
+                // needs the cache entry, a 200 does not.
+                return (T)response.Data.CastAs(ResourceClass<T>(identifier.ResourceName));
             }
 
             throw SDataClientDiagnosesException.FromResponse(response);
+        }
+
+        /// <summary>
+        /// The class of T's model (T's namespace) that a resource name names, ReportPart for the
+        /// resource "ReportPart": the first of the names that names a T, else T itself.
+        /// </summary>
+        internal static Type ResourceClass<T>(params string[] resourceNames)
+        {
+            return resourceNames.Select(name => typeof(T).Assembly.GetType(typeof(T).Namespace + "." + name))
+                                .FirstOrDefault(type => type != null && typeof(T).IsAssignableFrom(type)) ?? typeof(T);
         }
 
         public static T GetItem<T>(SDataContract service, string schemaName, string resourceName, string key, ApplicationContext context)

@@ -175,6 +175,33 @@ namespace Renlarex.Shared.ControlCenter.SDataClient.Tests
             }
         }
 
+        [Fact]
+        public void GetPart_WithoutType_GivesThePartAsTheClassOfTheCatalogueThatHoldsIt()
+        {
+            using (var server = new TestServer(r => r.Url.Contains("/ReportPart(") ? new Reply { Body = "{\"$key\":\"Umsatz:\",\"Title\":\"Umsatzbericht\"}" } : new Reply { Status = 404 }))
+            {
+                var context = Context(new AppServerContext(), server.Endpoint);
+                var part = Core(context).GetPart("Umsatz", null, context);
+
+                Assert.IsType<ReportPart>(part);
+                Assert.Equal("Umsatzbericht", part.Title);
+            }
+        }
+
+        [Fact]
+        public void GetPartWithChildren_GivesAPartOfTheGeneralCatalogueAsTheClassOfItsType()
+        {
+            using (var server = new TestServer(r => new Reply { Body = "{\"$key\":\"Umsatz\",\"Type\":12,\"Title\":\"Umsatzbericht\"}" }))
+            {
+                var context = Context(new AppServerContext(), server.Endpoint);
+                var part = Core(context).GetPartWithChildren("Umsatz", null, null, context);
+
+                Assert.All(server.Requests, r => Assert.Contains("/ControlCenterMetadata/db/Part(", r.Url));
+                Assert.IsType<ReportPart>(part);
+                Assert.Equal("Umsatzbericht", part.Title);
+            }
+        }
+
         /// <summary>An app server context that finds the given server when asked for another.</summary>
         private class FailoverServerContext : AppServerContext
         {
