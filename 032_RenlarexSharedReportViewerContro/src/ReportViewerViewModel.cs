@@ -18,7 +18,8 @@ namespace Renlarex.Shared.ReportViewerControl
     /// The model behind the report viewer controls and the report part: runs a report on the app
     /// server (<see cref="Viewer"/>: ExecuteReport, polling, the finished document loaded into
     /// <see cref="Report"/>), prints and exports it, and opens the external reporting client for
-    /// the designer, forwarding that process's events (printing, e-mail, document management).
+    /// the preview and the designer, forwarding that process's events (preview, printing, e-mail,
+    /// document management, close, errors).
     /// </summary>
     public class ReportViewerViewModel : INotifyPropertyChanged, IDisposable
     {
@@ -105,14 +106,16 @@ namespace Renlarex.Shared.ReportViewerControl
         public bool HasErrors { get; private set; }
 
         /// <summary>
-        /// Runs the report on the server for the viewer: the document is loaded into
-        /// <see cref="Report"/> as it arrives.
+        /// Opens the report preview: the external reporting client runs the report in its own
+        /// window and reports back through the client's events.
         /// </summary>
         public void OpenReport(ReportingApplicationEnum reportingApplication, string endpoint, string user, SecureString password, string applicationId, bool isAuthenticated,
             string key, NamedParameters namedParameters, string language, bool useGlobal, bool? isInitial, string trackingId)
         {
             _reportingApplication = reportingApplication;
-            Run(endpoint, user, password, applicationId, key, namedParameters, language, useGlobal, true, isInitial, trackingId);
+            TakeRun(endpoint, user, password, applicationId, key, namedParameters, language, useGlobal);
+            var path = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location);
+            Client.Open("view", string.IsNullOrEmpty(trackingId) ? Guid.NewGuid().ToString() : trackingId, path, _endpoint, _user, _password, ApplicationId, _language, ReportName, ReportNamedParameters, _reportingApplication, _useGlobal);
         }
 
         /// <summary>
@@ -128,6 +131,14 @@ namespace Renlarex.Shared.ReportViewerControl
         private void Run(string endpoint, string user, SecureString password, string applicationId, string key, NamedParameters namedParameters,
             string language, bool useGlobal, bool isPreview, bool? isInitial, string trackingId)
         {
+            TakeRun(endpoint, user, password, applicationId, key, namedParameters, language, useGlobal);
+            StartViewer(isPreview, isInitial, trackingId);
+            OnInitialized?.Invoke(this, EventArgs.Empty);
+        }
+
+        private void TakeRun(string endpoint, string user, SecureString password, string applicationId, string key, NamedParameters namedParameters,
+            string language, bool useGlobal)
+        {
             _endpoint = endpoint;
             _user = user;
             _password = password;
@@ -139,9 +150,6 @@ namespace Renlarex.Shared.ReportViewerControl
             ReadyForPrinting = false;
             Printed = false;
             HasErrors = false;
-
-            StartViewer(isPreview, isInitial, trackingId);
-            OnInitialized?.Invoke(this, EventArgs.Empty);
         }
 
         private void StartViewer(bool isPreview, bool? isInitial, string trackingId)
@@ -364,11 +372,17 @@ namespace Renlarex.Shared.ReportViewerControl
                 if (_client == null)
                 {
                     _client = new ReportingClient();
+                    _client.OnNamedParametersChanged += (s, e) => ReportNamedParameters = e.Value;
+                    _client.OnPreviewAvailable += (s, e) => OnPreviewAvailable?.Invoke(this, EventArgs.Empty);
+                    _client.OnViewComplete += (s, e) => OnViewComplete?.Invoke(this, EventArgs.Empty);
+                    _client.OnReadyForPrinting += (s, e) => ReadyForPrinting = true;
                     _client.OnPrinting += (s, e) => OnPrinting?.Invoke(this, EventArgs.Empty);
                     _client.OnPrintComplete += (s, e) => { Printed = true; OnPrintComplete?.Invoke(this, EventArgs.Empty); };
                     _client.OnViewerError += (s, e) => RaiseError(e.Value);
                     _client.OnDesignerError += (s, e) => RaiseError(e.Value);
+                    _client.OnSendEmail += (s, e) => OnSendEmail?.Invoke(this, new EventArgs<string>(GetParameterValue("$Caption")));
                     _client.OnSendDms += (s, e) => OnSendDms?.Invoke(this, e);
+                    _client.OnViewerClose += (s, e) => OnClose?.Invoke(this, new EventArgs<ReportPart>(null));
                     _client.OnDesignerClose += (s, e) => OnClose?.Invoke(this, e);
                 }
                 return _client;

@@ -130,7 +130,7 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
         }
 
         [Fact]
-        public void ViewModelOpenReport_PollsTheStartedRunUntilTheReportEngineRefusesTheDocument()
+        public void ViewModelPrintReport_PollsTheStartedRunUntilTheReportEngineRefusesTheDocument()
         {
             var pdf = Encoding.ASCII.GetBytes("%PDF-1.4 test");
             using (var server = new Server(r =>
@@ -147,8 +147,8 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
                 var failed = new ManualResetEventSlim();
                 viewModel.OnError += (s, e) => { error = e.Value; failed.Set(); };
 
-                // As the report part opens its preview: the run is only started (isInitial true).
-                viewModel.OpenReport(ReportingApplicationEnum.ControlCenterReports, server.Endpoint, "anna", Password(), "CC", true, "RPT1", new NamedParameters(), "de", false, true, string.Empty);
+                // As the print queue starts its runs: the run is only started (isInitial true).
+                viewModel.PrintReport(server.Endpoint, "anna", Password(), "CC", "RPT1", new NamedParameters(), "de", false, true);
 
                 Assert.True(failed.Wait(10000));
                 Assert.Equal(new[] { "POST", "GET" }, server.Requests.Select(q => q.Method).Take(2));

@@ -349,8 +349,10 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
             }
             catch (Exception ex)
             {
-                // Failures are only logged. The caller gets no exception and no return value.
+                // Failures are logged and raised as the error of the action (viewer or designer).
+                // The caller gets no exception and no return value.
                 TraceLog.Logger.Error(ReportingLocalizationManager.Get("Msg_ErrorOpeningDesigner", ex.Message));
+                _reportEventService?.RaiseHostError(action, ex);
             }
         }
 
