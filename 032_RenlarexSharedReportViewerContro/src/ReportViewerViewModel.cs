@@ -202,6 +202,9 @@ namespace Renlarex.Shared.ReportViewerControl
             OnViewComplete?.Invoke(this, EventArgs.Empty);
             if (!_isPreview && !WaitForPrintCommand)
                 PrintReport();
+            // A waiting run is ready: the print queue looks for its next print on this event.
+            else if (!_isPreview)
+                OnPrinting?.Invoke(this, EventArgs.Empty);
         }
 
         private bool LoadDocument(ReportProgessInfo info)
