@@ -130,7 +130,7 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
         }
 
         [Fact]
-        public void ViewModelPrintReport_PollsTheStartedRunUntilTheReportEngineRefusesTheDocument()
+        public void ViewModelPrintReport_AQueuedRunWhoseDocumentIsThereReachesThePrint()
         {
             var pdf = Encoding.ASCII.GetBytes("%PDF-1.4 test");
             using (var server = new Server(r =>
@@ -141,11 +141,17 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
                     return Tuple.Create(200, "application/pdf", pdf, (string)null);
                 return Tuple.Create(200, "text/plain", new byte[0], (string)null);
             }))
-            using (var viewModel = new ReportViewerViewModel())
+            using (var viewModel = new ReportViewerViewModel { WaitForPrintCommand = true })
             {
                 Exception error = null;
                 var failed = new ManualResetEventSlim();
                 viewModel.OnError += (s, e) => { error = e.Value; failed.Set(); };
+                // What the print queue's GetNext does for its head on OnPrinting.
+                viewModel.OnPrinting += (s, e) =>
+                {
+                    if (viewModel.ReadyForPrinting && !viewModel.Printing && !viewModel.Printed)
+                        viewModel.PrintReport();
+                };
 
                 // As the print queue starts its runs: the run is only started (isInitial true).
                 viewModel.PrintReport(server.Endpoint, "anna", Password(), "CC", "RPT1", new NamedParameters(), "de", false, true);
@@ -153,10 +159,11 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
                 Assert.True(failed.Wait(10000));
                 Assert.Equal(new[] { "POST", "GET" }, server.Requests.Select(q => q.Method).Take(2));
                 Assert.Contains("/$service/ExecuteReport('", Uri.UnescapeDataString(server.Requests.ElementAt(1).Url));
+                Assert.True(viewModel.ReadyForPrinting);
+                // The print itself is the report engine stand-in's refusal.
                 Assert.IsType<NotSupportedException>(error);
                 Assert.Contains("Stimulsoft report engine", error.Message);
-                Assert.True(viewModel.HasErrors);
-                Assert.False(viewModel.ReadyForPrinting);
+                Assert.Contains("ReportViewerViewModel.Print", error.StackTrace);
             }
         }
 

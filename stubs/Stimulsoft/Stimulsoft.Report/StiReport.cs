@@ -1,6 +1,6 @@
 // Stand-in for Stimulsoft.Report (Stimulsoft Reports): the report, its stores and the global
-// settings the viewer part changes. No report engine: a report holds no pages, and loading,
-// saving, exporting or printing a document throws NotSupportedException.
+// settings the viewer part changes. No report engine: a report keeps the document it loads and
+// saves it as it was, holds no pages, and exporting or printing it throws NotSupportedException.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -23,14 +23,18 @@ namespace Stimulsoft.Report
 
         public ArrayList RenderedPages { get; private set; }
 
+        private byte[] _document;
+
         public void SaveDocument(string path)
         {
-            throw new NotSupportedException("The Stimulsoft report engine is not part of this build.");
+            File.WriteAllBytes(path, _document);
         }
 
         public void LoadDocument(Stream stream)
         {
-            throw new NotSupportedException("The Stimulsoft report engine is not part of this build.");
+            var document = new MemoryStream();
+            stream.CopyTo(document);
+            _document = document.ToArray();
         }
 
         public void ExportDocument(StiExportFormat format, string path)
