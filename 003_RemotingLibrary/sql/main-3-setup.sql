@@ -1,5 +1,5 @@
--- Setup rows of the main database that the opening of a Mandant needs. Test data (articles, templates, suppliers,
--- resource lists) is not here: each test writes its own.
+-- Setup rows of the main database that the opening of a Mandant and the BOM import need. Test data (articles,
+-- templates, suppliers, resource lists) is not here: each test writes its own.
 
 -- Database version: MainDevice refuses a version that sorts above CommonConstants.InternalApplicationVersion ("8.0").
 INSERT INTO [USysSetup] ([Tree], [Token], [Property], [Value]) VALUES ('Admin', 'Info', 'Version', '8.0');
@@ -19,4 +19,12 @@ GO
 -- MainDevice refuses a login whose USysSecurityUser row has no Description; company 1 with Rights 3 (Unlimited).
 INSERT INTO [USysSecurityUser] ([UserName], [DisplayName], [Description], [UsePasswordPolicy]) VALUES ('pdm', 'pdm', 'pdm', 0);
 INSERT INTO [USysSecurityClients] ([ClientNr], [UserType], [UserName], [Rights]) VALUES (1, 0, 'pdm', 3);
+GO
+
+-- The resource positions' Boolean user field that the BOM import marks its positions with and reads before it deletes
+-- one (PriveTor.exe.config sageOLRessFieldCadMarker = USER_CAD): its column and its definition (Type 1, Boolean).
+ALTER TABLE [KHKPpsRessourcenPositionen] ADD [USER_CAD] smallint NULL;
+INSERT INTO [USysClassFields] ([Class], [Field], [Description], [Type], [MultiLine], [Locked], [Readonly], [Nullable],
+    [ComboBoxLimitToList], [WSIstAktiv], [WSIstSichtbar], [WSIstGeaendert])
+    VALUES ('Ressourcenposition', 'USER_CAD', 'aus CAD', 1, 0, 0, 0, -1, 0, 0, 0, 0);
 GO

@@ -8,6 +8,7 @@ Imports Renlarex.OfficeLine.Data
 Imports Renlarex.OfficeLine.Data.Configuration
 Imports Renlarex.OfficeLine.Data.Devices
 Imports Renlarex.OfficeLine.Engine
+Imports Renlarex.OfficeLine.Pps.Ressourcenliste
 Imports Renlarex.OfficeLine.Security
 Imports Renlarex.OfficeLine.Shared
 Imports Renlarex.OfficeLine.Shared.Customizing
@@ -117,6 +118,27 @@ Friend Module BehindLicenceCheck
         SetField(multiUser, field, context)
         GetField(multiUser, "_contextCollection").Add(context)
     End Sub
+
+    ''' <summary>
+    ''' A resource list's header as RessourcenKopf.Init opens it, less its licence line (the production option,
+    ''' error 5927): reset, errors, Mandant, key (the next variant when none is given), then Find.
+    ''' </summary>
+    Friend Function OpenRessourcenKopf(mandant As Mandant, artikelnummer As String, variante As String, auspraegungsHandle As Integer) As RessourcenKopf
+        Dim header As New RessourcenKopf()
+        header.Reset()
+        header.Errors = New ApplicationStateInfo()
+        SetField(header, "_mandant", mandant)
+        header.Artikelnummer = artikelnummer
+        header.Variante = variante
+        header.AuspraegungsHandle = auspraegungsHandle
+        If Info.IsNullOrEmpty(header.Variante) Then
+            header.Variante = ConversionHelper.ToString(RessourcenTools.VarianteNaechste(mandant, artikelnummer, auspraegungsHandle))
+        End If
+        If Not CBool(GetType(RessourcenKopf).GetMethod("Find", Instance).Invoke(header, Nothing)) Then
+            Throw New InvalidOperationException("RessourcenKopf " & artikelnummer & " did not open: " & header.Errors.GetDescriptionSummary())
+        End If
+        Return header
+    End Function
 
     ''' <summary>
     ''' Hands the Mandant and its Session to the login handler as its logged-in session (the

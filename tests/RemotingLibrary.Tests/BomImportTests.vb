@@ -1,3 +1,5 @@
+Imports Renlarex.OfficeLine.Pps.Ressourcenliste
+Imports Renlarex.OfficeLine.Pps.Tool
 Imports RemotingLibrary
 
 ''' <summary>
@@ -101,6 +103,67 @@ Public Class BomImportTests
         Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenkopf WHERE Artikelnummer = 'BG-100'"))
         Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM KHKPpsRessourcenPositionen WHERE Artikelnummer = 'BG-100'"))
         Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM KHKArtikel WHERE Artikelnummer = 'T-702'"))
-        Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM DPSBOMHISTORIE"))
+        Assert.Equal(0, _erp.Scalar("SELECT COUNT(*) FROM DPSBOMHISTORIE WHERE RESSLISTARTNUMMER = 'BG-100'"))
     End Sub
+
+    ''' <summary>
+    ''' An assembly's resource list, begun behind its own licence check: each BOM's import runs up to the check (the main
+    ''' article written, then RessourcenKopf.Init refused); the header is then opened as Init opens it less its licence
+    ''' line, and the handler's own resource-list members go on as the assembly branch of parseXML calls them. The first
+    ''' BOM stores the header and a position per child, each with its history row; the second (one quantity changed,
+    ''' the other child left out) updates the one position, with the field's history row, and deletes the other, with
+    ''' its history row.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAssemblysResourceListFollowsItsBomsBehindItsLicenceCheck()
+        _erp.Article("T-711", "Schraube", "", "")
+        _erp.Article("T-712", "Winkel", "", "")
+
+        ImportAssembly({"BG-110", "1", "Baugruppe"}, {"T-711", "4", "Schraube"}, {"T-712", "2", "Winkel"})
+        ImportAssembly({"BG-110", "1", "Baugruppe"}, {"T-711", "5", "Schraube"})
+
+        Assert.Equal({"1|Baugruppe"}, _erp.Rows("SELECT Variante, Bezeichnung1 FROM KHKPpsRessourcenkopf WHERE Artikelnummer = 'BG-110'"))
+        Assert.Equal({"1|MA|T-711|5.0000|-1"}, _erp.Rows("SELECT Position, Ressourcetyp, Ressourcenummer, Menge, USER_CAD FROM KHKPpsRessourcenPositionen WHERE Artikelnummer = 'BG-110'"))
+        Assert.Equal({"T-711|0|||", "T-712|0|||", "T-711|1|Menge|4.0000|5", "T-712|2|||"},
+                     _erp.Rows("SELECT RESSLISTPOSARTNUMMER, AKTION, FELD, FELD_WERT_ALT, FELD_WERT_NEU FROM DPSBOMHISTORIE " &
+                               "WHERE RESSLISTARTNUMMER = 'BG-110' AND XMLDATEI = @p0 ORDER BY ID", _file))
+    End Sub
+
+    ''' <summary>
+    ''' A BOM of the assembly (row 0, then its children, without the sageOLRessPosIdentifier column): parseXML up to the
+    ''' licence check, then its assembly branch behind it, on the header's one variant (sageOLUpdateRessPossAusCad 0).
+    ''' </summary>
+    Private Sub ImportAssembly(ParamArray rows As String()())
+        Dim header = {"Artikelnummer", "Menge", "Bezeichnung1"}
+        WriteBom(header, rows)
+        Assert.ThrowsAny(Of Exception)(Function() _core.RessourceListHandler.parseXML(_file))
+
+        Dim handler As SageOLRessourceListHandler = _core.RessourceListHandler
+        Dim main As New ArticleInfo(RowValues(header, rows(0)), ArticleInfo.ArticleSyncType.MainArticle)
+        Dim ressKopf = BehindLicenceCheck.OpenRessourcenKopf(_core.LoginHandler.Mandant, main.ArticleNumber,
+            RessourcenKopf.Varianten(_core.LoginHandler.Mandant, main.ArticleNumber, 0, False), 0)
+        ' GetOrCreateRessList: the header stored, its material positions the candidates for deletion
+        handler.UpdateRessKopf(ressKopf, main.MetaData)
+        Dim toDelete As List(Of RessourcenPosition) = ressKopf.Positionen.Where(Function(p) p.RessourceTyp = "MA").ToList()
+        For Each row As String() In rows.Skip(1)
+            Dim child As New ArticleInfo(RowValues(header, row)) With {.ArticleType = ArticleInfo.ArticleSyncType.MainArticleChild}
+            Assert.True(handler.CreateOrUpdateRessListPosition(ressKopf, child.ArticleNumber, child.MetaData, toDelete, Nothing))
+            Assert.True(ressKopf.Save(), ressKopf.Errors.GetDescriptionSummary())
+        Next
+        Assert.True(handler.DeleteRessListPositions(ressKopf, toDelete, True))
+        Assert.True(ressKopf.Save(), ressKopf.Errors.GetDescriptionSummary())
+        If sageOLApplicationHandler.GetAppSetting("sageOLSortRessList") = "1" Then
+            ressKopf.Positionen.Sort(Enumerationen.SortOrderType.Ascending)
+            Assert.True(ressKopf.Save(), ressKopf.Errors.GetDescriptionSummary())
+        End If
+    End Sub
+
+    ''' <summary>A BOM row's values by column name, as GetXMLValues reads them.</summary>
+    Private Shared Function RowValues(header As String(), row As String()) As Hashtable
+        Dim values As New Hashtable(StringComparer.InvariantCultureIgnoreCase)
+        For i As Integer = 0 To header.Length - 1
+            values(header(i)) = row(i)
+        Next
+        Return values
+    End Function
 End Class
