@@ -1429,7 +1429,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             {
                 try
                 {
-                    return GetItem<T>(service, new ResourceStoreItemIdentifier(schemaName, resourceName, key, null, context), context);
+                    return GetItem<T>(service, schemaName, resourceName, key, context);
                 }
                 catch (SDataClientDiagnosesException ex) when (ex.Response.HttpStatusCode == System.Net.HttpStatusCode.NotFound)
                 {

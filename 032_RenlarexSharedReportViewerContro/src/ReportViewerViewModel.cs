@@ -114,8 +114,7 @@ namespace Renlarex.Shared.ReportViewerControl
         {
             _reportingApplication = reportingApplication;
             TakeRun(endpoint, user, password, applicationId, key, namedParameters, language, useGlobal);
-            var path = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location);
-            Client.Open("view", string.IsNullOrEmpty(trackingId) ? Guid.NewGuid().ToString() : trackingId, path, _endpoint, _user, _password, ApplicationId, _language, ReportName, ReportNamedParameters, _reportingApplication, _useGlobal);
+            OpenClient("view", string.IsNullOrEmpty(trackingId) ? Guid.NewGuid().ToString() : trackingId);
         }
 
         /// <summary>
@@ -356,9 +355,14 @@ namespace Renlarex.Shared.ReportViewerControl
         /// <summary>Opens the report designer (external reporting client) for the report.</summary>
         public void OpenDesigner()
         {
-            var client = Client;
+            OpenClient("design", Guid.NewGuid().ToString());
+        }
+
+        /// <summary>Starts the external reporting client, beside this assembly, for the action on the current run.</summary>
+        private void OpenClient(string action, string trackingId)
+        {
             var path = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location);
-            client.Open("design", Guid.NewGuid().ToString(), path, _endpoint, _user, _password, ApplicationId, _language, ReportName, ReportNamedParameters, _reportingApplication, _useGlobal);
+            Client.Open(action, trackingId, path, _endpoint, _user, _password, ApplicationId, _language, ReportName, ReportNamedParameters, _reportingApplication, _useGlobal);
         }
 
         /// <summary>Brings the window of the external reporting client to the front.</summary>
