@@ -110,17 +110,19 @@ Public Class BomImportTests
     ''' An assembly's resource list, begun behind its own licence check: each BOM's import runs up to the check (the main
     ''' article written, then RessourcenKopf.Init refused); the header is then opened as Init opens it less its licence
     ''' line, and the handler's own resource-list members go on as the assembly branch of parseXML calls them. The first
-    ''' BOM stores the header and a position per child, each with its history row; the second (one quantity changed,
-    ''' the other child left out) updates the one position, with the field's history row, and deletes the other, with
-    ''' its history row.
+    ''' BOM stores the header and a position per child, each with its history row; the second (with a Position column,
+    ''' one quantity changed, the other child left out) updates the one position in place, with the field's history
+    ''' row, and deletes the other, with its history row.
     ''' </summary>
     <Fact>
     Public Sub AnAssemblysResourceListFollowsItsBomsBehindItsLicenceCheck()
         _erp.Article("T-711", "Schraube", "", "")
         _erp.Article("T-712", "Winkel", "", "")
 
-        ImportAssembly({"BG-110", "1", "Baugruppe"}, {"T-711", "4", "Schraube"}, {"T-712", "2", "Winkel"})
-        ImportAssembly({"BG-110", "1", "Baugruppe"}, {"T-711", "5", "Schraube"})
+        ImportAssembly({"Artikelnummer", "Menge", "Bezeichnung1"},
+                       {"BG-110", "1", "Baugruppe"}, {"T-711", "4", "Schraube"}, {"T-712", "2", "Winkel"})
+        ImportAssembly({"Artikelnummer", "Menge", "Bezeichnung1", "Position"},
+                       {"BG-110", "1", "Baugruppe", "0"}, {"T-711", "5", "Schraube", "1"})
 
         Assert.Equal({"1|Baugruppe"}, _erp.Rows("SELECT Variante, Bezeichnung1 FROM KHKPpsRessourcenkopf WHERE Artikelnummer = 'BG-110'"))
         Assert.Equal({"1|MA|T-711|5.0000|-1"}, _erp.Rows("SELECT Position, Ressourcetyp, Ressourcenummer, Menge, USER_CAD FROM KHKPpsRessourcenPositionen WHERE Artikelnummer = 'BG-110'"))
@@ -130,11 +132,10 @@ Public Class BomImportTests
     End Sub
 
     ''' <summary>
-    ''' A BOM of the assembly (row 0, then its children, without the sageOLRessPosIdentifier column): parseXML up to the
-    ''' licence check, then its assembly branch behind it, on the header's one variant (sageOLUpdateRessPossAusCad 0).
+    ''' A BOM of the assembly (row 0, then its children): parseXML up to the licence check, then its assembly branch
+    ''' behind it, on the header's one variant (sageOLUpdateRessPossAusCad 0), each child with its GetRessPosIDValue.
     ''' </summary>
-    Private Sub ImportAssembly(ParamArray rows As String()())
-        Dim header = {"Artikelnummer", "Menge", "Bezeichnung1"}
+    Private Sub ImportAssembly(header As String(), ParamArray rows As String()())
         WriteBom(header, rows)
         Assert.ThrowsAny(Of Exception)(Function() _core.RessourceListHandler.parseXML(_file))
 
@@ -147,7 +148,8 @@ Public Class BomImportTests
         Dim toDelete As List(Of RessourcenPosition) = ressKopf.Positionen.Where(Function(p) p.RessourceTyp = "MA").ToList()
         For Each row As String() In rows.Skip(1)
             Dim child As New ArticleInfo(RowValues(header, row)) With {.ArticleType = ArticleInfo.ArticleSyncType.MainArticleChild}
-            Assert.True(handler.CreateOrUpdateRessListPosition(ressKopf, child.ArticleNumber, child.MetaData, toDelete, Nothing))
+            Dim ressPosID = CStr(GetType(SageOLRessourceListHandler).GetMethod("GetRessPosIDValue", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(handler, {child.MetaData}))
+            Assert.True(handler.CreateOrUpdateRessListPosition(ressKopf, child.ArticleNumber, child.MetaData, toDelete, ressPosID))
             Assert.True(ressKopf.Save(), ressKopf.Errors.GetDescriptionSummary())
         Next
         Assert.True(handler.DeleteRessListPositions(ressKopf, toDelete, True))
