@@ -343,6 +343,7 @@ namespace Renlarex.OfficeLine.Internal
 		[MethodImpl(MethodImplOptions.NoInlining), EnvironmentPermission(System.Security.Permissions.SecurityAction.LinkDemand, Unrestricted = true)]
 		public bool TryCreateDefaultUser(IGenericDevice device, Func<IGenericDevice> getElevatedDevice)
 		{
+			Protection.CheckPublicKeyToken(System.Reflection.Assembly.GetCallingAssembly());
 			try
 			{
 				// Any existing default user and its cached credential are removed first, so the
@@ -469,6 +470,7 @@ namespace Renlarex.OfficeLine.Internal
 		[MethodImpl(MethodImplOptions.NoInlining), EnvironmentPermission(System.Security.Permissions.SecurityAction.LinkDemand, Unrestricted = true)]
 		public bool DropDefaultUser(IGenericDevice device, Func<IGenericDevice> getElevatedDevice)
 		{
+			Protection.CheckPublicKeyToken(System.Reflection.Assembly.GetCallingAssembly());
 			var databaseUserService = DatabaseUserServiceFactory.CreateInstance(device, getElevatedDevice);
 			// The stored data source key is deleted before the database user is dropped, so the
 			// key is gone even if the drop then fails.
