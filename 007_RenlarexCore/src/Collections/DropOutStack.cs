@@ -204,7 +204,7 @@ namespace Renlarex.Core.Collections
             {
                 lock (_lockObject)
                 {
-                    return base.GetEnumerator();
+                    return _internaList.ToList().GetEnumerator();
                 }
             }
         }
