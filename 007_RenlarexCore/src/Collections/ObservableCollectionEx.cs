@@ -95,7 +95,9 @@ namespace Renlarex.Core.Collections
             var itemsList = items.ToList ();
 
             Items.InsertRange(index, itemsList);
-            OnCollectionChanged(new NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Add, itemsList, index));
+            OnCollectionChanged(itemsList.Count == 1
+                ? new NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Add, (object)itemsList[0], index)
+                : new NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Reset));
         }
 
         /// <summary>
