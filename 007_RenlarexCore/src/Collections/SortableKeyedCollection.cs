@@ -75,12 +75,12 @@ namespace Renlarex.Core.Collections
                 var itemYkey = _getSortValue(y);
 
                 // Values that are not IComparable fall back to an ordinal comparison of their
-                // ToString text; a null sort value on the left takes this path and fails on
-                // ToString.
+                // ToString text; a null sort value on the left takes this path and sorts as a
+                // null string.
                 if (itemXkey is IComparable sorter)
                     return sorter.CompareTo(itemYkey)*_invert;
 
-                return string.Compare(itemXkey.ToString(), itemYkey.ToString(), StringComparison.Ordinal)*_invert;
+                return string.Compare(itemXkey?.ToString(), itemYkey?.ToString(), StringComparison.Ordinal)*_invert;
             }
         }
 
