@@ -99,7 +99,7 @@ namespace Renlarex.Core.ComponentModel
             else if (xValue != null && xValue.Equals(yValue))
                 result = 0;
             else
-                result = string.Compare(xValue.ToString(), yValue.ToString(), StringComparison.Ordinal);
+                result = string.Compare(xValue == null ? null : xValue.ToString(), yValue == null ? null : yValue.ToString(), StringComparison.Ordinal);
             // Without IComparable on either side and with unequal values, the order falls back to
             // ordinal comparison of the ToString text.
             return result;
