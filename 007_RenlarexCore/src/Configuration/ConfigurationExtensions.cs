@@ -50,7 +50,7 @@ namespace Renlarex.Core.Configuration
         return;
       // The backup goes into the same folder with a local-time "yyyyMMdd_HHmmss_" prefix. Two
       // backups within one second share a name, and the later one overwrites the earlier.
-      var backupFile = Path.GetDirectoryName(fileNameAndPath) + "\\" + System.DateTime.Now.ToString("yyyyMMdd_HHmmss_", CultureInfo.InvariantCulture) + Path.GetFileName(fileNameAndPath);
+      var backupFile = Path.Combine(Path.GetDirectoryName(fileNameAndPath), System.DateTime.Now.ToString("yyyyMMdd_HHmmss_", CultureInfo.InvariantCulture) + Path.GetFileName(fileNameAndPath));
 
       File.Copy(fileNameAndPath, backupFile, true);
     }
