@@ -23,7 +23,8 @@ namespace Renlarex.Core.Data
         /// Class Constructor.
         /// </summary>
         /// <param name="result">Details of rule violations.</param>
-        public DataActionResultException(DataActionResult result) { this.Result = result; }
+        public DataActionResultException(DataActionResult result)
+            : base(string.Empty) { this.Result = result; }
 
         /// <summary>
         /// Class Constructor.
@@ -31,6 +32,7 @@ namespace Renlarex.Core.Data
         /// <param name="result">Details of rule violations.</param>
         /// <param name="context">message context of the first message in the list.</param>
         public DataActionResultException(DataActionResult result, DataActionResultMessageContext context)
+            : base(string.Empty)
         {
             this.Result = result;
             // The context is written only into the first message, and the other messages keep
