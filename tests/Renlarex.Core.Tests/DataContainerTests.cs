@@ -101,5 +101,36 @@ namespace Renlarex.Core.Tests
             var copySet = Assert.IsType<DataContainerSet>(copy.GetChild("Positionen"));
             Assert.Equal("a<b", copySet.TryGetItem("P1")["Text"]);
         }
+
+        [Fact]
+        public void ChildrenReadFromXmlOrRestoredByDiscardReportChangesToTheParent()
+        {
+            var source = new DataContainer();
+            var child = new DataContainer();
+            child.Fill("Name", "alt");
+            source.FillChild("Kopf", child);
+            var text = new StringBuilder();
+            using (var writer = XmlWriter.Create(text))
+                source.WriteXml(writer);
+
+            var read = new DataContainer();
+            using (var reader = XmlReader.Create(new StringReader(text.ToString())))
+            {
+                reader.MoveToContent();
+                read.ReadXml(reader);
+            }
+            read.ChangeTrackingMode = ChangeTrackingModeFlags.Full;
+            ((DataContainer)read.GetChild("Kopf"))["Name"] = "neu";
+            Assert.True(read.IsChanged);
+
+            var parent = Tracked();
+            var original = Tracked();
+            parent.FillChild("Kopf", original);
+            parent.SetChild("Kopf", Tracked());
+            parent.DiscardChanges();
+            Assert.Same(original, parent.GetChild("Kopf"));
+            original["Name"] = "neu";
+            Assert.True(parent.IsChanged);
+        }
     }
 }

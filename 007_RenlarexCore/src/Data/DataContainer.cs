@@ -667,14 +667,15 @@ namespace Renlarex.Core.Data
                             OnNotifyChildChanging(item.Key, currentValue, item.Value, false);
 
                             // A null original child means the key had no child before, so
-                            // discarding removes it. Restored children keep their Parent, which
-                            // was never reset while they sat in OriginalChildren.
+                            // discarding removes it. Restored children get this container set
+                            // as their Parent again.
                             if (item.Value == null)
                             {
                                 _this.Children.Remove(item.Key);
                             }
                             else
                             {
+                                item.Value.Parent = this;
                                 _this.Children[item.Key] = item.Value;
                             }
 
@@ -1464,6 +1465,7 @@ namespace Renlarex.Core.Data
                         }
                         key = GetKey(subTreeReader, key);
                         element.ReadXml(subTreeReader);
+                        element.Parent = this;
 
                         ChildrenContainer.Add(key, element);
                     }
