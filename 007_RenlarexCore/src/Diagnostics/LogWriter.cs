@@ -118,7 +118,16 @@ namespace Renlarex.Core.Diagnostics
                     // On a timeout the message is still written, unsynchronized, as Critical. For
                     // example, Warning "x" becomes Critical "Failed to lock Logging-Mutex:
                     // Warning: x".
-                    locked = SyncMutex.WaitOne(TimeSpan.FromSeconds(5));
+                    try
+                    {
+                        locked = SyncMutex.WaitOne(TimeSpan.FromSeconds(5));
+                    }
+                    catch (AbandonedMutexException)
+                    {
+                        // The wait still acquired the mutex, so the message is written and the
+                        // mutex released below.
+                        locked = true;
+                    }
                     if (!locked)
                     {
                         message = "Failed to lock Logging-Mutex: " + eventType + ": " + message;
