@@ -57,6 +57,8 @@ namespace Renlarex.Core.Diagnostics
             {
                 // IndentLevel is handed to the entry because WriteIndent writes nothing.
                 // Indentation reaches the output only through the ident token.
+                if (data1 != null) formatOrMessage = data1.ToString();
+                else if (data != null) formatOrMessage = string.Join(", ", data);
                 WriteMessage(new LogInfoProvider(cache, source, eventType, id, formatOrMessage, args, IndentLevel), MessageWriter);
             }
         }

@@ -99,8 +99,6 @@ namespace Renlarex.Core.Diagnostics
         /// <param name="data">The trace data to emit.</param>
         public override void TraceData(TraceEventCache eventCache, string source, TraceEventType eventType, int id, params object[] data)
         {
-            // The data objects reach only the Filter. The LogInfoProvider built in DoTrace does
-            // not receive them.
             DoTrace(eventCache, source, eventType, id, null, null, null, data);
         }
 
@@ -152,6 +150,8 @@ namespace Renlarex.Core.Diagnostics
             // With no Filter set, every event is written and can trigger a roll.
             if (Filter == null || Filter.ShouldTrace(cache, source, eventType, id, formatOrMessage, args, data1, data))
             {
+                if (data1 != null) formatOrMessage = data1.ToString();
+                else if (data != null) formatOrMessage = string.Join(", ", data);
                 // The entry is written before the roll check, so the entry that pushes the file
                 // past its limit stays in the file that gets archived.
                 WriteMessage(new LogInfoProvider(cache, source, eventType, id, formatOrMessage, args, IndentLevel), MessageWriter);
