@@ -427,7 +427,7 @@ namespace Renlarex.Core.Diagnostics
 #pragma warning restore SYSLIB0008 // Type, member, constructor or attribute is obsolete
                     // false means the mutex is not owned at creation. Ownership is taken only by
                     // WaitOne in RollIfRequired.
-                    _archiveMutex = new Mutex(false,MutextName);
+                    _archiveMutex = new Mutex(false,MutextName, out _, security);
                 }
 
                 return _archiveMutex; 
