@@ -96,7 +96,10 @@ namespace Renlarex.Core.Diagnostics
             {
                 // Handlers run asynchronously on the thread pool. Listen does not wait for them,
                 // and messages may be handled out of order.
-                DataReceived.BeginInvoke(this, new TraceDataEventArgs(message), null, null);
+                foreach (EventHandler<TraceDataEventArgs> handler in DataReceived.GetInvocationList())
+                {
+                    handler.BeginInvoke(this, new TraceDataEventArgs(message), null, null);
+                }
             }
         }
 
