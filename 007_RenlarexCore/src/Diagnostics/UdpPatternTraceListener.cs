@@ -158,8 +158,16 @@ namespace Renlarex.Core.Diagnostics
                     // from hostname
                     address = Dns.GetHostAddresses(_destination)[0];
                 }
-                _udpSender.EnableBroadcast = true;
-                _udpSender.DontFragment = true; //avoid packet segmentation since we want to receive all packet at once
+                if (address.AddressFamily != _udpSender.Client.AddressFamily)
+                {
+                    _udpSender.Client.Close();
+                    _udpSender.Client = new Socket(address.AddressFamily, SocketType.Dgram, ProtocolType.Udp);
+                }
+                if (address.AddressFamily == AddressFamily.InterNetwork)
+                {
+                    _udpSender.EnableBroadcast = true;
+                    _udpSender.DontFragment = true; //avoid packet segmentation since we want to receive all packet at once
+                }
                 _udpSender.Connect(address, _port);
                 return true;
             }
