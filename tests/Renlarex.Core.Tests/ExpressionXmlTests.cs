@@ -54,6 +54,25 @@ namespace Renlarex.Core.Tests
         }
 
         [Fact]
+        public void IndentedCriteriaReadsBackToTheSameTree()
+        {
+            var criteria = new Criteria()
+                .Add(Expression.Between("Datum", new DateTime(2020, 1, 31), new DateTime(2020, 12, 31)))
+                .Add(Expression.In(Expression.Field("Id"), 1, 2))
+                .Add(Expression.Like("Name", "M%", LikeMatchmode.Exact))
+                .Add(Expression.Eq(Expression.Field("Art"),
+                    new CaseExpression(Expression.Field("Typ"), Expression.Literal(0)).Add(Expression.Literal(1), Expression.Literal(2))));
+
+            var text = new StringBuilder();
+            using (var writer = XmlWriter.Create(text, new XmlWriterSettings { OmitXmlDeclaration = true, Indent = true }))
+            {
+                criteria.WriteXml(writer);
+            }
+
+            Assert.Equal(Write(criteria), Write(Read(text.ToString())));
+        }
+
+        [Fact]
         public void UnknownTagFailsToRead()
         {
             using (var reader = XmlReader.Create(new StringReader("<Unknown/>")))

@@ -100,21 +100,23 @@ namespace Renlarex.Core.Expressions
             // element name selects the reader in ExpressionSerializationMap.
             if (reader.Name == TestTag && reader.Read())
             {
-                // Unlike BinaryExpression, no MoveToContent call comes before this, so whitespace
-                // between the wrapper and its child would leave reader.Name empty and fail the map
-                // lookup.
+                // As in BinaryExpression, MoveToContent skips whitespace between the wrapper and its
+                // child, so reader.Name holds the child's element name for the map lookup.
+                reader.MoveToContent();
                 Test = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                 return true;
             }
 
             if (reader.Name == LwbTag && reader.Read())
             {
+                reader.MoveToContent();
                 LowerBound = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                 return true;
             }
 
             if (reader.Name == UpbTag && reader.Read())
             {
+                reader.MoveToContent();
                 UpperBound = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                 return true;
             }

@@ -59,6 +59,7 @@ namespace Renlarex.Core.Expressions
                 // the expression type through ExpressionSerializationMap.
                 if (reader.Read())
                 {
+                    reader.MoveToContent();
                     this.Value = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                     return true;
                 }

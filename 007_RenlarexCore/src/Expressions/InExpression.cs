@@ -104,6 +104,7 @@ namespace Renlarex.Core.Expressions
             {
                 if (reader.Read())
                 {
+                    reader.MoveToContent();
                     this.Test = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                     return true;
                 }
@@ -112,6 +113,7 @@ namespace Renlarex.Core.Expressions
             {
                 if (reader.Read())
                 {
+                    reader.MoveToContent();
                     this.Arguments.Add(ExpressionSerializationMap.ReadFrom(reader.Name, reader));
                     return true;
                 }

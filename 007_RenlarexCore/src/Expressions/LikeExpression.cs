@@ -60,6 +60,7 @@ namespace Renlarex.Core.Expressions
             // expression element.
             if (reader.Name == TestTag && reader.Read())
             {
+                reader.MoveToContent();
                 this.Test = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                 return true;
             }
