@@ -109,12 +109,14 @@ namespace Renlarex.Core.Expressions
         {
             if (reader.Name == TestTag && reader.Read())
             {
+                reader.MoveToContent();
                 TestPart = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                 return true;
             }
 
             if (reader.Name == ElseTag && reader.Read())
             {
+                reader.MoveToContent();
                 ElsePart = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                 return true;
             }

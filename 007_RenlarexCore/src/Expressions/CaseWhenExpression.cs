@@ -52,12 +52,14 @@ namespace Renlarex.Core.Expressions
             // the child's tag.
             if (reader.Name == WhenTag && reader.Read())
             {
+                reader.MoveToContent();
                 WhenPart = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                 return true;
             }
 
             if (reader.Name == ThenTag && reader.Read())
             {
+                reader.MoveToContent();
                 ThenPart = ExpressionSerializationMap.ReadFrom(reader.Name, reader);
                 return true;
             }
