@@ -99,12 +99,12 @@ namespace Renlarex.Core.Expressions
         }
 
         /// <summary>
-        /// Copies Name, Resource and Alias only. LiteralExpression is not carried into the clone,
-        /// so a literal-backed field clones to one with a null literal.
+        /// Copies Name, Resource, Alias and a clone of LiteralExpression, so a literal-backed field
+        /// keeps its literal in the clone.
         /// </summary>
         public override IExpression Clone()
         {
-            return new FieldExpression(this.Name, this.Resource, this.Alias);
+            return new FieldExpression(this.Name, this.Resource, this.Alias, this.LiteralExpression == null ? null : (LiteralExpression)this.LiteralExpression.Clone());
         }
 
         public override void Accept(ExpressionVisitor visitor)
