@@ -83,6 +83,11 @@ namespace Renlarex.Core.FileChannel
 
         public IMessageSink CreateMessageSink(string url, object remoteChannelData, out string objectUri)
         {
+            if (_mClientChannel == null)
+            {
+                objectUri = null;
+                return null;
+            }
             return _mClientChannel.CreateMessageSink(url, remoteChannelData, out objectUri);
         }
     }
