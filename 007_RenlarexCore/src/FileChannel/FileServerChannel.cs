@@ -52,7 +52,7 @@ namespace Renlarex.Core.FileChannel
                             ChannelName = (string) entry.Value;
                             break;
                         case "priority":
-                            ChannelPriority = (int) entry.Value;
+                            ChannelPriority = System.Convert.ToInt32(entry.Value);
                             break;
                         case "serverpath":
                             _mServerPath = (string) entry.Value;
