@@ -60,7 +60,7 @@ namespace Renlarex.Core.FileChannel
             {
                 if (!WaitForFile.Wait(fileName))
                 {
-                    return;
+                    throw new RemotingException("Response file did not arrive in time: " + fileName);
                 }
 
                 var data = ChannelFileTransportReader.Read(fileName);
