@@ -111,9 +111,8 @@ namespace Renlarex.Core.Logging.ETW
                 if(skip < 2)
                 {
                     // The list is created while the headers are read, so null is returned only
-                    // when the output has no lines at all. Fewer than two lines gives a negative
-                    // capacity, which throws.
-                    ret = ret ?? new List<Session>(sessions.Length - 2);
+                    // when the output has no lines at all. The capacity is never negative.
+                    ret = ret ?? new List<Session>(Math.Max(0, sessions.Length - 2));
                     skip++;
                 }
                 else
@@ -498,10 +497,10 @@ namespace Renlarex.Core.Logging.ETW
             try
             {
                 logmanToolProcess.Start();
-                // The wait is capped at 30 seconds, and output is returned even if logman is still
-                // running. A process that fills the output pipe can block until that timeout.
+                // Output is read to the end first, then the wait for exit is capped at 30 seconds.
+                string output = logmanToolProcess.StandardOutput.ReadToEnd();
                 logmanToolProcess.WaitForExit(30000);
-                outputStream = logmanToolProcess.StandardOutput;
+                outputStream = new StreamReader(new MemoryStream(Encoding.UTF8.GetBytes(output)));
             }
             catch (Exception runException)
             {
