@@ -206,6 +206,11 @@ namespace Renlarex.Core.Logging.ETW
         {
             // session info object for request
             SessionInfo request = GetCurrentSessionList().Find(session => string.CompareOrdinal(session.Name, sessionInfo.Name) == 0);
+            if (request == null)
+            {
+                return false;
+            }
+
             SessionIdentity identityRequest = new SessionIdentity(sessionInfo.Name);
 
             // stop the session
