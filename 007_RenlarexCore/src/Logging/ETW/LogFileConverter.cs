@@ -38,12 +38,14 @@ namespace Renlarex.Core.Logging.ETW
                 //on the desktop, it must terminate itself or you can do it programmatically
                 //from this application using the Kill method.
 
+                string output = convertTool.StandardOutput.ReadToEnd();
+
                 while (!convertTool.HasExited)
                 {
                     System.Threading.Thread.Sleep(10);
                 }
 
-                return convertTool.StandardOutput.ReadToEnd();
+                return output;
             }
         }
 
