@@ -32,9 +32,9 @@ namespace Renlarex.Core.Logging.ETW
         public const string Schedule = "Schedules";
 
         /// <summary>
-        /// Text: Max. Größe des Segments
+        /// Text: Segment Max Size
         /// </summary>
-        public const string MaxSizeSegment = "Max. Größe des Segments";
+        public const string MaxSizeSegment = "Segment Max Size";
 
         /// <summary>
         /// Text: Name
