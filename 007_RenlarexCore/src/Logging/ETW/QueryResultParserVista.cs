@@ -285,9 +285,9 @@ namespace Renlarex.Core.Logging.ETW
         /// </summary>
         private void GetSessionType()
         {
-            // Only the German "Dateimodus" key is read, so the type flags stay false when that key
-            // is absent.
-            if (_logmanQueryResult.TryGetValue("Dateimodus", out string type))
+            // The type flags stay false when neither mode key is present.
+            if (_logmanQueryResult.TryGetValue("Dateimodus", out string type) ||        // For German Version
+                _logmanQueryResult.TryGetValue("File Mode", out type))                  // For rest of the world version
             {
                 // A mode text can contain both words, in which case the session is both file based
                 // and realtime.
@@ -310,10 +310,11 @@ namespace Renlarex.Core.Logging.ETW
         /// </summary>
         private void GetMaxFileSize()
         {
-            // This key exists only in German output; elsewhere the max size stays 0. The first
+            // Without a segment size key the max size stays 0. The first
             // space-separated token must be an integer, or Convert.ToInt32 throws and construction
             // fails.
-            if (_logmanQueryResult.TryGetValue("Max. Größe des Segments", out string fileSize))
+            if (_logmanQueryResult.TryGetValue("Max. Größe des Segments", out string fileSize) ||   // For German Version
+                _logmanQueryResult.TryGetValue("Segment Max Size", out fileSize))                   // For rest of the world version
             {
                 string[] sizeTokens = fileSize.Split(' ');
                 _maxSize = Convert.ToInt32(sizeTokens[0]);
