@@ -128,9 +128,12 @@ namespace Renlarex.Core.Logging.ETW
                         value += ":" + logInfoTokens[2];
                     }
 
-                    // Add throws ArgumentException on a repeated key, so output with several
-                    // "Name" lines fails construction.
-                    _logmanQueryResult.Add(key, value);
+                    // Only the first occurrence of a key is kept, so the session's own
+                    // "Name" line is not replaced by later provider lines.
+                    if (!_logmanQueryResult.ContainsKey(key))
+                    {
+                        _logmanQueryResult.Add(key, value);
+                    }
                 }
 
                 logLine = queryOutputStream.ReadLine();
