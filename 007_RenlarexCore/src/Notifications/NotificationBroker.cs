@@ -210,9 +210,15 @@ namespace Renlarex.Core.Notifications
         /// <param name="message">The message.</param>
         private void HandleMessage(NotificationMessage message)
         {
-            // Iterates without SubscriptionsLock, so attaching or detaching a subscriber while a
-            // message is handled can make the enumeration throw.
-            foreach (var subscription in _subscriptions)
+            // Iterates over a copy taken under SubscriptionsLock, so subscribers may be attached
+            // or detached while a message is handled.
+            List<INotificationSubscription> subscriptions;
+            lock (SubscriptionsLock)
+            {
+                subscriptions = _subscriptions.ToList();
+            }
+
+            foreach (var subscription in subscriptions)
             {
                 // The subscription predicate filters first; the default predicate accepts every
                 // message.
