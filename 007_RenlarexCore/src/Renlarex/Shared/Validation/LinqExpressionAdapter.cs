@@ -102,9 +102,9 @@ namespace Renlarex.Shared.Validation
 
         private Expression VisitIsNotNull(IsNotNullExpression expression, ParameterExpression parameter)
         {
-            // The operand is still visited, but its result is not used in the returned expression.
-            Visit(expression.Operant, parameter);
-            return Expression.Equal(Expression.Constant(false), Expression.Constant(false));
+            // The operand is boxed to object so that value-type operands can be compared with null.
+            var operand = Visit(expression.Operant, parameter);
+            return Expression.NotEqual(Expression.Convert(operand, typeof(object)), Expression.Constant(null, typeof(object)));
         }
 
         private Expression VisitField(FieldExpression expression, ParameterExpression parameter)
