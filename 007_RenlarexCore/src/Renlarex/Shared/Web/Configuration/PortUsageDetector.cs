@@ -73,12 +73,12 @@ namespace Renlarex.Shared.Web.Configuration
 
         public static int GetPortForHttp(IEnumerable<int> ports)
         {
-            // Only the socket test is used here, so a reserved or SSL-bound port that nothing
-            // listens on counts as free.
+            // Registrations are checked before the socket test, so a reserved port is accepted
+            // but an SSL-bound port is skipped.
             Current.Refresh();
             foreach (var port in ports)
             {
-                var result = Current.DetectPortInUse(port);
+                var result = Current.DetectPortUsage(port);
                 if (result == PostUsageResultType.IsFree 
                     || result == PostUsageResultType.IsReserved)
                     return port;
