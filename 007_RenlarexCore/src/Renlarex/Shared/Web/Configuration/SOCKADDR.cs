@@ -48,7 +48,7 @@ namespace Renlarex.Shared.Web.Configuration
 
         internal System.Byte sin6_port_02;
 
-        internal System.UInt64 sin6_flowinfo;
+        internal System.UInt32 sin6_flowinfo;
 
         /// <summary>
         /// The sixteen address bytes run in order from first to last.
@@ -85,7 +85,7 @@ namespace Renlarex.Shared.Web.Configuration
 
         internal System.Byte sin6_addr_16;
 
-        internal System.UInt64 sin6_scope_id;
+        internal System.UInt32 sin6_scope_id;
     }
     #endregion
 }
