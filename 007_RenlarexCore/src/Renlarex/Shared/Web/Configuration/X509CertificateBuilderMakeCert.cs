@@ -67,7 +67,7 @@ namespace Renlarex.Shared.Web.Configuration
                        {
                            StartInfo =
                            {
-                               FileName = "makecert.exe",
+                               FileName = Path.Combine(_workingDirectory, "makecert.exe"),
                                WindowStyle = ProcessWindowStyle.Hidden,
                                CreateNoWindow = false,
                                WorkingDirectory = _workingDirectory,
@@ -99,8 +99,8 @@ namespace Renlarex.Shared.Web.Configuration
             if (string.IsNullOrWhiteSpace(caCertificateFileName)) throw new ArgumentException("CaCertificateFileName fehlt");
             if (string.IsNullOrWhiteSpace(caPvkFileName)) throw new ArgumentException("CaPvkFileName fehlt");
 
-            // makecert.exe must be in the working directory because the process starts from there
-            // by bare file name.
+            // makecert.exe must be in the working directory because the process is started from
+            // there by full path.
             if(!File.Exists(Path.Combine(_workingDirectory, "makecert.exe")))
                 throw new HttpConfigException(string.Format("Zertifikat konnte nicht erzeugt werden. Grund: {0}", "makecert.exe ist nicht vorhanden. Pfad: " + _workingDirectory));
 
