@@ -499,8 +499,8 @@ namespace Renlarex.Core.Repository
 				}
 			}
 
-			// With a null owner only items with a null Owner keep their comment.
-			if (Owner == owner)
+			// Without an owner every item keeps its comment; otherwise only that owner's items do.
+			if (string.IsNullOrEmpty(owner) || Owner == owner)
 			{
 				if (!string.IsNullOrEmpty(Comment))
 				{

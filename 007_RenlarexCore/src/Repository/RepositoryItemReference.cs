@@ -441,8 +441,8 @@ namespace Renlarex.Core.Repository
 			writer.WriteAttributeString("Name", this._reference.Name);
 			writer.WriteAttributeString("Guid", this._reference.Guid.ToString());
 
-			// Owner, predecessor and comment are written only for their own owner; predecessor
-			// data also needs a non-"Hersteller" owner.
+			// Predecessor data is written only for its own, non-"Hersteller" owner; the comment
+			// for its own owner, or for every item when no owner is given.
 			if (!string.IsNullOrEmpty(Owner) && Owner != "Hersteller")
 			{
 				writer.WriteAttributeString("Owner", Owner);
@@ -458,7 +458,7 @@ namespace Renlarex.Core.Repository
 					writer.WriteAttributeString("PredecessorGuid", PredecessorGuid.ToString());
 				}
 			}
-			if (Owner == owner && !string.IsNullOrEmpty(Comment))
+			if ((string.IsNullOrEmpty(owner) || Owner == owner) && !string.IsNullOrEmpty(Comment))
 			{
 				writer.WriteAttributeString("Comment", Comment);
 			}
