@@ -337,8 +337,8 @@ namespace Renlarex.Core.Repository
 
             if (item != null)
             {
-                // Remove(IRepositoryItem) notifies the module again, so NotifyDelete runs twice
-                // for the same item through this path.
+                // The module is notified here and the item is then removed silently, so
+                // NotifyDelete runs once for the item through this path.
                 RepositoryModule module = RepositoryTreeWalker.GetParentByType<RepositoryModule>(this);
 
                 if (module != null)
@@ -346,7 +346,7 @@ namespace Renlarex.Core.Repository
                     module.NotifyDelete(item);
                 }
 
-                this.Remove(item);
+                this.RemoveSilently(item);
             }
         }
 
@@ -364,7 +364,7 @@ namespace Renlarex.Core.Repository
                     module.NotifyDelete(item);
                 }
 
-                this.Remove(item);
+                this.RemoveSilently(item);
             }
         }
 
