@@ -37,6 +37,11 @@ namespace Renlarex.Core.Repository
 		protected RepositoryItemReference(T reference) : this()
 		{
 			_reference = reference;
+
+			if (_reference != null)
+			{
+				_reference.PropertyChanged += ReferencePropertyChanged;
+			}
 		}
 
 		#endregion
@@ -76,6 +81,8 @@ namespace Renlarex.Core.Repository
 			// target forwards name and Guid changes.
 			set
 			{
+				T oldReference = _reference;
+
 				if (_reference != null)
 				{
 					_reference.PropertyChanged -= ReferencePropertyChanged;
@@ -88,10 +95,10 @@ namespace Renlarex.Core.Repository
 					_reference.PropertyChanged += ReferencePropertyChanged;
 				}
 				
-				// _reference already equals value here, so this test compares the target with
-				// itself; a null value throws NullReferenceException at this point.
-				if (_reference.Guid == value.Guid ||
-					(!String.IsNullOrEmpty(_reference.Name) && !String.IsNullOrEmpty(value.Name) && _reference.Name == value.Name))
+				// Compares the previous target with the new one; a target with the same Guid or
+				// name does not count as an edit.
+				if (oldReference != null && value != null && (oldReference.Guid == value.Guid ||
+					(!String.IsNullOrEmpty(oldReference.Name) && !String.IsNullOrEmpty(value.Name) && oldReference.Name == value.Name)))
 				{
 					OnPropertyChangedNoChangeDateTime("Reference");
 				}
