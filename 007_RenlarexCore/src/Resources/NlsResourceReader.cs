@@ -43,7 +43,7 @@ namespace Renlarex.Core.Resources
             {
                 // The file is always decoded as Windows-1252. Text saved in another encoding is
                 // read with wrong characters.
-                using (var fileStream = new FileStream(nlsFileName, FileMode.Open))
+                using (var fileStream = new FileStream(nlsFileName, FileMode.Open, FileAccess.Read))
                 using (var sr = new StreamReader(fileStream, System.Text.Encoding.GetEncoding(1252)))
                 {
                     string line;

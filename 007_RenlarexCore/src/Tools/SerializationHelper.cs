@@ -28,7 +28,7 @@ namespace Renlarex.Core.Tools
 		public static object DeserializeBinary(string fileName)
 		{
 			object result;
-			using (FileStream fileStream = new FileStream(fileName, FileMode.Open))
+			using (FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read))
 			{
 				BinaryFormatter formatter = new BinaryFormatter();
 				result = formatter.Deserialize(fileStream);
