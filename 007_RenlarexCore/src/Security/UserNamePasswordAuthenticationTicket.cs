@@ -22,7 +22,7 @@ namespace Renlarex.Core.Security
             Password    = password;
             IsValidated = false;
 
-            AccessHash = HashGenerator.GenerateSHA1(password ?? name ?? string.Empty);            
+            AccessHash = HashGenerator.GenerateSHA1((name ?? string.Empty) + "\0" + (password ?? string.Empty));
         }
 
         #endregion
