@@ -36,7 +36,7 @@ namespace Renlarex.Core.Serialization
             // takes 1 byte, while "ab" takes a marker, a length prefix and 2 chars, so 4 bytes.
             if (value == null)
             {
-                Write((byte)FastSerializationTypeCode.NullValue);
+                Write((byte)FastSerializationTypeCode.NullType);
                 return;
             }
 
