@@ -179,7 +179,7 @@ namespace Renlarex.Core.Settings
         public override void DeleteValue(string subkey, string value, string key)
         {
             // A null value name becomes empty, meaning the default value of the key.
-            value = value ?? string.Empty;
+            HandleValue(ref value);
             _sysUtilsRegistry.RegDeleteValue(_rootKeyHandle, GetCompletedKey(key, subkey), value, DeleteSageELBELOROnly);
         }
 
