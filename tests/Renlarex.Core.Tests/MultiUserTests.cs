@@ -35,6 +35,15 @@ namespace Renlarex.Core.Tests
         }
 
         [Fact]
+        public void RefusedSecureWriteThrows()
+        {
+            using (var registry = new RemoteRegistryAccess(@"Software\App", "127.0.0.1"))
+            {
+                Assert.Throws<SettingsAccessException>(() => registry.SetSecureValue("Data", "Pwd", "secret", "x"));
+            }
+        }
+
+        [Fact]
         public void ClientLocksNotifiesAndReadsRegistryThroughService()
         {
             // TcpServerChannel lives in System.Runtime.Remoting, which this project does not reference.

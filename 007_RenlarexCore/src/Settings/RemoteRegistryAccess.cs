@@ -427,8 +427,14 @@ namespace Renlarex.Core.Settings
             SetRootKey(key);
             HandleInput(ref subkey, ref value);
 
-            // The write result is discarded, so a failed encrypted write is not reported.
-            _registryProvider.WriteSecureStringValue(subkey, value, secret, data);
+            // A failed encrypted write throws with error code 1001, as the string SetValue does.
+            RemoteRegistryResult result = _registryProvider.WriteSecureStringValue(subkey, value, secret, data);
+            if (result != RemoteRegistryResult.Success)
+                throw new SettingsAccessException(string.Format(CultureInfo.InvariantCulture,
+                                                                Properties.Resources.SettingsAccessExceptionWriteError,
+                                                                "RemoteRegistry",
+                                                                key + @"\" + subkey + @"\" + value),
+                                                  1001);
         }
 
         /// <summary>
