@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Globalization;
 
 using Renlarex.Core.Diagnostics;
@@ -93,8 +94,8 @@ namespace Renlarex.Core.Tools
     }
 
     /// <summary>
-    /// Each GetProxy call creates a new domain and overwrites the stored reference, so Dispose
-    /// unloads only the domain from the most recent call.
+    /// Each GetProxy call creates a new domain; Dispose unloads every domain created by this
+    /// factory.
     /// </summary>
     public class AppDomainIsolationObjectFactory<T> : IDisposable where T : class
     {
@@ -102,6 +103,7 @@ namespace Renlarex.Core.Tools
         readonly string _traceSourceName;
 
         private AppDomain _appDomain;
+        private readonly List<AppDomain> _earlierDomains = new List<AppDomain>();
 
         public AppDomainIsolationObjectFactory(string resolutionpath)
             : this(resolutionpath, null)
@@ -133,6 +135,10 @@ namespace Renlarex.Core.Tools
             }
 
             LogInfo(() => string.Format(CultureInfo.InvariantCulture, "IsolationObjectDomain für den Type '{0}' wird erzeugt...", type.FullName));
+
+            if (_appDomain != null) {
+                _earlierDomains.Add(_appDomain);
+            }
 
             var domainid = Guid.NewGuid().ToString();
             // Uses a GUID so every created domain gets a distinct friendly name.
@@ -183,6 +189,14 @@ namespace Renlarex.Core.Tools
 
         public void Dispose()
         {
+            foreach (var domain in _earlierDomains) {
+                try {
+                    AppDomain.Unload(domain);
+                } catch (CannotUnloadAppDomainException) {
+                }
+            }
+            _earlierDomains.Clear();
+
             if (_appDomain == null) {
                 return;
             }
