@@ -110,7 +110,7 @@ namespace Renlarex.Core.Tools
         {
             if (IsDate(value))
             {
-                return DateToGerman(Convert.ToDateTime(value, CultureInfo.InvariantCulture));
+                return DateToGerman(Convert.ToDateTime(value, CultureInfo.CurrentCulture));
             }
 
             // Input that is not a date yields an empty string instead of throwing.
@@ -403,8 +403,8 @@ namespace Renlarex.Core.Tools
         /// </summary>
         public static int CalulateZinstage(DateTime dateFrom, DateTime dateTo)
         {
-            if (dateFrom.Day == 31) dateFrom.AddDays(1);
-            if (dateTo.Day == 31) dateTo.AddDays(1);
+            if (dateFrom.Day == 31) dateFrom = dateFrom.AddDays(-1);
+            if (dateTo.Day == 31) dateTo = dateTo.AddDays(-1);
 
             if (dateFrom.Month != dateTo.Month || dateFrom.Year != dateTo.Year)
             {
