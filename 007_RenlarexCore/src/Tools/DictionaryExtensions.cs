@@ -28,7 +28,7 @@ namespace Renlarex.Core.Tools
             catch (ArgumentException ex)
             {
                 if(options.HasFlag(DictionaryExtensionOptions.IncludeKeyNameToExceptions))
-                    throw new KeyNotFoundException(BuildExceptionMessageWithKey(ex.Message, key), ex);
+                    throw new ArgumentException(BuildExceptionMessageWithKey(ex.Message, key), ex);
 
                 // Without the option the original exception is rethrown with its stack trace
                 // intact.
