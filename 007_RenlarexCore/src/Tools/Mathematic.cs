@@ -193,6 +193,8 @@ namespace Renlarex.Core.Tools
             for (var i = 0; i <= number.Length - 1; i++)
             {
                 var digit = number[i] - '0';
+                if (digit < 0 || digit > 9)
+                    return string.Empty;
                 carry = table[carry + digit] - '0';
             }
 
