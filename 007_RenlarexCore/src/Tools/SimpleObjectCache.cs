@@ -15,9 +15,12 @@ namespace Renlarex.Core.Tools
 
 		public void Add(string key, TValue value)
 		{
-			if (Contains(key))
-				_internalCache.Remove(key);
-			_internalCache.Add(key, value);
+			lock (_internalCache.SyncRoot)
+			{
+				if (Contains(key))
+					_internalCache.Remove(key);
+				_internalCache.Add(key, value);
+			}
 		}
 
 		public TValue GetValue(string key)
