@@ -160,23 +160,25 @@ namespace Renlarex.Core.Tools
 
             while (position <= result.Length - find.Length + 1)
             {
-                while (maskStart.IndexOf(result.Substring(position - 1, 1), 0, StringComparison.Ordinal) != -1)
+                while (position <= result.Length &&
+                       maskStart.IndexOf(result.Substring(position - 1, 1), 0, StringComparison.Ordinal) != -1)
                 {
                     var maskEndPosition = 0;
                     for (var i = 1; i <= maskEnd.Length; i++)
                     {
                         var found = result.IndexOf(maskEnd.Substring(i - 1, 1), position, StringComparison.Ordinal);
-                        if (maskEndPosition == 0 || found < maskEndPosition)
+                        if (found != -1 && (maskEndPosition == 0 || found < maskEndPosition))
                             maskEndPosition = found;
                     }
 
                     if (maskEndPosition == 0)
                         break;
 
-                    position = maskEndPosition + 1;
+                    position = maskEndPosition + 2;
                 }
 
-                if (result.Substring(position - 1, find.Length) == find)
+                if (position <= result.Length - find.Length + 1 &&
+                    result.Substring(position - 1, find.Length) == find)
                 {
                     result = result.Substring(0, position - 1) + replace + result.Substring(position + find.Length - 1);
                     // Skipping past the inserted text stops it from being matched again when
