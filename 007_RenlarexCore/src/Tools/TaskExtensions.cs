@@ -123,8 +123,7 @@ namespace Renlarex.Core.Tools {
                 throw new ArgumentNullException("task");
             }
             // Any task not yet run to completion goes to the async void helper, including a
-            // faulted or cancelled one. The helper rethrows the task's exception on the captured
-            // synchronization context, or on the thread pool if there is none.
+            // faulted or cancelled one. The helper observes and swallows the task's exception.
             if (task.Status != TaskStatus.RanToCompletion) {
                 VoidAwaitInternal(task);
             }
@@ -133,7 +132,10 @@ namespace Renlarex.Core.Tools {
         }
 
         private static async void VoidAwaitInternal([NotNull] this Task task) {
-            await task;
+            try {
+                await task;
+            } catch {
+            }
         }
 
         /// <summary>
