@@ -71,9 +71,8 @@ namespace Renlarex.Core.Tools
 
             if (isChild)
             {
-                // The converted rectangle is not assigned, so child windows also get screen
-                // coordinates.
-                GetFormFromHwnd(hWnd).RectangleToClient(rect);
+                // Child windows get coordinates converted to the form's client area.
+                rect = GetFormFromHwnd(hWnd).RectangleToClient(rect);
             }
 
             left = rect.Left;
