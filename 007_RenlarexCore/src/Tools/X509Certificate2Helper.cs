@@ -187,7 +187,7 @@ namespace Renlarex.Core.Tools
             {
                 throw new System.ArgumentNullException("filename");
             }
-            var certificate = new X509Certificate2(filename);
+            var certificate = new X509Certificate2(filename, (string)null, X509KeyStorageFlags.MachineKeySet | X509KeyStorageFlags.PersistKeySet);
             if (!certificate.IsSslCertificate())
             {
                 throw new System.ArgumentException("Das Zertifikat ist kein SSL Zertifikat.");
