@@ -80,6 +80,8 @@ namespace Renlarex.OfficeLine.Data {
         public override void Close() {
             CloseConnection(ref _connection);
             CloseConnection(ref _connection2);
+            _commandCache2?.Clear();
+            _is2ndConnectionActive = false;
         }
 
         /// <summary>
