@@ -190,8 +190,8 @@ namespace Renlarex.OfficeLine.Data {
         }
 
         private static object GetValue(Field field) {
-            // Big integers are converted so callers always get a long.
-            if(field.Type == DataType.adBigInt) {
+            // Non-null big integers are converted so callers always get a long.
+            if(field.Type == DataType.adBigInt && !Convert.IsDBNull(field.Value)) {
                 return Convert.ToInt64(field.Value, CultureInfo.InvariantCulture);
             }
 
