@@ -145,7 +145,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
             // Substring match without regard to case: an Applications value that contains the
             // token's BaseName anywhere passes. This is why combined entries like "REWEABF" still
             // match each single application.
-            if (!this._isEmptyApplicationToken && dataSourceSettings.Applications.IndexOf(this._applicationToken.BaseName, StringComparison.OrdinalIgnoreCase) == -1)
+            if (!this._isEmptyApplicationToken && !string.IsNullOrEmpty(dataSourceSettings.Applications) && dataSourceSettings.Applications.IndexOf(this._applicationToken.BaseName, StringComparison.OrdinalIgnoreCase) == -1)
             {
                 return false;
             }
