@@ -195,13 +195,31 @@ namespace Renlarex.OfficeLine.Data
             if (_sourceDevice == null)
             {
                 _sourceDevice = new GenericDevice(_sourceSettings, new DataConnectionSettings(), DeviceBehavior.None);
-                _sourceDevice.Open(_sourceCredentials);
+                try
+                {
+                    _sourceDevice.Open(_sourceCredentials);
+                }
+                catch
+                {
+                    _sourceDevice.Dispose();
+                    _sourceDevice = null;
+                    throw;
+                }
                 _sourceDeviceInternalCreated = true;
             }
             if (_targetDevice == null)
             {
                 _targetDevice = new GenericDevice(_targetSettings, new DataConnectionSettings(), DeviceBehavior.None);
-                _targetDevice.Open(_targetCredentials);
+                try
+                {
+                    _targetDevice.Open(_targetCredentials);
+                }
+                catch
+                {
+                    _targetDevice.Dispose();
+                    _targetDevice = null;
+                    throw;
+                }
                 _targetDeviceInternalCreated = true;
             }
             // The provider factory is chosen by the target device, so the target's database system
