@@ -64,7 +64,7 @@ namespace Renlarex.OfficeLine.Data
 				return ConversionHelper.ToBoolean(value);
 			}  else if (type == typeof(byte)) {
 				if ((value == null) || (value == DBNull.Value)) {
-					return 0;
+					return (byte)0;
 				} 
 				return value;
 			}
