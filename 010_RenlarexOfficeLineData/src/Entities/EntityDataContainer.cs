@@ -281,6 +281,7 @@ namespace Renlarex.OfficeLine.Data.Entities
 			}
 		}
 
+		[field: NonSerialized]
 		public event PropertyChangedEventHandler PropertyChanged;
 
 		protected void OnNotifyPropertyChanged(string info)
