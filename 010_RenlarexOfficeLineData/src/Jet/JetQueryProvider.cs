@@ -123,8 +123,8 @@ namespace Renlarex.OfficeLine.Data.Jet
             }
             if (dataType == typeof(DateTime))
             {
-                // DateTime maps to DbType.Date, the same type the ADODB mapping uses.
-                return DbType.Date;
+                // DateTime maps to DbType.DateTime, which like the ADODB date type keeps the time of day.
+                return DbType.DateTime;
             }
             if (dataType == typeof(decimal))
             {
