@@ -697,7 +697,7 @@ internal static global::System.String TanInfoNotSupportedMessage {
 	///   Looks up a localized string similar to &lt;p&gt;{0}&lt;/p&gt;{1}.
 	/// </summary>
 	internal static global::System.String GetSOOEApplicationUserErrorMessageFormat( global::System.Object arg0 ) {
-		return global::System.String.Format( GetSOOEApplicationUserErrorMessage, arg0 );
+		return global::System.String.Format( GetSOOEApplicationUserErrorMessage, arg0, global::System.String.Empty );
 	}
 	
 
