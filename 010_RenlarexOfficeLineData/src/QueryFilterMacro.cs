@@ -98,12 +98,12 @@ namespace Renlarex.OfficeLine.Data
                     endToken - (beginToken + 2) )
                              .Split('|');
 
+                message = string.Empty;
                 switch (_serverType)
                 {
                     case DataServerType.Sql:
                         // For Sql the third alternative is used; for any other server type, or
-                        // with fewer than three parts, the value left by an earlier macro, or
-                        // empty, replaces it.
+                        // with fewer than three parts, an empty value replaces it.
                         if (tokens.GetUpperBound(0) > 1)
                         {
                             message = tokens[2];
