@@ -23,9 +23,8 @@ namespace Renlarex.OfficeLine.Data
             _clausebuilder = new StringBuilder();
             _query = query;
 
-            // This flag decides whether " AND " comes before the next clause. It is not reset by
-            // ResetToBookmark, so a restore to an empty bookmark still prefixes the next clause
-            // with " AND ".
+            // This flag decides whether " AND " comes before the next clause. ResetToBookmark sets
+            // it again from the restored clause text.
             _firstClause = true;
         }
 
@@ -183,6 +182,7 @@ namespace Renlarex.OfficeLine.Data
             // This throws NullReferenceException if no bookmark was ever set. An unknown key
             // yields null, which gives an empty builder.
             _clausebuilder = new StringBuilder( _clauseCache[bookmark] );
+            _firstClause = _clausebuilder.Length == 0;
         }
         #endregion Public Methods
 
