@@ -276,7 +276,7 @@ namespace Renlarex.OfficeLine.Data
 
             // No parameter is used here: the provider's identity expression is appended as SQL
             // text after "=".
-            _clauseBuilder.Append(_tableInfo.AutoIncrementColumn.Name);
+            _clauseBuilder.Append(_queryProvider.CreateSaveFieldName(_tableInfo.AutoIncrementColumn.BaseColumnName));
             _clauseBuilder.Append(ComparisonOperatorToSql(ClauseParameterComparisonType.Equals));
             _clauseBuilder.Append(_queryProvider.IdentitySelectStatement);
         }
