@@ -79,7 +79,7 @@ namespace Renlarex.OfficeLine.Data.Devices
 
             // The admin connection is only proof that the admin login works; it is released before
             // the internal login is tried.
-            device.ConnectionAdoNet.Dispose();
+            device.ConnectionAdoNet.Close();
 
             NamePasswordCredential internalUserCredential = Protection.GetSecureDatabaseUserManager().GetInternalUserCredential(device, _credential);
 
