@@ -219,7 +219,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             result.AddColumn("Typ", 1, false, 0, false, true, false, false, false, false, false, false, typeof (int));
             result.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof (short));
             result.AddColumn("Ansprechpartner", 3, false, 0, true, false, false, false, false, false, false, false, typeof (int));
-            result.AddColumn("XMLTransfer", 5, false, 0, false, false, false, false, false, false, false, false, typeof (short));
+            result.AddColumn("XMLTransfer", 4, false, 0, false, false, false, false, false, false, false, false, typeof (short));
             result.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof (byte[]));
 
             return result;    
