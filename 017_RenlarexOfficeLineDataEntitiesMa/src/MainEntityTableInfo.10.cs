@@ -239,18 +239,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       // The three group columns are 15 characters each, matching Artikelgruppe, Hauptartikelgruppe
       // and Vaterartikelgruppe in KHKArtikel.
       Renlarex.OfficeLine.Data.Schema.TableInfo i = new Renlarex.OfficeLine.Data.Schema.TableInfo("KHKArtikelgruppen", true, true);
-      i.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short)); // primary key
-      i.AddColumn("Hauptartikelgruppe", 2, false, 15, false, true, false, false, false, false, false, false, typeof(string)); // primary key, 15 characters
-      i.AddColumn("Artikelgruppe", 3, false, 15, false, true, false, false, false, false, false, false, typeof(string)); // primary key, 15 characters
-      i.AddColumn("VaterArtikelgruppe", 4, false, 15, false, true, false, false, false, false, false, false, typeof(string)); // primary key, 15 characters
-      i.AddColumn("Bezeichnung", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string)); // 50 characters
-      i.AddColumn("Gruppenebene", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+      i.AddColumn("Mandant", 0, false, 0, false, true, false, false, false, true, false, false, typeof(short)); // primary key
+      i.AddColumn("Hauptartikelgruppe", 1, false, 15, false, true, false, false, false, false, false, false, typeof(string)); // primary key, 15 characters
+      i.AddColumn("Artikelgruppe", 2, false, 15, false, true, false, false, false, false, false, false, typeof(string)); // primary key, 15 characters
+      i.AddColumn("VaterArtikelgruppe", 3, false, 15, false, true, false, false, false, false, false, false, typeof(string)); // primary key, 15 characters
+      i.AddColumn("Bezeichnung", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string)); // 50 characters
+      i.AddColumn("Gruppenebene", 5, false, 0, true, false, false, false, false, false, false, false, typeof(short));
       // HatUntergruppen is non-nullable, while Gruppenebene may be null.
-      i.AddColumn("HatUntergruppen", 7, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-      i.AddColumn("Lieferant", 8, false, 20, true, false, false, false, false, false, false, false, typeof(string)); // 20 characters
+      i.AddColumn("HatUntergruppen", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+      i.AddColumn("Lieferant", 7, false, 20, true, false, false, false, false, false, false, false, typeof(string)); // 20 characters
       // TempSelectKey is the only column in the file with the eleventh flag set. Like Timestamp,
       // it passes true as the third argument.
-      i.AddColumn("TempSelectKey", 9, true, 0, false, false, false, false, false, false, true, false, typeof(int));
+      i.AddColumn("TempSelectKey", 8, true, 0, false, false, false, false, false, false, true, false, typeof(int));
       i.AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[])); // special 
       return i;
     }
