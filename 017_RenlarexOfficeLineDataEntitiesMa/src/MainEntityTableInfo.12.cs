@@ -146,18 +146,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             retVal.AddColumn("UrsprungsArt", 2, false, 0, true, false, false, false, false, false, false, false, typeof(short));
             retVal.AddColumn("Ursprungsnummer", 3, false, 31, true, false, false, false, false, false, false, false, typeof(string));
             retVal.AddColumn("UrsprungsAuspraegungID", 4, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            retVal.AddColumn("ZubehoerArt", 7, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            retVal.AddColumn("Zubehoernummer", 8, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            retVal.AddColumn("ZubehoerAuspraegungID", 9, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            retVal.AddColumn("ZubehoerArt", 5, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            retVal.AddColumn("Zubehoernummer", 6, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            retVal.AddColumn("ZubehoerAuspraegungID", 7, false, 0, true, false, false, false, false, false, false, false, typeof(int));
             // Automatisch is the only non-key column of this table that passes false as the fifth
             // argument.
-            retVal.AddColumn("Automatisch", 12, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            retVal.AddColumn("Mengenberechnung", 13, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            retVal.AddColumn("MengenFaktor", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            retVal.AddColumn("Basismengeneinheit", 15, false, 5, true, false, false, false, false, false, false, false, typeof(string));
-            retVal.AddColumn("Preisgrundlagen", 16, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            retVal.AddColumn("ManuellerPreis", 17, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            retVal.AddColumn("PreislisteID", 18, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            retVal.AddColumn("Automatisch", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            retVal.AddColumn("Mengenberechnung", 9, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            retVal.AddColumn("MengenFaktor", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            retVal.AddColumn("Basismengeneinheit", 11, false, 5, true, false, false, false, false, false, false, false, typeof(string));
+            retVal.AddColumn("Preisgrundlagen", 12, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            retVal.AddColumn("ManuellerPreis", 13, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            retVal.AddColumn("PreislisteID", 14, false, 0, true, false, false, false, false, false, false, false, typeof(int));
             retVal.AddColumn("Timestamp", 15, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             return retVal;
@@ -177,8 +177,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             retVal.AddColumn("Staffelart", 2, false, 0, false, true, false, false, false, false, false, false, typeof(short));
             // A decimal is part of the key here. Lookups must match the stored value exactly, so
             // two values with different scale may still have to be treated as the same tier.
-            retVal.AddColumn("UrsprungMengePreis", 4, false, 0, false, true, false, false, false, false, false, false, typeof(decimal));
-            retVal.AddColumn("ZubehoerMenge", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            retVal.AddColumn("UrsprungMengePreis", 3, false, 0, false, true, false, false, false, false, false, false, typeof(decimal));
+            retVal.AddColumn("ZubehoerMenge", 4, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
             retVal.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             return retVal;
@@ -208,10 +208,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             ITableInfo retVal = new TableInfo("ELBELORAuswertungspaket", true, true);
 
-            retVal.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            retVal.AddColumn("Parent", 2, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            retVal.AddColumn("Sortierung", 3, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            retVal.AddColumn("Menuname", 4, false, 128, false, false, false, false, false, false, false, false, typeof(string));
+            retVal.AddColumn("ID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            retVal.AddColumn("Parent", 1, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            retVal.AddColumn("Sortierung", 2, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            retVal.AddColumn("Menuname", 3, false, 128, false, false, false, false, false, false, false, false, typeof(string));
             retVal.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             return retVal;
