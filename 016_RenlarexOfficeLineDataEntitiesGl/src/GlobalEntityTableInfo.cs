@@ -347,10 +347,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 		{
 			Renlarex.OfficeLine.Data.Schema.ITableInfo tableInfo =
                 new Renlarex.OfficeLine.Data.Schema.TableInfo("ELBELORPortal", true, true);
-            // Here the ordinals start at 1 rather than 0, and Value and Timestamp both use ordinal
-            // 2, unlike the other tables.
-            tableInfo.AddColumn("Property", 1, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-			tableInfo.AddColumn("Value", 2, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            tableInfo.AddColumn("Property", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+			tableInfo.AddColumn("Value", 1, false, 0, true, false, false, false, false, false, false, true, typeof(string));
 			tableInfo.AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 			
 			return tableInfo;
@@ -364,11 +362,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 		{
 			Renlarex.OfficeLine.Data.Schema.ITableInfo tableInfo =
                 new Renlarex.OfficeLine.Data.Schema.TableInfo("ELBELORTicket", true, true);
-            // Here the ordinals start at 1, and Value and Timestamp both use ordinal 3. The key is
-            // User (128 characters) plus Property.
-            tableInfo.AddColumn("User", 1, false, 128, false, true, false, false, false, false, false, false, typeof(string));
-			tableInfo.AddColumn("Property", 2, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-			tableInfo.AddColumn("Value", 3, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            // The key is User (128 characters) plus Property.
+            tableInfo.AddColumn("User", 0, false, 128, false, true, false, false, false, false, false, false, typeof(string));
+			tableInfo.AddColumn("Property", 1, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+			tableInfo.AddColumn("Value", 2, false, 0, true, false, false, false, false, false, false, true, typeof(string));
 			tableInfo.AddColumn("Timestamp", 3, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 			
 			return tableInfo;

@@ -195,8 +195,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Bezeichnung is declared non-null here, unlike most Bezeichnung columns in this
             // class.
             TableInfo info1 = new TableInfo("ELBELORBedarfverursachertypen", true, true);
-            ((ITableInfo)info1).AddColumn("VerursacherTyp", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info1).AddColumn("Bezeichnung", 2, false, 50, false, false, false, false, false, false, false, false, typeof(string));
+            ((ITableInfo)info1).AddColumn("VerursacherTyp", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            ((ITableInfo)info1).AddColumn("Bezeichnung", 1, false, 50, false, false, false, false, false, false, false, false, typeof(string));
             ((ITableInfo)info1).AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return info1;
         }

@@ -263,21 +263,19 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
         #region GetInfoPicklistenPosFLifo()
         /// <summary>
-        /// Builds the column list for KHKPicklistenPosFLifo. The positions passed here are 1, 2, 3,
-        /// 5, 8, 9, 10 and 7, not a run from 0, and Timestamp is added last but given position 7.
-        /// Any code that indexes columns by position must use these numbers as they stand.
+        /// Builds the column list for KHKPicklistenPosFLifo.
         /// </summary>
         public static ITableInfo GetInfoPicklistenPosFLifo()
         {
             ITableInfo ret = new TableInfo("KHKPicklistenPosFLifo", true, true);
             // PickPosID, BestandsID and Mandant are the columns with the sixth flag set.
-            ret.AddColumn("PickPosID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ret.AddColumn("BestandsID", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ret.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ret.AddColumn("EntnahmemengeLME", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ret.AddColumn("Einzelpreis", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ret.AddColumn("Zugangskennung", 9, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-            ret.AddColumn("Eingangsdatum", 10, false, 0, true, false, false, false, false, false, false, false, typeof(System.DateTime));
+            ret.AddColumn("PickPosID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            ret.AddColumn("BestandsID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            ret.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            ret.AddColumn("EntnahmemengeLME", 3, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            ret.AddColumn("Einzelpreis", 4, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            ret.AddColumn("Zugangskennung", 5, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+            ret.AddColumn("Eingangsdatum", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.DateTime));
             ret.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return ret;
         }

@@ -106,13 +106,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     /// </summary>
     public static ITableInfo GetInfoStatEKArtikelgruppen() {
       TableInfo info = new TableInfo("KHKStatEKArtikelgruppen", true, true);
-      info.AddColumn("Artikelgruppe", 1, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
-      info.AddColumn("Periode", 2, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
-      info.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-      info.AddColumn("Menge", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("Umsatz", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("Hauptartikelgruppe", 6, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
-      info.AddColumn("Vaterartikelgruppe", 7, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
+      info.AddColumn("Artikelgruppe", 0, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
+      info.AddColumn("Periode", 1, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
+      info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
+      info.AddColumn("Menge", 3, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Umsatz", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Hauptartikelgruppe", 5, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
+      info.AddColumn("Vaterartikelgruppe", 6, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
       info.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
       return info;
     }
@@ -156,9 +156,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     /// </summary>
     public static ITableInfo GetInfoStatLagerwert() {
       TableInfo info = new TableInfo("KHKStatLagerwert", true, true);
-      info.AddColumn("Periode", 1, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
-      info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-      info.AddColumn("Lagerwert", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Periode", 0, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
+      info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
+      info.AddColumn("Lagerwert", 2, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
       info.AddColumn("Timestamp", 3, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
       return info;
     }
@@ -217,14 +217,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     /// </summary>
     public static ITableInfo GetInfoStatVKArtikelGruppen() {
       TableInfo info = new TableInfo("KHKStatVKArtikelGruppen", true, true);
-      info.AddColumn("Artikelgruppe", 1, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
-      info.AddColumn("Periode", 2, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
-      info.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-      info.AddColumn("Menge", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("Umsatz", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("Roherloes", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("Hauptartikelgruppe", 7, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
-      info.AddColumn("Vaterartikelgruppe", 8, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
+      info.AddColumn("Artikelgruppe", 0, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
+      info.AddColumn("Periode", 1, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
+      info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
+      info.AddColumn("Menge", 3, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Umsatz", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Roherloes", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Hauptartikelgruppe", 6, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
+      info.AddColumn("Vaterartikelgruppe", 7, false, 15, false, true, false, false, false, false, false, false, typeof(System.String));
       info.AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
       return info;
     }
@@ -340,19 +340,19 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
     /// </summary>
     public static ITableInfo GetInfoSteuermeldung() {
       TableInfo info = new TableInfo("KHKSteuermeldung", true, true);
-      info.AddColumn("Periode", 1, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
-      info.AddColumn("Kennziffer", 2, false, 4, false, true, false, false, false, false, false, false, typeof(System.String));
-      info.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-      info.AddColumn("Betrag", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Periode", 0, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
+      info.AddColumn("Kennziffer", 1, false, 4, false, true, false, false, false, false, false, false, typeof(System.String));
+      info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
+      info.AddColumn("Betrag", 3, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
       // Each amount has a Gedruckt counterpart. The two are kept as separate columns, so the
       // current value and the printed value can be stored side by side.
-      info.AddColumn("BetragGedruckt", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("Schmaelerung", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("SchmaelerungGedruckt", 7, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("Steuer", 8, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("SteuerGedruckt", 9, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("SteuerSchmaelerung", 10, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-      info.AddColumn("SteuerSchmaelerungGedruckt", 11, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("BetragGedruckt", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Schmaelerung", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("SchmaelerungGedruckt", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("Steuer", 7, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("SteuerGedruckt", 8, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("SteuerSchmaelerung", 9, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+      info.AddColumn("SteuerSchmaelerungGedruckt", 10, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
       info.AddColumn("Timestamp", 11, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
       return info;
     }

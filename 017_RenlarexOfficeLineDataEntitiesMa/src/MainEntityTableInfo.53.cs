@@ -71,23 +71,21 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public static ITableInfo GetInfoSuchbaum()
         {
-            // The column numbering in this table starts at 1, not 0. Every column call passes its
-            // number exactly as written.
             ITableInfo tableInfo = new TableInfo("ELBELORSuchbaum", true, true);
-			// 1 - Name
-			tableInfo.AddColumn("Name", 1, false, 50, false, true, false, false, false, false, false, false, typeof(System.String));
-			// 2 - Index
-			tableInfo.AddColumn("Index", 2, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
-			// 3 - Mandant
-			tableInfo.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-			// 4 - Parent
-			tableInfo.AddColumn("Parent", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int32));
-			// 5 - Indent
-			tableInfo.AddColumn("Indent", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int32));
-			// 6 - Caption
-			tableInfo.AddColumn("Caption", 6, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
-			// 7 - WhereClause
-			tableInfo.AddColumn("WhereClause", 7, false, 0, true, false, false, false, false, false, false, true, typeof(System.String));
+			// 0 - Name
+			tableInfo.AddColumn("Name", 0, false, 50, false, true, false, false, false, false, false, false, typeof(System.String));
+			// 1 - Index
+			tableInfo.AddColumn("Index", 1, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
+			// 2 - Mandant
+			tableInfo.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
+			// 3 - Parent
+			tableInfo.AddColumn("Parent", 3, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int32));
+			// 4 - Indent
+			tableInfo.AddColumn("Indent", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int32));
+			// 5 - Caption
+			tableInfo.AddColumn("Caption", 5, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
+			// 6 - WhereClause
+			tableInfo.AddColumn("WhereClause", 6, false, 0, true, false, false, false, false, false, false, true, typeof(System.String));
 			// 7 - Timestamp
 			tableInfo.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
             // Returns the search-tree table description, ending with the Timestamp column.
@@ -120,8 +118,6 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public static ITableInfo GetInfoSyncInfoRecord()
         {
-            // No column passes the number 4 here, so the numbering jumps from Endpoint (3) to
-            // LocalID (5). The number handed to AddColumn is used as written, not recounted.
             ITableInfo tableInfo = new TableInfo("ELBELORSyncInfoRecord", true, true);
 			// 0 - SyncInfoRecordID
 			tableInfo.AddColumn("SyncInfoRecordID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
@@ -131,34 +127,34 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			tableInfo.AddColumn("ParentID", 2, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int32));
 			// 3 - Endpoint
 			tableInfo.AddColumn("Endpoint", 3, false, 255, false, false, false, false, false, false, false, false, typeof(System.String));
-			// 5 - LocalID
-			tableInfo.AddColumn("LocalID", 5, false, 128, false, false, false, false, false, false, false, false, typeof(System.String));
-			// 6 - LocalEntity
-			tableInfo.AddColumn("LocalEntity", 6, false, 128, false, false, false, false, false, false, false, false, typeof(System.String));
-			// 7 - LocalSubEntity
-			tableInfo.AddColumn("LocalSubEntity", 7, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
-			// 8 - Uuid
-			tableInfo.AddColumn("Uuid", 8, false, 128, false, false, false, false, false, false, false, false, typeof(System.String));
-			// 9 - RemoteEntity
-			tableInfo.AddColumn("RemoteEntity", 9, false, 128, false, false, false, false, false, false, false, false, typeof(System.String));
-			// 10 - RemoteSubEntity
-			tableInfo.AddColumn("RemoteSubEntity", 10, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
-			// 11 - ETag
-			tableInfo.AddColumn("ETag", 11, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
-			// 12 - Tick
-			tableInfo.AddColumn("Tick", 12, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int32));
-			// 13 - CreatedDate
-			tableInfo.AddColumn("CreatedDate", 13, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
-			// 14 - UpdatedDate
-			tableInfo.AddColumn("UpdatedDate", 14, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
-			// 15 - LocalCreated
-			tableInfo.AddColumn("LocalCreated", 15, false, 32, true, false, false, false, false, false, false, false, typeof(System.String));
-			// 16 - LocalModified
-			tableInfo.AddColumn("LocalModified", 16, false, 32, true, false, false, false, false, false, false, false, typeof(System.String));
-			// 17 - LocalDeleted
-			tableInfo.AddColumn("LocalDeleted", 17, false, 32, true, false, false, false, false, false, false, false, typeof(System.String));
-			// 18 - Description
-			tableInfo.AddColumn("Description", 18, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
+			// 4 - LocalID
+			tableInfo.AddColumn("LocalID", 4, false, 128, false, false, false, false, false, false, false, false, typeof(System.String));
+			// 5 - LocalEntity
+			tableInfo.AddColumn("LocalEntity", 5, false, 128, false, false, false, false, false, false, false, false, typeof(System.String));
+			// 6 - LocalSubEntity
+			tableInfo.AddColumn("LocalSubEntity", 6, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
+			// 7 - Uuid
+			tableInfo.AddColumn("Uuid", 7, false, 128, false, false, false, false, false, false, false, false, typeof(System.String));
+			// 8 - RemoteEntity
+			tableInfo.AddColumn("RemoteEntity", 8, false, 128, false, false, false, false, false, false, false, false, typeof(System.String));
+			// 9 - RemoteSubEntity
+			tableInfo.AddColumn("RemoteSubEntity", 9, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
+			// 10 - ETag
+			tableInfo.AddColumn("ETag", 10, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
+			// 11 - Tick
+			tableInfo.AddColumn("Tick", 11, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int32));
+			// 12 - CreatedDate
+			tableInfo.AddColumn("CreatedDate", 12, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
+			// 13 - UpdatedDate
+			tableInfo.AddColumn("UpdatedDate", 13, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
+			// 14 - LocalCreated
+			tableInfo.AddColumn("LocalCreated", 14, false, 32, true, false, false, false, false, false, false, false, typeof(System.String));
+			// 15 - LocalModified
+			tableInfo.AddColumn("LocalModified", 15, false, 32, true, false, false, false, false, false, false, false, typeof(System.String));
+			// 16 - LocalDeleted
+			tableInfo.AddColumn("LocalDeleted", 16, false, 32, true, false, false, false, false, false, false, false, typeof(System.String));
+			// 17 - Description
+			tableInfo.AddColumn("Description", 17, false, 128, true, false, false, false, false, false, false, false, typeof(System.String));
 			// 18 - Timestamp
 			tableInfo.AddColumn("Timestamp", 18, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
             // Returns the sync record description. As in every factory, Timestamp is the last
@@ -202,12 +198,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Tabelle is declared 64 characters wide.
             ITableInfo tableInfo = new TableInfo("ELBELORTan", true, true);
-			// 1 - Tabelle
-			tableInfo.AddColumn("Tabelle", 1, false, 64, false, true, false, false, false, false, false, false, typeof(System.String));
-			// 2 - Mandant
-			tableInfo.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-			// 3 - Tan
-			tableInfo.AddColumn("Tan", 3, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int32));
+			// 0 - Tabelle
+			tableInfo.AddColumn("Tabelle", 0, false, 64, false, true, false, false, false, false, false, false, typeof(System.String));
+			// 1 - Mandant
+			tableInfo.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
+			// 2 - Tan
+			tableInfo.AddColumn("Tan", 2, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int32));
 			// 3 - Timestamp
 			tableInfo.AddColumn("Timestamp", 3, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
             // Returns the Tan table description.
