@@ -117,19 +117,19 @@ public partial class MainEntityTableInfo : IEntityTableInfoProvider, ITableInfoP
 
     /// <summary>
     /// Builds the column layout of the balance sheet definition table. Here the positions are given
-    /// as literal numbers that do not follow the 0-based run used by the other methods, so each
+    /// as literal numbers in the same 0-based run used by the other methods, so each
     /// value has to be checked by hand when editing.
     /// </summary>
     public static ITableInfo GetInfoBilanzdefinition()
     {
         ITableInfo tableInfo = new TableInfo("ELBELORBilanzdefinition", true, true);
-        tableInfo.AddColumn("BilanzID", 1, false, 40, false, true, false, false, false, false, false, false, typeof(string));
-        tableInfo.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-        tableInfo.AddColumn("Bezeichnung", 3, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-        tableInfo.AddColumn("Saldo", 4, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+        tableInfo.AddColumn("BilanzID", 0, false, 40, false, true, false, false, false, false, false, false, typeof(string));
+        tableInfo.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+        tableInfo.AddColumn("Bezeichnung", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+        tableInfo.AddColumn("Saldo", 3, false, 0, true, false, false, false, false, false, false, false, typeof(short));
         // The last argument is true only for this column and for Buchungsmemo and GSMemo. All
         // three are strings with size 0, so no length is set for them.
-        tableInfo.AddColumn("Definition", 5, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+        tableInfo.AddColumn("Definition", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
         tableInfo.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
         return tableInfo;
     }
