@@ -250,9 +250,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			table.AddColumn("Mustername", 1, false, 255, false, false, false, false, false, false, false, false, typeof(string));
 			table.AddColumn("Mandant", 2, false, 0, false, false, false, false, false, true, false, false, typeof(System.Int16));
 			table.AddColumn("SaKto", 3, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-			table.AddColumn("Buchungsbetrag", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-			table.AddColumn("KstStelle", 6, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-			table.AddColumn("KstTraeger", 7, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+			table.AddColumn("Buchungsbetrag", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+			table.AddColumn("KstStelle", 5, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+			table.AddColumn("KstTraeger", 6, false, 20, true, false, false, false, false, false, false, false, typeof(string));
 			table.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 			return table;
 		}
