@@ -51,15 +51,15 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			ITableInfo info = new TableInfo("KHKBuchungserfassungTDiv", true, true);
 			// ID sets both the third and the eleventh argument, unlike the other columns. The same
 			// combination appears on every ID column in this class.
-			info.AddColumn("ID", 1, true, 0, false, true, false, false, false, false, true, false, typeof(System.Int32));
-			info.AddColumn("Mandant", 2, false, 0, true, false, false, false, false, true, false, false, typeof(System.Int16));
-			info.AddColumn("Tan", 3, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int32));
-			info.AddColumn("IstSoll", 4, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+			info.AddColumn("ID", 0, true, 0, false, true, false, false, false, false, true, false, typeof(System.Int32));
+			info.AddColumn("Mandant", 1, false, 0, true, false, false, false, false, true, false, false, typeof(System.Int16));
+			info.AddColumn("Tan", 2, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int32));
+			info.AddColumn("IstSoll", 3, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
 			// Cost-centre and cost-unit codes are limited to 20 characters, the same length as the
 			// account columns in the journal.
-			info.AddColumn("KstStelle", 5, false, 20, true, false, false, false, false, false, false, false, typeof(System.String));
-			info.AddColumn("KstTraeger", 6, false, 20, true, false, false, false, false, false, false, false, typeof(System.String));
-			info.AddColumn("Betrag", 7, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+			info.AddColumn("KstStelle", 4, false, 20, true, false, false, false, false, false, false, false, typeof(System.String));
+			info.AddColumn("KstTraeger", 5, false, 20, true, false, false, false, false, false, false, false, typeof(System.String));
+			info.AddColumn("Betrag", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
 			info.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
 
 			return info;
@@ -86,8 +86,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		}
 
 		/// <summary>
-		/// This variant has the same columns as the split table but numbers them from 0, so IstSoll
-		/// is at 3 and Timestamp at 7.
+		/// This variant has the same columns as the split table, so IstSoll is at 3 and Timestamp
+		/// at 7.
 		/// </summary>
 		public static ITableInfo GetInfoBuchungserfassungTDivBG()
 		{
@@ -131,13 +131,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Lists the columns of an import definition. Importdefinition and Spalte both set the
 			// sixth argument, so each definition can hold each column number once.
 			ITableInfo info = new TableInfo("KHKBuchungsimportSpalten", true, true);
-			info.AddColumn("Importdefinition", 1, false, 50, false, true, false, false, false, false, false, false, typeof(System.String));
-			info.AddColumn("Spalte", 2, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int16));
-			info.AddColumn("Feldname", 3, false, 50, true, false, false, false, false, false, false, false, typeof(System.String));
-			info.AddColumn("Bezeichnung", 4, false, 50, true, false, false, false, false, false, false, false, typeof(System.String));
-			info.AddColumn("Datentyp", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-			info.AddColumn("Laenge", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-			info.AddColumn("Pflichtfeld", 7, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+			info.AddColumn("Importdefinition", 0, false, 50, false, true, false, false, false, false, false, false, typeof(System.String));
+			info.AddColumn("Spalte", 1, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int16));
+			info.AddColumn("Feldname", 2, false, 50, true, false, false, false, false, false, false, false, typeof(System.String));
+			info.AddColumn("Bezeichnung", 3, false, 50, true, false, false, false, false, false, false, false, typeof(System.String));
+			info.AddColumn("Datentyp", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+			info.AddColumn("Laenge", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+			info.AddColumn("Pflichtfeld", 6, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
 			info.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
 
 			return info;
