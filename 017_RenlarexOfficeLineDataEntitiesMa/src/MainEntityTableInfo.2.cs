@@ -156,9 +156,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             ITableInfo result = new TableInfo("KHKAdressenformate", true, true);
 
             // Land alone is the key, so there is one format row per country.
-            result.AddColumn("Land", 1, false, 3, false, true, false, false, false, false, false, false, typeof(System.String));
-            result.AddColumn("Format", 2, false, 255, true, false, false, false, false, false, false, false, typeof(System.String));
-            result.AddColumn("Beschreibung", 3, false, 50, true, false, false, false, false, false, false, false, typeof(System.String));
+            result.AddColumn("Land", 0, false, 3, false, true, false, false, false, false, false, false, typeof(System.String));
+            result.AddColumn("Format", 1, false, 255, true, false, false, false, false, false, false, false, typeof(System.String));
+            result.AddColumn("Beschreibung", 2, false, 50, true, false, false, false, false, false, false, false, typeof(System.String));
             result.AddColumn("Timestamp", 3, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
 
             return result;
