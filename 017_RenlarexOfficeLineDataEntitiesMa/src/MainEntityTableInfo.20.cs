@@ -175,8 +175,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       ITableInfo tableInfo = new TableInfo("ELBELORDruckprozesseBelegarten2", true, true);
       tableInfo.AddColumn("TAN", 0, false, 0, false, true, false, false, true, false, false, false, typeof (int));
       tableInfo.AddColumn("DruckprozessTAN", 1, false, 0, false, false, false, false, false, false, false, false, typeof (int));
-      tableInfo.AddColumn("Belegkennzeichen", 3, false, 3, false, false, false, false, false, false, false, false, typeof (string));
-      tableInfo.AddColumn("IstStandard", 4, false, 0, false, false, false, false, false, false, false, false, typeof (short));
+      tableInfo.AddColumn("Belegkennzeichen", 2, false, 3, false, false, false, false, false, false, false, false, typeof (string));
+      tableInfo.AddColumn("IstStandard", 3, false, 0, false, false, false, false, false, false, false, false, typeof (short));
       tableInfo.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof (byte[]));
       return tableInfo;
     }
@@ -216,9 +216,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       tableInfo.AddColumn("BerichtName", 4, false, 128, false, false, false, false, false, false, false, false, typeof (string));
       tableInfo.AddColumn("Druckmodus", 5, false, 0, false, false, false, false, false, false, false, false, typeof (short));
       tableInfo.AddColumn("Warten", 6, false, 0, false, false, false, false, false, false, false, false, typeof (short));
-      tableInfo.AddColumn("Exemplare", 8, false, 0, false, false, false, false, false, false, false, false, typeof (short));
-      tableInfo.AddColumn("IstHauptbeleg", 9, false, 0, false, false, false, false, false, false, false, false, typeof (short));
-      tableInfo.AddColumn("IstErstesExemplarEinOriginal", 10, false, 0, false, false, false, false, false, false, false, false, typeof (short));
+      tableInfo.AddColumn("Exemplare", 7, false, 0, false, false, false, false, false, false, false, false, typeof (short));
+      tableInfo.AddColumn("IstHauptbeleg", 8, false, 0, false, false, false, false, false, false, false, false, typeof (short));
+      tableInfo.AddColumn("IstErstesExemplarEinOriginal", 9, false, 0, false, false, false, false, false, false, false, false, typeof (short));
       tableInfo.AddColumn("Timestamp", 10, true, 0, false, false, false, true, false, false, false, false, typeof (byte[]));
       return tableInfo;
     }
