@@ -165,23 +165,20 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			return info;
 		}
 
-		/// <summary>
-		/// Ordinals in this table start at 1, not 0.
-		/// </summary>
 		public static ITableInfo GetInfoIVKorrekturen() {
 			ITableInfo info = new TableInfo("KHKIVKorrekturen", true, true);
 			// KorrekturID and Mandant form the key. The link to a count list (ZaehllisteID,
 			// Position) is nullable, so a correction can exist without one.
-			info.AddColumn("KorrekturID", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-			info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-			info.AddColumn("ZaehllisteID", 3, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-			info.AddColumn("Position", 4, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-			info.AddColumn("Korrekturdatum", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.DateTime));
-			info.AddColumn("Benutzer", 6, false, 128, true, false, false, false, false, false, false, false, typeof(string));
-			info.AddColumn("Status", 7, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			info.AddColumn("KorrekturID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+			info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+			info.AddColumn("ZaehllisteID", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+			info.AddColumn("Position", 3, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+			info.AddColumn("Korrekturdatum", 4, false, 0, true, false, false, false, false, false, false, false, typeof(System.DateTime));
+			info.AddColumn("Benutzer", 5, false, 128, true, false, false, false, false, false, false, false, typeof(string));
+			info.AddColumn("Status", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
 			// The last flag is set only on free-text columns without a size (Beschreibung, Memo).
 			// Such columns use 0 as their size.
-			info.AddColumn("Beschreibung", 8, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			info.AddColumn("Beschreibung", 7, false, 0, true, false, false, false, false, false, false, true, typeof(string));
 			info.AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 			
 			return info;
