@@ -125,15 +125,15 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 		/// <summary>
 		/// The key is KstStelle, Ziel and Mandant, so each source and target pair holds one Anteil
-		/// per Mandant. Unlike the other tables, positions here start at 1 rather than 0.
+		/// per Mandant.
 		/// </summary>
 		public static ITableInfo GetInfoKostenstellenUmlage()
 		{
 			ITableInfo tableInfo = new TableInfo("KHKKostenstellenUmlage", true, true);
-			tableInfo.AddColumn("KstStelle", 1, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-			tableInfo.AddColumn("Ziel", 2, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-			tableInfo.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-			tableInfo.AddColumn("Anteil", 4, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("KstStelle", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+			tableInfo.AddColumn("Ziel", 1, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+			tableInfo.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+			tableInfo.AddColumn("Anteil", 3, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
 			tableInfo.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 			return tableInfo;
 		}
@@ -162,8 +162,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		}
 
 		/// <summary>
-		/// Keyed per Anlage and Anlagenbuchung rather than by Planung and Journal. Position 7 is
-		/// not assigned, so Jahr starts at 8.
+		/// Keyed per Anlage and Anlagenbuchung rather than by Planung and Journal.
 		/// </summary>
 		public static ITableInfo GetInfoKostenumsatzAnBu()
 		{
@@ -175,9 +174,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			tableInfo.AddColumn("Anlagenbuchung", 4, false, 0, false, true, false, false, false, false, false, false, typeof(short));
 			tableInfo.AddColumn("KstTyp", 5, false, 0, false, true, false, false, false, false, false, false, typeof(short));
 			tableInfo.AddColumn("Mandant", 6, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-			tableInfo.AddColumn("Jahr", 8, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			tableInfo.AddColumn("Soll", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			tableInfo.AddColumn("Haben", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("Jahr", 7, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			tableInfo.AddColumn("Soll", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("Haben", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
 			tableInfo.AddColumn("Timestamp", 10, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 			return tableInfo;
 		}
@@ -273,17 +272,16 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			ITableInfo tableInfo = new TableInfo("KHKLagerbewegungsarten", true, true);
             tableInfo.AddColumn("Bewegungsart", 0, false, 2, false, true, false, false, false, false, false, false, typeof(string));
 			tableInfo.AddColumn("Bezeichnung", 1, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			// Position 2 is not assigned, so Standardtext follows Bezeichnung at 3.
-			tableInfo.AddColumn("Standardtext", 3, false, 100, true, false, false, false, false, false, false, false, typeof(string));
+			tableInfo.AddColumn("Standardtext", 2, false, 100, true, false, false, false, false, false, false, false, typeof(string));
 			// IstManuell and IstStorno have the fifth argument false, while the other short flags
 			// here have it true.
-			tableInfo.AddColumn("IstManuell", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-			tableInfo.AddColumn("Bestandswirkung", 5, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			tableInfo.AddColumn("Schwebt", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			tableInfo.AddColumn("IstInventur", 7, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			tableInfo.AddColumn("IstIFAuftrag", 8, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			tableInfo.AddColumn("IstStorno", 9, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-			tableInfo.AddColumn("Anzeige", 10, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			tableInfo.AddColumn("IstManuell", 3, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+			tableInfo.AddColumn("Bestandswirkung", 4, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			tableInfo.AddColumn("Schwebt", 5, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			tableInfo.AddColumn("IstInventur", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			tableInfo.AddColumn("IstIFAuftrag", 7, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			tableInfo.AddColumn("IstStorno", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+			tableInfo.AddColumn("Anzeige", 9, false, 0, true, false, false, false, false, false, false, false, typeof(short));
 			tableInfo.AddColumn("Timestamp", 10, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 			return tableInfo;
 		}
