@@ -75,18 +75,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // At 110 this is longer than Kurzbezeichnung (50), so a combined label can be stored
             // here without being cut to the short name's length.
             ti.AddColumn("Platzbezeichnung", 8, false, 110, true, false, false, false, false, false, false, false, typeof(string));
-            ti.AddColumn("IstGesperrt", 10, false, 0, false, false, false, false, false, false, false, false, typeof(Int16));
-            ti.AddColumn("Hoehe", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ti.AddColumn("Breite", 12, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ti.AddColumn("Laenge", 13, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ti.AddColumn("Volumen", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ti.AddColumn("Tragkraft", 15, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ti.AddColumn("Status", 16, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
-            ti.AddColumn("Inventurmethode", 17, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
-            ti.AddColumn("IstGesperrtInventur", 18, false, 0, false, false, false, false, false, false, false, false, typeof(Int16));
-            ti.AddColumn("LetztesInventurUebernahmedatum", 19, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            ti.AddColumn("LetztesInventurZaehldatum", 20, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            ti.AddColumn("LetztesInventurjahr", 21, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
+            ti.AddColumn("IstGesperrt", 9, false, 0, false, false, false, false, false, false, false, false, typeof(Int16));
+            ti.AddColumn("Hoehe", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            ti.AddColumn("Breite", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            ti.AddColumn("Laenge", 12, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            ti.AddColumn("Volumen", 13, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            ti.AddColumn("Tragkraft", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            ti.AddColumn("Status", 15, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
+            ti.AddColumn("Inventurmethode", 16, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
+            ti.AddColumn("IstGesperrtInventur", 17, false, 0, false, false, false, false, false, false, false, false, typeof(Int16));
+            ti.AddColumn("LetztesInventurUebernahmedatum", 18, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            ti.AddColumn("LetztesInventurZaehldatum", 19, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            ti.AddColumn("LetztesInventurjahr", 20, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
             ti.AddColumn("Timestamp", 21, true, 0, false, false, false, true, false, false, false, false, typeof(Byte[]));
             return ti;
         }
