@@ -59,18 +59,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             ITableInfo info = new TableInfo("KHKMustervertrag", true, true);
             // Mustervertragsnummer and Mandant form the key; unlike the employee number, this key
             // part is an int.
-            info.AddColumn("Mustervertragsnummer", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-            info.AddColumn("MustervertragsName", 3, false, 50, false, false, false, false, false, false, false, false, typeof(string));
-            info.AddColumn("MustervertragsBeschreibung", 4, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            info.AddColumn("Ausfuehrungsintervall", 5, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("AusfuehrungsintervallTyp", 6, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("ErfassungDatum", 7, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
-            info.AddColumn("ErfassungBenutzer", 8, false, 128, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mustervertragsnummer", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
+            info.AddColumn("MustervertragsName", 2, false, 50, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("MustervertragsBeschreibung", 3, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ausfuehrungsintervall", 4, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("AusfuehrungsintervallTyp", 5, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("ErfassungDatum", 6, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
+            info.AddColumn("ErfassungBenutzer", 7, false, 128, false, false, false, false, false, false, false, false, typeof(string));
             // Both change columns allow null while the capture columns do not, so a template that
             // was never edited has only its capture date and user.
-            info.AddColumn("LetzteAenderungDatum", 9, false, 0, true, false, false, false, false, false, false, false, typeof(System.DateTime));
-            info.AddColumn("LetzteAenderungBenutzer", 10, false, 128, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("LetzteAenderungDatum", 8, false, 0, true, false, false, false, false, false, false, false, typeof(System.DateTime));
+            info.AddColumn("LetzteAenderungBenutzer", 9, false, 128, true, false, false, false, false, false, false, false, typeof(string));
             info.AddColumn("Timestamp", 10, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return info;
         }
@@ -84,26 +84,26 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // The ninth argument is set on TANMahnstapel, as on the TAN and ID key columns of the
             // other dunning and consumption tables, while the key columns of the employee,
             // template and number range tables leave it unset.
-            info.AddColumn("TANMahnstapel", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
-            info.AddColumn("DatumMahnlauf", 3, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
-            info.AddColumn("GebuchtBis", 4, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
-            info.AddColumn("Versanddatum", 5, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
-            info.AddColumn("Fristsetzung", 6, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
-            info.AddColumn("Vorlauftage", 7, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("Mahnrhythmus", 8, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("Mahnmindestbetrag", 9, false, 0, false, false, false, false, false, false, false, false, typeof(decimal));
-            info.AddColumn("Benutzer", 10, false, 128, false, false, false, false, false, false, false, false, typeof(string));
-            info.AddColumn("Selektion", 11, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("TANMahnstapel", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(System.Int16));
+            info.AddColumn("DatumMahnlauf", 2, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
+            info.AddColumn("GebuchtBis", 3, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
+            info.AddColumn("Versanddatum", 4, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
+            info.AddColumn("Fristsetzung", 5, false, 0, false, false, false, false, false, false, false, false, typeof(System.DateTime));
+            info.AddColumn("Vorlauftage", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("Mahnrhythmus", 7, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("Mahnmindestbetrag", 8, false, 0, false, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Benutzer", 9, false, 128, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Selektion", 10, false, 0, true, false, false, false, false, false, false, true, typeof(string));
             // Like the other yes/no style columns in this file, this one is stored as Int16 rather
             // than bool, so reads and writes go through a short value.
-            info.AddColumn("GesamtSchBetr", 12, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("Mahnlauf", 13, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("DebGutschriftenVorschl", 14, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("VerbindlVorschlagen", 15, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("OPVorschlBisMahnstufe", 16, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
-            info.AddColumn("ProzentVerzugszinsen", 17, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            info.AddColumn("ZinsberechnungAb", 18, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("GesamtSchBetr", 11, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("Mahnlauf", 12, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("DebGutschriftenVorschl", 13, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("VerbindlVorschlagen", 14, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("OPVorschlBisMahnstufe", 15, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+            info.AddColumn("ProzentVerzugszinsen", 16, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("ZinsberechnungAb", 17, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
             info.AddColumn("Timestamp", 18, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return info;
         }
