@@ -41,15 +41,15 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             ((ITableInfo) tableInfo1).AddColumn("Arbeitsplatznummer", 21, false, 31, true, false, false, false, false, false, false, false, typeof (string));
             ((ITableInfo) tableInfo1).AddColumn("Pufferzeit", 22, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
             ((ITableInfo) tableInfo1).AddColumn("Pufferzeittext", 23, false, 13, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungzeittext", 26, false, 13, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungzeit", 27, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungmenge", 28, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungtyp", 29, false, 1, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungprozent", 30, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("AusfuehrungsArt", 31, false, 1, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("DefaultRessourceTyp", 32, false, 0, true, false, false, false, false, false, false, false, typeof (short));
-            ((ITableInfo) tableInfo1).AddColumn("DefaultRessourceNummer", 33, false, 31, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Aktiv", 34, false, 0, false, false, false, false, false, false, false, false, typeof (short));
+            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungzeittext", 24, false, 13, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungzeit", 25, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungmenge", 26, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungtyp", 27, false, 1, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Ueberlappungprozent", 28, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("AusfuehrungsArt", 29, false, 1, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("DefaultRessourceTyp", 30, false, 0, true, false, false, false, false, false, false, false, typeof (short));
+            ((ITableInfo) tableInfo1).AddColumn("DefaultRessourceNummer", 31, false, 31, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Aktiv", 32, false, 0, false, false, false, false, false, false, false, false, typeof (short));
             ((ITableInfo) tableInfo1).AddColumn("Timestamp", 33, true, 0, false, false, false, true, false, false, false, false, typeof (byte[]));
             // Text columns of length 13 come in pairs with a Decimal of the same base name, such
             // as Ruestzeittext and Ruestzeit, or Planzeittext and Planzeit. Changing one side of a
@@ -73,22 +73,22 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             ((ITableInfo) tableInfo1).AddColumn("Bezeichnung2", 3, false, 50, true, false, false, false, false, false, false, false, typeof (string));
             ((ITableInfo) tableInfo1).AddColumn("Matchcode", 4, false, 50, true, false, false, false, false, false, false, false, typeof (string));
             ((ITableInfo) tableInfo1).AddColumn("Memo", 5, false, 0, true, false, false, false, false, false, false, true, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Schichtplannummer", 7, false, 31, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Wartezeittext", 10, false, 13, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Wartezeit", 11, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("Leistungsgrad", 13, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("LohnkostenBetrieb", 14, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("ArbeitsplatzkostenBetrieb", 15, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("LohnkostenRuesten", 16, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("ArbeitsplatzkostenRuesten", 17, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("Zusatzkosten", 18, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("Kostenstelle", 19, false, 20, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Kostentraeger", 20, false, 20, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Pausenabzug", 21, false, 0, false, false, false, false, false, false, false, false, typeof (short));
-            ((ITableInfo) tableInfo1).AddColumn("Fertigungsgemeinkostenzuschlag", 22, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
-            ((ITableInfo) tableInfo1).AddColumn("NurBarcode", 23, false, 1, true, false, false, false, false, false, false, false, typeof (string));
-            ((ITableInfo) tableInfo1).AddColumn("Aktiv", 24, false, 0, false, false, false, false, false, false, false, false, typeof (short));
-            ((ITableInfo) tableInfo1).AddColumn("BdeTerminalId", 25, false, 20, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Schichtplannummer", 6, false, 31, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Wartezeittext", 7, false, 13, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Wartezeit", 8, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("Leistungsgrad", 9, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("LohnkostenBetrieb", 10, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("ArbeitsplatzkostenBetrieb", 11, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("LohnkostenRuesten", 12, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("ArbeitsplatzkostenRuesten", 13, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("Zusatzkosten", 14, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("Kostenstelle", 15, false, 20, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Kostentraeger", 16, false, 20, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Pausenabzug", 17, false, 0, false, false, false, false, false, false, false, false, typeof (short));
+            ((ITableInfo) tableInfo1).AddColumn("Fertigungsgemeinkostenzuschlag", 18, false, 0, true, false, false, false, false, false, false, false, typeof (Decimal));
+            ((ITableInfo) tableInfo1).AddColumn("NurBarcode", 19, false, 1, true, false, false, false, false, false, false, false, typeof (string));
+            ((ITableInfo) tableInfo1).AddColumn("Aktiv", 20, false, 0, false, false, false, false, false, false, false, false, typeof (short));
+            ((ITableInfo) tableInfo1).AddColumn("BdeTerminalId", 21, false, 20, true, false, false, false, false, false, false, false, typeof (string));
             ((ITableInfo) tableInfo1).AddColumn("Timestamp", 22, true, 0, false, false, false, true, false, false, false, false, typeof (byte[]));
             // Pausenabzug and Aktiv are non-nullable shorts, so inserts must supply a value for
             // them. NurBarcode is a one-character string and is nullable.
