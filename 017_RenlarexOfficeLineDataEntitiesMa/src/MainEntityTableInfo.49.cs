@@ -169,21 +169,21 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
       }
 
       /// <summary>
-      /// Describes the commission rates table. Its ordinals start at 1 rather than 0.
+      /// Describes the commission rates table.
       /// </summary>
       public static ITableInfo GetInfoProvisionssaetze()
       {
          ITableInfo ti = new TableInfo("ELBELORProvisionssaetze", true, true);
-         ti.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-         ti.AddColumn("Provisionsgruppe", 2, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-         ti.AddColumn("Artikelgruppe", 3, false, 15, true, false, false, false, false, false, false, false, typeof(string));
-         ti.AddColumn("Kundengruppe", 4, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-         ti.AddColumn("Provisionssatz", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+         ti.AddColumn("Mandant", 0, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+         ti.AddColumn("Provisionsgruppe", 1, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+         ti.AddColumn("Artikelgruppe", 2, false, 15, true, false, false, false, false, false, false, false, typeof(string));
+         ti.AddColumn("Kundengruppe", 3, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+         ti.AddColumn("Provisionssatz", 4, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
          // ID has the third and eleventh arguments set instead of the ninth, the same combination
          // as the ID of the discount list items table.
-         ti.AddColumn("ID", 6, true, 0, false, true, false, false, false, false, true, false, typeof(int));
-         ti.AddColumn("Hauptartikelgruppe", 7, false, 15, true, false, false, false, false, false, false, false, typeof(string));
-         ti.AddColumn("Vaterartikelgruppe", 8, false, 15, true, false, false, false, false, false, false, false, typeof(string));
+         ti.AddColumn("ID", 5, true, 0, false, true, false, false, false, false, true, false, typeof(int));
+         ti.AddColumn("Hauptartikelgruppe", 6, false, 15, true, false, false, false, false, false, false, false, typeof(string));
+         ti.AddColumn("Vaterartikelgruppe", 7, false, 15, true, false, false, false, false, false, false, false, typeof(string));
          ti.AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
          return ti;
       }
