@@ -157,15 +157,15 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         public static ITableInfo GetInfoReports()
         {
             ITableInfo entityTableInfo = new TableInfo("KHKReports", true, true);
-            entityTableInfo.AddColumn("Report", 1, false, 50, false, true, false, false, false, false, false, false, typeof(string));
-            entityTableInfo.AddColumn("Field", 2, false, 50, false, true, false, false, false, false, false, false, typeof(string));
-            entityTableInfo.AddColumn("Applikation", 3, false, 10, false, true, false, false, false, false, false, false, typeof(string));
-            entityTableInfo.AddColumn("Mandant", 4, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            entityTableInfo.AddColumn("Report", 0, false, 50, false, true, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("Field", 1, false, 50, false, true, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("Applikation", 2, false, 10, false, true, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
             // Width is a decimal and passes true as the fifth argument, as do the two name columns
             // below.
-            entityTableInfo.AddColumn("Width", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            entityTableInfo.AddColumn("ReportBezeichnung", 6, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            entityTableInfo.AddColumn("FieldBezeichnung", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("Width", 4, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            entityTableInfo.AddColumn("ReportBezeichnung", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("FieldBezeichnung", 6, false, 50, true, false, false, false, false, false, false, false, typeof(string));
             entityTableInfo.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return entityTableInfo;
         }
@@ -241,17 +241,17 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         public static ITableInfo GetInfoSachkontenarten()
         {
             ITableInfo entityTableInfo = new TableInfo("KHKSachkontenarten", true, true);
-            entityTableInfo.AddColumn("Kontengruppe", 1, false, 2, false, true, false, false, false, false, false, false, typeof(string));
-            entityTableInfo.AddColumn("Bezeichnung", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            entityTableInfo.AddColumn("Kontenart", 3, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            entityTableInfo.AddColumn("Hauptgruppe", 4, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            entityTableInfo.AddColumn("Kostenrechnung", 5, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            entityTableInfo.AddColumn("Kostenplanung", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            entityTableInfo.AddColumn("Saldovortrag", 7, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            entityTableInfo.AddColumn("Saldenliste", 8, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            entityTableInfo.AddColumn("Ordnung", 9, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            entityTableInfo.AddColumn("Vorzeichentausch", 10, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            entityTableInfo.AddColumn("Attribut", 11, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            entityTableInfo.AddColumn("Kontengruppe", 0, false, 2, false, true, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("Bezeichnung", 1, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("Kontenart", 2, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("Hauptgruppe", 3, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            entityTableInfo.AddColumn("Kostenrechnung", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            entityTableInfo.AddColumn("Kostenplanung", 5, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            entityTableInfo.AddColumn("Saldovortrag", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            entityTableInfo.AddColumn("Saldenliste", 7, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            entityTableInfo.AddColumn("Ordnung", 8, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            entityTableInfo.AddColumn("Vorzeichentausch", 9, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            entityTableInfo.AddColumn("Attribut", 10, false, 0, true, false, false, false, false, false, false, false, typeof(int));
             entityTableInfo.AddColumn("Timestamp", 11, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return entityTableInfo;
         }
