@@ -63,13 +63,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			KHKVKBelegarten.AddColumn("MEKBerechnung" ,29 ,false, (int)0, false ,false, false , false, false, false, false ,false ,typeof(short) );
 			KHKVKBelegarten.AddColumn("MitNachweisPflicht" ,30 ,false, (int)0, false ,false, false , false, false, false, false ,false ,typeof(short) );
 			KHKVKBelegarten.AddColumn("MitGueltigkeit" ,31 ,false, (int)0, false ,false, false , false, false, false, false ,false ,typeof(short) );
-			KHKVKBelegarten.AddColumn("Archiv" ,33 ,false, (int)0, false ,false, false , false, false, false, false ,false ,typeof(short) );
-			KHKVKBelegarten.AddColumn("Projekt" ,34 ,false, (int)0, true ,false, false , false, false, false, false ,false ,typeof(short) );
-			KHKVKBelegarten.AddColumn("Editierbar" ,35 ,false, (int)0, false ,false, false , false, false, false, false ,false ,typeof(short) );
+			KHKVKBelegarten.AddColumn("Archiv" ,32 ,false, (int)0, false ,false, false , false, false, false, false ,false ,typeof(short) );
+			KHKVKBelegarten.AddColumn("Projekt" ,33 ,false, (int)0, true ,false, false , false, false, false, false ,false ,typeof(short) );
+			KHKVKBelegarten.AddColumn("Editierbar" ,34 ,false, (int)0, false ,false, false , false, false, false, false ,false ,typeof(short) );
 			// Option is the only int column, so values outside the short range are valid only
 			// here.
-			KHKVKBelegarten.AddColumn("Option" ,36 ,false, (int)0, true ,false, false , false, false, false, false ,false ,typeof(int) );
-			KHKVKBelegarten.AddColumn("AnzeigeIndex" ,37 ,false, (int)0, true ,false, false , false, false, false, false ,false ,typeof(short) );
+			KHKVKBelegarten.AddColumn("Option" ,35 ,false, (int)0, true ,false, false , false, false, false, false ,false ,typeof(int) );
+			KHKVKBelegarten.AddColumn("AnzeigeIndex" ,36 ,false, (int)0, true ,false, false , false, false, false, false ,false ,typeof(short) );
 			// The row-version column is the one entry with the eighth flag set, which marks it as
 			// the timestamp. Its value is read as a byte array and is not meant to be written by
 			// callers.
