@@ -105,23 +105,23 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// KHKVWProtokollDetail and KHKVWProtokollPositionen all repeat it as an int key column
 			// together with Mandant, so its type must stay the same in all four.
 			var r_TableInfo = new TableInfo("KHKVWProtokoll",true, true);
-			r_TableInfo.AddColumn("Protokollnummer",1,(bool)false, (int)0,(bool)false, (bool)true,(bool)false, (bool)false, (bool)true,(bool)false, (bool)false, (bool)false, typeof(int));
-    		r_TableInfo.AddColumn("Mandant",2,(bool)false, (int)0,(bool)false, (bool)true,(bool)false, (bool)false, (bool)false, (bool)true,(bool)false, (bool)false, typeof(short));
+			r_TableInfo.AddColumn("Protokollnummer",0,(bool)false, (int)0,(bool)false, (bool)true,(bool)false, (bool)false, (bool)true,(bool)false, (bool)false, (bool)false, typeof(int));
+    		r_TableInfo.AddColumn("Mandant",1,(bool)false, (int)0,(bool)false, (bool)true,(bool)false, (bool)false, (bool)false, (bool)true,(bool)false, (bool)false, typeof(short));
     		// Generierungsdatum and Kundenauswahloption have the flag after the length false,
     		// unlike the optional run settings that follow.
-    		r_TableInfo.AddColumn("Generierungsdatum",3,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
-    		r_TableInfo.AddColumn("bisFaelligkeit",4,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
-    		r_TableInfo.AddColumn("Kundenauswahloption",5,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
-    		r_TableInfo.AddColumn("Einschraenkungsbeschreibung",6,(bool)false, (int)255,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("GenerierungslaufBeschreibung",7,(bool)false, (int)255,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("Periode",8,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(int));
-    		r_TableInfo.AddColumn("Belegdatum",9,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("Generierungsdatum",2,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("bisFaelligkeit",3,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("Kundenauswahloption",4,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
+    		r_TableInfo.AddColumn("Einschraenkungsbeschreibung",5,(bool)false, (int)255,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("GenerierungslaufBeschreibung",6,(bool)false, (int)255,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Periode",7,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(int));
+    		r_TableInfo.AddColumn("Belegdatum",8,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
     		// Belegkennzeichen holds at most 3 characters, and Belegart at most 50.
-    		r_TableInfo.AddColumn("Belegkennzeichen",10,(bool)false, (int)3,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Belegkennzeichen",9,(bool)false, (int)3,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
     		// Benutzer uses 128 characters, the same width as ErfassungBenutzer and
     		// LetzteAenderungBenutzer in KHKWdhVertrag.
-    		r_TableInfo.AddColumn("Benutzer",11,(bool)false, (int)128,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("Belegart",12,(bool)false, (int)50,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Benutzer",10,(bool)false, (int)128,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Belegart",11,(bool)false, (int)50,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
     		r_TableInfo.AddColumn("Timestamp",12,(bool)true,  (int)0,(bool)false, (bool)false, (bool)false, (bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, typeof(byte[]));
 			
 			return r_TableInfo;
@@ -249,18 +249,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			var r_TableInfo = new TableInfo("KHKWaehrungen",true, true);
 			// WKz is 3 characters; every table that refers to a currency through a 3-character
 			// field depends on this width.
-			r_TableInfo.AddColumn("WKz",1,(bool)false, (int)3,(bool)false, (bool)true,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("Kurzbezeichnung",2,(bool)false, (int)3,(bool)true, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("Bezeichnung",3,(bool)false, (int)40,(bool)true, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("Bezug",4,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
-    		r_TableInfo.AddColumn("BezugEUR",5,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
-    		r_TableInfo.AddColumn("Nks",6,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
+			r_TableInfo.AddColumn("WKz",0,(bool)false, (int)3,(bool)false, (bool)true,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Kurzbezeichnung",1,(bool)false, (int)3,(bool)true, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Bezeichnung",2,(bool)false, (int)40,(bool)true, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Bezug",3,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
+    		r_TableInfo.AddColumn("BezugEUR",4,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
+    		r_TableInfo.AddColumn("Nks",5,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
     		// Rundung is a decimal, and Nks on the previous line is a short.
-    		r_TableInfo.AddColumn("Rundung",7,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(decimal));
-    		r_TableInfo.AddColumn("Beitrittsdatum",8,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("Rundung",6,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(decimal));
+    		r_TableInfo.AddColumn("Beitrittsdatum",7,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
     		// Umrechnung is a double, like the rate columns in KHKWaehrungenKurse, not a decimal
     		// like the amounts elsewhere in this class.
-    		r_TableInfo.AddColumn("Umrechnung",9,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(double));
+    		r_TableInfo.AddColumn("Umrechnung",8,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(double));
     		r_TableInfo.AddColumn("Timestamp",9,(bool)true,  (int)0,(bool)false, (bool)false, (bool)false, (bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, typeof(byte[]));
 			
 			return r_TableInfo;
@@ -297,26 +297,26 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// WdhVertragsNummer is the generated key of the contract, declared with the same flags
 			// as Protokollnummer in KHKVWProtokoll.
 			var r_TableInfo = new TableInfo("KHKWdhVertrag",true, true);
-			r_TableInfo.AddColumn("WdhVertragsNummer",1,(bool)false, (int)0,(bool)false, (bool)true,(bool)false, (bool)false, (bool)true,(bool)false, (bool)false, (bool)false, typeof(int));
-    		r_TableInfo.AddColumn("Mandant",2,(bool)false, (int)0,(bool)false, (bool)true,(bool)false, (bool)false, (bool)false, (bool)true,(bool)false, (bool)false, typeof(short));
+			r_TableInfo.AddColumn("WdhVertragsNummer",0,(bool)false, (int)0,(bool)false, (bool)true,(bool)false, (bool)false, (bool)true,(bool)false, (bool)false, (bool)false, typeof(int));
+    		r_TableInfo.AddColumn("Mandant",1,(bool)false, (int)0,(bool)false, (bool)true,(bool)false, (bool)false, (bool)false, (bool)true,(bool)false, (bool)false, typeof(short));
     		// Mustervertragsnummer, Kto, Vertragsbeginn, NaechsteFaelligeAusfuehrung,
     		// Generierungsstop, ErfassungBenutzer and ErfassungDatum have the flag after the
     		// length false. Vertragsende and LetzteAusfuehrung have it true.
-    		r_TableInfo.AddColumn("Mustervertragsnummer",3,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(int));
-    		r_TableInfo.AddColumn("Kto",4,(bool)false, (int)20,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("Vertragsbeginn",5,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("Mustervertragsnummer",2,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(int));
+    		r_TableInfo.AddColumn("Kto",3,(bool)false, (int)20,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Vertragsbeginn",4,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
     		// AbonnentenNummer is 50 characters and GenerierungsstopBeschreibung 255.
-    		r_TableInfo.AddColumn("AbonnentenNummer",6,(bool)false, (int)50,(bool)true, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("Vertragsende",7,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
-    		r_TableInfo.AddColumn("LetzteAusfuehrung",8,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
-    		r_TableInfo.AddColumn("NaechsteFaelligeAusfuehrung",9,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
-    		r_TableInfo.AddColumn("Generierungsstop",10,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
-    		r_TableInfo.AddColumn("GenerierungsstopBeschreibung",11,(bool)false, (int)255,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("AbonnentenNummer",5,(bool)false, (int)50,(bool)true, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("Vertragsende",6,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("LetzteAusfuehrung",7,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("NaechsteFaelligeAusfuehrung",8,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("Generierungsstop",9,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(short));
+    		r_TableInfo.AddColumn("GenerierungsstopBeschreibung",10,(bool)false, (int)255,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
     		// The user columns are 128 characters wide, matching Benutzer in KHKVWProtokoll.
-    		r_TableInfo.AddColumn("ErfassungBenutzer",12,(bool)false, (int)128,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("ErfassungDatum",13,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
-    		r_TableInfo.AddColumn("LetzteAenderungBenutzer",14,(bool)false, (int)128,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
-    		r_TableInfo.AddColumn("LetzteAenderungDatum",15,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("ErfassungBenutzer",11,(bool)false, (int)128,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("ErfassungDatum",12,(bool)false, (int)0,(bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
+    		r_TableInfo.AddColumn("LetzteAenderungBenutzer",13,(bool)false, (int)128,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(string));
+    		r_TableInfo.AddColumn("LetzteAenderungDatum",14,(bool)false, (int)0,(bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, (bool)false, typeof(DateTime));
     		r_TableInfo.AddColumn("Timestamp",15,(bool)true,  (int)0,(bool)false, (bool)false, (bool)false, (bool)true,  (bool)false, (bool)false, (bool)false, (bool)false, typeof(byte[]));
 			
 			return r_TableInfo;
