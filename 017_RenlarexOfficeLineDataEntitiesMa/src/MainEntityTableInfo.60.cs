@@ -176,12 +176,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public static ITableInfo GetInfoWebshopSprachen()
 		{
 			ITableInfo info = new TableInfo("KHKWebshopSprachen", true, true);
-			// The ordinals in this table start at 1, unlike the other tables in this class.
-			info.AddColumn("WSLanguageID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
-			info.AddColumn("Sprachcode2", 2, false, 2, false, false, false, false, false, false, false, false, typeof(System.String));
-			info.AddColumn("Sprachcode3", 3, false, 3, false, false, false, false, false, false, false, false, typeof(System.String));
-			info.AddColumn("NameDeutsch", 4, false, 255, true, false, false, false, false, false, false, false, typeof(System.String));
-			info.AddColumn("NameEnglisch", 5, false, 255, true, false, false, false, false, false, false, false, typeof(System.String));
+			// The ordinals in this table start at 0, like the other tables in this class.
+			info.AddColumn("WSLanguageID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(System.Int32));
+			info.AddColumn("Sprachcode2", 1, false, 2, false, false, false, false, false, false, false, false, typeof(System.String));
+			info.AddColumn("Sprachcode3", 2, false, 3, false, false, false, false, false, false, false, false, typeof(System.String));
+			info.AddColumn("NameDeutsch", 3, false, 255, true, false, false, false, false, false, false, false, typeof(System.String));
+			info.AddColumn("NameEnglisch", 4, false, 255, true, false, false, false, false, false, false, false, typeof(System.String));
 			info.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
 			return info;
 		}
