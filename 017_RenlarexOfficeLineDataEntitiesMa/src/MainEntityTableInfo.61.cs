@@ -118,17 +118,17 @@ result.AddColumn("SZahlung", 41, false, 0, true, false, false, false, false, fal
 			ITableInfo result = new TableInfo("ELBELORZahlungskonditionen", true, true);
 			// Zahlungskond has size 10, matching the Zahlungskond column of the open items table.
 			// Both sizes must change together or a stored condition code may not fit.
-			result.AddColumn("Zahlungskond", 1, false, 10, false, true, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Bezeichnung", 2, false, 50, true, false, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Inkassoart", 3, false, 10, true, false, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Zahlungskond", 0, false, 10, false, true, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Bezeichnung", 1, false, 50, true, false, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Inkassoart", 2, false, 10, true, false, false, false, false, false, false, false,typeof(string));
 			// The net and discount condition strings and percentages match the same columns in the
 			// open items table in size and type. A change to one table's column needs the same
 			// change in the other.
-			result.AddColumn("Nettobedingung", 4, false, 255, true, false, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Skontobedingung1", 5, false, 255, true, false, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Skontobedingung2", 6, false, 255, true, false, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Skontoprozent1", 7, false, 0, true, false, false, false, false, false, false, false,typeof(decimal));
-			result.AddColumn("Skontoprozent2", 8, false, 0, true, false, false, false, false, false, false, false,typeof(decimal));
+			result.AddColumn("Nettobedingung", 3, false, 255, true, false, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Skontobedingung1", 4, false, 255, true, false, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Skontobedingung2", 5, false, 255, true, false, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Skontoprozent1", 6, false, 0, true, false, false, false, false, false, false, false,typeof(decimal));
+			result.AddColumn("Skontoprozent2", 7, false, 0, true, false, false, false, false, false, false, false,typeof(decimal));
 			result.AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false,typeof(byte[]));
 			return result;
 		}
@@ -239,18 +239,18 @@ result.AddColumn("SZahlung", 41, false, 0, true, false, false, false, false, fal
 		/// </summary>
 		public static ITableInfo GetInfoTempAbfArtGrpListeSortiert() {
 			ITableInfo result = new TableInfo("tELBELORAbfArtGrpListeSortiert", true, true);
-			result.AddColumn("ConnID", 1, false, 0, false, true, false, false, false, false, false, false,typeof(int));
+			result.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false,typeof(int));
 			// Artikelgruppe, Hauptartikelgruppe and Vaterartikelgruppe all share size 15, matching
 			// Zubehoergruppe. This keeps group codes the same width across tables.
-			result.AddColumn("Artikelgruppe", 2, false, 15, false, true, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Hauptartikelgruppe", 3, false, 15, false, true, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Mandant", 4, false, 0, false, true, false, false, false, true, false, false,typeof(short));
-			result.AddColumn("Vaterartikelgruppe", 5, false, 15, false, true, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Ausgabe", 6, false, 40, true, false, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("Bezeichnung", 7, false, 50, true, false, false, false, false, false, false, false,typeof(string));
-			result.AddColumn("SortIndex", 8, false, 0, true, false, false, false, false, false, false, false,typeof(int));
-			result.AddColumn("Lieferant", 9, false, 20, true, false, false, false, false, false, false, false,typeof(string));
-result.AddColumn("TempSelectKey", 10, false, 0, true, false, false, false, false, false, false, false,typeof(int));
+			result.AddColumn("Artikelgruppe", 1, false, 15, false, true, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Hauptartikelgruppe", 2, false, 15, false, true, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false,typeof(short));
+			result.AddColumn("Vaterartikelgruppe", 4, false, 15, false, true, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Ausgabe", 5, false, 40, true, false, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("Bezeichnung", 6, false, 50, true, false, false, false, false, false, false, false,typeof(string));
+			result.AddColumn("SortIndex", 7, false, 0, true, false, false, false, false, false, false, false,typeof(int));
+			result.AddColumn("Lieferant", 8, false, 20, true, false, false, false, false, false, false, false,typeof(string));
+result.AddColumn("TempSelectKey", 9, false, 0, true, false, false, false, false, false, false, false,typeof(int));
 result.AddColumn("Timestamp", 10, true, 0, false, false, false, true, false, false, false, false,typeof(byte[]));
 			return result;
 		}
