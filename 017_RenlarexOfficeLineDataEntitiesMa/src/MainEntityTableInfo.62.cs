@@ -80,14 +80,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public static ITableInfo GetInfoTempAnlagenAfAMinMax()
 		{
 			ITableInfo tableInfo = new TableInfo("tELBELORAnlagenAfAMinMax", true, true);
-			tableInfo.AddColumn("ConnID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			tableInfo.AddColumn("Anlage", 2, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-			tableInfo.AddColumn("MinPlanAfA", 3, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			tableInfo.AddColumn("PlanAfA", 4, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			tableInfo.AddColumn("MaxPlanAfA", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			tableInfo.AddColumn("MinSonderAfA", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			tableInfo.AddColumn("SonderAfA", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			tableInfo.AddColumn("MaxSonderAfA", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			tableInfo.AddColumn("Anlage", 1, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+			tableInfo.AddColumn("MinPlanAfA", 2, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("PlanAfA", 3, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("MaxPlanAfA", 4, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("MinSonderAfA", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("SonderAfA", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			tableInfo.AddColumn("MaxSonderAfA", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
 			tableInfo.AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 			return tableInfo;
 		}
