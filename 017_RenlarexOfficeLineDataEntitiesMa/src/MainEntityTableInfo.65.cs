@@ -241,13 +241,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             ITableInfo info = new TableInfo("tKHKDataContainer", true, true);
             info.AddColumn("Id", 0, true, 0, false, true, false, false, false, false, true, false, typeof(int));
-            info.AddColumn("Tan", 2, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            info.AddColumn("Mandant", 3, false, 0, false, false, false, false, false, true, false, false, typeof(short));
-            info.AddColumn("DataContainerType", 4, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            info.AddColumn("Speicherdatum", 5, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Tan", 1, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 2, false, 0, false, false, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("DataContainerType", 3, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Speicherdatum", 4, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
             // The payload length is int.MaxValue and the last flag is set, so the binary content
             // has no fixed width.
-            info.AddColumn("DataContainer", 6, false, int.MaxValue, true, false, false, false, false, false, false, true, typeof(byte[]));
+            info.AddColumn("DataContainer", 5, false, int.MaxValue, true, false, false, false, false, false, false, true, typeof(byte[]));
             info.AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return info;
         }
