@@ -251,13 +251,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 			tableInfo.AddColumn("Region", 11, false, 10, true, false, false, false, false, false, false, false, typeof(System.String));
 			tableInfo.AddColumn("Geschaeftsart", 12, false, 10, true, false, false, false, false, false, false, false, typeof(System.String));
 			tableInfo.AddColumn("Verkehrszweig", 13, false, 10, true, false, false, false, false, false, false, false, typeof(System.String));
-			tableInfo.AddColumn("Warennummer", 15, false, 10, true, false, false, false, false, false, false, false, typeof(System.String));
-			tableInfo.AddColumn("StatVerfahren", 16, false, 10, true, false, false, false, false, false, false, false, typeof(System.String));
-			tableInfo.AddColumn("Eigenmasse", 17, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-			tableInfo.AddColumn("Masseinheit", 18, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-			tableInfo.AddColumn("Rechnungsbetrag", 19, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-			tableInfo.AddColumn("StatWert", 20, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
-			tableInfo.AddColumn("GG", 21, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
+			tableInfo.AddColumn("Warennummer", 14, false, 10, true, false, false, false, false, false, false, false, typeof(System.String));
+			tableInfo.AddColumn("StatVerfahren", 15, false, 10, true, false, false, false, false, false, false, false, typeof(System.String));
+			tableInfo.AddColumn("Eigenmasse", 16, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+			tableInfo.AddColumn("Masseinheit", 17, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+			tableInfo.AddColumn("Rechnungsbetrag", 18, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+			tableInfo.AddColumn("StatWert", 19, false, 0, true, false, false, false, false, false, false, false, typeof(System.Decimal));
+			tableInfo.AddColumn("GG", 20, false, 0, false, false, false, false, false, false, false, false, typeof(System.Int16));
 			tableInfo.AddColumn("Timestamp", 21, true, 0, false, false, false, true, false, false, false, false, typeof(System.Byte[]));
 			return tableInfo;
 		}
