@@ -201,13 +201,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Class and ControlName carry.
             resultAsInterface.AddColumn("GroupName", 2, false, 50, false, false, false, false, false, false, false, false, typeof(string));
             resultAsInterface.AddColumn("RoleInGroup", 3, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-            resultAsInterface.AddColumn("AppearanceParams", 5, false, 100, true, false, false, false, false, false, false, false, typeof(string));
-            resultAsInterface.AddColumn("DefaultWidth", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-            resultAsInterface.AddColumn("DefaultHeight", 7, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-            resultAsInterface.AddColumn("LayoutLeft", 8, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-            resultAsInterface.AddColumn("LayoutTop", 9, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-            resultAsInterface.AddColumn("LayoutWidth", 10, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
-            resultAsInterface.AddColumn("LayoutHeight", 11, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+            resultAsInterface.AddColumn("AppearanceParams", 4, false, 100, true, false, false, false, false, false, false, false, typeof(string));
+            resultAsInterface.AddColumn("DefaultWidth", 5, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+            resultAsInterface.AddColumn("DefaultHeight", 6, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+            resultAsInterface.AddColumn("LayoutLeft", 7, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+            resultAsInterface.AddColumn("LayoutTop", 8, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+            resultAsInterface.AddColumn("LayoutWidth", 9, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
+            resultAsInterface.AddColumn("LayoutHeight", 10, false, 0, true, false, false, false, false, false, false, false, typeof(System.Int16));
             resultAsInterface.AddColumn("Timestamp", 11, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // return final result
             return resultAsInterface;
@@ -284,10 +284,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             resultAsInterface.AddColumn("TAN", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
             resultAsInterface.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
             resultAsInterface.AddColumn("DialogConfigVariantsTAN", 2, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            resultAsInterface.AddColumn("Resource", 6, false, 255, false, false, false, false, false, false, false, false, typeof(string));
+            resultAsInterface.AddColumn("Resource", 3, false, 255, false, false, false, false, false, false, false, false, typeof(string));
             // Property is limited to 160 characters, while Resource allows 255.
-            resultAsInterface.AddColumn("Property", 7, false, 160, false, false, false, false, false, false, false, false, typeof(string));
-            resultAsInterface.AddColumn("Value", 8, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            resultAsInterface.AddColumn("Property", 4, false, 160, false, false, false, false, false, false, false, false, typeof(string));
+            resultAsInterface.AddColumn("Value", 5, false, 0, true, false, false, false, false, false, false, true, typeof(string));
             resultAsInterface.AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // return final result
             return resultAsInterface;
