@@ -170,23 +170,22 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         public static ITableInfo GetInfoUSysSql()
         {
             ITableInfo info = new TableInfo("USysSql", true, true);
-            // Column ordinals in this table start at 1 rather than 0, as they do in USysUserID. ID
-            // also sets the ninth flag, and Mandant sets the tenth, which no other column in this
+            // ID sets the ninth flag, and Mandant sets the tenth, which no other column in this
             // class does.
-            info.AddColumn("ID", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            info.AddColumn("Mandant", 2, false, 0, true, false, false, false, false, true, false, false, typeof(Int16));
-            info.AddColumn("UserName", 3, false, 128, true, false, false, false, false, false, false, false, typeof(string));
-            info.AddColumn("Tables", 4, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            info.AddColumn("Filter", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            info.AddColumn("Page", 6, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
-            info.AddColumn("Mode", 7, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
-            info.AddColumn("Table", 8, false, 64, true, false, false, false, false, false, false, false, typeof(string));
-            info.AddColumn("Field", 9, false, 64, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, true, false, false, false, false, true, false, false, typeof(Int16));
+            info.AddColumn("UserName", 2, false, 128, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Tables", 3, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Filter", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Page", 5, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
+            info.AddColumn("Mode", 6, false, 0, true, false, false, false, false, false, false, false, typeof(Int16));
+            info.AddColumn("Table", 7, false, 64, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Field", 8, false, 64, true, false, false, false, false, false, false, false, typeof(string));
             // Expression, Criteria and Sql have length 0 with the twelfth flag set, like
             // USysSetup.Value.
-            info.AddColumn("Expression", 10, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            info.AddColumn("Criteria", 11, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            info.AddColumn("Sql", 12, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Expression", 9, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Criteria", 10, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Sql", 11, false, 0, true, false, false, false, false, false, false, true, typeof(string));
             info.AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return info;
         }
@@ -211,8 +210,8 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             ITableInfo info = new TableInfo("USysUserID", true, true);
             // UserID is the only column with the key flag, so lookups go by the integer, not by
             // UserName.
-            info.AddColumn("UserID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            info.AddColumn("UserName", 2, false, 128, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("UserID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("UserName", 1, false, 128, true, false, false, false, false, false, false, false, typeof(string));
             info.AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             return info;
         }
