@@ -224,23 +224,21 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			return obj;
         }
 		/// <summary>
-		/// Builds the column description for fixed accounts. Here the ordinals start at 1, and
-		/// Timestamp is given 8 while Status is given 9, so the ordinal does not follow the order
-		/// in which the columns are added.
+		/// Builds the column description for fixed accounts.
 		/// </summary>
 		public static ITableInfo GetInfoFestkonten()
         {
             ITableInfo obj = new TableInfo("KHKFestkonten", true, true);
-	        obj.AddColumn("Typ", 1, false, 0, false, true, false, false, false, false, false, false, typeof (System.Int16));
-	        obj.AddColumn("Steuercode", 2, false, 0, false, true, false, false, false, false, false, false, typeof (System.Int16));
+	        obj.AddColumn("Typ", 0, false, 0, false, true, false, false, false, false, false, false, typeof (System.Int16));
+	        obj.AddColumn("Steuercode", 1, false, 0, false, true, false, false, false, false, false, false, typeof (System.Int16));
 	        // GueltigAb is a DateTime that carries the leading-column flag, so rows with the same
 	        // type and tax code are told apart by their start date.
-	        obj.AddColumn("GueltigAb", 3, false, 0, false, true, false, false, false, false, false, false, typeof (System.DateTime));
-	        obj.AddColumn("Mandant", 4, false, 0, false, true, false, false, false, true, false, false, typeof (System.Int16));
-	        obj.AddColumn("Bezeichnung", 5, false, 40, true, false, false, false, false, false, false, false, typeof (System.String));
-	        obj.AddColumn("Kto", 6, false, 20, true, false, false, false, false, false, false, false, typeof (System.String));
-	        obj.AddColumn("Ktotyp", 7, false, 0, true, false, false, false, false, false, false, false, typeof (System.Int16));
-	        obj.AddColumn("Status", 9, false, 0, true, false, false, false, false, false, false, false, typeof (System.Int16));
+	        obj.AddColumn("GueltigAb", 2, false, 0, false, true, false, false, false, false, false, false, typeof (System.DateTime));
+	        obj.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof (System.Int16));
+	        obj.AddColumn("Bezeichnung", 4, false, 40, true, false, false, false, false, false, false, false, typeof (System.String));
+	        obj.AddColumn("Kto", 5, false, 20, true, false, false, false, false, false, false, false, typeof (System.String));
+	        obj.AddColumn("Ktotyp", 6, false, 0, true, false, false, false, false, false, false, false, typeof (System.Int16));
+	        obj.AddColumn("Status", 7, false, 0, true, false, false, false, false, false, false, false, typeof (System.Int16));
 	        obj.AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof (System.Byte[]));
 			return obj;
         }
@@ -293,18 +291,17 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
 		/// <summary>
 		/// Builds the column description for the columns of a bank statement import format.
-		/// Ordinals here start at 1, and Timestamp reuses ordinal 5, the same as Pflichtfeld.
 		/// </summary>
 		public static ITableInfo GetInfoGSImportformateSpalten()
         {
             ITableInfo obj = new TableInfo("KHKGSImportformateSpalten", true, true);
 	        // Importformat together with Spalte carries the leading-column flag, so each column
 	        // number appears once per import format.
-	        obj.AddColumn("Importformat",           1,      false,   30,    false,   true,    false,   false,   false,   false,   false,   false,    typeof (System.String));
-	        obj.AddColumn("Spalte",                 2,      false,   0,     false,   true,    false,   false,   false,   false,   false,   false,    typeof (System.Int16));
-	        obj.AddColumn("Feldname",               3,      false,   30,    true,    false,   false,   false,   false,   false,   false,   false,    typeof (System.String));
-	        obj.AddColumn("Bezeichnung",            4,      false,   30,    true,    false,   false,   false,   false,   false,   false,   false,    typeof (System.String));
-	        obj.AddColumn("Pflichtfeld",            5,      false,   0,     false,   false,   false,   false,   false,   false,   false,   false,    typeof (System.Int16));
+	        obj.AddColumn("Importformat",           0,      false,   30,    false,   true,    false,   false,   false,   false,   false,   false,    typeof (System.String));
+	        obj.AddColumn("Spalte",                 1,      false,   0,     false,   true,    false,   false,   false,   false,   false,   false,    typeof (System.Int16));
+	        obj.AddColumn("Feldname",               2,      false,   30,    true,    false,   false,   false,   false,   false,   false,   false,    typeof (System.String));
+	        obj.AddColumn("Bezeichnung",            3,      false,   30,    true,    false,   false,   false,   false,   false,   false,   false,    typeof (System.String));
+	        obj.AddColumn("Pflichtfeld",            4,      false,   0,     false,   false,   false,   false,   false,   false,   false,   false,    typeof (System.Int16));
 	        obj.AddColumn("Timestamp",              5,      true,    0,     false,   false,   false,   true,    false,   false,   false,   false,    typeof (System.Byte[]));
 			return obj;
         }
