@@ -84,7 +84,7 @@ namespace Renlarex.OfficeLine.Engine
             // These are written back after Execute so that a Data or MacroTempVars replaced by the
             // derived class reaches the caller.
             data = _data;
-            if (_MacroTempVars != null)
+            if (_MacroTempVars != null && transferContainer != null)
             {
                 transferContainer["makroVariablen"] = _MacroTempVars;
             }
