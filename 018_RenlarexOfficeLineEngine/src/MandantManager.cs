@@ -158,7 +158,10 @@ namespace Renlarex.OfficeLine.Engine
                 return;
             }
 
-            Close();
+            if (disposing)
+            {
+                Close();
+            }
 
             _session = null;
 
