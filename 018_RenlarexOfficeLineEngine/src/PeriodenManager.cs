@@ -445,9 +445,9 @@ namespace Renlarex.OfficeLine.Engine
             if (periode.Jahr == periodeUpb.Jahr && periode.PeriodeImJahr <= 1 && periodeUpb.PeriodeImJahr >= Perioden.PeriodeCount(periodeUpb.Jahr, false))
                 return periodeItemUpb.BezeichnungJahr;
 
-            // Within one year, both ends are written with their year. Across years, the year is
+            // Across years, both ends are written with their year. Within one year, the year is
             // written once, at the end, from the upper bound.
-            if (periode.Jahr == periodeUpb.Jahr)
+            if (periode.Jahr != periodeUpb.Jahr)
                 return string.Format(CultureInfo.InvariantCulture, "{0} {1} - {2} {3}",
                     periodeItemLwb.BezeichnungKurz, periodeItemLwb.BezeichnungJahr,
                     periodeItemUpb.BezeichnungKurz, periodeItemUpb.BezeichnungJahr);
