@@ -109,6 +109,26 @@ namespace Renlarex.OfficeLine.Engine.Tests
         }
 
         [Fact]
+        public void AnUnknownCurrencyIsRefusedNamingItsCode()
+        {
+            var manager = (WaehrungsManager)FormatterServices.GetUninitializedObject(typeof(WaehrungsManager));
+            var c = Currencies();
+            var loaded = new WaehrungCollection();
+            foreach (var w in c)
+            {
+                loaded.Add(w);
+            }
+
+            Set(manager, "_waehrungen", loaded);
+            Set(manager, "_waehrungEUR", c[0]);
+            Set(manager, "_waehrungMandant", c[0]);
+            Set(manager, "_loaded", true);
+
+            var error = Assert.Throws<WaehrungNotFoundException>(() => manager.GetWaehrung("XYZ"));
+            Assert.Contains("XYZ", error.Message);
+        }
+
+        [Fact]
         public void PeriodsAreAddedAndCountedAcrossYears()
         {
             var periods = (PeriodenManager)FormatterServices.GetUninitializedObject(typeof(PeriodenManager));

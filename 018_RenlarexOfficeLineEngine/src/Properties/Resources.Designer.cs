@@ -1621,7 +1621,7 @@ namespace Renlarex.OfficeLine.Engine.Properties {
         }
 
         internal static string WaehrungNotFoundErrorInfoFormat(object arg0)  {
-            return string.Format(Renlarex.OfficeLine.Engine.Properties.Resources.WaehrungNotFoundErrorInfo, arg0);
+            return string.Format(Renlarex.OfficeLine.Engine.Properties.Resources.WaehrungNotFoundErrorInfo, arg0, string.Empty);
         }
 
         /// <summary>
