@@ -2023,14 +2023,14 @@ namespace Renlarex.OfficeLine.Engine {
         public short PkonfigTransaktionenAktiv {
             get => GetInt16((int)PropertyIds.PkonfigTransaktionenAktiv);
             // The only setter here that passes -1 as attributes. The matching reader uses fiscal
-            // year -1, while this setter writes year 0, so the two use different keys.
+            // year 0, the same year this setter writes.
             set => Update((int)PropertyIds.PkonfigTransaktionenAktiv,0, value, MandantPropertyType.Short, "Produktkonfig Transaktionen aktiv", false, -1);
         }
 
         /// <summary>
-        /// Reads fiscal year -1, not the year 0 that the property above reads.
+        /// Reads fiscal year 0, the same year that the property above reads.
         /// </summary>
-        public short GetPkonfigTransaktionenAktiv(short defaultValue) => GetInt16((int)PropertyIds.PkonfigTransaktionenAktiv, -1, defaultValue);
+        public short GetPkonfigTransaktionenAktiv(short defaultValue) => GetInt16((int)PropertyIds.PkonfigTransaktionenAktiv, 0, defaultValue);
 
         #endregion
 
