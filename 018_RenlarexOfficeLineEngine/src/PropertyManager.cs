@@ -107,7 +107,7 @@ namespace Renlarex.OfficeLine.Engine
 
         public object GetValue(int property, object defaultValue, short fiscalyear, bool forAllUsers)
         {
-            return this.GetValue(property, defaultValue, fiscalyear, PropertyManager._defaultPartnerId, true);
+            return this.GetValue(property, defaultValue, fiscalyear, PropertyManager._defaultPartnerId, forAllUsers);
         }
 
         public object GetValue(int property, object defaultValue, short fiscalyear)
