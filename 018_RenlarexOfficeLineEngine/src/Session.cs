@@ -1329,14 +1329,15 @@ namespace Renlarex.OfficeLine.Engine
         }
 
         /// <summary>
-        /// _disposed makes repeated calls do nothing. Close runs first, then the session leaves the
-        /// engine's session manager and the credential is released.
+        /// _disposed makes repeated calls do nothing. On the explicit dispose path only, not from
+        /// the finalizer, Close runs first, then the session leaves the engine's session manager
+        /// and the credential is released.
         /// </summary>
         [MethodImpl(MethodImplOptions.NoInlining)]
         protected virtual void Dispose(bool disposing)
         {
             // Check to see if Dispose has already been called.
-            if (!_disposed)
+            if (!_disposed && disposing)
             {
                 Close();
 
