@@ -50,9 +50,13 @@ namespace Renlarex.OfficeLine.Engine
                 return;
             }
 
-            // Sessions are disposed before the configuration and licence services are cleared.
-            _sessionManager.Dispose();
-            _sessionManager = null;
+            // Sessions are disposed before the configuration and licence services are cleared,
+            // and only on the explicit dispose path, not from the finalizer.
+            if (disposing)
+            {
+                _sessionManager.Dispose();
+                _sessionManager = null;
+            }
             _applicationStateInfo.Clear();
             ConfigurationService.Dispose();
             LicenseService.Clear();

@@ -211,15 +211,16 @@ namespace Renlarex.OfficeLine.Engine
         #region Dispose Method
         
         /// <summary>
-        /// Runs once; later calls return at once. Close runs on both paths, including from the
-        /// finalizer.
+        /// Runs once; later calls return at once. Close runs only on the explicit dispose path,
+        /// not from the finalizer.
         /// </summary>
         protected virtual void Dispose(bool disposing)
         {
             if (this._disposed)
                 return;
 
-            this.Close();
+            if (disposing)
+                this.Close();
 
             this._applicationEngine = null;
             this._disposed = true;
