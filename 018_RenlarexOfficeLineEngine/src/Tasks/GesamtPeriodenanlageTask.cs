@@ -456,10 +456,10 @@ namespace Renlarex.OfficeLine.Engine.Tasks
 
 							if (quartal > anzahlPeriodenOperativNew)
 							{
-								// Past the new-period count the source is only stepped back by
-								// anzahlPeriodenOperativNew from the value left by the previous
-								// iteration, so the loop order (highest quarter first) matters.
-								periodenAlt -= anzahlPeriodenOperativNew;
+								// Past the new-period count the source is the period
+								// anzahlPeriodenOperativNew places earlier in the same year,
+								// so the loop order (highest quarter first) matters.
+								periodenAlt = jahr * 1000 + quartal - anzahlPeriodenOperativNew;
 							}
 							else
 							{
