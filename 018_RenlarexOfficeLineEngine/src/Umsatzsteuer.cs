@@ -224,13 +224,13 @@ namespace Renlarex.OfficeLine.Engine
 		}
 
 		/// <summary>
-		/// Period 0, periods from GueltigAbPeriode onward, and variant 2 all use this code's own
-		/// rate. Earlier periods walk the chain until an entry's start is reached; an entry with
-		/// start 0 counts as always valid.
+		/// Period 0, periods from GueltigAbPeriode onward, a code without replacement code and
+		/// variant 2 all use this code's own rate. Earlier periods walk the chain until an entry's
+		/// start is reached; an entry with start 0 counts as always valid.
 		/// </summary>
 		public decimal GetSteuersatz(int periode)
 		{
-			if ((periode == 0) || (periode >= GueltigAbPeriode) || (AltBuchenVariante == 2))
+			if ((periode == 0) || (periode >= GueltigAbPeriode) || (AltBuchenAuf == 0) || (AltBuchenVariante == 2))
 			{
 				return Steuersatz;
 			}

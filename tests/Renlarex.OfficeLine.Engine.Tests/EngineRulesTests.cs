@@ -109,6 +109,16 @@ namespace Renlarex.OfficeLine.Engine.Tests
         }
 
         [Fact]
+        public void ACodeWithAStartAndNoReplacementKeepsItsOwnRateBeforeTheStart()
+        {
+            var tax = Tax(0);
+            Set(tax, "_gueltigAbPeriode", 2020001);
+
+            Assert.Equal((short)1, tax.GetSteuercode(2019012, 2019012));
+            Assert.Equal(19.00m, tax.GetSteuerNetto(100m, 2019012));
+        }
+
+        [Fact]
         public void AnUnknownCurrencyIsRefusedNamingItsCode()
         {
             var manager = (WaehrungsManager)FormatterServices.GetUninitializedObject(typeof(WaehrungsManager));
