@@ -90,11 +90,12 @@ namespace Renlarex.OfficeLine.Engine
 				var gueltigAbPeriode = steuer.GueltigAbPeriode;
 				var buchenAuf = steuer.AltBuchenAuf;
 				var buchenVariante = steuer.AltBuchenVariante;
-				// A cycle in the replacement codes whose periods are all nonzero keeps this loop
-				// running.
+				// A cycle in the replacement codes ends the chain with the -1 marker once it has
+				// more links than there are codes.
+				var schritte = 0;
 				while ((gueltigAbPeriode != 0) && (buchenAuf != 0))
 				{
-					if (_umsatzsteuerCollection.ContainsKey(buchenAuf) && buchenVariante != 2)
+					if (_umsatzsteuerCollection.ContainsKey(buchenAuf) && buchenVariante != 2 && schritte++ < _umsatzsteuerCollection.Count)
 					{
 						var tmpSteuer = _umsatzsteuerCollection[buchenAuf];
 						steuer.AddSteuersatzPeriode(tmpSteuer.GueltigAbPeriode, buchenAuf, tmpSteuer.Steuersatz);
