@@ -38,8 +38,8 @@ namespace Renlarex.OfficeLine.Engine
         private string _notificationKey;
 
         /// <summary>
-        /// Cache of all currencies of the company. It is filled by InternalLoad and emptied only by
-        /// InternalReset.
+        /// Cache of all currencies of the company. It is emptied and filled again by InternalLoad
+        /// and emptied by InternalReset.
         /// </summary>
         private readonly WaehrungCollection _waehrungen;
         /// <summary>
@@ -151,6 +151,8 @@ namespace Renlarex.OfficeLine.Engine
 
             // Read on every load because the conversion year can change between loads.
             _jahrEuroumstellung = _propertyManager.PropertiesAllUsers.JahrEuroumstellung;
+
+            _waehrungen.Clear();
 
             foreach (var row in _device.Entities.Waehrungen.GetList())
             {
@@ -368,6 +370,8 @@ namespace Renlarex.OfficeLine.Engine
         {
             get
             {
+                this.InternalLoad();
+
                 return _jahrEuroumstellung;
             }
         }
