@@ -322,7 +322,7 @@ namespace Renlarex.OfficeLine.Security
             {
                 if (rightToValidate == UserRights.Read)
                 {
-                    return ClientRights.Unlimited;
+                    return ClientRights.ReadOnly;
                 }
                 else
                 {

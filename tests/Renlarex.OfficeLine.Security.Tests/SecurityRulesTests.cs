@@ -63,7 +63,8 @@ namespace Renlarex.OfficeLine.Security.Tests
             var rows = new TableDevice()
                 .Table("USysSecurityClients", "ClientNr,UserType,UserName,Rights",
                     new object[] { 1, User, "anna", 1 }, new object[] { 1, Group, "Buchhaltung", 3 },
-                    new object[] { 1, User, "ben", 3 }, new object[] { 1, User, "DOM\\Vertrieb", 0 })
+                    new object[] { 1, User, "ben", 3 }, new object[] { 1, User, "DOM\\Vertrieb", 0 },
+                    new object[] { 2, Group, "Leitung", 1 })
                 .Table("USysSecurityPermissions", "PermissionGroup,PermissionName,Description",
                     new object[] { "Stammdaten", "Artikel", "Artikel" })
                 .Table("USysSecurityOptions", "PermissionName,OptionName,Description,Rightsmask",
@@ -74,7 +75,11 @@ namespace Renlarex.OfficeLine.Security.Tests
                 .Table("USysSecurityRules", "PermissionName,RuleName,Description,ParameterDesc,ParameterType",
                     new object[] { "Artikel", "Kreise", "Kreise", "Kreis", 2 })
                 .Table("USysSecurityParameter", "ParameterID,PermissionName,RuleName,UserType,UserName,CompareOperator,CompareValue,CompareValue2",
-                    new object[] { 1, "Artikel", "Kreise", Group, "Buchhaltung", 6, "10", "20" });
+                    new object[] { 1, "Artikel", "Kreise", Group, "Buchhaltung", 6, "10", "20" })
+                .Table("USysSecurityFormOptions", "FormName,ControlKey,Description,Rightsmask",
+                    new object[] { "Artikel", "Preis", "Preis", 5 })
+                .Table("USysSecurityFormRestrictions", "FormName,ControlKey,UserType,UserName,UserRights",
+                    new object[] { "Artikel", "Preis", Group, "Leitung", 4 });
 
             var security = new OLSecurity();
             Assert.True(security.Create(rows.Device(), null, null, null, null, root => new SecPrincipalPolicy(new Principals(root), null)));
@@ -123,6 +128,23 @@ namespace Renlarex.OfficeLine.Security.Tests
             Assert.True(rule.Validate(5, 25, "dora"));
             Assert.True(rule.Validate(1, 25, "carl"));
             Assert.Equal("($&$>=10 AND $&$<=20)", rule.ToSqlString("carl").Replace(" OR ", "|"));
+        }
+
+        [Fact]
+        public void ReadOnlyCompanyAccessOfAGroupHoldsForItsMemberGroupsAndItsFields()
+        {
+            var security = Security();
+            // Leitung may only read company 2; its member group Buchhaltung has no entry there.
+            Assert.Equal(ClientRights.ReadOnly, security.Clients.ValidateGroup(2, UserRights.Read, "Leitung"));
+            Assert.Equal(ClientRights.ReadOnly, security.Clients.ValidateGroup(2, UserRights.Read, "Buchhaltung"));
+            Assert.Equal(ClientRights.None, security.Clients.ValidateGroup(2, UserRights.Update, "Buchhaltung"));
+
+            // As for a read-only user, field restrictions do not apply under read-only company
+            // access; elsewhere the group's restriction holds.
+            var field = security.FormPermissions["Artikel"].FormOptions["Preis"];
+            Assert.False(field.IsDeniedForGroup(2, FieldRightOptions.EnablePossible, "Leitung"));
+            Assert.False(field.IsDeniedForGroup(2, FieldRightOptions.EnablePossible, "Buchhaltung"));
+            Assert.True(field.IsDeniedForGroup(5, FieldRightOptions.EnablePossible, "Leitung"));
         }
     }
 }
