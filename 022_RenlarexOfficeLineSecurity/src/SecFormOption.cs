@@ -88,7 +88,8 @@ namespace Renlarex.OfficeLine.Security
         }
 
         /// <summary>
-        /// Sets the denied form rights by given parameters and returns true if data changed.
+        /// Sets the denied form rights by given parameters and returns true when done, whether or
+        /// not data changed, like SecOption.SetRights.
         /// </summary>
         /// <param name="userType"></param>
         /// <param name="userOrGroupName"></param>
@@ -297,7 +298,7 @@ namespace Renlarex.OfficeLine.Security
             // check client
             clientRight = _securityRoot.Clients.ValidateGroup(mandantId, clientRightToCheck, groupName);
             // check for read only
-            if (_securityRoot.Clients.ValidateUser(mandantId, UserRights.Read, groupName) == ClientRights.ReadOnly)
+            if (_securityRoot.Clients.ValidateGroup(mandantId, UserRights.Read, groupName) == ClientRights.ReadOnly)
                 return false;
             // check for unlimited
             if (clientRight == ClientRights.Unlimited)
