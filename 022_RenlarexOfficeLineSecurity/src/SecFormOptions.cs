@@ -159,12 +159,16 @@ namespace Renlarex.OfficeLine.Security
         }
 
         /// <summary>
-        /// Rebinds to a security root and form; the loaded option list is kept, so it still holds
-        /// options of the previous form.
+        /// Rebinds to a security root and form; the loaded option list is cleared, so it is
+        /// reloaded for the new form.
         /// </summary>
         internal void Create(OLSecurity securityRoot, string formName)
         {
             Destroy();
+            lock (_internalCollectionLock)
+            {
+                _internalCollection = null;
+            }
             _securityRoot = securityRoot;
             _formName = formName;
         }
