@@ -248,7 +248,7 @@ namespace Renlarex.OfficeLine.Security
 
                 SecFormPermission frm;
 
-                _formPermissionCollection = new SecFormPermissionCollection();
+                var collection = new SecFormPermissionCollection();
                 var con = _securityRoot.Device.GenericConnection.CreateSqlStringCommand();
                 // Loads every permission of Field or StandardAndField type; rows of Standard type
                 // are not form permissions.
@@ -271,10 +271,11 @@ namespace Renlarex.OfficeLine.Security
                             frm.Family = reader.GetString("PermissionGroup");
                             frm.FormName = reader.GetString("PermissionName");
                             frm.Description = reader.GetString("Description");
-                            _formPermissionCollection.Add(frm);
+                            collection.Add(frm);
                         }
                     }
                 }
+                _formPermissionCollection = collection;
                 return _formPermissionCollection;
             }
         }
