@@ -219,7 +219,11 @@ namespace Renlarex.OfficeLine.Security
 
         public SecUserCollection GetDeputeedUsers(short mandantId, string applicationId)
         {
-            SecUserCollection deputeedUsers = new SecUserCollection {this};
+            return GetDeputeedUsers(mandantId, applicationId, new SecUserCollection {this});
+        }
+
+        private SecUserCollection GetDeputeedUsers(short mandantId, string applicationId, SecUserCollection deputeedUsers)
+        {
 
             StringBuilder sb = new StringBuilder("SELECT Deputeed FROM KHKWiedervorlagenVertreter WHERE Mandant=@Mandant AND Application=@Application AND State=@State AND ( (DeputyType=@DeputyTypeUser AND Deputy=@DeputyUser)");
             IGenericCommand cmd = SecurityRoot.Device.GenericConnection.CreateSqlStringCommand();
@@ -255,12 +259,7 @@ namespace Renlarex.OfficeLine.Security
                         if (!deputeedUsers.Contains(deputeedUser.Name))
                         {
                             deputeedUsers.Add(deputeedUser);
-                        }
-
-                        IEnumerable<SecUser> secUsers = deputeedUser.GetDeputeedUsers(mandantId, applicationId).Where(secUser2 => !deputeedUsers.Contains(secUser2.Name));
-                        foreach (SecUser user in secUsers)
-                        {
-                            deputeedUsers.Add(user);
+                            deputeedUser.GetDeputeedUsers(mandantId, applicationId, deputeedUsers);
                         }
                     }
                 }

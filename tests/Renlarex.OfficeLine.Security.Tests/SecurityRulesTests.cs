@@ -79,7 +79,11 @@ namespace Renlarex.OfficeLine.Security.Tests
                 .Table("USysSecurityFormOptions", "FormName,ControlKey,Description,Rightsmask",
                     new object[] { "Artikel", "Preis", "Preis", 5 })
                 .Table("USysSecurityFormRestrictions", "FormName,ControlKey,UserType,UserName,UserRights",
-                    new object[] { "Artikel", "Preis", Group, "Leitung", 4 });
+                    new object[] { "Artikel", "Preis", Group, "Leitung", 4 })
+                // The deputy is named DeputyUser here, after the parameter the query filters it by.
+                .Table("KHKWiedervorlagenVertreter", "Mandant,Application,State,DeputyUser,Deputeed",
+                    new object[] { 1, "OL", 1, "anna", "ben" }, new object[] { 1, "OL", 1, "ben", "anna" },
+                    new object[] { 1, "OL", 1, "ben", "dora" });
 
             var security = new OLSecurity();
             Assert.True(security.Create(rows.Device(), null, null, null, null, root => new SecPrincipalPolicy(new Principals(root), null)));
@@ -145,6 +149,17 @@ namespace Renlarex.OfficeLine.Security.Tests
             Assert.False(field.IsDeniedForGroup(2, FieldRightOptions.EnablePossible, "Leitung"));
             Assert.False(field.IsDeniedForGroup(2, FieldRightOptions.EnablePossible, "Buchhaltung"));
             Assert.True(field.IsDeniedForGroup(5, FieldRightOptions.EnablePossible, "Leitung"));
+        }
+
+        [Fact]
+        public void DeputiesAreFollowedThroughChainsAndMutualDeputies()
+        {
+            var security = Security();
+            // anna stands in for ben and ben for anna, and ben also stands in for dora.
+            var anna = security.Users["anna"];
+            Assert.Equal(new[] { "anna", "ben", "dora" }, anna.GetDeputeedUsers(1, "OL").Select(user => user.Name).OrderBy(name => name));
+            Assert.True(anna.IsDeputyOf(security.Users["dora"], 1, "OL"));
+            Assert.False(security.Users["carl"].IsDeputyOf(anna, 1, "OL"));
         }
     }
 }
