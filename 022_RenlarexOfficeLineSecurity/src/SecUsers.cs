@@ -141,6 +141,8 @@ namespace Renlarex.OfficeLine.Security
                     _users.Remove(user);
 
                     user.Create(_securityRoot);
+
+                    _securityRoot.IncrementRevision();
                 }
             }
 
