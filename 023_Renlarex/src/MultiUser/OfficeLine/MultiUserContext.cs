@@ -286,6 +286,10 @@ namespace Renlarex.MultiUser.OfficeLine
         /// </summary>
         protected virtual void Dispose(Boolean disposing)
         {
+            if (!disposing)
+            {
+                return;
+            }
             // Notifications subscribed under this connection id are unsubscribed from the shared
             // handler before the client is disposed. This runs only when a connection exists,
             // because ConnectionId dereferences it.
