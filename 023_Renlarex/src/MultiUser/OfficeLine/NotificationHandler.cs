@@ -166,14 +166,14 @@ namespace Renlarex.MultiUser.OfficeLine
                 return;
             }
 
-            // Under SuppressRepeated, the first query marks the item suppressed whether or not it
-            // was triggered. Later queries return before checking, until QueryMode is set to
+            // Under SuppressRepeated, the first query that finds the item triggered marks it
+            // suppressed. Later queries return before checking, until QueryMode is set to
             // another value.
             if (QueryMode == NotificationQueryMode.SuppressRepeated && item.IsSuppressed)
             {
                 return;
             }
-            else if (QueryMode == NotificationQueryMode.SuppressRepeated)
+            else if (QueryMode == NotificationQueryMode.SuppressRepeated && item.Notification.IsTriggered)
             {
                 item.IsSuppressed = true;
             }
