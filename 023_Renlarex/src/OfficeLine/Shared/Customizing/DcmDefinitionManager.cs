@@ -396,6 +396,9 @@ namespace Renlarex.OfficeLine.Shared.Customizing
 
                 if (File.Exists(filename))
                 {
+                    if (_dcmDefinitionsDocument == null)
+                        _dcmDefinitionsDocument = new XmlDocument();
+
                     _dcmDefinitionsDocument.Load(filename);
 
                     _dcmDefinitionsListsXmlElement = _dcmDefinitionsDocument.DocumentElement;
@@ -455,6 +458,7 @@ namespace Renlarex.OfficeLine.Shared.Customizing
                         dcmDefinition.AssemblyIdentifier = definition.AssemblyIdentifier;
                         dcmDefinition.TypeName = definition.TypeName;
                         dcmDefinition.LibraryModel = definition.LibraryModel;
+                        dcmDefinition.IsMetadataDefinition = definition.IsMetadataDefinition;
                     }
                 }
             }
@@ -576,7 +580,7 @@ namespace Renlarex.OfficeLine.Shared.Customizing
                     dcmDefinition.AssemblyIdentifier = definition.AssemblyIdentifier;
                     dcmDefinition.TypeName = definition.TypeName;
                     dcmDefinition.LibraryModel = definition.LibraryModel;
-                    // Unlike the eager path in LoadFile, this path also copies
+                    // As in the eager path in LoadFile, this path also copies
                     // IsMetadataDefinition.
                     dcmDefinition.IsMetadataDefinition = definition.IsMetadataDefinition;
                 }
