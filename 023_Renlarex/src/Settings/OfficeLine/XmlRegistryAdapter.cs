@@ -323,7 +323,7 @@ namespace Renlarex.Settings.OfficeLine
             //Falls die gegebene Key den ApplicationName des Alias enthällt, müssen wir den ApllName aus den Key löschen 
             if (formatKey.StartsWith(_rootNodeAlias, StringComparison.Ordinal))
             {
-                formatKey = formatKey.Replace(_rootNodeAlias , "");
+                formatKey = formatKey.Substring(_rootNodeAlias.Length);
                 //trim wir den ersten / führenden / weg zb /HKEY_LOCAL_MACHIEN/Software wird HKEY_LOCAL_MACHIEN/Software
                 formatKey = formatKey.TrimStart(new[] { '/' });
             }
