@@ -66,6 +66,23 @@ namespace Renlarex.OfficeLine.Shared.Tests
         }
 
         [Fact]
+        public void BatchKeepsWhatAnotherWriterSavedBeforeItBegan()
+        {
+            var file = WriteConfig(Path.Combine(_dir, "App.Config"), "App", "<server><add name=\"Name\" value=\"srv1\" type=\"string\"/></server>");
+            var access = new XmlRegistryConcurrentAccess(file, "App", @"Software\Contoso\App\1.0");
+            Assert.Equal("srv1", access.QueryValue("Server", "Name", null));
+
+            new XmlRegistryConcurrentAccess(file, "App", @"Software\Contoso\App\1.0").SetValue("Server", "Name", "srv2");
+            access.BeginBatch();
+            access.SetValue("Options", "Timeout", 90);
+            access.CommitBatch();
+
+            var reread = new XmlRegistryConcurrentAccess(file, "App", @"Software\Contoso\App\1.0");
+            Assert.Equal("srv2", reread.QueryValue("Server", "Name", null));
+            Assert.Equal(90, reread.QueryValue("Options", "Timeout", 0));
+        }
+
+        [Fact]
         public void DispatcherSendsApplicationKeysToConfigFileAndOthersToRegistry()
         {
             var config = new XmlRegistryConcurrentAccess(WriteConfig(Path.Combine(_dir, "c.Config"), "OfficeLine", "<a><add name=\"v\" value=\"config\"/></a>"), "OfficeLine", @"Software\Contoso\OfficeLine\8.0");

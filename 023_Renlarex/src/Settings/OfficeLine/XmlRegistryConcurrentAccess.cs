@@ -31,8 +31,17 @@ namespace Renlarex.Settings.OfficeLine
                 return;
             }
 
-            _batchmode = true;
             _fileStreamAccess.Open(ConfigFilePath, true);
+            try
+            {
+                Load();
+            }
+            catch
+            {
+                _fileStreamAccess.Close(false);
+                throw;
+            }
+            _batchmode = true;
         }
 
         public void CommitBatch()
