@@ -369,15 +369,17 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 			}
 
 			DataQueryResult result = null;
-			DataContext.Execute(s => result = ServiceAdapter.ExecuteServiceOperation<AppConfigRequest, DataQueryResult>(s, "GetDataFromPart", requestParams, context), context);
+			try {
+				DataContext.Execute(s => result = ServiceAdapter.ExecuteServiceOperation<AppConfigRequest, DataQueryResult>(s, "GetDataFromPart", requestParams, context), context);
 
-			// The logged time covers the whole Execute round trip, measured from before context
-			// preparation.
-			TraceLog.Logger.LogTime("SDataClientAdapter_GetDataFromPart", timer, $"Part='{partKey}' DataSource='{dataSourceKey}' FetchFactor='{requestParams.FetchFactor}'", context.CorrelationId);
-
-			// The saved timeout is restored only after Execute and the logging have returned.
-			if (requestParams.UseExtendedTimeout) {
-				DataContext.Service.Service.Configuration.Timeout = timeout;
+				// The logged time covers the whole Execute round trip, measured from before context
+				// preparation.
+				TraceLog.Logger.LogTime("SDataClientAdapter_GetDataFromPart", timer, $"Part='{partKey}' DataSource='{dataSourceKey}' FetchFactor='{requestParams.FetchFactor}'", context.CorrelationId);
+			} finally {
+				// The saved timeout is restored once Execute and the logging have finished, whether or not they throw.
+				if (requestParams.UseExtendedTimeout) {
+					DataContext.Service.Service.Configuration.Timeout = timeout;
+				}
 			}
 
 			return result;
