@@ -61,7 +61,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
 
                 // A blank or whitespace title on the configured part falls back to the master
                 // part's title; a non-blank one is kept.
-                part.Title = string.IsNullOrWhiteSpace(part.Title) ? masterPart.Title : part.Title;
+                if (part != null)
+                    part.Title = string.IsNullOrWhiteSpace(part.Title) ? masterPart.Title : part.Title;
 
                 return part;
             }
