@@ -124,7 +124,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             // The stored numeric Type is cast straight to PartType, so it must hold one of the
             // values listed in the switch of GetPartAsync.
             var partFromConfig = await GetPartAsync(partKey, (PartType)result.Type, configId, context, cancellationToken).ConfigureAwait(false);
-            var part = partFromConfig;
+            var part = partFromConfig ?? result;
             // The stored title is used only when the definition's title is null, empty or
             // whitespace. For example, a definition title of "  " with a stored title of "Sales"
             // gives "Sales".
