@@ -100,8 +100,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 		/// <returns></returns>
 		public static bool operator ==(ComparableEnum<T> left, ComparableEnum<T> right)
 		{
-			// Dereferences both sides, so comparing with null through == throws
-			// NullReferenceException instead of returning false.
+			// A null side is equal only to another null side.
+			if (ReferenceEquals(left, null) || ReferenceEquals(right, null))
+			{
+				return ReferenceEquals(left, right);
+			}
 			return left.IntegerValue == right.IntegerValue;
 		}
 
@@ -113,7 +116,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 		/// <returns></returns>
 		public static bool operator !=(ComparableEnum<T> left, ComparableEnum<T> right)
 		{
-			return left.IntegerValue != right.IntegerValue;
+			return !(left == right);
 		}
 
 		/// <summary>
@@ -170,9 +173,8 @@ namespace Renlarex.Shared.RealTimeData.Common
 		/// <returns></returns>
 		public static bool operator ==(ComparableEnum<T> left, string right)
 		{
-			// A string that is not a member name makes Equals throw ArgumentOutOfRangeException
-			// instead of returning false.
-			return left.Equals(right);
+			// A string that is not a member name compares as unequal.
+			return right != null && Enum.IsDefined(typeof(T), right) && left.Equals(right);
 		}
 
 		/// <summary>
@@ -183,7 +185,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 		/// <returns></returns>
 		public static bool operator !=(ComparableEnum<T> left, string right)
 		{
-			return !left.Equals(right);
+			return !(left == right);
 		}
 
 		/// <summary>
