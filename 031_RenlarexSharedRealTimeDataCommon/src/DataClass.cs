@@ -449,9 +449,9 @@ namespace Renlarex.Shared.RealTimeData.Common
                     }
                     break;
                 case "KeyForInputTokens":
-                    ValidationHelper.ValidateNegativeValue("KeyForFormattingKey", this.KeyForFormattingKey);
-                    if ((this.DataTypeKey == Enumerations.KeyDataType.TAN) && (this.KeyForFormattingKey != 0))
-                        throw new ValidationException("KeyForFormattingKey", this.KeyForFormattingKey, Resources.Error_KeyForFormattingKeyEqualZero);
+                    ValidationHelper.ValidateNegativeValue("KeyForInputTokens", this.KeyForInputTokens);
+                    if ((this.DataTypeKey == Enumerations.KeyDataType.TAN) && (this.KeyForInputTokens != 0))
+                        throw new ValidationException("KeyForInputTokens", this.KeyForInputTokens, Resources.Error_KeyForFormattingKeyEqualZero);
                     break;
                 case "DataSearchPartPartnerId":
                     ValidationHelper.NullValidation("DataSearchPartPartnerId", this.DataSearchPartPartnerId);
