@@ -400,10 +400,8 @@ namespace Renlarex.Shared.RealTimeData.Common
             EvalValidate(exceptions, "Name");
             EvalValidate(exceptions, "Title");
             EvalValidate(exceptions, "GroupName");
-            // These two calls use the overload without the exceptions list, so any errors they
-            // produce are not added to the returned result.
-            EvalValidate("AppendToPartnerId");
-            EvalValidate("AppendToPackageId");
+            EvalValidate(exceptions, "AppendToPartnerId");
+            EvalValidate(exceptions, "AppendToPackageId");
             EvalValidate(exceptions, "UserDefinedFieldsSource");
             EvalValidate(exceptions, "DataServiceAssemblyName");
             EvalValidate(exceptions, "DataServiceClassName");
