@@ -156,6 +156,7 @@ namespace Renlarex.Shared.RealTimeData.Common
         /// <inheritdoc />
         public override void Validate()
         {
+            base.Validate();
             this.Validate("VirtualFieldName");
             this.Validate("PartnerId");
             this.Validate("PackageId");
