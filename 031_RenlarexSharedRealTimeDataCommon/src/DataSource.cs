@@ -66,8 +66,8 @@ namespace Renlarex.Shared.RealTimeData.Common
             this.Fill("TotalLine", Enumerations.TotalLineType.Disabled);
             this.Fill("LicenseOptionFlags", 0);
             this.Fill("SageLicenseOptionFlags", 0);
-            // FetchFactor is filled here with 1, but the FetchFactor property is an auto-property
-            // that does not read this value, so it starts at 0 unless it is set.
+            // FetchFactor is filled here with 1, and the FetchFactor property reads this stored
+            // value, so it starts at 1 unless it is set.
             this.Fill("FetchFactor", 1);
         }
 
@@ -75,7 +75,18 @@ namespace Renlarex.Shared.RealTimeData.Common
 
         #region Properties
 
-        public int FetchFactor { get; set; }
+        public int FetchFactor
+        {
+            get
+            {
+                return GetValue<int>("FetchFactor");
+            }
+
+            set
+            {
+                this["FetchFactor"] = value;
+            }
+        }
 
         #region overriden
 
