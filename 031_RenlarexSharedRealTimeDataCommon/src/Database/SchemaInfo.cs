@@ -105,8 +105,8 @@ namespace Renlarex.Shared.RealTimeData.Common.Database
 					if (updateables.Count > 1) return null;
 				}
 
-				// Throws if the schema has no tables, as the collection is never null.
-				if (tables != null) return tables[0];
+				// Falls back to the first table, or null if the schema has no tables.
+				if (tables != null && tables.Count > 0) return tables[0];
 
 				return null;
 			}
