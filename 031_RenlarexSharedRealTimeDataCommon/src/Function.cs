@@ -729,6 +729,9 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             List<FunctionCallParameterProperties> result = new List<FunctionCallParameterProperties>();
 
+            if (FunctionCall == null)
+                return result;
+
             switch (FunctionCall.Type)
             {
                 case Enumerations.FunctionCallType.Internet:
