@@ -93,12 +93,6 @@ namespace Renlarex.Shared.RealTimeData.Common
 		}
 
 		/// <summary>
-		/// Holds the child collection that was last stamped with this set's key, so the functions
-		/// are stamped again only when a different collection instance appears.
-		/// </summary>
-		private Functions _lastFunctions;
-
-		/// <summary>
 		/// Gets or sets the function set.
 		/// </summary>
 		/// <value>
@@ -113,24 +107,18 @@ namespace Renlarex.Shared.RealTimeData.Common
 			{
 				var functions = GetChild("Functions", () => new Functions());
 
-				// Each function gets FunctionSetKeyValue only when the collection instance
-				// changes. A later change to Name or the package keys does not restamp functions
-				// that were already stamped.
-				if (!ReferenceEquals(_lastFunctions, functions))
-				{
-					_lastFunctions = functions;
-					foreach (var function in functions)
-						function.FunctionSetKeyValue = this.KeyValue;
-				}
+				// Each function whose FunctionSetKeyValue differs from this set's key is stamped on
+				// every read, so later key changes and newly added functions get the current key.
+				var keyValue = this.KeyValue;
+				foreach (var function in functions)
+					if (!object.Equals(function.FunctionSetKeyValue, keyValue))
+						function.FunctionSetKeyValue = keyValue;
 
 				return functions;
 			}
-			// Clearing the cache forces the next read to stamp the new collection with this set's
-			// key.
 			set
 			{
 				SetChild(value, "Functions");
-				_lastFunctions = null;
 			}
 		}
 
