@@ -151,12 +151,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 				string fieldN = fieldName;
 				// The search is case-insensitive, but removal works on the original text, and the
 				// space is removed together with the keyword, e.g. "Name desc" becomes "Name".
-				int index = fieldName.ToLowerInvariant().IndexOf(' ' + "ASC".ToLowerInvariant(), System.StringComparison.Ordinal);
+				int index = fieldName.ToLowerInvariant().EndsWith(' ' + "ASC".ToLowerInvariant(), System.StringComparison.Ordinal) ? fieldName.Length - "ASC".Length - 1 : -1;
 				if (index > -1) fieldN = fieldN.Remove(index, "ASC".Length + 1);
-				// Positions are searched in the unmodified entry, so when both " asc" and " desc"
-				// occur the second removal uses an index that may no longer match the already
-				// shortened text.
-				index = fieldName.ToLowerInvariant().IndexOf(' ' + "DESC".ToLowerInvariant(), System.StringComparison.Ordinal);
+				// Positions are searched in the unmodified entry; only a trailing " asc" or " desc"
+				// is removed, so at most one of the two removals applies.
+				index = fieldName.ToLowerInvariant().EndsWith(' ' + "DESC".ToLowerInvariant(), System.StringComparison.Ordinal) ? fieldName.Length - "DESC".Length - 1 : -1;
 				if (index > -1) fieldN = fieldN.Remove(index, "DESC".Length + 1);
 				info.Name = fieldN.Trim();
 				Add(info);

@@ -250,18 +250,19 @@ namespace Renlarex.Shared.RealTimeData.Common
                 var orderField = new OrderField();
                 var name = orderFieldString;
                 
-                // The search is case-insensitive and needs a leading space, so "name asc" is
-                // recognised but "nameasc" is not; the direction defaults to ascending.
-                var div = orderFieldString.ToLowerInvariant().IndexOf(' ' + "ASC".ToLowerInvariant());
+                // The search is case-insensitive and looks only at the end of the entry, after a
+                // space, so "name asc" is recognised but "nameasc" is not; the direction defaults
+                // to ascending.
+                var div = orderFieldString.ToLowerInvariant().EndsWith(' ' + "ASC".ToLowerInvariant(), StringComparison.Ordinal) ? orderFieldString.Length - "ASC".Length - 1 : -1;
                 orderField.Direction = Enumerations.OrderDirectionType.Ascending;
                 if (div > -1)
                 {
                     name = name.Remove(div, "ASC".Length + 1);
                 }
                 // The second search again runs on the original string, so "X DESC" ends up
-                // descending; if " asc" and " desc" both occur, the earlier removal shifts
-                // positions and the second Remove may cut the wrong characters.
-                div = orderFieldString.ToLowerInvariant().IndexOf(' ' + "DESC".ToLowerInvariant());
+                // descending; only a trailing " asc" or " desc" is removed, so at most one of the
+                // two removals applies.
+                div = orderFieldString.ToLowerInvariant().EndsWith(' ' + "DESC".ToLowerInvariant(), StringComparison.Ordinal) ? orderFieldString.Length - "DESC".Length - 1 : -1;
                 if (div > -1)
                 {
                     name = name.Remove(div, "DESC".Length + 1);
