@@ -38,16 +38,16 @@ namespace Renlarex.Shared.RealTimeData.Common {
 			// compare all items but break on mismatch
 			using (IEnumerator<KeyValuePair<int, KeyFieldValue>> en1 = this.GetEnumerator(),
 				en2 = obj.GetEnumerator()) {
-				// Pairs are compared position by position in enumeration order. The equal counts
+				// Each pair is looked up by its key in the other collection. The equal counts
 				// checked above make both enumerators run out together.
 				while (en1.MoveNext() && en2.MoveNext()) {
 					KeyValuePair<int, KeyFieldValue> current = en1.Current;
-					KeyValuePair<int, KeyFieldValue> comparison = en2.Current;
+					KeyFieldValue comparison;
 
 					// keys must match
-					if (current.Key != comparison.Key) { return false; }
+					if (!obj._values.TryGetValue(current.Key, out comparison)) { return false; }
 					// values must match
-					if (!current.Value.Equals(comparison.Value)) { return false; }
+					if (!current.Value.Equals(comparison)) { return false; }
 				}
 			}
 
