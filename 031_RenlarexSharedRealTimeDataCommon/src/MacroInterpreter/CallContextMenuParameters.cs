@@ -53,15 +53,17 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 					decimal newDecimal;
 					int newInt;
 					bool newBool;
-					// Numeric parsing runs last and overrides the earlier type, so "\"42\"" ends
-					// up as Decimal, not String. Decimal is tried before Integer, so whole numbers
+					// Numeric parsing runs last and is skipped for quoted values, so "\"42\"" stays
+					// String. Decimal is tried before Integer, so whole numbers
 					// are always typed Decimal and the Integer branch is never reached.
-					if (decimal.TryParse(val, out newDecimal))
-						dType = Enumerations.DataTypeSimple.Decimal;
-					else if (int.TryParse(val, out newInt))
-						dType = Enumerations.DataTypeSimple.Integer;
-					else if (bool.TryParse(val, out newBool))
-						dType = Enumerations.DataTypeSimple.Boolean;
+					if (dType != Enumerations.DataTypeSimple.String) {
+						if (decimal.TryParse(val, out newDecimal))
+							dType = Enumerations.DataTypeSimple.Decimal;
+						else if (int.TryParse(val, out newInt))
+							dType = Enumerations.DataTypeSimple.Integer;
+						else if (bool.TryParse(val, out newBool))
+							dType = Enumerations.DataTypeSimple.Boolean;
+					}
 
 					var newParame = new NamedParameter { Name = param.Name, Value = val, DataType = dType };
 					list.Add(newParame);
