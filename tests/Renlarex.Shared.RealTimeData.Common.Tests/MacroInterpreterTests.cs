@@ -45,6 +45,19 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
         }
 
         [Fact]
+        public void TempVars_ComeBackIntoAHandlerThatHasNoneYet()
+        {
+            // The host hands the variables to business code and reads them back into the handler, which may have had none before.
+            var sent = new MacroHandler(null, false, false);
+            sent.LocalVars["_kunde"] = "D100";
+            var handler = new MacroHandler(null, false, false);
+
+            handler.SetTempVarsFromXMLString(sent.GetTempVarsAsXMLString());
+
+            Assert.Equal("D100", Assert.Single(handler.LocalVars).Value);
+        }
+
+        [Fact]
         public void EndIfWithoutIf_FailsAsMacroException()
         {
             Assert.Throws<MacroException>(() => Run(out _, new Macro(Cmd.EndIf)));

@@ -1122,7 +1122,7 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 
 				// The root element must be named MacroTempVars, the format GetTempVarsAsXMLString
 				// writes; any other root leaves the current variables as they are.
-				if (xmlDocument.ChildNodes.Count > 0 && xmlDocument.ChildNodes[0].Name == "MacroTempVars" && this._interpreter != null && this._interpreter._localVars.Count > 0)
+				if (xmlDocument.ChildNodes.Count > 0 && xmlDocument.ChildNodes[0].Name == "MacroTempVars" && this._interpreter != null && this._interpreter._localVars != null)
 				{
 					// The existing variables are dropped first, so afterwards the set holds
 					// exactly the child elements of the root. A child name that appears twice
