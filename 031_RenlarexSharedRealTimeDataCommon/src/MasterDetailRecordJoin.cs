@@ -57,9 +57,13 @@ namespace Renlarex.Shared.RealTimeData.Common
         public string DetailKey
         {
             get => base.GetValue<string>("DetailKey");
-            // DetailKey is also listed as a key element, yet its setter raises no key-changed
-            // notification.
-            set => base["DetailKey"] = value;
+            // DetailKey is also listed as a key element, so its setter raises the key-changed
+            // notification as well.
+            set
+            {
+                base["DetailKey"] = value;
+                this.OnKeyChanged();
+            }
         }
 
         public override string ToString()
