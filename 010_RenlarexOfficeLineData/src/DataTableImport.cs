@@ -194,32 +194,12 @@ namespace Renlarex.OfficeLine.Data
         {
             if (_sourceDevice == null)
             {
-                _sourceDevice = new GenericDevice(_sourceSettings, new DataConnectionSettings(), DeviceBehavior.None);
-                try
-                {
-                    _sourceDevice.Open(_sourceCredentials);
-                }
-                catch
-                {
-                    _sourceDevice.Dispose();
-                    _sourceDevice = null;
-                    throw;
-                }
+                _sourceDevice = OpenDevice(_sourceSettings, _sourceCredentials);
                 _sourceDeviceInternalCreated = true;
             }
             if (_targetDevice == null)
             {
-                _targetDevice = new GenericDevice(_targetSettings, new DataConnectionSettings(), DeviceBehavior.None);
-                try
-                {
-                    _targetDevice.Open(_targetCredentials);
-                }
-                catch
-                {
-                    _targetDevice.Dispose();
-                    _targetDevice = null;
-                    throw;
-                }
+                _targetDevice = OpenDevice(_targetSettings, _targetCredentials);
                 _targetDeviceInternalCreated = true;
             }
             // The provider factory is chosen by the target device, so the target's database system
@@ -229,6 +209,24 @@ namespace Renlarex.OfficeLine.Data
             _tableImportProvider.TargetDevice = _targetDevice;
 
             _isInitialized = true;
+        }
+
+        /// <summary>
+        /// A device that fails to open is released before the error is passed on.
+        /// </summary>
+        private static IGenericDevice OpenDevice(DataSourceSettings settings, NamePasswordCredential credentials)
+        {
+            var device = new GenericDevice(settings, new DataConnectionSettings(), DeviceBehavior.None);
+            try
+            {
+                device.Open(credentials);
+            }
+            catch
+            {
+                device.Dispose();
+                throw;
+            }
+            return device;
         }
 
 
