@@ -36,19 +36,15 @@ namespace Renlarex.Shared.RealTimeData.Common {
 			if (this.Count != obj.Count) { return false; }
 
 			// compare all items but break on mismatch
-			using (IEnumerator<KeyValuePair<int, KeyFieldValue>> en1 = this.GetEnumerator(),
-				en2 = obj.GetEnumerator()) {
-				// Each pair is looked up by its key in the other collection. The equal counts
-				// checked above make both enumerators run out together.
-				while (en1.MoveNext() && en2.MoveNext()) {
-					KeyValuePair<int, KeyFieldValue> current = en1.Current;
-					KeyFieldValue comparison;
+			// Each pair is looked up by its key in the other collection; with the equal counts
+			// checked above, that covers every pair of both.
+			foreach (KeyValuePair<int, KeyFieldValue> current in this) {
+				KeyFieldValue comparison;
 
-					// keys must match
-					if (!obj._values.TryGetValue(current.Key, out comparison)) { return false; }
-					// values must match
-					if (!current.Value.Equals(comparison)) { return false; }
-				}
+				// keys must match
+				if (!obj._values.TryGetValue(current.Key, out comparison)) { return false; }
+				// values must match
+				if (!current.Value.Equals(comparison)) { return false; }
 			}
 
 			// everything checked successfully
