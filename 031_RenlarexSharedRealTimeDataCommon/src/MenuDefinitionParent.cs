@@ -241,11 +241,10 @@ namespace Renlarex.Shared.RealTimeData.Common
                     }
                     break;
                 case "AccessPermissionNodeName":
-                    // The same rule as for the access node name applies: required and at most 255
-                    // characters for AccessNode, and it must stay unset otherwise.
+                    // Optional and at most 255 characters for AccessNode, and it must stay unset
+                    // otherwise.
                     if (AppendToMenuType == Enumerations.MenuAppendToType.AccessNode)
                     {
-                        ValidationHelper.NullValidation(propertyName, AccessPermissionNodeName);
                         ValidationHelper.StringLengthValidation(propertyName, AccessPermissionNodeName,
                                                                 255);
                     }

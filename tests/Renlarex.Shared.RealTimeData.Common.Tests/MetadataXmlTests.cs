@@ -22,5 +22,13 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
             Assert.Equal(E.FilterType.Between, filter.FilterType);
             Assert.Equal("M", filter.FilterValue2);
         }
+
+        [Fact]
+        public void MenuParent_OnAnAccessNode_NeedsNoPermissionNode()
+        {
+            var parent = new MenuDefinitionParent { AppendToMenuType = E.MenuAppendToType.AccessNode, AppendToAccessNodeName = "Verkauf" };
+
+            parent.Validate("AccessPermissionNodeName");
+        }
     }
 }
