@@ -46,8 +46,8 @@ namespace Renlarex.Shared.RealTimeData.Common
             var result = new ResourceConsumptionLimit();
             result.Min = 1;
             result.Max = (int) (BuildMaxValue(weightedFieldIndex) * _multiplier);
-            // The default is derived from the already multiplied maximum, then multiplied again.
-            result.Default = (int)BuildDefaultValue(result.Max) * _multiplier;
+            // The default is derived from the unmultiplied maximum, then multiplied.
+            result.Default = (int)BuildDefaultValue(BuildMaxValue(weightedFieldIndex)) * _multiplier;
             return result;
         }
 
