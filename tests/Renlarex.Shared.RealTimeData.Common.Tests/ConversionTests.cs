@@ -43,5 +43,15 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
 
             Assert.Null(Conversion.StringToExpression(""));
         }
+
+        [Fact]
+        public void ListItems_WithQuotes_ComeBackAfterJoinAndSplit()
+        {
+            var list = SeparatedListParser.GetList(new[] { "5\" Rohr", "a;b" }, ';', '"');
+
+            var items = SeparatedListParser.RemoveDelimiter(SeparatedListParser.GetItems(list, ';', '"'), '"');
+
+            Assert.Equal(new[] { "5\" Rohr", "a;b" }, items);
+        }
     }
 }

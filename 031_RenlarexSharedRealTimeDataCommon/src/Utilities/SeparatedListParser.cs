@@ -139,7 +139,10 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
                     if (delimiter != 0)
                         list.Append(delimiter);
 
-                    // Delimiters inside an item are appended as they are, not doubled.
+                    // Delimiters inside an item are doubled so that RemoveDelimiter restores them.
+                    if ((delimiter != 0) && (item != null))
+                        item = item.Replace(delimiter.ToString(), delimiter.ToString() + delimiter.ToString());
+
                     list.Append(item);
 
                     if (delimiter != 0)
