@@ -119,7 +119,7 @@ namespace Renlarex.Shared.ReportViewerControl
                     // LParam packs screen coordinates as two signed 16-bit halves. The (short)
                     // cast and the arithmetic shift keep negative values on monitors left of or
                     // above the primary one.
-                    var p = new Point((short)(m.LParam.ToInt32() & 0xffff), m.LParam.ToInt32() >> 16);
+                    var p = new Point(unchecked((short)m.LParam.ToInt64()), unchecked((short)(m.LParam.ToInt64() >> 16)));
                     p = PointToClient(p);
 
                     // Reporting the top 25 pixels as caption lets Windows drag the window. The
@@ -241,16 +241,16 @@ namespace Renlarex.Shared.ReportViewerControl
 
         private void ResetSize()
         {
-            // Keeps the window from sitting above or left of the screen origin, where it could not
+            // Keeps the window from sitting above or left of the virtual screen, where it could not
             // be dragged back.
-            if (Top < 0)
+            if (Top < SystemInformation.VirtualScreen.Top)
             {
-                Top = 5;
+                Top = SystemInformation.VirtualScreen.Top + 5;
             }
 
-            if (Left < 0)
+            if (Left < SystemInformation.VirtualScreen.Left)
             {
-                Left = 5;
+                Left = SystemInformation.VirtualScreen.Left + 5;
             }
 
             if (!PbMaximize.Visible)
