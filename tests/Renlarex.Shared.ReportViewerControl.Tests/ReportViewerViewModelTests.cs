@@ -3,6 +3,7 @@ using System.ComponentModel;
 using System.IO;
 using System.Security;
 using Renlarex.Shared.RealTimeData.Common;
+using Renlarex.Shared.ReportViewerControl.Communication;
 using Xunit;
 
 namespace Renlarex.Shared.ReportViewerControl.Tests
@@ -44,6 +45,20 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
                 if (Directory.Exists(dir))
                     Directory.Delete(dir, true);
             }
+        }
+
+        [Fact]
+        public void EventServiceDesignerPreview_HandsTheHandlersPreviewBackToTheClient()
+        {
+            var service = new ReportEventService();
+            service.OnDesignerPreview += (s, e) => e.Value = new PreviewInfo { Success = true, PreviewData = new byte[] { 37, 80, 68, 70 } };
+            bool success;
+            byte[] previewData, exception;
+
+            service.RaiseDesignerPreview(null, "application/pdf", out success, out previewData, out exception);
+
+            Assert.True(success);
+            Assert.Equal(new byte[] { 37, 80, 68, 70 }, previewData);
         }
     }
 }

@@ -214,7 +214,7 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
       PreviewInfo info = new PreviewInfo { ReportPart = BinConverter.ToReportPart(reportPart), ContentType = contentType };
       EventArgs<PreviewInfo> args = new EventArgs<PreviewInfo>(info);
       if (OnDesignerPreview != null)
-        OnDesignerPreview(this, new EventArgs<PreviewInfo>(info));
+        OnDesignerPreview(this, args);
       success = args.Value.Success;
       if (args.Value != null)
       {
