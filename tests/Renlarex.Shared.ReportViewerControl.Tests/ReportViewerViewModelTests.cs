@@ -1,7 +1,9 @@
 using System;
 using System.ComponentModel;
+using System.Diagnostics;
 using System.IO;
 using System.Security;
+using System.Threading;
 using Renlarex.Shared.RealTimeData.Common;
 using Renlarex.Shared.ReportViewerControl.Communication;
 using Xunit;
@@ -37,6 +39,48 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
                     Assert.IsType<Win32Exception>(error);
                     Assert.Contains("ReportingClient.Open", error.StackTrace);
                     Assert.True(viewModel.HasErrors);
+                }
+            }
+            finally
+            {
+                Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", previous);
+                if (Directory.Exists(dir))
+                    Directory.Delete(dir, true);
+            }
+        }
+
+        [Fact]
+        public void ClientOpen_ASecondOpenBeforeTheFirstClientHasAWindowWatchesTheNewClient()
+        {
+            var dir = Path.Combine(Path.GetTempPath(), "rvvm-" + Guid.NewGuid().ToString("N"));
+            var previous = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME");
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", dir);
+            try
+            {
+                // A stand-in client that shows no window (so a request to close its window does
+                // not end it), marks that it is up and ends with exit code 3.
+                Directory.CreateDirectory(dir);
+                var exe = Path.Combine(dir, "Renlarex.Shared.Reporting.Client.exe");
+                File.WriteAllText(exe, "#!/bin/sh\ntrap '' TERM\ntouch \"$0.up\"\nsleep 2\nexit 3\n");
+                Process.Start("chmod", "+x " + exe).WaitForExit();
+
+                using (var client = new ReportingClient())
+                {
+                    Exception error = null;
+                    var exitCode = -1;
+                    var closed = new ManualResetEventSlim();
+                    client.OnViewerError += (s, e) => error = e.Value;
+                    client.OnClose += (s, e) => { exitCode = e.Value; closed.Set(); };
+                    var password = new SecureString();
+                    foreach (var c in "geheim") password.AppendChar(c);
+
+                    client.Open("view", "t-1", dir, "http://127.0.0.1:1/sdata/ol/ControlCenterData/db", "anna", password, "CC", "de", "RPT1", new NamedParameters(), ReportingApplicationEnum.ControlCenterReports, false);
+                    for (var i = 0; i < 50 && !File.Exists(exe + ".up"); i++) Thread.Sleep(100);
+                    client.Open("view", "t-2", dir, "http://127.0.0.1:1/sdata/ol/ControlCenterData/db", "anna", password, "CC", "de", "RPT1", new NamedParameters(), ReportingApplicationEnum.ControlCenterReports, false);
+
+                    Assert.Null(error);
+                    Assert.True(closed.Wait(10000));
+                    Assert.Equal(3, exitCode);
                 }
             }
             finally

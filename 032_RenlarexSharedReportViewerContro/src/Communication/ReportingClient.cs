@@ -230,6 +230,9 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
                         Activate();
                         return;
                     }
+
+                    // The running client without a window and its watcher are released first.
+                    Close();
                 }
 
                 // set actionname
@@ -342,6 +345,16 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
                 _clientProcess.Exited += ClientProcessOnExited;
 
                 // start watch process
+                if (_worker == null)
+                {
+                    _worker = new BackgroundWorker
+                    {
+                        WorkerReportsProgress = true,
+                        WorkerSupportsCancellation = true
+                    };
+                    _worker.DoWork += WatchProcess;
+                    _worker.RunWorkerCompleted += WatchProcessCompleted;
+                }
                 _processRunning = true;
                 // The watcher runs until _processRunning is cleared, then WatchProcessCompleted
                 // reports the exit.
@@ -492,6 +505,13 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
             try
             {
                 MainWindowHandle = 0;
+
+                // A worker that was replaced by a later Open must not end the current watch.
+                if (!ReferenceEquals(sender, _worker))
+                {
+                    return;
+                }
+
                 _processRunning = false;
 
                 // Close cancels the worker, so a close requested by the host never raises OnClose.
@@ -598,11 +618,11 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
         {
             // create shortcut as well
             var arg = "/" + startTag + "=" + field;
-            // A null field throws on Replace below, and Open's catch then logs it.
+            // A null field is passed as an empty quoted value below.
             argList.Add(arg);
 
             // multiple typed
-            var text = "/" + startTag + "=\"" + field.Replace("\"", "\"\"") + "\" ";
+            var text = "/" + startTag + "=\"" + (field ?? string.Empty).Replace("\"", "\"\"") + "\" ";
             // The value is quoted and embedded quotes are doubled, so a"b becomes /user="a""b"
             // followed by a separating space.
             args.Append(text);
