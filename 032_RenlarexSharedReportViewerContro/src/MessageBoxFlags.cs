@@ -106,7 +106,7 @@ namespace Renlarex.Shared.ReportViewerControl
         /// <summary>
         /// 'Yes' (default) and 'No' buttons with a question image.
         /// </summary>
-        Question = 0x00070069,
+        Question = 0x00070068,
 
         /// <summary>
         /// A 'Close' default button with a warning image.
