@@ -2948,6 +2948,15 @@ namespace Renlarex.Shared.ReportViewerControl
 
                 #endregion Timer
 
+                try
+                {
+                    Dispatcher.UnhandledException -= OnUnhandledException;
+                }
+                catch
+                {
+                    // ignored
+                }
+
                 #region Report
 
                 try
