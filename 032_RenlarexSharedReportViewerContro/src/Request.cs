@@ -24,7 +24,7 @@ namespace Renlarex.Shared.ReportViewerControl {
 
         /// <summary>
         /// Never throws; on return either HttpStatusCode holds the server status, or it is
-        /// InternalServerError with Ex set when no response was received.
+        /// InternalServerError with Ex set when no response, or no whole body, was received.
         /// </summary>
         public void Execute(RequestInfo requestInfo) {
             try {
@@ -163,6 +163,8 @@ namespace Renlarex.Shared.ReportViewerControl {
                             } catch (Exception ex) {
                                 TraceLog.Logger.LogError("Cannot copy response stream!"); 
                                 TraceLog.Logger.LogError(ex);
+                                requestInfo.HttpStatusCode = HttpStatusCode.InternalServerError;
+                                requestInfo.Ex = ex;
                             }
                         }
 
@@ -176,7 +178,9 @@ namespace Renlarex.Shared.ReportViewerControl {
 
                         break;
                     default:
-                        throw new ApplicationException(hWebResponse.StatusDescription);
+                        var statusDescription = hWebResponse.StatusDescription;
+                        hWebResponse.Close();
+                        throw new ApplicationException(statusDescription);
                 }
             } catch (WebException webEx) {
                 // Error statuses (4xx/5xx) arrive here; the error body is kept in ResponseData so
