@@ -555,7 +555,7 @@ namespace Renlarex.Shared.ReportViewerControl
                     {
                         if (!backgroundWorker.IsBusy)
                         {
-                            this.BackgroundWorkerRunWorkerCompleted(backgroundWorker, new RunWorkerCompletedEventArgs(e.Result, error, isError));
+                            this.BackgroundWorkerRunWorkerCompleted(backgroundWorker, new RunWorkerCompletedEventArgs(e.Result, error, e.Cancel));
                         }
                     }
 

@@ -181,6 +181,28 @@ namespace Renlarex.Shared.ReportViewerControl.Tests
         }
 
         [Fact]
+        public void Open_ReportsTheServersDiagnosisWhenThePollFails()
+        {
+            var diagnoses = "<diagnoses xmlns=\"" + Sdata + "\"><diagnosis><severity>error</severity><message>Lauf abgebrochen</message></diagnosis></diagnoses>";
+            using (var server = new Server(r =>
+            {
+                var location = r.Url.Substring(0, r.Url.IndexOf("/$service")) + "/$service/ExecuteReport('t-3')";
+                if (r.Method == "POST")
+                    return Tuple.Create(202, "application/xml", Tracking(10), location);
+                if (r.Method == "GET")
+                    return Tuple.Create(500, "application/xml", Encoding.UTF8.GetBytes(diagnoses), (string)null);
+                return Tuple.Create(200, "text/plain", new byte[0], (string)null);
+            }))
+            {
+                var info = Run(server, "t-3");
+
+                Assert.Equal(new[] { "POST", "GET" }, server.Requests.Select(q => q.Method).Take(2));
+                Assert.NotNull(info.Error);
+                Assert.Equal("Lauf abgebrochen", info.Error.Message);
+            }
+        }
+
+        [Fact]
         public void GetEditReportPermissions_SendsAndReadsBinaryContainers()
         {
             var serializer = new DataContainerBinarySerializer();
