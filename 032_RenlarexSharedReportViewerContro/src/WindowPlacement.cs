@@ -22,7 +22,7 @@ namespace Renlarex.Shared.ReportViewerControl
         public ShowWindowCommands showCmd;
         public Point ptMinPosition;
         public Point ptMaxPosition;
-        public Rectangle rcNormalPosition;
+        public Win32Rect rcNormalPosition;
     }
 
     public enum ShowWindowCommands : int
@@ -36,6 +36,7 @@ namespace Renlarex.Shared.ReportViewerControl
     /// <summary>
     /// Its four int fields match the layout of the native RECT: edges, not width and height.
     /// </summary>
+    [Serializable]
     [StructLayout(LayoutKind.Sequential)]
     public struct Win32Rect
     {
