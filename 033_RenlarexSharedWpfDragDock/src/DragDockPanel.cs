@@ -668,7 +668,7 @@ namespace Renlarex.Shared.Wpf.DragDock
                 //Display bug: during the initialization, the system don't set the size to MinWidth.
                 if (double.IsNaN(this.Width)) this.Width = this.MinWidth;
 
-                if (double.IsNaN(height)) this.Height = this.MinHeight;
+                if (double.IsNaN(this.Height)) this.Height = this.MinHeight;
 
                 this.AnimateSize(width, height);
             }
