@@ -196,10 +196,6 @@ namespace Renlarex.Shared.Wpf.DragDock
                                 {
                                     return;
                                 }
-                                // Animation is off while panels are detached and re-added. The
-                                // saved value is restored once the detach finishes.
-                                bool isAnimated = host.IsAnimated;
-                                host.IsAnimated = false;
                                 FrameworkElement currentElement = (FrameworkElement)e.OriginalSource;
                                 if (currentElement == null)
                                 {
@@ -242,6 +238,10 @@ namespace Renlarex.Shared.Wpf.DragDock
                                 DragDockMultiPanel multiPanel = clickedPanel.MultiPanel;
                                 if (multiPanel != null)
                                 {
+                                    // Animation is off while panels are detached and re-added. The
+                                    // saved value is restored once the detach finishes.
+                                    bool isAnimated = host.IsAnimated;
+                                    host.IsAnimated = false;
                                     // Remembers the group the panel was pulled from.
                                     menu.formerPanel = multiPanel;
                                     multiPanel.DetachPanel(menu);
