@@ -96,13 +96,13 @@ namespace Renlarex.Shared.Wpf.DragDock
         void handleResizeCorner(object sender, DragDeltaEventArgs e)
         {
 
-            if (e.VerticalChange == 0)
+            if (e.VerticalChange == 0 && e.HorizontalChange == 0)
                 return;
             var host = panel.Host;
             double height = panel.TargetSize.Height + e.VerticalChange;
             if (height > host.Height)
                 height = host.Height;
-            if (height > panel.MinHeight)
+            if (e.VerticalChange != 0 && height > panel.MinHeight)
                 host.UpdatePanelVertical(panel.Column, panel.Row, e.VerticalChange, true, false);
 
             // Panel Breite
@@ -120,7 +120,7 @@ namespace Renlarex.Shared.Wpf.DragDock
                 width = allowedWidth;
 
             if (width > panel.MinWidth & (width != panel.TargetSize.Width))
-                host.UpdatePanelHorizontal(panel.Column, e.HorizontalChange, true);
+                host.UpdatePanelHorizontal(panel.Column, width - panel.TargetSize.Width, true);
 
         }
         /// <summary>
