@@ -190,21 +190,6 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
         private int _processExitCode;
 
         /// <summary>
-        /// ReportingClient Constructor
-        /// </summary>
-        public ReportingClient()
-        {
-            // Cancellation support is required because Close calls CancelAsync.
-            _worker = new BackgroundWorker
-            {
-                WorkerReportsProgress = true,
-                WorkerSupportsCancellation = true
-            };
-            _worker.DoWork += WatchProcess;
-            _worker.RunWorkerCompleted += WatchProcessCompleted;
-        }
-
-        /// <summary>
         /// Finalizes an instance of the <see cref="ReportingClient"/> class.
         /// </summary>
         ~ReportingClient()
@@ -344,7 +329,8 @@ namespace Renlarex.Shared.ReportViewerControl.Communication
 
                 _clientProcess.Exited += ClientProcessOnExited;
 
-                // start watch process
+                // start watch process; Close disposes the watcher, so it is made here when missing.
+                // Cancellation support is required because Close calls CancelAsync.
                 if (_worker == null)
                 {
                     _worker = new BackgroundWorker
