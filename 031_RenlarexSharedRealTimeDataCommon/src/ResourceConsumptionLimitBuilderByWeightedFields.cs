@@ -45,9 +45,10 @@ namespace Renlarex.Shared.RealTimeData.Common
         {
             var result = new ResourceConsumptionLimit();
             result.Min = 1;
-            result.Max = (int) (BuildMaxValue(weightedFieldIndex) * _multiplier);
+            var max = BuildMaxValue(weightedFieldIndex);
+            result.Max = (int) (max * _multiplier);
             // The default is derived from the unmultiplied maximum, then multiplied.
-            result.Default = (int)BuildDefaultValue(BuildMaxValue(weightedFieldIndex)) * _multiplier;
+            result.Default = (int)BuildDefaultValue(max) * _multiplier;
             return result;
         }
 
