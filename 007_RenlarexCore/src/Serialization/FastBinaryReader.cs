@@ -25,12 +25,12 @@ namespace Renlarex.Core.Serialization
         {
             // Each string starts with a one-byte type code, written by
             // FastBinaryWriter.Write(string).
-            var flag = (FastSerializationTypeCode)ReadByte();
+            var typeCode = (FastSerializationTypeCode)ReadByte();
 
-            if (flag == FastSerializationTypeCode.StringType)
+            if (typeCode == FastSerializationTypeCode.StringType)
                 return base.ReadString();
 
-            if (flag == FastSerializationTypeCode.EmptyString)
+            if (typeCode == FastSerializationTypeCode.EmptyString)
                 return string.Empty;
 
             // Any other code, including NullValue, reads as null and consumes no further bytes.

@@ -109,9 +109,9 @@ namespace Renlarex.Shared.Validation
 
         private Expression VisitField(FieldExpression expression, ParameterExpression parameter)
         {
-            var item1 = Expression.Parameter(parameter.Type, "item");
+            var itemParameter = Expression.Parameter(parameter.Type, "item");
             var parameters = new List<ParameterExpression>();
-            parameters.Add(item1);
+            parameters.Add(itemParameter);
             // Reads a property with the given name from the value; a name the type lacks makes the
             // expression build throw.
             var result = Expression.Property(parameter, expression.Name);
