@@ -45,7 +45,7 @@ namespace Renlarex.OfficeLine.Client.Callback
 
         public object SendMessage(string messageId, object param1, object param2, object param3, object param4)
         {
-            return ((_IClientCallbackHandler)_callbackHandler).vntSendMessage(messageId, param1, param2, param3, param4);
+            return _callbackHandler.vntSendMessage(messageId, param1, param2, param3, param4);
         }
 
         public object SendMessage(string messageId, ref Array param)
