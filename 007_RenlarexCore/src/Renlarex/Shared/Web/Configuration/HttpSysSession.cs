@@ -15,7 +15,7 @@ namespace Renlarex.Shared.Web.Configuration
             // Flag 2 requests the configuration part of the HTTP Server API; the same flag is
             // passed to HttpTerminate so each session releases what it initialized.
             var initCode = HttpSysApi.HttpInitialize(httpApiVersion, 2, IntPtr.Zero);
-            if (initCode != 0)
+            if (initCode != NativeMethods.ERROR_SUCCESS)
                 throw new HttpConfigException(HttpSysApi.GetWin32ErrorMessage(initCode));
         }
 

@@ -163,7 +163,7 @@ namespace Renlarex.Shared.Web.Configuration
 
                                 // Only a zero result adds an entry; another status from the second
                                 // call is skipped and the loop moves to the next token.
-                                if (retVal == 0)
+                                if (retVal == NativeMethods.ERROR_SUCCESS)
                                 {
                                     var returnData = (HTTP_SERVICE_CONFIG_URLACL_SET)Marshal.PtrToStructure(returnDataPtr, typeof(HTTP_SERVICE_CONFIG_URLACL_SET));
                                     var sddl = SddlItem.CreateSddlMode(returnData.ParamDesc.pStringSecurityDescriptor);
