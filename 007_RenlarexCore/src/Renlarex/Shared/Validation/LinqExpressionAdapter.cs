@@ -231,16 +231,16 @@ namespace Renlarex.Shared.Validation
         private static Expression CreateStringComparisonExpression(Func<Expression, Expression, Expression> createExpression, Expression lhs, Expression rhs)
         {
             // compare the integer result of string.Compare to zero
-            Expression c1 = Expression.Call(typeof(string), "Compare", new Type[] { }, lhs, rhs);
+            Expression comparison = Expression.Call(typeof(string), "Compare", new Type[] { }, lhs, rhs);
             // For example, "<" on two strings becomes string.Compare(a, b) < 0.
-            return createExpression(c1, Expression.Constant(0));
+            return createExpression(comparison, Expression.Constant(0));
         }
 
         private static Expression CreateDateTimeComparisonExpression(Func<Expression, Expression, Expression> createExpression, Expression lhs, Expression rhs)
         {
             // compare the integer result of DateTime.Compare to zero
-            Expression c1 = Expression.Call(typeof(DateTime), "Compare", new Type[] { },  lhs, rhs);
-            return createExpression(c1, Expression.Constant(0));
+            Expression comparison = Expression.Call(typeof(DateTime), "Compare", new Type[] { },  lhs, rhs);
+            return createExpression(comparison, Expression.Constant(0));
         }
     }
 }

@@ -33,10 +33,10 @@ namespace Renlarex.Shared.Web.Configuration
         /// </summary>
         public PostUsageResultType DetectPortUsage(int port)
         {
-            var result1 = DetectPortRegistration(port);
-            if (result1 == PostUsageResultType.IsFree)
+            var registration = DetectPortRegistration(port);
+            if (registration == PostUsageResultType.IsFree)
                 return DetectPortInUse(port);
-            return result1;
+            return registration;
         }
 
         internal PostUsageResultType DetectPortRegistration(int port)

@@ -29,14 +29,14 @@ namespace Renlarex.Shared.Web.Configuration
 
             // Without "://" the prefix stays invalid and Scheme, Host and Port keep their
             // defaults.
-            var tab1 = urlPrefix.Split(new []{"://"}, StringSplitOptions.None);
-            if (tab1.Length < 2)
+            var schemeAndAddress = urlPrefix.Split(new []{"://"}, StringSplitOptions.None);
+            if (schemeAndAddress.Length < 2)
                 return;
 
-            Scheme = tab1[0];
+            Scheme = schemeAndAddress[0];
 
-            var tab2 = tab1[1].Split('/');
-            var hostAndPort = tab2[0].Split(':');
+            var addressParts = schemeAndAddress[1].Split('/');
+            var hostAndPort = addressParts[0].Split(':');
             Host = hostAndPort[0];
             if (hostAndPort.Length >= 2)
             {
@@ -56,8 +56,8 @@ namespace Renlarex.Shared.Web.Configuration
                     Port = 443;
             }
 
-            if (tab2.Length >= 2)
-                Service = tab2[1];
+            if (addressParts.Length >= 2)
+                Service = addressParts[1];
             else
                 Service = string.Empty;
 
