@@ -1,7 +1,7 @@
 // Members of IRealTimeDataCore (part 031) that none of the ClientCore files of this part holds in
 // the form the interface names. Written from the interface and from the neighbouring members:
-// the same requests in the other argument orders (ClientCore.7, ClientCore.9), the operation name
-// of the sync DataService call (ClientCore.2) and the request/response operations (ClientCore.3).
+// the same requests in the other argument orders (ClientCore.PartsAndDataServices, ClientCore.DataActionsSettingsAndDataParts), the operation name
+// of the sync DataService call (ClientCore.CallsDataClassesAndSettings) and the request/response operations (ClientCore.RecordsConfigurationsAndReports).
 using System;
 using System.Threading;
 using System.Threading.Tasks;

@@ -769,8 +769,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return TaskHelper.RunSync(() => GetPartAsync(partKey, partType, configId, context, CancellationToken.None));
         }
 
-#if DUPLICATE_OF_CLIENTCORE_7
-        // The same member stands in ClientCore.7.cs in its current form (ResourceStoreItemIdentifier
+#if DUPLICATE_OF_CLIENTCORE_PARTS_AND_DATA_SERVICES
+        // The same member stands in ClientCore.PartsAndDataServices.cs in its current form (ResourceStoreItemIdentifier
         // requests, part loaders); that copy is built. This one uses the older resource-set API.
         /// <summary>
         /// Gets the part asynchronously.
@@ -813,8 +813,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return TaskHelper.RunSync(() => GetPartWithChildrenAsync(partKey, configId, parameters, context, CancellationToken.None));
         }
 
-#if DUPLICATE_OF_CLIENTCORE_7
-        // The same member stands in ClientCore.7.cs in its current form (ResourceStoreItemIdentifier
+#if DUPLICATE_OF_CLIENTCORE_PARTS_AND_DATA_SERVICES
+        // The same member stands in ClientCore.PartsAndDataServices.cs in its current form (ResourceStoreItemIdentifier
         // requests, part loaders); that copy is built. This one uses the older resource-set API.
         public async Task<Part> GetPartWithChildrenAsync(string partKey, string configId, NamedParameters parameters, ApplicationContext context, CancellationToken cancellationToken)
         {
@@ -863,8 +863,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return TaskHelper.RunSync(() => GetPartWithChildrenAsync(partKey, partType, configId, parameters, context, CancellationToken.None));
         }
 
-#if DUPLICATE_OF_CLIENTCORE_7
-        // The same member stands in ClientCore.7.cs in its current form (ResourceStoreItemIdentifier
+#if DUPLICATE_OF_CLIENTCORE_PARTS_AND_DATA_SERVICES
+        // The same member stands in ClientCore.PartsAndDataServices.cs in its current form (ResourceStoreItemIdentifier
         // requests, part loaders); that copy is built. This one uses the older resource-set API.
         /// <summary>
         /// Gets the part with children asynchronously.

@@ -1,4 +1,4 @@
-// The service operations ClientCore.3 calls with a single type argument (configuration lists,
+// The service operations ClientCore.RecordsConfigurationsAndReports calls with a single type argument (configuration lists,
 // single configurations, their deletion), which the rest of ServiceAdapter only offers with typed
 // request and response containers. Written from those callers on top of ExecuteServiceOperation.
 using System;

@@ -164,8 +164,8 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             return part;
         }
 
-#if DUPLICATE_OF_CLIENTCORE_9
-        // The same member stands in ClientCore.9.cs (with its load-time log); that copy is built.
+#if DUPLICATE_OF_CLIENTCORE_DATA_ACTIONS_SETTINGS_AND_DATA_PARTS
+        // The same member stands in ClientCore.DataActionsSettingsAndDataParts.cs (with its load-time log); that copy is built.
         /// <summary>
         /// Gets the data search part for the specified configuration.
         /// </summary>
