@@ -25,12 +25,12 @@ Public Class ColumnSorter
     ''' Every item must be a ListViewItem, or the cast throws.
     ''' </summary>
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-        Dim typz, typa As Byte
-        Dim tstring As Integer
+        Dim kind1, kind2 As Byte
+        Dim result As Integer
         Dim tdir1, tdir2 As IO.DirectoryInfo
-        Dim tdaten1, tdaten2 As Long
-        Dim cs1, cs2 As IO.DriveInfo
-        cs1 = Nothing : cs2 = Nothing : tdir1 = Nothing : tdir2 = Nothing
+        Dim size1, size2 As Long
+        Dim drive1, drive2 As IO.DriveInfo
+        drive1 = Nothing : drive2 = Nothing : tdir1 = Nothing : tdir2 = Nothing
         Dim file1, file2 As IO.FileInfo
         file1 = Nothing : file2 = Nothing
         Dim li1, li2 As ListViewItem
@@ -38,72 +38,72 @@ Public Class ColumnSorter
 
         If li1.Tag IsNot Nothing Then
             If TypeOf li1.Tag Is IO.DriveInfo Then
-                cs1 = CType(li1.Tag, IO.DriveInfo) : typz = 1
+                drive1 = CType(li1.Tag, IO.DriveInfo) : kind1 = 1
             ElseIf TypeOf li1.Tag Is IO.DirectoryInfo Then
-                tdir1 = CType(li1.Tag, IO.DirectoryInfo) : typz = 2
+                tdir1 = CType(li1.Tag, IO.DirectoryInfo) : kind1 = 2
             ElseIf TypeOf li1.Tag Is IO.FileInfo Then
-                file1 = CType(li1.Tag, IO.FileInfo) : typz = 3
+                file1 = CType(li1.Tag, IO.FileInfo) : kind1 = 3
             End If
         End If
         If li2.Tag IsNot Nothing Then
             If TypeOf li2.Tag Is IO.DriveInfo Then
-                cs2 = CType(li2.Tag, IO.DriveInfo) : typa = 1
+                drive2 = CType(li2.Tag, IO.DriveInfo) : kind2 = 1
             ElseIf TypeOf li2.Tag Is IO.DirectoryInfo Then
-                tdir2 = CType(li2.Tag, IO.DirectoryInfo) : typa = 2
+                tdir2 = CType(li2.Tag, IO.DirectoryInfo) : kind2 = 2
             ElseIf TypeOf li2.Tag Is IO.FileInfo Then
-                file2 = CType(li2.Tag, IO.FileInfo) : typa = 3
+                file2 = CType(li2.Tag, IO.FileInfo) : kind2 = 3
             End If
         End If
 
         ' The kind comparison is negated in descending order like every other result, so
         ' descending order puts files before folders before drives.
-        tstring = typz.CompareTo(typa)
-        If tstring = 0 Then
-            Select Case typz
+        result = kind1.CompareTo(kind2)
+        If result = 0 Then
+            Select Case kind1
                 Case 0
-                    tstring = 0
+                    result = 0
                 Case 3  'dateien
                     ' Columns: 0 is the name, compared case-insensitively; 1 is the last write
                     ' time; 2 is the size. Any other column leaves the two items equal.
                     Select Case _sortColumn
                         Case 0
-                            tstring = file1.Name.ToLower.CompareTo(file2.Name.ToLower)
+                            result = file1.Name.ToLower.CompareTo(file2.Name.ToLower)
                         Case 1
-                            tstring = file1.LastWriteTime.CompareTo(file2.LastWriteTime)
+                            result = file1.LastWriteTime.CompareTo(file2.LastWriteTime)
                         Case 2
-                            tstring = file1.Length.CompareTo(file2.Length)
+                            result = file1.Length.CompareTo(file2.Length)
                     End Select
                 Case 2  'ordner
                     Select Case _sortColumn
                         Case 0
-                            tstring = tdir1.Name.ToLower.CompareTo(tdir2.Name.ToLower)
+                            result = tdir1.Name.ToLower.CompareTo(tdir2.Name.ToLower)
                         Case 1
-                            tstring = tdir1.LastWriteTime.CompareTo(tdir2.LastWriteTime)
+                            result = tdir1.LastWriteTime.CompareTo(tdir2.LastWriteTime)
                         Case 2
                             ' Folders have no size, so sorting by size keeps them equal.
-                            tstring = 0
+                            result = 0
                     End Select
                 Case 1  'drives
                     Select Case _sortColumn
                         Case 0
-                            tstring = cs1.Name.ToLower.CompareTo(cs2.Name.ToLower)
+                            result = drive1.Name.ToLower.CompareTo(drive2.Name.ToLower)
                         Case 1
                             ' Drives have no date, so sorting by date keeps them equal.
-                            tstring = 0
+                            result = 0
                         Case 2
                             ' A drive that is not ready counts as size 0, because reading
                             ' TotalSize on it fails.
-                            tdaten1 = If(cs1.IsReady, cs1.TotalSize, 0)
-                            tdaten2 = If(cs2.IsReady, cs2.TotalSize, 0)
-                            tstring = tdaten1.CompareTo(tdaten2)
+                            size1 = If(drive1.IsReady, drive1.TotalSize, 0)
+                            size2 = If(drive2.IsReady, drive2.TotalSize, 0)
+                            result = size1.CompareTo(size2)
                     End Select
             End Select
         End If
 
         If _sortOrder = Windows.Forms.SortOrder.Ascending Then
-            Return tstring
+            Return result
         ElseIf _sortOrder = Windows.Forms.SortOrder.Descending Then
-            Return -tstring
+            Return -result
         Else
             ' SortOrder.None treats all items as equal.
             Return 0
