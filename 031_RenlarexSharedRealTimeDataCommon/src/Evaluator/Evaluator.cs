@@ -2205,8 +2205,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
                     }
                     try
                     {
-                        var value = Shared.RealTimeData.Common.Utilities.Conversion.ToString(_operand, true, _operandType);
-                        return value;
+                        return Shared.RealTimeData.Common.Utilities.Conversion.ToString(_operand, true, _operandType);
                     }
                     catch
                     {
