@@ -207,8 +207,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             // Null and empty configIds both give the same key. For example, ("Sales", null) and
             // ("Sales", "") both produce "Sales:".
             var configIdValue = !string.IsNullOrEmpty(configId) ? configId : string.Empty;
-            var key = string.Join(":", partKey, configIdValue);
-            return key;
+            return string.Join(":", partKey, configIdValue);
         }
 
         #endregion PartInstances Helpers
@@ -289,8 +288,7 @@ namespace Renlarex.Shared.ControlCenter.SDataClient
             var buffer = System.Text.Encoding.UTF8.GetBytes(xmlString);
             ms.Write(buffer, 0, buffer.Length);
             ms.Seek(0, SeekOrigin.Begin);
-            var result = (DataContainer)serializer.ReadFromStream(ms, settings);
-            return result;
+            return (DataContainer)serializer.ReadFromStream(ms, settings);
 
         }
 
