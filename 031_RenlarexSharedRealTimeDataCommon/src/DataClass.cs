@@ -54,8 +54,8 @@ namespace Renlarex.Shared.RealTimeData.Common
 
             // These defaults mirror the DefaultValue attributes on DataTypeKey, DataTypeKey2,
             // IsKeyVisible and IsKey2Visible. Change both places together.
-            Fill("DataTypeKey",(Enumerations.KeyDataType) Enumerations.KeyDataType.String);
-            Fill("DataTypeKey2",(Enumerations.Key2DataType) Enumerations.Key2DataType.Undefined);
+            Fill("DataTypeKey",Enumerations.KeyDataType.String);
+            Fill("DataTypeKey2",Enumerations.Key2DataType.Undefined);
             Fill("IsKeyVisible", true);
             Fill("IsKey2Visible", true);
         }

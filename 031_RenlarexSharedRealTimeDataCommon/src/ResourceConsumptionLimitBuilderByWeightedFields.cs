@@ -46,9 +46,9 @@ namespace Renlarex.Shared.RealTimeData.Common
             var result = new ResourceConsumptionLimit();
             result.Min = 1;
             var max = BuildMaxValue(weightedFieldIndex);
-            result.Max = (int) (max * _multiplier);
+            result.Max = max * _multiplier;
             // The default is derived from the unmultiplied maximum, then multiplied.
-            result.Default = (int)BuildDefaultValue(max) * _multiplier;
+            result.Default = BuildDefaultValue(max) * _multiplier;
             return result;
         }
 
