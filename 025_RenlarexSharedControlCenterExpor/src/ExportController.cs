@@ -389,7 +389,7 @@ namespace Renlarex.Shared.ControlCenter.Export
                         // are checked on rows 0, 100, 200 and so on.
                         if (rowCounter / 100d == rowCounter / 100)
                         {
-                            ProgressContext.UpdateProgress((int)(rowCounter / 100));
+                            ProgressContext.UpdateProgress(rowCounter / 100);
                             if (ProgressContext.Canceled)
                             {
                                 ProgressContext.Finish();
