@@ -1310,9 +1310,9 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
                     case "REPLACE(":
                         // Argument order is REPLACE(text, find, replacement). An empty find string
                         // makes String.Replace throw.
-                        var str2 = operands.Pop().OperandString;
-                        var str1 = operands.Pop().OperandString;
-                        result = operands.Pop().OperandString.Replace(str1, str2);
+                        var replacement = operands.Pop().OperandString;
+                        var find = operands.Pop().OperandString;
+                        result = operands.Pop().OperandString.Replace(find, replacement);
                         break;
 
                     case "RIGHT(":

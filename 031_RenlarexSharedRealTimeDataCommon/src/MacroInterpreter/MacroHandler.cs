@@ -393,13 +393,13 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 		private static MacroException CreateNewMacroException(string macroTitle, MacroInterpreter interpreter, int lineNumber, Exception ex)
 		{
 			Macro macro = null;
-			var num = lineNumber;
+			var line = lineNumber;
 
 			if (interpreter != null)
 			{
 				macro = interpreter.CurrentMacro;
 				// The interpreter's own line number takes precedence over the caller's counter.
-				num = interpreter.LineNumber;
+				line = interpreter.LineNumber;
 			}
 
 			var text = "";
@@ -423,7 +423,7 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 				}
 			}
 
-			var message = Resources.ErrorOnExecuteMacroFormat(macroTitle, num, text);
+			var message = Resources.ErrorOnExecuteMacroFormat(macroTitle, line, text);
 			var macroEx = new MacroException(message, ex);
 
 			return macroEx;
