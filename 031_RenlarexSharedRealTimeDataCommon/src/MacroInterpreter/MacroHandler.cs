@@ -424,9 +424,7 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 			}
 
 			var message = Resources.ErrorOnExecuteMacroFormat(macroTitle, line, text);
-			var macroEx = new MacroException(message, ex);
-
-			return macroEx;
+			return new MacroException(message, ex);
 		}
 
 		/// <summary>
