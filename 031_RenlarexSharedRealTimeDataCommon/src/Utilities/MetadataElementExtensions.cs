@@ -152,9 +152,9 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
                 // Only the last dot-separated segment of the key is taken as the package, so a key
                 // "A.P1.X.PK1" becomes "A.P1.X.PK2" for target package "PK2", and a key with no
                 // dot is replaced entirely by the target package.
-                var tmp = item.KeyValue.Split('.');
-                tmp[tmp.Length - 1] = targetPackageId;
-                item.KeyValue = string.Join(".", tmp);
+                var segments = item.KeyValue.Split('.');
+                segments[segments.Length - 1] = targetPackageId;
+                item.KeyValue = string.Join(".", segments);
                 item["PackageId"] = targetPackageId;
             }
 
