@@ -742,11 +742,11 @@ Public NotInheritable Class BasicFunctions
         " AND Artikelnummer= @Artikelnummer" &
         " AND AuspraegungID= @Auspraegung "
 
-    Dim command2 As IGenericCommand = mandant.MainDevice.GenericConnection.CreateSqlStringCommand(sql)
-    command2.AppendInParameter("Mandant", GetType(Int16), mandant.Id)
-    command2.AppendInParameter("Artikelnummer", GetType(String), artikelnummer)
-    command2.AppendInParameter("Auspraegung", GetType(Int32), auspraegungId)
-    command2.ExecuteNonQuery()
+    Dim command As IGenericCommand = mandant.MainDevice.GenericConnection.CreateSqlStringCommand(sql)
+    command.AppendInParameter("Mandant", GetType(Int16), mandant.Id)
+    command.AppendInParameter("Artikelnummer", GetType(String), artikelnummer)
+    command.AppendInParameter("Auspraegung", GetType(Int32), auspraegungId)
+    command.ExecuteNonQuery()
 
   End Sub
 
