@@ -319,7 +319,7 @@ Public Class sageOLArticleHandler
                 Next
 
 
-                Dim result5 As Renlarex.OfficeLine.Data.IDataAccessResultState = ItemArtikelCopyVariantenNew.TrySave
+                Dim variantSaveResult As Renlarex.OfficeLine.Data.IDataAccessResultState = ItemArtikelCopyVariantenNew.TrySave
 
                 Dim articleSupplierParameters As New Renlarex.OfficeLine.Data.QueryParameterList
                 articleSupplierParameters.AddClauseParameter("Mandant", Mandant.Id)
@@ -342,12 +342,12 @@ Public Class sageOLArticleHandler
                         sageOLApplicationTools.CloneObject(Of Renlarex.OfficeLine.Data.Entities.Main.ArtikelLieferantItem)(artikelLieferant, ArtikelLieferantItem, forbiddenList)
 
                         'da der Artikellieferant keine Container mehr Hat können wir diesmal nicht vor dem speichern prüfen, ob etwas zu speichern ist.
-                        Dim result6 As Renlarex.OfficeLine.Data.IDataAccessResultState = ArtikelLieferantItem.TrySave
-                        spoolResult = spoolResult And result6.IsSucceeded
+                        Dim supplierSaveResult As Renlarex.OfficeLine.Data.IDataAccessResultState = ArtikelLieferantItem.TrySave
+                        spoolResult = spoolResult And supplierSaveResult.IsSucceeded
                         ' A failed supplier save is only logged. It does not stop the loop or make
                         ' the clone return False.
-                        If Not result6.IsSucceeded Then
-                            sageOLApplicationHandler._logger.Log(NLog.LogLevel.Error, String.Format("Feher beim Speichern des Artikellieferanten {0} von Artikel {1}. Fehler: {2}", artikelLieferant, articleNumberNew, result6.ExceptionOccurred.ToString))
+                        If Not supplierSaveResult.IsSucceeded Then
+                            sageOLApplicationHandler._logger.Log(NLog.LogLevel.Error, String.Format("Feher beim Speichern des Artikellieferanten {0} von Artikel {1}. Fehler: {2}", artikelLieferant, articleNumberNew, supplierSaveResult.ExceptionOccurred.ToString))
                         End If
 
                     Next
@@ -356,14 +356,14 @@ Public Class sageOLArticleHandler
                 ' The variant save result is checked only after the supplier records are
                 ' processed, so those records exist even when this throws. The saved article is
                 ' not removed either.
-                If result5.ExceptionOccurred IsNot Nothing Then
-                    sageOLApplicationHandler._logger.Log(NLog.LogLevel.Error, result5.ExceptionOccurred.ToString)
+                If variantSaveResult.ExceptionOccurred IsNot Nothing Then
+                    sageOLApplicationHandler._logger.Log(NLog.LogLevel.Error, variantSaveResult.ExceptionOccurred.ToString)
                 End If
 
                 ' At this point the article is already saved, so the exception leaves a new
                 ' article in place.
-                If Not result5.IsSucceeded Then
-                    Throw New Exception(String.Format("ArtikelVariante {0} mit AusprägungsID {1} konnte nicht angelegt werden. Grund: {2}", articleNumberNew, AuspraegungsID, result5.ReasonForFailure.ToString))
+                If Not variantSaveResult.IsSucceeded Then
+                    Throw New Exception(String.Format("ArtikelVariante {0} mit AusprägungsID {1} konnte nicht angelegt werden. Grund: {2}", articleNumberNew, AuspraegungsID, variantSaveResult.ReasonForFailure.ToString))
                 End If
 
             End If
