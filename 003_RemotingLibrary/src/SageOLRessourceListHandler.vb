@@ -2549,9 +2549,9 @@ Public Class SageOLRessourceListHandler
 
         End If
 
-        Dim dynList As Object = articleList.Where(Function(article2 As ArticleInfo) article2.ArticleType <> _
+        Dim dynList As Object = articleList.Where(Function(article As ArticleInfo) article.ArticleType <> _
                                                       ArticleInfo.ArticleSyncType.MainArticle). _
-            Select(Function(article2 As ArticleInfo) article2).ToList
+            Select(Function(article As ArticleInfo) article).ToList
 
         ' For each child, every CAD-flagged position of the main list is checked, and each check
         ' reads that resource's own list. The cost therefore grows with children times positions,
