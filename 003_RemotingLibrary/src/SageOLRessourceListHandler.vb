@@ -1786,7 +1786,7 @@ Public Class SageOLRessourceListHandler
                         ' case-insensitively, the same identifier value. Example: [A/id1, A/id2,
                         ' B] matched on A/id1 gives [A/id2, B]. Without the identifier column, [A,
                         ' A, B] gives [B].
-                        ressPosListToDelete = ressPosListToDelete.Where(Function(ressPos1 As RessourcenPosition) Not (CStr(ressPos1.RessourceNummer) = resourcenummer And (String.Compare(ressPos1.UserDefinedProperty(identifierCleanKey).ToString, mainFieldvalue, True) = 0))).Select(Function(ressPos1 As RessourcenPosition) ressPos1).ToList
+                        ressPosListToDelete = ressPosListToDelete.Where(Function(ressPos1 As RessourcenPosition) Not (ressPos1.RessourceNummer = resourcenummer And (String.Compare(ressPos1.UserDefinedProperty(identifierCleanKey).ToString, mainFieldvalue, True) = 0))).Select(Function(ressPos1 As RessourcenPosition) ressPos1).ToList
                     Else
                         'Alle Postion gleicher RessNr weglassen
                         ressPosListToDelete = ressPosListToDelete.Where(Function(ressPos1 As RessourcenPosition) ressPos1.RessourceNummer <> ressPosList.Item(0).RessourceNummer).Select(Function(ressPos1 As RessourcenPosition) ressPos1).ToList
