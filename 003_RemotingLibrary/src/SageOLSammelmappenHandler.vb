@@ -167,8 +167,7 @@ Imports Renlarex.OfficeLine.Data.Entities.Main
             ' code "ABC", while "SYS_ABC_my_part" throws.
             Dim SysSplit As String() = Split(fileName, Seperator)
             If Not SysSplit.GetUpperBound(0) = 2 Then Throw New ApplicationException(String.Format("Dateiname {0} entspricht nicht den Vorgaben", fileName))
-            Dim processingCode As String = SysSplit(1)
-            Return processingCode
+            Return SysSplit(1)
         End Function
 
         Public Function GetFileNameWithoutProcessingCode(fileFullPath As String)
@@ -179,8 +178,7 @@ Imports Renlarex.OfficeLine.Data.Entities.Main
             Dim fileName As String = Path.GetFileName(fileFullPath)
             Dim SysSplit As String() = Split(fileName, Seperator)
             If Not SysSplit.GetUpperBound(0) = 2 Then Throw New ApplicationException(String.Format("Dateiname {0} entspricht nicht den Vorgaben", fileName))
-            Dim restName As String = SysSplit(2)
-            Return restName
+            Return SysSplit(2)
         End Function
 
         Private Function IsFileNameWithProcessingCode(fullPath As String) As Boolean

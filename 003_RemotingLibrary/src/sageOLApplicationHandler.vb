@@ -116,8 +116,7 @@ Public Class sageOLApplicationHandler
 
     Public Shared Function GetAssemblyFolder() As String
         Dim Path As String = GetAssemblyPath()
-        Dim Folder As String = IO.Path.GetDirectoryName(Path)
-        Return Folder
+        Return IO.Path.GetDirectoryName(Path)
     End Function
 
     Public Function GetOLInstallationsfolder(ByVal olVersion As String) As String
