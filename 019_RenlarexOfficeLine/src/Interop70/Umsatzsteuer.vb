@@ -468,8 +468,7 @@ Namespace Interop70
             Else
                 ' Any argument other than Nothing must be an instance of this assembly's Waehrung
                 ' class. A different implementation of the interface raises InvalidCastException.
-                Dim realWaehrung As Renlarex.OfficeLine.Engine.Waehrung = CType(oCurrency, Waehrung).GetRealObject
-                Return realWaehrung
+                Return CType(oCurrency, Waehrung).GetRealObject
             End If
         End Function
 

@@ -57,8 +57,7 @@ Namespace Interop71
             COMInteropHelper.HandleString(sKey)
 
             ' Same as colEnumKey: names come back in array order as a 1-based VBA Collection.
-            Dim ret As VBA.Collection = CreateVBACollectionFromArray(RealRegistryAccess(bAllUsers).EnumValue(sSubKey, sKey))
-            Return ret
+            Return CreateVBACollectionFromArray(RealRegistryAccess(bAllUsers).EnumValue(sSubKey, sKey))
 
         End Function
 

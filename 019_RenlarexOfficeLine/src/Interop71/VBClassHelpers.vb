@@ -117,8 +117,7 @@ Namespace Interop71
 
         Private ReadOnly Property CurrentClassicItem As Object Implements IEnumerator.Current
             Get
-                Dim result As TExternalItem = DirectCast(Activator.CreateInstance(GetType(TExternalItem), (BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic), Nothing, New Object() {_realEnumerator.Current}, Nothing), TExternalItem)
-                Return result
+                Return DirectCast(Activator.CreateInstance(GetType(TExternalItem), (BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic), Nothing, New Object() {_realEnumerator.Current}, Nothing), TExternalItem)
             End Get
         End Property
 

@@ -216,8 +216,7 @@ Namespace Interop71
 			If oCurrency Is Nothing Then
 				Return Nothing
 			Else
-				Dim internalWaehrung = CType(oCurrency, Waehrung).GetRealObject
-				Return internalWaehrung
+				Return CType(oCurrency, Waehrung).GetRealObject
 			End If
 		End Function
 

@@ -164,9 +164,7 @@ Public Class Waehrung
     ''' </summary>
     Friend Shared Function GetInternalWaehrung(oCurrency As OLSysIInterop80.Waehrung) As Renlarex.OfficeLine.Engine.Waehrung
         If oCurrency Is Nothing Then Return Nothing
-        Dim oExternalWaehrung As Waehrung = DirectCast(oCurrency, Waehrung)
-        Dim oInternalWaehrung As Renlarex.OfficeLine.Engine.Waehrung = oExternalWaehrung.GetRealObject
-        Return oInternalWaehrung
+        Return DirectCast(oCurrency, Waehrung).GetRealObject
     End Function
 
 #End Region
