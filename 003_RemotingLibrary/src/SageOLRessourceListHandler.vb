@@ -1844,7 +1844,7 @@ Public Class SageOLRessourceListHandler
                                 indexList.Append(ressPos.BelegPositionsHandle)
 
 
-                                x = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, ressPos.RessourceNummer, Me.GetRessPosID(ressPos), 2, String.Empty, Nothing, Nothing, _xmlFile)
+                                x = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, ressPos.RessourceNummer, Me.GetRessPosID(ressPos), SageOLApplicationConsts.ChangeType_e.delete, String.Empty, Nothing, Nothing, _xmlFile)
                                 myLogCollection.Add(x)
 
                             Else
@@ -1896,12 +1896,12 @@ Public Class SageOLRessourceListHandler
         Try
 
             ' Change type 0 fills the mandatory fields of a new position.
-            WriteRessListPositionFields(ressKopf, ressPos, ressPosArticelNumber, Values, 0)
+            WriteRessListPositionFields(ressKopf, ressPos, ressPosArticelNumber, Values, SageOLApplicationConsts.ChangeType_e.create)
 
             ressKopf.Positionen.Add(ressPos)
 
             ' The creation entry is written at once, not when the header is saved.
-            Dim x As NewDataSet.DPSBOMHISTORIERow = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, ressPos.RessourceNummer, Me.GetRessPosID(ressPos), 0, String.Empty, Nothing, Nothing, _xmlFile)
+            Dim x As NewDataSet.DPSBOMHISTORIERow = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, ressPos.RessourceNummer, Me.GetRessPosID(ressPos), SageOLApplicationConsts.ChangeType_e.create, String.Empty, Nothing, Nothing, _xmlFile)
 
             _ressListLogHelper.WriteLogEntry(x)
 
@@ -1924,7 +1924,7 @@ Public Class SageOLRessourceListHandler
                                                  ByVal Values As System.Collections.Hashtable) As Boolean
 
 
-        If Not WriteRessListPositionFields(ressKopf, ressPos, ressPosArticelNumber, Values, 1) Then
+        If Not WriteRessListPositionFields(ressKopf, ressPos, ressPosArticelNumber, Values, SageOLApplicationConsts.ChangeType_e.update) Then
             Return False
         End If
 
@@ -1959,7 +1959,7 @@ Public Class SageOLRessourceListHandler
             End If
 
 
-            If ressPosChangeType = 0 Then
+            If ressPosChangeType = SageOLApplicationConsts.ChangeType_e.create Then
 
                 'Felder füllen, DIE IMMER FÜLLEN MÜSSEN
                 With ressPos
@@ -2013,16 +2013,16 @@ Public Class SageOLRessourceListHandler
 
                 If articleFieldFilter.Contains(xmlKey) Then
                     ' filter article fields which are attributes of ressourcenposition
-                    WriteRessListPositionField(ressKopf, ressPos, xmlValuesRessPosNummer, xmlKey, xmlValues, 1, False)
+                    WriteRessListPositionField(ressKopf, ressPos, xmlValuesRessPosNummer, xmlKey, xmlValues, SageOLApplicationConsts.ChangeType_e.update, False)
                 Else
 
-                    If ressPosChangeType = 0 Then
+                    If ressPosChangeType = SageOLApplicationConsts.ChangeType_e.create Then
 
-                        WriteRessListPositionField(ressKopf, ressPos, xmlValuesRessPosNummer, xmlKey, xmlValues, 0, False)
+                        WriteRessListPositionField(ressKopf, ressPos, xmlValuesRessPosNummer, xmlKey, xmlValues, SageOLApplicationConsts.ChangeType_e.create, False)
 
                     Else
 
-                        WriteRessListPositionField(ressKopf, ressPos, xmlValuesRessPosNummer, xmlKey, xmlValues, 1, _
+                        WriteRessListPositionField(ressKopf, ressPos, xmlValuesRessPosNummer, xmlKey, xmlValues, SageOLApplicationConsts.ChangeType_e.update, _
                                                    True)
 
 
@@ -2035,7 +2035,7 @@ Public Class SageOLRessourceListHandler
 
                 If xmlEntry.Key.ToString.StartsWith("R_0_") Then
                     Dim featureKey As String = xmlEntry.Key.ToString
-                    WriteRessListPositionField(ressKopf, ressPos, xmlValuesRessPosNummer, featureKey, xmlValues, 1, True)
+                    WriteRessListPositionField(ressKopf, ressPos, xmlValuesRessPosNummer, featureKey, xmlValues, SageOLApplicationConsts.ChangeType_e.update, True)
                 End If
 
             Next
@@ -2175,7 +2175,7 @@ Public Class SageOLRessourceListHandler
                     logEntryOfWrittenProperty = Nothing
 
                     'Nur Log Eintrage im Update möglich
-                    If ressPosChangeType = 1 Then
+                    If ressPosChangeType = SageOLApplicationConsts.ChangeType_e.update Then
                         ' Only updates (change type 1) produce field history. A new position is
                         ' logged once, as a whole, in CreateRessListPosition.
                         logEntryOfWrittenProperty = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, _
