@@ -1811,7 +1811,7 @@ Public Class SageOLRessourceListHandler
 
         ' lösche ressPos aus ressliste
         Dim myLogCollection As New Collection
-        Dim x As NewDataSet.DPSBOMHISTORIERow
+        Dim logEntry As NewDataSet.DPSBOMHISTORIERow
         Dim indexList As New Text.StringBuilder
 
         If deleteList Is Nothing Then
@@ -1844,8 +1844,8 @@ Public Class SageOLRessourceListHandler
                                 indexList.Append(ressPos.BelegPositionsHandle)
 
 
-                                x = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, ressPos.RessourceNummer, Me.GetRessPosID(ressPos), SageOLApplicationConsts.ChangeType_e.delete, String.Empty, Nothing, Nothing, _xmlFile)
-                                myLogCollection.Add(x)
+                                logEntry = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, ressPos.RessourceNummer, Me.GetRessPosID(ressPos), SageOLApplicationConsts.ChangeType_e.delete, String.Empty, Nothing, Nothing, _xmlFile)
+                                myLogCollection.Add(logEntry)
 
                             Else
                                 sageOLApplicationHandler._logger.Log(NLog.LogLevel.Error, "Fehler beim Löschen einer Ressourcenlistenposition; Ressourcenliste: " & ressKopf.Artikelnummer & "; Ressourcenlistenposition: " & ressPos.RessourceNummer)
@@ -1875,8 +1875,8 @@ Public Class SageOLRessourceListHandler
 
             ' History rows of type 2 (deleted) are written only after the loop, one for each
             ' removed position.
-            For Each x In myLogCollection
-                _ressListLogHelper.WriteLogEntry(x)
+            For Each logEntry In myLogCollection
+                _ressListLogHelper.WriteLogEntry(logEntry)
 
             Next
         End If
@@ -1901,9 +1901,9 @@ Public Class SageOLRessourceListHandler
             ressKopf.Positionen.Add(ressPos)
 
             ' The creation entry is written at once, not when the header is saved.
-            Dim x As NewDataSet.DPSBOMHISTORIERow = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, ressPos.RessourceNummer, Me.GetRessPosID(ressPos), SageOLApplicationConsts.ChangeType_e.create, String.Empty, Nothing, Nothing, _xmlFile)
+            Dim logEntry As NewDataSet.DPSBOMHISTORIERow = _ressListLogHelper.PrepareLogEntry(ressKopf.Artikelnummer, ressPos.RessourceNummer, Me.GetRessPosID(ressPos), SageOLApplicationConsts.ChangeType_e.create, String.Empty, Nothing, Nothing, _xmlFile)
 
-            _ressListLogHelper.WriteLogEntry(x)
+            _ressListLogHelper.WriteLogEntry(logEntry)
 
         Catch ex As Exception
 
