@@ -16,16 +16,16 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Table names carry the KHK prefix and must match the database table exactly. Every
             // table here is built with the same two true constructor flags.
             TableInfo info = new TableInfo("KHKPpsRueckmeldungenSerienNr", true, true);
-            ((ITableInfo)info).AddColumn("RueckmeldungID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BatchID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Seriennummer", 2, false, 50, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("PlatzID", 4, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("SplitIndex", 5, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("BelIDFa", 6, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Projekt", 7, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("KZBestandBuchen", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("RueckmeldungID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BatchID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Seriennummer", 2, false, 50, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("PlatzID", 4, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("SplitIndex", 5, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("BelIDFa", 6, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Projekt", 7, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("KZBestandBuchen", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists ten columns with ordinals 0 to 9, ending with Timestamp.
             return info; 
         }
@@ -39,17 +39,17 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // BatchID, SplitIndex, Artikelnummer and Mandant share the sixth-argument flag with
             // RueckmeldungsID. AuspraegungID and the remaining value columns do not.
             TableInfo info = new TableInfo("KHKPpsRueckmeldungenSplit", true, true);
-            ((ITableInfo)info).AddColumn("RueckmeldungsID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BatchID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("SplitIndex", 2, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Artikelnummer", 3, false, 31, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Mandant", 4, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("AuspraegungID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Menge", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Einzelpreis", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("LagerJobID", 8, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("LagerBuchID", 9, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Timestamp", 10, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("RueckmeldungsID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BatchID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("SplitIndex", 2, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Artikelnummer", 3, false, 31, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 4, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("AuspraegungID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Menge", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Einzelpreis", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("LagerJobID", 8, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("LagerBuchID", 9, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Timestamp", 10, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // Menge and Einzelpreis are decimal columns with size 0, like every non-string column
             // here.
             return info; 
@@ -64,16 +64,16 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Kalendertyp is a non-nullable-flagged string of length 2. Values longer than two
             // characters do not fit the declared size.
             TableInfo info = new TableInfo("KHKPpsSchichtkalender", true, true);
-            ((ITableInfo)info).AddColumn("PlanId", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Matchcode", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Bezeichnung1", 3, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Bezeichnung2", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Betriebskalender", 5, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("IstBetriebskalender", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Kalendertyp", 7, false, 2, false, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Memo", 8, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("PlanId", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Matchcode", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bezeichnung1", 3, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bezeichnung2", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Betriebskalender", 5, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("IstBetriebskalender", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Kalendertyp", 7, false, 2, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Memo", 8, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // Memo has size 0 and is the only kind of string column that sets the last flag. Keep
             // that pairing when adding another Memo column.
             return info; 
@@ -88,14 +88,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Leistungsgrad is a decimal with the fifth-argument flag set, as on the other
             // optional value columns.
             TableInfo info = new TableInfo("KHKPpsSchichtmodelle", true, true);
-            ((ITableInfo)info).AddColumn("Schichtmodellnummer", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Bezeichnung1", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Bezeichnung2", 3, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Matchcode", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Leistungsgrad", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Memo", 6, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("Schichtmodellnummer", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Bezeichnung1", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bezeichnung2", 3, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Matchcode", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Leistungsgrad", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Memo", 6, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists eight columns with ordinals 0 to 7.
             return info; 
         }
@@ -108,12 +108,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         { 
             // Schichtmodellnummer comes first at length 20, matching KHKPpsSchichtmodelle.
             TableInfo info = new TableInfo("KHKPpsSchichtmodelleIntervalle", true, true);
-            ((ITableInfo)info).AddColumn("Schichtmodellnummer", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Intervallbeginn", 1, false, 8, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Intervallende", 2, false, 8, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Memo", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("Schichtmodellnummer", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Intervallbeginn", 1, false, 8, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Intervallende", 2, false, 8, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Memo", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists six columns with ordinals 0 to 5.
             return info; 
         }
@@ -126,12 +126,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Schichtmodell and Betriebskalender are each length 20 here. The Betriebskalender
             // column in KHKPpsSchichtkalender is declared with length 31.
             TableInfo info = new TableInfo("KHKPpsSchichtplan", true, true);
-            ((ITableInfo)info).AddColumn("PlanId", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("PlanTag", 1, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-            ((ITableInfo)info).AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Schichtmodell", 3, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Betriebskalender", 4, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("PlanId", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("PlanTag", 1, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Schichtmodell", 3, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Betriebskalender", 4, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists six columns with ordinals 0 to 5.
             return info; 
         }
@@ -145,12 +145,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Plantag, Ressourcenummer, Ressourcetyp and Mandant form the flagged group. Only
             // Schichtmodell and Timestamp fall outside it.
             TableInfo info = new TableInfo("KHKPpsSchichtplanSonderschicht", true, true);
-            ((ITableInfo)info).AddColumn("Plantag", 0, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-            ((ITableInfo)info).AddColumn("Ressourcenummer", 1, false, 31, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Ressourcetyp", 2, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Schichtmodell", 4, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("Plantag", 0, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Ressourcenummer", 1, false, 31, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ressourcetyp", 2, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Schichtmodell", 4, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists six columns with ordinals 0 to 5.
             return info; 
         }
@@ -164,15 +164,15 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Every column except Timestamp carries the sixth-argument flag, and none carries the
             // fifth.
             TableInfo info = new TableInfo("KHKPpsSeriennummernZuordnung", true, true);
-            ((ITableInfo)info).AddColumn("ArtikelnummerParent", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("AuspraegungIdParent", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("SerienNrParent", 2, false, 50, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("BelIDFa", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 4, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("ArtikelnummerChild", 5, false, 31, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("AuspraegungIdChild", 6, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("SerienNrChild", 7, false, 50, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ArtikelnummerParent", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("AuspraegungIdParent", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("SerienNrParent", 2, false, 50, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("BelIDFa", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 4, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("ArtikelnummerChild", 5, false, 31, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("AuspraegungIdChild", 6, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("SerienNrChild", 7, false, 50, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists nine columns with ordinals 0 to 8.
             return info; 
         }
@@ -186,19 +186,19 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         { 
             // Periode is an int, and Datum is a separate DateTime column.
             TableInfo info = new TableInfo("KHKPpsStatArtikel", true, true);
-            ((ITableInfo)info).AddColumn("ID", 0, true, 0, false, true, false, false, false, false, true, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, false, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Artikelnummer", 2, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("AuspraegungID", 3, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelID", 4, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelPosID", 5, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Datum", 6, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
-            ((ITableInfo)info).AddColumn("Periode", 7, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Menge", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("RueckmeldungID", 9, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Projekt", 10, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Kostentraeger", 11, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ID", 0, true, 0, false, true, false, false, false, false, true, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, false, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Artikelnummer", 2, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("AuspraegungID", 3, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelID", 4, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelPosID", 5, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Datum", 6, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Periode", 7, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Menge", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("RueckmeldungID", 9, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Projekt", 10, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Kostentraeger", 11, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists thirteen columns with ordinals 0 to 12.
             return info; 
         }
@@ -211,18 +211,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         { 
             // Stillstandnummer is length 31 and forms the flagged group together with Mandant.
             TableInfo info = new TableInfo("KHKPpsStillstandsbegruendungen", true, true);
-            ((ITableInfo)info).AddColumn("Stillstandnummer", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Bezeichnung", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("IstMitarbeiter", 3, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("IstNachkalkulation", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("IstLohnkosten", 5, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("IstArbeitsplatzkosten", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("IstZusatzkosten", 7, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Kostenart", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Memo", 9, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            ((ITableInfo)info).AddColumn("ReweVerbuchungsart", 10, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Timestamp", 11, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("Stillstandnummer", 0, false, 31, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Bezeichnung", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("IstMitarbeiter", 3, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("IstNachkalkulation", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("IstLohnkosten", 5, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("IstArbeitsplatzkosten", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("IstZusatzkosten", 7, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Kostenart", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Memo", 9, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("ReweVerbuchungsart", 10, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Timestamp", 11, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists twelve columns with ordinals 0 to 11.
             return info; 
         }
@@ -236,10 +236,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Bezeichnung is length 40 here, while the position table uses length 50 for its
             // Bezeichnung columns.
             TableInfo info = new TableInfo("KHKPpsStlImportArbeitsplanKopf", true, true);
-            ((ITableInfo)info).AddColumn("PlanId", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Bezeichnung", 2, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 3, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("PlanId", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Bezeichnung", 2, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 3, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists four columns with ordinals 0 to 3.
             return info; 
         }
@@ -252,15 +252,15 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         { 
             // Position is a nullable-flagged int, separate from the flagged PlanPosId.
             TableInfo info = new TableInfo("KHKPpsStlImportArbeitsplanPos", true, true);
-            ((ITableInfo)info).AddColumn("PlanId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("PlanPosId", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Position", 3, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Arbeitsplatz", 4, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Arbeitsgang", 5, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Bezeichnung1", 6, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Bezeichnung2", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("PlanId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("PlanPosId", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Position", 3, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Arbeitsplatz", 4, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Arbeitsgang", 5, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bezeichnung1", 6, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bezeichnung2", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 8, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists nine columns with ordinals 0 to 8.
             return info; 
         }
@@ -269,13 +269,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         { 
             // ClassFieldType is a short with the fifth-argument flag set.
             TableInfo info = new TableInfo("KHKPpsStlImportClassCopy", true, true);
-            ((ITableInfo)info).AddColumn("Class", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("ClassTable", 1, false, 40, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("ClassField", 2, false, 40, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("ClassFieldType", 4, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("ToDo", 5, false, 6, false, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("Class", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ClassTable", 1, false, 40, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ClassField", 2, false, 40, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 3, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("ClassFieldType", 4, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("ToDo", 5, false, 6, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists seven columns with ordinals 0 to 6.
             return info; 
         }
@@ -287,9 +287,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         { 
             // Class uses length 20, as in KHKPpsStlImportClassCopy.
             TableInfo info = new TableInfo("KHKPpsStlImportClassCopyKey", true, true);
-            ((ITableInfo)info).AddColumn("Class", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("ClassKey", 1, false, 40, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("Class", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ClassKey", 1, false, 40, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists three columns with ordinals 0 to 2.
             return info; 
         }
@@ -301,9 +301,9 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         { 
             // Class and ClassTable are the only non-Timestamp columns here.
             TableInfo info = new TableInfo("KHKPpsStlImportClassCopyTable", true, true);
-            ((ITableInfo)info).AddColumn("Class", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("ClassTable", 1, false, 40, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("Class", 0, false, 20, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ClassTable", 1, false, 40, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists three columns with ordinals 0 to 2.
             return info; 
         }
@@ -316,12 +316,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // GeaendertVon allows up to 128 characters, and GeaendertAm is a DateTime with the
             // fifth-argument flag set.
             TableInfo info = new TableInfo("KHKPpsStlImportFaHistorie", true, true);
-            ((ITableInfo)info).AddColumn("BelIdFa", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("ImportTan", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("GeaendertVon", 3, false, 128, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("GeaendertAm", 4, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            ((ITableInfo)info).AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("BelIdFa", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("ImportTan", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("GeaendertVon", 3, false, 128, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("GeaendertAm", 4, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The returned info lists six columns with ordinals 0 to 5.
             return info; 
         }

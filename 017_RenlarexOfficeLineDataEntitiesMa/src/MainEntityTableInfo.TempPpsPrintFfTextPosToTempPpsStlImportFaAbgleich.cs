@@ -16,12 +16,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // up by this string. The two true flags are the same in every temp table in this file.
             TableInfo info = new TableInfo("tELBELORPpsPrintFfTextPos", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Id", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelId", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelPosId", 3, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Langtext", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Id", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelId", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelPosId", 3, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Langtext", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // Only ConnID and Id have the sixth argument set to true, so a row is identified by
             // the pair of connection and Id.
@@ -37,12 +37,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // the database will truncate or reject them.
             TableInfo info = new TableInfo("tELBELORPpsPrintProjektKopf", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Projektnummer", 1, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Projektkunde", 2, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Projektmatchcode", 3, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Kundenmatchcode", 4, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Projektnummer", 1, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Projektkunde", 2, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Projektmatchcode", 3, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Kundenmatchcode", 4, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // Every table in this file ends with a byte[] Timestamp column. It is the only column
             // with the third argument true and the eighth argument true, so keep that pattern when
@@ -58,10 +58,10 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // PrintPosType is a short. Any value it stores must fit in 16 bits.
             TableInfo info = new TableInfo("tELBELORPpsPrintProjektMain", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Id", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("PrintPosType", 2, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Timestamp", 3, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Id", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("PrintPosType", 2, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 3, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // The second argument runs 0 to 3 here, matching the order of the AddColumn calls. New
             // columns should take the next free number before Timestamp.
@@ -77,13 +77,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // strings in this file carry a length.
             TableInfo info = new TableInfo("tELBELORPpsPrintProjektPos", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Id", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("PosText", 2, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Belegsumme", 3, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Belegnummer", 4, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Belegdatum", 5, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            ((ITableInfo)info).AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Id", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("PosText", 2, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Belegsumme", 3, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Belegnummer", 4, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Belegdatum", 5, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // Timestamp keeps its place as the last column, at ordinal 6.
             return info;
@@ -99,22 +99,22 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // pattern appears on every Mandant column in this file.
             TableInfo info = new TableInfo("tELBELORPpsProjektRueckmeldungen", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("HauptBelId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelId", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelPosId", 4, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Typ", 5, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Ressourcenummer", 6, false, 31, false, true, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Matchcode", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Kosten", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Ruestkosten", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Menge", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Gutmenge", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("BelIdNachfolger", 12, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("KostenAlt", 13, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("GutmengeAlt", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Timestamp", 15, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("HauptBelId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelId", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelPosId", 4, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Typ", 5, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Ressourcenummer", 6, false, 31, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Matchcode", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Kosten", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Ruestkosten", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Menge", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Gutmenge", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("BelIdNachfolger", 12, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("KostenAlt", 13, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("GutmengeAlt", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Timestamp", 15, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // KostenAlt and GutmengeAlt sit beside Kosten and Gutmenge with the same decimal type.
             // Widening one of a pair without the other changes what can be stored side by side.
@@ -130,19 +130,19 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // decimal. Text written into the text column must stay within 13 characters.
             TableInfo info = new TableInfo("tKHKPpsRessourcenAGPositionen", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelAGPosID", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("PosID", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Position", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("RessourceTypAg", 5, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("RessourcenummerAg", 6, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Matchcode", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Dimensionstext", 8, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            ((ITableInfo)info).AddColumn("Leistungsgrad", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Wartezeittext", 10, false, 13, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Wartezeit", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelAGPosID", 1, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("PosID", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Position", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("RessourceTypAg", 5, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("RessourcenummerAg", 6, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Matchcode", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Dimensionstext", 8, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Leistungsgrad", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Wartezeittext", 10, false, 13, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Wartezeit", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // Dimensionstext takes length 0 with the last argument true, just like the other long
             // text columns (Langtext, Memo).
@@ -158,30 +158,30 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // value into Variante can therefore exceed the column length.
             TableInfo info = new TableInfo("tKHKPpsRessourcenkopf", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Typ", 2, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("ID", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Indent", 4, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("VerursacherID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("VerursacherPosID", 6, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Artikelnummer", 7, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("AuspraegungID", 8, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Variante", 9, false, 4, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Bezeichnung1", 10, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Bezeichnung2", 11, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Matchcode", 12, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Memo", 13, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            ((ITableInfo)info).AddColumn("Zeichnungsnummer", 14, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("VonMenge", 15, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("BisMenge", 16, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("VonDatum", 17, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            ((ITableInfo)info).AddColumn("BisDatum", 18, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            ((ITableInfo)info).AddColumn("Sollmenge", 19, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("IstFremdfertigung", 20, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Hauptressource", 21, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Hauptvariante", 22, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 23, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Typ", 2, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("ID", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Indent", 4, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("VerursacherID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("VerursacherPosID", 6, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Artikelnummer", 7, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("AuspraegungID", 8, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Variante", 9, false, 4, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bezeichnung1", 10, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bezeichnung2", 11, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Matchcode", 12, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Memo", 13, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Zeichnungsnummer", 14, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("VonMenge", 15, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("BisMenge", 16, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("VonDatum", 17, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("BisDatum", 18, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Sollmenge", 19, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("IstFremdfertigung", 20, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Hauptressource", 21, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Hauptvariante", 22, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 23, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // IstFremdfertigung is a short declared with the fifth argument false. Unlike most
             // columns here, every row needs a value for it.
@@ -197,60 +197,60 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // Examples are Ruestzeittext with Ruestzeit, and Stueckzeittext with Stueckzeit.
             TableInfo info = new TableInfo("tKHKPpsRessourcenpositionen", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Typ", 2, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("ID", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("PosID", 4, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("NachfolgerID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Artikelnummer", 6, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Variante", 7, false, 4, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Position", 8, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Ressourcetyp", 9, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Ressourcenummer", 10, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Arbeitsgangnummer", 11, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Matchcode", 12, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Dimensionstext", 13, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            ((ITableInfo)info).AddColumn("Menge", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("AuspraegungID", 15, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("PlatzID", 16, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("MengeNKS", 17, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("MengeBerechnung", 18, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("MengeDimensionen", 19, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Umrechnungsfaktor", 20, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("IstEinmalmenge", 21, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Ruestzeittext", 22, false, 13, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Ruestzeit", 23, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Stueckzeittext", 24, false, 13, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Stueckzeit", 25, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Pufferzeittext", 26, false, 13, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Pufferzeit", 27, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Ueberlappungzeittext", 28, false, 13, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Ueberlappungzeit", 29, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Ueberlappungmenge", 30, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Preis", 31, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Lagermengeneinheit", 32, false, 5, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("IstVariante", 33, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Sollmenge", 34, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("AusfuehrungsArtAG", 35, false, 1, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Transportzeittext", 36, false, 13, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Transportzeit", 37, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("PositionExtern", 38, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Materialteileart", 39, false, 3, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("TextPosition", 40, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Zaehler", 41, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("VorPosID", 42, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Planzeit", 43, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Planzeittext", 44, false, 13, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Lagerort", 45, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("PositionCAD", 46, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Anzahl", 47, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("FormelID", 48, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("DIM1", 49, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("DIM2", 50, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("DIM3", 51, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("PositionExternAnzeige", 52, false, 11, true, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Timestamp", 53, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Typ", 2, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("ID", 3, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("PosID", 4, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("NachfolgerID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Artikelnummer", 6, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Variante", 7, false, 4, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Position", 8, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Ressourcetyp", 9, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ressourcenummer", 10, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Arbeitsgangnummer", 11, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Matchcode", 12, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Dimensionstext", 13, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Menge", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("AuspraegungID", 15, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("PlatzID", 16, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("MengeNKS", 17, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("MengeBerechnung", 18, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("MengeDimensionen", 19, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Umrechnungsfaktor", 20, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("IstEinmalmenge", 21, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Ruestzeittext", 22, false, 13, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ruestzeit", 23, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Stueckzeittext", 24, false, 13, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Stueckzeit", 25, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Pufferzeittext", 26, false, 13, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Pufferzeit", 27, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Ueberlappungzeittext", 28, false, 13, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ueberlappungzeit", 29, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Ueberlappungmenge", 30, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Preis", 31, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Lagermengeneinheit", 32, false, 5, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("IstVariante", 33, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Sollmenge", 34, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("AusfuehrungsArtAG", 35, false, 1, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Transportzeittext", 36, false, 13, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Transportzeit", 37, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("PositionExtern", 38, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Materialteileart", 39, false, 3, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("TextPosition", 40, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Zaehler", 41, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("VorPosID", 42, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Planzeit", 43, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Planzeittext", 44, false, 13, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Lagerort", 45, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("PositionCAD", 46, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Anzahl", 47, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("FormelID", 48, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("DIM1", 49, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("DIM2", 50, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("DIM3", 51, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("PositionExternAnzeige", 52, false, 11, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 53, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // Ressourcetyp is a string of length 2 here, while Typ is a short. The two columns are
             // kept in different forms.
@@ -267,23 +267,23 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // true.
             TableInfo info = new TableInfo("tELBELORPpsSaegeliste", true, true);
 
-            ((ITableInfo)info).AddColumn("ConnId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelPosIdMA", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelPosIdAG", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelId", 3, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Arbeitsgang", 4, false, 20, false, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("Artikelnummer", 5, false, 31, false, false, false, false, false, false, false, false, typeof(string));
-            ((ITableInfo)info).AddColumn("AuspraegungId", 6, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Fertigungmenge", 7, false, 0, false, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Istmenge", 8, false, 0, false, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Restmenge", 9, false, 0, false, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("SollAnzahl", 10, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("IstAnzahl", 11, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("RestAnzahl", 12, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Dim1", 13, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Dim2", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Dim3", 15, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-            ((ITableInfo)info).AddColumn("Timestamp", 16, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ConnId", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelPosIdMA", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelPosIdAG", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelId", 3, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Arbeitsgang", 4, false, 20, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Artikelnummer", 5, false, 31, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("AuspraegungId", 6, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Fertigungmenge", 7, false, 0, false, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Istmenge", 8, false, 0, false, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Restmenge", 9, false, 0, false, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("SollAnzahl", 10, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("IstAnzahl", 11, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("RestAnzahl", 12, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Dim1", 13, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Dim2", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Dim3", 15, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+            info.AddColumn("Timestamp", 16, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // The quantities are decimal, while the counts SollAnzahl, IstAnzahl and RestAnzahl
             // are int. A fractional count cannot be stored in the count columns.
@@ -299,16 +299,16 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // tables. So it is not part of what identifies a row in this table.
             TableInfo info = new TableInfo("tELBELORPpsStlImportFaAbgleich", true, true);
 
-            ((ITableInfo)info).AddColumn("ID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("ConnId", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("ImportTan", 2, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("Mandant", 3, false, 0, false, false, false, false, false, true, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("BelIDFa", 4, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelPosIdFaParent", 5, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("BelIdFaNachfolger", 6, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            ((ITableInfo)info).AddColumn("IstFaNeuanlage", 7, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Aktualisieren", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            ((ITableInfo)info).AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            info.AddColumn("ID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("ConnId", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("ImportTan", 2, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 3, false, 0, false, false, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("BelIDFa", 4, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelPosIdFaParent", 5, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelIdFaNachfolger", 6, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("IstFaNeuanlage", 7, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Aktualisieren", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
             // IstFaNeuanlage and Aktualisieren are shorts declared with the fifth argument false,
             // so every imported row must set both.

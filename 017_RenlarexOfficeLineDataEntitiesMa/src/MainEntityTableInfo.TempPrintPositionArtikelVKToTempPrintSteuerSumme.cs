@@ -24,65 +24,65 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// database table breaks the mapping for every column below.
 			TableInfo ti = new TableInfo ("tELBELORPrintPositionArtikelVK", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("BelPosID", 4, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("VorPosID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("Position", 6, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Artikelnummer", 7, false, 31, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("AuspraegungID", 8, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("Bezeichnung1", 9, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Bezeichnung2", 10, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Lieferwoche", 11, false, 8, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Menge", 12, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Mengeneinheit", 13, false, 5, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Einzelpreis", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Gesamtpreis", 15, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Steuercode", 16, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Rabatt", 17, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Rabattbetrag", 18, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Langtext", 19, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("LangtextRTF", 20, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("LangtextIstRichtext", 21, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("ZubehoerTextPos", 22, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("ZubehoerTextPosRTF", 23, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("ZubehoertextIstRichtext", 24, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Dimensionstext", 25, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("DimensionstextRTF", 26, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("DimensionstextIstRichtext", 27, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Mengenberechnung", 28, false, 100, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Mengeneinheiten", 29, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Preiseinheit", 30, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("Lagerort", 31, false, 110, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("PreiseinheitText", 32, false, 15, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("RabattText", 33, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("ProzentText", 34, false, 3, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("BestelldatenText", 35, false, 30, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Bestellnummer", 36, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Referenzbezeichnung1", 37, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Referenzbezeichnung2", 38, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("EinzelpreisEuro", 39, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("GesamtpreisEuro", 40, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("RabattbetragEuro", 41, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("WkzEuro", 42, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Termin", 43, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Restmenge", 44, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("RestmengenText", 45, false, 30, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("GrundMenge", 46, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("GrundEinheit", 47, false, 5, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("GrundPreis", 48, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("GrundpreisText", 49, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("AnzahlAuspraegungen", 50, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Merkmal1", 51, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Merkmal2", 52, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("MengeNKS", 53, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("EinzelpreisNKS", 54, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Mahnstufe", 55, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Gewicht", 56, false, 100, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("IstSkontierfaehigDruck", 57, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Timestamp", 58, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("BelPosID", 4, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("VorPosID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("Position", 6, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Artikelnummer", 7, false, 31, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("AuspraegungID", 8, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("Bezeichnung1", 9, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Bezeichnung2", 10, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Lieferwoche", 11, false, 8, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Menge", 12, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Mengeneinheit", 13, false, 5, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Einzelpreis", 14, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Gesamtpreis", 15, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Steuercode", 16, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Rabatt", 17, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Rabattbetrag", 18, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Langtext", 19, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("LangtextRTF", 20, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("LangtextIstRichtext", 21, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("ZubehoerTextPos", 22, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("ZubehoerTextPosRTF", 23, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("ZubehoertextIstRichtext", 24, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Dimensionstext", 25, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("DimensionstextRTF", 26, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("DimensionstextIstRichtext", 27, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Mengenberechnung", 28, false, 100, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Mengeneinheiten", 29, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Preiseinheit", 30, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("Lagerort", 31, false, 110, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("PreiseinheitText", 32, false, 15, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("RabattText", 33, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("ProzentText", 34, false, 3, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("BestelldatenText", 35, false, 30, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Bestellnummer", 36, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Referenzbezeichnung1", 37, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Referenzbezeichnung2", 38, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("EinzelpreisEuro", 39, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("GesamtpreisEuro", 40, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("RabattbetragEuro", 41, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("WkzEuro", 42, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Termin", 43, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Restmenge", 44, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("RestmengenText", 45, false, 30, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("GrundMenge", 46, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("GrundEinheit", 47, false, 5, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("GrundPreis", 48, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("GrundpreisText", 49, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("AnzahlAuspraegungen", 50, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Merkmal1", 51, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Merkmal2", 52, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("MengeNKS", 53, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("EinzelpreisNKS", 54, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Mahnstufe", 55, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Gewicht", 56, false, 100, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("IstSkontierfaehigDruck", 57, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Timestamp", 58, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			// Ordinals here run 0 to 58 with no gaps, and Timestamp takes the last one. A new
 			// column should be inserted before Timestamp and Timestamp renumbered, so the sequence
@@ -105,13 +105,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// siblings.
 			TableInfo ti = new TableInfo ("tELBELORPrintPositionGruppe", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Position", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Bezeichnung1", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Position", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Bezeichnung1", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			// Timestamp is at ordinal 6 here, directly after the last data column, matching the
 			// pattern in the other tables.
@@ -134,14 +134,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// with each other.
 			TableInfo ti = new TableInfo ("tELBELORPrintPositionText", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Langtext", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("LangtextRTF", 5, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("LangtextIstRichtext", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Langtext", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("LangtextRTF", 5, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("LangtextIstRichtext", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			// String columns declared with length 0 have the last flag set (Langtext,
 			// LangtextRTF). Fixed-length strings elsewhere leave it clear. Keep that pairing when
@@ -164,19 +164,19 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// other print tables by those four values.
 			TableInfo ti = new TableInfo ("tELBELORPrintPositionZwischensumme", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Position", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Bezeichnung1", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Einzelpreis", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Gesamtpreis", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Rabatt", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Rabattbetrag", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("RabattText", 10, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("ProzentText", 11, false, 3, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Position", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Bezeichnung1", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Einzelpreis", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Gesamtpreis", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Rabatt", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Rabattbetrag", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("RabattText", 10, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("ProzentText", 11, false, 3, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			// Timestamp sits at ordinal 12 and is the only column with the first flag set and a
 			// byte[] type, as in every table here.
@@ -198,21 +198,21 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// lengths are independent, so changing one does not change the other.
 			TableInfo ti = new TableInfo ("tELBELORPrintProjektinfo", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Sortierung", 4, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("Erfassungstyp", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("Infotyp", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Belegbezeichnung", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Belegnummer", 8, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Belegdatum", 9, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Brutto", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Skonto", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Wkz", 12, false, 5, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Zusatzinformationen", 13, false, 250, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Timestamp", 14, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Sortierung", 4, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("Erfassungstyp", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("Infotyp", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Belegbezeichnung", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Belegnummer", 8, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Belegdatum", 9, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Brutto", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Skonto", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Wkz", 12, false, 5, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Zusatzinformationen", 13, false, 250, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Timestamp", 14, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			// Ordinal 14 for Timestamp follows the 13 data and key columns before it without a
 			// gap.
@@ -233,12 +233,12 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// identifies a row.
 			TableInfo ti = new TableInfo ("tELBELORPrintSeriennummern", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Seriennummern", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-			((ITableInfo)ti).AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Seriennummern", 4, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+			ti.AddColumn("Timestamp", 5, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			return ti;
 		}
@@ -258,16 +258,16 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// together only through these shared columns.
 			TableInfo ti = new TableInfo ("tELBELORPrintStaffelrabatt", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Rabattart", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Rabattwert", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("RabattProzent", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Rabattbasis", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("ProzentVon", 8, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Rabattart", 4, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Rabattwert", 5, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("RabattProzent", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Rabattbasis", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("ProzentVon", 8, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			return ti;
 		}
@@ -286,20 +286,20 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// section name.
 			TableInfo ti = new TableInfo ("tELBELORPrintSteuer", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Steuertext", 4, false, 100, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("SteuertextEuro", 5, false, 100, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Steuercode", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("Steuersatz", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Steuerbasis", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("SteuerbasisEuro", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Steuerbetrag", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("SteuerbetragEuro", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("ProzentVon", 12, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Timestamp", 13, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Steuertext", 4, false, 100, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("SteuertextEuro", 5, false, 100, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Steuercode", 6, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("Steuersatz", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Steuerbasis", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("SteuerbasisEuro", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Steuerbetrag", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("SteuerbetragEuro", 11, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("ProzentVon", 12, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Timestamp", 13, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			// Timestamp is at ordinal 13, after ProzentVon at 12.
 			return ti;
@@ -318,11 +318,11 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// Its ordinals run 0 to 4. Even this minimal table keeps Timestamp last.
 			TableInfo ti = new TableInfo ("tELBELORPrintSteuerLeer", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			return ti;
 		}
@@ -342,19 +342,19 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// can sit beside those rows under the same key values.
 			TableInfo ti = new TableInfo ("tELBELORPrintSteuerSumme", true, true);
 
-			((ITableInfo)ti).AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-			((ITableInfo)ti).AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-			((ITableInfo)ti).AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
-			((ITableInfo)ti).AddColumn("Steuertext", 4, false, 100, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("SteuertextEuro", 5, false, 100, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Steuersatz", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Steuerbasis", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("SteuerbasisEuro", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("Steuerbetrag", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("SteuerbetragEuro", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
-			((ITableInfo)ti).AddColumn("ProzentVon", 11, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-			((ITableInfo)ti).AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+			ti.AddColumn("ConnID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("ID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+			ti.AddColumn("InfodruckId", 2, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+			ti.AddColumn("InfodruckDatum", 3, false, 0, false, true, false, false, false, false, false, false, typeof(DateTime));
+			ti.AddColumn("Steuertext", 4, false, 100, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("SteuertextEuro", 5, false, 100, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Steuersatz", 6, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Steuerbasis", 7, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("SteuerbasisEuro", 8, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("Steuerbetrag", 9, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("SteuerbetragEuro", 10, false, 0, true, false, false, false, false, false, false, false, typeof(decimal));
+			ti.AddColumn("ProzentVon", 11, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+			ti.AddColumn("Timestamp", 12, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
 
 			// Timestamp is at ordinal 12, one less than in the tax line table because Steuercode
 			// is absent.
