@@ -70,7 +70,7 @@ public class VariantenAuspraegungenSet : EntitySet<VariantenAuspraegungenItem>
 		PredicatePropertyCollection props = new PredicatePropertyCollection();
 		props.AddEquals("AuspraegungID", auspraegungID);
 		props.AddEquals("Mandant", mandant);
-		return (VariantenAuspraegungenItem) FindFirst(props);
+		return FindFirst(props);
 	}
 
 	/// <summary>
@@ -373,7 +373,7 @@ public class VariantenAuspraegungenTexteSet : EntitySet<VariantenAuspraegungenTe
 		props.AddEquals("AuspraegungID", auspraegungID);
 		props.AddEquals("Mandant", mandant);
 		props.AddEquals("Sprache", sprache);
-		return (VariantenAuspraegungenTexteItem) FindFirst(props);
+		return FindFirst(props);
 	}
 
 	/// <summary>
@@ -869,7 +869,7 @@ public class VariantenSet : EntitySet<VariantenItem>
 		PredicatePropertyCollection props = new PredicatePropertyCollection();
 		props.AddEquals("Variante", variante);
 		props.AddEquals("Mandant", mandant);
-		return (VariantenItem) FindFirst(props);
+		return FindFirst(props);
 	}
 }
 
@@ -1147,7 +1147,7 @@ public class VariantenTexteSet : EntitySet<VariantenTexteItem>
 		props.AddEquals("Variante", variante);
 		props.AddEquals("Mandant", mandant);
 		props.AddEquals("Sprache", sprache);
-		return (VariantenTexteItem) FindFirst(props);
+		return FindFirst(props);
 	}
 
 	/// <summary>
@@ -1426,6 +1426,6 @@ public class VerpackungenInhaltsstoffeSet : EntitySet<VerpackungenInhaltsstoffeI
 		props.AddEquals("Verpackung", verpackung);
 		props.AddEquals("Inhaltsstoff", inhaltsstoff);
 		props.AddEquals("Mandant", mandant);
-		return (VerpackungenInhaltsstoffeItem) FindFirst(props);
+		return FindFirst(props);
 	}
 }}

@@ -114,7 +114,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// All five key parts must match; with duplicates in the loaded set only the first is
 			// returned.
-			return (ArchivPJBelegeInfoItem)this.FindFirst(values);
+			return this.FindFirst(values);
 		}
 
 		#endregion

@@ -112,7 +112,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// Returns the first item matching all four values; the cast holds because the set
 			// holds only this item type.
-			return (ArchivPJBelegeItem)this.FindFirst(values);
+			return this.FindFirst(values);
 		}
 
 		#endregion

@@ -116,7 +116,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// FindFirst returns the first match, so if the loaded set holds duplicates of the key
 			// only one is returned; the cast is valid because the set holds only this item type.
-			return (ArchivPicklistenPosSerienNrItem)this.FindFirst(values);
+			return this.FindFirst(values);
 		}
 
 		/// <summary>

@@ -108,7 +108,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// Returns the first match; the cast holds because the set contains only position
 			// items.
-			return (ArchivPicklistenPosItem)this.FindFirst(values);
+			return this.FindFirst(values);
 		}
 
 		/// <summary>

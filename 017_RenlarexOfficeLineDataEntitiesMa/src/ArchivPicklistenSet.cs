@@ -106,7 +106,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// Returns the first item matching all three values, or whatever FindFirst yields when
 			// none match.
-			return (ArchivPicklistenItem)this.FindFirst(values);
+			return this.FindFirst(values);
 		}
 
 		#endregion

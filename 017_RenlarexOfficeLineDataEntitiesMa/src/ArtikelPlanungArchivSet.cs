@@ -105,7 +105,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// FindFirst returns the first match, so the four-part key is what keeps a lookup from
 			// hitting a duplicate.
-			return (ArtikelPlanungArchivItem) this.FindFirst(preds);
+			return this.FindFirst(preds);
 		}
 
 		/// <summary>

@@ -97,7 +97,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			preds.AddEquals(ArtikelPlanungDispoItem.MandantFieldID, mandant);
 
 			// Returns the first match, or whatever FindFirst gives when nothing matches.
-			return (ArtikelPlanungDispoItem) this.FindFirst(preds);
+			return this.FindFirst(preds);
 		}
 		#endregion Public Static Methods / Properties / Fields
 	}

@@ -87,7 +87,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicateProperties.AddEquals(BankverbindungenLItem.IDFieldID, iD);
 			predicateProperties.AddEquals(BankverbindungenLItem.MandantFieldID, mandant);
 			// Returns the first match, or null through the "as" cast when no row matches.
-			return (FindFirst(predicateProperties) as BankverbindungenLItem);
+			return (FindFirst(predicateProperties));
 		}
 
 		/// <summary>

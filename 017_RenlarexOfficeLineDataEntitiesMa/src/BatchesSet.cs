@@ -83,7 +83,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// Searches only the rows already loaded into this set; returns null when none has this
 			// ID.
-			return (FindFirst(BatchesItem.IDFieldID, iD) as BatchesItem);
+			return (FindFirst(BatchesItem.IDFieldID, iD));
 		}
 		#endregion // Public Methods
 	} // BatchesSet entity item set definition

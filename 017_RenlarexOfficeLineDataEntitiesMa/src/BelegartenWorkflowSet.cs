@@ -92,7 +92,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicateProperties.AddEquals(BelegartenWorkflowItem.MandantFieldID, mandant);
 			predicateProperties.AddEquals(BelegartenWorkflowItem.ErfassungstypFieldID, erfassungstyp);
 			// Returns null when nothing matches, through the "as" cast.
-			return (FindFirst(predicateProperties) as BelegartenWorkflowItem);
+			return (FindFirst(predicateProperties));
 		}
 		#endregion // Public Methods
 	} // BelegartenWorkflowSet entity item set definition

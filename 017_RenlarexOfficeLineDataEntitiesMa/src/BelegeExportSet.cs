@@ -93,7 +93,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		    predicateProperties.AddEquals(BelegeExportItem.ExportTanFieldID, exportTan);
 
 		    // Returns null when nothing matches, so callers must check before use.
-		    return (BelegeExportItem)this.FindFirst(predicateProperties);
+		    return this.FindFirst(predicateProperties);
 		}
 	}
 

@@ -89,7 +89,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		    predicateProperties.AddEquals(BelegeImportDetailItem.MandantFieldID, mandant);
 
 		    // Returns null when nothing matches.
-		    return (BelegeImportDetailItem)this.FindFirst(predicateProperties);
+		    return this.FindFirst(predicateProperties);
 		}
 	}
 

@@ -89,7 +89,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		    predicateProperties.AddEquals(BelegeImportFehlerItem.MandantFieldID, mandant);
 
 		    // Returns null when nothing matches.
-		    return (BelegeImportFehlerItem)this.FindFirst(predicateProperties);
+		    return this.FindFirst(predicateProperties);
 		}
 	}
 

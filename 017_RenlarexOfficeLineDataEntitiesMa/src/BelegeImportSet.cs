@@ -89,7 +89,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		    predicateProperties.AddEquals(BelegeImportItem.MandantFieldID, mandant);
 
 		    // Returns null when nothing matches.
-		    return (BelegeImportItem)this.FindFirst(predicateProperties);
+		    return this.FindFirst(predicateProperties);
 		}
 	}
 

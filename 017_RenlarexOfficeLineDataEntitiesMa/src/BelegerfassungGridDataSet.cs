@@ -87,7 +87,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		    predicateProperties.AddEquals(BelegerfassungGridDataItem.BelegkennzeichenFieldID, belegkennzeichen);
 
 		    // Returns null when nothing matches.
-		    return (BelegerfassungGridDataItem)this.FindFirst(predicateProperties);
+		    return this.FindFirst(predicateProperties);
 		}
 	}
 

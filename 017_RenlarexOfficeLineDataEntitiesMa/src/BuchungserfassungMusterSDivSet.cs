@@ -60,7 +60,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public BuchungserfassungMusterSDivItem FindItem(int iD)
         {
-            return (BuchungserfassungMusterSDivItem)this.FindFirst("ID", iD);
+            return this.FindFirst("ID", iD);
         }
 
         /// <summary>

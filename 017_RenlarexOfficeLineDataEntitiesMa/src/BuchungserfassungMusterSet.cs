@@ -61,7 +61,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             var pk = new PredicatePropertyCollection();
             pk.AddEquals("Mustername", mustername);
             pk.AddEquals("Mandant", mandant);
-            return (BuchungserfassungMusterItem)this.FindFirst(pk);
+            return this.FindFirst(pk);
         }
 
         #endregion Public Methods

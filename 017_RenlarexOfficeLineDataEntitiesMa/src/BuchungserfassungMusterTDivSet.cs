@@ -60,7 +60,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public BuchungserfassungMusterTDivItem FindItem(int iD)
         {
-            return (BuchungserfassungMusterTDivItem)this.FindFirst("ID", iD);
+            return this.FindFirst("ID", iD);
         }
 
         /// <summary>

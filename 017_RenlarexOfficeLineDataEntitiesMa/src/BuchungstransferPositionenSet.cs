@@ -61,7 +61,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// Returns the first match in the items already loaded, with no database round trip;
 			// the result is null when none matches.
-			return (BuchungstransferPositionenItem)FindFirst(predicateProperties);
+			return FindFirst(predicateProperties);
 		}
 
 

@@ -59,7 +59,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// Searches only the loaded items and returns null when there is no match on both key
 			// parts.
-			return (BuchungstransferStapelItem)FindFirst(predicateProperties);
+			return FindFirst(predicateProperties);
 		}
 
 

@@ -60,7 +60,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// Looks only in memory. The user name must match exactly as the set compares it, and
 			// the result is null when nothing matches.
-			return (ChefInfoItem)FindFirst(predicateProperties);
+			return FindFirst(predicateProperties);
 		}
 
 

@@ -61,7 +61,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// Searches the loaded rows only and returns null when there is no match on all four
 			// key parts.
-			return (CheflisteVorlagenItem)FindFirst(predicateProperties);
+			return FindFirst(predicateProperties);
 		}
 
 

@@ -298,7 +298,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // TypFieldID.
             predicate.AddEquals("Druckbeleg", druckbeleg);
             predicate.AddEquals("Typ", typ);
-            return FindFirst(predicate) as DruckbelegeDItem;
+            return FindFirst(predicate);
         }
     }
 }

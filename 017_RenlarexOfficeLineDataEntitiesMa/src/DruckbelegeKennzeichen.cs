@@ -352,7 +352,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicate.AddEquals("Typ", typ);
             predicate.AddEquals("Druckindex", druckindex);
             predicate.AddEquals("BerichtName", berichtName);
-            return FindFirst(predicate) as DruckbelegeKennzeichenItem;
+            return FindFirst(predicate);
         }
     }
 }

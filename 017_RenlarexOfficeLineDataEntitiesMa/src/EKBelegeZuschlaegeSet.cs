@@ -97,7 +97,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 		// FindFirst returns the first match; with the full key there is at most one, and with none
 		// the result is whatever FindFirst gives for no match.
-		return (EKBelegeZuschlaegeItem)this.FindFirst(properties);
+		return this.FindFirst(properties);
 	}
 	#endregion
 	}

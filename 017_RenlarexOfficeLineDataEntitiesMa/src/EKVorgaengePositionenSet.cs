@@ -89,7 +89,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		properties.AddEquals(EKVorgaengePositionenItem.VorPosIDFieldID, vorPosID);
 
 		// With the full key at most one line matches.
-		return (EKVorgaengePositionenItem)this.FindFirst(properties);
+		return this.FindFirst(properties);
 	}
 	#endregion
  #region [EKVorgaengePositionenSet] Additional user defined Methods and Functionalities

@@ -89,7 +89,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		properties.AddEquals(EKVorgaengeItem.VorIDFieldID, vorID);
 
 		// With tenant and VorID given, at most one transaction matches.
-		return (EKVorgaengeItem)this.FindFirst(properties);
+		return this.FindFirst(properties);
 	}
 	#endregion
 	}

@@ -53,7 +53,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public EdiImportVDASatz513Item FindItem( int id )
 		{
-			return FindFirst("Id", id) as EdiImportVDASatz513Item;
+			return FindFirst("Id", id);
 		}
 
 	

@@ -51,7 +51,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public EdiImportVDASatz514Item FindItem( int id )
 		{
-			return FindFirst("Id", id) as EdiImportVDASatz514Item;
+			return FindFirst("Id", id);
 		}
 
 	

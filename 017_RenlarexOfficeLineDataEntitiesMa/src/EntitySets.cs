@@ -44,7 +44,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			parameters.AddEquals("BelID", belID);
 			parameters.AddEquals("RabattID", rabattID);
 			parameters.AddEquals("Mandant", mandant);
-			return (EKBelegeStaffelrabatteItem)this.FindFirst(parameters);
+			return this.FindFirst(parameters);
 		}
 	}
 	/// <summary>
@@ -217,7 +217,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			parameters.AddEquals("BelID", belID);
 			parameters.AddEquals("Mandant", mandant);
 			parameters.AddEquals("Steuercode", steuercode);
-			return (EKBelegeSteuernItem)this.FindFirst(parameters);
+			return this.FindFirst(parameters);
 		}
 	}
 	/// <summary>
@@ -352,7 +352,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			parameters.AddEquals("BelID", belID);
 			parameters.AddEquals("VorID", vorID);
 			parameters.AddEquals("Mandant", mandant);
-			return (EKBelegeVorgaengeItem)this.FindFirst(parameters);
+			return this.FindFirst(parameters);
 		}
 	}
 	/// <summary>
@@ -735,7 +735,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			parameters.AddEquals("Mandant", mandant);
 			parameters.AddEquals("BelID", belID);
 			parameters.AddEquals("ID", iD);
-			return (EKBelegeZKDItem)this.FindFirst(parameters);
+			return this.FindFirst(parameters);
 		}
 	}
 }

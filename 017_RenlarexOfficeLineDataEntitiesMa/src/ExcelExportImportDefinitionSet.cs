@@ -60,7 +60,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			pp.AddEquals("Mandant", mandant);
 			pp.AddEquals("Aktion", aktion);
 			pp.AddEquals("Mode", mode);
-			return (ExcelExportImportDefinitionItem) this.FindFirst(pp);
+			return this.FindFirst(pp);
 		}         
 
 	}

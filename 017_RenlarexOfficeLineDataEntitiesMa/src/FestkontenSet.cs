@@ -56,7 +56,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			pp.AddEquals("Steuercode", steuercode);
 			pp.AddEquals("GueltigAb", gueltigAb);
 			pp.AddEquals("Mandant", mandant);
-			return (FestkontenItem) this.FindFirst(pp);
+			return this.FindFirst(pp);
 		}         
 
 	}

@@ -53,7 +53,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			PredicatePropertyCollection pp = new PredicatePropertyCollection();
 			pp.AddEquals("Name", name);
 			pp.AddEquals("GenericImportClass", genericImportClass);
-			return (GSImportformateItem) this.FindFirst(pp);
+			return this.FindFirst(pp);
 		}         
 
 	}

@@ -54,7 +54,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			PredicatePropertyCollection pp = new PredicatePropertyCollection();
 			pp.AddEquals("Importformat", importformat);
 			pp.AddEquals("Spalte", spalte);
-			return (GSImportformateSpaltenItem) this.FindFirst(pp);
+			return this.FindFirst(pp);
 		}         
 
 	}

@@ -56,7 +56,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			pp.AddEquals("Gruppe", gruppe);
 			pp.AddEquals("GruppeInt", gruppeInt);
 			pp.AddEquals("Mandant", mandant);
-			return (GruppenItem) this.FindFirst(pp);
+			return this.FindFirst(pp);
 		}         
 
 	}

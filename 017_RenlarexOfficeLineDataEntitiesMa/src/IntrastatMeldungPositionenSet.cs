@@ -45,7 +45,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
       /// </summary>
       public IntrastatMeldungPositionenItem FindItem( Int32 iD )
       {
-         return (IntrastatMeldungPositionenItem) FindFirst( "ID", iD );
+         return FindFirst( "ID", iD );
       }
    }
 }

@@ -45,7 +45,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
       /// </summary>
       public IntrastatMeldungItem FindItem( Int32 iD )
       {
-         return (IntrastatMeldungItem) FindFirst( "ID", iD );
+         return FindFirst( "ID", iD );
       }
    }
 }

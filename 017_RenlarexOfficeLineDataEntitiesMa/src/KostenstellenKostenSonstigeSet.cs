@@ -58,7 +58,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			list.AddEquals( "KstStelle", kstStelle);
 			list.AddEquals( "Mandant", mandant);
 			list.AddEquals( "SaKto", saKto);
-			return (KostenstellenKostenSonstigeItem)FindFirst( list);
+			return FindFirst( list);
 		}
 		#endregion Find methods
 	}

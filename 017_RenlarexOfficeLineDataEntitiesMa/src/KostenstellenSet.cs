@@ -57,7 +57,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			PredicatePropertyCollection list = new PredicatePropertyCollection();
 			list.AddEquals( "KstStelle", kstStelle);
 			list.AddEquals( "Mandant", mandant);
-			return (KostenstellenItem)FindFirst( list);
+			return FindFirst( list);
 		}
 		#endregion Find methods
 	}

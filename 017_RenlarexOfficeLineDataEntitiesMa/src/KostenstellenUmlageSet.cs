@@ -58,7 +58,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			list.AddEquals( "KstStelle", kstStelle);
 			list.AddEquals( "Ziel", ziel);
 			list.AddEquals( "Mandant", mandant);
-			return (KostenstellenUmlageItem)FindFirst( list);
+			return FindFirst( list);
 		}
 		#endregion Find methods
 

@@ -62,7 +62,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			list.AddEquals( "Anlagenbuchung", anlagenbuchung);
 			list.AddEquals( "KstTyp", kstTyp);
 			list.AddEquals( "Mandant", mandant);
-			return (KostenumsatzAnBuItem)FindFirst( list);
+			return FindFirst( list);
 		}
 		#endregion Find methods
 	}

@@ -70,7 +70,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             collection.AddEquals("AuspraegungID", auspraegungID);
             // Returns the first match, so if the set holds duplicates of a key only the earliest
             // one is seen.
-            return (LagerplaetzePermanenteIVItem)FindFirst(collection);
+            return FindFirst(collection);
         }
     }
 }

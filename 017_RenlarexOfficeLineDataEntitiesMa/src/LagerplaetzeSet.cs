@@ -68,7 +68,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             collection.AddEquals("PlatzID", platzID);
             collection.AddEquals("Mandant", mandant);
             // The cast is safe only because the set holds LagerplaetzeItem entries.
-            return (LagerplaetzeItem)FindFirst(collection);
+            return FindFirst(collection);
         }
         /// <summary>
         /// Retrieves a filtered LagerplaetzeSet collection.

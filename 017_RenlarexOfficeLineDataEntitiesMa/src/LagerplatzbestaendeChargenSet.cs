@@ -67,7 +67,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             collection.AddEquals("Mandant", mandant);
             collection.AddEquals("Charge", charge);
             // Returns only the first match for the key.
-            return (LagerplatzbestaendeChargenItem)FindFirst(collection);
+            return FindFirst(collection);
         }
         /// <summary>
         /// Retrieves a filtered LagerplatzbestaendeChargenSet collection.

@@ -76,7 +76,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
             // FindFirst returns the first match. The "as" cast gives null both when nothing
             // matches and when the found object is of another type.
-            return base.FindFirst(properties) as LiquiditaetsInfoOptionenItem;
+            return base.FindFirst(properties);
         }
     }
 }

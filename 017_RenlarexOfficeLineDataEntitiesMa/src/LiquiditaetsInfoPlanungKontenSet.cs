@@ -76,7 +76,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             properties.AddEquals("KontoVon", kontoVon);
 
             // FindFirst returns the first match; the "as" cast gives null when nothing matches.
-            return base.FindFirst(properties) as LiquiditaetsInfoPlanungKontenItem;
+            return base.FindFirst(properties);
         }
     }
 }

@@ -70,7 +70,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             properties.AddEquals("Position", position);
 
             // FindFirst returns the first match; the "as" cast gives null when nothing matches.
-            return base.FindFirst(properties) as LiquiditaetsInfoPlanungItem;
+            return base.FindFirst(properties);
         }
     }
 }

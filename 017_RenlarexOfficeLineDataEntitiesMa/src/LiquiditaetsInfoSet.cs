@@ -70,7 +70,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
             // FindFirst returns the first match; the "as" cast gives null when the week is not in
             // the set.
-            return base.FindFirst(properties) as LiquiditaetsInfoItem;
+            return base.FindFirst(properties);
         }
     }
 }

@@ -70,7 +70,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			properties.AddEquals("Feld", feld);
 
 			// FindFirst returns the first match; the "as" cast gives null when nothing matches.
-			return base.FindFirst(properties) as LogbuchDetailsItem;
+			return base.FindFirst(properties);
 		}
 	}
 }

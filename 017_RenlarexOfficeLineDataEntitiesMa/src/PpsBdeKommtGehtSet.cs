@@ -65,7 +65,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals("Mandant", mandant);
 
             // When more than one item matches, the first loaded one is returned.
-            return FindFirst(predicates) as PpsBdeKommtGehtItem;
+            return FindFirst(predicates);
         }
 
         #endregion

@@ -65,7 +65,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals("ChargeIndex", chargeIndex);
             predicates.AddEquals("Mandant", mandant);
 
-            return FindFirst(predicates) as PpsBdeMaFmArtLpChargenItem;
+            return FindFirst(predicates);
         }
 
 		

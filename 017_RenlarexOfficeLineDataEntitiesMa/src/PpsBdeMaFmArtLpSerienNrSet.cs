@@ -78,7 +78,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicate.AddEquals("Mandant", mandant);
 			// FindFirst returns the first row matching all five values; with a full key that is
 			// the only match.
-			return (PpsBdeMaFmArtLpSerienNrItem)FindFirst(predicate);
+			return FindFirst(predicate);
         }
 		/// <summary>
 		/// Leaves out the serial number, so this loads every serial-number row of one article and

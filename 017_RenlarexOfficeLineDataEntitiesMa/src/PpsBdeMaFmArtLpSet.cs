@@ -74,7 +74,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicate.AddEquals("Mandant", mandant);
 			// All four values are matched, so the result is the single row with that key if the
 			// set holds it.
-			return (PpsBdeMaFmArtLpItem)FindFirst(predicate);
+			return FindFirst(predicate);
         }
 		/// <summary>
 		/// Leaves out the location, so this loads every storage-location row of one article line of

@@ -68,7 +68,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicate.AddEquals("BuchungsId", buchungsId);
 			predicate.AddEquals("ArtIndex", artIndex);
 			predicate.AddEquals("Mandant", mandant);
-			return (PpsBdeMaFmArtItem)FindFirst(predicate);
+			return FindFirst(predicate);
         }
 		/// <summary>
 		/// This is the query behind a booking's RelatedPpsBdeMaFmArt, loading all article rows of

@@ -68,7 +68,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicate.AddEquals("Mandant", mandant);
 			// Both key columns are matched, so at most one loaded booking fits, and FindFirst
 			// yields it.
-			return (PpsBdeMaFmItem)FindFirst(predicate);
+			return FindFirst(predicate);
         }
 	}
 }

@@ -85,7 +85,7 @@ public class PpsKalkSchemaPlatzhalterSet : EntitySet<PpsKalkSchemaPlatzhalterIte
         pkKey.AddEquals("Mandant", mandant);
         // Returns the first match, or null when the key is not in the set. Because the key is
         // unique, at most one item should match.
-        return (PpsKalkSchemaPlatzhalterItem) FindFirst(pkKey);
+        return FindFirst(pkKey);
     }
 
 #endregion

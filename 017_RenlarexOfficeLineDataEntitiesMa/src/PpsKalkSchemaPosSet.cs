@@ -63,7 +63,7 @@ public class PpsKalkSchemaPosSet : EntitySet<PpsKalkSchemaPosItem>
         pkKey.AddEquals("KalkSchema", kalkSchema);
         pkKey.AddEquals("SchemaPosId", schemaPosId);
         pkKey.AddEquals("Mandant", mandant);
-        return (PpsKalkSchemaPosItem) FindFirst(pkKey);
+        return FindFirst(pkKey);
     }
 
     /// <summary>

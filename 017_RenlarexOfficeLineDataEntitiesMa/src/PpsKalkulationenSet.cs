@@ -84,7 +84,7 @@ public class PpsKalkulationenSet : EntitySet<PpsKalkulationenItem>
         pkKey.AddEquals("KalkId", kalkId);
         pkKey.AddEquals("KalkIndex", kalkIndex);
         pkKey.AddEquals("Mandant", mandant);
-        return (PpsKalkulationenItem) FindFirst(pkKey);
+        return FindFirst(pkKey);
     }
 
 #endregion

@@ -102,7 +102,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			idPredicate.AddEquals("KapGruppe", kapGruppe);
 			// FindFirst returns the first match, or null when none of the loaded items has this
 			// key.
-			return (PpsKapGruppenRessourcenItem)FindFirst(idPredicate);
+			return FindFirst(idPredicate);
 		}
 		
 		#endregion Methods

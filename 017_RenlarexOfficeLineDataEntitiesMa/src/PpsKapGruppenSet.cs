@@ -96,7 +96,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			idPredicate.AddEquals("Mandant", mandant);
 			idPredicate.AddEquals("KapGruppe", kapGruppe);
 			// Returns null when no loaded item has both key values.
-			return (PpsKapGruppenItem)FindFirst(idPredicate);
+			return FindFirst(idPredicate);
 		}
 		
 		#endregion Methods

@@ -94,7 +94,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			idPredicate.AddEquals("LogID", logID);
 			idPredicate.AddEquals("Mandant", mandant);
 			// Returns null if no loaded entry matches both values.
-			return (PpsKonverterLogItem)FindFirst(idPredicate);
+			return FindFirst(idPredicate);
 		}
 		
 		#endregion Methods

@@ -91,7 +91,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			idPredicate.AddEquals("Konvertername", konvertername);
 			idPredicate.AddEquals("Konvertertyp", konvertertyp);
 			// Returns null when neither loaded converter has both values.
-			return (PpsKonverterItem)FindFirst(idPredicate);
+			return FindFirst(idPredicate);
 		}
 		
 		#endregion Methods

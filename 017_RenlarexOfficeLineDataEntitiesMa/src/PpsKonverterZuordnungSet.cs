@@ -99,7 +99,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			idPredicate.AddEquals("ImportserverId", importserverId);
 			idPredicate.AddEquals("Mandant", mandant);
 			// Returns null when no loaded assignment matches all four values.
-			return (PpsKonverterZuordnungItem)FindFirst(idPredicate);
+			return FindFirst(idPredicate);
 		}
 		#endregion Methods
 		#region  Entity Specific Code

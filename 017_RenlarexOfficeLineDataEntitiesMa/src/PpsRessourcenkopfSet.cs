@@ -103,7 +103,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
             // Gives the first match, or null when none is loaded; if duplicates were loaded, the
             // later ones are never returned.
-            return (PpsRessourcenkopfItem) FindFirst(filter);
+            return FindFirst(filter);
 		}
 	}
 }

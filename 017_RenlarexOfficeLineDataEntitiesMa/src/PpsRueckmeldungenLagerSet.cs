@@ -80,7 +80,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      predicate.AddEquals(PpsRueckmeldungenLagerItem.MandantFieldID, mandant);
      predicate.AddEquals(PpsRueckmeldungenLagerItem.SplitIndexFieldID, splitIndex);
      // Returns the first item whose five key fields are all equal to the given values.
-     return (PpsRueckmeldungenLagerItem) this.FindFirst(predicate);
+     return this.FindFirst(predicate);
    }
    #endregion
   }

@@ -81,7 +81,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      predicate.AddEquals(PpsRueckmeldungenSerienNrItem.PlatzIDFieldID, platzID);
      predicate.AddEquals(PpsRueckmeldungenSerienNrItem.SplitIndexFieldID, splitIndex);
      // Returns the first item matching all six key fields, the serial number included.
-     return (PpsRueckmeldungenSerienNrItem) this.FindFirst(predicate);
+     return this.FindFirst(predicate);
    }
    #endregion
   }

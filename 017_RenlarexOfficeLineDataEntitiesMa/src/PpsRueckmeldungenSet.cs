@@ -79,7 +79,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      predicate.AddEquals(PpsRueckmeldungenItem.BatchIDFieldID, batchID);
      predicate.AddEquals(PpsRueckmeldungenItem.MandantFieldID, mandant);
      // Returns the first item whose feedback id, batch and client all match.
-     return (PpsRueckmeldungenItem) this.FindFirst(predicate);
+     return this.FindFirst(predicate);
    }
    #endregion
   }

@@ -80,7 +80,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      predicate.AddEquals(PpsRueckmeldungenSplitItem.ArtikelnummerFieldID, artikelnummer);
      predicate.AddEquals(PpsRueckmeldungenSplitItem.MandantFieldID, mandant);
      // Returns the first item matching all five key fields.
-     return (PpsRueckmeldungenSplitItem) this.FindFirst(predicate);
+     return this.FindFirst(predicate);
    }
    #endregion
   }

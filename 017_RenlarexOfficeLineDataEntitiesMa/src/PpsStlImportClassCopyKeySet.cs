@@ -96,7 +96,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			
 			// Searches only the items already loaded into this set, without going to the database.
 			// It returns the first match, or null when nothing matches.
-			return((PpsStlImportClassCopyKeyItem)this.FindFirst(pdc));
+			return(this.FindFirst(pdc));
 		}
 		#endregion
 

@@ -100,7 +100,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			pdc.AddEquals("Mandant", mandant);
 			
 			// Searches only items already in memory; returns null when no item matches.
-			return((PpsStlImportClassCopyItem)this.FindFirst(pdc));
+			return(this.FindFirst(pdc));
 		}
 		#endregion
 

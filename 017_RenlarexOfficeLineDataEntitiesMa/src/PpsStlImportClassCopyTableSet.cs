@@ -93,7 +93,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			pdc.AddEquals("ClassTable", classTable);
 			
 			// Searches only items already in the set; returns null when nothing matches.
-			return((PpsStlImportClassCopyTableItem)this.FindFirst(pdc));
+			return(this.FindFirst(pdc));
 		}
 		#endregion
 

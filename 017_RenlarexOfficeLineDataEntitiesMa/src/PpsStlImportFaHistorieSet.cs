@@ -95,7 +95,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			pdc.AddEquals("Mandant", mandant);
 			
 			// Searches only the items already loaded; returns null when no item matches.
-			return((PpsStlImportFaHistorieItem)this.FindFirst(pdc));
+			return(this.FindFirst(pdc));
 		}
 		#endregion
 

@@ -96,7 +96,7 @@ public class SMLClassAuspraegungenSet : EntitySet<SMLClassAuspraegungenItem>
 			predicate.AddEquals(SMLClassAuspraegungenItem.ClassValueFieldID, classValue);predicate.AddEquals(SMLClassAuspraegungenItem.KlasseFieldID, klasse);predicate.AddEquals(SMLClassAuspraegungenItem.MandantFieldID, mandant);predicate.AddEquals(SMLClassAuspraegungenItem.MerkmalFieldID, merkmal);predicate.AddEquals(SMLClassAuspraegungenItem.MerkmalIDFieldID, merkmalID);predicate.AddEquals(SMLClassAuspraegungenItem.ZuordnungFieldID, zuordnung);predicate.AddEquals(SMLClassAuspraegungenItem.AuspraegungIdFieldID, auspraegungId);
       // Returns the first match, or null when nothing matches or the found entry is not a
       // SMLClassAuspraegungenItem.
-      return FindFirst(predicate) as SMLClassAuspraegungenItem;
+      return FindFirst(predicate);
   }
   #endregion
 

@@ -92,7 +92,7 @@ public class SMLKlassenMerkmaleSet : EntitySet<SMLKlassenMerkmaleItem>
 			predicate.AddEquals(SMLKlassenMerkmaleItem.ClassValueFieldID, classValue);predicate.AddEquals(SMLKlassenMerkmaleItem.KlasseFieldID, klasse);predicate.AddEquals(SMLKlassenMerkmaleItem.MerkmalFieldID, merkmal);predicate.AddEquals(SMLKlassenMerkmaleItem.MerkmalIDFieldID, merkmalID);predicate.AddEquals(SMLKlassenMerkmaleItem.MandantFieldID, mandant);
       // Returns the first match, or null when nothing matches or the found entry is not a
       // SMLKlassenMerkmaleItem.
-      return FindFirst(predicate) as SMLKlassenMerkmaleItem;
+      return FindFirst(predicate);
   }
   #endregion
 

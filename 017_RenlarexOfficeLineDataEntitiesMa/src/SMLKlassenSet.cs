@@ -88,7 +88,7 @@ public class SMLKlassenSet : EntitySet<SMLKlassenItem>
 			predicate.AddEquals(SMLKlassenItem.ClassValueFieldID, classValue);predicate.AddEquals(SMLKlassenItem.KlasseFieldID, klasse);predicate.AddEquals(SMLKlassenItem.MandantFieldID, mandant);
       // Returns the first match, or null when nothing matches or the found entry is not a
       // SMLKlassenItem.
-      return FindFirst(predicate) as SMLKlassenItem;
+      return FindFirst(predicate);
   }
   #endregion
 

@@ -77,7 +77,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             pkProps.AddEquals("GroupID", groupID);
             pkProps.AddEquals("FormName", formName);
             pkProps.AddEquals("ControlKey", controlKey);
-            return (USysSecurityFormGroupsItem)FindFirst(pkProps);
+            return FindFirst(pkProps);
         }
       
         #endregion
@@ -562,7 +562,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             PredicatePropertyCollection pkProps = new PredicatePropertyCollection();
             pkProps.AddEquals("FormName", formName);
             pkProps.AddEquals("ControlKey", controlKey);
-            return (USysSecurityFormOptionsItem)FindFirst(pkProps);
+            return FindFirst(pkProps);
         }
       
         #endregion
@@ -904,7 +904,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             pkProps.AddEquals("ControlKey", controlKey);
             pkProps.AddEquals("UserType", userType);
             pkProps.AddEquals("UserName", userName);
-            return (USysSecurityFormRestrictionsItem)FindFirst(pkProps);
+            return FindFirst(pkProps);
         }
       
         #endregion
@@ -1269,7 +1269,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             PredicatePropertyCollection pkProps = new PredicatePropertyCollection();
             pkProps.AddEquals("PermissionName", permissionName);
             pkProps.AddEquals("OptionName", optionName);
-            return (USysSecurityOptionsItem)FindFirst(pkProps);
+            return FindFirst(pkProps);
         }
       
         #endregion
@@ -1677,7 +1677,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         public USysSecurityParameterItem FindItem(
             int parameterID)
         {
-            return (USysSecurityParameterItem)FindFirst(USysSecurityParameterItem.ParameterIDFieldID, parameterID);
+            return FindFirst(USysSecurityParameterItem.ParameterIDFieldID, parameterID);
         }
       
         #endregion

@@ -91,7 +91,7 @@ public class SignaturProtokollSet : EntitySet<SignaturProtokollItem>
 			predicate.AddEquals(SignaturProtokollItem.IDFieldID, iD);predicate.AddEquals(SignaturProtokollItem.MandantFieldID, mandant);
       // Returns the first match, or null when nothing matches or when the found entry is not a
       // SignaturProtokollItem.
-      return FindFirst(predicate) as SignaturProtokollItem;
+      return FindFirst(predicate);
   }
   #endregion
 

@@ -110,7 +110,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			filters.AddEquals("Mandant", mandant);
 
 			// The result is null when no loaded tier matches.
-			return (StaffelrabattDetailsItem) this.FindFirst(filters);
+			return this.FindFirst(filters);
 		}
     /// <summary>
     /// Runs a simple query based on the given parameters and returns 

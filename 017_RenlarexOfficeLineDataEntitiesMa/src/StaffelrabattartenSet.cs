@@ -113,7 +113,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			// The cast is valid because the set holds only StaffelrabattartenItem objects. When
 			// several items match, FindFirst decides which one is returned.
-			return (StaffelrabattartenItem) this.FindFirst(filters);
+			return this.FindFirst(filters);
 		}
 	
 		#endregion

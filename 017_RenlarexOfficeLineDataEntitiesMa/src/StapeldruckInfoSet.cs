@@ -112,7 +112,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			filters.AddEquals("Typ", typ);
 
 			// The result is null when no loaded item matches.
-			return (StapeldruckInfoItem) this.FindFirst(filters);
+			return this.FindFirst(filters);
 		}
 	
 		#endregion

@@ -112,7 +112,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			filters.AddEquals("AuspraegungID", auspraegungID);
 
 			// The result is null when no loaded item matches all four key values.
-			return (StatEKArtikelItem) this.FindFirst(filters);
+			return this.FindFirst(filters);
 		}
 	
 		#endregion

@@ -114,7 +114,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			filters.AddEquals("Vaterartikelgruppe", vaterartikelgruppe);
 
 			// The result is null when no loaded item matches all five key values.
-			return (StatEKArtikelgruppenItem) this.FindFirst(filters);
+			return this.FindFirst(filters);
 		}
 	
 		#endregion

@@ -841,7 +841,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// The search runs over the items already loaded in this set, not the database, and
 			// returns the first item whose Steuercode matches.
-			return (SteuertabelleItem)FindFirst("Steuercode", steuercode);
+			return FindFirst("Steuercode", steuercode);
 		}
 
 		#endregion

@@ -505,7 +505,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			ps.AddEquals("Mandant", mandant);
 			// The search covers the items already loaded in this set and returns the first one
 			// that matches all three predicates.
-			return (SuchbaumItem)this.FindFirst(ps);
+			return this.FindFirst(ps);
 		}
 
 		#endregion

@@ -375,7 +375,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// The search runs over the items already loaded in this set and returns the first
 			// whose ErrID matches.
-			return (SyncInfoErrorItem)FindFirst("ErrID", errID);
+			return FindFirst("ErrID", errID);
 		}
 
 		#endregion

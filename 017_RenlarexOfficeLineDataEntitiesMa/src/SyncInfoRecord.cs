@@ -722,7 +722,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			ps.AddEquals("Mandant", mandant);
 			// The search covers the items already loaded in this set and returns the first one
 			// matching both predicates.
-			return (SyncInfoRecordItem)this.FindFirst(ps);
+			return this.FindFirst(ps);
 		}
 
 		#endregion

@@ -89,7 +89,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// item class.
 			properties.AddEquals("ConnID", connID);
 			properties.AddEquals("PosID", posID);
-			TempArtikelPlanungPrintItem item = (TempArtikelPlanungPrintItem)this.FindFirst(properties);
+			TempArtikelPlanungPrintItem item = this.FindFirst(properties);
 			return item;
 		}
 

@@ -80,7 +80,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			propertyPredicates.AddEquals("FormelID", formelID);
 			
 
-			return (TempBilanzKontenNachweisItem)this.FindFirst(propertyPredicates);
+			return this.FindFirst(propertyPredicates);
 		}
 
     } // class

@@ -60,7 +60,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			propertyPredicates.AddEquals("ID", iD);
 			
 
-			return (TempBilanzMehrfachzuordnungItem)this.FindFirst(propertyPredicates);
+			return this.FindFirst(propertyPredicates);
 		}
 
     } // class

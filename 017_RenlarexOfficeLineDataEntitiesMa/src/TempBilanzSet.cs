@@ -66,7 +66,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			propertyPredicates.AddEquals("Bericht", bericht);
 			
 
-			return (TempBilanzItem)this.FindFirst(propertyPredicates);
+			return this.FindFirst(propertyPredicates);
 		}
 
     } // class

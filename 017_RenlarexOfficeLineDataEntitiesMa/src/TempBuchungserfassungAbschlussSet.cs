@@ -67,7 +67,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			propertyPredicates.AddEquals("Journal", journal);
 			
 
-			return (TempBuchungserfassungAbschlussItem)this.FindFirst(propertyPredicates);
+			return this.FindFirst(propertyPredicates);
 		}
 
     } // class

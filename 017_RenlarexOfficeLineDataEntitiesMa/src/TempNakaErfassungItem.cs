@@ -415,7 +415,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
         public TempNakaErfassungItem FindItem(Int32 iD) {
             // Searches only the items already loaded into this set, not the data store; returns
             // null when no item has that ID.
-            return (TempNakaErfassungItem)this.FindFirst(TempNakaErfassungItem.IDFieldID, iD);
+            return this.FindFirst(TempNakaErfassungItem.IDFieldID, iD);
         }
         #endregion
 

@@ -303,7 +303,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
             filter.AddEquals(TempPKonfigClassAuspraegungenItem.AuspraegungIDFieldID, auspraegungID);
             filter.AddEquals(TempPKonfigClassAuspraegungenItem.MerkmalFieldID, merkmal);
             // Returns the first matching item, or null when none matches.
-            return (TempPKonfigClassAuspraegungenItem)this.FindFirst(filter);
+            return this.FindFirst(filter);
         }
         #endregion
 

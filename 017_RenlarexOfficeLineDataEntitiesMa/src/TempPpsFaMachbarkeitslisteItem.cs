@@ -351,7 +351,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			keys.AddEquals(TempPpsFaMachbarkeitslisteItem.PosFieldID, pos);
 			// The result is the first match for the full key, or whatever FindFirst returns when
 			// no item matches.
-			return (TempPpsFaMachbarkeitslisteItem)this.FindFirst(keys);
+			return this.FindFirst(keys);
 		}
 	}
 }

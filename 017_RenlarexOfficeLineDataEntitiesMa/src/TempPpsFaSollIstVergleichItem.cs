@@ -321,7 +321,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			keys.AddEquals(TempPpsFaSollIstVergleichItem.ConnIDFieldID, connID);
 			keys.AddEquals(TempPpsFaSollIstVergleichItem.BelIDFieldID, belID);
 			keys.AddEquals(TempPpsFaSollIstVergleichItem.MandantFieldID, mandant);
-			return (TempPpsFaSollIstVergleichItem)this.FindFirst(keys);
+			return this.FindFirst(keys);
 		}
 	}
 }

@@ -302,7 +302,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// The lookup runs only over the items loaded in this set and returns the first match.
 			keys.AddEquals(TempPpsFfBeistellmaterialItem.ConnIDFieldID, connID);
 			keys.AddEquals(TempPpsFfBeistellmaterialItem.BeistellIDFieldID, beistellID);
-			return (TempPpsFfBeistellmaterialItem)this.FindFirst(keys);
+			return this.FindFirst(keys);
 		}
 	}
 }

@@ -78,7 +78,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicates.AddEquals(TempPpsPrintFaPosItem.ConnIDFieldID, connID);
 			predicates.AddEquals(TempPpsPrintFaPosItem.BelPosIDFieldID, belPosID);
 
-			return this.FindFirst(predicates) as TempPpsPrintFaPosItem;
+			return this.FindFirst(predicates);
 		}
 		
 		#endregion

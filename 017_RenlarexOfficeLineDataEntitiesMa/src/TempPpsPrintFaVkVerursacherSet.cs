@@ -79,7 +79,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicates.AddEquals(TempPpsPrintFaVkVerursacherItem.ConnIDFieldID, connID);
 			predicates.AddEquals(TempPpsPrintFaVkVerursacherItem.BelPosIdFieldID, belPosId);
 
-			return this.FindFirst(predicates) as TempPpsPrintFaVkVerursacherItem;
+			return this.FindFirst(predicates);
 		}
 		
 		#endregion

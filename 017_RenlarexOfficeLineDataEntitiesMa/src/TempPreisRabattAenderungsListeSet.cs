@@ -100,7 +100,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 			// FindFirst returns only the first match, so if duplicate ID and ConnID pairs exist in
 			// the set, later ones are never returned. The as cast yields null both when nothing
 			// matches and when the match is not a TempPreisRabattAenderungsListeItem.
-			return base.FindFirst( _clauses ) as TempPreisRabattAenderungsListeItem;
+			return base.FindFirst( _clauses );
 		}
 	}
 }

@@ -77,7 +77,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			keys.AddEquals("InfodruckDatum", infodruckDatum);
 			// FindFirst returns only the first match, so duplicate keys in the set are not
 			// reported.
-			return (TempPrintMainItem)FindFirst(keys);
+			return FindFirst(keys);
 		}
 		#endregion
 	}

@@ -78,7 +78,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			keys.AddEquals("InfodruckDatum", infodruckDatum);
 			// FindFirst returns only the first match among loaded items, so duplicate keys in the
 			// set are not reported.
-			return (TempPrintPJRechnungenSteuerLeerItem)FindFirst(keys);
+			return FindFirst(keys);
 		}
 		#endregion
 	}

@@ -76,7 +76,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicates.AddEquals("InfodruckDatum" , infodruckDatum);
 			// Searches only the items already loaded in this set, not the store; FindFirst returns
 			// the first match even if several share the key.
-			return (TempPrintStaffelrabattItem)this.FindFirst(predicates);
+			return this.FindFirst(predicates);
 		}
 	}
 	#endregion

@@ -75,7 +75,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicateProps.AddEquals(TempPrintUeberweisungSEPAItem.InfodruckDatumFieldID, infodruckDatum);
 
 			// FindFirst returns the first match; with a unique key there is at most one.
-			return (TempPrintUeberweisungSEPAItem)this.FindFirst(predicateProps);
+			return this.FindFirst(predicateProps);
 		}
 	}
 }

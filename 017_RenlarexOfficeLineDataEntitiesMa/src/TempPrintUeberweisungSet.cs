@@ -76,7 +76,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicateProps.AddEquals(TempPrintUeberweisungItem.InfodruckDatumFieldID, infodruckDatum);
 
 			// FindFirst returns the first matching item in the loaded collection.
-			return (TempPrintUeberweisungItem)this.FindFirst(predicateProps);
+			return this.FindFirst(predicateProps);
 		}
 	}
 }

@@ -73,7 +73,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicateProps.AddEquals(TempPrintVESRItem.InfodruckDatumFieldID, infodruckDatum);
 
 			// Returns the first matching item in the loaded collection.
-			return (TempPrintVESRItem)this.FindFirst(predicateProps);
+			return this.FindFirst(predicateProps);
 		}
 	}
 }

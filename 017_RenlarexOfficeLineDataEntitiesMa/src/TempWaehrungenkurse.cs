@@ -344,7 +344,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			properties.AddEquals("Periode", (object) periode);
 			properties.AddEquals("Mandant", (object) mandant);
 
-			return (TempWaehrungenkurseItem) this.FindFirst(properties);
+			return this.FindFirst(properties);
 		}
 
 		#endregion

@@ -288,7 +288,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			properties.AddEquals("Belegart", (object) belegart);
 			properties.AddEquals("Mandant", (object) mandant);
 
-			return (TextbausteineBelegartenItem) this.FindFirst(properties);
+			return this.FindFirst(properties);
 		}
 
 		#endregion

@@ -269,7 +269,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 		    // A single key column lets this use the name-and-value overload instead of a predicate
 		    // collection; it returns null when nothing matches.
-		    return (TextbausteinePlatzhalterItem) this.FindFirst("Platzhalter", platzhalter);
+		    return this.FindFirst("Platzhalter", platzhalter);
 		}
 
 		#endregion

@@ -49,7 +49,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 			predicates.AddEquals( "SchemaID", (object) schemaID );
 			predicates.AddEquals( "Mandant", (object) mandant );
 			
-			return (TransferXMLItem) FindFirst(predicates);
+			return FindFirst(predicates);
 		}
 		
 	}

@@ -45,7 +45,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 			predicates.AddEquals( TransferXMLStreamsItem.StreamIDFieldID, (object) streamID );
 			predicates.AddEquals( TransferXMLStreamsItem.MandantFieldID, (object) mandant );
 			
-			return (TransferXMLStreamsItem) FindFirst(predicates);
+			return FindFirst(predicates);
 		}
 		
 	}

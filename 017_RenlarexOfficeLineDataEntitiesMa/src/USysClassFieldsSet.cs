@@ -58,7 +58,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			criteria.AddEquals(USysClassFieldsItem.ClassValueFieldID, classValue);
 			criteria.AddEquals(USysClassFieldsItem.FieldFieldID, field);
 			// Returns the first item that matches both key columns, cast to the item type.
-			return (USysClassFieldsItem)this.FindFirst(criteria);
+			return this.FindFirst(criteria);
 		}
 	}
 }

@@ -58,7 +58,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 			criteria.AddEquals(USysClassFieldsTabsItem.ClassValueFieldID, classValue);
 			criteria.AddEquals(USysClassFieldsTabsItem.IDFieldID, iD);
-			return (USysClassFieldsTabsItem)this.FindFirst(criteria);
+			return this.FindFirst(criteria);
 		}
 	}
 }

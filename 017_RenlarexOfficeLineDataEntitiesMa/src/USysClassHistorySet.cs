@@ -67,7 +67,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             criteria.AddEquals(USysClassHistoryItem.UserNameFieldID, userName);
             criteria.AddEquals(USysClassHistoryItem.ClassValueFieldID, classValue);
             criteria.AddEquals(USysClassHistoryItem.KeyFieldID, key);
-            return (USysClassHistoryItem)this.FindFirst(criteria);
+            return this.FindFirst(criteria);
         }
     }
 }

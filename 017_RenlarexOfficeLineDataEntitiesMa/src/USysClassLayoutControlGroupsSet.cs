@@ -54,7 +54,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
             criteria.AddEquals(USysClassLayoutControlGroupsItem.ClassValueFieldID, classValue);
             criteria.AddEquals(USysClassLayoutControlGroupsItem.GroupNameFieldID, groupName);
-            return (USysClassLayoutControlGroupsItem)FindFirst(criteria);
+            return FindFirst(criteria);
         }
 
 

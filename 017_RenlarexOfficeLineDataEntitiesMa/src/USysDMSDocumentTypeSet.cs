@@ -97,7 +97,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicates.AddEquals("ERPArchiveID", eRPArchiveID);			
 			// Only the first match in memory is returned; a null result means no item with both
 			// key values is loaded in this set.
-			return this.FindFirst(predicates) as USysDMSDocumentTypeItem;
+			return this.FindFirst(predicates);
 		}
 		#endregion // Instance Methods
 		#endregion // Public Methods

@@ -94,7 +94,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicates.AddEquals("ArchiveConfigurationID", archiveConfigurationID);
 			predicates.AddEquals("ErpUserName", erpUserName);			
 			// Searches the loaded items only and returns null when none matches both values.
-			return this.FindFirst(predicates) as USysDMSUserItem;
+			return this.FindFirst(predicates);
 		}
 		#endregion // Instance Methods
 		#endregion // Public Methods

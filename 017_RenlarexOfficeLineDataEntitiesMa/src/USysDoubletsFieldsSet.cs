@@ -89,7 +89,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		{
 			// With a single key, the field constant is passed straight to FindFirst instead of
 			// building a predicate collection; null means no loaded item has that Source.
-			return this.FindFirst(USysDoubletsFieldsItem.SourceFieldID, source) as USysDoubletsFieldsItem;
+			return this.FindFirst(USysDoubletsFieldsItem.SourceFieldID, source);
 		}
 		#endregion // Instance Methods
 		#endregion // Public Methods

@@ -88,7 +88,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		public USysDoubletsNegativeListItem FindItem(short iD)
 		{
 			// Single-key lookup on the loaded items; returns null when absent.
-			return this.FindFirst(USysDoubletsNegativeListItem.IDFieldID, iD) as USysDoubletsNegativeListItem;
+			return this.FindFirst(USysDoubletsNegativeListItem.IDFieldID, iD);
 		}
 		#endregion // Instance Methods
 		#endregion // Public Methods

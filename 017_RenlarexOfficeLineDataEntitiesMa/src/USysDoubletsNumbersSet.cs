@@ -55,7 +55,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// </summary>
 		public USysDoubletsNumbersItem FindItem(System.Int16 n)
 		{
-			return (USysDoubletsNumbersItem) FindFirst("n", n);
+			return FindFirst("n", n);
 		}
 	}
 

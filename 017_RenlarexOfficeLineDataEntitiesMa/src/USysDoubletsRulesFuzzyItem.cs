@@ -293,7 +293,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// </summary>
 		public USysDoubletsRulesFuzzyItem FindItem(System.Int16 fuzzyRule)
 		{
-			return (USysDoubletsRulesFuzzyItem) FindFirst("FuzzyRule", fuzzyRule);
+			return FindFirst("FuzzyRule", fuzzyRule);
 		}
 	}
 

@@ -237,7 +237,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// </summary>
 		public USysDoubletsRulesItem FindItem(System.Int16 doubletRule)
 		{
-			return (USysDoubletsRulesItem) FindFirst("DoubletRule", doubletRule);
+			return FindFirst("DoubletRule", doubletRule);
 		}
 	}
 

@@ -295,7 +295,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 		/// </summary>
 		public USysFunctionHistoryItem FindItem(System.Int32 iD)
 		{
-			return (USysFunctionHistoryItem) FindFirst("ID", iD);
+			return FindFirst("ID", iD);
 		}
 	}
 

@@ -240,7 +240,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicates.AddEquals("Property", property);
 			
 
-			return (USysPreferencesItem) FindFirst(predicates);
+			return FindFirst(predicates);
 		}
 	}
 

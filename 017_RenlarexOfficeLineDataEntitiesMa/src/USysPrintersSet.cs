@@ -91,7 +91,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 				// The "as" cast yields null both when no item matches and when the found item is
 				// of another type. Callers must check for null.
-				return base.FindFirst(searchKey) as USysPrintersItem;
+				return base.FindFirst(searchKey);
 			}
 		}
 }

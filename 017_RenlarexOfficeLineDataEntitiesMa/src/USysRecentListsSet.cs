@@ -97,7 +97,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 
 				// The result is null when no item matches all six values, and also when the match
 				// is not a USysRecentListsItem.
-				return base.FindFirst(searchKey) as USysRecentListsItem;
+				return base.FindFirst(searchKey);
 			}
 		}
 }

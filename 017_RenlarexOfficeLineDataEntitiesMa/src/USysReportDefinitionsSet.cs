@@ -83,7 +83,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 				searchKey.AddEquals(USysReportDefinitionsItem.KeyValueFieldID, keyValue);
 
 				// Null when nothing matches or the match is not of the expected type.
-				return base.FindFirst(searchKey) as USysReportDefinitionsItem;
+				return base.FindFirst(searchKey);
 			}
 		}
 }

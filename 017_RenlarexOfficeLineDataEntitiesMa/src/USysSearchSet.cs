@@ -76,7 +76,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			{
 				// Looks the ID up among loaded items only. The "as" cast gives null both when
 				// nothing matches and when the type differs.
-				return base.FindFirst(USysSearchItem.IDFieldID, iD) as USysSearchItem;
+				return base.FindFirst(USysSearchItem.IDFieldID, iD);
 			}
 		}
 }

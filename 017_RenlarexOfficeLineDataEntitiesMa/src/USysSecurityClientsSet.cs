@@ -81,7 +81,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 				searchKey.AddEquals(USysSecurityClientsItem.UserNameFieldID, userName);
 
 				// Null when no item matches or the match is of another type.
-				return base.FindFirst(searchKey) as USysSecurityClientsItem;
+				return base.FindFirst(searchKey);
 			}
 		}
 }

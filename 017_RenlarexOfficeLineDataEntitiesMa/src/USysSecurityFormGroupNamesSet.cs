@@ -73,7 +73,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			{
 				// Looks among the loaded items only. The result is null when nothing matches or
 				// the type differs.
-				return base.FindFirst(USysSecurityFormGroupNamesItem.GroupIDFieldID, groupID) as USysSecurityFormGroupNamesItem;
+				return base.FindFirst(USysSecurityFormGroupNamesItem.GroupIDFieldID, groupID);
 			}
 		}
 }

@@ -43,7 +43,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 			predicates.AddEquals( UmlageGemeinkostenItem.SchrittIDFieldID, (object) schrittID );
 			predicates.AddEquals( UmlageGemeinkostenItem.MandantFieldID, (object) mandant );
 			
-			return (UmlageGemeinkostenItem) FindFirst(predicates);
+			return FindFirst(predicates);
 		}
 		
 		/// <summary>

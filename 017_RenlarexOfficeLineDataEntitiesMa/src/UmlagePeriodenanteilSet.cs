@@ -43,7 +43,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 			predicates.AddEquals( UmlagePeriodenanteilItem.SchrittIDFieldID, (object) schrittID );
 			predicates.AddEquals( UmlagePeriodenanteilItem.MandantFieldID, (object) mandant );
 			
-			return (UmlagePeriodenanteilItem) FindFirst(predicates);
+			return FindFirst(predicates);
 		}
 		
 		/// <summary>

@@ -33,7 +33,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main {
 			predicates.AddEquals( UmlagePlanItem.PlanIDFieldID, (object) planID );
 			predicates.AddEquals( UmlagePlanItem.MandantFieldID, (object) mandant );
 			
-			return (UmlagePlanItem) FindFirst(predicates);
+			return FindFirst(predicates);
 		}
 		
 	}

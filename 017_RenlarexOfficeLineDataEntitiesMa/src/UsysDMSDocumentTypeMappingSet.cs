@@ -98,7 +98,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			predicates.AddEquals("ErpDocumentType", erpDocumentType);			
 			// Searches only the rows already loaded in this set, not the database; the as cast
 			// yields null when nothing matches.
-			return this.FindFirst(predicates) as UsysDMSDocumentTypeMappingItem;
+			return this.FindFirst(predicates);
 		}
 		#endregion // Instance Methods
 		#endregion // Public Methods

@@ -108,7 +108,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals("Mandant", mandant);
             // FindFirst returns the first match only; with a full key at most one item should
             // match, and null means none is loaded.
-            return (VKBelegePositionenSerienNrItem)FindFirst(predicates);
+            return FindFirst(predicates);
         }
     }
 }

@@ -97,7 +97,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals("Mandant", mandant);
             // Returns null when no loaded item has both BelPosID and Mandant equal to the given
             // values.
-            return (VKBelegePositionenItem)FindFirst(predicates);
+            return FindFirst(predicates);
         }
     }
 }

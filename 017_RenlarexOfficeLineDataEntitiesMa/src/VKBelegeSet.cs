@@ -96,7 +96,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals("BelID", belID);
             predicates.AddEquals("Mandant", mandant);
             // Returns the first match or null when no loaded header carries this key.
-            return (VKBelegeItem)FindFirst(predicates);
+            return FindFirst(predicates);
         }
     }
 }

@@ -99,7 +99,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals(VKBelegeStaffelrabatteItem.RabattIDFieldID, rabattID);
             predicates.AddEquals(VKBelegeStaffelrabatteItem.MandantFieldID, mandant);
             // Returns the first match, or null when no loaded item has this key.
-            return (VKBelegeStaffelrabatteItem)FindFirst(predicates);
+            return FindFirst(predicates);
         }
     }
 }

@@ -98,7 +98,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals(VKBelegeSteuernItem.SteuercodeFieldID, steuercode);
             // Mandant and Steuercode are both Int16, so swapped arguments still compile but find
             // nothing; null means no match.
-            return (VKBelegeSteuernItem)FindFirst(predicates);
+            return FindFirst(predicates);
         }
     }
 }

@@ -728,7 +728,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			filter.AddEquals("BelID", belID); 
 			filter.AddEquals("Mandant", mandant); 
 			filter.AddEquals("ID", iD); 
-			return (VKBelegeZKDItem)this.FindFirst(filter);
+			return this.FindFirst(filter);
 		}
 		#endregion // Filter
 		#endregion // Methods

@@ -679,7 +679,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			filter.AddEquals("ZuschlagID", zuschlagID); 
 			filter.AddEquals("VorPosID", vorPosID); 
 			filter.AddEquals("Mandant", mandant); 
-			return (VKBelegeZuschlaegeItem)this.FindFirst(filter);
+			return this.FindFirst(filter);
 		}
 		#endregion // Filter
 		#endregion // Methods

@@ -242,7 +242,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             PredicatePropertyCollection predicates = new PredicatePropertyCollection();
             predicates.AddEquals("WSGuid", wSGuid);
             predicates.AddEquals("Mandant", mandant);
-            return (WebshopKategorienItem)FindFirst(predicates);
+            return FindFirst(predicates);
         }
         #endregion
 

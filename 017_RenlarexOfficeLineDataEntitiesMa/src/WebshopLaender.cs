@@ -281,7 +281,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public WebshopLaenderItem FindItem(short wSCountryID)
         {
-            return (WebshopLaenderItem)FindFirst("WSCountryID", wSCountryID);
+            return FindFirst("WSCountryID", wSCountryID);
         }
         #endregion
 

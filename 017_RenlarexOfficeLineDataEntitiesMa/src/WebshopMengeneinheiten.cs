@@ -193,7 +193,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         /// </summary>
         public WebshopMengeneinheitenItem FindItem(string wSPath)
         {
-            return (WebshopMengeneinheitenItem)FindFirst("WSPath", wSPath);
+            return FindFirst("WSPath", wSPath);
         }
         #endregion
 

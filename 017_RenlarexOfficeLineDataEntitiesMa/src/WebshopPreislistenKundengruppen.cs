@@ -183,7 +183,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals("PreislistenID", preislistenID);
             predicates.AddEquals("Kundengruppe", kundengruppe);
             predicates.AddEquals("Mandant", mandant);
-            return (WebshopPreislistenKundengruppenItem)FindFirst(predicates);
+            return FindFirst(predicates);
         }
         #endregion
 

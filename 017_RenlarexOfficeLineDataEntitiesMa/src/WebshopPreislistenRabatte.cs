@@ -221,7 +221,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             predicates.AddEquals("PreislistenID", preislistenID);
             predicates.AddEquals("AbWert", abWert);
             predicates.AddEquals("Mandant", mandant);
-            return (WebshopPreislistenRabatteItem)FindFirst(predicates);
+            return FindFirst(predicates);
         }
         #endregion
 
