@@ -203,8 +203,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static ChargenItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             ChargenItem item = adapter.Fetch<ChargenItem>(parameters);
-             return item;
+             return adapter.Fetch<ChargenItem>(parameters);
          }
      
          /// <summary>
@@ -264,8 +263,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static ChargenSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             ChargenSet set = adapter.Fetch<ChargenSet>(parameters);
-             return set;
+             return adapter.Fetch<ChargenSet>(parameters);
          }
      
      

@@ -183,8 +183,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static DatevSteuertransformationItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             DatevSteuertransformationItem item = adapter.Fetch<DatevSteuertransformationItem>(parameters);
-             return item;
+             return adapter.Fetch<DatevSteuertransformationItem>(parameters);
          }
      
          /// <summary>
@@ -238,8 +237,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static DatevSteuertransformationSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             DatevSteuertransformationSet set = adapter.Fetch<DatevSteuertransformationSet>(parameters);
-             return set;
+             return adapter.Fetch<DatevSteuertransformationSet>(parameters);
          }
      
      

@@ -178,8 +178,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static DatevkonfigurationItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             DatevkonfigurationItem item = adapter.Fetch<DatevkonfigurationItem>(parameters);
-             return item;
+             return adapter.Fetch<DatevkonfigurationItem>(parameters);
          }
      
          /// <summary>
@@ -236,8 +235,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static DatevkonfigurationSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             DatevkonfigurationSet set = adapter.Fetch<DatevkonfigurationSet>(parameters);
-             return set;
+             return adapter.Fetch<DatevkonfigurationSet>(parameters);
          }
      
      

@@ -152,8 +152,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static DatevsteuerschluesselItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             DatevsteuerschluesselItem item = adapter.Fetch<DatevsteuerschluesselItem>(parameters);
-             return item;
+             return adapter.Fetch<DatevsteuerschluesselItem>(parameters);
          }
      
          /// <summary>
@@ -207,8 +206,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static DatevsteuerschluesselSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             DatevsteuerschluesselSet set = adapter.Fetch<DatevsteuerschluesselSet>(parameters);
-             return set;
+             return adapter.Fetch<DatevsteuerschluesselSet>(parameters);
          }
      
      

@@ -418,8 +418,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static DispoArtikelItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             DispoArtikelItem item = adapter.Fetch<DispoArtikelItem>(parameters);
-             return item;
+             return adapter.Fetch<DispoArtikelItem>(parameters);
          }
      
          /// <summary>
@@ -477,8 +476,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
      
          public static DispoArtikelSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
          {
-             DispoArtikelSet set = adapter.Fetch<DispoArtikelSet>(parameters);
-             return set;
+             return adapter.Fetch<DispoArtikelSet>(parameters);
          }
      
      

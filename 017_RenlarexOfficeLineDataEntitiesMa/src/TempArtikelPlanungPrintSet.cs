@@ -89,8 +89,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			// item class.
 			properties.AddEquals("ConnID", connID);
 			properties.AddEquals("PosID", posID);
-			TempArtikelPlanungPrintItem item = this.FindFirst(properties);
-			return item;
+			return this.FindFirst(properties);
 		}
 
 		#endregion

@@ -88,8 +88,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
 			properties.AddEquals("ConnID", connID);
 			// The literal field names must stay equal to the constants on TempBilanzBereicheItem.
 			properties.AddEquals("KontoVon", kontoVon);
-			TempBilanzBereicheItem item = this.FindFirst(properties);
-			return item;
+			return this.FindFirst(properties);
 		}
 
 		#endregion

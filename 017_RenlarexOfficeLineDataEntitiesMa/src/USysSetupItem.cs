@@ -150,8 +150,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static USysSetupItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            USysSetupItem item = adapter.Fetch<USysSetupItem>(parameters);
-            return item;
+            return adapter.Fetch<USysSetupItem>(parameters);
         }
         /// <summary>
         /// Deletes through a throwaway item holding only the key and reports success as a bool
@@ -212,8 +211,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static USysSetupSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            var set = adapter.Fetch<USysSetupSet>(parameters);
-            return set;
+            return adapter.Fetch<USysSetupSet>(parameters);
         }
         #endregion
         #region  Related sets/items

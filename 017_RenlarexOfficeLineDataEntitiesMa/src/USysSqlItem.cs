@@ -239,8 +239,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static USysSqlItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            USysSqlItem item = adapter.Fetch<USysSqlItem>(parameters);
-            return item;
+            return adapter.Fetch<USysSqlItem>(parameters);
         }
         /// <summary>
         /// Deletes through a key-only item and returns the adapter's success flag instead of
@@ -299,8 +298,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static USysSqlSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            var set = adapter.Fetch<USysSqlSet>(parameters);
-            return set;
+            return adapter.Fetch<USysSqlSet>(parameters);
         }
         #endregion
         #region  Related sets/items

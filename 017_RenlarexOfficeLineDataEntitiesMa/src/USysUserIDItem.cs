@@ -103,8 +103,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static USysUserIDItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            USysUserIDItem item = adapter.Fetch<USysUserIDItem>(parameters);
-            return item;
+            return adapter.Fetch<USysUserIDItem>(parameters);
         }
         /// <summary>
         /// Success is reported through the return value, not by an exception.
@@ -157,8 +156,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static USysUserIDSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            var set = adapter.Fetch<USysUserIDSet>(parameters);
-            return set;
+            return adapter.Fetch<USysUserIDSet>(parameters);
         }
         #endregion
         #region  Related sets/items

@@ -120,8 +120,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static USysUserdefinedGroupsItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            USysUserdefinedGroupsItem item = adapter.Fetch<USysUserdefinedGroupsItem>(parameters);
-            return item;
+            return adapter.Fetch<USysUserdefinedGroupsItem>(parameters);
         }
         /// <summary>
         /// Returns false instead of throwing when the adapter cannot delete the row.
@@ -174,8 +173,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static USysUserdefinedGroupsSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            var set = adapter.Fetch<USysUserdefinedGroupsSet>(parameters);
-            return set;
+            return adapter.Fetch<USysUserdefinedGroupsSet>(parameters);
         }
         #endregion
         #region  Related sets/items

@@ -150,8 +150,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static VariantenAnzeigeTexteItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            VariantenAnzeigeTexteItem item = adapter.Fetch<VariantenAnzeigeTexteItem>(parameters);
-            return item;
+            return adapter.Fetch<VariantenAnzeigeTexteItem>(parameters);
         }
         /// <summary>
         /// Builds a key-only item for the delete and reports the outcome as a bool.
@@ -211,8 +210,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static VariantenAnzeigeTexteSet Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            var set = adapter.Fetch<VariantenAnzeigeTexteSet>(parameters);
-            return set;
+            return adapter.Fetch<VariantenAnzeigeTexteSet>(parameters);
         }
         #endregion
         #region  Related sets/items

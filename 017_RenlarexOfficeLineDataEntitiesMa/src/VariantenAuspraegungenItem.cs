@@ -190,8 +190,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
         public static VariantenAuspraegungenItem Fetch(IEntityAdapter adapter, QueryParameterList parameters)
         {
-            VariantenAuspraegungenItem item = adapter.Fetch<VariantenAuspraegungenItem>(parameters);
-            return item;
+            return adapter.Fetch<VariantenAuspraegungenItem>(parameters);
         }
         /// <summary>
         /// Deletes only this row through a key-only item; nothing in this method touches the
