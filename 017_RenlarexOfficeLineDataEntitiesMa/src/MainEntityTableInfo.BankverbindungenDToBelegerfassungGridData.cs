@@ -18,50 +18,50 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
             // The table name carries the product prefix used by every table in this class. Rename
             // it here only together with the database object, or every query built from this info
             // will target a missing table.
-            TableInfo info1 = new TableInfo("ELBELORBankverbindungenD", true, true);
-            info1.AddColumn("ID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            info1.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            info1.AddColumn("Adresse", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Zahlung", 3, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Lastschrift", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Attribut", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Matchcode", 6, false, 60, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Bemerkung", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Konto", 8, false, 35, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("BLZ", 9, false, 8, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("IBAN", 10, false, 34, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Institut", 11, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Lastschriftkennzeichen", 12, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Swift", 13, false, 11, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Institut2", 14, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Strasse", 15, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Ort", 16, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Laenderschluessel", 17, false, 3, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Zahlungsart", 18, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungscode1", 19, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungscode2", 20, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungscode3", 21, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungscode4", 22, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungszusatz", 23, false, 25, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Ordervermerk1", 24, false, 35, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Ordervermerk2", 25, false, 35, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Kostenverrechnung", 26, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("BuBaMeldung", 27, false, 1, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("ZahlungStandard", 28, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("LastschriftStandard", 29, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Entgeltregelung", 30, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Transaktionsart", 31, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Kontoinhaber", 32, false, 27, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("MatchcodeIban", 33, false, 60, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("KontoinhaberStrasse", 34, false, 64, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("KontoinhaberPlz", 35, false, 24, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("KontoinhaberOrt", 36, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("KontoinhaberLand", 37, false, 3, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("NameOptional", 38, false, 70, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Timestamp", 39, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBankverbindungenD", true, true);
+            info.AddColumn("ID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Adresse", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Zahlung", 3, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Lastschrift", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Attribut", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Matchcode", 6, false, 60, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bemerkung", 7, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Konto", 8, false, 35, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("BLZ", 9, false, 8, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("IBAN", 10, false, 34, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Institut", 11, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Lastschriftkennzeichen", 12, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Swift", 13, false, 11, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Institut2", 14, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Strasse", 15, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ort", 16, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Laenderschluessel", 17, false, 3, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Zahlungsart", 18, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungscode1", 19, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungscode2", 20, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungscode3", 21, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungscode4", 22, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungszusatz", 23, false, 25, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ordervermerk1", 24, false, 35, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ordervermerk2", 25, false, 35, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Kostenverrechnung", 26, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("BuBaMeldung", 27, false, 1, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ZahlungStandard", 28, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("LastschriftStandard", 29, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Entgeltregelung", 30, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Transaktionsart", 31, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Kontoinhaber", 32, false, 27, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("MatchcodeIban", 33, false, 60, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("KontoinhaberStrasse", 34, false, 64, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("KontoinhaberPlz", 35, false, 24, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("KontoinhaberOrt", 36, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("KontoinhaberLand", 37, false, 3, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("NameOptional", 38, false, 70, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 39, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The result is a fresh instance on every call. Callers that need the schema
             // repeatedly should cache it rather than rely on reference identity.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -74,40 +74,40 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Same prefix and constructor flags as the "D" table. Only the name and column list
             // distinguish the two layouts.
-            TableInfo info1 = new TableInfo("ELBELORBankverbindungenL", true, true);
-            info1.AddColumn("ID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            info1.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            info1.AddColumn("Adresse", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Zahlung", 3, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Lastschrift", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Attribut", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Matchcode", 6, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Konto", 7, false, 35, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("BLZ", 8, false, 8, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Institut", 9, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Lastschriftkennzeichen", 10, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Swift", 11, false, 11, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Institut2", 12, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Strasse", 13, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Ort", 14, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Laenderschluessel", 15, false, 3, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Zahlungsart", 16, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungscode1", 17, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungscode2", 18, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungscode3", 19, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungscode4", 20, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Weisungszusatz", 21, false, 25, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Ordervermerk1", 22, false, 35, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Ordervermerk2", 23, false, 35, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Kostenverrechnung", 24, false, 2, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("BuBaMeldung", 25, false, 1, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Bemerkung", 26, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("ZahlungStandard", 27, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("LastschriftStandard", 28, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Timestamp", 29, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBankverbindungenL", true, true);
+            info.AddColumn("ID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Adresse", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Zahlung", 3, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Lastschrift", 4, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Attribut", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Matchcode", 6, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Konto", 7, false, 35, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("BLZ", 8, false, 8, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Institut", 9, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Lastschriftkennzeichen", 10, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Swift", 11, false, 11, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Institut2", 12, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Strasse", 13, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ort", 14, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Laenderschluessel", 15, false, 3, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Zahlungsart", 16, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungscode1", 17, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungscode2", 18, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungscode3", 19, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungscode4", 20, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Weisungszusatz", 21, false, 25, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ordervermerk1", 22, false, 35, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Ordervermerk2", 23, false, 35, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Kostenverrechnung", 24, false, 2, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("BuBaMeldung", 25, false, 1, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bemerkung", 26, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ZahlungStandard", 27, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("LastschriftStandard", 28, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 29, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // Matchcode is 40 characters here against 60 in the "D" table. Values moved between
             // the tables can exceed this limit and must be checked or shortened.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -119,18 +119,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // No ID or Mandant column exists here. A definition is therefore shared across all
             // clients rather than scoped to one.
-            TableInfo info1 = new TableInfo("ELBELORBankverbindungsimport", true, true);
-            info1.AddColumn("Importdefinition", 0, false, 50, false, true, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Spaltentitel", 1, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Spaltentrennzeichen", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Textbegrenzungszeichen", 3, false, 1, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Dezimaltrennzeichen", 4, false, 1, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Format", 5, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Oem2Ansi", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBankverbindungsimport", true, true);
+            info.AddColumn("Importdefinition", 0, false, 50, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Spaltentitel", 1, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Spaltentrennzeichen", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Textbegrenzungszeichen", 3, false, 1, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Dezimaltrennzeichen", 4, false, 1, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Format", 5, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Oem2Ansi", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // Textbegrenzungszeichen and Dezimaltrennzeichen hold a single character each, so
             // multi-character delimiters cannot be stored.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -141,17 +141,17 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Importdefinition must keep the same 50-character length as in the parent table, or
             // names valid there would not fit here.
-            TableInfo info1 = new TableInfo("ELBELORBankverbindungsimportSpalten", true, true);
-            info1.AddColumn("Importdefinition", 0, false, 50, false, true, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Spalte", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Feldname", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Bezeichnung", 3, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Datentyp", 4, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Laenge", 5, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Pflichtfeld", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBankverbindungsimportSpalten", true, true);
+            info.AddColumn("Importdefinition", 0, false, 50, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Spalte", 1, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Feldname", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bezeichnung", 3, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Datentyp", 4, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Laenge", 5, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Pflichtfeld", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // Pflichtfeld is a non-null short used as a flag, so each row must supply a value.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -162,29 +162,29 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // ControlValues, Protokoll, Errors and Args have length 0 and set the last flag,
             // marking them as unbounded text that may grow large. Load them only when needed.
-            TableInfo info1 = new TableInfo("ELBELORBatches", true, true);
-            info1.AddColumn("ID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("App", 1, false, 10, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("StartMode", 2, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("ScheduledStartTime", 3, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
-            info1.AddColumn("ActualStartTime", 4, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            info1.AddColumn("EndTime", 5, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            info1.AddColumn("Mandant", 6, false, 0, false, false, false, false, false, true, false, false, typeof(short));
-            info1.AddColumn("Geschaeftsjahr", 7, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Belegdatum", 8, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
-            info1.AddColumn("Typename", 9, false, 255, false, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("ControlValues", 10, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            info1.AddColumn("Protokoll", 11, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            info1.AddColumn("Errors", 12, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            info1.AddColumn("State", 13, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Description", 14, false, 255, false, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Priority", 15, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Args", 16, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            info1.AddColumn("Benutzer", 17, false, 128, false, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Timestamp", 18, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBatches", true, true);
+            info.AddColumn("ID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("App", 1, false, 10, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("StartMode", 2, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("ScheduledStartTime", 3, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("ActualStartTime", 4, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("EndTime", 5, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Mandant", 6, false, 0, false, false, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Geschaeftsjahr", 7, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Belegdatum", 8, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Typename", 9, false, 255, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ControlValues", 10, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Protokoll", 11, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Errors", 12, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("State", 13, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Description", 14, false, 255, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Priority", 15, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Args", 16, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Benutzer", 17, false, 128, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 18, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // ScheduledStartTime is required, while ActualStartTime and EndTime stay null until
             // the job has started and finished.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -194,11 +194,11 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Bezeichnung is declared non-null here, unlike most Bezeichnung columns in this
             // class.
-            TableInfo info1 = new TableInfo("ELBELORBedarfverursachertypen", true, true);
-            info1.AddColumn("VerursacherTyp", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Bezeichnung", 1, false, 50, false, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
-            return info1;
+            TableInfo info = new TableInfo("ELBELORBedarfverursachertypen", true, true);
+            info.AddColumn("VerursacherTyp", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Bezeichnung", 1, false, 50, false, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 2, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            return info;
         }
 
         /// <summary>
@@ -208,13 +208,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Bereich and Applikation are nullable, so rows may exist without being assigned to an
             // area or application.
-            TableInfo info1 = new TableInfo("ELBELORBelegartenAdressen", true, true);
-            info1.AddColumn("Kennzeichen", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Bezeichnung", 1, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Bereich", 2, false, 35, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Applikation", 3, false, 20, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
-            return info1;
+            TableInfo info = new TableInfo("ELBELORBelegartenAdressen", true, true);
+            info.AddColumn("Kennzeichen", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Bezeichnung", 1, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Bereich", 2, false, 35, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Applikation", 3, false, 20, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            return info;
         }
 
         /// <summary>
@@ -225,13 +225,13 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         public static ITableInfo GetInfoBelegartenWorkflow()
         {
             // Belegart and Folgebelegart are three-character codes, and both must fit that length.
-            TableInfo info1 = new TableInfo("ELBELORBelegartenWorkflow", true, true);
-            info1.AddColumn("Belegart", 0, false, 3, false, true, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Folgebelegart", 1, false, 3, false, true, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            info1.AddColumn("Erfassungstyp", 3, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
-            return info1;
+            TableInfo info = new TableInfo("ELBELORBelegartenWorkflow", true, true);
+            info.AddColumn("Belegart", 0, false, 3, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Folgebelegart", 1, false, 3, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Mandant", 2, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Erfassungstyp", 3, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            return info;
         }
 
         /// <summary>
@@ -242,16 +242,16 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // ExportTan is part of the key and also carries the flag seen on the
             // database-generated IDs, so its value comes from the database.
-            TableInfo info1 = new TableInfo("ELBELORBelegeExport", true, true);
-            info1.AddColumn("Mandant", 0, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            info1.AddColumn("BelID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("ExportTan", 2, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            info1.AddColumn("Exportdatum", 3, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
-            info1.AddColumn("Ziel", 4, false, 255, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("IstVerkauf", 5, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBelegeExport", true, true);
+            info.AddColumn("Mandant", 0, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("BelID", 1, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("ExportTan", 2, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Exportdatum", 3, false, 0, true, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Ziel", 4, false, 255, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("IstVerkauf", 5, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 6, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // IstVerkauf is a non-null short flag and must be supplied on insert.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -261,15 +261,15 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         public static ITableInfo GetInfoBelegeImport()
         {
             // Datum is required, while Bezeichnung may be null.
-            TableInfo info1 = new TableInfo("ELBELORBelegeImport", true, true);
-            info1.AddColumn("ImportID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            info1.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            info1.AddColumn("Bezeichnung", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Datum", 3, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
-            info1.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBelegeImport", true, true);
+            info.AddColumn("ImportID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("Bezeichnung", 2, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Datum", 3, false, 0, false, false, false, false, false, false, false, false, typeof(DateTime));
+            info.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The items of a run are stored in BelegeImportDetail, which refers back through
             // ImportID.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -280,19 +280,19 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // ItemID is generated by the database. ImportID is a required non-key column linking
             // the item to its run.
-            TableInfo info1 = new TableInfo("ELBELORBelegeImportDetail", true, true);
-            info1.AddColumn("ItemID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
-            info1.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            info1.AddColumn("IstVK", 2, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("ExterneBelNr", 3, false, 40, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("ImportID", 4, false, 0, false, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("BelID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("IstImportiert", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("IstKorrigiert", 7, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("IstManuell", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBelegeImportDetail", true, true);
+            info.AddColumn("ItemID", 0, false, 0, false, true, false, false, true, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("IstVK", 2, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("ExterneBelNr", 3, false, 40, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("ImportID", 4, false, 0, false, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("BelID", 5, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("IstImportiert", 6, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("IstKorrigiert", 7, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("IstManuell", 8, false, 0, false, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 9, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // The Ist flags are non-null shorts, so each insert must set all four.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -303,18 +303,18 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Here ItemID is not flagged as generated, so it must take its value from the matching
             // detail row.
-            TableInfo info1 = new TableInfo("ELBELORBelegeImportFehler", true, true);
-            info1.AddColumn("ItemID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
-            info1.AddColumn("DocID", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
-            info1.AddColumn("Grund", 3, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Fehlertext", 4, false, 200, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Item", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("NodeTree", 6, false, 0, true, false, false, false, false, false, false, true, typeof(string));
-            info1.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBelegeImportFehler", true, true);
+            info.AddColumn("ItemID", 0, false, 0, false, true, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Mandant", 1, false, 0, false, true, false, false, false, true, false, false, typeof(short));
+            info.AddColumn("DocID", 2, false, 0, true, false, false, false, false, false, false, false, typeof(int));
+            info.AddColumn("Grund", 3, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Fehlertext", 4, false, 200, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Item", 5, false, 50, true, false, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("NodeTree", 6, false, 0, true, false, false, false, false, false, false, true, typeof(string));
+            info.AddColumn("Timestamp", 7, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // NodeTree is unbounded text like the large job columns, while Fehlertext is limited
             // to 200 characters and longer messages must be shortened.
-            return info1;
+            return info;
         }
 
         /// <summary>
@@ -325,14 +325,14 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         {
             // Belegkennzeichen uses the same three-character length as the document type codes in
             // BelegartenWorkflow.
-            TableInfo info1 = new TableInfo("ELBELORBelegerfassungGridData", true, true);
-            info1.AddColumn("Erfassungstyp", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("GridField", 1, false, 50, false, true, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("Belegkennzeichen", 2, false, 3, false, true, false, false, false, false, false, false, typeof(string));
-            info1.AddColumn("GridDataType", 3, false, 0, true, false, false, false, false, false, false, false, typeof(short));
-            info1.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
+            TableInfo info = new TableInfo("ELBELORBelegerfassungGridData", true, true);
+            info.AddColumn("Erfassungstyp", 0, false, 0, false, true, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("GridField", 1, false, 50, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("Belegkennzeichen", 2, false, 3, false, true, false, false, false, false, false, false, typeof(string));
+            info.AddColumn("GridDataType", 3, false, 0, true, false, false, false, false, false, false, false, typeof(short));
+            info.AddColumn("Timestamp", 4, true, 0, false, false, false, true, false, false, false, false, typeof(byte[]));
             // GridDataType is nullable, so a row may exist without a type assigned.
-            return info1;
+            return info;
         }
     }
 }
