@@ -32,15 +32,15 @@ namespace Renlarex.OfficeLine.Engine
     /// </summary>
     public enum KontoTypEnum
     {
-        Debitoren = (int)KontoType.TypDebitor,
-        Kreditoren = (int)KontoType.TypKreditor,
-        Sachkonto = (int)KontoType.TypSachkonto,
-        Kostenstelle = (int)KontoType.TypKostenstelle,
-        Kostentraeger = (int)KontoType.TypKostentraeger,
-        Anlage = (int)KontoType.TypAnlage,
-        SachkontoDivers = (int)KontoType.TypSDiverse,
-        KostenstelleDivers = (int)KontoType.TypTDiverse,
-        Erfolgskonto = (int)KontoType.TypKostenart
+        Debitoren = KontoType.TypDebitor,
+        Kreditoren = KontoType.TypKreditor,
+        Sachkonto = KontoType.TypSachkonto,
+        Kostenstelle = KontoType.TypKostenstelle,
+        Kostentraeger = KontoType.TypKostentraeger,
+        Anlage = KontoType.TypAnlage,
+        SachkontoDivers = KontoType.TypSDiverse,
+        KostenstelleDivers = KontoType.TypTDiverse,
+        Erfolgskonto = KontoType.TypKostenart
     }
 
     /// <summary>

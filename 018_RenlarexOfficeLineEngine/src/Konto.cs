@@ -765,7 +765,7 @@ namespace Renlarex.OfficeLine.Engine
                     if (item.Abgangsdatum != null)
                     {
                         var pr = _periodenService.Perioden.Date2Periode(item.Abgangsdatum.Value);
-                        var periodenWert = new PeriodenWert(pr.Jahr, (int)_periodenService.Perioden.PeriodeCount(pr.Jahr));
+                        var periodenWert = new PeriodenWert(pr.Jahr, _periodenService.Perioden.PeriodeCount(pr.Jahr));
                         BebuchbarBisPeriode = (int)periodenWert;
                     }
                 }
@@ -798,7 +798,7 @@ namespace Renlarex.OfficeLine.Engine
                     Gruppe = rd.GetString("Kontengruppe");
                     WkzIntern = rd.GetString("Wkz");
                     Steuerklasse = rd.GetInt16("Steuerklasse");
-                    Steuercode = rd.GetNullableInt16("Steuercode") ?? (short)-1;
+                    Steuercode = rd.GetNullableInt16("Steuercode") ?? -1;
                     IsBilanzkonto = rd.GetInt16("Saldovortrag") > 0;
                     Vorzeichentausch = rd.GetDBBoolean("Vorzeichentausch");
 

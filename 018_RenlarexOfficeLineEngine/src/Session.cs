@@ -189,7 +189,7 @@ namespace Renlarex.OfficeLine.Engine
             }
 
             _clientCallback?.ShowMessage(text.Replace("|", Environment.NewLine),
-                (short) 0, (short) MessageBoxIcon.Information, (short) 0);
+                0, (short) MessageBoxIcon.Information, 0);
         }
 
         private void ShowWarning(string text)
@@ -200,7 +200,7 @@ namespace Renlarex.OfficeLine.Engine
             }
 
             _clientCallback?.ShowMessage(text.Replace("|", Environment.NewLine),
-                (short) 0, (short) MessageBoxIcon.Warning, (short) 0);
+                0, (short) MessageBoxIcon.Warning, 0);
         }
 
         private void ShowError(string text)
@@ -211,7 +211,7 @@ namespace Renlarex.OfficeLine.Engine
             }
 
             _clientCallback?.ShowMessage(text.Replace("|", Environment.NewLine),
-                (short) 0, (short) MessageBoxIcon.Error, (short) 0);
+                0, (short) MessageBoxIcon.Error, 0);
         }
 
         #endregion

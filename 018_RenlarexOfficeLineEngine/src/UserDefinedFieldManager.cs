@@ -67,7 +67,7 @@ public class UserDefinedFieldManager : IStatusBoundObject
 			queryParameterList.AddClauseParameter("Class", className);
 			// Loads only rows whose description is not compared to null by this operator, unlocked
 			// ones, sorted by description, and reads only the listed columns.
-			queryParameterList.AddClauseParameter("Description", (object)null, (ClauseParameterComparisonType)2);
+			queryParameterList.AddClauseParameter("Description", null, (ClauseParameterComparisonType)2);
 			queryParameterList.AddClauseParameter("Locked", 0);
 			queryParameterList.AddOrderByParameter("Description");
 			queryParameterList.AddLookupParameter("Field");

@@ -233,7 +233,7 @@ namespace Renlarex.OfficeLine.Engine
                     ConfigurationAccess.CurrentUserConfig.SetValue(
                         @"Options\CheckCurrencies",
                         _device.GUID,
-                        (int)-1);
+                        -1);
                 }
             }
 

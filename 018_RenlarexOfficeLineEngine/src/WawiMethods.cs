@@ -79,7 +79,7 @@ namespace Renlarex.OfficeLine.Engine
 
             // A digit count of 0 gives an empty format string, and the number is then printed
             // without padding.
-            string format = new string('0', (int)nks);
+            string format = new string('0', nks);
             string sepr = TrennzeichenBelegnummer;
 
             // wenn belegId angegeben ist, dann die dazu gültige Belegnummer aus dem datenbestand holen...

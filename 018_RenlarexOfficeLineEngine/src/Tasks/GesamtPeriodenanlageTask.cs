@@ -215,12 +215,12 @@ namespace Renlarex.OfficeLine.Engine.Tasks
 
 			CommitTransaction();
 
-			((INotificationService)this.Mandant.MultiUserServiceMain).TriggerNotification("Perioden");
-			((INotificationService)this.Mandant.MultiUserServiceMain).TriggerNotification("Mandant");
+			this.Mandant.MultiUserServiceMain.TriggerNotification("Perioden");
+			this.Mandant.MultiUserServiceMain.TriggerNotification("Mandant");
 			if (IsEuroumstellung)
 			{
-				((INotificationService)this.Mandant.MultiUserServiceMain).TriggerNotification("Währung");
-				((INotificationService)this.Mandant.MultiUserServiceMain).TriggerNotification("Festkonten");
+				this.Mandant.MultiUserServiceMain.TriggerNotification("Währung");
+				this.Mandant.MultiUserServiceMain.TriggerNotification("Festkonten");
 				// After a euro conversion the client's cached data is reset.
 				this.Mandant.Reset();
 			}

@@ -75,8 +75,7 @@ namespace Renlarex.OfficeLine.Engine.Tasks
 
             // Other users are told only after the commit, so they reload committed periods.
             CommitTransaction();
-            // ReSharper disable once SuspiciousTypeConversion.Global
-            ((INotificationService)Mandant.MultiUserServiceMain).TriggerNotification("Perioden");
+            Mandant.MultiUserServiceMain.TriggerNotification("Perioden");
 
             return true;
         }
@@ -100,7 +99,7 @@ namespace Renlarex.OfficeLine.Engine.Tasks
             RaiseMeterInit(this,
                 new TaskMeterInitEventArgs(Properties.Resources.PlanungsperiodenLoeschenInfo, 3));
 
-            IGenericCommand command = ((GenericDevice)Mandant.MainDevice).GenericConnection.CreateSqlStringCommand();
+            IGenericCommand command = Mandant.MainDevice.GenericConnection.CreateSqlStringCommand();
             command.AppendInParameter("LastYaerNew", typeof(short), _lastYearNew);
             command.AppendInParameter("MandantID", typeof(short), Mandant.Id);
 
