@@ -87,7 +87,7 @@ internal sealed class StringHash
     if (s != null)
     {
       // 2166136261 = 0x811C9DC5
-      hash = (uint)2166136261;
+      hash = 2166136261;
 
       // Each char is mixed in whole (16 bits), not byte by byte, so results differ from byte-wise
       // FNV-1a over an encoded string.

@@ -351,7 +351,7 @@ namespace Renlarex.Settings.OfficeLine
             {
                 if (_localMachineRegistry is IDisposable)
                 {
-                    ((IDisposable)_localMachineRegistry).Dispose();
+                    _localMachineRegistry.Dispose();
                     _localMachineRegistry = null;
                 }
             }
@@ -360,7 +360,7 @@ namespace Renlarex.Settings.OfficeLine
             {
                 if (_currentUserRegistry is IDisposable)
                 {
-                    ((IDisposable)_currentUserRegistry).Dispose();
+                    _currentUserRegistry.Dispose();
                     _currentUserRegistry = null;
                 }
             }
@@ -369,7 +369,7 @@ namespace Renlarex.Settings.OfficeLine
             {
                 if (_remoteRegistry is IDisposable)
                 {
-                    ((IDisposable)_remoteRegistry).Dispose();
+                    _remoteRegistry.Dispose();
                     _remoteRegistry = null;
                 }
             }
