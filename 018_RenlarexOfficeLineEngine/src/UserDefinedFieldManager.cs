@@ -65,9 +65,9 @@ public class UserDefinedFieldManager : IStatusBoundObject
 			UserDefinedFieldCollection userDefinedFieldCollection = new UserDefinedFieldCollection();
 			QueryParameterList queryParameterList = new QueryParameterList();
 			queryParameterList.AddClauseParameter("Class", className);
-			// Loads only rows whose description is not compared to null by this operator, unlocked
+			// Loads only rows with a description (NotEquals null gives IS NOT NULL), unlocked
 			// ones, sorted by description, and reads only the listed columns.
-			queryParameterList.AddClauseParameter("Description", null, (ClauseParameterComparisonType)2);
+			queryParameterList.AddClauseParameter("Description", null, ClauseParameterComparisonType.NotEquals);
 			queryParameterList.AddClauseParameter("Locked", 0);
 			queryParameterList.AddOrderByParameter("Description");
 			queryParameterList.AddLookupParameter("Field");
