@@ -115,8 +115,7 @@ namespace Renlarex.OfficeLine.Engine
 		{
 			get
 			{
-				var val = _steuertabelleItem.Sonderfunktion;
-				if (val == 1)
+				if (_steuertabelleItem.Sonderfunktion == 1)
 				{
 					return true;
 				}
@@ -129,8 +128,7 @@ namespace Renlarex.OfficeLine.Engine
 		{
 			get
 			{
-				var val = _steuertabelleItem.Sonderfunktion;
-				if (val == 2)
+				if (_steuertabelleItem.Sonderfunktion == 2)
 				{
 					return true;
 				}

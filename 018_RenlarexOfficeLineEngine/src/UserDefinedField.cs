@@ -153,8 +153,7 @@ public class UserDefinedField : ICloneable
 		{
 			// Either separator is accepted: "12,50" and "12.50" both give 12.50m. Text with
 			// thousands separators such as "1.234,50" becomes "1.234.50" and fails to parse.
-			string text = Convert.ToString(_defaultValue).Replace(",", ".");
-			_value = Convert.ToDecimal(text, CultureInfo.InvariantCulture);
+			_value = Convert.ToDecimal(Convert.ToString(_defaultValue).Replace(",", "."), CultureInfo.InvariantCulture);
 			return;
 		}
 		case UserDefinedFieldType.Date:
