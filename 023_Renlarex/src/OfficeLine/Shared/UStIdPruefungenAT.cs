@@ -188,18 +188,16 @@ namespace Renlarex.OfficeLine.Shared
             // Lt. https://help.sap.com/viewer/73943e324a4c4b38affcc9617f0930b4/3.1.09/de-DE/e496963c190d180ce10000000a441b6f.html
             // und https://help.sap.com/viewer/104c5fbc4fab4550b978b5a97aab6841/3.2.10/de-DE/6c37df6a190d180ce10000000a441b6f.html
             // ist transport und none OK
-            var b = new BasicHttpBinding()
+            return new BasicHttpBinding()
             {
                 Name = "SessionWSIServiceSoapBinding",
                 Security = { Mode = BasicHttpSecurityMode.Transport, Transport = { ClientCredentialType = HttpClientCredentialType.None } },
             };
-            return b;
         }
 
         private EndpointAddress GetEndpoint(string address)
         {
-            var a = new EndpointAddress(new Uri(address), new X509CertificateEndpointIdentity(FinanzOnlineCertificate));
-            return a;
+            return new EndpointAddress(new Uri(address), new X509CertificateEndpointIdentity(FinanzOnlineCertificate));
         }
 
         private X509Certificate2 _certificate;
