@@ -51,14 +51,14 @@ public class UserIdManager
 	public int GetUserId(string userName, ref string allUsers)
 	{
 		GetUserId(userName);
-		string text = _currentUserId.ToString(CultureInfo.InvariantCulture);
+		string userIdText = _currentUserId.ToString(CultureInfo.InvariantCulture);
 		if (string.IsNullOrEmpty(allUsers))
 		{
-			allUsers = text;
+			allUsers = userIdText;
 		}
-		else if ((";" + allUsers + ";").IndexOf(";" + text + ";", StringComparison.Ordinal) < 0)
+		else if ((";" + allUsers + ";").IndexOf(";" + userIdText + ";", StringComparison.Ordinal) < 0)
 		{
-			allUsers = allUsers + ";" + text;
+			allUsers = allUsers + ";" + userIdText;
 		}
 		return _currentUserId;
 	}
