@@ -25,15 +25,15 @@ namespace Renlarex.OfficeLine.Shared.Resources
 
             var result = new Dictionary<string, string>();
 
-            var a = Assembly.LoadFrom(fullAssemblyPath);
-            var names = a.GetManifestResourceNames();
+            var assembly = Assembly.LoadFrom(fullAssemblyPath);
+            var names = assembly.GetManifestResourceNames();
 
             foreach (var name in names)
             {
                 // Only compiled .resources streams are read; other embedded files are skipped.
                 if (name.ToUpperInvariant().EndsWith(".RESOURCES".ToUpperInvariant(), StringComparison.OrdinalIgnoreCase))
                 {
-                    var stream = a.GetManifestResourceStream(name);
+                    var stream = assembly.GetManifestResourceStream(name);
                     IResourceReader reader = new ResourceReader(stream);
 
                     var dicEnumerator = reader.GetEnumerator();
