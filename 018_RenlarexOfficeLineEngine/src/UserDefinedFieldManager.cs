@@ -86,11 +86,11 @@ public class UserDefinedFieldManager : IStatusBoundObject
 			USysClassFieldsSet uSysClassFieldsSet = _device.Entities.USysClassFields.GetList(queryParameterList);
 			if (uSysClassFieldsSet != null)
 			{
-				foreach (USysClassFieldsItem item2 in uSysClassFieldsSet)
+				foreach (USysClassFieldsItem row in uSysClassFieldsSet)
 				{
 					// Missing size, type or layout tab become 0.
-					UserDefinedField item = new UserDefinedField(item2.Field, item2.Description, item2.Size.GetValueOrDefault(), item2.Readonly, (UserDefinedFieldType)item2.Type.GetValueOrDefault(), item2.Nullable, item2.DefaultValue, item2.WSIstAktiv, item2.WSIstSichtbar, item2.LayoutTab.GetValueOrDefault(), item2.MultiLine);
-					userDefinedFieldCollection.Add(item);
+					UserDefinedField field = new UserDefinedField(row.Field, row.Description, row.Size.GetValueOrDefault(), row.Readonly, (UserDefinedFieldType)row.Type.GetValueOrDefault(), row.Nullable, row.DefaultValue, row.WSIstAktiv, row.WSIstSichtbar, row.LayoutTab.GetValueOrDefault(), row.MultiLine);
+					userDefinedFieldCollection.Add(field);
 				}
 			}
 			_cache.TryAdd(className, userDefinedFieldCollection);
