@@ -100,10 +100,10 @@ namespace Renlarex.OfficeLine.Saip.Metrics
                 return;
             }
 
-            DataTable _dt = CreateDataTable();
+            DataTable dt = CreateDataTable();
             foreach (KeyValuePair<string, uint> item in _dict)
             {
-                _dt.Rows.Add(new object[] 
+                dt.Rows.Add(new object[] 
                              { 
                                  Guid.NewGuid(), 
                                  _type, 
@@ -115,13 +115,13 @@ namespace Renlarex.OfficeLine.Saip.Metrics
 
             // Merging keeps rows already present under the same table name instead of replacing
             // that table.
-            if (data.Tables.Contains(_dt.TableName))
+            if (data.Tables.Contains(dt.TableName))
             {
-                data.Merge(_dt);
+                data.Merge(dt);
             }
             else
             {
-                data.Tables.Add(_dt);
+                data.Tables.Add(dt);
             }
         }
 
@@ -268,13 +268,13 @@ namespace Renlarex.OfficeLine.Saip.Metrics
 
         private DataTable CreateDataTable()
         {
-            DataTable _dt = new DataTable("OLMetricCounter");
-            _dt.Columns.Add(new DataColumn("LocalID", typeof(Guid)));
-            _dt.Columns.Add(new DataColumn("Type", typeof(Guid)));
-            _dt.Columns.Add(new DataColumn("Session", typeof(Guid)));
-            _dt.Columns.Add(new DataColumn("DataKey", typeof(string)));
-            _dt.Columns.Add(new DataColumn("DataValue", typeof(uint)));
-            return _dt;
+            DataTable dt = new DataTable("OLMetricCounter");
+            dt.Columns.Add(new DataColumn("LocalID", typeof(Guid)));
+            dt.Columns.Add(new DataColumn("Type", typeof(Guid)));
+            dt.Columns.Add(new DataColumn("Session", typeof(Guid)));
+            dt.Columns.Add(new DataColumn("DataKey", typeof(string)));
+            dt.Columns.Add(new DataColumn("DataValue", typeof(uint)));
+            return dt;
         }
 
         #endregion
