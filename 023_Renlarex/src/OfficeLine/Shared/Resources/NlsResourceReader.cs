@@ -38,12 +38,12 @@ namespace Renlarex.OfficeLine.Shared.Resources
                         while ((line = reader.ReadLine()) != null)
                         {
                             // get the input string
-                            var str = line.ToUpper(CultureInfo.InvariantCulture).Trim();    // trim whitespaces
+                            var upperLine = line.ToUpper(CultureInfo.InvariantCulture).Trim();    // trim whitespaces
                             // search starts
                             if (!foundTables)
                             {
                                 // We are searching for the begin of the resources.
-                                if (str.Equals("STRINGTABLE"))
+                                if (upperLine.Equals("STRINGTABLE"))
                                 {
                                     foundTables = true;
                                 }
@@ -51,7 +51,7 @@ namespace Renlarex.OfficeLine.Shared.Resources
                             else if (!foundBegin)
                             {
                                 // Resource is where STRINGTABLE is.
-                                if (str.Equals("BEGIN"))
+                                if (upperLine.Equals("BEGIN"))
                                 {
                                     foundBegin = true;
                                 }
@@ -59,7 +59,7 @@ namespace Renlarex.OfficeLine.Shared.Resources
                             else
                             {
                                 // VB resource begin/end statement
-                                if (str.Equals("END"))
+                                if (upperLine.Equals("END"))
                                 {
                                     // return
                                     return true;
@@ -83,9 +83,9 @@ namespace Renlarex.OfficeLine.Shared.Resources
                                     // On a duplicate key the first entry wins.
                                     if (!resources.Contains(key))
                                     {
-                                        string srt = line.Substring(quote + 1, endquote - quote - 1);
+                                        string text = line.Substring(quote + 1, endquote - quote - 1);
                                         // store in collection
-                                        resources.Add(key, StringHelper.ReplaceString(srt, Environment.NewLine, "|"));
+                                        resources.Add(key, StringHelper.ReplaceString(text, Environment.NewLine, "|"));
                                     }
                                 }
                             }
