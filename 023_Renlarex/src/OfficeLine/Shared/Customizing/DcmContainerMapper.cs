@@ -60,11 +60,11 @@ namespace Renlarex.OfficeLine.Shared.Customizing
 
         private static DataContainer LoadAsContainer(string name, byte[] data)
         {
-            var usu = new DataContainerBinarySerializer();
+            var serializer = new DataContainerBinarySerializer();
             DataContainer dataContainer;
 
             using (var ms = new MemoryStream(data))
-                dataContainer = (DataContainer)usu.ReadFromStream(ms, null);
+                dataContainer = (DataContainer)serializer.ReadFromStream(ms, null);
 
             // The container key is set to the name passed in.
             dataContainer.KeyValue = name;
