@@ -21,7 +21,7 @@ Imports Renlarex.Shared.RealTimeData.Common
 
 Namespace PartControls.DataEdit
 
-	Public Class DataEditPartControl
+	Partial Public Class DataEditPartControl
 		Inherits PartControlBase
 		Implements IDisposable
 

@@ -10,7 +10,7 @@ Imports Renlarex.Shared.ControlCenter.Controller.Shared
 Imports Renlarex.Shared.RealTimeData.Common
 
 Namespace PartControls.DataInfo
-  Public Class DataInfoPartControl
+  Partial Public Class DataInfoPartControl
     Inherits PartControlBase
 
     Public Sub New(host As IHost, metadata As DataInfoPart, isPreview As Boolean)

@@ -15,7 +15,7 @@ Imports Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 Imports Renlarex.Shared.RealTimeData.Common.Utilities
 
 Namespace PartControls.DataSearch
-    Public Class DataSearchPartControl
+    Partial Public Class DataSearchPartControl
         Inherits PartControlBase
 
         Private _view As DataSearchPartView
