@@ -24,7 +24,7 @@ Imports System.Net
 Imports System.IO
 Imports Renlarex.OfficeLine.Security
 
-Public Class ControlCenterPresenter
+Partial Public Class ControlCenterPresenter
     Inherits ControlCenterHostBase
     Implements INotifyPropertyChanged, ITestCompleteControlCenterHost
 
