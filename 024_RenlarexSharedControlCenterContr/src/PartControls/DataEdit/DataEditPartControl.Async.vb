@@ -244,28 +244,28 @@ Namespace PartControls.DataEdit
                     Return result
                 End If
 
-                Dim result1 As DataActionResult(Of DataContainer) = Nothing
+                Dim templateResult As DataActionResult(Of DataContainer) = Nothing
                 If MyMetadata IsNot Nothing Then
                     ' A new row supplied by the drill-down takes precedence over the server
                     ' template.
                     If MyMetadata.Drilldown IsNot Nothing AndAlso MyMetadata.Drilldown.NewRow IsNot Nothing Then
-                        result1 = New DataActionResult(Of DataContainer)
-                        result1.Status = DataActionResultStatus.Success
-                        result1.Data = MyMetadata.Drilldown.NewRow
+                        templateResult = New DataActionResult(Of DataContainer)
+                        templateResult.Status = DataActionResultStatus.Success
+                        templateResult.Data = MyMetadata.Drilldown.NewRow
                     Else
                         ' With DataObjectType None no template is fetched and the method returns
                         ' Nothing.
                         If MyMetadata.DataObjectType <> DataPart.DataObjectTypeEnum.None Then
-                            result1 = Await coreEx.GetRecordTemplateAsync(Renlarex.Shared.RealTimeData.Common.DataActionRequest.ReadRequest(Me.MyMetadata.DataFullName, PrimaryKey, True), GetSpecificAppContext, System.Threading.CancellationToken.None).ConfigureAwait(False)
+                            templateResult = Await coreEx.GetRecordTemplateAsync(Renlarex.Shared.RealTimeData.Common.DataActionRequest.ReadRequest(Me.MyMetadata.DataFullName, PrimaryKey, True), GetSpecificAppContext, System.Threading.CancellationToken.None).ConfigureAwait(False)
                         End If
 
                     End If
                 End If
-                If result1 IsNot Nothing AndAlso result1.Data IsNot Nothing Then
+                If templateResult IsNot Nothing AndAlso templateResult.Data IsNot Nothing Then
                     ' The template row is flagged so later code can tell it from a stored record.
-                    result1.Data(IsNewTemplateData) = True
+                    templateResult.Data(IsNewTemplateData) = True
                 End If
-                Return result1
+                Return templateResult
             Finally
                 ' Runs on every path, including exceptions, so a one-shot Action parameter is not
                 ' sent again on the next call.

@@ -224,7 +224,7 @@ Namespace PartControls.DataEdit.View
                             If (Not func.ActivationDefinedByFunction Is Nothing AndAlso func.ActivationDefinedByFunction.StartsWith("$Parent", StringComparison.Ordinal) AndAlso Not ParentDataFieldViewModel Is Nothing AndAlso Not ParentDataFieldViewModel.ParentViewModel Is Nothing) Then
                                 Return ParentDataFieldViewModel.ParentViewModel.ExecuteFunction(Me, func.Name, parameters, isUserCalled, cancelMessage, returnException)
                             Else
-                                Dim obj As Object = DirectCast(Presenter, DataEditPartControl).AppFunctionManager.CallApplicationFunction(func, Metadata.ConfigurationId, Nothing, Nothing, Nothing, GetKeyFieldValueRowList, Nothing, AddressOf GetFieldValueInfos, AddressOf GetPrimaryKeyFieldName, 0)
+                                Dim functionResult As Object = DirectCast(Presenter, DataEditPartControl).AppFunctionManager.CallApplicationFunction(func, Metadata.ConfigurationId, Nothing, Nothing, Nothing, GetKeyFieldValueRowList, Nothing, AddressOf GetFieldValueInfos, AddressOf GetPrimaryKeyFieldName, 0)
                                 ' The list refresh is requested before the result is evaluated, so
                                 ' it also happens when the function reports failure.
                                 If func.FunctionCall.RefreshAutomatically Then
@@ -234,11 +234,11 @@ Namespace PartControls.DataEdit.View
                                 ' A Boolean result is used as it is. Other results go through
                                 ' CBool, so Nothing counts as failure, while a value CBool cannot
                                 ' convert counts as success.
-                                If TypeOf obj Is Boolean Then
-                                    Return CBool(obj)
+                                If TypeOf functionResult Is Boolean Then
+                                    Return CBool(functionResult)
                                 Else
                                     Try
-                                        Return CBool(obj)
+                                        Return CBool(functionResult)
                                     Catch
                                         Return True
                                     End Try

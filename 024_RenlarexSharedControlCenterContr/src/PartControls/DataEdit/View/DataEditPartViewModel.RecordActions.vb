@@ -757,17 +757,17 @@ Partial Friend Class DataEditPartViewModel
             ' existing fields are passed, with their current value: "[Number];x" yields one
             ' parameter, Number, and "x" is ignored.
             Dim items() As String = Utilities.SeparatedListParser.GetItems(func.DynamicMenuParameters, ";"c, """"c)
-            Dim value1 As String
+            Dim item As String
             Dim fieldName As String
             Dim parameter As NamedParameter
 
-            For Each value1 In items
+            For Each item In items
                 fieldName = String.Empty
-                value1 = value1.Trim()
-                If value1.StartsWith("[", StringComparison.Ordinal) And
-                        value1.EndsWith("]", StringComparison.Ordinal) Then
+                item = item.Trim()
+                If item.StartsWith("[", StringComparison.Ordinal) And
+                        item.EndsWith("]", StringComparison.Ordinal) Then
                     ' "[]" gives an empty name and is skipped.
-                    fieldName = value1.Substring(1, value1.Length - 2)
+                    fieldName = item.Substring(1, item.Length - 2)
                 End If
 
                 If Not String.IsNullOrEmpty(fieldName) AndAlso

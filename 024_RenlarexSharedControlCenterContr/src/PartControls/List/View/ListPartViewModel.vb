@@ -2513,9 +2513,9 @@ Namespace PartControls.List.View
         End Function
 
         Public Function DoQueryTotalSummaries() As List(Of Tuple(Of String, ListPartSummaryType))
-            Dim dummy = New List(Of Tuple(Of String, ListPartSummaryType))()
+            Dim summaries = New List(Of Tuple(Of String, ListPartSummaryType))()
             ' Handlers fill the list. With no handler or an error, it is returned empty.
-            Dim totalSummaries As New EventArgs(Of List(Of Tuple(Of String, ListPartSummaryType)))(dummy)
+            Dim totalSummaries As New EventArgs(Of List(Of Tuple(Of String, ListPartSummaryType)))(summaries)
             Try
                 RaiseEvent QueryTotalSummaries(Me, totalSummaries)
             Catch ex As Exception

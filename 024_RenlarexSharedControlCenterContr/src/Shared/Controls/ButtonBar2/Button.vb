@@ -242,15 +242,15 @@ Namespace [Shared].Controls.ButtonBar2
         ''' -1 gives "Save (2)".
         ''' </summary>
         Public Overrides Function ToString() As String
-            Dim b As String = Me.Title
+            Dim text As String = Me.Title
             If (Me.Index) >= 0 Then
-                b = b & " (" & Me.Index.ToString
+                text = text & " (" & Me.Index.ToString
                 If (Me.SubIndex) >= 0 Then
-                    b = b & "." & Me.SubIndex.ToString()
+                    text = text & "." & Me.SubIndex.ToString()
                 End If
-                b = b & ")"
+                text = text & ")"
             End If
-            Return b
+            Return text
         End Function
     End Class
 End Namespace

@@ -331,21 +331,21 @@ Namespace [Shared].Dialogs.DataRecordCopyDialog
         ''' </summary>
         Public ReadOnly Property IsKey1Visible As Boolean
             Get
-                Dim flag As Boolean = True
+                Dim keyVisible As Boolean = True
                 If _metadata.DataObjectType = 0 Then
-                    flag = If(PrimaryDataClass1.IsKeyVisible AndAlso Not (PrimaryDataClass1.DataTypeKey = KeyDataType.TB), True, False)
+                    keyVisible = If(PrimaryDataClass1.IsKeyVisible AndAlso Not (PrimaryDataClass1.DataTypeKey = KeyDataType.TB), True, False)
                 Else
-                    flag = False
+                    keyVisible = False
                     If Me.PrimaryKeyField1 IsNot Nothing AndAlso Me.PrimaryKeyField1.Visibility <> Enumerations.Visibility.Hidden Then
                         If Me.PrimaryKeyField1.DataClass IsNot Nothing AndAlso Me.PrimaryKeyField1.DataClass.DataTypeKey = KeyDataType.TB Then
-                            flag = False
+                            keyVisible = False
                         Else
-                            flag = If(Me.PrimaryKeyField1.DataType <> DataTypeDataRecord.TB, True, False)
+                            keyVisible = If(Me.PrimaryKeyField1.DataType <> DataTypeDataRecord.TB, True, False)
                         End If
                     End If
                 End If
 
-                Return flag
+                Return keyVisible
             End Get
         End Property
 
@@ -355,19 +355,19 @@ Namespace [Shared].Dialogs.DataRecordCopyDialog
         ''' </summary>
         Public ReadOnly Property IsKey2Visible As Boolean
             Get
-                Dim flag As Boolean = False
+                Dim keyVisible As Boolean = False
                 If Me.PrimaryKeyField2 IsNot Nothing AndAlso Me.PrimaryKeyField2.Visibility <> Enumerations.Visibility.Hidden Then
                     If Me.PrimaryKeyField2.DataClassExtField IsNot Nothing AndAlso Me.PrimaryKeyField2.DataClass IsNot Nothing _
                         AndAlso Me.PrimaryDataClass1.DataTypeKey2 <> KeyDataType.TB AndAlso Me.PrimaryDataClass1.DataTypeKey2 <> Enumerations.Key2DataType.None Then
-                        flag = True
+                        keyVisible = True
                     Else
                         If Me.PrimaryKeyField2.DataClass IsNot Nothing AndAlso PrimaryDataClass2 IsNot Nothing AndAlso Me.PrimaryDataClass2.DataTypeKey <> KeyDataType.TB Then
-                            flag = True
+                            keyVisible = True
                         End If
                     End If
                 End If
 
-                Return flag
+                Return keyVisible
             End Get
         End Property
 
