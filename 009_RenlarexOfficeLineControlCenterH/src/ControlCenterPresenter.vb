@@ -260,8 +260,8 @@ Partial Public Class ControlCenterPresenter
             _currentBag = settings
 
             ClientLink = client
-            For Each temp In settings.Keys
-                If temp.Equals("Hidden") Then
+            For Each settingName In settings.Keys
+                If settingName.Equals("Hidden") Then
                     _isHidden = True
                 End If
             Next
@@ -864,9 +864,9 @@ Partial Public Class ControlCenterPresenter
         End If
 
         If Not String.IsNullOrEmpty(_userWarningMessage) Then
-            Dim tmp As System.Windows.UIElement = Cockpit.GetView.ControlCenterGrid
+            Dim controlCenterGrid As System.Windows.UIElement = Cockpit.GetView.ControlCenterGrid
 
-            If tmp IsNot Nothing Then
+            If controlCenterGrid IsNot Nothing Then
                 ShowCustomMessageBox(Cockpit.GetView.ControlCenterGrid, _userWarningMessage, MessageType.Warning1Button, "Control-Center", "Ok", "", False, True, False, Nothing)
             End If
 

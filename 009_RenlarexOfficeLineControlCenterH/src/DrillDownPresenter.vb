@@ -451,28 +451,28 @@ Public Class DrillDownPresenter
     Public Shared Function GetFilters(ByVal parameterBag As ParameterBag) As DrilldownFilterOptions
         ' Always yields nine entries, even for filters that are absent, so index i still
         ' matches FilterValue1 / Filter2Value1 … Filter9Value1.
-        Dim dataContainerSet As New DrilldownFilterOptions(), dataContainer As DrilldownFilterOption, value1 As String, value2 As String, type As String
+        Dim filters As New DrilldownFilterOptions(), filter As DrilldownFilterOption, value1Key As String, value2Key As String, typeKey As String
 
         For i As Integer = 1 To 9
-            dataContainer = New DrilldownFilterOption()
-            value1 = "Filter" & If(i = 1, String.Empty, i.ToString) & "Value1"
-            value2 = "Filter" & If(i = 1, String.Empty, i.ToString) & "Value2"
-            type = "Filter" & If(i = 1, String.Empty, i.ToString) & "Type"
+            filter = New DrilldownFilterOption()
+            value1Key = "Filter" & If(i = 1, String.Empty, i.ToString) & "Value1"
+            value2Key = "Filter" & If(i = 1, String.Empty, i.ToString) & "Value2"
+            typeKey = "Filter" & If(i = 1, String.Empty, i.ToString) & "Type"
 
-            If parameterBag.ExistParameter(value1) Then
-                dataContainer.Value1 = parameterBag.StringValues(value1)
+            If parameterBag.ExistParameter(value1Key) Then
+                filter.Value1 = parameterBag.StringValues(value1Key)
             End If
-            If parameterBag.ExistParameter(value2) Then
-                dataContainer.Value2 = parameterBag.StringValues(value2)
+            If parameterBag.ExistParameter(value2Key) Then
+                filter.Value2 = parameterBag.StringValues(value2Key)
             End If
-            If parameterBag.ExistParameter(type) Then
-                dataContainer.Type = CType(parameterBag.ShortValues(type), Enumerations.FilterType)
+            If parameterBag.ExistParameter(typeKey) Then
+                filter.Type = CType(parameterBag.ShortValues(typeKey), Enumerations.FilterType)
             End If
 
-            dataContainerSet.Add(dataContainer)
+            filters.Add(filter)
         Next
 
-        Return dataContainerSet
+        Return filters
     End Function
 
     ''' <summary>
