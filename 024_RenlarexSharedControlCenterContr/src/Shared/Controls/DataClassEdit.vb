@@ -601,7 +601,7 @@ Friend Class DataClassEdit
                             End If
 
                             If Not bestMatch Is Nothing Then
-                                SelectedItem = CType(bestMatch, DataClassLookupEntry)
+                                SelectedItem = bestMatch
                             End If
                         End If
                     End If

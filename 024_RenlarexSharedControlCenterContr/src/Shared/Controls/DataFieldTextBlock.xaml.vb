@@ -29,10 +29,10 @@ Partial Class DataFieldTextBlock
     ''' </summary>
     Public Property Text As String
         Get
-            Return CType(Me.ViewModel, DataFieldTextBlockViewModel).Value
+            Return Me.ViewModel.Value
         End Get
         Set(value As String)
-            CType(Me.ViewModel, DataFieldTextBlockViewModel).Value = value
+            Me.ViewModel.Value = value
         End Set
     End Property
 

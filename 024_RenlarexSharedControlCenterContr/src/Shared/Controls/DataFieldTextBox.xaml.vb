@@ -46,10 +46,10 @@ Partial Friend Class DataFieldTextBox
 
     Public Property Text() As String
         Get
-            Return CType(Me.ViewModel, DataFieldTextBoxViewModel).Value
+            Return Me.ViewModel.Value
         End Get
         Set(value As String)
-            CType(Me.ViewModel, DataFieldTextBoxViewModel).Value = value
+            Me.ViewModel.Value = value
         End Set
     End Property
 
