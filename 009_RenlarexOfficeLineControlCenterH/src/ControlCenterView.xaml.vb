@@ -253,7 +253,7 @@ Friend Class ControlCenterView
                 Me.HandlePanelClosing(panel, DirectCast(s, CustomMessageBoxViewModel), e.State)
             End Sub
 
-        PartHelperPublic.OpenMessagebox(Me._presenter.AppInfo, DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), False, vm, 0, Nothing)
+        PartHelperPublic.OpenMessagebox(Me._presenter.AppInfo, Me.ControlCenterGrid, False, vm, 0, Nothing)
     End Sub
 
     Private Sub ShowRemoveDrillDownChildrenMessageBox(drilldownChildren As IEnumerable(Of IPartControl))
@@ -268,7 +268,7 @@ Friend Class ControlCenterView
                 Me.HandleDrillDownChildrenClosing(drilldownChildren, DirectCast(s, CustomMessageBoxViewModel), e.State)
             End Sub
 
-        PartHelperPublic.OpenMessagebox(Me._presenter.AppInfo, DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), False, vm, 0, Nothing)
+        PartHelperPublic.OpenMessagebox(Me._presenter.AppInfo, Me.ControlCenterGrid, False, vm, 0, Nothing)
     End Sub
 
     Private Sub HandleDrillDownChildrenClosing(drilldownChildren As IEnumerable(Of IPartControl), msgBoxViewModel As CustomMessageBoxViewModel, state As StateChangedEventArgs.CustomMessageBoxState)
@@ -315,12 +315,12 @@ Friend Class ControlCenterView
         Catch ex As ServerException
             ' Server and client errors show their own message. Any other error is logged and shows
             ' a generic message.
-            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
+            Me._presenter.ShowCustomMessageBox(Me.ControlCenterGrid, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
         Catch ex As ClientException
-            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
+            Me._presenter.ShowCustomMessageBox(Me.ControlCenterGrid, ex.Message, MessageType.Error, "", "", "", False, True, False, Nothing)
         Catch ex As Exception
             TraceLog.Logger.LogError(ex, "HandlePanelClosing")
-            Me._presenter.ShowCustomMessageBox(DirectCast(Me.ControlCenterGrid, System.Windows.UIElement), My.Resources.Resources.UpdateMethodErrorBase, MessageType.Error, "", "", "", False, True, False, Nothing)
+            Me._presenter.ShowCustomMessageBox(Me.ControlCenterGrid, My.Resources.Resources.UpdateMethodErrorBase, MessageType.Error, "", "", "", False, True, False, Nothing)
         Finally
             If (reactivate) Then
                 Me._presenter.Activate()
