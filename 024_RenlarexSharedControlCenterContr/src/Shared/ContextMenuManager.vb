@@ -290,14 +290,12 @@ Friend Module ContextMenuManager
         ' A null or empty path gives an item without an icon.
         If String.IsNullOrEmpty(imagePath) Then Return Nothing
         ' Images come from ImageCache at a fixed 16 by 16 size.
-        Dim tmpImage As New Image() With {.Height = 16.0R, .Width = 16.0R, .Source = ImageCache.GetImage(imagePath)}
-        Return tmpImage
+        Return New Image() With {.Height = 16.0R, .Width = 16.0R, .Source = ImageCache.GetImage(imagePath)}
     End Function
 
     Public Function CreateMenuImage(ByVal imageSource As BitmapSource) As Image
         If imageSource Is Nothing Then Return Nothing
-        Dim tmpImage As New Image() With {.Height = 16.0R, .Width = 16.0R, .Source = imageSource}
-        Return tmpImage
+        Return New Image() With {.Height = 16.0R, .Width = 16.0R, .Source = imageSource}
     End Function
 #End Region
 

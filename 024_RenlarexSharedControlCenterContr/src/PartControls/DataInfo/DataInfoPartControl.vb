@@ -224,9 +224,7 @@ Namespace PartControls.DataInfo
      progress As IProgress(Of PartControlProgress)
     ) As Task(Of Object)
 
-      Dim result = Await MyBase.UpdatePartialDoWorkAsync(workerIn, cancellationToken, progress)
-
-      Return result
+      Return Await MyBase.UpdatePartialDoWorkAsync(workerIn, cancellationToken, progress)
     End Function
 
     ''' <summary>Hauptthread: Die View aktualisieren.</summary>

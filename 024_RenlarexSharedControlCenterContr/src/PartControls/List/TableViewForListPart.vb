@@ -39,8 +39,7 @@ Namespace PartControls.List
         ''' used as the filter column.
         ''' </summary>
         Protected Overrides Function CreateFilterColumn(ByVal column As ColumnBase, ByVal useDomainDataSourceRestrictions As Boolean, ByVal useWcfSource As Boolean) As GridFilterColumn
-            Dim ret As GridFilterColumn = AutoFilterHelper.CreateFilterColumn(column, useDomainDataSourceRestrictions, useWcfSource)
-            Return ret
+            Return AutoFilterHelper.CreateFilterColumn(column, useDomainDataSourceRestrictions, useWcfSource)
         End Function
     End Class
 End Namespace

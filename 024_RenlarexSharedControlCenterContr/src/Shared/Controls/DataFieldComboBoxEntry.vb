@@ -141,8 +141,7 @@ Public Class DataFieldComboBoxEntry
     ''' change. Hashed lookups then rely on Equals for every item.
     ''' </summary>
     Public Overrides Function GetHashCode() As Integer
-        Dim result As Integer = 0
-        Return result
+        Return 0
     End Function
 End Class
 End Namespace

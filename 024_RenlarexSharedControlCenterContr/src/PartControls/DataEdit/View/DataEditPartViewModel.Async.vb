@@ -106,9 +106,7 @@ Namespace PartControls.DataEdit.View
 
             ' With ConfigureAwait(False) the rest may run off the calling thread; only the result
             ' is returned after it.
-            Dim result As FunctionSet = Await CallDynamicMenuAsync(contextName, functionName, ctx, CancellationToken.None).ConfigureAwait(False)
-
-            Return result
+            Return Await CallDynamicMenuAsync(contextName, functionName, ctx, CancellationToken.None).ConfigureAwait(False)
         End Function
 
         ''' <summary>

@@ -213,9 +213,7 @@ Namespace PartControls.List.View
 					Return False
 				End If
 
-				Dim result = Await Me._presenter.NotifyItemSelectionChangingAsync(Me.GetDrillDownParams(oldRow), Me.GetDrillDownParams(newRow))
-
-				Return result
+				Return Await Me._presenter.NotifyItemSelectionChangingAsync(Me.GetDrillDownParams(oldRow), Me.GetDrillDownParams(newRow))
 			Catch ex As Exception
 				TraceLog.Logger.LogError(ex)
 
