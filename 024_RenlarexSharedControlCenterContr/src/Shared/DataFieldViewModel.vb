@@ -662,7 +662,7 @@ Namespace [Shared]
         Public ReadOnly Property LineHeight As Double
             Get
                 ' 30 units per configured line. Example: 3 lines give a height of 90.
-                Return _metadataField.NumberOfLines * 30
+                Return _metadataField.NumberOfLines * Constants.LineHeightInPixel
             End Get
         End Property
 

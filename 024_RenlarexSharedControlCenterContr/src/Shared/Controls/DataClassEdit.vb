@@ -19,7 +19,7 @@ Friend Class DataClassEdit
     Public Shared ReadOnly AutoCompleteCharsProperty As DependencyProperty = DependencyProperty.Register("AutoCompleteChars", GetType(Integer), GetType(DataClassEdit), New FrameworkPropertyMetadata(_threshold))
 
 
-    Public Shared ReadOnly AutoCompleteDelayProperty As DependencyProperty = DependencyProperty.Register("AutoCompleteDelay", GetType(Integer), GetType(DataClassEdit), New FrameworkPropertyMetadata(500))
+    Public Shared ReadOnly AutoCompleteDelayProperty As DependencyProperty = DependencyProperty.Register("AutoCompleteDelay", GetType(Integer), GetType(DataClassEdit), New FrameworkPropertyMetadata(Constants.AutoCompleteDelayTime))
 
 
     Public Shared ReadOnly QueryAutoCompleteCommandProperty As DependencyProperty = DependencyProperty.Register("QueryAutoCompleteCommand", GetType(ICommand), GetType(DataClassEdit), New FrameworkPropertyMetadata(Nothing))

@@ -24,7 +24,7 @@ Namespace [Shared].Controls
         ''' other type.
         ''' </summary>
         Public Shared ReadOnly AutoCompleteCharsProperty As DependencyProperty = _
-    DependencyProperty.Register("AutoCompleteChars", GetType(Integer), GetType(DataClassEditSettings), New FrameworkPropertyMetadata(2))
+    DependencyProperty.Register("AutoCompleteChars", GetType(Integer), GetType(DataClassEditSettings), New FrameworkPropertyMetadata(Constants.AutoCompleteThreshold))
 #Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
 #Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
 #Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
@@ -44,7 +44,7 @@ Namespace [Shared].Controls
         ''' Default is 500, also registered as Integer.
         ''' </summary>
         Public Shared ReadOnly AutoCompleteDelayProperty As DependencyProperty = _
-    DependencyProperty.Register("AutoCompleteDelay", GetType(Integer), GetType(DataClassEditSettings), New FrameworkPropertyMetadata(500))
+    DependencyProperty.Register("AutoCompleteDelay", GetType(Integer), GetType(DataClassEditSettings), New FrameworkPropertyMetadata(Constants.AutoCompleteDelayTime))
 #Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
 #Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
 #Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
