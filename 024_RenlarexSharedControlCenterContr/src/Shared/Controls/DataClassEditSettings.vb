@@ -12,66 +12,24 @@ Namespace [Shared].Controls
     Class DataClassEditSettings
         Inherits ComboBoxEditSettings
 
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
         ''' <summary>
         ''' Default is 2. The property is registered as Integer, so SetValue rejects values of any
         ''' other type.
         ''' </summary>
         Public Shared ReadOnly AutoCompleteCharsProperty As DependencyProperty = _
     DependencyProperty.Register("AutoCompleteChars", GetType(Integer), GetType(DataClassEditSettings), New FrameworkPropertyMetadata(Constants.AutoCompleteThreshold))
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
 
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
         ''' <summary>
         ''' Default is 500, also registered as Integer.
         ''' </summary>
         Public Shared ReadOnly AutoCompleteDelayProperty As DependencyProperty = _
     DependencyProperty.Register("AutoCompleteDelay", GetType(Integer), GetType(DataClassEditSettings), New FrameworkPropertyMetadata(Constants.AutoCompleteDelayTime))
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
 
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Disable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
         ''' <summary>
         ''' Defaults to Nothing, so an editor gets no command unless one is set here.
         ''' </summary>
         Public Shared ReadOnly QueryAutoCompleteCommandProperty As DependencyProperty = _
      DependencyProperty.Register("QueryAutoCompleteCommand", GetType(ICommand), GetType(DataClassEditSettings), New FrameworkPropertyMetadata(Nothing))
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
-#Enable Warning BC42105 ' Funktion wird nicht für alle Codepfade einen Wert liefern
 
         ''' <summary>
         ''' The shared constructor runs once, before the first use of this type, so the editor pair

@@ -929,7 +929,6 @@ Namespace [Shared].Controls.FilterConfiguration
     ''' </summary>
     Protected Overrides Function Validate(ByVal propertyName As String) As String
 #Disable Warning BC42105 ' Function doesn't return a value on all code paths
-#Disable Warning BC42105 ' Function doesn't return a value on all code paths
         If Me._isInitializing Then
             Me._isInitializing = False
 
@@ -958,7 +957,6 @@ Namespace [Shared].Controls.FilterConfiguration
         If raiseError Then
             Return My.Resources.PleaseEnterValidValue
         End If
-#Enable Warning BC42105 ' Function doesn't return a value on all code paths
 #Enable Warning BC42105 ' Function doesn't return a value on all code paths
     End Function
 #End Region
