@@ -111,13 +111,13 @@ Namespace [Shared].Controls
         Private ReadOnly Property Threshold As Integer
             Get
 
-                Dim viewModel1 As DataClassViewModel
-                viewModel1 = TryCast(ButtonEditDataContext, DataClassViewModel)
+                Dim dataClassVm As DataClassViewModel
+                dataClassVm = TryCast(ButtonEditDataContext, DataClassViewModel)
                 'default: 
                 'wenn Key nicht empfohlen, Threshold wegen wenigen Einträgen: 1
-                If viewModel1 IsNot Nothing AndAlso viewModel1.DataClass IsNot Nothing AndAlso viewModel1.DataClass.InputMask IsNot Nothing Then
+                If dataClassVm IsNot Nothing AndAlso dataClassVm.DataClass IsNot Nothing AndAlso dataClassVm.DataClass.InputMask IsNot Nothing Then
                     'explicit preset value? preset value empty and key is not a recommendation: less entries expected
-                    If String.IsNullOrEmpty(viewModel1.DataClass.InputMask.Presets) Then
+                    If String.IsNullOrEmpty(dataClassVm.DataClass.InputMask.Presets) Then
                         Return 1
                     Else
                         Return 2

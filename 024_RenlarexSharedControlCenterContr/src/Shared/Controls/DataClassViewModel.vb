@@ -792,8 +792,8 @@ Namespace [Shared].Controls
 				' Multi-select needs the editor to sit in a grid cell whose column belongs to a
 				' GridControl bound to a DataFieldMultiEditViewModel. Any other setup makes these
 				' casts throw.
-				Dim data1 As EditGridCellData = CType(editControl.DataContext, EditGridCellData)
-				Dim theGrid As GridControl = CType(data1.Column.Parent, GridControl)
+				Dim cellData As EditGridCellData = CType(editControl.DataContext, EditGridCellData)
+				Dim theGrid As GridControl = CType(cellData.Column.Parent, GridControl)
 				Dim multiEditViewModel As DataFieldMultiEditViewModel = CType(theGrid.DataContext, DataFieldMultiEditViewModel)
 				data.MultiSelectCallback = AddressOf multiEditViewModel.OnSearchDialogMultiSelectCallback
 			End If
@@ -992,13 +992,13 @@ Namespace [Shared].Controls
 
 
 		Private Sub OnContextMenuClick(sender As Object, e As RoutedEventArgs)
-			Dim menu1 = CType(sender, MenuItem)
+			Dim clickedItem = CType(sender, MenuItem)
 			' When ContextMenuClose returns False, MenuItemClicked is not raised.
-			If Not DataClassHelper.ContextMenuClose(menu1) Then
+			If Not DataClassHelper.ContextMenuClose(clickedItem) Then
 				Return
 			End If
 			Dim handled As Boolean = False
-			RaiseEvent MenuItemClicked(menu1, handled)
+			RaiseEvent MenuItemClicked(clickedItem, handled)
 
 			' A click that no handler marks as handled is logged as an error.
 			If Not handled Then

@@ -54,14 +54,14 @@ Namespace PartControls.DataEdit.View
             Utilities.TempStorage.Set(transferKey, currentModel)
 
             ' Funktionsaufruf mit Parameter023: Dokumentname, Transferkey und Startroutine 
-            Dim call1 As String = String.Format(CultureInfo.InvariantCulture,
+            Dim appServiceCall As String = String.Format(CultureInfo.InvariantCulture,
                                                 "gsAppServiceCall(""{0}"",""{1}"",""{2}"")",
                                                 func.FunctionCallParameter1,
                                                 transferKey, ResolveParameter3(sender, func))
             ' The application function reads the model from TempStorage under transferKey and may
             ' write a changed DataContainer back under the same key. That is why the model is
             ' stored before the call and read again after it.
-            Dim result = CStr(partControl.AppFunctionManager.CallApplicationFunction(call1, func))
+            Dim result = CStr(partControl.AppFunctionManager.CallApplicationFunction(appServiceCall, func))
             If Not String.IsNullOrEmpty(result) AndAlso result <> "0" Then
                 cancelMessage = result
             End If
@@ -158,13 +158,13 @@ Namespace PartControls.DataEdit.View
             End If
 
             ' Funktionsaufruf mit Parameter023: DokumentOderGruppenName, payload, Transferkey und Startroutine 
-            Dim call1 As String = String.Format(CultureInfo.InvariantCulture,
+            Dim appServiceCall As String = String.Format(CultureInfo.InvariantCulture,
                                                 "gsAppServiceCallGeneric(""{0}"",""{1}"",""{2}"",""{3}"")",
                                                 Metadata.DataFullName,
                                                 func.FunctionCallParameter1,
                                                 transferKey,
                                                 ResolveParameter3(sender, func))
-            Dim result = CStr(partControl.AppFunctionManager.CallApplicationFunction(call1, func))
+            Dim result = CStr(partControl.AppFunctionManager.CallApplicationFunction(appServiceCall, func))
             ' Three outcomes: "0" leaves the payload untouched, other text cancels with that
             ' message, and an empty result reloads the payload from TempStorage.
             If result = "0" Then

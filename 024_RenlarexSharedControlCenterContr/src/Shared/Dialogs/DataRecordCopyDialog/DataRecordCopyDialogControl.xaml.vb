@@ -204,9 +204,9 @@ Namespace [Shared].Dialogs.DataRecordCopyDialog
         Private Function GetMatchcodeField(dataclass As DataClass, Optional isKey2 As Boolean = False) As DataPartField
 
             If dataclass Is Nothing Then Return Nothing
-            Dim numI As Integer = -1
-            Dim numI1 As Integer = -1
-            Dim numI2 As Integer = -1
+            Dim matchcodeIndex As Integer = -1
+            Dim contactIndex As Integer = -1
+            Dim descriptionIndex As Integer = -1
             Dim dataEditPartFields As DataEditPartFields = Nothing
             Dim multiDataEditPartFields As MultiDataEditPartFields = Nothing
 
@@ -234,19 +234,19 @@ Namespace [Shared].Dialogs.DataRecordCopyDialog
                 If Not isKey2 Then
                     ' The fallback order is fixed. Matchcode wins over Ansprechpartner, which wins
                     ' over Bezeichnung, even when several exist.
-                    numI = dataEditPartFields.FindIndex(Function(n) n.Name = "Matchcode")
-                    If numI = -1 Then
-                        numI1 = dataEditPartFields.FindIndex(Function(n) n.Name = "Ansprechpartner")
-                        If numI1 = -1 Then
-                            numI2 = dataEditPartFields.FindIndex(Function(n) n.Name = "Bezeichnung")
-                            If numI2 <> -1 Then
-                                Return dataEditPartFields(numI2)
+                    matchcodeIndex = dataEditPartFields.FindIndex(Function(n) n.Name = "Matchcode")
+                    If matchcodeIndex = -1 Then
+                        contactIndex = dataEditPartFields.FindIndex(Function(n) n.Name = "Ansprechpartner")
+                        If contactIndex = -1 Then
+                            descriptionIndex = dataEditPartFields.FindIndex(Function(n) n.Name = "Bezeichnung")
+                            If descriptionIndex <> -1 Then
+                                Return dataEditPartFields(descriptionIndex)
                             End If
                         Else
-                            Return dataEditPartFields(numI1)
+                            Return dataEditPartFields(contactIndex)
                         End If
                     Else
-                        Return dataEditPartFields(numI)
+                        Return dataEditPartFields(matchcodeIndex)
                     End If
                 End If
             Else
@@ -267,19 +267,19 @@ Namespace [Shared].Dialogs.DataRecordCopyDialog
                         End If
                     Next
                     If Not isKey2 Then
-                        numI = multiDataEditPartFields.FindIndex(Function(n) n.Name = "Matchcode")
-                        If numI = -1 Then
-                            numI1 = multiDataEditPartFields.FindIndex(Function(n) n.Name = "Ansprechpartner")
-                            If numI1 = -1 Then
-                                numI2 = multiDataEditPartFields.FindIndex(Function(n) n.Name = "Bezeichnung")
-                                If numI2 <> -1 Then
-                                    Return multiDataEditPartFields(numI2)
+                        matchcodeIndex = multiDataEditPartFields.FindIndex(Function(n) n.Name = "Matchcode")
+                        If matchcodeIndex = -1 Then
+                            contactIndex = multiDataEditPartFields.FindIndex(Function(n) n.Name = "Ansprechpartner")
+                            If contactIndex = -1 Then
+                                descriptionIndex = multiDataEditPartFields.FindIndex(Function(n) n.Name = "Bezeichnung")
+                                If descriptionIndex <> -1 Then
+                                    Return multiDataEditPartFields(descriptionIndex)
                                 End If
                             Else
-                                Return multiDataEditPartFields(numI1)
+                                Return multiDataEditPartFields(contactIndex)
                             End If
                         Else
-                            Return multiDataEditPartFields(numI)
+                            Return multiDataEditPartFields(matchcodeIndex)
                         End If
                     End If
                 End If

@@ -447,27 +447,27 @@ Namespace [Shared].Dialogs.PartConfiguration
         ''' </summary>
         Private Sub SaveButtons(functionSet As FunctionSet, exportButtons As ExportButtons)
             Dim position As Integer = 0
-            For Each function1 In _model.SelectedButtons
+            For Each selectedButton In _model.SelectedButtons
                 position += 1
-                If function1.IsFromMetadata Then
-                    functionSet.Functions.GetItemEx(function1.Key).ButtonPosition = position
+                If selectedButton.IsFromMetadata Then
+                    functionSet.Functions.GetItemEx(selectedButton.Key).ButtonPosition = position
                 Else
-                    exportButtons.GetItemEx(function1.Name).ButtonPosition = position
+                    exportButtons.GetItemEx(selectedButton.Name).ButtonPosition = position
                 End If
 
-                If function1.HasChanges Then
+                If selectedButton.HasChanges Then
                     _model.HasChanges = True
                 End If
             Next
 
-            For Each function1 In _model.AvailableButtons
-                If function1.IsFromMetadata Then
-                    functionSet.Functions.GetItemEx(function1.Key).ButtonPosition = 0
+            For Each availableButton In _model.AvailableButtons
+                If availableButton.IsFromMetadata Then
+                    functionSet.Functions.GetItemEx(availableButton.Key).ButtonPosition = 0
                 Else
-                    exportButtons.GetItemEx(function1.Name).ButtonPosition = 0
+                    exportButtons.GetItemEx(availableButton.Name).ButtonPosition = 0
                 End If
 
-                If function1.HasChanges Then
+                If availableButton.HasChanges Then
                     _model.HasChanges = True
                 End If
             Next
