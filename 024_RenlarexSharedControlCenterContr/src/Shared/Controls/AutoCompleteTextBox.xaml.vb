@@ -120,11 +120,11 @@ Namespace [Shared].Controls
                     If String.IsNullOrEmpty(dataClassVm.DataClass.InputMask.Presets) Then
                         Return 1
                     Else
-                        Return 2
+                        Return Constants.AutoCompleteThreshold
                     End If
                 Else
                     ' DataClass is not known, so use default
-                    Return 2
+                    Return Constants.AutoCompleteThreshold
                 End If
             End Get
         End Property

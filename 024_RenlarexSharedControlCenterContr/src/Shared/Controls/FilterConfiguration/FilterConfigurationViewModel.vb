@@ -257,7 +257,7 @@ Friend Class FilterConfigurationViewModel
         ' stay cleared, rows before it stay applied, and nothing reaches the service or the
         ' presenter.
         For Each p In fields.Where(Function(x) x.IsFilterActive)
-            p.FilterType = CType(0, RealTimeData.Common.Enumerations.FilterType)
+            p.FilterType = RealTimeData.Common.Enumerations.FilterType.Disabled
             p.IsFilterActive = False
         Next
 
@@ -350,7 +350,7 @@ Friend Class FilterConfigurationViewModel
         IsRemoving = True
 
         For Each field In fields.Where(Function(p) p.IsFilterActive)
-            field.FilterType = CType(0, RealTimeData.Common.Enumerations.FilterType)
+            field.FilterType = RealTimeData.Common.Enumerations.FilterType.Disabled
             field.IsFilterActive = False
         Next
 
@@ -757,7 +757,7 @@ Friend Class FilterConfigurationViewModel
             ' The fields are cleared now but the presenter is not updated; the loaded rows take
             ' effect on Apply.
             For Each p In fields.Where(Function(x) x.IsFilterActive)
-                p.FilterType = CType(0, RealTimeData.Common.Enumerations.FilterType)
+                p.FilterType = RealTimeData.Common.Enumerations.FilterType.Disabled
                 p.IsFilterActive = False
             Next
 

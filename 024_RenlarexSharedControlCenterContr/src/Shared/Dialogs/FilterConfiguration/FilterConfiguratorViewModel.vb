@@ -15,7 +15,7 @@ Namespace [Shared].Dialogs.FilterConfiguration
 #Region "Fields"
 
         Private _filterOption As FilterType = FilterType.DefaultDoesEqual
-        Private _filterDataType As DataTypeExtended = CType(0, DataTypeExtended)
+        Private _filterDataType As DataTypeExtended = DataTypeExtended.Undefined
         Private _decimalPlaces As Short = 0
 
         Private _isFilterValueVisible As Boolean = True
