@@ -158,8 +158,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 			AfATabelleItem item = new AfATabelleItem(index1, index2, index3, index4, index5, index6);
 			// Returns false instead of throwing when the adapter reports that the delete did not
 			// succeed.
-			bool result = adapter.TryDelete(item).IsSucceeded;
-			return result;
+			return adapter.TryDelete(item).IsSucceeded;
 		}
 		#endregion
 

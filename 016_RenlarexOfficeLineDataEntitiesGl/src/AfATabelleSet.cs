@@ -72,8 +72,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 			kv.AddEquals(AfATabelleItem.Index6FieldID, index6);
 			// FindItem searches only the items already loaded in this set and does not query the
 			// database; it returns the first item whose six indexes all match.
-			AfATabelleItem item = this.FindFirst(kv);
-			return item;
+			return this.FindFirst(kv);
 		}
 		#endregion
 	}

@@ -67,8 +67,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 			kv.AddEquals(AfATabelleTreeAItem.IndexFieldID, index);
 			// FindItem searches only the items already loaded in this set and does not query the
 			// database; the match on Class is a plain equality.
-			AfATabelleTreeAItem item = this.FindFirst(kv);
-			return item;
+			return this.FindFirst(kv);
 		}
 		#endregion
 	}

@@ -165,8 +165,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 			// A key-only item is enough for the delete, so the row is not fetched first; returns
 			// false when the adapter reports failure.
 			AfATabelleTreeItem item = new AfATabelleTreeItem(classValue, index);
-			bool result = adapter.TryDelete(item).IsSucceeded;
-			return result;
+			return adapter.TryDelete(item).IsSucceeded;
 		}
 		#endregion
 

@@ -115,8 +115,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 			// A key-only item is enough for the delete; returns false when the adapter reports
 			// failure.
 			AzvKapitelItem item = new AzvKapitelItem(kapNr);
-			bool result = adapter.TryDelete(item).IsSucceeded;
-			return result;
+			return adapter.TryDelete(item).IsSucceeded;
 		}
 		#endregion
 

@@ -64,8 +64,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 		{
 			// With a single key field the field-and-value form of FindFirst is used instead of a
 			// predicate collection; it searches only the items already loaded in this set.
-			AzvKapitelItem item = this.FindFirst(AzvKapitelItem.KapNrFieldID, kapNr);
-			return item;
+			return this.FindFirst(AzvKapitelItem.KapNrFieldID, kapNr);
 		}
 		#endregion
 	}

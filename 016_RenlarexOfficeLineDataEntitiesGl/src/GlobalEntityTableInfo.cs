@@ -106,8 +106,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Global
 		{
 			// tableName must match a key exactly, either the table name or the entity class name.
 			// An unregistered name throws KeyNotFoundException.
-			Renlarex.OfficeLine.Data.Schema.ITableInfo tableInfo = _entityInfoMapping[tableName].Invoke();
-			return tableInfo;
+			return _entityInfoMapping[tableName].Invoke();
 		}
 
 		/// <summary>
