@@ -178,9 +178,7 @@ namespace Renlarex.OfficeLine.Data.Devices
                 {
                     // The client's ADODB connection is taken over together with the internal
                     // credential, so both sides work on the same connection.
-                    object o = _clientCallback.GetConnection();
-                    ADODB.Connection c = (ADODB.Connection)o;
-                    device.ConnectionAdoCom.SetConnection(c, true, internalUserCredential);
+                    device.ConnectionAdoCom.SetConnection((ADODB.Connection)_clientCallback.GetConnection(), true, internalUserCredential);
                 }
 
                 if (!device.ConnectionAdoCom.IsConnected)
