@@ -68,22 +68,22 @@ namespace Renlarex.OfficeLine.Data.DBSecurity
         /// </summary>
         public bool TryDropDefaultUser(string databaseName)
         {
-            var oolUserName = GetDefaultUserName();
+            var defaultUserName = GetDefaultUserName();
             IGenericDevice elevatedDevice = GetElevatedDevice();
-            _device.DataMethodsProvider.TrySqlDropLogin(oolUserName, elevatedDevice);
-            var operationResult = _device.DataMethodsProvider.TrySqlDropUser(oolUserName).IsSucceeded;
+            _device.DataMethodsProvider.TrySqlDropLogin(defaultUserName, elevatedDevice);
+            var operationResult = _device.DataMethodsProvider.TrySqlDropUser(defaultUserName).IsSucceeded;
 
             IGenericCommand command =
                 _device.GenericConnection.CreateSqlStringCommand(
                     "DELETE FROM USysSecurityUser WHERE [UserName]=@UserName AND [Description]=@Description");
-            command.AppendInParameter("UserName", typeof(string), oolUserName);
-            command.AppendInParameter("Description", typeof(string), oolUserName);
+            command.AppendInParameter("UserName", typeof(string), defaultUserName);
+            command.AppendInParameter("Description", typeof(string), defaultUserName);
             command.TryExecuteNonQuery();
 
             // Drops the prefixed user and login as well, so databases that still hold them end up
             // without them.
-            _device.DataMethodsProvider.TrySqlDropUser(InternalUserPrefix + oolUserName); // Cleanup: no longer in use
-            _device.DataMethodsProvider.TrySqlDropLogin(InternalUserPrefix + oolUserName, elevatedDevice); // Cleanup: no longer in use
+            _device.DataMethodsProvider.TrySqlDropUser(InternalUserPrefix + defaultUserName); // Cleanup: no longer in use
+            _device.DataMethodsProvider.TrySqlDropLogin(InternalUserPrefix + defaultUserName, elevatedDevice); // Cleanup: no longer in use
 
             return operationResult;
         }
