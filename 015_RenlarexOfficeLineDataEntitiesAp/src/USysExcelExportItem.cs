@@ -212,7 +212,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 		public USysExcelExportItem(USysExcelExportItem source)
 		{
 			// Copies the source's field values into this new instance through the base Clone.
-			Clone((EntityItem)source);
+			Clone(source);
 		}
 
 		#endregion

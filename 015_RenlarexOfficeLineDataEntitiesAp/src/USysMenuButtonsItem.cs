@@ -612,7 +612,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 		/// </summary>
 		public USysMenuButtonsItem(USysMenuButtonsItem source)
 		{
-			Clone((EntityItem)source);
+			Clone(source);
 		}
 
 		#endregion

@@ -454,7 +454,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 		public USysMenuItem(USysMenuItem source)
 		{
 			// Copies all of the source's field values through the base Clone.
-			Clone((EntityItem)source);
+			Clone(source);
 		}
 
 		#endregion

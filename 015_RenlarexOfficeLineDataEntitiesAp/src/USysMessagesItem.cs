@@ -213,7 +213,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 		public USysMessagesItem(USysMessagesItem source)
 		{
 			// Copies the source's field values through the base Clone.
-			Clone((EntityItem)source);
+			Clone(source);
 		}
 
 		#endregion

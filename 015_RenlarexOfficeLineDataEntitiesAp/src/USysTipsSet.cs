@@ -44,7 +44,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 		/// </summary>
 		public USysTipsItem FindItem(int iD)
 		{
-			return (USysTipsItem) this.FindFirst(USysTipsItem.IDFieldID, iD);
+			return this.FindFirst(USysTipsItem.IDFieldID, iD);
 		}
 	}
 }

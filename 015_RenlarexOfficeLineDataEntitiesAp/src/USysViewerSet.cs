@@ -53,7 +53,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Application
 			criteria.AddEquals("Page", page);
 			criteria.AddEquals("Index", index);
 			
-			return (USysViewerItem) this.FindFirst(criteria);
+			return this.FindFirst(criteria);
 		}
 	}
 }
