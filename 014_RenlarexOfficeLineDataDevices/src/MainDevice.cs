@@ -1002,7 +1002,7 @@ namespace Renlarex.OfficeLine.Data.Devices
 
         tableInfoProvider.AddTableInfoEnhancer(_userDefinedFieldLengthProvider);
 
-        var adapter = new EntityDeviceAdapter((IGenericDevice) this, tableInfoProvider);
+        var adapter = new EntityDeviceAdapter(this, tableInfoProvider);
 
         _entities = new MainEntityFactories(adapter);
 
