@@ -8,7 +8,7 @@ Imports System.Net.Sockets
 
 ''' <summary>
 ''' The ERP the jobs run on: the SQL Server stand-in on a free port with a new data folder, its databases made by
-''' the shipped scripts (003_RemotingLibrary/sql), the multi-user service stand-in on the shipped remote registry
+''' the shipped scripts (src/RemotingLibrary/sql), the multi-user service stand-in on the shipped remote registry
 ''' with the data sources on that port, and the shipped OfficeLine.Config in the common application data folder.
 ''' Everything is put back as it was when the tests are done.
 ''' </summary>
@@ -34,7 +34,7 @@ Public NotInheritable Class StandIns
         listener.Stop()
 
         Dim exe As String = Path.Combine(Root, "stubs", "SqlServer", "bin", BinFolder.Parent.Name, BinFolder.Name, "SqlServer.exe")
-        Dim scripts As String = Path.Combine(Root, "003_RemotingLibrary", "sql")
+        Dim scripts As String = Path.Combine(Root, "src", "RemotingLibrary", "sql")
         Directory.CreateDirectory(_folder)
         _sqlServer = Start("mono", $"""{exe}"" -port:{Port} ""-data:{Path.Combine(_folder, "data")}"" ""-scripts:OLDemoMain={scripts}"" ""-scripts:{scripts}"" -login:pdm:")
 
@@ -137,7 +137,7 @@ Public NotInheritable Class StandIns
     ''' <summary>PriveTor.exe.config beside the library, as GetAppSetting reads it: the shipped one with the given values.</summary>
     Public Sub Settings(ParamArray keysAndValues() As String)
         Dim config As New Xml.XmlDocument()
-        config.LoadXml(File.ReadAllText(Path.Combine(Root, "001_PriveTor", "src", "App.config")))
+        config.LoadXml(File.ReadAllText(Path.Combine(Root, "src", "PriveTor", "App.config")))
         Dim values As New Dictionary(Of String, String) From {{"SQLServerName", "127.0.0.1," & Port}}
         For i As Integer = 0 To keysAndValues.Length - 1 Step 2
             values(keysAndValues(i)) = keysAndValues(i + 1)

@@ -12,7 +12,7 @@ using Xunit;
 
 namespace Renlarex.OfficeLine.Data.Devices.Tests
 {
-    // The main database as its scripts (003_RemotingLibrary/sql) make it, on the SQL Server stand-in (stubs/SqlServer)
+    // The main database as its scripts (src/RemotingLibrary/sql) make it, on the SQL Server stand-in (stubs/SqlServer)
     // started here on a free port with a data folder of its own.
     public class MainDatabaseTests
     {
@@ -27,7 +27,7 @@ namespace Renlarex.OfficeLine.Data.Devices.Tests
             var bin = new DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory.TrimEnd('/', '\\'));
             var root = bin.Parent.Parent.Parent.Parent.Parent.FullName;
             var exe = Path.Combine(root, "stubs", "SqlServer", "bin", bin.Parent.Name, bin.Name, "SqlServer.exe");
-            var scripts = Path.Combine(root, "003_RemotingLibrary", "sql");
+            var scripts = Path.Combine(root, "src", "RemotingLibrary", "sql");
             var server = Process.Start(new ProcessStartInfo("mono",
                 $"\"{exe}\" -port:{port} \"-data:{folder}\" \"-scripts:OLDemoMain={scripts}\" -login:pdm:")
             { UseShellExecute = false, RedirectStandardOutput = true });
