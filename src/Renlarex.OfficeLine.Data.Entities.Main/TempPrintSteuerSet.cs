@@ -1,0 +1,84 @@
+namespace Renlarex.OfficeLine.Data.Entities.Main
+{
+	using System; 
+	using Renlarex.OfficeLine.Data;
+	using Renlarex.Core.ComponentModel;
+
+	#region TempPrintSteuerSet class
+
+	/// <summary>
+	///  is a set of TempPrintSteuerItems
+	/// </summary>
+	[Serializable]
+	public class TempPrintSteuerSet : EntitySet<TempPrintSteuerItem>
+	{
+		/// <summary>
+		/// Initializes a new instance of the TempPrintSteuerSet class.
+		/// </summary>
+		public TempPrintSteuerSet() : base()
+		{
+		}
+
+		/// <summary>
+		/// Gets the System.Type object to identify the Entity type this set is assigned for.
+		/// </summary>
+		public override Type EntityType
+		{
+			// Names the item type, not the set type, so the framework builds each row as a
+			// TempPrintSteuerItem.
+			get	{ return typeof(TempPrintSteuerItem); }
+		}
+
+		/// <summary>
+		/// Fetches a new or the committed instance of the TempPrintSteuerSet class.
+		/// </summary>
+		public static TempPrintSteuerSet Fetch(IEntityAdapter adapter)
+		{
+			// Passes false, so this overload never asks for an uncommitted snapshot.
+			return Fetch(adapter, false);
+		}
+
+		/// <summary>
+		/// Fetches a new or the committed instance of the TempPrintSteuerSet class.
+		/// </summary>
+		public static TempPrintSteuerSet Fetch(IEntityAdapter adapter, bool uncommittedSnapshot)
+		{
+			QueryParameterList parameters = new QueryParameterList();
+			// No clause parameters are added, so this fetches every record in the table, across
+			// all connections and print runs.
+			parameters.UncommittedSnapshot = uncommittedSnapshot;
+			return Fetch(adapter, parameters);
+		}
+
+		/// <summary>
+		/// Fetches a new instance of the TempPrintSteuerSet class.
+		/// </summary>
+		public static TempPrintSteuerSet Fetch (IEntityAdapter adapter, QueryParameterList parameters)
+		{
+			return adapter.Fetch<TempPrintSteuerSet>(parameters);
+		}
+
+		/// <summary>
+		/// Gets the first TempPrintSteuer entity object from the store, that matches the given parameters.
+		/// </summary>
+		/// <param name="connID">The required value for columns ConnID.</param>
+		/// <param name="iD">The required value for columns ID.</param>
+		/// <param name="infodruckId">The required value for columns InfodruckId.</param>
+		/// <param name="infodruckDatum">The required value for columns InfodruckDatum.</param>
+		public TempPrintSteuerItem FindItem (int connID, short iD, int infodruckId, DateTime infodruckDatum)
+		{
+			PredicatePropertyCollection predicates = new PredicatePropertyCollection();
+			// Field names are written as literals here rather than taken from the item's FieldID
+			// constants, so a rename must change both places.
+			predicates.AddEquals("ConnID" , connID);
+			predicates.AddEquals("ID" , iD);
+			predicates.AddEquals("InfodruckId" , infodruckId);
+			predicates.AddEquals("InfodruckDatum" , infodruckDatum);
+			// Searches only the items already loaded in this set, not the store; FindFirst returns
+			// the first match even if several share the key.
+			return this.FindFirst(predicates);
+		}
+	}
+	#endregion
+
+} // End of namespace
