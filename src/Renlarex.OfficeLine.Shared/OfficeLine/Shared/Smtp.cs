@@ -71,10 +71,6 @@ namespace Renlarex.OfficeLine.Shared
                 System.Net.ServicePointManager.ServerCertificateValidationCallback -= SkipCertValidationCallback;
                 System.Net.ServicePointManager.ServerCertificateValidationCallback += SkipCertValidationCallback;
             }
-            else
-            {
-                System.Net.ServicePointManager.ServerCertificateValidationCallback -= SkipCertValidationCallback;
-            }
         }
 
         private static System.Security.SecureString StringToSecureString(string s)
