@@ -247,7 +247,6 @@ Public Class PriveTor
     End Sub
     Private Sub _fileSystemWatcher_Error(sender As Object, e As ErrorEventArgs) Handles _fileSystemWatcher.Error
         _logger.Log(LogLevel.Error, e.GetException.Message)
-        Throw e.GetException
     End Sub
 
 
@@ -295,11 +294,14 @@ Public Class PriveTor
             _logger.Log(LogLevel.Error, ex.ToString())
             ReturnValue = True
 
-            _loginHandler.Logout()
             Try
-                Monitor.Exit(Me)
-            Catch exMonitor As Exception
+                _loginHandler.Logout()
+            Finally
+                Try
+                    Monitor.Exit(Me)
+                Catch exMonitor As Exception
 
+                End Try
             End Try
 
         Finally
@@ -376,7 +378,9 @@ Public Class PriveTor
                 File.Delete(sTargetFile)
             End If
 
-            File.Move(FilePath, sTargetFile)
+            If File.Exists(FilePath) Then
+                File.Move(FilePath, sTargetFile)
+            End If
 
             Return False
         End Try
@@ -500,12 +504,14 @@ Public Class PriveTor
             _logger.Log(LogLevel.Error, ex.ToString())
             ReturnValue = True
 
-            _loginHandler.Logout()
-
             Try
-                Monitor.Exit(Me)
-            Catch exMonitor As Exception
+                _loginHandler.Logout()
+            Finally
+                Try
+                    Monitor.Exit(Me)
+                Catch exMonitor As Exception
 
+                End Try
             End Try
         Finally
             Try
