@@ -75,12 +75,12 @@ Public NotInheritable Class BasicFunctions
                                    tableDest As String) As Boolean
 
     Dim copyItem = New Data.DataTableCopyItem(table, tableDest, clause)
-    Dim copy = New DataTableCopy(mandant.MainDevice)
 
     Dim oCopyDef As CopyDef
     If mandant Is Nothing Then
       Throw New ArgumentNullException(NameOf(mandant))
     End If
+    Dim copy = New DataTableCopy(mandant.MainDevice)
     If copyDef Is Nothing Then
       Throw New ArgumentNullException(NameOf(copyDef))
     End If
