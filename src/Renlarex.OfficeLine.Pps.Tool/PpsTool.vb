@@ -434,11 +434,18 @@ Public Class Fertigungsauftragkosten
     ''' <summary>
     ''' Order matters here. GetIstKosten fills the collections, and SetGmKZ then turns each
     ''' item's base costs into its Gesamt values. SetGesamtkosten sums only those Gesamt values,
-    ''' and SetWIP needs both the total and the relief. The collections are not cleared first,
-    ''' so each call reads the feedback records again into the same collections. The result is
+    ''' and SetWIP needs both the total and the relief. The cost collections are cleared first,
+    ''' so each call reads the feedback records again into empty collections. The result is
     ''' always True.
     ''' </summary>
     Public Function Calculate() As Boolean
+        MaterialkostenCollection.Clear()
+        FertigungskostenCollection.Clear()
+        StillstandskostenCollection.Clear()
+        FremdArbeitKostenCollection.Clear()
+        SonderkostenCollection.Clear()
+        WerkzeugKostenCollection.Clear()
+        VerschnittKostenCollection.Clear()
         GetIstKosten()
         SetGmKZ()
         SetGesamtkosten()
