@@ -28,7 +28,7 @@ Public Class SerienNummer
 
 #Region "Methoden"
 
-    Public Sub AutoVergabe(belegjahr As Short, seriennummernEintraege As SeriennummernEintragCollection, artikelnummer As String, _
+    Public Sub AutoVergabe(belegjahr As Short, ByRef seriennummernEintraege As SeriennummernEintragCollection, artikelnummer As String, _
                            mandant As Mandant, projektNummer As String, belegnummerFA As String, menge As Decimal)
 
         ' Die Seriennummer in Abhängigkeit der Menge vergeben
@@ -195,7 +195,8 @@ Public Class SerienNummer
             ' Alle Buchungen durchlaufen
             While rdr.Read()
                 If rdr.GetInt32("Job") <> lagerJobHandleExclude Then
-                    If rdr.GetInt32("Job") <> lastLagerJob Then
+                    If rdr.GetInt32("Job") <> lastLagerJob OrElse rdr.GetString("Seriennummer") <> lastNummer Then
+                        lastLagerJob = rdr.GetInt32("Job")
 
                         ' Ändert sich die Seriennummer, den Bestand auswerten 
                         ' und die Initialisierung der nächsten Nummer vorbereiten
