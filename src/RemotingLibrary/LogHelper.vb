@@ -31,8 +31,8 @@ Public Class LogHelper
         ' Program can not modify its own config files if infile in folder c:/Program Files/..
         ' Grant access if folder is in sandbox!!!
         Try
-            Dim config As NLog.Config.LoggingConfiguration = New XmlLoggingConfiguration("NLog.config")
-            config.Reload()
+            Dim config As NLog.Config.LoggingConfiguration = New XmlLoggingConfiguration(System.IO.Path.Combine(sageOLApplicationHandler.GetAssemblyFolder, "NLog.config"))
+            LogManager.Configuration = config.Reload()
         Catch ex As Exception
             Return False
         End Try
