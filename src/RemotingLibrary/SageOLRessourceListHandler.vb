@@ -146,9 +146,10 @@ Public Class SageOLRessourceListHandler
             sageOLApplicationHandler._logger.Log(NLog.LogLevel.Debug, FilePath)
 
             _xmlFile = FilePath
-            Dim xmlSR As New IO.StreamReader(_xmlFile)
-            MyXMLDoc.Load(xmlSR)
-            xmlSR.Close()
+            Using xmlSR As New IO.StreamReader(_xmlFile)
+                MyXMLDoc.Load(xmlSR)
+                xmlSR.Close()
+            End Using
 
             sageOLApplicationTools.Reset()
 
@@ -1211,7 +1212,9 @@ Public Class SageOLRessourceListHandler
 
                     End Select
                 Next
-                SetSubItems(values, articelNumber, isAssy)
+                If Not SetSubItems(values, articelNumber, isAssy) Then
+                    Return False
+                End If
 
                 Try
                     ' The CAD marker field is set to False on the article whenever the article has
@@ -1443,7 +1446,9 @@ Public Class SageOLRessourceListHandler
 
             ressPosListAfterSave.Clear()
             For Each ressPos In ressKopfHaupt.Positionen
-                ressPosListAfterSave.Add(ressPos)
+                If possibleRessListPosTypes.Contains(ressPos.RessourceTyp) Then
+                    ressPosListAfterSave.Add(ressPos)
+                End If
 
             Next
         End If
@@ -1485,7 +1490,7 @@ Public Class SageOLRessourceListHandler
 
 
                 ' Prüfen auf leeren Ressourceneintrag	
-                If Not ressEintrag.Item("Ressourcenummer").ToString = String.Empty And possibleRessListPosTypes.Contains(ressEintrag("Ressourcetyp").ToString) Then
+                If ressEintrag.ContainsKey("Ressourcenummer") AndAlso Not ressEintrag.Item("Ressourcenummer").ToString = String.Empty AndAlso possibleRessListPosTypes.Contains(ressEintrag("Ressourcetyp").ToString) Then
 
                     ressourcenEintraege.Add(ressEintrag)
 
@@ -1757,7 +1762,7 @@ Public Class SageOLRessourceListHandler
         'Wenn Ressourcenpositionsartikel nicht existiert und nicht angelegt werden soll
         If _
             _OLCore.ArticleHandler.ArticleGet(ressPosArticelNumber) Is Nothing _
-            And sageOLApplicationHandler.GetAppSetting("sageOLCreateArticleIfNotExists") = 0 Then
+            And Val(sageOLApplicationHandler.GetAppSetting("sageOLCreateArticleIfNotExists")) = 0 Then
 
             If ressPosList.Count > 0 Then
                 'Position für das Löschen vormerken
@@ -1773,7 +1778,9 @@ Public Class SageOLRessourceListHandler
 
 
             Case 0
-                CreateRessListPosition(ressKopf, ressPosArticelNumber, values)
+                If Not CreateRessListPosition(ressKopf, ressPosArticelNumber, values) Then
+                    Return False
+                End If
             Case 1
                 If UpdateRessListPositionFields(ressKopf, ressPosList.Item(0), ressPosArticelNumber, values) Then
                     If myXMLContainsAFRustringIdentifier Then
@@ -1828,7 +1835,7 @@ Public Class SageOLRessourceListHandler
             For Each ressPos As RessourcenPosition In deleteList
                 'check if ressPos should be deleted
 
-                If ressPos.UserProperties.Contains(BenutzerFeldNameAusCad) And _
+                If ressPos.UserProperties.Contains(BenutzerFeldNameAusCad) AndAlso _
                     Not IsDBNull(ressPos.UserProperties.Item(BenutzerFeldNameAusCad).Value) Then
 
                     If CBool(Convert.ChangeType(ressPos.UserProperties.Item(BenutzerFeldNameAusCad).Value, TypeCode.Boolean)) Then
@@ -2724,7 +2731,7 @@ Public Class SageOLRessourceListHandler
 
         End If
 
-        sageOLApplicationHandler._logger.Log(NLog.LogLevel.Debug, String.Format("Bestehende Ressourcenlistenvarianten: {0}", ressListVariants.ToString))
+        sageOLApplicationHandler._logger.Log(NLog.LogLevel.Debug, String.Format("Bestehende Ressourcenlistenvarianten: {0}", String.Join(";", ressListVariants.ToArray)))
 
         ' VB Split of an empty string returns one empty element. When VariantenAlle reports no
         ' variant, the result is therefore {""}, which is mapped here to variant "1".
