@@ -278,12 +278,13 @@ Imports Renlarex.OfficeLine.Data.Entities.Main
                 ExtensionArray = Split(sageOLApplicationHandler.GetAppSetting("sageOLSammelmappenTargetFolderExtensions"), DelimiterInSettings, , CompareMethod.Binary)
                 TabArray = Split(sageOLApplicationHandler.GetAppSetting("sageOLSammelmappenTargetFolderTabs"), DelimiterInSettings, , CompareMethod.Binary)
                 PathExt = System.IO.Path.GetExtension(Path)
-                ' Unlike ArchiveFile, a "*" does not stop the loop, and a later exact match
-                ' overrides it. Folder and tab can therefore come from different positions.
+                ' As in ArchiveFile, the first matching entry in setting order wins, so folder and
+                ' tab come from the same position.
                 For Index = 0 To ExtensionArray.GetLength(0) - 1
                     Extension = ExtensionArray(Index)
                     If Extension = "*" Then
                         Tab = TabArray(Index)
+                        Exit For
                     End If
                     Success = String.Equals("." & Extension, PathExt, StringComparison.CurrentCultureIgnoreCase)
                     If Success Then
