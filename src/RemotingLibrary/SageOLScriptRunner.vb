@@ -138,7 +138,7 @@ Public Class SageOLScriptRunner
 			cp.ReferencedAssemblies.Add(IO.Path.Combine(sageOLApplicationHandler.GetAssemblyFolder(), "Renlarex.OfficeLine.Data.dll"))
 
 			' Auszuliefernde Assemblies sind Angaben im Elementod <Assemblies> durch ';' getrennt
-			For Each item As String In AssemblyNames
+			For Each item As String In assemblies
 				If Not cp.ReferencedAssemblies.Contains(item) Then
 					cp.ReferencedAssemblies.Add(item)
 				End If
@@ -148,7 +148,7 @@ Public Class SageOLScriptRunner
 
 			' Ausgabe-Code (Fehler, Warnungen, Hinweise, Etc.)
 			' durchgehen und an die Anwendung melden.
-			If cr.Errors.Count > 0 Then
+			If cr.Errors.HasErrors Then
 				Dim fehler As String = ""
 				For Each ce As CompilerError In cr.Errors
 					If fehler.Length > 0 Then
@@ -249,7 +249,7 @@ Public Class SageOLScriptRunner
 	Private Function BuildHash(ByVal strString As String) As String
 
 		Dim x As Security.Cryptography.MD5CryptoServiceProvider = New Security.Cryptography.MD5CryptoServiceProvider
-		Dim bs As Byte() = x.ComputeHash(System.Text.Encoding.ASCII.GetBytes(strString))
+		Dim bs As Byte() = x.ComputeHash(System.Text.Encoding.UTF8.GetBytes(strString))
 		Dim s As StringBuilder = New StringBuilder
 
 		' Hex omits the leading zero, so byte 10 gives "A" and the padding makes it "0A". The
