@@ -60,7 +60,7 @@ Public Class sageOLApplicationTools
                 End If
             End If
         Catch ex As Exception
-            sageOLApplicationHandler._logger.Error("Feld: " & field & "; Wert: " & value.ToString & "; " & ex.ToString)
+            sageOLApplicationHandler._logger.Error("Feld: " & field & "; Wert: " & Convert.ToString(value) & "; " & ex.ToString)
             Throw ex
         End Try
     End Sub
@@ -470,6 +470,7 @@ Friend Class sageOLArticleLogHelper
 
         Try
             Me._sqlCon = New SqlClient.SqlConnection(Me._SQLStringBuilder.ConnectionString)
+            Me._sqlCon.Open()
             Me._sqlCon.Close()
             Me._writeEntry = True
         Catch obex As SqlClient.SqlException
