@@ -127,6 +127,11 @@ Public Class sageOLLoginHandler
                 Else
                     sageOLApplicationHandler._logger.Log(LogLevel.Debug, "Aktuelle Session ist NICHT gültig.")
 
+                    If Not _mandant Is Nothing Then
+                        _mandant.Dispose()
+                        _mandant = Nothing
+                    End If
+
                     _session.Close()
                     _session = Nothing
                 End If
