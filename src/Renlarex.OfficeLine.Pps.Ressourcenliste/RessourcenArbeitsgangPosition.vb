@@ -264,10 +264,12 @@ Public Class RessourcenArbeitsgangPosition
         ' Dropping the custom fields makes the next access clone fresh definitions.
         _userProperties = Nothing
         _belegArbeitsgangPositionsHandle = 0
+        _belegPositionsHandle = 0
         _position = 0
 
         Me.RessourceNummerAG = String.Empty
         Me.RessourceMatchcodeAG = String.Empty
+        Me.RessourceTypAG = RessourcenListeTypKapazitaetsstellenArten.Arbeitsplatz
 
         _dimensionsText = String.Empty
         ' Rate 100 is set for both the current and the load value, so the default alone does
@@ -287,7 +289,7 @@ Public Class RessourcenArbeitsgangPosition
         _belegArbeitsgangPositionsHandleLoad = 0
         _belegPositionsHandleLoad = 0
         _positionLoad = 0
-        _positionExternLoad = 0
+        _positionExternLoad = -1
 
         _dimensionsTextLoad = String.Empty
 
