@@ -661,9 +661,8 @@ Public Class RessourcenKopf
             i = 0
             j = 0
 
-            ' For each FF or MA at index i, walks back from i until an AG or an earlier FF.
-            ' Example: for AG, MA, MA, FF, the first MA is visited three times, and each visit
-            ' rebuilds its DimensionsText.
+            ' For each FF or MA at index i, walks back from i until an AG or an earlier FF or MA,
+            ' so each position is visited once.
             For Each pos In Me.Positionen
                 If ((pos.RessourceTyp = "FF") Or (pos.RessourceTyp = "MA")) Then
                     j = i
@@ -673,8 +672,8 @@ Public Class RessourcenKopf
 
                         changeIt = False
 
-                        ' The FF at index i itself is processed; only earlier FFs end the walk.
-                        If (pos.RessourceTyp = "AG") OrElse ((pos.RessourceTyp = "FF") AndAlso (j < i)) Then
+                        ' The entry at index i itself is processed; earlier FFs and MAs end the walk.
+                        If (pos.RessourceTyp = "AG") OrElse (((pos.RessourceTyp = "FF") OrElse (pos.RessourceTyp = "MA")) AndAlso (j < i)) Then
                             Exit While
                         End If
 
@@ -1095,6 +1094,8 @@ Public Class RessourcenKopf
                 sqlBuilder.Append(",Produktionszeit")
                 sqlBuilder.Append(",UmrechnungsfaktorPZ")
                 sqlBuilder.Append(",Sprache")
+                sqlBuilder.Append(",Menge")
+                sqlBuilder.Append(",IstDefault")
 
                 dataBuilder = New StringBuilder(1024)
                 dataBuilder.Append(" VALUES(")
@@ -1145,6 +1146,10 @@ Public Class RessourcenKopf
                 dataBuilder.Append(Str(_produktionszeitUmrechnungsfaktor))
                 dataBuilder.Append(",")
                 dataBuilder.Append(SqlStrings.ToSqlString(_sprache))
+                dataBuilder.Append(",")
+                dataBuilder.Append(Str(_menge))
+                dataBuilder.Append(",")
+                dataBuilder.Append(CShort(_istDefault))
 
                 ' One column is added per user field, in the order of UserProperties. The value
                 ' appended below must line up with the name added here.
@@ -1209,7 +1214,7 @@ Public Class RessourcenKopf
                 sqlBuilder.Append(",Bezeichnung2 = ")
                 sqlBuilder.Append(SqlStrings.ToSqlString(ConversionHelper.EmptyStringToNull(_bezeichnung2.Left(50))))
                 sqlBuilder.Append(",Matchcode = ")
-                sqlBuilder.Append(SqlStrings.ToSqlString(_matchcode))
+                sqlBuilder.Append(SqlStrings.ToSqlString(ConversionHelper.EmptyStringToNull(_matchcode.Left(50))))
                 sqlBuilder.Append(",Memo = ")
                 sqlBuilder.Append(SqlStrings.ToSqlString(_memo))
                 sqlBuilder.Append(",DimText = ")
@@ -1238,6 +1243,10 @@ Public Class RessourcenKopf
                 sqlBuilder.Append(Str(_produktionszeitUmrechnungsfaktor))
                 sqlBuilder.Append(",Sprache = ")
                 sqlBuilder.Append(SqlStrings.ToSqlString(_sprache))
+                sqlBuilder.Append(",Menge = ")
+                sqlBuilder.Append(Str(_menge))
+                sqlBuilder.Append(",IstDefault = ")
+                sqlBuilder.Append(CShort(_istDefault))
 
                 For Each userProperty In UserProperties
                     sqlBuilder.Append(",")
@@ -1311,11 +1320,12 @@ Public Class RessourcenKopf
                 _mandant.MainDevice.GenericConnection.ExecuteNonQuery(sqlBuilder.ToString)
             End If
 
-            ' Any exception ends in the empty Catch and the function returns False. Save then
-            ' records error 5101.
+            ' Any exception is recorded in Errors by the Catch and the function returns False.
+            ' Save then also records error 5101.
             Return True
 
         Catch
+            _errors.AppendErrorWithSource(Err.Number, ErrorToString(), System.Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
     End Function
 
@@ -1336,8 +1346,8 @@ Public Class RessourcenKopf
                     (position.RessourceTyp <> "AG" And Not Info.IsNullOrEmpty(position.RessourceNummer) Or position.RessourceTyp = "AG") Then
 
                     If (position.RessourceTyp = "MA") AndAlso (RessourcenTools.ZirkelbezugPruefen(_mandant, Me.Artikelnummer, Me.AuspraegungsHandle, position.RessourceNummer, position.AuspraegungsHandle, position.Variante) = True) Then
-                        ' This exception is caught below, so the method returns False and Save
-                        ' reports it as error 5102.
+                        ' This exception is caught and recorded below, so the method returns False
+                        ' and Save also reports error 5102.
                         Throw New OfficeLineException(5104, My.Resources.FehlerArtikelZirkelbezugFormat(position.RessourceNummer))
                     End If
 
@@ -1383,6 +1393,7 @@ Public Class RessourcenKopf
             Return True
 
         Catch
+            _errors.AppendErrorWithSource(Err.Number, ErrorToString(), System.Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
     End Function
 
