@@ -244,6 +244,7 @@ Public Class RessourcenTools
                         For t = 0 To ressourcenkopf.Positionen.Count - 1
                             ressourcenPosition = ressourcenkopf.Positionen(t)
                             _ressourcenPositionsHandle += 1
+                            Dim aktuellePosId As Integer = _ressourcenPositionsHandle
                             With recordsetPositionen
                                 .AddNew()
                                 .Item("ConnID") = mandant.MultiUserServiceMain.ConnectionId
@@ -333,7 +334,7 @@ Public Class RessourcenTools
                                     .Item("ConnID") = mandant.MultiUserServiceMain.ConnectionId
                                     .Item("Mandant") = mandant.Id
                                     .Item("BelAGPosId") = ressourcenPositionArbeitsgang.BelegArbeitsgangPositionsHandle
-                                    .Item("PosID") = _ressourcenPositionsHandle
+                                    .Item("PosID") = aktuellePosId
                                     .Item("Position") = ressourcenPositionArbeitsgang.Position
                                     .Item("RessourceTypAg") = ressourcenPositionArbeitsgang.RessourceTypAG
                                     .Item("RessourceNummerAg") = EmptyStringToNull(ressourcenPositionArbeitsgang.RessourceNummerAG)
