@@ -302,7 +302,7 @@ Public NotInheritable Class SaipAdapter
     Private _counterData As CounterData
     Private _systemData As SystemData
     ''' <summary>
-    ''' This is set once the hardware data has been gathered and is never reset.
+    ''' This is set once the hardware data has been gathered and is reset when the session ends.
     ''' </summary>
     Private _dataCollected As Boolean = False
 #End Region
@@ -336,6 +336,9 @@ Public NotInheritable Class SaipAdapter
             _sessionManager.EndSession(_session.Id)
             _session.Dispose()
             _session = Nothing
+            _counterData = Nothing
+            _systemData = Nothing
+            _dataCollected = False
         End If
     End Sub
 
@@ -653,23 +656,26 @@ Public NotInheritable Class SaipAdapter
         ' scope is inserted as a WMI class name into the query text, and every caller here
         ' passes a fixed name. All properties of the class are queried, but only the names in
         ' queries are kept.
-        Dim mos As New ManagementObjectSearcher(String.Format("SELECT * FROM {0}", scope))
-        For Each mo As ManagementObject In mos.Get
-            For Each key In queries
-                Try
-                    ' A property that is missing on the instance or null makes the indexer or
-                    ' ToString throw, and the empty Catch skips it, so callers see the key as
-                    ' absent rather than an error. A name repeated in queries is skipped the
-                    ' same way, and the first value is kept.
-                    data.Add(key, mo(key).ToString().Trim())
-                Catch
-                End Try
-            Next
-            ' Only the first instance returned is read. Win32_Processor returns one instance
-            ' per processor socket, so on a multi-socket machine only the first processor is
-            ' reported.
-            Exit For
-        Next
+        Using mos As New ManagementObjectSearcher(String.Format("SELECT * FROM {0}", scope))
+            Using results = mos.Get()
+                For Each mo As ManagementObject In results
+                    For Each key In queries
+                        Try
+                            ' A property that is missing on the instance or null makes the indexer or
+                            ' ToString throw, and the empty Catch skips it, so callers see the key as
+                            ' absent rather than an error. A name repeated in queries is skipped the
+                            ' same way, and the first value is kept.
+                            data.Add(key, mo(key).ToString().Trim())
+                        Catch
+                        End Try
+                    Next
+                    ' Only the first instance returned is read. Win32_Processor returns one instance
+                    ' per processor socket, so on a multi-socket machine only the first processor is
+                    ' reported.
+                    Exit For
+                Next
+            End Using
+        End Using
 
         ' If the class returns no instance, the result is an empty dictionary, not Nothing.
         ' CopyDataToDictionary then writes nothing for it, not even the placeholder.
