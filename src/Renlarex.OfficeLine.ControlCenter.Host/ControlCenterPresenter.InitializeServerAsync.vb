@@ -56,6 +56,8 @@ Partial Public Class ControlCenterPresenter
                     result.Add("HostSettings", New HostSettings(settings))
                     result.Add("UserPart", settings.Parts)
                 End If
+            Catch ex As OperationCanceledException When cancellationToken.IsCancellationRequested
+                Throw
             Catch ex As Exception
                 Throw New Exception(My.Resources.LoadingUserSettingsError, ex)
             End Try
