@@ -738,7 +738,7 @@ Partial Public Class ControlCenterPresenter
 
         removeList = New List(Of IPartControl)
 
-        For Each child As IPartControl In children
+        For Each child As IPartControl In children.ToList()
             drilldownConfigurationId = child.Metadata.ConfigurationId
 
             removeList.Add(child)
@@ -805,14 +805,25 @@ Partial Public Class ControlCenterPresenter
         Call startAction()
 
         Me._lastCancellationTokenSource?.Cancel(False)
-        Me._lastCancellationTokenSource = New CancellationTokenSource()
+        Dim tokenSource = New CancellationTokenSource()
+        Me._lastCancellationTokenSource = tokenSource
 
-        Dim resultMap = Await InitializeServerBackgroundWorkAsync(Me._lastCancellationTokenSource.Token, New Progress(Of String)(progressAction))
+        Dim resultMap As Dictionary(Of String, Object)
+        Try
+            resultMap = Await InitializeServerBackgroundWorkAsync(tokenSource.Token, New Progress(Of String)(progressAction))
+        Catch ex As OperationCanceledException
+            Return
+        End Try
+
+        ' Auf Abbruch prüfen.
+        If tokenSource.IsCancellationRequested Then
+            Return
+        End If
 
         If resultMap Is Nothing Then
             Cockpit.ShowError(My.Resources.InitializationOfRealTimeCoreFailed)
         Else
-            Call InitializeServerCompletion(resultMap, Me._lastCancellationTokenSource.Token)
+            Call InitializeServerCompletion(resultMap, tokenSource.Token)
         End If
     End Function
 
