@@ -289,11 +289,11 @@ Friend Class ControlCenterView
     End Sub
 
     Private Sub HandlePanelClosing(panel As DragDockPanel, msgBoxViewModel As CustomMessageBoxViewModel, state As StateChangedEventArgs.CustomMessageBoxState)
-        Dim reactivate As Boolean = False
+        Dim reactivate As Boolean = True
         Try
             If (state = StateChangedEventArgs.CustomMessageBoxState.Ok) Then
                 Dim part As IPartControl = DirectCast(panel.Content, IPartControl)
-                ' Parts without Metadata are neither removed nor counted for reactivation.
+                ' Parts without Metadata are not removed.
                 If (part.Metadata IsNot Nothing) Then
                     reactivate = True
                     Dim children = Me._presenter.GetDrilldownChildren(part.Metadata.ConfigurationId)
@@ -341,6 +341,7 @@ Friend Class ControlCenterView
 
     Public Sub CreatePanels()
         Dim pageIdx As Integer = Me._presenter.HostConfig.CurrentPageIndex
+        Dim pageHost As DragDockPanelHost = Nothing
 
         Try
             Dim currentPage As Int16
@@ -350,7 +351,6 @@ Friend Class ControlCenterView
             ' Batch mode stays on while every page is rebuilt. Each page host leaves batch mode
             ' before its maximised panel is maximised, so the maximise sees the finished page.
             Me.TabHost.IsBatch = True
-            Dim pageHost As DragDockPanelHost
             Dim maximized As DragDockPanel = Nothing
             Me.CreatePartSageAktuell()
             ' Creates 5 + _sageAktuellPageOffset pages. HostConfig.Pages needs at least that many
@@ -406,6 +406,10 @@ Friend Class ControlCenterView
             Me.TabHost.IsBatch = False
         Catch ex As Exception
             TraceLog.Logger.LogError(ex, "CreatePanels")
+            If pageHost IsNot Nothing Then
+                pageHost.IsBatch = False
+            End If
+            Me.TabHost.IsBatch = False
         Finally
             Me._presenter.TitleBar.GetView.UpdateTabHeaderWidth()
             ' Switching to page 1 first makes the next assignment a change of value when the tab
