@@ -170,6 +170,7 @@ Class ControlCenterViewModel
         End If
 
         Me.ZoomFactor = _zoomFactorOriginal
+        Return _zoomFactorOriginal
     End Function
 
     ''' <summary>
@@ -321,7 +322,7 @@ Class ControlCenterViewModel
             _view.ClearView()
         End If
 
-        If PartsPool IsNot Nothing Then
+        If _view IsNot Nothing AndAlso PartsPool IsNot Nothing Then
             'Release all parts
             For Each part As IPartControl In PartsPool.Parts
                 If save Then
