@@ -19,7 +19,7 @@ Namespace Converters
         ''' <returns>Ein konvertierter Wert. Die Methode gibt den Grenzwert NULL zurück, wenn die Methode nicht konvertiert werden kann.</returns>
         Public Function Convert(ByVal value As Object, targetType As System.Type, parameter As Object, culture As System.Globalization.CultureInfo) As Object Implements System.Windows.Data.IValueConverter.Convert
             ' With no file name there is no image, rather than an image built from an empty path.
-            If value Is Nothing Then Return Nothing
+            If value Is Nothing OrElse String.IsNullOrEmpty(value.ToString()) Then Return Nothing
 
             ' Create a BitmapImage from location specified 
             ' in string parameter
