@@ -523,8 +523,8 @@ Public Class DrillDownPresenter
 
             ' Only Dialog and Window parts can be hosted as a drill-down. Any other type shows
             ' the error graphic and creates no part.
-            If part.Type <> Renlarex.Shared.RealTimeData.Common.Enumerations.PartType.Dialog AndAlso
-                part.Type <> Renlarex.Shared.RealTimeData.Common.Enumerations.PartType.Window Then
+            If part Is Nothing OrElse (part.Type <> Renlarex.Shared.RealTimeData.Common.Enumerations.PartType.Dialog AndAlso
+                part.Type <> Renlarex.Shared.RealTimeData.Common.Enumerations.PartType.Window) Then
 
                 ShowErrorMessage(My.Resources.DrilldownPartError)
 
