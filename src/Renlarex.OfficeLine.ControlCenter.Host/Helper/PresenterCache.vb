@@ -230,17 +230,21 @@ Namespace Helper
             End If
 
             ' Entries are removed by reference, and keys whose list empties are dropped.
+            ' Only entries still present at this point are logged and disposed.
+            Dim removedItems As New List(Of KeyValuePair(Of String, CacheItem))
             SyncLock _cache
                 For Each invalidItem In invalidItems
                     Dim pList As List(Of CacheItem) = Nothing
-                    If _cache.TryGetValue(invalidItem.Key, pList) Then
-                        pList.Remove(invalidItem.Value)
+                    If _cache.TryGetValue(invalidItem.Key, pList) AndAlso pList.Remove(invalidItem.Value) Then
+                        removedItems.Add(invalidItem)
                         If pList.Count = 0 Then
                             _cache.Remove(invalidItem.Key)
                         End If
                     End If
                 Next
             End SyncLock
+
+            invalidItems = removedItems
 
             LogInformationWithLogInfos(Logger.WithFuncCtx("ClearInvalidCacheItemsAsync"),
                                        "Invalid items removed from PresenterCache:{0}{1}",
