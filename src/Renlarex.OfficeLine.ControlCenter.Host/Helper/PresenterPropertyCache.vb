@@ -254,6 +254,7 @@ Namespace Helper
 
 				Try
 					_persister.Fetch(_cache)
+					_changed = False
 				Catch ex As Exception
 					Logger.WithFuncCtx.LogError("Failed to fetch presenter property cache: {0}", ex)
 				End Try
