@@ -107,20 +107,19 @@ Public Class PrintPreviewPresenter
 
 			Dim export As PartExport = Nothing
 
+			If View Is Nothing Then
+				View = New ToolView()
+			End If
+
 			' A part type other than List or Chart leaves export as Nothing, and the view then
 			' shows no content.
 			Select Case partKind
 				Case PartType.List
-					' Reads View.ControlCenterGrid, so View is expected to exist already, as
-					' after a GetView call.
+					' Reads View.ControlCenterGrid, so View is created above first.
 					export = New ListPartExport(New ListPartControl(Me, New ListPart, False), partName, partId, mode, numberFormat, caption, String.Empty, View.ControlCenterGrid, serviceId)
 				Case PartType.Chart
 					export = New ChartPartExport(New ChartPartControl(Me, New ChartPart, False), partName, partId, mode, numberFormat, caption, imagePath, View.ControlCenterGrid, serviceId)
 			End Select
-
-			If View Is Nothing Then
-				View = New ToolView()
-			End If
 
 			' The export view becomes the only child of the content border. DisposeManaged
 			' finds it there to release it.
