@@ -165,9 +165,9 @@ Friend Class SharedFunctions
     ''' Allows the window to update its UI elements.
     ''' </summary>
     Public Shared Sub DoEvents()
-        ' Send is the highest dispatcher priority, so this pass processes little beyond
-        ' operations already queued at Send.
-        DoEvents(DispatcherPriority.Send)
+        ' Background is below Input, Render and Loaded, so layout, rendering and input are
+        ' processed before the frame exits.
+        DoEvents(DispatcherPriority.Background)
     End Sub
 
     Private Shared Function ExitFrame(state As Object) As Object
