@@ -56,6 +56,7 @@ Friend Class ToolView
         ' ZoomSlider is collapsed and only holds the bound scale value, which its range keeps
         ' between 0.5 and 3.
         SharedFunctions.ZoomByUser( ZoomSlider, e)
+        _zoomFactor = CSng(Me.ZoomSlider.Value)
 
     End Sub
 
@@ -63,10 +64,11 @@ Friend Class ToolView
         MyBase.OnPreviewMouseDown(e)
 
         If SharedFunctions.ShouldZoomResetByUser(Me.ZoomSlider, e) Then
-            ' The setter never updates the slider, so both are set; the slider value is what
+            ' The field and the slider are both set; the slider value is what
             ' rescales the view.
-            Me.ZoomFactor = _zoomFactorOriginal
-            Me.ZoomSlider.Value = _zoomFactorOriginal
+            Dim resetFactor As Single = If(_zoomFactorOriginal = -1, 1F, _zoomFactorOriginal)
+            _zoomFactor = resetFactor
+            Me.ZoomSlider.Value = resetFactor
         End If
 
     End Sub
