@@ -133,7 +133,7 @@ Partial Public Class ViewerPresenter
             End If
 
             Dim dataEditPart = TryCast(Me.HostedPart, DataEditPartControl)
-            If dataEditPart IsNot Nothing Then
+            If handleDataEditParams AndAlso dataEditPart IsNot Nothing Then
                 Me.HandleDataEditParams(mdParam, dataEditPart.MyMetadata)
             End If
 
