@@ -1098,7 +1098,19 @@ Partial Public Class ViewerPresenter
         Dim masterdetailParams = GetMasterDetailParams(parameterBag)
 
         ' Server initialisieren
-        Await InitializeServerDoWorkAsync(New Tuple(Of String, NamedParameters)(_partName, masterdetailParams), Nothing, False).ConfigureAwait(True)
+        Dim result = Await InitializeServerDoWorkAsync(New Tuple(Of String, NamedParameters)(_partName, masterdetailParams), Nothing, False).ConfigureAwait(True)
+
+        If result.Oops IsNot Nothing Then
+            ShowError(result.Oops.Message)
+        ElseIf _requestedPartType <> AuskunftPartType.ReportPart Then
+            ' Reports are not refreshed, so an update neither prints nor opens them again.
+            ' The old part is released before its replacement is created, as in Initialize.
+            If HostedPart IsNot Nothing AndAlso result.Part IsNot Nothing Then
+                HostedPart.Release()
+                HostedPart = Nothing
+            End If
+            InitializeServerCompletion(masterdetailParams, result.Part)
+        End If
 
         TraceLog.Logger().LogTime("ViewerPresenter_Update", start, Function() String.Format("ViewerPresenter_Update"))
 
@@ -1840,14 +1852,15 @@ Partial Public Class ViewerPresenter
 
     Private Shared Function GetOption(ByVal key As String, ByVal defaultVal As Integer) As Integer
         Try
-            Dim myHKey As RegistryKey = Registry.LocalMachine.OpenSubKey(
+            Using myHKey As RegistryKey = Registry.LocalMachine.OpenSubKey(
                 "Software\\Sage\\Office Line\\MetadataOptions")
-            If myHKey Is Nothing Then
-                Return defaultVal
-            End If
-            ' A missing value returns defaultVal. A value that CInt cannot convert throws, and
-            ' the catch also returns defaultVal.
-            Return CInt(myHKey.GetValue(key, defaultVal))
+                If myHKey Is Nothing Then
+                    Return defaultVal
+                End If
+                ' A missing value returns defaultVal. A value that CInt cannot convert throws, and
+                ' the catch also returns defaultVal.
+                Return CInt(myHKey.GetValue(key, defaultVal))
+            End Using
         Catch ex As Exception
             TraceLog.Logger.LogWarning("Failed get option '{0}': {1}", key, ex)
             Return defaultVal
