@@ -935,10 +935,9 @@ Namespace Interop70
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop70.SecParameters.bDelete
             ' Only Int32 or String is accepted. Any other type, including Short, returns False.
             If TypeOf (vntIndex) Is Int32 Then
-                ' The caller's number reaches Delete unchanged here. The other security wrappers
-                ' in this file subtract 1 first, so the same number can name different entries in
-                ' SecParameters and, for example, SecOptions.
-                Return _realCollection.Delete(CType(vntIndex, Integer))
+                ' The caller's number is reduced by 1 before Delete sees it, as in the other
+                ' security wrappers in this file.
+                Return _realCollection.Delete(CType(vntIndex, Integer) - 1)
             ElseIf TypeOf (vntIndex) Is String Then
                 COMInteropHelper.HandleString(CType(vntIndex, String))
                 Return _realCollection.Delete(CType(vntIndex, String))
