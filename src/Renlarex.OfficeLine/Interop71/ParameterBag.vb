@@ -182,6 +182,8 @@ Namespace Interop71
         ''' System.TypeCode numbers, for example String 18, Int32 9, Int16 7 and Decimal 15.
         ''' </summary>
         Public Function lGetParamterTypeCode(ByVal sKey As String) As OLSysIInterop71.ParameterBagTypeCodes Implements OLSysIInterop71.ParameterBag.lGetParamterTypeCode
+            Renlarex.Core.Tools.COMInteropHelper.HandleString(sKey)
+
             Return CType(_realParameterBag.GetParameterType(sKey), OLSysIInterop71.ParameterBagTypeCodes)
         End Function
 
