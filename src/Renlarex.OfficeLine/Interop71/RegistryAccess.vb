@@ -186,11 +186,12 @@ Namespace Interop71
             ' missing access rights.
             Try
                 ' OpenSubKey opens the key read-only.
-                Dim regKey As RegistryKey = SelectRegistryRoot(sRoot).OpenSubKey(sSubKey)
-                ' GetValue returns Nothing for a missing value. Otherwise its type follows the
-                ' registry kind: a DWORD comes back as Integer, a string as String, and a
-                ' multi-string as a String array.
-                result = regKey.GetValue(sValue)
+                Using regKey As RegistryKey = SelectRegistryRoot(sRoot).OpenSubKey(sSubKey)
+                    ' GetValue returns Nothing for a missing value. Otherwise its type follows the
+                    ' registry kind: a DWORD comes back as Integer, a string as String, and a
+                    ' multi-string as a String array.
+                    result = regKey.GetValue(sValue)
+                End Using
             Catch
                 result = Nothing
             End Try
