@@ -84,8 +84,8 @@ Namespace Interop71
 
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop71._SecUsers.bDelete
             ' COM callers pass a 1-based position, so 1 deletes element 0. A value that is neither
-            ' Integer nor String, a Short included, returns False.
-            If TypeOf vntIndex Is Integer Then
+            ' Integer, Short nor String returns False.
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 COMInteropHelper.HandleString(CStr(vntIndex))
