@@ -669,6 +669,7 @@ Namespace Interop71
                              ByVal sUserName As String,
                              ByVal sDatasourceName As String) As Boolean
             Core.Tools.COMInteropHelper.HandleString(sUserName)
+            Core.Tools.COMInteropHelper.HandleString(sDatasourceName)
 
             Return Data.DBSecurity.DatabaseUserHelper.IsDefaultUserName(sUserName, sDatasourceName)
         End Function
