@@ -174,9 +174,9 @@ Partial Public Class Task
 			COMInteropHelper.HandleString(sName)
 			AddPropertyWrapper(sName, value)
 			If _realTask IsNot Nothing Then
-				' The cache keeps the COM wrapper, while the task receives its inner object; value
-				' must implement IRealObject.
-				_realTaskInterop.SetGenericParameter(sName, DirectCast(value, [Shared].IRealObject).GetRealObject())
+				' The cache keeps the COM wrapper, while the task receives its inner object; a value
+				' other than Nothing must implement IRealObject.
+				_realTaskInterop.SetGenericParameter(sName, If(value Is Nothing, Nothing, DirectCast(value, [Shared].IRealObject).GetRealObject()))
 			End If
 		End Set
 	End Property
@@ -432,10 +432,12 @@ Partial Public Class Task
 			' The instance must be checked here, because Resume Next would otherwise carry on
 			' without it.
 			If Err().Number <> 0 Then
-				Throw New TaskCreateException(
+				Dim createException As New TaskCreateException(
 					String.Format(
 						CultureInfo.InvariantCulture, "Laufzeitfehler '{0}' beim Instanzieren von '{2}': '{1}'.",
 						Err().Number, Err().Description, _progID))
+				On Error GoTo 0
+				Throw createException
 				Exit Function
 			End If
 		Else
