@@ -37,9 +37,9 @@ Partial Public Class ErrorCollection
         Get
             COMInteropHelper.HandleString(key)
             ' A string key must be numeric text. It is converted with CInt and then used as a
-            ' position, so "3" reads position 3 of the state info. "2.5" rounds to 2, and
+            ' 1-based position, so "3" reads the third item, as 3 does. "2.5" rounds to 2, and
             ' non-numeric text throws InvalidCastException.
-            Return _realCollection(CInt(key))
+            Return _realCollection(CInt(key) - 1)
         End Get
     End Property
 
