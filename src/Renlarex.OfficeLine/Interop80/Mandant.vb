@@ -68,12 +68,13 @@ Partial Public Class Mandant
         End Get
 
         Set(ByVal value As OLSysIInterop80.ParameterBag)
-            ' The bag the engine currently holds is emptied before it is replaced, so anyone still
-            ' holding the old bag sees it empty afterwards.
-            _realMandant.ParameterBag.Clear()
             ' The value must be a ParameterBag built by this interop layer. Any other
             ' implementation of the interface fails the DirectCast.
-            _realMandant.ParameterBag = DirectCast(value, ParameterBag).GetRealObject
+            Dim newBag = DirectCast(value, ParameterBag).GetRealObject
+            ' The bag the engine currently holds is emptied before it is replaced by a different
+            ' bag, so anyone still holding the old bag sees it empty afterwards.
+            If newBag IsNot _realMandant.ParameterBag Then _realMandant.ParameterBag.Clear()
+            _realMandant.ParameterBag = newBag
         End Set
     End Property
 
