@@ -393,10 +393,9 @@ Public Class OLDataSource
     Public Function sReplaceMacros(sQry As String) As String Implements OLSysIInterop80._OLDataSource.sReplaceMacros
         HandleString(sQry)
 
-        ' Built once per instance, from the server type of the device present at the first call. A
-        ' later bOpen creates a new device, but this filter keeps the server type it captured
-        ' then. The first call needs a device, otherwise _realDevice.SourceConfiguration fails.
-        Static filter As New QueryFilterMacro(_realDevice.SourceConfiguration.ServerType)
+        ' Built on each call from the server type of the current settings, taken from the device
+        ' while one exists, so a later bOpen or ResetDataSourceSettings is followed.
+        Dim filter As New QueryFilterMacro(DataSourceSettings.ServerType)
 
         Return filter.ApplyFilter(sQry)
     End Function
