@@ -137,9 +137,9 @@ Namespace Interop80
         ''' vntIndex is a COM Variant that holds either a position or a string key.
         ''' </summary>
         Public Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop80.SecRules.bDelete
-            ' Only a boxed 32-bit Integer takes this branch. A VB6 Integer arrives as Short, and
-            ' Short, Long or Double values fall through to the String test.
-            If TypeOf vntIndex Is Integer Then
+            ' A boxed 32-bit Integer or a VB6 Integer, which arrives as Short, takes this branch.
+            ' Long or Double values fall through to the String test.
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 ' COM positions are shifted down by one before the call, so a client passing 1
                 ' deletes the element at real index 0.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
@@ -850,11 +850,11 @@ Namespace Interop80
 #End Region
 
         ''' <summary>
-        ''' Same rules as SecRules.bDelete. A boxed Integer is a 1-based position (1 deletes real
+        ''' Same rules as SecRules.bDelete. A boxed Integer or Short is a 1-based position (1 deletes real
         ''' index 0), a String is a key, and any other type returns False.
         ''' </summary>
         Public Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop80.SecUsers.bDelete
-            If TypeOf vntIndex Is Integer Then
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             End If
             If TypeOf vntIndex Is String Then
