@@ -99,7 +99,9 @@ Public Class RegistryAccess
         Try
             ' Every failure here gives the default: an unknown root throws ArgumentException, a
             ' missing subkey makes OpenSubKey return Nothing, and a missing value gives Nothing.
-            vntValue = SelectRegistryRoot(sRoot).OpenSubKey(sSubKey).GetValue(sValue)
+            Using oKey As Microsoft.Win32.RegistryKey = SelectRegistryRoot(sRoot).OpenSubKey(sSubKey)
+                vntValue = oKey.GetValue(sValue)
+            End Using
         Catch
             vntValue = Nothing
         End Try
