@@ -81,9 +81,9 @@ Partial Public Class SecParameters
         ' Only a 32-bit Integer takes the index path, and any type other than Integer or String
         ' returns False.
         If TypeOf vntIndex Is Integer Then
-            ' The integer is passed on unchanged here, with no 1-based shift as in the other
+            ' The 1-based COM index is shifted to the 0-based index, as in the other
             ' collections.
-            Return _realCollection.Delete(CInt(vntIndex))
+            Return _realCollection.Delete(CInt(vntIndex) - 1)
         ElseIf TypeOf vntIndex Is String Then
             Dim strKey = CStr(vntIndex)
             COMInteropHelper.HandleString(strKey)
