@@ -87,7 +87,7 @@ Partial Public Class SecPermissions
         ElseIf TypeOf vntIndex Is String Then
             Dim strKey = CStr(vntIndex)
             COMInteropHelper.HandleString(strKey)
-            Return _realCollection.Delete(CStr(vntIndex))
+            Return _realCollection.Delete(strKey)
         End If
         Return False
     End Function
