@@ -41,8 +41,9 @@ Friend Class AdHocFilterAdorner
 
         Dim g As New Grid()
         g.Children.Add(DeleteButton)
-        ' Losing focus shows the button even when the field is empty. Only SetVisibility looks
-        ' at the value.
+        ' Losing focus shows the button and then lets SetVisibility check the value.
+        RemoveHandler MyBase.AdornedElement.LostFocus, AddressOf AdornedElement_LostFocus
+        RemoveHandler MyBase.AdornedElement.GotFocus, AddressOf AdornedElement_GotFocus
         AddHandler MyBase.AdornedElement.LostFocus, AddressOf AdornedElement_LostFocus
         AddHandler MyBase.AdornedElement.GotFocus, AddressOf AdornedElement_GotFocus
 
@@ -84,7 +85,7 @@ Friend Class AdHocFilterAdorner
 
     Private Sub DeleteButton_Click(ByVal sender As Object, ByVal e As RoutedEventArgs)
         ' Focusing first fires GotFocus and hides the overlay before the value is cleared. The
-        ' MoveFocus call below then fires LostFocus, which makes it visible again.
+        ' MoveFocus call below then fires LostFocus, which sets the visibility from the value.
         Me.AdornedElement.Focus()
         Dim type = Me.AdornedElement.GetType.Name
         Select Case type
@@ -106,6 +107,7 @@ Friend Class AdHocFilterAdorner
 
     Private Sub AdornedElement_LostFocus(ByVal sender As Object, ByVal e As RoutedEventArgs)
         Me.Visibility = Windows.Visibility.Visible
+        SetVisibility()
     End Sub
 
     Private _child As FrameworkElement
