@@ -295,6 +295,9 @@ Friend Class BetweenViewModel
             End Select
         End If
 
+        ' Without a supported control type both halves stay unset and there is nothing to name.
+        If ViewModel1 Is Nothing OrElse ViewModel2 Is Nothing Then Return
+
         ' Both halves share the field's name and get "Von" or "Bis" appended; for example,
         ' "Datum" becomes "DatumVon" and "DatumBis". Each half then stores the other half's
         ' name, so the suffixes must be applied before the cross names are set.
