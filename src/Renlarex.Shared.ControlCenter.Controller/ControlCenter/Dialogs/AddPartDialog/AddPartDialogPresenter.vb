@@ -167,9 +167,9 @@ Namespace ControlCenter.Dialogs.AddPartDialog
             End If
 
 
-            ' Adding is allowed while the counter is at most PartsMaxAllowed. Starting at 50, one
-            ' more add succeeds and the counter becomes 51; the next add is refused.
-            If _partsCounter <= PartsMaxAllowed Then
+            ' Adding is allowed while the counter is below PartsMaxAllowed. Starting at 49, one
+            ' more add succeeds and the counter becomes 50; the next add is refused.
+            If _partsCounter < PartsMaxAllowed Then
                 Try
                     ' Handlers run synchronously, so an exception from a subscriber lands in the
                     ' Catch blocks below. The title is the edited one only when IsTitleChanged.
