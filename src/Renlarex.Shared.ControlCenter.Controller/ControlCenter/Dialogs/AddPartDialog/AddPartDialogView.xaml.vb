@@ -25,6 +25,7 @@ Partial Friend Class AddPartDialogView
     Dim _currentPartImage As UserControl
     Dim _partImageSource As PartImageSource
     Dim _host As IHost
+    Dim _loadPartWorker As BackgroundWorker
 
     Public Sub New(host As IHost)
         ' The theme is applied before InitializeComponent so its resources are in place when the
@@ -96,6 +97,7 @@ Partial Friend Class AddPartDialogView
             ClearPartPreview()
             LoadPart()
         Else
+            _loadPartWorker = Nothing
             _currentPartImage = _partImageSource.FindImageByPartType(_viewModel.SelectedPartInfo.PartType)
             SetupPartImage()
         End If
@@ -112,6 +114,7 @@ Partial Friend Class AddPartDialogView
         AddHandler bw.DoWork, AddressOf LoadPart_DoWork
         AddHandler bw.RunWorkerCompleted, AddressOf LoadPart_RunWorkerCompleted
 
+        _loadPartWorker = bw
         bw.RunWorkerAsync()
     End Sub
 
@@ -128,6 +131,11 @@ Partial Friend Class AddPartDialogView
     End Sub
 
     Private Sub LoadPart_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
+        ' Results from a load that was started for an earlier selection are ignored.
+        If sender IsNot _loadPartWorker Then
+            Return
+        End If
+
         If e.Error IsNot Nothing Then
             ' Only client and server exceptions produce an error graphic. Any other error leaves
             ' the preview as it was.
