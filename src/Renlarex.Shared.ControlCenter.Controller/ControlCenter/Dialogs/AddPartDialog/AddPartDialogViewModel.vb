@@ -43,9 +43,10 @@ Friend Class AddPartDialogViewModel
         End Get
         Set(value As Integer)
             _selectedPage = value
-            ' The chosen page is also copied onto the selected item, so a selected item must exist
-            ' when this is set.
-            _selectedPartInfo.SelectedPage = value
+            ' The chosen page is also copied onto the selected item, when one exists.
+            If _selectedPartInfo IsNot Nothing Then
+                _selectedPartInfo.SelectedPage = value
+            End If
             OnPropertyChanged("SelectedPage")
         End Set
     End Property
@@ -92,9 +93,8 @@ Friend Class AddPartDialogViewModel
 
     Public ReadOnly Property PartHasLivePreview() As Boolean
         Get
-            ' Or evaluates both operands, so both SelectedPartInfo and SelectedPart must be
-            ' non-null here.
-            Return SelectedPartInfo.PartType = Enumerations.PartType.Chart Or SelectedPart.Type = Enumerations.PartType.List
+            ' Without a selected item, or without part info for the list check, there is no live preview.
+            Return SelectedPartInfo IsNot Nothing AndAlso (SelectedPartInfo.PartType = Enumerations.PartType.Chart OrElse (SelectedPart IsNot Nothing AndAlso SelectedPart.Type = Enumerations.PartType.List))
         End Get
     End Property
 
@@ -109,9 +109,12 @@ Friend Class AddPartDialogViewModel
 
                 For Each pageInfo In pagesInfo.Pages
                     ' A page whose Index is 0 takes its 1-based position instead. For example,
-                    ' Indexes 0, 0 and 5 become keys 1, 2 and 5. A duplicate key makes Add throw;
-                    ' that is caught below, and the pages added before it remain.
-                    _availablePages.Add(If(pageInfo.Index <> 0, pageInfo.Index, counter), pageInfo.Title)
+                    ' Indexes 0, 0 and 5 become keys 1, 2 and 5. A page whose key is already
+                    ' taken is skipped, and the pages after it are still added.
+                    Dim key As Integer = If(pageInfo.Index <> 0, pageInfo.Index, counter)
+                    If Not _availablePages.Contains(key) Then
+                        _availablePages.Add(key, pageInfo.Title)
+                    End If
                     counter += 1
                 Next
                 
