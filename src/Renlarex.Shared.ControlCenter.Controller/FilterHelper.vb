@@ -249,7 +249,7 @@ Friend Class FilterHelper
                         isFirst = False
                     End If
 
-                    If field.IsOrderedDesc <> descending Then
+                    If field.IsOrderedDesc <> descending OrElse field.IsOrderedAsc = descending Then
                         field.IsOrderedDesc = descending
                         field.IsOrderedAsc = Not descending
                         listPart.HasChanges = True
@@ -407,7 +407,7 @@ Friend Class FilterHelper
         Dim isChecked As Boolean = False
         For Each item As DataTypeIndexedInfo In indexedInfos
             Dim content As String = If(item.Reference Is Nothing, item.Value, item.Reference.Value)
-            isChecked = If(String.IsNullOrEmpty(filterValue) OrElse Not filterValue.Contains(item.Index), False, True)
+            isChecked = If(String.IsNullOrEmpty(filterValue) OrElse Not Array.Exists(filterValue.Split(";"c), Function(v) v.Trim() = Convert.ToString(item.Index)), False, True)
             Dim comboItem As Renlarex.Shared.ControlCenter.Controller.Shared.Controls.MultiValueComboBoxItem = settings.AddItem(content, item.Index, isChecked)
             comboItem.IsTextValue = True
             comboItem.IsImageValue = (dataType = DataTypeExtended.DataTypeColor)
