@@ -336,8 +336,8 @@ Public Class HostBase : Implements IHost, IDisposable
             .Warnings = warnings
         End With
         ' When the new design is requested, the model is only built and returned, and opening
-        ' it is left to the caller. Because of this check, OpenMessagebox only ever receives
-        ' False for showInNewDesign.
+        ' it is left to the caller. Because of this check, this method only ever passes
+        ' False to OpenMessagebox for showInNewDesign.
         If Not showInNewDesign Then
             ' AccessFormHandle is passed so a box opened while hosted in Access can be made
             ' modal to that form. It is 0 unless the host sets it.
@@ -433,6 +433,9 @@ Public Class HostBase : Implements IHost, IDisposable
         ' end through MessageBoxOnClose, so a state change raised before this line is not
         ' seen.
         AddHandler modal.StateChanged, AddressOf MessageBoxOnClose
+        If showInNewDesign Then
+            Call PartHelperPublic.OpenMessagebox(AppInfo, parent, showInNewDesign, modal, AccessFormHandle, Nothing)
+        End If
         ' This is a nested wait on the UI thread. Blocking would freeze the dialog, so pending
         ' dispatcher work is pumped until the box reports a state other than Waiting.
         While _messageBoxState = StateChangedEventArgs.CustomMessageBoxState.Waiting
