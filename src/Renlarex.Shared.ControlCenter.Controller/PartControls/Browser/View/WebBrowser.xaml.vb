@@ -179,12 +179,24 @@ Partial Friend Class WebBrowser
     End Sub
 
     Public Sub Update() Implements IBrowserView.Update
+        If _metadata Is Nothing Then
+            TraceLog.Logger.Error("Ungültige Metadaten.")
+            Return
+        End If
+
         Dim url As String = ""
-        GetUrls(url, "")
+        Dim newUri As Uri
+        Try
+            GetUrls(url, "")
+            newUri = New Uri(url)
+        Catch ex As Exception
+            TraceLog.Logger.LogError(ex)
+            Return
+        End Try
 
         ' A different address means the configured page changed. The browser is disposed and
         ' _presenter.Prepare(True) takes over. The same address only reloads.
-        If Uri.Compare(_webBrowser.Source, New Uri(url), UriComponents.AbsoluteUri, UriFormat.UriEscaped, StringComparison.CurrentCulture) <> 0 Then
+        If Uri.Compare(_webBrowser.Source, newUri, UriComponents.AbsoluteUri, UriFormat.UriEscaped, StringComparison.CurrentCulture) <> 0 Then
             Me.Dispose()
             _presenter.Prepare(True)
         Else
