@@ -156,8 +156,9 @@ Namespace PartControls.Chart
                 Next
                 For Each row As DataRow In _data.Rows
                     Dim objList = New List(Of DataObject)()
-                    ' Each row copies every data column, wrapping each value in a DataObject.
+                    ' Each row copies every data column that has a print column, wrapping each value in a DataObject.
                     For Each column As DataColumn In _data.Columns
+                        If Not resultData.Columns.Contains(column.ColumnName) Then Continue For
                         Dim dataObj = New DataObject()
                         dataObj.Value = row(column.ColumnName)
                         objList.Add(dataObj)
