@@ -100,12 +100,13 @@ Namespace PartControls.Chart.View
             Set(ByVal value As Object)
                 Me._adHocContent = value
                 OnPropertyChanged("AdHocContent")
+                OnPropertyChanged("HasFilter")
             End Set
         End Property
 
         ''' <summary>
         ''' Computed on every read. It is True whenever AdHocContent is not Nothing. No field backs
-        ''' it, and no setter here raises a change for "HasFilter".
+        ''' it, and the AdHocContent setter raises a change for "HasFilter".
         ''' </summary>
         Public ReadOnly Property HasFilter As Boolean
             Get
