@@ -164,7 +164,7 @@ Namespace PartControls.DataEdit
                 ' The current selection supplies the keys unless a drill-down without a caller id
                 ' supplies ParentKey1. If neither applies, the key stays empty and the record is
                 ' created.
-                If (Metadata Is Nothing OrElse Metadata.Drilldown Is Nothing OrElse Metadata.Drilldown.CallerId IsNot Nothing OrElse Metadata.Drilldown.Keys.ParentKey1 Is Nothing) AndAlso selectServiceinstance IsNot Nothing Then
+                If (Metadata Is Nothing OrElse Metadata.Drilldown Is Nothing OrElse Metadata.Drilldown.CallerId IsNot Nothing OrElse Metadata.Drilldown.Keys Is Nothing OrElse Metadata.Drilldown.Keys.ParentKey1 Is Nothing) AndAlso selectServiceinstance IsNot Nothing Then
                     If selectServiceinstance.CurrentKeySet IsNot Nothing AndAlso MyMetadata IsNot Nothing Then
                         ' PrimaryKey1..3 are 1-based positions in CurrentKeySet; 0 means the slot
                         ' is unused.
