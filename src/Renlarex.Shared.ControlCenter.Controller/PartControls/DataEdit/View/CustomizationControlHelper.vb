@@ -65,6 +65,7 @@ Namespace PartControls.DataEdit.View
                 Dim buttonOk = UIHelper.FindVisualChildByName(Of Button)(bp, "PART_OfficeLine_ButtonOk")
                 If buttonOk IsNot Nothing Then
                     buttonOk.Content = My.Resources.Ok
+                    RemoveHandler buttonOk.Click, AddressOf OnButtonOkClick
                     AddHandler buttonOk.Click, AddressOf OnButtonOkClick
                 Else
                     ' A missing button is treated as an error. The Catch below logs it and
@@ -75,6 +76,7 @@ Namespace PartControls.DataEdit.View
                 Dim buttonCancel = UIHelper.FindVisualChildByName(Of Button)(bp, "PART_OfficeLine_ButtonCancel")
                 If buttonCancel IsNot Nothing Then
                     buttonCancel.Content = My.Resources.Cancel
+                    RemoveHandler buttonCancel.Click, AddressOf OnButtonCancelClick
                     AddHandler buttonCancel.Click, AddressOf OnButtonCancelClick
                 Else
                     Throw New Exception(String.Format(CultureInfo.CurrentCulture, "Im CustomizationControl fehlt das Element mit Namen '{0}'.", "PART_OfficeLine_ButtonCancel"))
