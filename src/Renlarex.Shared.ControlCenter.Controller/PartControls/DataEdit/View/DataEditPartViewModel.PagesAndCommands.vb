@@ -536,7 +536,7 @@ Partial Friend Class DataEditPartViewModel
     End Sub
 
     Friend Function IsFunctionButtonEnabled(functionName As String) As Boolean
-        Return _presenter?.IsFunctionButtonEnabled(functionName)
+        Return If(_presenter?.IsFunctionButtonEnabled(functionName), False)
     End Function
 #End Region
 
