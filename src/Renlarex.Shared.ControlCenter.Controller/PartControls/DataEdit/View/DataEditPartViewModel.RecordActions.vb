@@ -508,7 +508,7 @@ Partial Friend Class DataEditPartViewModel
 
 #Region "Helper Methods"
     Public Function SaveRecord(ByVal showQuestion As Boolean, hideWindowsNotification As Boolean) As Boolean
-        Return SaveRecord(showQuestion, 0, HideEditPanel)
+        Return SaveRecord(showQuestion, 0, hideWindowsNotification)
     End Function
 
     ''' <summary>
@@ -683,7 +683,7 @@ Partial Friend Class DataEditPartViewModel
     ''' Returns True without asking when nothing is pending.
     ''' </summary>
     Private Function DiscardChangesQuestion() As Boolean
-        Dim discardQuestion As [Shared].Controls.MessageYesNoCancelEnum = [Shared].Controls.MessageYesNoCancelEnum.No
+        Dim discardQuestion As [Shared].Controls.MessageYesNoCancelEnum = [Shared].Controls.MessageYesNoCancelEnum.Yes
         Dim doDiscard As Boolean = True
         Try
             Presenter.BusyIncrement()
