@@ -426,8 +426,8 @@ Namespace PartControls.DataEdit.View
                         Dim wasExecuted As Boolean = False
                         Dim caller = "Function: " & e.Value.Name
 
-                        ' Macro exceptions are swallowed, so a failing macro does not end this
-                        ' handler.
+                        ' Macro exceptions are shown in the overall messages, so a failing macro
+                        ' does not end this handler.
                         Try
                             If ContextMenuManager.SelectedItems IsNot Nothing AndAlso ContextMenuManager.SelectedItems.Count > 0 Then
                                 Dim selectedItem = TryCast(ContextMenuManager.SelectedItems(0), [Shared].Controls.DataFieldMultiEdit.RowViewModel)
@@ -441,7 +441,8 @@ Namespace PartControls.DataEdit.View
                             Else
                                 ExecuteMacro(e.Value.ExecuteMacro, caller, wasExecuted)
                             End If
-                        Catch
+                        Catch ex As Exception
+                            ShowException(ex)
                         End Try
 
                     Case FunctionCallType.AppService
