@@ -443,7 +443,7 @@ Namespace PartControls.DataEdit.View
                         response = core.CopyRecord(request, serverResult)
                     End If
 
-                    If response.Success Then
+                    If response IsNot Nothing AndAlso response.Success Then
                         success = True
                         isParentCopied = False
                         ' The parent request uses the source key names to read the new record's
