@@ -521,10 +521,11 @@ Partial Friend Class DataEditPartViewModel
         Get
             Dim result As String = TryGetConfigValue(Metadata.Name & ".DetailPanelWidth")
             If (String.IsNullOrEmpty(result)) Then
-                ' Reached only when no width is stored. A selected page must then exist because
-                ' DetailVisible is read without a check. An open detail area gets 0.3* of the
+                ' Reached only when no width is stored. Without a selected page the detail area
+                ' counts as collapsed. An open detail area gets 0.3* of the
                 ' width, a collapsed one a fixed 32 pixels.
-                If GetSelectedPage.DetailVisible Then
+                Dim selectedPage As DataEditPage = GetSelectedPage()
+                If selectedPage IsNot Nothing AndAlso selectedPage.DetailVisible Then
                     result = "0.3*"
                 Else
                     result = "32px"
@@ -583,6 +584,9 @@ Partial Friend Class DataEditPartViewModel
             Return _navigationPartControl
         End Get
         Set(value As INavigationPartControl)
+            If _navigationPartControl IsNot Nothing Then
+                RemoveHandler _navigationPartControl.ViewInitialized, AddressOf NavigationPartControl_ViewInitialized
+            End If
             _navigationPartControl = value
             ' Both key values are cleared first so keys from a previously assigned part never
             ' survive. They are filled only when the navigation metadata instance is a ListPart.
