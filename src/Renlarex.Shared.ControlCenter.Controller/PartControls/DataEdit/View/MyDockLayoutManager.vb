@@ -113,13 +113,15 @@ Partial Class MyDockLayoutManager
             Dim DetailGroup As DocumentGroup = TryGetLayoutDetailGroup()
             If DetailGroup IsNot Nothing Then
                 ' A page can appear both in the main edit group and in the detail group. The new
-                ' caption is copied to whichever tab is currently selected in the other group, not
-                ' to a tab looked up by page.
-                If LayoutMainEditGroup.Items.Contains(Item) Then
-                    DetailGroup.SelectedItem.Caption = e.NewCaption
+                ' caption is copied to the tab of the same page in the other group.
+                Dim Other As DocumentPanel = Nothing
+                If Page Is Nothing Then
+                ElseIf LayoutMainEditGroup.Items.Contains(Item) Then
+                    Other = TryGetPanelByPage(DetailGroup.Items, Page)
                 ElseIf DetailGroup.Items.Contains(Item) Then
-                    LayoutMainEditGroup.SelectedItem.Caption = e.NewCaption
+                    Other = TryGetPanelByPage(LayoutMainEditGroup.Items, Page)
                 End If
+                If Other IsNot Nothing Then Other.Caption = e.NewCaption
             End If
         End If
     End Sub
@@ -582,9 +584,11 @@ Partial Class MyDockLayoutManager
 
 #Region "ShowingMenuLayoutControlItem"
     Private Sub ShowingMenuLayoutControlItem(e As DevExpress.Xpf.Docking.Base.ShowingMenuEventArgs)
-        Dim field As LayoutControlItem = DirectCast(e.TargetElement, LayoutControlItem)
+        Dim field As LayoutControlItem = TryCast(e.TargetElement, LayoutControlItem)
+        If TypeOf e.TargetElement Is TreeItem Then field = TryCast(DirectCast(e.TargetElement, TreeItem).DataContext, LayoutControlItem)
+        _showingMenuForLayoutControlItem = field
 
-        Dim mvm As DataEditField = TryCast(field.DataContext, DataEditField)
+        Dim mvm As DataEditField = If(field IsNot Nothing, TryCast(field.DataContext, DataEditField), Nothing)
         e.ActionList.Add(New RemoveBarItemAction() With {.ItemName = "MenuItemEndCustomization"})
         e.ActionList.Add(New RemoveBarItemAction() With {.ItemName = "MenuItemHideCustomizationWindow"})
         e.ActionList.Add(New RemoveBarItemAction() With {.ItemName = "MenuItemShowCaption"})
