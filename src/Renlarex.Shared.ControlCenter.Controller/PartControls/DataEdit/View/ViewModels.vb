@@ -649,8 +649,8 @@ Namespace PartControls.DataEdit.View
             End Get
             Set(ByVal value As Boolean)
                 SetValue(_isFloating, value)
-                SetValue(FloatingUpButtonVisibility, FloatingUpButtonVisibility, "FloatingUpButtonVisibility")
-                SetValue(FloatingDownButtonVisibility, FloatingDownButtonVisibility, "FloatingDownButtonVisibility")
+                OnPropertyChanged("FloatingUpButtonVisibility")
+                OnPropertyChanged("FloatingDownButtonVisibility")
             End Set
         End Property
 
