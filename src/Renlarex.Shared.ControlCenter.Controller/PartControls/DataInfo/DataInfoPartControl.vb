@@ -160,7 +160,7 @@ Namespace PartControls.DataInfo
               End If
               l = New TextBlock()
               l.Text = f.DataField.Label
-            l.Measure(DesiredSize)
+            l.Measure(New System.Windows.Size(Double.PositiveInfinity, Double.PositiveInfinity))
             MaxWidth = Math.Max(l.DesiredSize.Width, MaxWidth)
           Next
           Next
@@ -231,12 +231,13 @@ Namespace PartControls.DataInfo
     ''' <param name="workerOut"></param>
     Protected Overrides Sub UpdatePartialCompleted(workerOut As WorkerOut)
 
-      ' Cancelled or failed results, or a missing view, change nothing here. Otherwise the view is
-      ' rebuilt with the loaded model, which may be Nothing.
+      ' Failed results only remove the wait graphic. A cancelled result leaves it to the update
+      ' that replaced it, and a missing view changes nothing here. Otherwise the view is rebuilt
+      ' with the loaded model, which may be Nothing.
+      If workerOut.CancelWorker = False AndAlso TypeOf Content Is DataInfoPartView Then CType(Content, DataInfoPartView).RemoveWaitGraphic() ' Warteanimation deaktivieren
       If workerOut.CancelWorker = False AndAlso workerOut.Error Is Nothing AndAlso TypeOf Content Is DataInfoPartView Then
         Dim model = CType(workerOut.Data, DataContainer)
         Dim view = CType(Content, DataInfoPartView)
-        view.RemoveWaitGraphic() ' Warteanimation deaktivieren
 
       InitializeView(model)
       End If
