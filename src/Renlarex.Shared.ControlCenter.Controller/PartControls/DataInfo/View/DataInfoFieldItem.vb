@@ -430,7 +430,7 @@ Namespace PartControls.DataInfo.View
 
                                 'Set Value (Resource Path per DefaultInitialization)
                                 If Not String.IsNullOrEmpty(dataIndexedInfo.Value) Then
-                                    Dim imageResourceKey As String = _host.GetImageResourcePath(indexedInfo.Value)
+                                    Dim imageResourceKey As String = _host.GetImageResourcePath(dataIndexedInfo.Value)
                                     ImageSource = ImageCache.GetImage(imageResourceKey)
                                     IsImageValue = True
                                 End If
@@ -485,7 +485,7 @@ Namespace PartControls.DataInfo.View
                 Case FieldLength.ShortContent
                     If totalContentWidth / 3 >= 60 Then
                         If contentWidth >= 60 And contentWidth <= totalContentWidth / 3 Then
-                            ItemContentWidth = totalContentWidth
+                            ItemContentWidth = contentWidth
                         End If
                         If contentWidth > totalContentWidth / 3 Then
                             ItemContentWidth = totalContentWidth / 3
