@@ -26,7 +26,13 @@ Namespace PartControls.DataInfo.View
                 Return _mainViewModel
             End Get
             Set(value As DataInfoPartViewModel)
+                If _mainViewModel IsNot Nothing Then
+                    RemoveHandler _mainViewModel.PropertyChanged, AddressOf ModelPropertyChanged
+                End If
                 _mainViewModel = value
+                If _mainViewModel IsNot Nothing Then
+                    AddHandler _mainViewModel.PropertyChanged, AddressOf ModelPropertyChanged
+                End If
                 OnPropertyChanged(NameOf(MainViewModel))
                 OnPropertyChanged(NameOf(Name))
             End Set
@@ -120,8 +126,8 @@ Namespace PartControls.DataInfo.View
             Title = metadata.Title
             Position = metadata.Position
 
-            ' The subscription stays on the view model passed here. Replacing MainViewModel later
-            ' does not move it, while SetState reads the new one. The main view model keeps this
+            ' The subscription starts on the view model passed here. Replacing MainViewModel later
+            ' moves it to the new one, which SetState reads. The main view model keeps this
             ' group alive through the handler.
             AddHandler mainViewModel.PropertyChanged, AddressOf ModelPropertyChanged
         End Sub
