@@ -396,10 +396,10 @@ Namespace PartControls.DataSearch
             RaiseEvent ClosePartProgrammatically(Me, New EventArgs)
 
             ' DataClassEdit is updated only when its text differs from Field1.
-            If searchDialogArgs.DataClassEdit IsNot Nothing AndAlso searchDialogArgs.DataClassEdit.Text <> searchDialogArgs.Field1.Value Then
+            If searchDialogArgs.Field1 IsNot Nothing AndAlso searchDialogArgs.DataClassEdit IsNot Nothing AndAlso searchDialogArgs.DataClassEdit.Text <> searchDialogArgs.Field1.Value Then
                 searchDialogArgs.DataClassEdit.UpdateValue(searchDialogArgs.Field1.Value)
             End If
-            searchDialogArgs.Field1.SetFocus()
+            If searchDialogArgs.Field1 IsNot Nothing Then searchDialogArgs.Field1.SetFocus()
         End Sub
 
 #Region "Commands"
@@ -567,6 +567,9 @@ Namespace PartControls.DataSearch
                                               ' Damit die Validierung und weitere Aktionen erst angestoßen werden, wenn ALLE Werte übertragen wurden, müssen diese erst hiermit freigegeben werden.
                                               If searchDialogArgs.Field1 IsNot Nothing AndAlso searchDialogArgs.Field2 IsNot Nothing Then
                                                   searchDialogArgs.Field1.ValueUnattendedFinish()
+                                              End If
+                                              If searchDialogArgs.Field2 IsNot Nothing AndAlso searchDialogArgs.Field3 IsNot Nothing Then
+                                                  searchDialogArgs.Field2.ValueUnattendedFinish()
                                               End If
                                               If isMultiSelect Then
                                                   searchDialogArgs.MultiSelectCallback(searchDialogArgs)
