@@ -233,7 +233,7 @@ Namespace PartControls.DataSearch.View
 
         End Sub
 
-        Private Sub CreateDetailPanel(host As DragDockPanelHost, maximizedPanel As DragDockPanel, detailContainer As DragDockMultiPanel)
+        Private Sub CreateDetailPanel(host As DragDockPanelHost, ByRef maximizedPanel As DragDockPanel, detailContainer As DragDockMultiPanel)
 
             If ViewModel.Detail Is Nothing Then Return
 
