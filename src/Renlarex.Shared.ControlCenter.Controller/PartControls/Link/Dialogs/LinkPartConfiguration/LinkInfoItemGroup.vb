@@ -130,15 +130,20 @@ Friend Class LinkInfoItemGroup
         ' The last link cannot move down. With three links, only positions 0 and 1 can.
         If newPosition <= _links.Count - 1 Then
             Try
-                ' The neighbour is found by Position value, not list index. The move swaps only
-                ' the two Position values and leaves the list order as it is.
+                ' The neighbour is found by Position value, not list index. The move swaps the
+                ' two Position values and the two list entries.
                 Dim targetLink = From link In _links
                                  Where link.Position = newPosition
                                  Select link
 
                 If targetLink IsNot Nothing Then
-                    targetLink(0).Position = currentPosition
+                    Dim neighbour As LinkInfoItem = targetLink(0)
+                    Dim currentIndex As Integer = _links.IndexOf(currentLink)
+                    Dim neighbourIndex As Integer = _links.IndexOf(neighbour)
+                    neighbour.Position = currentPosition
                     currentLink.Position = newPosition
+                    _links(currentIndex) = neighbour
+                    _links(neighbourIndex) = currentLink
                     success = True
                 End If
             Catch ex As Exception
@@ -169,8 +174,13 @@ Friend Class LinkInfoItemGroup
                                  Select link
 
                 If targetLink(0) IsNot Nothing Then
-                    targetLink(0).Position = currentPosition
+                    Dim neighbour As LinkInfoItem = targetLink(0)
+                    Dim currentIndex As Integer = _links.IndexOf(currentLink)
+                    Dim neighbourIndex As Integer = _links.IndexOf(neighbour)
+                    neighbour.Position = currentPosition
                     currentLink.Position = newPosition
+                    _links(currentIndex) = neighbour
+                    _links(neighbourIndex) = currentLink
                     success = True
                 End If
             Catch ex As Exception
@@ -202,8 +212,8 @@ Friend Class LinkInfoItemGroup
     ''' <remarks></remarks>
     Private Sub SetLinkPositions()
         ' Renumbers 0 to Count-1 from list order. For example, removing the middle one of three
-        ' links gives the others 0 and 1. Positions swapped by MoveLinkUp or MoveLinkDown are
-        ' replaced by the list index.
+        ' links gives the others 0 and 1. MoveLinkUp and MoveLinkDown also swap list entries,
+        ' so their order is kept.
         For position As Integer = 0 To _links.Count - 1
             _links(position).Position = position
         Next
