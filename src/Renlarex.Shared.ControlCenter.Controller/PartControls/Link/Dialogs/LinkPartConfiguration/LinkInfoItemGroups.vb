@@ -20,7 +20,7 @@ Friend Class LinkInfoItemGroups
 
         _linkInfoItemGroups = New SortedList(Of String, LinkInfoItemGroup)
         CreateNoNameGroup()
-        ' groups may be Nothing; DeleteEmptyGroups and the first loop of Update check for it.
+        ' groups may be Nothing; DeleteEmptyGroups and both loops of Update check for it.
         _linkGroups = groups
 
     End Sub
@@ -211,7 +211,7 @@ Friend Class LinkInfoItemGroups
 
         For Each linkItem In _linkInfoItems
             If linkItem.GroupTitle.Length > 0 Then
-                If GroupChanged(linkItem.Metadata.GroupName, linkItem.GroupTitle) Then
+                If _linkGroups IsNot Nothing AndAlso GroupChanged(linkItem.Metadata.GroupName, linkItem.GroupTitle) Then
                     linkItem.Metadata.GroupName = FindGroupNameByTitle(linkItem.GroupTitle)
                 End If
             Else
@@ -379,7 +379,7 @@ Friend Class LinkInfoItemGroups
             link.GroupTitle = newLinkGroup.Title
 
             ' The default group has index -1, so it is never removed here.
-            If group.IsEmpty And index > 0 Then
+            If group.IsEmpty And index >= 0 Then
                 _linkInfoItemGroups.Remove(group.Title)
             End If
         End If
