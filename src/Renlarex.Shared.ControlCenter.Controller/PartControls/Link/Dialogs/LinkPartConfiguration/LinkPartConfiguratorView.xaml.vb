@@ -271,6 +271,7 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
                 ElseIf _selectedLinksView = ControlCenterLinksView Then
                     link = _viewModel.AddControlCenterLink(CType(ControlCenterLinks.SelectedItem, PartInfoItem), "")
                 End If
+                success = link IsNot Nothing
                 ' Regrouping before selecting puts the new link in its group, so the selection
                 ' lands on the visible item.
                 GroupAndSortSelectedLinks(False)
@@ -616,7 +617,10 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
 
                 ElseIf TypeOf clickedObject Is Microsoft.Windows.Themes.ScrollChrome Then
                 Else
-                    DragDrop.DoDragDrop(Parent, clickedObject, DragDropEffects.All)
+                    Dim dragData As Object = clickedObject
+                    Dim hitElement = TryCast(clickedObject, FrameworkElement)
+                    If hitElement IsNot Nothing AndAlso hitElement.DataContext IsNot Nothing Then dragData = hitElement.DataContext
+                    DragDrop.DoDragDrop(Parent, dragData, DragDropEffects.All)
                 End If
             End If
             _IsDragging = False
