@@ -260,7 +260,14 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
                 selectedLink.GroupTitle = groupName
                 selectedLink.Metadata.GroupName = groupName
 
-                _linkInfoItemGroups.AddLinkToDefaultGroup(selectedLink)
+                If _linkInfoItemGroups.HasGroup(groupName) Then
+                    _linkInfoItemGroups.GetGroup(groupName).AddLink(selectedLink, False)
+                Else
+                    Dim group = New LinkInfoItemGroup With {.Title = groupName}
+                    group.AddLink(selectedLink, False)
+
+                    _linkInfoItemGroups.Add(group)
+                End If
             End If
 
             ' The new link goes into both lists: added, so it is written back on commit, and
