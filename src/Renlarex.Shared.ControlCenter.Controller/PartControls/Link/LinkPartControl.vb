@@ -134,6 +134,7 @@ Namespace PartControls.Link
             'Daten pro Link ermitteln, Fehlerbehandlung pro Link
             For Each link As LinkPartLink In orderedLnks
                 Me.Data = Nothing
+                queryResult = Nothing
                 Try
                     ' Data is requested only when the realtime core is initialized and the link
                     ' names a data source.
