@@ -87,14 +87,15 @@ Namespace PartControls.Link.View
 		''' <param name="queryResult"></param>        
 		Private Sub Prepare(ByVal queryResult As RealTimeData.Common.DataQueryResult)
 			' Placeholders, key fields and traffic light need both a query result and an
-			' error-free link. Otherwise only a Custom function call gets a key, in slot 0, from
+			' error-free link. A Custom function call always gets its key, in slot 0, from
 			' FunctionCallParameter1.
 			If queryResult IsNot Nothing AndAlso Me._hasErrors = False Then
 				Me.ReplacePlaceholders(queryResult)
 				Me.GetKeyFields(queryResult)
 				Me.SetupTrafficLight(queryResult)
+			End If
 
-			ElseIf Me._metadata.FunctionCall IsNot Nothing AndAlso Me._metadata.FunctionCall.Type = RealTimeData.Common.Enumerations.FunctionCallType.Custom Then
+			If Me._metadata.FunctionCall IsNot Nothing AndAlso Me._metadata.FunctionCall.Type = RealTimeData.Common.Enumerations.FunctionCallType.Custom Then
 				Me._keyFieldValues(0) = Me._metadata.FunctionCallParameter1
 			End If
 		End Sub
