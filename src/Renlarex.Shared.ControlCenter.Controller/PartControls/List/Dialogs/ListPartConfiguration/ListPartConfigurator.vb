@@ -115,10 +115,12 @@ Namespace PartControls.List.Dialogs.ListPartConfiguration
                 _okHandled = True
             Catch ex As Exception
                 LogError(TraceLog.Logger, ex, "HandleCloseOnTrue")
+                _part.Host.ShowCustomMessageBox(_view, My.Resources.ControlCenterExceptionErrorBase, RealTimeData.Common.Enumerations.MessageType.Fehler)
+                Return
             End Try
 
-            ' Runs whether or not Save threw. A failure is only logged, and _okHandled then stays
-            ' False.
+            ' Runs only when Save succeeded. A failure is logged and shown, and the dialog stays
+            ' open.
             CloseLightBox()
             ' The flag passed is the negation of NeedsSingleRefresh.
             UpdatePart(Not _metadata.NeedsSingleRefresh)
