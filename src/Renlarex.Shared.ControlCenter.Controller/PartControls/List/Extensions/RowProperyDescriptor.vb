@@ -45,8 +45,13 @@ Namespace PartControls.List.Extensions
             End If
 
             If _converter IsNot Nothing Then
-                ' An edited value is converted to the field's real type before it is stored.
-                row(Me.Name) = _converter.ConvertFrom(value)
+                ' An edited value is converted to the field's real type before it is stored. A
+                ' cleared value of a field that is not text is stored as Nothing.
+                If (value Is Nothing OrElse String.Empty.Equals(value)) AndAlso _propertyType IsNot GetType(String) Then
+                    row(Me.Name) = Nothing
+                Else
+                    row(Me.Name) = _converter.ConvertFrom(value)
+                End If
             Else
                 row(Me.Name) = value
             End If
