@@ -25,26 +25,20 @@ Namespace PartControls.List
         Private ReadOnly _groupSeperator As String = CultureInfo.CurrentUICulture.NumberFormat.CurrencyGroupSeparator
         Private ReadOnly _decimalSeperator As String = CultureInfo.CurrentUICulture.NumberFormat.CurrencyDecimalSeparator
         ''' <summary>
-        ''' Last text that was processed. Nothing means the next non-empty text is always rebuilt.
+        ''' Last text that was processed.
         ''' </summary>
         Private _searchText As String
 
         Protected Overrides Sub UpdateFilterCriteria()
             MyBase.UpdateFilterCriteria()
 
-            ' Empty text or a missing column provider clears the filter and forgets the last text,
-            ' so typing the same text again rebuilds the criteria.
+            ' Empty text or a missing column provider clears the filter and forgets the last text.
             If String.IsNullOrEmpty(SearchText) Or ColumnProvider Is Nothing Then
                 If Me.FilterCriteria IsNot Nothing Then
                     Me.FilterCriteria = Nothing
                 End If
 
                 _searchText = Nothing
-                Return
-            End If
-
-            ' Unchanged text keeps the filter that was already built.
-            If String.Equals(_searchText, SearchText) Then
                 Return
             End If
 
