@@ -244,7 +244,7 @@ Namespace PartControls.List
                             LogVerbose(TraceLog.Logger, "UpdatePartialCompleted: DrilldownKey={0}, Data={1}", workerOut.DrillDownKey, queryResult.Rows(0).ToString())
                         End If
 
-                        Me.ListPartViewToContent(CreateView(DirectCast(workerOut.Data, PartControlBase.WorkerIn), Nothing))
+                        Me.ListPartViewToContent(CreateView(New WorkerIn(False, Metadata.Drilldown), Nothing))
                         Me.NotifyTitle()
 
                         'After a View has been created we can close repetitive calls
