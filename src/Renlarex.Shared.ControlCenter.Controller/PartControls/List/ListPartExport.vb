@@ -280,7 +280,9 @@ Namespace PartControls.List
             For j As Integer = 1 To extraLineCountMax
                 Dim result As New List(Of DataObject)
                 For Each col As DataColumn In data.Columns
-                    If metadata.Fields.GetItemEx(col.ColumnName).Visibility = Enumerations.Visibility.Visible Then
+                    If col.ColumnName = "_isRowChecked" Then
+                        'Spalte muss nicht ausgegeben werden
+                    ElseIf metadata.Fields.GetItemEx(col.ColumnName).Visibility = Enumerations.Visibility.Visible Then
                         ' Continuation cells are empty unless their column has a line for this
                         ' index, and are flagged as line breaks. KeepTogetherWithNextLine is True
                         ' on all but the last extra row, so the block ends there. With
