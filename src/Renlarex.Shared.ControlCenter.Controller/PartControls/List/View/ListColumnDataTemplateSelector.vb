@@ -116,7 +116,7 @@ Namespace PartControls.List.View
             If Not given.IsEditingAllowed Then
                 If result Is Me.TextTemplate Then
                     result = Me.TextDisplayTemplate
-                ElseIf result Is Me.NumericTemplate AndAlso String.IsNullOrEmpty(given.DisplayField.DecimalPlacesDefinedByField) Then
+                ElseIf result Is Me.NumericTemplate AndAlso (given.DisplayField Is Nothing OrElse String.IsNullOrEmpty(given.DisplayField.DecimalPlacesDefinedByField)) Then
                     result = Me.NumericDisplayTemplate
                 ElseIf result Is Me.ComboboxTemplate Then
                     result = Me.ComboboxDisplayTemplate
