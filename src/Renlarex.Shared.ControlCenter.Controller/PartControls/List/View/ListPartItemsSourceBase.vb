@@ -412,8 +412,8 @@ Namespace PartControls.List.View
             For Each row In Me
                 Dim rowkeyValues = Me.ViewModel.GetInternalKeyFieldValue(row)
 
-                If rowkeyValues Is Nothing Then Return rowList
-                If rowkeyValues.Count = 0 Then Return rowList
+                If rowkeyValues Is Nothing Then Continue For
+                If rowkeyValues.Count = 0 Then Continue For
 
                 For Each requestedKeyValues In keyValuesList
                     'Das Row Keyfeldset muss immer inkludiert sein
