@@ -241,6 +241,7 @@ Namespace PartControls.List.View
             ' The received rows replace the whole cache rather than being appended, and the forced
             ' refresh is done.
             _cache = data.Rows
+            _deletedCount = 0
             ForceRefresh = False
 
             If HasDataLoaded Then
