@@ -117,7 +117,7 @@ Namespace PartControls.List.View
                     Dim asv As DataFieldViewModel = kvp.Value
                     If asv IsNot Nothing Then
                         ' Fields without a function button keep their current visibility.
-                        If asv.FunctionButtonFunctionName = String.Empty Then
+                        If asv.FunctionButtonFunctionName = String.Empty OrElse ViewModel.MyMetadata.FunctionSet Is Nothing Then
                             Continue For
                         End If
 
