@@ -153,6 +153,9 @@ Namespace PartControls.List.View
         Private Function ExecuteMacroOnCurrent() As Boolean
 
             Dim part = DirectCast(Me.Metadata, SelectionPart)
+            If part Is Nothing Then
+                Return True
+            End If
             Dim cancelOperation As Boolean
             ExecuteMacro(part.OnCurrent, part.Name & ".OnCurrent", cancelOperation)
             Return Not cancelOperation
