@@ -80,7 +80,7 @@ Namespace PartControls.List.View
                 ListGridControl.SelectionMode = selectMode
 
                 ' Select checkbox column
-                ListTableView.ShowCheckBoxSelectorColumn = ViewModel.IsMultiselect
+                ListTableView.ShowCheckBoxSelectorColumn = ViewModel IsNot Nothing AndAlso ViewModel.IsMultiselect
 
                 ' Cell navigation is used only when an edit parent exists and editing is allowed,
                 ' so cells can be edited individually.
@@ -519,7 +519,7 @@ Namespace PartControls.List.View
             Select Case dataType
 
                 Case Enumerations.DataTypeExtended.Memo, Enumerations.DataTypeExtended.Text,
-                     Enumerations.DataTypeExtended.Unknown, Enumerations.DataTypeExtended.DateTime
+                     Enumerations.DataTypeExtended.Unknown
                     ' Single quotes are doubled so that a quote inside the value does not end the
                     ' string literal in the expression.
                     result = "'" & result.Replace("'", "''") & "'"
