@@ -386,9 +386,9 @@ Partial Friend Class ListPartView
             .Where(Function(c) c.Visibility = Enumerations.Visibility.Visible) _
             .OrderBy(Function(c) c.Position).ToList
 
-        If (_frozenFields.Count > _presenter.MyMetadata.FrozenColumnCount) Then
+        If (_frozenFields.Count >= _presenter.MyMetadata.FrozenColumnCount) Then
             ' Only the first FrozenColumnCount visible fields, ordered by ColumnIndex, count as
-            ' frozen. When there are no more visible fields than that count, every field is
+            ' frozen. When there are fewer visible fields than that count, every field is
             ' reported as not frozen.
             For index As Int32 = 0 To _presenter.MyMetadata.FrozenColumnCount - 1
                 If String.Equals(_frozenFields(index).Name, fieldName) Then
