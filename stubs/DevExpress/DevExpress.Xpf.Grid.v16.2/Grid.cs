@@ -224,6 +224,7 @@ namespace DevExpress.Xpf.Grid
         public BarManagerActionCollection RowCellMenuCustomizations { get; set; }
         public DataControlBase DataControl { get; internal set; }
         public int FocusedRowHandle { get; set; }
+        public int TopRowIndex { get; set; }
         public object FocusedRow { get; set; }
         public bool AllowEditing { get; set; }
         public GridViewNavigationStyle NavigationStyle { get; set; }

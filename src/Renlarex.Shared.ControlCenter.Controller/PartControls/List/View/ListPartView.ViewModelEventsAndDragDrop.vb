@@ -605,8 +605,8 @@ Namespace PartControls.List.View
 			AddHandler topTimer.Tick, Sub(s, e)
 										  topTimer.Stop()
 
-										  If currentListIndex = 0 Then
-											  ListGridControl.ScrollToRow(currentListIndex - 1)
+										  If currentListIndex > 0 Then
+											  ListGridControl.ScrollToRow(ListGridControl.GetRowHandleByVisibleIndex(currentListIndex - 1))
 										  End If
 									  End Sub
 
@@ -626,7 +626,9 @@ Namespace PartControls.List.View
 
 			If pointRelativeToGrid.Y < topOffset Then
 
-				currentListIndex = 0
+				' The top zone keeps the visible index of the top row; the timer scrolls to the row
+				' shown above it.
+				currentListIndex = Me.ListTableView.TopRowIndex
 				topTimer.Start()
 
 			ElseIf pointRelativeToGrid.Y > bottomOffset Then
