@@ -415,10 +415,11 @@ Partial Friend Class ListPartView
 
 		If ViewModel Is Nothing Then Exit Sub
 
-		_disableListRowAnimationGuard = _disableListRowAnimationMonitor.EnterWithSafeDisposable()
+		Dim rowAnimationGuard As IDisposable = _disableListRowAnimationMonitor.EnterWithSafeDisposable()
+		_disableListRowAnimationGuard = rowAnimationGuard
 
 		' ReSharper disable once AccessToStaticMemberViaDerivedType
-		Dispatcher.BeginInvoke(DispatcherPriority.Loaded, New Action(Sub() _disableListRowAnimationGuard.SafeDispose()))
+		Dispatcher.BeginInvoke(DispatcherPriority.Loaded, New Action(Sub() rowAnimationGuard.SafeDispose()))
 	End Sub
 
 	Private Sub ListTableView_BeforeLayoutRefresh(sender As Object, e As DevExpress.Xpf.Core.CancelRoutedEventArgs)
