@@ -1684,7 +1684,7 @@ Namespace PartControls.List.View
             Dim isSingleSelection As Boolean
             Dim result As New List(Of KeyFieldValues)()
             Try
-                If SelectedItemsInternal Is Nothing AndAlso SelectedItemsInternal.Count = 0 Then
+                If SelectedItemsInternal Is Nothing OrElse SelectedItemsInternal.Count = 0 Then
                     isSingleSelection = True
                 End If
 
@@ -2453,6 +2453,7 @@ Namespace PartControls.List.View
 
 
             Dim columnViewModel = Me.GetColumnVm(fieldname)
+            If columnViewModel Is Nothing Then Return False
             If Not columnViewModel.EditField Is Nothing AndAlso Not columnViewModel.EditField.DataReference Is Nothing Then
                 ' Datenreferenziert
                 ' 1. Fall: Not EditPartDataEidtMode
