@@ -105,33 +105,40 @@ Namespace PartControls.MasterDetail
         End Sub
 
         ''' <summary>
+        ''' Releases the master and the detail parts of the current view model.
+        ''' </summary>
+        Private Sub ReleaseMasterAndDetails()
+            If _viewModel.Master IsNot Nothing Then
+                If TypeOf _viewModel.Master Is DataEditPartControl Then
+                    Dim ctrlDataEdit As DataEditPartControl = CType(_viewModel.Master, DataEditPartControl)
+                    ' The lightbox and forwarded events are detached before the master is
+                    ' released, so the released master can no longer reach this tile.
+                    ctrlDataEdit.LightBox = Nothing
+
+                    RemoveHandler ctrlDataEdit.ClosePartProgrammatically, AddressOf OnClosePartProgrammatically
+                    RemoveHandler ctrlDataEdit.MaximizePartProgrammatically, AddressOf OnMaximizePartProgrammatically
+                    RemoveHandler ctrlDataEdit.MinimizePartProgrammatically, AddressOf OnMinimizePartProgrammatically
+                End If
+
+                RemoveHandler _viewModel.Master.ItemSelected, AddressOf OnMasterItemSelected
+                RemoveHandler _viewModel.Master.AsyncLoadCompleted, AddressOf OnMasterAsyncLoadCompleted
+                _viewModel.Master.Release()
+                _viewModel.Master = Nothing
+            End If
+            If _viewModel.Details IsNot Nothing Then
+                For Each detail In _viewModel.Details
+                    detail.Release()
+                    detail = Nothing
+                Next
+            End If
+        End Sub
+
+        ''' <summary>
         ''' Releases this instance.
         ''' </summary>
         Public Overrides Sub Release()
             If _viewModel IsNot Nothing Then
-                If _viewModel.Master IsNot Nothing Then
-                    If TypeOf _viewModel.Master Is DataEditPartControl Then
-                        Dim ctrlDataEdit As DataEditPartControl = CType(_viewModel.Master, DataEditPartControl)
-                        ' The lightbox and forwarded events are detached before the master is
-                        ' released, so the released master can no longer reach this tile.
-                        ctrlDataEdit.LightBox = Nothing
-
-                        RemoveHandler ctrlDataEdit.ClosePartProgrammatically, AddressOf OnClosePartProgrammatically
-                        RemoveHandler ctrlDataEdit.MaximizePartProgrammatically, AddressOf OnMaximizePartProgrammatically
-                        RemoveHandler ctrlDataEdit.MinimizePartProgrammatically, AddressOf OnMinimizePartProgrammatically
-                    End If
-
-                    RemoveHandler _viewModel.Master.ItemSelected, AddressOf OnMasterItemSelected
-                    RemoveHandler _viewModel.Master.AsyncLoadCompleted, AddressOf OnMasterAsyncLoadCompleted
-                    _viewModel.Master.Release()
-                    _viewModel.Master = Nothing
-                End If
-                If _viewModel.Details IsNot Nothing Then
-                    For Each detail In _viewModel.Details
-                        detail.Release()
-                        detail = Nothing
-                    Next
-                End If
+                ReleaseMasterAndDetails()
                 ' After this point Notify, CanClosePart and UpdateViewAsync must not be called,
                 ' because they read _viewModel without a check.
                 _viewModel = Nothing
@@ -190,6 +197,9 @@ Namespace PartControls.MasterDetail
             End If
             ' The view model created with the field is replaced on each initialization, so a
             ' rebuild starts with no master and no details.
+            If _viewModel IsNot Nothing Then
+                ReleaseMasterAndDetails()
+            End If
             _viewModel = New MasterDetailPartViewModel(Me)
 
             Dim ctrlFactory = New PartFactory(Host)
@@ -375,8 +385,8 @@ Namespace PartControls.MasterDetail
                         ' Details is rebuilt on every load from the visible references, which
                         ' InitializeView later turns into part controls.
                         MyMetadata.Details.Clear()
-                        MyMetadata.Details = New Parts()
                     End If
+                    MyMetadata.Details = New Parts()
 
                     'collect all visible detailparts first.
                     Dim visibleDetailParts As List(Of DetailPartReference) = MyMetadata.DetailParts.Where(Function(p) p.IsVisible).ToList()
