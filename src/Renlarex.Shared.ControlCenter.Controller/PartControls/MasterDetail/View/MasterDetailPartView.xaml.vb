@@ -228,7 +228,7 @@ Namespace PartControls.MasterDetail.View
                 End If
             End If
         End Sub
-        Private Sub CreateDetailPanel(host As DragDockPanelHost, maximizedPanel As DragDockPanel, part As IPartControl, detailContainer As DragDockMultiPanel, useWidth As Boolean, useColumnNb As Boolean)
+        Private Sub CreateDetailPanel(host As DragDockPanelHost, ByRef maximizedPanel As DragDockPanel, part As IPartControl, detailContainer As DragDockMultiPanel, useWidth As Boolean, useColumnNb As Boolean)
             Dim panel = Me.CreatePanel(host, part, useColumnNb, useWidth)
             Me.CreatePanelBindings(part, panel)
             ' Detail panels are placed on page 1.
@@ -254,6 +254,7 @@ Namespace PartControls.MasterDetail.View
             ' A cancelled or failed load leaves the panel title as it was.
             If Not e.IsCanceled AndAlso Not e.IsError Then
                 FindPanelByPart(part, panel)
+                If panel Is Nothing Then Return
                 If Not panel.IsMaster Then
                     SetDetailPanelTitel(panel)
                 Else
