@@ -59,6 +59,7 @@ Namespace PartControls
             End If
             For Each c As ListColumnViewModel In columns
               args.GetFieldValueParams.PropertyName = c.Name
+              args.GetFieldValueParams.Result = Nothing
               Handle(controlCallback, columns, itemsSource, isMultiselect, selectedItems, selectedItem, args, index)
               ' A column that returned a list adds all its values. The shared ResultList is
               ' cleared so the next column starts empty. Example: column A returning 2 values and
@@ -256,11 +257,14 @@ Namespace PartControls
               '' Current Value
               args.GetFieldValueParams.IsValueList = True
               If itemsSource Is Nothing Then Exit Sub
+              If args.GetFieldValueParams.ResultList Is Nothing Then
+                args.GetFieldValueParams.ResultList = New Generic.List(Of String)
+              End If
               For Each i As Core.Data.DataContainer In itemsSource
                 args.GetFieldValueParams.ResultList.Add(Utilities.Formatting.Format(i(f1.Name), f1.DataType, False))
               Next
 
-              args.GetFieldValueParams.Result = Utilities.Formatting.Format(selectedItem(f1.Name), f1.DataType, False)
+              If selectedItem IsNot Nothing Then args.GetFieldValueParams.Result = Utilities.Formatting.Format(selectedItem(f1.Name), f1.DataType, False)
             Case Else
               '' Spezifischen Wert von Index
               If itemsSource Is Nothing Then Exit Sub
@@ -271,7 +275,7 @@ Namespace PartControls
               args.GetFieldValueParams.Result = Utilities.Formatting.Format(itemsSource.Item(index - 1)(f1.Name), f1.DataType, False)
           End Select
 
-        Case MacroInterpreter.CallbackType.Field_SetFieldValue
+        Case MacroInterpreter.CallbackType.Field_SetFieldValue, MacroInterpreter.CallbackType.Field_DelFieldValue
           Select Case index
             Case -2
               '' Alle Werte
@@ -301,7 +305,7 @@ Namespace PartControls
                 i(f1.Name) = Utilities.Conversion.Convert(args.SetFieldValueParams.Value, f1.DataType, False)
               Next
 
-              args.GetFieldValueParams.Result = Utilities.Formatting.Format(selectedItem(f1.Name), f1.DataType, False)
+              If args.GetFieldValueParams IsNot Nothing Then args.GetFieldValueParams.Result = Utilities.Formatting.Format(selectedItem(f1.Name), f1.DataType, False)
             Case Else
               '' Spezifischen Wert von Index
               If itemsSource Is Nothing Then Exit Sub
@@ -407,6 +411,8 @@ Namespace PartControls
         ' Substring(8, 6) = "Amount".
         fieldName = ss(1).Substring(b + 1, e - b - 1)
         fieldProp = ss(2)
+      Else
+        Return False
       End If
 
       If isQueryMetadata Then
