@@ -30,9 +30,10 @@ Namespace PartControls.PartContainer
         End Function
 
         Protected Overrides Sub InitializeView(ByVal dataIn As Object)
-            ' The old view is detached first. Each call then starts a new view model with an empty
-            ' drill-down list.
+            ' The old view is detached and its parts are released first. Each call then starts a new
+            ' view model with an empty drill-down list.
             If Content IsNot Nothing Then Content = Nothing
+            ReleasePartControls()
             _viewModel = New PartContainerViewModel
             Dim factory As New PartFactory(Host)
 
@@ -130,6 +131,15 @@ Namespace PartControls.PartContainer
         Public Overrides Sub Release()
             ' The main part is released before the drill-down parts. The view model is cleared
             ' before the base release.
+            ReleasePartControls()
+            _viewModel = Nothing
+            MyBase.Release()
+        End Sub
+
+        ''' <summary>
+        ''' Releases the main part and the drill-down parts of the current view model.
+        ''' </summary>
+        Private Sub ReleasePartControls()
             If _viewModel IsNot Nothing AndAlso _viewModel.MainPartControl IsNot Nothing Then
                 _viewModel.MainPartControl.Release()
             End If
@@ -138,8 +148,6 @@ Namespace PartControls.PartContainer
                     partControl.Release()
                 Next
             End If
-            _viewModel = Nothing
-            MyBase.Release()
         End Sub
     End Class
 End Namespace
