@@ -118,7 +118,11 @@ Public Partial Class PartContainerView
             AddHandler mainHost.OnHostChange, AddressOf DragDockPanelHostOnHostChange
             Dim panel = CreatePanel(ViewModel.MainPartControl)
             panel.IsMaster = True
-            panel.SetSize(0, ViewModel.MainPartControl.Metadata.Layout.Height, mainHost)
+            If ViewModel.MainPartControl.Metadata.Layout IsNot Nothing Then
+                panel.SetSize(0, ViewModel.MainPartControl.Metadata.Layout.Height, mainHost)
+            Else
+                panel.SetSize(0, panel.SizeSetting.DefaultHeight, mainHost)
+            End If
             mainHost.AddPanel(panel)
             ' RestorePanelState does not maximize the panel itself. It only hands back the
             ' maximized panel through p.
@@ -204,6 +208,7 @@ Public Partial Class PartContainerView
         If part Is Nothing Then Return
 
         If panel Is Nothing Then Return
+        If part.Metadata.Layout Is Nothing Then Return
         ' Minimized panels are collapsed here. Maximized ones are only recorded, and any other
         ' state leaves the panel as created.
         If part.Metadata.Layout.State = RealTimeData.Common.Enumerations.WindowState.Minimized Then
