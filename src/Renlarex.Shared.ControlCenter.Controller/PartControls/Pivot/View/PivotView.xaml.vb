@@ -21,6 +21,10 @@ Namespace PartControls.Pivot.View
         ''' so they can be put back afterwards.
         ''' </summary>
         Private _unavailableFilters As New List(Of KeyValuePair(Of String, FilterType))
+        ''' <summary>
+        ''' True after UserControl_Unloaded_1 has detached the grid handlers, so UserControl_Loaded attaches them again.
+        ''' </summary>
+        Private _gridHandlersDetached As Boolean = False
 
         Public Sub New(ByVal part As PivotGridPartControl, ByVal isLicenseAvailable As Boolean)
 
@@ -101,6 +105,7 @@ Namespace PartControls.Pivot.View
                 Catch ex As Exception
                     RemoveWaitGraphic()
                     TraceLog.Logger.Error(ex.Message)
+                    _presenter.Host.ShowCustomMessageBox(_presenter, My.Resources.Resources.ExportNotSucceeded, MessageType.ErrorEventLogModal, My.Resources.Resources.ErrorMessage, "", "", False, True, False, Nothing)
                 End Try
             End If
         End Sub
@@ -137,13 +142,12 @@ Namespace PartControls.Pivot.View
         Private Sub pivotView_ExportCompleted(ByVal filePath As String, ByVal errorMessage As String)
             RemoveWaitGraphic()
             If _presenter IsNot Nothing AndAlso _presenter.Host IsNot Nothing Then
-                ' Pairs with ActivateAfterLightBox in OnRequestCSVFileNameMsgBoxOnClose once the
-                ' open-file question is answered.
-                _presenter.Host.DeactivateBeforeLightBox()
-
                 ' An empty file path means the export failed. The grid's error message is shown,
                 ' or a generic text if that message is empty.
                 If Not String.IsNullOrEmpty(filePath) Then
+                    ' Pairs with ActivateAfterLightBox in OnRequestCSVFileNameMsgBoxOnClose once the
+                    ' open-file question is answered.
+                    _presenter.Host.DeactivateBeforeLightBox()
                     Dim msgVm = _presenter.Host.ShowCustomMessageBox(_presenter, My.Resources.Resources.OpenFileImmediately, MessageType.InfoEventLogModalYesNo, My.Resources.Resources.Question, My.Resources.Resources.Yes, My.Resources.Resources.No, False, True, False, Nothing)
                     AddHandler msgVm.StateChanged, Sub(s, a)
                                                        OnRequestCSVFileNameMsgBoxOnClose(filePath, DirectCast(s, CustomMessageBoxViewModel), a.State)
@@ -192,6 +196,14 @@ Namespace PartControls.Pivot.View
 
         Private Sub UserControl_Loaded(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
             Me.AllowDrop = True
+            If _gridHandlersDetached Then
+                _gridHandlersDetached = False
+                AddHandler PivotGrid.GetExportFilePath, AddressOf pivotView_GetExportFileName
+                AddHandler PivotGrid.ExportCompleted, AddressOf pivotView_ExportCompleted
+                AddHandler PivotGrid.ShowWaitGraphic, AddressOf ShowWaitGraphic
+                AddHandler PivotGrid.HideWaitGraphic, AddressOf RemoveWaitGraphic
+                AddHandler PivotGrid.OpenSelectionForm, AddressOf OpenSelectionForm
+            End If
             Dim basePartService As BasePartService = ServiceManager.Current.GetService(Of BasePartService)(_presenter.ServiceGuid)
             If basePartService IsNot Nothing Then
                 ' The service gets the grid's size at load time. If layout has not run yet, both
@@ -229,13 +241,18 @@ Namespace PartControls.Pivot.View
                 Else
                     Filter.Visibility = Visibility.Collapsed
                 End If
-                ' This puts the saved filter types back, so the metadata keeps its real types
-                ' after the filter view has been set up.
-                For Each unavailableFilter In _unavailableFilters
-                    DirectCast(_presenter.MyMetadata.Fields, DataContainerSet(Of PivotPartField)).GetItemEx(unavailableFilter.Key).FilterType = unavailableFilter.Value
-                Next
             Catch ex As Exception
                 'Exception tritt bei Verwendung von CompositeViews (Teams) auf, daher ignorieren.
+            Finally
+                ' This puts the saved filter types back, so the metadata keeps its real types
+                ' after the filter view has been set up.
+                Try
+                    For Each unavailableFilter In _unavailableFilters
+                        DirectCast(_presenter.MyMetadata.Fields, DataContainerSet(Of PivotPartField)).GetItemEx(unavailableFilter.Key).FilterType = unavailableFilter.Value
+                    Next
+                Catch restoreEx As Exception
+                    TraceLog.Logger.Error(restoreEx.Message)
+                End Try
             End Try
         End Sub
 
@@ -265,6 +282,7 @@ Namespace PartControls.Pivot.View
             RemoveHandler PivotGrid.ShowWaitGraphic, AddressOf ShowWaitGraphic
             RemoveHandler PivotGrid.HideWaitGraphic, AddressOf RemoveWaitGraphic
             RemoveHandler PivotGrid.OpenSelectionForm, AddressOf OpenSelectionForm
+            _gridHandlersDetached = True
         End Sub
 
         Public Sub UpdatePivotDataSource()
