@@ -165,7 +165,7 @@ Namespace PartControls.Selection
             ' Die eigentliche Erstellung übernimmt das ViewModel.
             ' Es bekommt dafür eine Referenz auf die Metadaten übergeben.
 
-            Dim rpMetadata = TryCast(_callerService.Metadata, ReportPart)
+            Dim rpMetadata = TryCast(_callerService?.Metadata, ReportPart)
             ' rpMetadata is Nothing when the caller's metadata is not a ReportPart.
             _viewModel = New SelectionPartViewModel(Me, rpMetadata)
             _view = New SelectionPartView With {.DataContext = _viewModel}
