@@ -651,7 +651,7 @@ Namespace PartControls.Selection.View
                 End If
             Next
 
-            selPart.Fields.Add(page)
+            selPart.Pages.Add(page)
         End Sub
 
         ''' <summary>
@@ -817,7 +817,7 @@ Namespace PartControls.Selection.View
             Next entry
 
             settings.PrinterName = oldName
-            _paperSourcesCache.Add(printerName, paperSources)
+            _paperSourcesCache(printerName) = paperSources
             Return paperSources
         End Function
 
