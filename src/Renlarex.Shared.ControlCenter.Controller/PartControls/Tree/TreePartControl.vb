@@ -330,6 +330,9 @@ Namespace PartControls.Tree
             Dim dataQueryResult As DataQueryResult = TryCast(workerOut.Data, DataQueryResult)
 
             Dim appContext As ApplicationContext = GetSpecificAppContext()
+            If String.IsNullOrEmpty(appContext.SubContext) AndAlso Not String.IsNullOrEmpty(ParentKey) Then
+                appContext.SubContext = ParentKey
+            End If
             Dim ddEventArgs As New GetDataPartEventArgs
             RaiseEvent GetDataPart(Me, ddEventArgs)
             Dim syncContext As SynchronizationContext = SynchronizationContext.Current
