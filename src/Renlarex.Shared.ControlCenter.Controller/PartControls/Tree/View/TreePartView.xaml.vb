@@ -396,7 +396,11 @@ Namespace PartControls.Tree.View
                 ListPartHelper.LogListExtendedVerbose(TraceLog.Logger.WithFuncCtx("OnVmNeedsRefresh"), "DxRefreshData")
 
                 treeListControl.BeginSelection()
-                treeListControl.RefreshData()
+                Try
+                    treeListControl.RefreshData()
+                Finally
+                    treeListControl.EndSelection()
+                End Try
             Catch ex As Exception
                 TraceLog.Logger.LogError(ex)
             End Try
