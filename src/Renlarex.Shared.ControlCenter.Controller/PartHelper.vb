@@ -1072,7 +1072,7 @@ Friend NotInheritable Class PartHelper
 
     ''' <summary>
     ''' Defaults: part1 "$Self", deapth1 -1, part2 empty, deapth2 0. Only the first two ';'
-    ''' segments are read. Example: "A:2;B:1" gives "a", 2, "b", 1 before the checks at the end.
+    ''' segments are read. Example: "A:2;B:1" gives "A", 2, "B", 1 before the checks at the end.
     ''' </summary>
     Public Shared Sub ParseDataServicePayloadControl(controlText As String, ByRef part1 As String, ByRef deapth1 As Int32, ByRef part2 As String, ByRef deapth2 As Int32)
         part1 = "$Self"
@@ -1080,9 +1080,8 @@ Friend NotInheritable Class PartHelper
         part2 = String.Empty
         deapth2 = 0
         If String.IsNullOrEmpty(controlText) Then Exit Sub
-        ' The text is lowercased with the current culture, and outer blanks and semicolons are
-        ' cut before splitting.
-        controlText = controlText.ToLower(System.Globalization.CultureInfo.CurrentCulture).Trim().Trim(";"c)
+        ' Outer blanks and semicolons are cut before splitting.
+        controlText = controlText.Trim().Trim(";"c)
         Dim ctrls() As String = controlText.Split(";"c)
         Dim ctrl As String
         Dim ctrlValue() As String
@@ -1338,7 +1337,7 @@ Friend NotInheritable Class PartHelper
         Dim i As Int32
         'Takeover des Primärbegriffs
         For keyIndex As Int32 = 1 To 3
-            field = PartHelperPublic.GetPrimaryKeyFieldName(metadata, i)
+            field = PartHelperPublic.GetPrimaryKeyFieldName(metadata, keyIndex)
             If Not String.IsNullOrEmpty(field) Then
                 If Not dataFields.ContainsKey(field) Then
                     TraceLog.Logger.LogError("Der Primärschlüsselname '{0}' existiert nicht im Datensatz '{1}'", field, metadata.DataFullName)
