@@ -562,11 +562,12 @@ Public NotInheritable Class PartHelperPublic
 	Private Shared ReadOnly _logTimeLastTaskPaneItemClickToLoadPart As New Lazy(Of Boolean)(
 		Function()
 			Try
-				Dim accessOptions = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(String.Format("Software\\Sage\\Office Line\\{0}\\Options", "8.0"))
-				If accessOptions IsNot Nothing Then
-					' Any non-zero value turns the logging on. A missing value counts as 0.
-					Return CInt(accessOptions.GetValue("LogTimeLastTaskPaneItemToLoadPart", 0)) <> 0
-				End If
+				Using accessOptions = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(String.Format("Software\\Sage\\Office Line\\{0}\\Options", "8.0"))
+					If accessOptions IsNot Nothing Then
+						' Any non-zero value turns the logging on. A missing value counts as 0.
+						Return CInt(accessOptions.GetValue("LogTimeLastTaskPaneItemToLoadPart", 0)) <> 0
+					End If
+				End Using
 			Catch ex As Exception
 				TraceLog.Logger.LogError(ex)
 			End Try
