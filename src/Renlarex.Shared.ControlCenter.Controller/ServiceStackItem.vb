@@ -178,15 +178,17 @@ Friend Class ServiceStackItem
 		Dim optionsPartsPart As String()
 		Dim optionsPart As String
 		Dim isValidSyntax As Boolean = True
+		Dim partCount As Integer = 0
 		Dim sb As New System.Text.StringBuilder()
 
 		For Each stackItem As String In stackParts
 			optionsPartsPart = stackItem.Split(":"c)
 
 			' Separator hinzufügen
-			If sb.Length > 0 Then
+			If partCount > 0 Then
 				sb.Append(";")
 			End If
+			partCount += 1
 
 			If optionsPartsPart.Length < 1 Then
 				isValidSyntax = False
