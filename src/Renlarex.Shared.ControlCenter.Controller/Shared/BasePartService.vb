@@ -137,7 +137,7 @@ Public NotInheritable Class BasePartService
         End AddHandler
 
         RemoveHandler(ByVal value As RoutedEventHandler)
-            Target.RemoveHandler(FetchFactorChangedEvent, value)
+            DirectCast(value.Target, FrameworkElement).RemoveHandler(FetchFactorChangedEvent, value)
         End RemoveHandler
 
         RaiseEvent(ByVal sender As Object, ByVal e As RoutedEventArgs)
@@ -232,20 +232,20 @@ Public NotInheritable Class BasePartService
 
             If index > 0 Then
 
-                ' Rows are read from SourceCollection, while the bounds come from the view's
+                ' Rows are read in view order, and the bounds come from the view's
                 ' Count. ElementAtOrDefault returns Nothing past the end, so HasPreviousKey
                 ' becomes False.
-                PreviousKeySet = GetKeyFields(Source.SourceCollection.Cast(Of Object).ElementAtOrDefault(index - 1))
+                PreviousKeySet = GetKeyFields(Source.Cast(Of Object).ElementAtOrDefault(index - 1))
                 HasPreviousKey = (PreviousKeySet IsNot Nothing)
             Else
                 HasPreviousKey = False
                 PreviousKeySet = Nothing
             End If
 
-            CurrentKeySet = GetKeyFields(Source.SourceCollection.Cast(Of Object).ElementAtOrDefault(index))
+            CurrentKeySet = GetKeyFields(Source.Cast(Of Object).ElementAtOrDefault(index))
 
             If index < Source.Count - 1 Then
-                NextKeySet = GetKeyFields(Source.SourceCollection.Cast(Of Object).ElementAtOrDefault(index + 1))
+                NextKeySet = GetKeyFields(Source.Cast(Of Object).ElementAtOrDefault(index + 1))
                 HasNextKey = (NextKeySet IsNot Nothing)
             Else
                 HasNextKey = False
