@@ -352,6 +352,10 @@ Namespace [Shared].Behaviors
         ''' first/last identity check.
         ''' </summary>
         Private Sub Item_LostFocus(sender As Object, e As RoutedEventArgs)
+            Dim focusSource = TryCast(sender, UIElement)
+            If focusSource IsNot Nothing Then
+                RemoveHandler focusSource.LostFocus, AddressOf Item_LostFocus
+            End If
             Dim lastitem = GetLastItem(AssociatedObject)
             Dim table = TryCast(lastitem, TableView)
             If table Is Nothing Then
@@ -402,6 +406,7 @@ Namespace [Shared].Behaviors
                                     If data.RowData.Row Is Nothing AndAlso
                                        Not cc.EditCore Is Nothing Then
                                         _currentDataClassEdit = cc
+                                        RemoveHandler cc.EditCore.LostFocus, AddressOf Item_LostFocus
                                         AddHandler cc.EditCore.LostFocus, AddressOf Item_LostFocus
                                         Return
                                     End If
@@ -477,6 +482,7 @@ Namespace [Shared].Behaviors
         Protected Overrides Sub OnDetaching()
             Unsubscribe()
             RemoveHandler AssociatedObject.Loaded, AddressOf AssociatedObject_Loaded
+            RemoveHandler AssociatedObject.Unloaded, AddressOf AssociatedObject_Unloaded
             DXSerializer.RemoveEndDeserializingHandler(Me.AssociatedObject, AddressOf LayoutChanged)
             If TypeOf Me.AssociatedObject Is DocumentGroup Then
                 RemoveHandler (CType(AssociatedObject, LayoutGroup)).LayoutChanged, AddressOf LayoutChanged
