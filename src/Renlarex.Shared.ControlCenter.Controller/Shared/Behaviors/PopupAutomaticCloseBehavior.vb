@@ -85,6 +85,12 @@ Namespace [Shared].Behaviors
         End Sub
 
         Protected Overrides Sub OnDetaching()
+            If _parentScrollViews IsNot Nothing Then
+                For Each scroll In _parentScrollViews
+                    RemoveHandler scroll.ScrollChanged, AddressOf ScrollViewer_ScrollChanged
+                Next
+            End If
+            RemoveHandler AssociatedObject.PreviewMouseWheel, AddressOf PopUp_PreviewMouseWheel
             RemoveHandler AssociatedObject.Opened, AddressOf PopUp_Opened
             RemoveHandler AssociatedObject.Closed, AddressOf PopUp_Closed
             MyBase.OnDetaching()
