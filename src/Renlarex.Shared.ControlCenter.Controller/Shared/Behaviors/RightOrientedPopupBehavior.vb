@@ -96,6 +96,7 @@ Namespace [Shared].Behaviors
             ' A width below 1 means the target has not been measured or bound yet. Adjusting then
             ' would shift the popup left by its own width.
             If PlacementTargetWidth < 1 Then Return
+            If AssociatedObject Is Nothing Then Return
 
             ' Puts the popup's right edge at the target's right edge plus PopupHorizontalOffset.
             ' Width 200, offset 10, popup 150 gives 60, and the right edge is at 60 + 150 = 210.
