@@ -189,9 +189,9 @@ Friend Module ContextMenuManager
                         RemoveHandler tmpMenuItem.Click, clickHandler
                         dynFunctionSet = PartHelper.CallDynamicMenu(presenter, methodName, args, callParameters, replacementOfParentMenuItemByFirstSubMenuItem, errorMessage)
                         If dynFunctionSet IsNot Nothing AndAlso dynFunctionSet.Functions.Count > 0 Then
-                            ' All functions of the dynamic set are passed, without the
-                            ' IsChildElement filter used at the top level.
-                            CreateFunctionsSubMenu(fields, partType, dynFunctionSet, tmpMenuItem.Items, dynFunctionSet.Functions, selectedState, clickHandler, presenter, chartSeriesCollection, keyFields, functionSetActivations)
+                            ' Only non-child functions of the dynamic set are passed, with the
+                            ' same IsChildElement filter used at the top level.
+                            CreateFunctionsSubMenu(fields, partType, dynFunctionSet, tmpMenuItem.Items, dynFunctionSet.Functions.Where(Function(p) Not p.IsChildElement), selectedState, clickHandler, presenter, chartSeriesCollection, keyFields, functionSetActivations)
                         Else
                             ' If no dynamic entries are returned, the item is disabled so an empty
                             ' submenu cannot be opened.
