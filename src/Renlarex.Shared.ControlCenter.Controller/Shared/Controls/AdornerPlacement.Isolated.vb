@@ -20,7 +20,7 @@ Friend Enum AdornerPlacement As Byte
      ''' The enum is backed by a Byte, so every member value must stay within 0 to 255.
      ''' </summary>
      Inside = 0
-     Outside = 0
+     Outside = 1
 End Enum
 
 End Namespace
