@@ -39,11 +39,18 @@ Namespace [Shared].Controls
             Return Me.DataContext
          End Get
          Set(ByVal value As BetweenViewModel)
+            Dim oldValue As BetweenViewModel = TryCast(Me.DataContext, BetweenViewModel)
+            If oldValue IsNot Nothing Then
+               RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
+            End If
+
             Me.DataContext = value
 
-            ' Removing first means a view model assigned twice still gets only one handler.
-            RemoveHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
-            AddHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+            If value IsNot Nothing Then
+               ' Removing first means a view model assigned twice still gets only one handler.
+               RemoveHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+               AddHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+            End If
 
          End Set
       End Property
