@@ -582,9 +582,12 @@ Friend Class ButtonBar
                 If overflowMenuItem Is Nothing OrElse overflowMenuItem.Tag Is Nothing Then Continue For
 
                 If ViewModel.Buttons.Count >= DirectCast(overflowMenuItem.Tag, TagData).Index + 1 Then
-                    ' Overflow items are refreshed from the top-level button at Index, even when
-                    ' their tag carries a sub-button index.
+                    ' Overflow items are refreshed from the button at Index, or from its sub-button
+                    ' when their tag carries a sub-button index.
                     overflowModelButton = ViewModel.Buttons(DirectCast(overflowMenuItem.Tag, TagData).Index)
+                    If DirectCast(overflowMenuItem.Tag, TagData).SubIndex >= 0 Then
+                        overflowModelButton = overflowModelButton.SubButtons(DirectCast(overflowMenuItem.Tag, TagData).SubIndex)
+                    End If
                     overflowMenuItem.IsEnabled = overflowModelButton.IsEnabled
                     overflowMenuItem.Header = CreateItemContent(overflowModelButton.Func, 0)
                     If overflowModelButton.IsHidden Then
