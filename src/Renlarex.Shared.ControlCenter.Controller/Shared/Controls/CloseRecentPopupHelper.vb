@@ -21,7 +21,7 @@ Namespace [Shared].Controls
 #Region "MouseSimulator declarations"
          'http://msdn.microsoft.com/en-us/library/windows/desktop/ms646260(v=vs.85).aspx
          <DllImport("user32.dll", CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall)>
-         Private Shared Sub mouse_event(ByVal dwFlags As Long, ByVal dx As Long, ByVal dy As Long, ByVal cButtons As Long, ByVal dwExtraInfo As Long)
+         Private Shared Sub mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As IntPtr)
          End Sub
 
          Private Const MouseeventfLeftdown As Integer = &H2
@@ -37,7 +37,7 @@ Namespace [Shared].Controls
          Public Shared Sub DoMouseClick()
             Dim X As Integer = System.Windows.Forms.Cursor.Position.X
             Dim Y As Integer = System.Windows.Forms.Cursor.Position.Y
-            mouse_event(MouseeventfLeftdown Or MouseeventfLeftup, X, Y, 0, 0)
+            mouse_event(MouseeventfLeftdown Or MouseeventfLeftup, X, Y, 0, IntPtr.Zero)
          End Sub
 
       End Class
