@@ -127,7 +127,7 @@ Namespace [Shared].Controls
 
 			' A change counts as the user's only when the text differs from the field value and
 			' the field is not already inside its own property-change notification.
-			_valueChangedByUser = (ViewModel.Field1 IsNot Nothing AndAlso Not ViewModel.Field1.IsInPropertyChanged AndAlso ViewModel.Field1.Value <> AutoComplete.Text)
+			_valueChangedByUser = (ViewModel IsNot Nothing AndAlso ViewModel.Field1 IsNot Nothing AndAlso Not ViewModel.Field1.IsInPropertyChanged AndAlso ViewModel.Field1.Value <> AutoComplete.Text)
 
 			If Not _valueChangedByUser Then
 				Return
