@@ -43,8 +43,8 @@ Friend Class DataClassEdit
     'ComboBoxEdit's dependencies will be loaded due to the specified editor settings' type.
     Public Sub New()
         _selectedItem = Nothing
-        ' The interval is read once, here, while AutoCompleteDelay still holds its default of 500
-        ' ms. Background priority lets the tick run after pending input and rendering.
+        ' The interval is refreshed from AutoCompleteDelay each time the timer starts.
+        ' Background priority lets the tick run after pending input and rendering.
         _delayTimer = New DispatcherTimer(DispatcherPriority.Background) With { _
          .Interval = TimeSpan.FromMilliseconds(AutoCompleteDelay) _
         }
@@ -67,11 +67,7 @@ Friend Class DataClassEdit
         Get
             Dim customValue As Integer
             customValue = CInt(GetValue(AutoCompleteCharsProperty))
-            If _threshold = customValue Then
-                Return customValue
-            Else
-                Return _threshold
-            End If
+            Return customValue
         End Get
         Set(ByVal value As Integer)
             SetValue(AutoCompleteCharsProperty, value)
@@ -287,14 +283,12 @@ Friend Class DataClassEdit
                             ' This data class and any data class with empty input mask presets
                             ' lower the threshold to 1.
                             If dataClassVM.DataClass.KeyValue.Equals("clsKundeLieferant.Sage.System", StringComparison.OrdinalIgnoreCase) Then
-                                ' _threshold is Shared, so lowering it to 1 here affects every
-                                ' DataClassEdit in the process. The shown code never raises it
-                                ' back to 2.
-                                _threshold = 1
+                                ' Lowering the threshold to 1 here affects only this editor.
+                                SetCurrentValue(AutoCompleteCharsProperty, 1)
                             Else
                                 If Not dataClassVM.DataClass.InputMask Is Nothing Then
                                     If String.IsNullOrEmpty(dataClassVM.DataClass.InputMask.Presets) Then
-                                        _threshold = 1
+                                        SetCurrentValue(AutoCompleteCharsProperty, 1)
                                     End If
                                 End If
                             End If
@@ -423,6 +417,7 @@ Friend Class DataClassEdit
 
         If Me.EditBox.Text.Length > AutoCompleteChars Then
             If IsEditBoxFocused() Then
+                _delayTimer.Interval = TimeSpan.FromMilliseconds(AutoCompleteDelay)
                 _delayTimer.Start()
                 _suppressRecentlist = False
             End If
@@ -560,7 +555,7 @@ Friend Class DataClassEdit
                     If IsPopupOpen _
                         AndAlso Me.DataClassUsage <> Enumerations.FieldUsage.PrimaryKey _
                         AndAlso Not auto Is Nothing _
-                        AndAlso auto.Count > 0 AndAlso Not auto Is Nothing _
+                        AndAlso auto.Count > suppressNoValue AndAlso Not auto Is Nothing _
                         AndAlso auto.PreviousInputText = Me.EditBox.Text _
                         Then
                         ' With no entry chosen and more than the single-match count, the first
