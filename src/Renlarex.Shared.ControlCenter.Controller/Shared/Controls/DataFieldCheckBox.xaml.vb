@@ -51,17 +51,23 @@ Namespace [Shared].Controls
 
     ''' <summary>
     ''' The getter returns Nothing for an empty DataContext and throws if DataContext holds another
-    ''' type. The setter needs a non-Nothing value; removing before adding keeps a single
-    ''' subscription when the same view model is set again.
+    ''' type. The setter accepts Nothing and detaches the previous view model; removing before adding
+    ''' keeps a single subscription when the same view model is set again.
     ''' </summary>
     Public Property ViewModel() As DataFieldCheckBoxViewModel
       Get
         Return DirectCast(DataContext, DataFieldCheckBoxViewModel)
       End Get
       Set(value As DataFieldCheckBoxViewModel)
+        Dim oldVm As DataFieldCheckBoxViewModel = TryCast(DataContext, DataFieldCheckBoxViewModel)
+        If oldVm IsNot Nothing Then
+          RemoveHandler oldVm.DataFieldToViewEvent, AddressOf OnDataFieldToView
+        End If
         DataContext = value
-        RemoveHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
-        AddHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+        If value IsNot Nothing Then
+          RemoveHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+          AddHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+        End If
       End Set
     End Property
 
