@@ -158,10 +158,10 @@ Namespace [Shared].Controls
       ' "Red  |  R01".
       If ViewModel IsNot Nothing AndAlso ViewModel.Entries IsNot Nothing Then
         For Each entry As DataFieldComboBoxEntry In ViewModel.Entries
-          If e.EditValue IsNot Nothing Then
+          If value IsNot Nothing Then
             Keyvalue = If(entry.IndexedKey Is Nothing, "", entry.IndexedKey)
 
-            If Keyvalue.ToLower = CType(e.EditValue, String).ToLower Then
+            If Keyvalue.ToLower = CType(value, String).ToLower Then
               e.DisplayText = If(String.IsNullOrEmpty(entry.IndexedValueExt), entry.IndexedValue, entry.IndexedValue & "  |  " & entry.IndexedValueExt)
               e.Handled = True
             End If
@@ -238,13 +238,13 @@ Namespace [Shared].Controls
           ' service error is shown.
           If valueFromPlatzholder = False Then
 
+            If _staticEntries Is Nothing Then
+              _staticEntries = DirectCast(box.ItemsSource, ObservableCollection(Of DataFieldComboBoxEntry))
+            End If
+
             If dataRefeenceData Is Nothing Then
               box.ItemsSource = Nothing
               Return
-            End If
-
-            If _staticEntries Is Nothing Then
-              _staticEntries = DirectCast(box.ItemsSource, ObservableCollection(Of DataFieldComboBoxEntry))
             End If
 
             Dim filteredEntries As New ObservableCollection(Of DataFieldComboBoxEntry)
