@@ -275,7 +275,7 @@ Namespace [Shared].Controls
                             End If
 
                             ' prüfe ob altes value einen Platzhalter besaß und aktualisiere diesen
-                            If (oldValue.IndexOf("$", StringComparison.Ordinal) <> -1 AndAlso value.IndexOf("$", StringComparison.Ordinal) = -1) Then
+                            If (oldValue IsNot Nothing AndAlso oldValue.IndexOf("$", StringComparison.Ordinal) <> -1 AndAlso value.IndexOf("$", StringComparison.Ordinal) = -1) Then
                                 result = True
                             End If
 
