@@ -134,12 +134,12 @@ Partial Friend Class DataFieldDatePicker
     Dim _clearPressed As Boolean = False
 
     ''' <summary>
-    ''' While the calendar popup is open, value changes are cancelled and the editor's EditValue at
-    ''' that moment is kept. A Nothing value is recorded as a clear.
+    ''' While the calendar popup is open, value changes are cancelled and the new value is kept.
+    ''' A Nothing value is recorded as a clear.
     ''' </summary>
     Private Sub DatePicker1_EditValueChanging(sender As Object, e As EditValueChangingEventArgs) Handles DatePicker1.EditValueChanging
         If DatePicker1.IsPopupOpen Then
-            _tempValue = DatePicker1.EditValue
+            _tempValue = e.NewValue
             If _tempValue Is Nothing Then
                 _clearPressed = True
             End If
