@@ -51,6 +51,7 @@ Namespace [Shared].Controls.DataFieldMultiEdit
             _parent = parent
             _partControl = partControl
             _multiEditViewModel = multiEditViewModel
+            IsHidden = Not IsVisibleByDefault
             _metadataDataClass = Nothing
 
             If _parentViewModel.Metadata IsNot Nothing Then
@@ -476,7 +477,7 @@ Namespace [Shared].Controls.DataFieldMultiEdit
                     Dim dfvm = _multiEditViewModel.FocusedRow.DataFields(Me.Name)
                     _multiEditViewModel.OnMenuItemClicked(dfvm, fce)
                 Else
-                    If fce.Value.Name = "GenerateNewKey" Then
+                    If fce.Value IsNot Nothing AndAlso fce.Value.Name = "GenerateNewKey" Then
                         ' GenerateNewKey with exactly one selected item that is Nothing creates a
                         ' new row instead of changing the focused one. A non-empty
                         ' FunctionCallParameter1 presets the row's Field1 key; otherwise no key
