@@ -660,6 +660,7 @@ Partial Friend Class DataFieldMultiEdit
             ButtonBar1.ParentSelectionState = SelectionState
             UpdateFunctionButtonVisibility()
             If _parentActivatedButtons.Count > 0 Then
+                RemoveHandler partVm.EnableChildFunctionEvent, AddressOf EnableFunctionFromParent
                 AddHandler partVm.EnableChildFunctionEvent, AddressOf EnableFunctionFromParent
             End If
 
@@ -754,7 +755,7 @@ Partial Friend Class DataFieldMultiEdit
                     End If
                 End If
             End If
-        ElseIf func.ActivationDefinedByFunction IsNot Nothing AndAlso func.ActivationDefinedByFunction.StartsWith("$Parent") Then
+        ElseIf func IsNot Nothing AndAlso func.ActivationDefinedByFunction IsNot Nothing AndAlso func.ActivationDefinedByFunction.StartsWith("$Parent") Then
             Dim result As Boolean = ViewModel.ParentViewModel.ExecuteFunction(Nothing, func.Name, Nothing, True, infoMessage, functionException)
             If Not result Then
                 If functionException IsNot Nothing Then
