@@ -9,7 +9,7 @@ Imports Renlarex.Shared.ControlCenter.Controller.Shared.Controls.MultiEdit
 Namespace [Shared].Controls.DataFieldMultiEdit
 
     ''' <summary>
-    ''' Builds the HTML clipboard form: a header with character offsets, then a table wrapped in
+    ''' Builds the HTML clipboard form: a header with UTF-8 byte offsets, then a table wrapped in
     ''' fragment markers.
     ''' </summary>
     Friend Class HtmlForClipboard
@@ -117,16 +117,20 @@ Namespace [Shared].Controls.DataFieldMultiEdit
                 html.AppendLine("</html>")
 
                 'Update positions
-                html.Replace("0000000001", (html.ToString().IndexOf("<html>") + "<html>".Length).ToString("D10"))
-                html.Replace("0000000002", html.ToString().IndexOf("</html>").ToString("D10"))
-                html.Replace("0000000003", (html.ToString().IndexOf("<!--StartFragment-->") + "<!--StartFragment-->".Length).ToString("D10"))
-                html.Replace("0000000004", html.ToString().IndexOf("<!--EndFragment-->").ToString("D10"))
+                html.Replace("0000000001", Utf8Offset(html.ToString(), html.ToString().IndexOf("<html>") + "<html>".Length).ToString("D10"))
+                html.Replace("0000000002", Utf8Offset(html.ToString(), html.ToString().IndexOf("</html>")).ToString("D10"))
+                html.Replace("0000000003", Utf8Offset(html.ToString(), html.ToString().IndexOf("<!--StartFragment-->") + "<!--StartFragment-->".Length).ToString("D10"))
+                html.Replace("0000000004", Utf8Offset(html.ToString(), html.ToString().IndexOf("<!--EndFragment-->")).ToString("D10"))
 
                 xmlBody = html.ToString()
             End If
 
             Return xmlBody
 
+        End Function
+
+        Private Shared Function Utf8Offset(text As String, charIndex As Integer) As Integer
+            Return Encoding.UTF8.GetByteCount(text.Substring(0, charIndex))
         End Function
 
         ''' <summary>
