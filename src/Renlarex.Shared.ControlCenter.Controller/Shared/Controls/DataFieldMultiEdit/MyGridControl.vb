@@ -119,6 +119,10 @@ Partial Friend Class MyGridControl
     Private Overloads Sub OnBandedSourceChanged()
         Bands.Clear()
 
+        If BandsSource Is Nothing Then
+            Exit Sub
+        End If
+
         For Each item In BandsSource
             ' The template must yield a ContentControl whose Content is a GridControlBand.
             ' Otherwise the error is logged and thrown, and Bands keeps only the bands built
@@ -182,7 +186,7 @@ Partial Friend Class MyGridControl
                         ' wird unabhängig von der Position der Fokussierten Zelle bei einem ItemWechsel ausgewählt
                         view.DataControl.UnselectAll()
                         ' Damit der Wechsel nach UnselectAll funktioniert, muss es für das GridControl gemacht werden
-                        view.DataControl.SelectedItem = myGrid.ParentView.ViewModel.Items.IndexOf(participant)
+                        view.DataControl.SelectedItem = participant
                     End If
                 End If
             Else
