@@ -86,7 +86,7 @@ Friend Class MyGridControlBand
 
             Columns.Clear()
 
-            For Each column In ColumnsSource
+            For Each column In If(ColumnsSource, New Global.System.Collections.Generic.List(Of ColumnViewModel)())
                 ' Select the template to load; ColumnTemplate takes precedence over ColumnTemplateSelector
                 Dim columTemplate As DataTemplate = Nothing
                 ' At least one of ColumnTemplate or ColumnTemplateSelector must give a template
