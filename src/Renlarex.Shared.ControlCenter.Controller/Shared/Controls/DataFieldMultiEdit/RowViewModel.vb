@@ -85,7 +85,7 @@ Namespace [Shared].Controls.DataFieldMultiEdit
             _variableDecimalPlacesFields = New Dictionary(Of String, List(Of String))
             ' The collection is built from an array, so RowProperty entries can be appended to it
             ' below.
-            _properties = New PropertyDescriptorCollection(TypeDescriptor.GetProperties(Me).Cast(Of PropertyDescriptor).ToArray)
+            _properties = New PropertyDescriptorCollection(TypeDescriptor.GetProperties(Me, True).Cast(Of PropertyDescriptor).ToArray)
             ' Must run after Model is set, because AddDecimalPlacesDefinedByField reads the
             ' controlling value from Model. It also runs before InitTemplateFields, so data class
             ' fields are added to DataFields and _properties first.
@@ -134,13 +134,13 @@ Namespace [Shared].Controls.DataFieldMultiEdit
                 If column.DataClass IsNot Nothing Then
                     Select Case CType(column.Metadata, DataPartField).DataType
                         Case Renlarex.Shared.RealTimeData.Common.Enumerations.DataTypeDataRecord.DataClass
+                            Dim generateKeysForColumn As Boolean = generateNewKeys
                             If CType(column.Metadata, DataPartField).Name = "KtoDummy" Then
-                                ' The parameter is reassigned rather than copied, so once a
-                                ' "KtoDummy" column is met, every later DataClass column in this
-                                ' loop is also created with False.
-                                generateNewKeys = False
+                                ' Only the "KtoDummy" column itself is created with False. Later
+                                ' DataClass columns in this loop use the parameter's value.
+                                generateKeysForColumn = False
                             End If
-                            thisEditorViewModel = column.CreateDataClassViewModel(generateNewKeys)
+                            thisEditorViewModel = column.CreateDataClassViewModel(generateKeysForColumn)
                             ' Dictionary.Add throws if two columns share a name.
                             _dataClassEditorViewModels.Add(column.Name, thisEditorViewModel)
                             dataFieldDataClassKey1 = thisEditorViewModel.Field1
