@@ -231,8 +231,8 @@ Namespace [Shared].Controls.DataFieldMultiEdit
 
                 Case RealTimeData.Common.Enumerations.DataTypeSimple.Date,
                      RealTimeData.Common.Enumerations.DataTypeSimple.DateTime
-                    ' In UTC mode the written text is in UTC and ends with "Z".
-                    result = Xml.XmlConvert.ToString(RealTimeData.Common.Utilities.Conversion.ToDateTime(valueInvariant, False), XmlDateTimeSerializationMode.Utc)
+                    ' In Unspecified mode the written text keeps the clock time as given and has no offset.
+                    result = Xml.XmlConvert.ToString(RealTimeData.Common.Utilities.Conversion.ToDateTime(valueInvariant, False), XmlDateTimeSerializationMode.Unspecified)
 
                 Case Else
                     ' Types without a conversion pass their invariant text through unchanged.
