@@ -82,6 +82,11 @@ Partial Friend Class DataFieldRtfBox
             Return TryCast(Me.DataContext, DataFieldRtfBoxViewModel)
         End Get
         Set(value As DataFieldRtfBoxViewModel)
+            Dim oldValue As DataFieldRtfBoxViewModel = ViewModel
+            If oldValue IsNot Nothing AndAlso oldValue IsNot value Then
+                RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
+                RemoveHandler oldValue.InsertText, AddressOf OnInsertText
+            End If
             Me.DataContext = value
 
             If value IsNot Nothing Then
@@ -221,6 +226,7 @@ Partial Friend Class DataFieldRtfBox
 
                 RichtextEditHelper.SetHeightAndArrangeScrollbars(editor)
             End If
+            RemoveHandler editor.ContentChanged, AddressOf Richtext_ContentChanged
             AddHandler editor.ContentChanged, AddressOf Richtext_ContentChanged
 
         End If
