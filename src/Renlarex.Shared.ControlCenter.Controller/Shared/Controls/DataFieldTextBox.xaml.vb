@@ -58,6 +58,11 @@ Partial Friend Class DataFieldTextBox
             Return DirectCast(Me.DataContext, DataFieldTextBoxViewModel)
         End Get
         Set(value As DataFieldTextBoxViewModel)
+            Dim oldValue = TryCast(Me.DataContext, DataFieldTextBoxViewModel)
+            If oldValue IsNot Nothing Then
+                RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
+                RemoveHandler oldValue.InsertText, AddressOf OnInsertText
+            End If
             Me.DataContext = value
 
             'value is a Nothing-Object (e.g. replacement with existing layout and control already exists, with new ViewModel)
