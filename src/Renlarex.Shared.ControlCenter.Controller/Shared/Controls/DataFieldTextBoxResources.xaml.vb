@@ -28,6 +28,8 @@ Namespace [Shared].Controls
                     End If
                     If buttonText = "" Then
                         mi.Visibility = Windows.Visibility.Collapsed
+                    Else
+                        mi.Visibility = Windows.Visibility.Visible
                     End If
                     mi.IsEnabled = True
                     mi.Command = vm.FunctionButtonCommand
@@ -54,7 +56,7 @@ Namespace [Shared].Controls
 
                     'Key code for enter
                     t.Text = t.Text.Insert(caretPosition, Environment.NewLine)
-                    t.SelectionStart = caretPosition + 1
+                    t.SelectionStart = caretPosition + Environment.NewLine.Length
                     e.Handled = True
 
                 ElseIf e.Key = Input.Key.Enter Or e.Key = Input.Key.Return Then
