@@ -41,6 +41,10 @@ Namespace [Shared].Controls
                 Return DirectCast(DataContext, DataReferenceComboBoxViewModel)
             End Get
             Set(value As DataReferenceComboBoxViewModel)
+                Dim oldViewModel As DataReferenceComboBoxViewModel = TryCast(Me.DataContext, DataReferenceComboBoxViewModel)
+                If oldViewModel IsNot Nothing Then
+                    RemoveHandler oldViewModel.DataFieldToViewEvent, AddressOf OnDataFieldToView
+                End If
                 Me.DataContext = value
                 ' Removing before adding keeps a repeated assignment of the same view model from
                 ' subscribing twice.
