@@ -100,6 +100,8 @@ Namespace [Shared].Controls
                 Else
                     If SelectedItems.Count > 0 Then
                         _selectedObject = SelectedItems(0)
+                    Else
+                        _selectedObject = Nothing
                     End If
                 End If
             End If
