@@ -198,12 +198,12 @@ Namespace [Shared].Controls.DragnDrop
         End Sub
         Private Sub itemsOnPreviewMouseLeftButtonDown(ByVal sender As Object, ByVal e As MouseButtonEventArgs)
             Dim senderItemsControl As ItemsControl = CType(sender, ItemsControl)
-            Dim process As Boolean = False
+            Dim process As Boolean = True
             Dim hitPoint As Point = e.GetPosition(CType(sender, UIElement))
             VisualTreeHelper.HitTest(Me, AddressOf MyHitTestFilter, AddressOf MyHitTestResult, New System.Windows.Media.PointHitTestParameters(hitPoint))
             Dim item As Object = Nothing
-            If sender.GetType.Equals(GetType(ItemsControl)) Then
-                item = CType(sender, ItemsControl).ItemsSource(0)
+            If sender.GetType.Equals(GetType(ItemsControl)) AndAlso CType(sender, ItemsControl).HasItems Then
+                item = CType(sender, ItemsControl).Items(0)
             End If
             ' The second recorded hit is used when it is set; otherwise the first is used.
             If hitResultsList.Count = 2 Then
@@ -251,7 +251,7 @@ Namespace [Shared].Controls.DragnDrop
             Dim itemsControl As ItemsControl = CType(sender, ItemsControl)
 
             ' Update the dragAdorner if present.
-            If (e.Data.GetDataPresent(ItemType)) Then
+            If ItemType IsNot Nothing AndAlso (e.Data.GetDataPresent(ItemType)) Then
                 UpdateDragAdorner(e.GetPosition(CType(itemsControl, IInputElement)))
             End If
         End Sub
@@ -267,7 +267,7 @@ Namespace [Shared].Controls.DragnDrop
 
             ' See if the data that is present can be dropped on this ItemsControl
             ' and show an adorner if needed.
-            If (e.Data.GetDataPresent(ItemType)) Then
+            If ItemType IsNot Nothing AndAlso (e.Data.GetDataPresent(ItemType)) Then
                 ' Show the DragAdorner
                 InitializeDragAdorner(itemsControl, GetHitData(), e.GetPosition(CType(itemsControl, IInputElement)))
             End If
@@ -291,6 +291,7 @@ Namespace [Shared].Controls.DragnDrop
                 Dim dragData As New DataObject(ItemType, _data)
                 ' DoDragDrop does not return until the drop completes or is cancelled.
                 DragDrop.DoDragDrop(itemsControl, dragData, DragDropEffects.Move)
+                ResetState()
             End If
         End Sub
 
@@ -304,18 +305,18 @@ Namespace [Shared].Controls.DragnDrop
             If sender IsNot Nothing Then
                 If sender.GetType.Equals(GetType(ItemsControl)) Then
                     Dim zielItemControl As ItemsControl = CType(sender, ItemsControl)
-                    ' The target must be bound to an indexable, non-empty collection. A drop is
-                    ' accepted only when its first item's type equals the hit item's type.
-                    If zielItemControl.ItemsSource(0).GetType Is GetItemType() Then
+                    ' The target must be bound to an indexable collection. A drop is accepted
+                    ' when the target is empty or its first item's type equals the hit item's type.
+                    If zielItemControl.ItemsSource IsNot Nothing AndAlso GetItemType() IsNot Nothing AndAlso (Not zielItemControl.HasItems OrElse zielItemControl.ItemsSource(0).GetType Is GetItemType()) Then
 
                         Dim newData As Object
                         ' This is read before the removal, so the item inserted is the same one
                         ' that is removed.
                         newData = GetHitData()
-                        ' The effect reported to the source is Copy without Ctrl and Move with
+                        ' The effect reported to the source is Move with or without
                         ' Ctrl. The list edits below are the same in both cases.
                         If (e.KeyStates And DragDropKeyStates.ControlKey) = 0 Then
-                            e.Effects = DragDropEffects.Copy
+                            e.Effects = DragDropEffects.Move
                         Else
                             e.Effects = DragDropEffects.Move
                         End If
