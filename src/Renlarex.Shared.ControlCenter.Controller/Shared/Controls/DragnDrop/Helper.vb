@@ -25,12 +25,12 @@ Namespace [Shared].Controls.DragnDrop
             If itemsControl.Items.IndexOf(item).Equals(-1) Then
                 If itemsControl.ItemsSource IsNot Nothing Then
                     ' The ItemsControl is bound to a ILIST.
-                    Dim list As IList = CType(itemsControl.ItemsSource, IList)
+                    Dim list As IList = TryCast(itemsControl.ItemsSource, IList)
                     If list IsNot Nothing Then
                         list.Insert(insertIndex - 1, item)
                     Else
                         Dim type As Type = itemsControl.ItemsSource.GetType()
-                        Dim iListType As Type = type.GetInterface("Ilist`1")
+                        Dim iListType As Type = type.GetInterface("IList`1")
 
                         If iListType IsNot Nothing Then
                             Dim insert As MethodInfo = type.GetMethod("Insert")
@@ -80,13 +80,13 @@ Namespace [Shared].Controls.DragnDrop
             If Not index.Equals(-1) Then
                 If itemsControl.ItemsSource IsNot Nothing Then
                     ' The ItemsControl is bound to a ILIST.
-                    Dim list As IList = CType(itemsControl.ItemsSource, IList)
+                    Dim list As IList = TryCast(itemsControl.ItemsSource, IList)
                     If list IsNot Nothing Then
                         list.Remove(item)
                         itemsControl.InvalidateProperty(ItemsControl.ItemsSourceProperty)
                     Else
                         Dim type As Type = itemsControl.ItemsSource.GetType
-                        Dim iListType As Type = type.GetInterface("Ilist`1")
+                        Dim iListType As Type = type.GetInterface("IList`1")
 
                         If iListType IsNot Nothing Then
                             Dim removeAt As MethodInfo = type.GetMethod("RemoveAt")
