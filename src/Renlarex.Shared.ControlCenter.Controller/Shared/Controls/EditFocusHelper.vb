@@ -46,7 +46,7 @@ Namespace [Shared].Controls
     'focus is in edit part but not in a document
     'go to button bar
     If dataEditView Is Nothing = False Then
-     Dim buttonBar = (From obj In LayoutTreeHelper.GetVisualParents(focusedDocumentGroup) Where TypeOf (obj) Is Renlarex.Shared.ControlCenter.Controller.Shared.Controls.ButtonBar2.PrimaryButtonBar).OfType(Of Renlarex.Shared.ControlCenter.Controller.Shared.Controls.ButtonBar2.PrimaryButtonBar).FirstOrDefault()
+     Dim buttonBar = (From obj In LayoutTreeHelper.GetVisualParents(DirectCast(sender, UIElement)) Where TypeOf (obj) Is Renlarex.Shared.ControlCenter.Controller.Shared.Controls.ButtonBar2.PrimaryButtonBar).OfType(Of Renlarex.Shared.ControlCenter.Controller.Shared.Controls.ButtonBar2.PrimaryButtonBar).FirstOrDefault()
      If buttonBar Is Nothing = False Then
       SetFocusInButtonBar(dataEditView, isShift)
      End If
