@@ -62,12 +62,12 @@ Friend Class FailuresExpander
 
     Public Event GoToErrorField(sender As Object, subPartName As String, uuid As String, fieldName As String)
     ''' <summary>
-    ''' The row comes from the grid's CurrentCell, not from the clicked button. The cast requires
+    ''' The row comes from the clicked button's DataContext. The cast requires
     ''' every row to be a DialogErrorItem.
     ''' </summary>
     Private Sub OnGoToButtonClick(sender As Object, e As RoutedEventArgs)
         Dim cellInfo As DataGridCellInfo = Me.DataGrid1.CurrentCell
-        Dim errorItem = DirectCast(cellInfo.Item, DialogErrorItem)
+        Dim errorItem = DirectCast(DirectCast(sender, FrameworkElement).DataContext, DialogErrorItem)
 
         RaiseEvent GoToErrorField(Me, errorItem.SubPartName, errorItem.Uuid, errorItem.FieldName)
     End Sub
