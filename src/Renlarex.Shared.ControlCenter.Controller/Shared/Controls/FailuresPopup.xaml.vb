@@ -76,10 +76,12 @@ Partial Friend Class FailuresPopup
 
 
 
+    Private subscribedErrorItems As INotifyCollectionChanged
+
     ''' <summary>
     ''' Runs when ErrorItems is replaced. The popup opens when the list has entries and closes when
-    ''' it is empty. Removing before adding keeps the handler attached only once to the same
-    ''' collection.
+    ''' it is empty. Removing from the previously attached collection before adding keeps the handler
+    ''' attached only once, and only to the current collection.
     ''' </summary>
     Private Sub DataGrid1_TargetUpdated(sender As Object, e As DataTransferEventArgs) Handles FailuresDataGrid.TargetUpdated
         If (Me.ViewModel Is Nothing) Then
@@ -87,8 +89,11 @@ Partial Friend Class FailuresPopup
         End If
         Me.ViewModel.IsPopupOpen = Me.ViewModel.ErrorItems.Count > 0
 
-        RemoveHandler Me.ViewModel.ErrorItems.CollectionChanged, AddressOf ErrorItemsChanged
-        AddHandler Me.ViewModel.ErrorItems.CollectionChanged, AddressOf ErrorItemsChanged
+        If (Me.subscribedErrorItems IsNot Nothing) Then
+            RemoveHandler Me.subscribedErrorItems.CollectionChanged, AddressOf ErrorItemsChanged
+        End If
+        Me.subscribedErrorItems = Me.ViewModel.ErrorItems
+        AddHandler Me.subscribedErrorItems.CollectionChanged, AddressOf ErrorItemsChanged
 
     End Sub
 
