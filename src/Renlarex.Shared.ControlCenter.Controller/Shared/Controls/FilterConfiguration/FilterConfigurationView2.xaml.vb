@@ -28,6 +28,10 @@ Partial Class FilterConfigurationView2
         Dim oldViewModel As FilterConfigurationViewModel2 = TryCast(e.OldValue, FilterConfigurationViewModel2)
         Dim newViewModel As FilterConfigurationViewModel2 = TryCast(e.NewValue, FilterConfigurationViewModel2)
 
+        If oldViewModel IsNot Nothing Then
+            RemoveHandler oldViewModel.PropertyChanged, AddressOf OnVmPropertyChanged
+        End If
+
         If newViewModel IsNot Nothing Then
             AddHandler newViewModel.PropertyChanged, AddressOf OnVmPropertyChanged
         End If
