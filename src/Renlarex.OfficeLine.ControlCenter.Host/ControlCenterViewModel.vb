@@ -302,7 +302,7 @@ Class ControlCenterViewModel
 
     Public Sub NotifyParts(ByVal token As String)
         ' Passes the same token to every pooled part, in pool order.
-        If PartsPool IsNot Nothing Then
+        If _view IsNot Nothing AndAlso PartsPool IsNot Nothing Then
             For Each part As IPartControl In PartsPool.Parts
                 part.Notify(token)
             Next
