@@ -72,7 +72,9 @@ Namespace Interop71
 
         Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop71._SecParameters.bDelete
             If TypeOf vntIndex Is Integer Then
-                Return _realCollection.Delete(CInt(vntIndex))
+                ' The 1-based COM index is shifted to the 0-based index, as in the other
+                ' collections.
+                Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 ' String keys go through HandleString before deletion, as lookups do.
                 COMInteropHelper.HandleString(CStr(vntIndex))
