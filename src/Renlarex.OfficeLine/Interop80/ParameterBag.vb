@@ -162,6 +162,7 @@ Public Class ParameterBag
     End Property
 
     Public Function lGetParamterTypeCode(ByVal sKey As String) As ParameterBagTypeCodes Implements _ParameterBag.lGetParamterTypeCode
+        Core.Tools.COMInteropHelper.HandleString(sKey)
         ' The TypeCode is converted by number, so each ParameterBagTypeCodes member stands for the
         ' TypeCode with the same value.
         Return CType(_realParameterBag.GetParameterType(sKey), ParameterBagTypeCodes)
