@@ -152,6 +152,7 @@ Public Class ParameterBag
         End Set
     End Property
     Public Function lGetParamterTypeCode(ByVal sKey As String) As OLSysIInterop70.ParameterBagTypeCodes Implements OLSysIInterop70.ParameterBag.lGetParamterTypeCode
+        HandleString(sKey)
         Return _realParameterBag.GetParameterType(sKey)
     End Function
     ''' <summary>
