@@ -67,7 +67,7 @@ Namespace Interop80
         Public Function vntUniversal80(ByVal nFunction As Integer, ByRef vntParams As System.Array) As Object
             Dim lngFunction As Integer = nFunction
 
-            Debug.Assert(Not "Error: Messages should be implemented in this section.")
+            Debug.Assert(False, "Error: Messages should be implemented in this section.")
 
             Err.Raise(5, _
                       "OLSysIInterop80.SecMethods(vntUniversal)", _
