@@ -113,7 +113,7 @@ Namespace Interop80
         Public Function vntUniversal80(ByVal lFunction As Integer, ByRef vntParams As System.Array) As Object
             Dim lngFunction As Integer = lFunction
 
-            Debug.Assert(Not "Error: Messages should be implemented in this section.")
+            Debug.Assert(False, "Error: Messages should be implemented in this section.")
 
             Err.Raise(5, _
                       "OLSysIInterop80.SecFormOption(vntUniversal)", _
