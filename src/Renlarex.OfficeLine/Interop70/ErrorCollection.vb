@@ -42,9 +42,10 @@ Namespace Interop70
 
         Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As ApplicationStateInfoItem
             Get
-                ' The key is normalized before the engine lookup.
+                ' The key is normalized before the engine lookup. It is numeric text read as a
+                ' 1-based position, so "3" reads the third item, as 3 does.
                 HandleString(key)
-                Return _realCollection.Item(key)
+                Return _realCollection.Item(CInt(key) - 1)
             End Get
         End Property
 
