@@ -642,10 +642,10 @@ Namespace Interop80
         Protected Overrides ReadOnly Property GetRealItem(ByVal key As String) As Global.Renlarex.OfficeLine.Security.SecUser
             Get
                 COMInteropHelper.HandleString(key)
-                ' The key is converted with CInt, so only numeric text works. "3" becomes 3, "2.5"
-                ' rounds to 2, and non-numeric text throws InvalidCastException. The number is not
-                ' shifted by one here.
-                Return _realCollection(CInt(key))
+                ' The key is converted with CInt, so only numeric text works. "3" reads the third
+                ' user, as 3 does, "2.5" rounds to 2, and non-numeric text throws
+                ' InvalidCastException.
+                Return _realCollection(CInt(key) - 1)
             End Get
         End Property
 
