@@ -80,10 +80,10 @@ Namespace Interop70
         End Function
 
         Public Overloads Function bDelete(ByVal vntIndex As Object) As Boolean Implements _SecPermissions.bDelete
-            ' COM clients pass the index as a Variant. Only a boxed Int32 (a VBA Long) or a String
-            ' matches here. A VBA Integer arrives as Int16 and a Double as Double, so neither one
-            ' matches and nothing is deleted.
-            If TypeOf vntIndex Is Integer Then
+            ' COM clients pass the index as a Variant. Only a boxed Int32 (a VBA Long), an Int16 (a
+            ' VBA Integer) or a String matches here. A Double arrives as Double, so it does not
+            ' match and nothing is deleted.
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 ' The COM index is 1-based and the real collection is addressed 0-based. An index
                 ' of 1 deletes the first element, and an index of 0 is passed on as -1.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
@@ -214,8 +214,8 @@ Namespace Interop70
         End Function
 
         Public Overloads Function bDelete(ByVal vntIndex As Object) As Boolean Implements _SecRules.bDelete
-            If TypeOf vntIndex Is Integer Then
-                ' Same index rules as SecPermissions.bDelete: only Int32 or String is accepted,
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
+                ' Same index rules as SecPermissions.bDelete: only Int32, Int16 or String is accepted,
                 ' and a 1-based COM index becomes 0-based here.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
@@ -672,8 +672,8 @@ Namespace Interop70
 
         End Function
         Public Overloads Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop70._SecUsers.bDelete
-            If TypeOf vntIndex Is Integer Then
-                ' Same index rules as SecPermissions.bDelete: only Int32 or String is accepted,
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
+                ' Same index rules as SecPermissions.bDelete: only Int32, Int16 or String is accepted,
                 ' and a 1-based COM index becomes 0-based here.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
