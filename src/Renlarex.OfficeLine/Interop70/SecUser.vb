@@ -218,10 +218,10 @@ Namespace Interop70
 
 
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop70.SecClients.bDelete
-            ' Only a boxed Int32 or a String is recognised. A Short (what a VB6 Integer arrives
-            ' as), an Int64, a Double or Nothing falls through and returns False without deleting
-            ' anything.
-            If TypeOf (vntIndex) Is Int32 Then
+            ' Only a boxed Int32, a Short (what a VB6 Integer arrives as) or a String is
+            ' recognised. An Int64, a Double or Nothing falls through and returns False without
+            ' deleting anything.
+            If TypeOf (vntIndex) Is Int32 OrElse TypeOf (vntIndex) Is Int16 Then
                 ' The caller's number is reduced by 1 before Delete sees it, so passing 1 reaches
                 ' Delete as 0.
                 Return _realCollection.Delete(CType(vntIndex, Integer) - 1)
@@ -361,9 +361,9 @@ Namespace Interop70
 
 
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop70.SecFormOptions.bDelete
-            ' Same rule as the other wrappers: only Int32 or String is accepted. Any other type
+            ' Same rule as the other wrappers: only Int32, Int16 or String is accepted. Any other type
             ' returns False, and an integer is reduced by 1 before Delete.
-            If TypeOf (vntIndex) Is Int32 Then
+            If TypeOf (vntIndex) Is Int32 OrElse TypeOf (vntIndex) Is Int16 Then
                 Return _realCollection.Delete(CType(vntIndex, Integer) - 1)
             ElseIf TypeOf (vntIndex) Is String Then
                 COMInteropHelper.HandleString(CType(vntIndex, String))
@@ -477,9 +477,9 @@ Namespace Interop70
 
 
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop70.SecFormPermissions.bDelete
-            ' Only Int32 or String is accepted. Any other type returns False, and an integer is
+            ' Only Int32, Int16 or String is accepted. Any other type returns False, and an integer is
             ' reduced by 1 before Delete.
-            If TypeOf (vntIndex) Is Int32 Then
+            If TypeOf (vntIndex) Is Int32 OrElse TypeOf (vntIndex) Is Int16 Then
                 Return _realCollection.Delete(CType(vntIndex, Integer) - 1)
             ElseIf TypeOf (vntIndex) Is String Then
                 COMInteropHelper.HandleString(CType(vntIndex, String))
@@ -701,9 +701,9 @@ Namespace Interop70
 
 
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop70.SecGroups.bDelete
-            ' Only Int32 or String is accepted. Any other type returns False, and an integer is
+            ' Only Int32, Int16 or String is accepted. Any other type returns False, and an integer is
             ' reduced by 1 before Delete.
-            If TypeOf (vntIndex) Is Int32 Then
+            If TypeOf (vntIndex) Is Int32 OrElse TypeOf (vntIndex) Is Int16 Then
                 Return _realCollection.Delete(CType(vntIndex, Integer) - 1)
             ElseIf TypeOf (vntIndex) Is String Then
                 COMInteropHelper.HandleString(CType(vntIndex, String))
@@ -816,9 +816,9 @@ Namespace Interop70
 
 
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop70.SecOptions.bDelete
-            ' Only Int32 or String is accepted. Any other type returns False, and an integer is
+            ' Only Int32, Int16 or String is accepted. Any other type returns False, and an integer is
             ' reduced by 1 before Delete.
-            If TypeOf (vntIndex) Is Int32 Then
+            If TypeOf (vntIndex) Is Int32 OrElse TypeOf (vntIndex) Is Int16 Then
                 Return _realCollection.Delete(CType(vntIndex, Integer) - 1)
             ElseIf TypeOf (vntIndex) Is String Then
                 COMInteropHelper.HandleString(CType(vntIndex, String))
@@ -933,8 +933,8 @@ Namespace Interop70
 
 
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop70.SecParameters.bDelete
-            ' Only Int32 or String is accepted. Any other type, including Short, returns False.
-            If TypeOf (vntIndex) Is Int32 Then
+            ' Only Int32, Int16 or String is accepted. Any other type returns False.
+            If TypeOf (vntIndex) Is Int32 OrElse TypeOf (vntIndex) Is Int16 Then
                 ' The caller's number is reduced by 1 before Delete sees it, as in the other
                 ' security wrappers in this file.
                 Return _realCollection.Delete(CType(vntIndex, Integer) - 1)
