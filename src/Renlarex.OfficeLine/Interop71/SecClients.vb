@@ -77,9 +77,9 @@ Namespace Interop71
     Implements OLSysIInterop71._SecClients.bDelete
 
             ' COM positions start at 1 and the wrapped collection's start at 0, so position 1
-            ' deletes element 0. Only a boxed Int32 counts as a position; Short, Double or any
+            ' deletes element 0. Only a boxed Int32 or Short counts as a position; Double or any
             ' other numeric type falls to the False branch.
-            If TypeOf vntIndex Is Integer Then
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 COMInteropHelper.HandleString(CStr(vntIndex))
