@@ -73,15 +73,15 @@ Namespace Interop71
         End Function
 
         Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop71._SecFormOptions.bDelete
-            If TypeOf vntIndex Is Integer Then
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 ' Subtracting 1 maps the 1-based COM position to the 0-based one, so 1 removes the
-                ' first entry. Only a boxed Int32 is taken as a position.
+                ' first entry. Only a boxed Int32 or Short is taken as a position.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 COMInteropHelper.HandleString(CStr(vntIndex))
                 Return _realCollection.Delete(CStr(vntIndex))
             Else
-                ' Nothing, Short, Double and every other type delete nothing and report False.
+                ' Nothing, Double and every other type delete nothing and report False.
                 Return False
             End If
         End Function
