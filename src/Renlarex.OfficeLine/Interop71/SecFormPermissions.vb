@@ -71,15 +71,15 @@ Namespace Interop71
         End Function
 
         Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop71._SecFormPermissions.bDelete
-            If TypeOf vntIndex Is Integer Then
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 ' COM callers count from 1 and the wrapped collection from 0, so index 3 deletes
-                ' element 2. A position must arrive as a boxed Int32 to be treated as one.
+                ' element 2. A position must arrive as a boxed Int32 or Short to be treated as one.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 COMInteropHelper.HandleString(CStr(vntIndex))
                 Return _realCollection.Delete(CStr(vntIndex))
             Else
-                ' Any index that is neither Int32 nor String, Nothing included, leaves the
+                ' Any index that is neither Int32, Short nor String, Nothing included, leaves the
                 ' collection untouched and returns False.
                 Return False
             End If
