@@ -90,14 +90,14 @@ Namespace Interop71
     Implements OLSysIInterop71._SecGroups.bDelete
 
             ' The 1-based COM position becomes 0-based, so 1 deletes the first group. Only a boxed
-            ' Int32 is read as a position.
-            If TypeOf vntIndex Is Integer Then
+            ' Int32 or Short is read as a position.
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 COMInteropHelper.HandleString(CStr(vntIndex))
                 Return _realCollection.Delete(CStr(vntIndex))
             Else
-                ' Nothing and every other non-Int32, non-String index delete nothing and return
+                ' Nothing and every other non-Int32, non-Short, non-String index delete nothing and return
                 ' False.
                 Return False
             End If
