@@ -72,15 +72,15 @@ Namespace Interop71
         End Function
 
         Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop71._SecOptions.bDelete
-            If TypeOf vntIndex Is Integer Then
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 ' COM positions start at 1 and the wrapped collection's at 0, so 1 removes element
-                ' 0. Short or Double indices are not Int32 and so are not treated as positions.
+                ' 0. Double indices are not Int32 or Short and so are not treated as positions.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 COMInteropHelper.HandleString(CStr(vntIndex))
                 Return _realCollection.Delete(CStr(vntIndex))
             Else
-                ' Any index that is neither Int32 nor String, Nothing included, deletes nothing
+                ' Any index that is neither Int32, Short nor String, Nothing included, deletes nothing
                 ' and returns False.
                 Return False
             End If
