@@ -71,7 +71,7 @@ Namespace Interop71
         End Function
 
         Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop71._SecParameters.bDelete
-            If TypeOf vntIndex Is Integer Then
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 ' The 1-based COM index is shifted to the 0-based index, as in the other
                 ' collections.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
@@ -80,7 +80,7 @@ Namespace Interop71
                 COMInteropHelper.HandleString(CStr(vntIndex))
                 Return _realCollection.Delete(CStr(vntIndex))
             Else
-                ' Nothing, Short, Double and every other type delete nothing and return False.
+                ' Nothing, Double and every other type delete nothing and return False.
                 Return False
             End If
         End Function
