@@ -72,9 +72,9 @@ Namespace Interop71
         End Function
 
         Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop71._SecPermissions.bDelete
-            If TypeOf vntIndex Is Integer Then
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 ' Subtracting 1 turns the 1-based COM position into the 0-based one, so position 2
-                ' deletes element 1. Only a boxed Int32 is read as a position.
+                ' deletes element 1. Only a boxed Int32 or Short is read as a position.
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 COMInteropHelper.HandleString(CStr(vntIndex))
