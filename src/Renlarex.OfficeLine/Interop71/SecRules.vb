@@ -82,9 +82,8 @@ Namespace Interop71
 
         Public Function bDelete(ByVal vntIndex As Object) As Boolean Implements OLSysIInterop71._SecRules.bDelete
             ' COM callers pass a 1-based position, so 1 deletes element 0 of the real collection.
-            ' A value that is neither Integer nor String, a Short included, falls through to
-            ' False.
-            If TypeOf vntIndex Is Integer Then
+            ' A value that is neither Integer, Short nor String falls through to False.
+            If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
                 Return _realCollection.Delete(CInt(vntIndex) - 1)
             ElseIf TypeOf vntIndex Is String Then
                 COMInteropHelper.HandleString(CStr(vntIndex))
