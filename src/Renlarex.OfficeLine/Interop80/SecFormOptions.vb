@@ -80,9 +80,9 @@ Partial Public Class SecFormOptions
     End Function
 
     Public Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop80.SecFormOptions.bDelete
-        ' Only a 32-bit Integer (a COM Long) counts as a 1-based index, so 1 deletes item 0. A
-        ' Short, a Double or any type other than Integer or String returns False.
-        If TypeOf vntIndex Is Integer Then
+        ' A 32-bit Integer (a COM Long) or a Short (a VB6 Integer) counts as a 1-based index, so
+        ' 1 deletes item 0. A Double or any type other than these or String returns False.
+        If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
             ' Beachte Index von 1 bei Interop-Klassen
             Return _realCollection.Delete(CInt(vntIndex) - 1)
         ElseIf TypeOf vntIndex Is String Then
