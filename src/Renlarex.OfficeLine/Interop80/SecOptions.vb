@@ -80,9 +80,9 @@ Partial Public Class SecOptions
     End Function
 
     Public Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop80.SecOptions.bDelete
-        ' Only a 32-bit Integer counts as a 1-based index, so 1 deletes item 0. Any type other
-        ' than Integer or String returns False.
-        If TypeOf vntIndex Is Integer Then
+        ' A 32-bit Integer or a Short (a VB6 Integer) counts as a 1-based index, so 1 deletes
+        ' item 0. Any type other than these or String returns False.
+        If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
             ' Beachte Index von 1 bei Interop-Klassen
             Return _realCollection.Delete(CInt(vntIndex) - 1)
         ElseIf TypeOf vntIndex Is String Then
