@@ -78,9 +78,9 @@ Partial Public Class SecParameters
     End Function
 
     Public Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop80.SecParameters.bDelete
-        ' Only a 32-bit Integer takes the index path, and any type other than Integer or String
-        ' returns False.
-        If TypeOf vntIndex Is Integer Then
+        ' A 32-bit Integer or a Short (a VB6 Integer) takes the index path, and any type other
+        ' than these or String returns False.
+        If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
             ' The 1-based COM index is shifted to the 0-based index, as in the other
             ' collections.
             Return _realCollection.Delete(CInt(vntIndex) - 1)
