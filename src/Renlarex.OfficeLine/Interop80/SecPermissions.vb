@@ -79,9 +79,9 @@ Partial Public Class SecPermissions
     End Function
 
     Public Function bDelete(vntIndex As Object) As Boolean Implements OLSysIInterop80.SecPermissions.bDelete
-        ' Only a 32-bit Integer (a COM Long) counts as a 1-based index, so 2 deletes item 1. Any
-        ' type other than Integer or String returns False.
-        If TypeOf vntIndex Is Integer Then
+        ' A 32-bit Integer (a COM Long) or a Short (a VB6 Integer) counts as a 1-based index, so
+        ' 2 deletes item 1. Any type other than these or String returns False.
+        If TypeOf vntIndex Is Integer OrElse TypeOf vntIndex Is Short Then
             ' Beachte Index von 1 bei Interop-Klassen
             Return _realCollection.Delete(CInt(vntIndex) - 1)
         ElseIf TypeOf vntIndex Is String Then
