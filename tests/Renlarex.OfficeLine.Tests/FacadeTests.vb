@@ -62,6 +62,24 @@ Public Class FacadeTests
         Assert.Equal(-2147217900, oErrors.oItemError(3).lNumber)
     End Sub
 
+    <Fact>
+    Public Sub ErrorCollectionReadsNumericTextAsTheSameOneBasedPositionAsANumber()
+        Dim oErrors As New Interop80.ErrorCollection()
+        oErrors.oAdd2(4711, "Erster", "Test", False)
+        oErrors.oAdd2(4712, "Zweiter", "Test", False)
+
+        Assert.Equal(4711, oErrors.Item("1").lNumber)
+        Assert.Equal(oErrors.Item(2).lNumber, oErrors.Item("2").lNumber)
+    End Sub
+
+    <Fact>
+    Public Sub ParameterBagGivesTheTypeOfAValueStoredUnderANullKey()
+        Dim oBag As OLSysIInterop80.ParameterBag = New Interop80.ParameterBag()
+        oBag.sItem(Nothing) = "Wert"
+
+        Assert.Equal(OLSysIInterop80.ParameterBagTypeCodes.olStringParameter, oBag.lGetParamterTypeCode(Nothing))
+    End Sub
+
     ''' <summary>A VBA Err object as a VB6 client hands it over.</summary>
     Private Class VbError
         Implements VBA.ErrObject
