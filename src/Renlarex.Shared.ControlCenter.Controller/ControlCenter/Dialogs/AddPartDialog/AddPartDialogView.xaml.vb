@@ -98,6 +98,7 @@ Partial Friend Class AddPartDialogView
             LoadPart()
         Else
             _loadPartWorker = Nothing
+            If _viewModel.SelectedPartInfo Is Nothing Then Return
             _currentPartImage = _partImageSource.FindImageByPartType(_viewModel.SelectedPartInfo.PartType)
             SetupPartImage()
         End If
