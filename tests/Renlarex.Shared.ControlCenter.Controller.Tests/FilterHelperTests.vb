@@ -129,4 +129,17 @@ Public Class FilterHelperTests
         Assert.Null(Filter(listPart, "Name"))
     End Sub
 
+    <Fact>
+    Public Sub AscendingGridSortIsStoredOnTheField()
+        Dim listPart = Part("Name")
+        listPart.DataSource = New DataSource()
+        listPart.Fields.TryGetItem("Name").IsSortable = True
+        Dim sorting As New DevExpress.Xpf.Grid.GridSortInfoCollection()
+        sorting.Add(New DevExpress.Xpf.Grid.GridSortInfo("Name", System.ComponentModel.ListSortDirection.Ascending))
+
+        FilterHelper.StoreSortInfoInListPart(sorting, listPart)
+
+        Assert.True(DirectCast(listPart.Fields.TryGetItem("Name"), ListPartField).IsOrderedAsc)
+    End Sub
+
 End Class
