@@ -62,4 +62,13 @@ Public Class PartDataSourceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ServiceCallOptionsKeepTheirDepthWhenAPartGivesNoOption()
+        Dim child As New ServiceStackItem(Nothing, "", Nothing, Nothing, ServiceCallerType.DataService, "")
+        Dim item As New ServiceStackItem(Nothing, "", "f:n;f:l", child, ServiceCallerType.DataService, "Lesen")
+
+        Assert.Equal({ServiceStackItem.ReadOptions.Ignorieren, ServiceStackItem.ReadOptions.NurFelder}, {item.ReadOption, child.ReadOption})
+        Assert.Equal({ServiceStackItem.WriteOptions.Ignorieren, ServiceStackItem.WriteOptions.Ignorieren}, {item.WriteOption, child.WriteOption})
+    End Sub
+
 End Class
