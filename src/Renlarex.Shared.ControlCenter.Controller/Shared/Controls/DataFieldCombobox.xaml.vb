@@ -58,6 +58,11 @@ Namespace [Shared].Controls
         Return DirectCast(DataContext, DataFieldComboboxViewModel)
       End Get
       Set(value As DataFieldComboboxViewModel)
+        Dim oldValue As DataFieldComboboxViewModel = TryCast(DataContext, DataFieldComboboxViewModel)
+        If oldValue IsNot Nothing Then
+          RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
+          RemoveHandler CType(oldValue.Entries, ObservableCollection(Of DataFieldComboBoxEntry)).CollectionChanged, AddressOf OnEntriesCollectionChanged
+        End If
         DataContext = value
         RemoveHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
         AddHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
