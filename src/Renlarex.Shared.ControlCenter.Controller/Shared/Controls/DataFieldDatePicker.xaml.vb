@@ -38,6 +38,11 @@ Partial Friend Class DataFieldDatePicker
             Return DirectCast(DataContext, DataFieldDatePickerViewModel)
         End Get
         Set(value As DataFieldDatePickerViewModel)
+            Dim oldValue As DataFieldDatePickerViewModel = TryCast(DataContext, DataFieldDatePickerViewModel)
+            If oldValue IsNot Nothing Then
+                RemoveHandler oldValue.ClosePopupManuel, AddressOf OnClosePopupManuel
+                RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
+            End If
             DataContext = value
             ' Removing before adding means that assigning the same view model again does not
             ' subscribe the handlers twice.
