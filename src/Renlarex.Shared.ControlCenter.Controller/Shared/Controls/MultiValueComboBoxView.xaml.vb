@@ -41,6 +41,10 @@ Class MultiValueComboBoxView
             Return DataContext
         End Get
         Set(value As MultiValueComboBoxViewModel)
+            Dim oldValue As MultiValueComboBoxViewModel = TryCast(DataContext, MultiValueComboBoxViewModel)
+            If oldValue IsNot Nothing Then
+                RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
+            End If
             DataContext = value
             ' The handler is removed before it is added, so assigning the same view model again
             ' does not subscribe twice.
