@@ -55,4 +55,17 @@ Public Class ListPartDataLoadingTests
         Assert.Equal(41, list(0)("Country"))
     End Sub
 
+    <Fact>
+    Public Sub ClearedReferenceFieldIsStoredAsNothingAndClearedTextAsEmptyText()
+        Dim fields = {Field("Country", DataTypeExtended.Integer, withReference:=True), Field("Code", DataTypeExtended.String, withReference:=True)}
+        Dim list = Load(fields, {49, "DE"})
+        Dim columns = DirectCast(list, ITypedList).GetItemProperties(Nothing)
+
+        columns("Country").SetValue(list(0), "")
+        columns("Code").SetValue(list(0), "")
+
+        Assert.Null(list(0)("Country"))
+        Assert.Equal("", list(0)("Code"))
+    End Sub
+
 End Class
