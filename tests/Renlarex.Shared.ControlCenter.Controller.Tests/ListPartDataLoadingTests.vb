@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports Renlarex.Shared.ControlCenter.Controller.Shared
 Imports Renlarex.Shared.RealTimeData.Common
 Imports Renlarex.Shared.RealTimeData.Common.Enumerations
+Imports Renlarex.Shared.ControlCenter.Controller.PartControls
 
 ''' <summary>
 ''' The rows of a list part reach the grid as a typed list whose columns come from the part's
@@ -66,6 +67,17 @@ Public Class ListPartDataLoadingTests
 
         Assert.Null(list(0)("Country"))
         Assert.Equal("", list(0)("Code"))
+    End Sub
+
+    <Fact>
+    Public Sub MacroWriteToAnUnknownMetadataPathIsRefusedAndChangesNothing()
+        Dim part As New ListPart() With {.Title = "Orders"}
+        Dim args As New MacroInterpreter.MacroCallbackArgs(Nothing, MacroInterpreter.CallbackType.Field_SetFieldValue, "")
+        args.SetFieldValueParams.FieldName = "$Metadata.$Other.Title"
+        args.SetFieldValueParams.Value = "Returns"
+
+        Assert.False(NavigationPartMacroCallbackHandler.HandleMetadata(args, part, part.Fields))
+        Assert.Equal("Orders", part.Title)
     End Sub
 
 End Class
