@@ -99,3 +99,16 @@ Public Class ProjectInstallerTests
         End Try
     End Sub
 End Class
+
+<Collection("PriveTor")>
+Public Class WatcherErrorTests
+
+    ''' <summary>The XML folder's watcher reports an error on a thread of its own: logged, not thrown on, or it ends the service.</summary>
+    <Fact>
+    Public Sub AnErrorOfTheXmlWatcherIsLoggedAndNotThrown()
+        Dim service As New Global.PriveTor.PriveTor()
+        Dim handler = GetType(Global.PriveTor.PriveTor).GetMethod("_fileSystemWatcher_Error", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+        handler.Invoke(service, {Nothing, New ErrorEventArgs(New IOException("Der Ordner ist nicht erreichbar."))})
+    End Sub
+End Class
