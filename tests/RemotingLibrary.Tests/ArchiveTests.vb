@@ -57,6 +57,22 @@ Public Class ArchiveTests
         End Using
     End Sub
 
+    ''' <summary>With "*" before "pdf" in the settings, a drawing is filed to the folder of "*"; its entries take the tab of "*" too.</summary>
+    <Fact>
+    Public Sub AFileFiledByTheWildcardTakesTheTabOfTheWildcard()
+        _erp.Settings("sageOLSammelmappenField", "Matchcode",
+                      "sageOLSammelmappenTargetFolderExtensions", "*;pdf",
+                      "sageOLSammelmappenTargetFolders", Path.Combine(_folder, "dxf") & ";" & Path.Combine(_folder, "pdf"),
+                      "sageOLSammelmappenTargetFolderTabs", "2;1",
+                      "sageOLSammelmappenOverwriteFile", "1")
+        _erp.Article("AR-4721", "ZNR200", "", "")
+
+        Assert.True(_core.SammelmappenHandler.ProcessFile(Deliver("ZNR200_Blatt1.pdf", "content")))
+
+        Assert.Equal({Path.Combine(_folder, "dxf", "ZNR200_Blatt1.pdf") & "|2"},
+                     _erp.Rows("SELECT Quelle, Mappe FROM KHKSammelmappen WHERE Mandant = 1 AND Schluessel = 'AR-4721'"))
+    End Sub
+
     <Fact>
     Public Sub ANameAgainstTheRulesIsReportedAndNothingWritten()
         Dim file As String = Deliver("PDM__Blatt.pdf", "content")
