@@ -69,6 +69,16 @@ Public Class BomImportTests
         Assert.Equal({"0", "1"}, _erp.Rows("SELECT AKTION FROM DPSARTIKELHISTORIE WHERE ARTNUMMER = 'P-500' AND XMLDATEI = @p0 ORDER BY DATUM, AKTION", Path.GetFileName(_file)))
     End Sub
 
+    ''' <summary>A part's sub-item without its resource number is left out with a warning; the part is still written.</summary>
+    <Fact>
+    Public Sub APartWithASubItemLackingItsNumberIsStillImported()
+        WriteBom({"Artikelnummer", "Menge", "Bezeichnung1", "S_0_Ressourcetyp"}, {"P-510", "1", "Blech", "AG"})
+
+        Assert.True(_core.RessourceListHandler.parseXML(_file))
+
+        Assert.Equal("Blech", _erp.Scalar("SELECT Bezeichnung1 FROM KHKArtikel WHERE Artikelnummer = 'P-510' AND Mandant = 1"))
+    End Sub
+
     <Fact>
     Public Sub AMalformedFileFailsAndWritesNothing()
         Dim articles As Object = _erp.Scalar("SELECT COUNT(*) FROM KHKArtikel")
