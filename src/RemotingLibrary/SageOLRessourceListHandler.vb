@@ -1499,7 +1499,7 @@ Public Class SageOLRessourceListHandler
                     sageOLApplicationHandler._logger.Log(NLog.LogLevel.Warn, _
                                                         String.Format("Eintrag wird nicht als Unterelement in die Resourcenliste 
                                                         von Artikel {0} eingetragen. Entweder fehlt die Resourcennummer 
-                                                        oder es ist kein gültiger Ressourcentyp. {1}", articelNumber, ressEintrag.ToString))
+                                                        oder es ist kein gültiger Ressourcentyp. {1}", articelNumber, String.Join(";", ressEintrag.Keys.Cast(Of String).Select(Function(k) k & "=" & Convert.ToString(ressEintrag(k))))))
 
                 End If
 
