@@ -159,7 +159,7 @@ Public Class SerienNummer
 
     End Function
 
-    Public Function SeriennummernBereitsGebucht(mandant As Mandant, artikelnummer As String, seriennummernList As Text.StringBuilder, errors As ApplicationStateInfo,
+    Public Function SeriennummernBereitsGebucht(mandant As Mandant, artikelnummer As String, seriennummernList As Text.StringBuilder, ByRef errors As ApplicationStateInfo,
                                                 lagerJobHandleExclude As Integer) As Boolean
 
         Dim storeHasError As Boolean
