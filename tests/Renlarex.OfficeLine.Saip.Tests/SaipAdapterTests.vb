@@ -89,4 +89,23 @@ Public Class SaipAdapterTests
         Assert.False(system.ContainsKey("LicReweAbfDubletten"))
         Assert.Equal(14, system.Count)
     End Sub
+
+    <Fact>
+    Public Sub SecondSession_HandsOverItsOwnCountersAndSystemData()
+        Dim adapter = StartedAdapter()
+        adapter.CreateOrIncreaseCounter("Artikel")
+        adapter.CreateOrSetSystemData("Modul", "Abf")
+        adapter.EndSession()
+        SessionManager.Store.Reset()
+
+        adapter.BeginSession(Guid.NewGuid().ToString("B"))
+        adapter.CreateOrIncreaseCounter("Beleg")
+        adapter.CreateOrSetSystemData("Modul", "Rewe")
+        adapter.EndSession()
+
+        Dim counters = Values("OLMetricCounter")
+        Assert.Equal(1, counters.Count)
+        Assert.Equal(1UI, counters("Beleg"))
+        Assert.Equal("Rewe", Values("OLMetricsSystem")("Modul"))
+    End Sub
 End Class
