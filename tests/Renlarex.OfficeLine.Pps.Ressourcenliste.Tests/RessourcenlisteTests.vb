@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Runtime.Serialization
 Imports Renlarex.OfficeLine.Engine
 Imports Renlarex.OfficeLine.Pps.Ressourcenliste
@@ -57,6 +58,38 @@ Public Class RessourcenlisteTests
 
         Assert.True(RessourcenTools.ZirkelbezugPruefen(mandant, "A100", 7, "A100", 7, "1"))
         Assert.Throws(Of OfficeLineException)(Sub() RessourcenTools.ZirkelbezugPruefen(Nothing, "A100", 7, "A100", 7, "1"))
+    End Sub
+
+    <Fact>
+    Public Sub ZirkelbezugBeimSpeichernNenntDenArtikel()
+        Dim mandant = DirectCast(FormatterServices.GetUninitializedObject(GetType(Mandant)), Mandant)
+        GC.SuppressFinalize(mandant)
+        Dim kopf As New RessourcenKopf() With {.Artikelnummer = "A100"}
+        GetType(RessourcenKopf).GetField("_mandant", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(kopf, mandant)
+        kopf.Positionen.Add(Position("MA", "A100", 10))
+        Assert.Empty(kopf.Errors)
+
+        Dim saved = GetType(RessourcenKopf).GetMethod("SaveRessourcenPositionen", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(kopf, Nothing)
+
+        Assert.False(CBool(saved))
+        Dim fehler = kopf.Errors.Cast(Of ApplicationStateInfoItem)().Single()
+        Assert.Contains("A100", fehler.Description)
+    End Sub
+
+    <Fact>
+    Public Sub ZurueckgesetzterArbeitsgangIstUnveraendert()
+        Dim mandant = DirectCast(FormatterServices.GetUninitializedObject(GetType(Mandant)), Mandant)
+        GC.SuppressFinalize(mandant)
+        Dim neu As New RessourcenArbeitsgangPosition(mandant)
+        Dim benutzt As New RessourcenArbeitsgangPosition(mandant) With {
+            .BelegPositionsHandle = 7, .RessourceTypAG = Konstanten.RessourcenListeTypKapazitaetsstellenArten.Mitarbeiter}
+
+        neu.Reset()
+        benutzt.Reset()
+
+        Assert.False(neu.IsDirty)
+        Assert.False(benutzt.IsDirty)
+        Assert.Equal(0, benutzt.BelegPositionsHandle)
     End Sub
 
 End Class
