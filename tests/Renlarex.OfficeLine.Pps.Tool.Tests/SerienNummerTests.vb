@@ -8,6 +8,7 @@ Imports Renlarex.OfficeLine.Data
 Imports Renlarex.OfficeLine.Data.Devices
 Imports Renlarex.OfficeLine.Engine
 Imports Renlarex.OfficeLine.Pps.Tool
+Imports Renlarex.OfficeLine.Shared
 
 Public Class SerienNummerTests
 
@@ -19,6 +20,7 @@ Public Class SerienNummerTests
         Inherits GenericConnection
 
         Public Vergeben As HashSet(Of String)
+        Public Buchungen As New List(Of Dictionary(Of String, Object))
 
         Private Sub New()
             MyBase.New(Nothing)
@@ -33,6 +35,7 @@ Public Class SerienNummerTests
                         Case "get_CommandText" : Return commandText
                         Case "AppendInParameter" : If CStr(a(0)) = "Seriennummer" Then nummer = CStr(a(a.Length - 1))
                         Case "ExecuteReader"
+                            If commandText.Contains("FROM KHKLagerplatzbuchungen") Then Return Reader(Buchungen)
                             Dim found As Boolean = commandText.Contains("FROM ELBELORLagerPlatzbuchungenSerienNr") AndAlso Vergeben.Contains(nummer)
                             Return Fake(Of IGenericReader)(Function(r, b) If(r = "get_HasRows", CObj(found), Nothing))
                     End Select
@@ -61,6 +64,21 @@ Public Class SerienNummerTests
         Return DirectCast(New Proxy(GetType(T), answer).GetTransparentProxy(), T)
     End Function
 
+    Private Shared Function Reader(rows As List(Of Dictionary(Of String, Object))) As IGenericReader
+        Dim index As Integer = -1
+        Return Fake(Of IGenericReader)(
+            Function(m, a)
+                Select Case m
+                    Case "Read"
+                        index += 1
+                        Return index < rows.Count
+                    Case "get_HasRows" : Return rows.Count > 0
+                    Case "GetInt32", "GetInt16", "GetString" : Return rows(index)(CStr(a(0)))
+                End Select
+                Return Nothing
+            End Function)
+    End Function
+
     Private NotInheritable Class Proxy
         Inherits RealProxy
         Private ReadOnly _answer As Func(Of String, Object(), Object)
@@ -87,12 +105,13 @@ Public Class SerienNummerTests
     End Function
 
     ''' <summary>A Mandant with prefix/suffix settings, no periods, and a main device on <paramref name="vergeben"/>.</summary>
-    Private Shared Function Mandant(praefix As String, suffix As String, vergeben As HashSet(Of String)) As Mandant
+    Private Shared Function Mandant(praefix As String, suffix As String, vergeben As HashSet(Of String), Optional buchungen As List(Of Dictionary(Of String, Object)) = Nothing) As Mandant
         Dim m = InMemoryMandant.Create(New Dictionary(Of Integer, String) From {
-            {PropertyIds.PpsSeriennummerPraefix, praefix}, {PropertyIds.PpsSeriennummerSuffix, suffix}})
+            {PropertyIds.PpsSeriennummerPraefix, praefix}, {PropertyIds.PpsSeriennummerSuffix, suffix}, {PropertyIds.PpsSeriennummernvergabe, "-1"}})
 
         Dim connection = Uninitialized(Of SerienNrConnection)()
         connection.Vergeben = vergeben
+        If buchungen IsNot Nothing Then connection.Buchungen = buchungen
         Dim coordinator As New ExcludingTransactionCoordinator(True)
         SetField(coordinator, GetType(ExcludingTransactionCoordinator), "_currentConnection", connection)
 
@@ -123,6 +142,35 @@ Public Class SerienNummerTests
 
         Assert.False(s.NächsteSeriennummerErmitteln(2026S, nummer, New String("X"c, 40), m, "PR", "FA7"))
         Assert.Equal(New String("X"c, 40) & "/2601-4/2026/PR/FA7", nummer)
+    End Sub
+
+    <Fact>
+    Public Sub AutoVergabeGibtDieNeueListeZurueck()
+        Dim m = Mandant("S", "", New HashSet(Of String))
+        Dim eintraege As Global.Renlarex.OfficeLine.Wawi.LagerEngine.SeriennummernEintragCollection = Nothing
+
+        Call New SerienNummer().AutoVergabe(2026S, eintraege, "ART", m, "PR", "FA7", 2D)
+
+        Assert.Equal({"S1", "S2"}, eintraege.Select(Function(e) e.Seriennummer).ToArray())
+    End Sub
+
+    Private Shared Function Buchung(job As Integer, nummer As String, bestandswirkung As Short, istStorno As Short) As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object) From {
+            {"Job", job}, {"Seriennummer", nummer}, {"Bestandswirkung", bestandswirkung}, {"IstStorno", istStorno}}
+    End Function
+
+    <Fact>
+    Public Sub BereitsGebuchtZaehltJedenLagerjobEinmalJeNummer()
+        ' Job 5 books SN1 in with two rows and is cancelled by job 6; job 6 also books SN2 in.
+        Dim m = Mandant("", "", New HashSet(Of String), New List(Of Dictionary(Of String, Object)) From {
+            Buchung(5, "SN1", 1S, 0S), Buchung(5, "SN1", 1S, 0S), Buchung(6, "SN1", -1S, -1S), Buchung(6, "SN2", 1S, 0S)})
+        Dim errors As New ApplicationStateInfo()
+
+        Assert.True(New SerienNummer().SeriennummernBereitsGebucht(m, "ART", New Text.StringBuilder("'SN1','SN2'"), errors, 0))
+
+        Dim fehler = errors.Cast(Of ApplicationStateInfoItem)().Single()
+        Assert.Contains("SN2", fehler.Description)
+        Assert.DoesNotContain("SN1", fehler.Description)
     End Sub
 
 End Class
