@@ -45,5 +45,23 @@ namespace Renlarex.OfficeLine.Shared.Tests
             info.AppendError(1030, "late");
             Assert.Equal(3, parent.Count);
         }
+
+        [Fact]
+        public void SmtpClientWithCheckedCertificatesKeepsTheSkipOfAnEarlierClient()
+        {
+            var before = System.Net.ServicePointManager.ServerCertificateValidationCallback;
+            try
+            {
+                using (new SmtpClient("mail.example.local", 25, true, false, "", "", true))
+                using (new SmtpClient("mail.example.local", 25, true, false, "", "", false))
+                {
+                    Assert.NotNull(System.Net.ServicePointManager.ServerCertificateValidationCallback);
+                }
+            }
+            finally
+            {
+                System.Net.ServicePointManager.ServerCertificateValidationCallback = before;
+            }
+        }
     }
 }
