@@ -58,6 +58,11 @@ Namespace [Shared].Controls
         Return DirectCast(DataContext, DataFieldComboboxViewModel)
       End Get
       Set(value As DataFieldComboboxViewModel)
+        Dim oldValue As DataFieldComboboxViewModel = TryCast(DataContext, DataFieldComboboxViewModel)
+        If oldValue IsNot Nothing Then
+          RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
+          RemoveHandler CType(oldValue.Entries, ObservableCollection(Of DataFieldComboBoxEntry)).CollectionChanged, AddressOf OnEntriesCollectionChanged
+        End If
         DataContext = value
         RemoveHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
         AddHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
@@ -158,10 +163,10 @@ Namespace [Shared].Controls
       ' "Red  |  R01".
       If ViewModel IsNot Nothing AndAlso ViewModel.Entries IsNot Nothing Then
         For Each entry As DataFieldComboBoxEntry In ViewModel.Entries
-          If e.EditValue IsNot Nothing Then
+          If value IsNot Nothing Then
             Keyvalue = If(entry.IndexedKey Is Nothing, "", entry.IndexedKey)
 
-            If Keyvalue.ToLower = CType(e.EditValue, String).ToLower Then
+            If Keyvalue.ToLower = CType(value, String).ToLower Then
               e.DisplayText = If(String.IsNullOrEmpty(entry.IndexedValueExt), entry.IndexedValue, entry.IndexedValue & "  |  " & entry.IndexedValueExt)
               e.Handled = True
             End If
@@ -238,13 +243,13 @@ Namespace [Shared].Controls
           ' service error is shown.
           If valueFromPlatzholder = False Then
 
+            If _staticEntries Is Nothing Then
+              _staticEntries = DirectCast(box.ItemsSource, ObservableCollection(Of DataFieldComboBoxEntry))
+            End If
+
             If dataRefeenceData Is Nothing Then
               box.ItemsSource = Nothing
               Return
-            End If
-
-            If _staticEntries Is Nothing Then
-              _staticEntries = DirectCast(box.ItemsSource, ObservableCollection(Of DataFieldComboBoxEntry))
             End If
 
             Dim filteredEntries As New ObservableCollection(Of DataFieldComboBoxEntry)

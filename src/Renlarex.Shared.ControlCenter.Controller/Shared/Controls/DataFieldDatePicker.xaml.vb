@@ -38,6 +38,11 @@ Partial Friend Class DataFieldDatePicker
             Return DirectCast(DataContext, DataFieldDatePickerViewModel)
         End Get
         Set(value As DataFieldDatePickerViewModel)
+            Dim oldValue As DataFieldDatePickerViewModel = TryCast(DataContext, DataFieldDatePickerViewModel)
+            If oldValue IsNot Nothing Then
+                RemoveHandler oldValue.ClosePopupManuel, AddressOf OnClosePopupManuel
+                RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
+            End If
             DataContext = value
             ' Removing before adding means that assigning the same view model again does not
             ' subscribe the handlers twice.
@@ -134,12 +139,12 @@ Partial Friend Class DataFieldDatePicker
     Dim _clearPressed As Boolean = False
 
     ''' <summary>
-    ''' While the calendar popup is open, value changes are cancelled and the editor's EditValue at
-    ''' that moment is kept. A Nothing value is recorded as a clear.
+    ''' While the calendar popup is open, value changes are cancelled and the new value is kept.
+    ''' A Nothing value is recorded as a clear.
     ''' </summary>
     Private Sub DatePicker1_EditValueChanging(sender As Object, e As EditValueChangingEventArgs) Handles DatePicker1.EditValueChanging
         If DatePicker1.IsPopupOpen Then
-            _tempValue = DatePicker1.EditValue
+            _tempValue = e.NewValue
             If _tempValue Is Nothing Then
                 _clearPressed = True
             End If
