@@ -250,6 +250,22 @@ Public Class PriveTor
     End Sub
 
 
+    ''' <summary>
+    ''' Logs out after a failed folder run and releases the lock the run took, even when the
+    ''' logout throws.
+    ''' </summary>
+    Private Sub LogoutAndReleaseLock()
+        Try
+            _loginHandler.Logout()
+        Finally
+            Try
+                Monitor.Exit(Me)
+            Catch exMonitor As Exception
+
+            End Try
+        End Try
+    End Sub
+
     Friend Function ProcessFolder(xmlFileSystemWatcherPath As String) As Boolean
         _logger.Log(LogLevel.Trace, "Start ProcessFolder")
         Dim ReturnValue As Boolean = False
@@ -294,15 +310,7 @@ Public Class PriveTor
             _logger.Log(LogLevel.Error, ex.ToString())
             ReturnValue = True
 
-            Try
-                _loginHandler.Logout()
-            Finally
-                Try
-                    Monitor.Exit(Me)
-                Catch exMonitor As Exception
-
-                End Try
-            End Try
+            LogoutAndReleaseLock()
 
         Finally
             Try
@@ -504,15 +512,7 @@ Public Class PriveTor
             _logger.Log(LogLevel.Error, ex.ToString())
             ReturnValue = True
 
-            Try
-                _loginHandler.Logout()
-            Finally
-                Try
-                    Monitor.Exit(Me)
-                Catch exMonitor As Exception
-
-                End Try
-            End Try
+            LogoutAndReleaseLock()
         Finally
             Try
                 Try
