@@ -137,13 +137,7 @@ Friend Class LinkInfoItemGroup
                                  Select link
 
                 If targetLink IsNot Nothing Then
-                    Dim neighbour As LinkInfoItem = targetLink(0)
-                    Dim currentIndex As Integer = _links.IndexOf(currentLink)
-                    Dim neighbourIndex As Integer = _links.IndexOf(neighbour)
-                    neighbour.Position = currentPosition
-                    currentLink.Position = newPosition
-                    _links(currentIndex) = neighbour
-                    _links(neighbourIndex) = currentLink
+                    SwapLinks(currentLink, targetLink(0))
                     success = True
                 End If
             Catch ex As Exception
@@ -153,6 +147,19 @@ Friend Class LinkInfoItemGroup
 
         Return success
     End Function
+
+    ''' <summary>
+    ''' Swaps the Position values and the list entries of two links.
+    ''' </summary>
+    Private Sub SwapLinks(currentLink As LinkInfoItem, neighbour As LinkInfoItem)
+        Dim currentIndex As Integer = _links.IndexOf(currentLink)
+        Dim neighbourIndex As Integer = _links.IndexOf(neighbour)
+        Dim currentPosition As Integer = currentLink.Position
+        currentLink.Position = neighbour.Position
+        neighbour.Position = currentPosition
+        _links(currentIndex) = neighbour
+        _links(neighbourIndex) = currentLink
+    End Sub
 
     ''' <summary>
     ''' move link up in the hierarchy of link elements
@@ -174,13 +181,7 @@ Friend Class LinkInfoItemGroup
                                  Select link
 
                 If targetLink(0) IsNot Nothing Then
-                    Dim neighbour As LinkInfoItem = targetLink(0)
-                    Dim currentIndex As Integer = _links.IndexOf(currentLink)
-                    Dim neighbourIndex As Integer = _links.IndexOf(neighbour)
-                    neighbour.Position = currentPosition
-                    currentLink.Position = newPosition
-                    _links(currentIndex) = neighbour
-                    _links(neighbourIndex) = currentLink
+                    SwapLinks(currentLink, targetLink(0))
                     success = True
                 End If
             Catch ex As Exception
