@@ -966,6 +966,7 @@ Friend Class FilterConfigurationViewModel
 
     Private Sub FillFieldFilters(filters As FieldFilters)
         For Each item In FilterItems
+            If item.CurrentField Is Nothing Then Continue For
             Dim filter = New FieldFilter
 
             ' Rows whose field has DataType 4 or 6 store the invariant values instead of the
@@ -990,9 +991,9 @@ Friend Class FilterConfigurationViewModel
 
             filter.FieldName = item.CurrentField.Name
             ' The calculation value is stored only for calculation rows and is read from the
-            ' field, not the row.
+            ' row, not the field.
             If item.IsCalculation Then
-                filter.CalculationValue = item.CurrentField.CalculationValue
+                filter.CalculationValue = item.CalculationValueInvariant
             End If
 
             filters.Add(filter)
@@ -1003,12 +1004,13 @@ Friend Class FilterConfigurationViewModel
         Dim rowCount = 0
         If Not namedFilters Is Nothing Then
             For Each filterItem In namedFilters.Filters
-                ' Each stored filter becomes one row; its field is found by exact name in the
-                ' row's own field list.
+                ' Each stored filter whose field is found by exact name in the row's own field
+                ' list becomes one row; the others are skipped.
                 Dim newFilterSetting = New FilterSettingsItem(Me)
 
                 ' Initializing current field and filter-values for current item:
                 newFilterSetting.CurrentField = (From field In newFilterSetting.Fields Where field.Name.Equals(filterItem.FieldName)).FirstOrDefault()
+                If newFilterSetting.CurrentField Is Nothing Then Continue For
                 newFilterSetting.CurrentField.Name = filterItem.FieldName
                 newFilterSetting.CurrentField.FilterValue1 = filterItem.FilterValue1
                 newFilterSetting.CurrentField.FilterValue2 = filterItem.FilterValue2
