@@ -433,6 +433,9 @@ Namespace [Shared].Controls.FilterConfiguration
                 For Each fc In namedFilters.Filters
                     Dim FilterSettingsItem = New FilterSettingsItem2(Me)
                     FilterSettingsItem.CurrentField = FilterSettingsItem.Fields.Where(Function(p) p.Name.Equals(fc.FieldName)).FirstOrDefault
+                    If FilterSettingsItem.CurrentField Is Nothing Then
+                        Continue For
+                    End If
                     FilterSettingsItem.CurrentField.Name = fc.FieldName
                     FilterSettingsItem.CurrentField.FilterValue1 = fc.FilterValue1
                     FilterSettingsItem.CurrentField.FilterValue2 = fc.FilterValue2
