@@ -93,12 +93,14 @@ Namespace [Shared].Controls.FilterConfiguration
             If Not field Is Nothing Then
                 ' Name is matched so that the row holds the parent's FieldElement instance, not
                 ' the one passed in.
-                CurrentField = Fields.First(Function(p) p.Name.Equals(field.Name))
+                Dim sharedField = Fields.First(Function(p) p.Name.Equals(field.Name))
                 ' The values are written onto the parent's shared FieldElement, so every holder of
                 ' that instance sees them.
-                CurrentField.FilterValue1 = field.FilterValue1
-                CurrentField.FilterValue2 = field.FilterValue2
+                sharedField.FilterValue1 = field.FilterValue1
+                sharedField.FilterValue2 = field.FilterValue2
+                CurrentField = sharedField
             End If
+            If field Is Nothing Then Return
             ' Nothing when the saved FilterType is not among this field's operators.
             ' UpdateOperatorChanged then leaves the flags unchanged.
             CurrentOperator = Operators.Where(Function(p) p.Key = field.FilterType).FirstOrDefault()
@@ -123,6 +125,10 @@ Namespace [Shared].Controls.FilterConfiguration
             End If
             If CurrentField.DataType = DataTypeExtended.DataTypeEnumeration AndAlso CurrentField.FilterValue2.ToString() = "0" Then
                 CurrentField.FilterValue2 = ""
+            End If
+            If Not DataReferenceSettings Is Nothing Then
+                RemoveHandler DataReferenceSettings.SelectionChanged, AddressOf OnDataReferenceSettingsChanged
+                DataReferenceSettings.Dispose()
             End If
             DataReferenceSettings = New DataReferenceComboBoxViewModel(_parent.Presenter,
                                                                                       New DataPartField(CurrentField),
@@ -173,6 +179,8 @@ Namespace [Shared].Controls.FilterConfiguration
                               Not Me.CurrentOperator.Key = FilterType.ReferenceList
             Me.IsFilterBetween = Me.CurrentOperator.Key = FilterType.IsBetween
             Me.IsCalculation = Me.CurrentOperator.Key = FilterType.Calculation
+            Me.HasDataClass2 = False
+            If Me.CurrentField IsNot Nothing Then UpdateDataClassSettings()
 
             If Me.IsCalculation Then
                 Me.CalculationValue = Me.CurrentField.CalculationValue
