@@ -278,6 +278,11 @@ Namespace [Shared].Controls.FilterConfiguration
         Me.CurrentField.FilterType = FilterType.FilterMultiSelect
         Me.CurrentField.IsFilterActive = True
 
+        If Me.DataReferenceSettings IsNot Nothing Then
+            RemoveHandler Me.DataReferenceSettings.SelectionChanged, AddressOf Me.OnDataReferenceSettingsChanged
+            Me.DataReferenceSettings.Dispose()
+        End If
+
         ' The field's current FilterValue1 is passed in as the initial selection.
         Me.DataReferenceSettings = New DataReferenceComboBoxViewModel2(Me._parent.Presenter, New DataPartField(Me.CurrentField), Me.CurrentField.FilterValue1, Me._parent.Presenter.ServiceGuid)
 
@@ -321,6 +326,12 @@ Namespace [Shared].Controls.FilterConfiguration
         ' A calculation operator takes its value from the field element, so switching to it shows
         ' the stored calculation.
         If Me.IsCalculation Then Me.CalculationValue = Me.CurrentField.CalculationValue
+
+        ' Data-class editors replace the plain editors, so they are re-applied for the new operator.
+        If Me.CurrentField IsNot Nothing AndAlso Me.CurrentField.DataClass IsNot Nothing Then
+            Me.HasDataClass2 = False
+            Me.UpdateDataClassSettings()
+        End If
     End Sub
 
     ''' <summary>
