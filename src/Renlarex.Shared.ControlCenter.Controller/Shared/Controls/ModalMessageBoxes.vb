@@ -450,11 +450,13 @@ Namespace [Shared].Controls
 
             NormalQuestionParams(yesText, noText, messageText)
 
-            ' Type 1 hides the cancel button, so only the Yes and No buttons can answer here.
+            ' Type 1 hides the cancel button. Closing the box without a button counts as No.
             Select Case ShowModalMessageBox(1, host, parent, "", messageText, MessageType.UserHelp, "", yesText, noText, False, withDarkening, showInNewDesign)
                 Case StateChangedEventArgs.CustomMessageBoxState.Button1
                     result = MessageYesNoCancelEnum.Yes
                 Case StateChangedEventArgs.CustomMessageBoxState.Button2
+                    result = MessageYesNoCancelEnum.No
+                Case StateChangedEventArgs.CustomMessageBoxState.Aborted
                     result = MessageYesNoCancelEnum.No
             End Select
 
@@ -553,6 +555,8 @@ Namespace [Shared].Controls
                 Case StateChangedEventArgs.CustomMessageBoxState.Button1
                     result = MessageYesNoCancelEnum.Yes
                 Case StateChangedEventArgs.CustomMessageBoxState.Button2
+                    result = MessageYesNoCancelEnum.No
+                Case StateChangedEventArgs.CustomMessageBoxState.Waiting, StateChangedEventArgs.CustomMessageBoxState.Aborted
                     result = MessageYesNoCancelEnum.No
             End Select
 
