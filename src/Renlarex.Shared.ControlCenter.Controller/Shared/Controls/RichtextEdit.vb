@@ -259,6 +259,11 @@ Namespace [Shared].Controls
 
             EditControl.MaxHeight = RichtextEditHelper.MaxHeight
 
+            RemoveHandler EditControl.PopupMenuShowing, AddressOf OnPopupMenuShowing
+            RemoveHandler EditControl.SizeChanged, AddressOf OnSizeChanged
+            RemoveHandler EditControl.ContentChanged, AddressOf Richtext_ContentChanged
+            RemoveHandler EditControl.DocumentLoaded, AddressOf Richtext_DocumentLoaded
+            RemoveHandler EditControl.ModifiedChanged, AddressOf Richtext_ModifiedChanged
             AddHandler EditControl.PopupMenuShowing, AddressOf OnPopupMenuShowing
             AddHandler EditControl.SizeChanged, AddressOf OnSizeChanged
             AddHandler EditControl.ContentChanged, AddressOf Richtext_ContentChanged
@@ -332,6 +337,11 @@ Namespace [Shared].Controls
 
         Public Sub ShowRichEditContextMenu(ByVal sender As Button)
             _placementTargetButton = sender
+            ' Caret and selection are saved before Focus moves them, so the menu can restore them.
+            If TypeOf EditControl Is MyRichEditControl Then
+                DirectCast(EditControl, MyRichEditControl).PreviousSelection = EditControl.Document.Selection
+                DirectCast(EditControl, MyRichEditControl).PreviousCaretPosition = EditControl.Document.CaretPosition
+            End If
             EditControl.Focus()
             RichtextEditHelper.TriggerContextMenu(EditControl)
         End Sub
@@ -360,7 +370,9 @@ Namespace [Shared].Controls
                                                      functionButtonTitle:=FunctionButtonTitle,
                                                      functionButtonCommand:=FunctionButtonCommand,
                                                      functionButtonImageSource:=FunctionButtonImageSource,
-                                                     functionButtonVisibility:=FunctionButtonVisibility)
+                                                     functionButtonVisibility:=FunctionButtonVisibility,
+                                                     edit:=EditControl,
+                                                     placementTargetButton:=_placementTargetButton)
             End If
         End Sub
 
@@ -593,7 +605,7 @@ Namespace [Shared].Controls
         ''' </summary>
         Friend Shared Sub SetDocumentDefaultFont(edit As RichEditControl, isHTML As Boolean)
             If isHTML Then
-                If edit.Document.DefaultCharacterProperties.FontSize <> 1 Then
+                If edit.Document.DefaultCharacterProperties.FontSize <> 11 Then
                     If edit.Document.DefaultCharacterProperties.FontName <> "Calibri" Then
                         edit.Document.DefaultCharacterProperties.FontName = "Calibri"
                         edit.Document.DefaultCharacterProperties.FontSize = 11
