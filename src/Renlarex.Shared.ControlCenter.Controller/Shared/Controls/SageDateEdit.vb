@@ -49,7 +49,7 @@ Friend Class TextInputMaskSettingsEx
             Case "+"
                 _editor.DateTime = _editor.DateTime.AddDays(1)
             Case "-"
-                _editor.DateTime = _editor.DateTime.AddDays(-1)
+                If _editor.DateTime >= DateTime.MinValue.AddDays(1) Then _editor.DateTime = _editor.DateTime.AddDays(-1)
             Case Else
                 MyBase.InsertText(text)
         End Select
