@@ -25,7 +25,9 @@ Namespace [Shared].Converters
 
             ' Parses with the current culture and returns a DateTime, not a DateTimeOffset.
             ' Unparseable text leaves the source unchanged.
-            If DateTime.TryParse(dateString, dateTimeValue) Then
+            If DateTime.TryParse(dateString, System.Globalization.CultureInfo.CurrentCulture, _
+                                 System.Globalization.DateTimeStyles.AssumeUniversal Or System.Globalization.DateTimeStyles.AdjustToUniversal, _
+                                 dateTimeValue) Then
                 Return dateTimeValue
             End If
 
