@@ -36,8 +36,12 @@ Namespace [Shared].Converters
         Public Function ConvertBack(ByVal value As Object, ByVal targetType As Type, ByVal parameter As Object,
            ByVal culture As Globalization.CultureInfo) As Object Implements IValueConverter.ConvertBack
 
-            ' The incoming value is not read, and the parameter member is written back. A null or
-            ' unknown name keeps UnsetValue, so the source is not updated.
+            ' Only a checked button (value True) writes back, and it writes its parameter member. A
+            ' null or unknown name keeps UnsetValue, so the source is not updated.
+            If Not Object.Equals(value, True) Then
+                Return Binding.DoNothing
+            End If
+
             Dim result = DependencyProperty.UnsetValue
 
             Try
