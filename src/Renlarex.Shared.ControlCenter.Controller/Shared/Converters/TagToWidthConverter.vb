@@ -13,7 +13,7 @@ Namespace [Shared].Converters
             Try
                 result = System.Convert.ToDouble(value, CultureInfo.InvariantCulture)
             Catch ex As Exception
-                Return False
+                Return System.Windows.DependencyProperty.UnsetValue
             End Try
             Return result
         End Function
