@@ -312,7 +312,7 @@ Class ButtonDefinitionConfigurator
                 editPartView.ArrangeButton(False, False)
             Else
                 For Each dataFieldEdit As DataEditField In editPartView.ViewModel.SubParts
-                    If (dataFieldEdit.Metadata.SubPart IsNot Nothing) AndAlso (dataFieldEdit.Metadata.SubPart.FunctionSet.Name = _functions.Name) Then
+                    If (dataFieldEdit.Metadata.SubPart IsNot Nothing) AndAlso (dataFieldEdit.Metadata.SubPart.FunctionSet IsNot Nothing) AndAlso (dataFieldEdit.Metadata.SubPart.FunctionSet.Name = _functions.Name) Then
                         Dim multiEdit As DataFieldMultiEdit = TryCast(dataFieldEdit.DataFieldControl, DataFieldMultiEdit)
                         If multiEdit Is Nothing Then Exit For
 
