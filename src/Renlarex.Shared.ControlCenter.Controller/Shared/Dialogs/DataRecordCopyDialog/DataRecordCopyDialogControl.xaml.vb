@@ -736,7 +736,7 @@ Namespace [Shared].Dialogs.DataRecordCopyDialog
                         ' of DataClass2To.
                         If DataClass1To IsNot Nothing Then
                             If dcViewModel.Name = DataClass1To.ViewModel.Field2.Name Then
-                                enabled = Not String.IsNullOrEmpty(DataClass1To.ViewModel.Field1.Value) AndAlso Not dcViewModel.HasErrors
+                                enabled = Not String.IsNullOrEmpty(DataClass1To.ViewModel.Field2.Value) AndAlso Not dcViewModel.HasErrors
                             End If
                         ElseIf DataClass2To IsNot Nothing Then
                             If dcViewModel.Name = DataClass2To.ViewModel.Field1.Name Then
@@ -930,6 +930,7 @@ Namespace [Shared].Dialogs.DataRecordCopyDialog
                                 item = DialogErrorItem.CreateDialogError(userEx.Message, Renlarex.Core.Data.DataActionResultMessageSeverity.Error, userEx.TechnicalDetails)
                             End If
                             Me.FailuresPopupVM.ErrorItems.AddOnTop(item)
+                            Me.OpenFailurePopup = True
                         End If
                     Else
                         ' Success closes the dialog. A reported failure without an exception shows
