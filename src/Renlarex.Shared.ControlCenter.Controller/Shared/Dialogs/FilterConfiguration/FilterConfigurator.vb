@@ -121,7 +121,7 @@ Namespace [Shared].Dialogs.FilterConfiguration
 
                 ' A between filter stores its bounds in order, swapping them when the first
                 ' compares greater than the second.
-                If _model.FilterOption = Enumerations.FilterType.LikeBetween AndAlso ObjectOperators.GreaterThen(_field.FilterValue1, _field.FilterValue2) Then
+                If _model.FilterOption = Enumerations.FilterType.LikeBetween AndAlso ObjectOperators.GreaterThen(Conversion.Convert(_model.FilterValue1, _field.DataType, True), Conversion.Convert(_model.FilterValue2, _field.DataType, True)) Then
                     headerValue = _field.FilterValue1
                     _field.FilterValue1 = _field.FilterValue2
                     _field.FilterValue2 = headerValue
