@@ -5,9 +5,9 @@ Imports Renlarex.Shared.RealTimeData.Common.Enumerations
 
 Namespace [Shared].Dialogs.FilterConfiguration
     ''' <summary>
-    ''' Edit state for one field's filter. The plain properties hold display text. The Invariant
-    ''' properties convert to and from the stored form through ValueToInvariant and
-    ''' ValueFromInvariant.
+    ''' Edit state for one field's filter. The plain properties hold display text. The filter
+    ''' values' Invariant properties convert to and from the stored form through ValueToInvariant
+    ''' and ValueFromInvariant.
     ''' </summary>
     Friend Class FilterConfiguratorViewModel
         Inherits ViewModelBase
@@ -328,18 +328,18 @@ Namespace [Shared].Dialogs.FilterConfiguration
         End Property
 
         ''' <summary>
-        ''' The conversion helpers use FilterDataType, not CalculationDataType.
+        ''' Converted with CalculationDataType, not with the filter's type.
         ''' </summary>
         Public Property CalculationValueInvariant() As String
             Get
                 If CalculationValue = "" Then Return ""
-                Return ValueToInvariant(CalculationValue)
+                Return Conversion.ToString(Conversion.Convert(CalculationValue, CalculationDataType, True), False, CalculationDataType)
             End Get
             Set(ByVal value As String)
                 If value = "" Then
                     CalculationValue = ""
                 Else
-                    CalculationValue = ValueFromInvariant(value)
+                    CalculationValue = Conversion.ToString(Conversion.Convert(value, CalculationDataType, False), True, CalculationDataType)
                 End If
             End Set
         End Property
