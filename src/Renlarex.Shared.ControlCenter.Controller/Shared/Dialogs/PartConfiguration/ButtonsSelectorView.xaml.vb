@@ -17,13 +17,13 @@ Namespace [Shared].Dialogs.PartConfiguration
         Private Sub ListBoxAvailableFunctions_MouseDoubleClick(sender As Object, e As System.Windows.Input.MouseButtonEventArgs)
             Dim peer As New ButtonAutomationPeer(AddFunctionsButton)
             Dim invokePro As IInvokeProvider = CType(peer.GetPattern(PatternInterface.Invoke), IInvokeProvider)
-            invokePro.Invoke()
+            If AddFunctionsButton.IsEnabled Then invokePro.Invoke()
         End Sub
 
         Private Sub ListBoxSelectedFunctions_MouseDoubleClick(sender As Object, e As System.Windows.Input.MouseButtonEventArgs)
             Dim peer As New ButtonAutomationPeer(RemoveFunctionsButton)
             Dim invokePro As IInvokeProvider = CType(peer.GetPattern(PatternInterface.Invoke), IInvokeProvider)
-            invokePro.Invoke()
+            If RemoveFunctionsButton.IsEnabled Then invokePro.Invoke()
         End Sub
     End Class
 End Namespace
