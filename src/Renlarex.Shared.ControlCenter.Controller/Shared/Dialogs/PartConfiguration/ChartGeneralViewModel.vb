@@ -563,6 +563,10 @@ Namespace [Shared].Dialogs.PartConfiguration
 
             End Select
 
+            If hasError Then
+                Return My.Resources.PleaseEnterValidValue
+            End If
+
             Return Nothing
         End Function
 
