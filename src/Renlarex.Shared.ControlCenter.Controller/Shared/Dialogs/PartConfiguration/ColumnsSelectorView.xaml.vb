@@ -20,6 +20,7 @@ Namespace [Shared].Dialogs.PartConfiguration
         ''' </summary>
         Private Sub ListBoxAvailableColumns_MouseDoubleClick(sender As Object, e As System.Windows.Input.MouseButtonEventArgs)
             Dim provider As IInvokeProvider
+            If Not Me.AddColumnsButton.IsEnabled Then Return
             Dim peer As New ButtonAutomationPeer(Me.AddColumnsButton)
             provider = peer.GetPattern(PatternInterface.Invoke)
             provider.Invoke()
