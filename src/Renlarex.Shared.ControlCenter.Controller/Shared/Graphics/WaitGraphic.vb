@@ -107,13 +107,14 @@ Namespace [Shared].Graphics
             New Lazy(Of Boolean)(
                 Function()
                     Try
-                        Dim regKey =
+                        Using regKey =
                                 Registry.LocalMachine.OpenSubKey(
                                     "Software\\Sage\\Office Line\\8.0\\Options")
 
-                        If regKey IsNot Nothing Then
-                            Return 0 <> CInt(regKey.GetValue("EnableBackgroundRendering", 0))
-                        End If
+                            If regKey IsNot Nothing Then
+                                Return 0 <> CInt(regKey.GetValue("EnableBackgroundRendering", 0))
+                            End If
+                        End Using
                     Catch ex As Exception
                         TraceLog.Logger.LogError(ex, NameOf(_useBackgroundRendering))
                     End Try
@@ -136,13 +137,14 @@ Namespace [Shared].Graphics
                 New Lazy(Of Boolean)(
                     Function()
                         Try
-                            Dim regKey =
+                            Using regKey =
                                     Registry.LocalMachine.OpenSubKey(
                                         "Software\\Sage\\Office Line\\8.0\\Options")
 
-                            If regKey IsNot Nothing Then
-                                Return 0 <> CInt(regKey.GetValue("ForceUseNonAnimatedWaitGraphic", 0))
-                            End If
+                                If regKey IsNot Nothing Then
+                                    Return 0 <> CInt(regKey.GetValue("ForceUseNonAnimatedWaitGraphic", 0))
+                                End If
+                            End Using
                         Catch ex As Exception
                             TraceLog.Logger.LogError(ex, NameOf(_forceUseNonAnimatedWaitGraphic))
                         End Try
