@@ -20,11 +20,13 @@ Partial Class TitleDetail
     Private Sub OnDataContextChanged(sender As Object, e As DependencyPropertyChangedEventArgs)
         Dim dataEditPartVm = TryCast(e.NewValue, PartControls.DataEdit.View.DataEditPartViewModel)
         If dataEditPartVm IsNot Nothing AndAlso dataEditPartVm.HookName = "Erfassung" Then
+            TitleDetailHook.Width = Double.NaN
             TitleDetailHook.Visibility = Windows.Visibility.Visible
         Else
-            ' With another hook or no view model, the list keeps its Collapsed default from XAML
+            ' With another hook or no view model, the list is Collapsed
             ' and gets zero width.
             TitleDetailHook.Width = 0
+            TitleDetailHook.Visibility = Windows.Visibility.Collapsed
         End If
     End Sub
 
