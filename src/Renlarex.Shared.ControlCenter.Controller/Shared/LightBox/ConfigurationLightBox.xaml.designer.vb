@@ -79,7 +79,7 @@ Partial Public Class ConfigurationLightBox
                 Me._controlCenterGrid = CType(parentIn, Grid)
             End If
             If Me._controlCenterGrid Is Nothing Then
-                Me._controlCenterGrid = FindControlCenterGrid(CType(parentIn, UserControl))
+                Me._controlCenterGrid = FindControlCenterGrid(parentIn)
             End If
             Return OpenOnControlCenterGrid(parentIn)
         End If
@@ -123,6 +123,10 @@ Partial Public Class ConfigurationLightBox
                 End If
             End If
             Me.ConfiguratorContent.Content = Nothing
+            If Me._lightboxContent IsNot Nothing Then
+                RemoveHandler Me._lightboxContent.CloseLightboxEvent, AddressOf Me.OnCloseProgrammatically
+                RemoveHandler Me._lightboxContent.CloseLightboxIfValidEvent, AddressOf Me.OnCloseProgrammaticallyIfValid
+            End If
             OnClosed()
         End If
     End Sub
