@@ -19,10 +19,18 @@ Namespace [Shared].LightBox
         Private Sub Window_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
             FocusFirst()
         End Sub
+        Private Sub Window_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
+            If _lightboxContent IsNot Nothing Then
+                RemoveHandler _lightboxContent.CloseLightboxEvent, AddressOf Me.OnCloseProgrammatically
+                RemoveHandler _lightboxContent.CloseLightboxIfValidEvent, AddressOf Me.OnCloseProgrammaticallyIfValid
+                _lightboxContent = Nothing
+            End If
+        End Sub
 
 #Region "constructor"
 
         Private _controlCenterGrid As Windows.Controls.Grid
+        Private _lightboxContent As ILightboxContent
 
         Private _IsOpened As Boolean
         Public Property IsOpened() As Boolean
@@ -62,6 +70,7 @@ Namespace [Shared].LightBox
             AddHandler lightboxContent.CloseLightboxEvent, AddressOf Me.OnCloseProgrammatically
             ' Takes the same path as the Accept and Abort commands.
             AddHandler lightboxContent.CloseLightboxIfValidEvent, AddressOf Me.OnCloseProgrammaticallyIfValid
+            _lightboxContent = lightboxContent
             If configuration IsNot Nothing Then
                 _configuration = CType(configuration, ConfiguratorBase)
             End If
