@@ -351,7 +351,7 @@ Namespace [Shared]
             If part.Type.Value = PartType.Masterdetail Then
                 masterDetail = core.GetMasterDetailPart(DirectCast(part, DataContainer).KeyValue, "", Nothing, appInfo)
                 'Das muss DAtaedit sein
-                If masterDetail.MasterMetadata IsNot Nothing AndAlso masterDetail.MasterMetadata.Type.Value <> PartType.Dataedit Then
+                If masterDetail.MasterMetadata Is Nothing OrElse masterDetail.MasterMetadata.Type.Value <> PartType.Dataedit Then
                     Dim ex As New Exception(System.String.Format(CultureInfo.CurrentCulture, "Das Child muss ein DataEdit oder ein MasterDetail mit dem Master als DataEdit sein. Funktionsname {0}, Childname: {1}", func.Name, DirectCast(part, DataContainer).KeyValue))
                     TraceLog.Logger.LogError(ex)
                     Throw ex
