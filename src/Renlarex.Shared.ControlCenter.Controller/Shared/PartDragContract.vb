@@ -56,7 +56,7 @@ Namespace [Shared]
 
             ' Sender field i is stored at element i - 1, so field 1 is element 0 and field 6 is
             ' element 5. Unset fields stay Nothing.
-            Dim fields As String() = New String(8) {}
+            Dim fields As String() = New String(MaxValue - 1) {}
             For i = MinValue To MaxValue
                 fields(i - 1) = GetSenderField(i)
             Next
