@@ -67,21 +67,21 @@ Public Class PrintQueue
             ' The host is taken only from the first call after the queue became idle. Later calls
             ' reuse it and their hostReference is ignored until Dequeue releases the host once
             ' both queues are empty.
-            If _host Is Nothing Then
-                SyncLock LockObject
+            SyncLock LockObject
+                If _host Is Nothing Then
                     _host = hostReference
                     _applicationFunctionManager = New ApplicationFunctionManager(_host)
-                End SyncLock
-            End If
+                End If
 
-            If _host IsNot Nothing Then
-                ' Builds "{endpoint}/ol/ControlCenterData/{database};{mandant}" from the current
-                ' host, not from hostReference.
-                vm.TempEndpoint = _host.AppInfo.ServerInfo.Endpoint & "/ol/ControlCenterData/" & _host.AppInfo.DatabaseName & ";" & _host.AppInfo.MandantId
-            Else
-                TraceLog.Logger.LogWarning("PrintQueue - Host is nothing")
-                Return
-            End If
+                If _host IsNot Nothing Then
+                    ' Builds "{endpoint}/ol/ControlCenterData/{database};{mandant}" from the current
+                    ' host, not from hostReference.
+                    vm.TempEndpoint = _host.AppInfo.ServerInfo.Endpoint & "/ol/ControlCenterData/" & _host.AppInfo.DatabaseName & ";" & _host.AppInfo.MandantId
+                Else
+                    TraceLog.Logger.LogWarning("PrintQueue - Host is nothing")
+                    Return
+                End If
+            End SyncLock
             
             If _inQueue IsNot Nothing AndAlso _outQueue IsNot Nothing _
                 AndAlso vm IsNot Nothing Then
@@ -110,10 +110,10 @@ Public Class PrintQueue
         Try
             If _inQueue Is Nothing OrElse _outQueue Is Nothing Then Exit Sub
 
-            ' With And both counts are read on every pass. Because the test is <=, the out queue
-            ' can fill to one more than the limit: with the default of 4 it keeps moving items
-            ' while it holds 0 to 4, so up to 5 run at once.
-            While _inQueue.Count > 0 And _outQueue.Count <= MaxParallelRequests()
+            ' With And both counts are read on every pass. Because the test is <, the out queue
+            ' fills up to the limit: with the default of 4 it keeps moving items while it
+            ' holds 0 to 3, so up to 4 run at once.
+            While _inQueue.Count > 0 And _outQueue.Count < MaxParallelRequests()
                 Dim vm As ReportViewerViewModel = Nothing
                 If _inQueue.TryDequeue(vm) Then
                     EnqueueOut(vm)
@@ -214,13 +214,15 @@ Public Class PrintQueue
 
         Try
             Dim vm As New ReportViewerViewModel()
+            vm.Dispose()
 
             ' vm starts as a new instance only so that the loop is entered. TryDequeue sets it to
-            ' Nothing when the queue is empty, which ends the loop. Items are not disposed here,
+            ' Nothing when the queue is empty, which ends the loop. Each removed item is disposed,
             ' and the waiting queue is left as it is.
             While vm IsNot Nothing
                 If _outQueue.TryDequeue(vm) Then
                     RemoveHandlers(vm)
+                    vm.Dispose()
                 End If
             End While
         Catch ex As Exception
