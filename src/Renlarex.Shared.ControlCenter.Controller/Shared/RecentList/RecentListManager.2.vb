@@ -60,9 +60,8 @@ Namespace [Shared].RecentList
             End If
 
             Using Me._isLoadingRecentlist.EnterWithSafeDisposable
-                ' Uses _cache directly, so Cache must have been read before this call to create
-                ' it.
-                Dim existingItem As RecentListCacheItem = _cache.GetOrAddResource(elementId).TryGetItem(data)
+                ' Reads Cache, which creates the cache if it does not exist yet.
+                Dim existingItem As RecentListCacheItem = Cache.GetOrAddResource(elementId).TryGetItem(data)
                 ' A changed filter for the same key forces a full reload. The filter is updated
                 ' first, then the data is reset.
                 If existingItem IsNot Nothing AndAlso Not existingItem.DataClassFilterValues.Equals(dataClassFilterValues) Then
