@@ -135,12 +135,12 @@ Namespace [Shared].RecentList
 			Dim isDisplayColumnsPopulated As Boolean
 			If displayColumns IsNot Nothing AndAlso displayColumns.Count > 2 Then
 				odListIndex = recentList.Values.FindIndex(Function(item)
-																Return item.Key = value AndAlso item.Value(2) = displayColumns(2)
+																Return item.Key = value AndAlso item.Value IsNot Nothing AndAlso item.Value.Count > 2 AndAlso item.Value(2) = displayColumns(2)
 															End Function)
-				isDisplayColumnsPopulated = String.IsNullOrEmpty(displayColumns(1)) And String.IsNullOrEmpty(displayColumns(3))
+				isDisplayColumnsPopulated = String.IsNullOrEmpty(displayColumns(1)) And (displayColumns.Count <= 3 OrElse String.IsNullOrEmpty(displayColumns(3)))
 			Else
 				odListIndex = recentList.Values.FindIndex(Function(item) item.Key = value)
-				isDisplayColumnsPopulated = String.IsNullOrEmpty(displayColumns(1))
+				isDisplayColumnsPopulated = displayColumns Is Nothing OrElse displayColumns.Count < 2 OrElse String.IsNullOrEmpty(displayColumns(1))
 			End If
 			If odListIndex = 0 AndAlso isDisplayColumnsPopulated Then
 				Return
