@@ -56,9 +56,9 @@ Namespace [Shared]
 			End If
 
 			If TwoColumns Then
-				' CInt rounds halves to even, so the left column here gets 2 of 5 children and 4
+				' The left column gets the larger half, so 3 of 5 children and 4
 				' of 7.
-				For counter As Integer = 0 To CInt(c.Count / 2) - 1
+				For counter As Integer = 0 To (c.Count + 1) \ 2 - 1
 					Dim child As UIElement = c(counter)
 					child.Measure(availableSize)
 					Dim desiredSize As Size = child.DesiredSize
@@ -66,7 +66,7 @@ Namespace [Shared]
 					childWidthLeft = Math.Max(childWidthLeft, desiredSize.Width)
 				Next counter
 
-				For counter = CInt(c.Count / 2) To c.Count - 1
+				For counter = (c.Count + 1) \ 2 To c.Count - 1
 					Dim child As UIElement = c(counter)
 					child.Measure(availableSize)
 					Dim desiredSize As Size = child.DesiredSize
