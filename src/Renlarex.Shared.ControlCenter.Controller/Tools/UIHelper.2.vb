@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Runtime.ExceptionServices
 Imports System.Runtime.InteropServices
 Imports System.Threading.Tasks
 Imports System.Windows
@@ -17,13 +18,19 @@ Namespace Tools
 #Region "Shared Functions"
 
         ''' <summary>
-        ''' If asyncCommand faults or is cancelled, the exception propagates and
-        ''' EndAsyncOperationAsync is never called for sender.
+        ''' If asyncCommand faults or is cancelled, EndAsyncOperationAsync is still
+        ''' called for sender and the exception then propagates.
         ''' </summary>
         Async Function CancelFromProcessingAsync(sender As FrameworkElement, asyncCommand As Task) As Task
-            Await asyncCommand
+            Dim caught As ExceptionDispatchInfo = Nothing
+            Try
+                Await asyncCommand
+            Catch ex As Exception
+                caught = ExceptionDispatchInfo.Capture(ex)
+            End Try
 
             Await EndAsyncOperationAsync(sender)
+            If caught IsNot Nothing Then caught.Throw()
         End Function
 
 #End Region
