@@ -451,7 +451,7 @@ Namespace Tools
             ' Cancellation is checked when the queued delegate runs, not when it is queued. The
             ' returned task completes once func has been started, not when its task finishes.
             If dispPrio = DispatcherPriority.Invalid Then Throw New ArgumentException("dispPrio")
-            Do While Not disp.CheckAccess
+            Do
                 Dim tcs As New TaskCompletionSource(Of Object)()
                 disp.InvokeAsync(
                     Function()
@@ -471,9 +471,9 @@ Namespace Tools
         <DebuggerStepThrough>
         Public Async Function InkoveAsyncEx(Of T)(disp As Dispatcher, func As Func(Of Task(Of T)), dispPrio As DispatcherPriority, cancellationToken As System.Threading.CancellationToken) As Task(Of T)
             ' Cancellation is checked only when the queued delegate runs. The awaited task is set
-            ' before func runs, so func's own result is not what is returned.
+            ' once func's task finishes, so func's own result is what is returned.
             If dispPrio = DispatcherPriority.Invalid Then Throw New ArgumentException("dispPrio")
-            Do While Not disp.CheckAccess()
+            Do
                 Dim tcs As New TaskCompletionSource(Of T)()
                 disp.InvokeAsync(
                     Function()
@@ -481,12 +481,22 @@ Namespace Tools
                             tcs.SetCanceled()
                             Return tcs.Task
                         Else
-                            tcs.SetResult(Nothing)
-                            Return func()
+                            Return CompleteFromFunc(func, tcs)
                         End If
                     End Function, dispPrio)
                 Return Await tcs.Task
             Loop
+        End Function
+
+        Private Async Function CompleteFromFunc(Of T)(func As Func(Of Task(Of T)), tcs As TaskCompletionSource(Of T)) As Task(Of T)
+            Try
+                Dim result As T = Await func()
+                tcs.SetResult(result)
+                Return result
+            Catch ex As Exception
+                tcs.SetException(ex)
+                Return Nothing
+            End Try
         End Function
 
 #End Region
