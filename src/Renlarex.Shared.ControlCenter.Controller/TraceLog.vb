@@ -102,16 +102,16 @@ Friend Module TraceLog
         ' exception. A registry change takes effect only after restart.
         If _logUIThreadContext Is Nothing Then
             Try
-                Dim key As RegistryKey = Nothing
-                key = Registry.LocalMachine.OpenSubKey("Software\\Sage\\Office Line\\MetadataOptions")
-                If key Is Nothing Then
-                    _logUIThreadContext = False
-                    Exit Function
-                End If
-                ' A missing value reads as 0, so logging stays off unless the value is
-                ' non-zero.
-                Dim value As Integer = CInt(key.GetValue("LogUIThreadContext", 0))
-                _logUIThreadContext = (value <> 0)
+                Using key As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Sage\\Office Line\\MetadataOptions")
+                    If key Is Nothing Then
+                        _logUIThreadContext = False
+                        Exit Function
+                    End If
+                    ' A missing value reads as 0, so logging stays off unless the value is
+                    ' non-zero.
+                    Dim value As Integer = CInt(key.GetValue("LogUIThreadContext", 0))
+                    _logUIThreadContext = (value <> 0)
+                End Using
             Catch
                 _logUIThreadContext = False
             End Try
