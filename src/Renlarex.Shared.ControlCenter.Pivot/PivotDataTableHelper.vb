@@ -52,8 +52,7 @@ Public Class PivotDataTableHelper
 								fieldValue = row(col.Name)
 								If col.DataType = DataTypeExtended.Decimal Then
 									' Parsing uses the current culture. A null or unparsable
-									' value throws, and the table is returned only as filled
-									' so far.
+									' value throws, and the error is passed on to the caller.
 									objArray(j) = Decimal.Parse(fieldValue.ToString())
 								ElseIf TypeOf fieldValue Is DateTime Or TypeOf fieldValue Is DateTimeOffset Then
 									objArray(j) = DateTime.Parse(fieldValue.ToString())
@@ -89,9 +88,9 @@ Public Class PivotDataTableHelper
 
 			End If
 		Catch ex As Exception
-			' Errors are only logged. The caller receives whatever was built, even an empty
-			' table.
+			' Errors are logged and then passed on to the caller.
 			TraceLog.LogError(ex)
+			Throw
 		End Try
 
 		Return dataTable

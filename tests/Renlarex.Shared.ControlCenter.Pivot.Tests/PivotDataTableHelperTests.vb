@@ -59,4 +59,15 @@ Public Class PivotDataTableHelperTests
         Assert.True(table.Rows(0).ItemArray.All(Function(v) v Is DBNull.Value))
     End Sub
 
+    <Fact>
+    Public Sub UnparsableDecimalIsPassedOnInsteadOfAPartialTable()
+        Dim metadata = Part(PivotExportControllerTests.Field("Amount", "Betrag", DataTypeExtended.Decimal))
+        Dim good As New Row()
+        good("Amount") = 12.5D
+        Dim bad As New Row()
+        bad("Amount") = "n/a"
+
+        Assert.Throws(Of FormatException)(Function() PivotDataTableHelper.RowSetToPivotData(Result(good, bad), metadata))
+    End Sub
+
 End Class
