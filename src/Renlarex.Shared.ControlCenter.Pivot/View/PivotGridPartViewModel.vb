@@ -207,6 +207,7 @@ Public Class PivotGridPartViewModel
         End Get
         Set(ByVal value As IEnumerable(Of PivotGridField))
             _pivotFields = value
+            OnPropertyChanged("PivotFields")
         End Set
     End Property
 
