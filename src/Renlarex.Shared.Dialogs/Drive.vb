@@ -189,15 +189,16 @@ Public Class Drive
         drive = Directory.GetDirectoryRoot(drive).Replace(Path.DirectorySeparatorChar, String.Empty)
 
         Try
-            Dim share As New ManagementObject(String.Format("Win32_LogicalDisk='{0}'", drive))
+            Using share As New ManagementObject(String.Format("Win32_LogicalDisk='{0}'", drive))
 
-            ' In Win32_LogicalDisk, DriveType 4 means a network drive, and ProviderName holds
-            ' its UNC path.
-            If Convert.ToUInt32(share("DriveType")) = 4 Then   'Netzwerkshare
-                Return Convert.ToString(share("ProviderName"))
-            Else
-                Return Nothing
-            End If
+                ' In Win32_LogicalDisk, DriveType 4 means a network drive, and ProviderName holds
+                ' its UNC path.
+                If Convert.ToUInt32(share("DriveType")) = 4 Then   'Netzwerkshare
+                    Return Convert.ToString(share("ProviderName"))
+                Else
+                    Return Nothing
+                End If
+            End Using
         Catch ex As Exception
             Return Nothing
         End Try
