@@ -158,6 +158,8 @@ Friend Class FileDialogControl
             ' With no current directory, RefreshFileList does nothing until a directory is chosen
             ' again.
             Me._currentDir = Nothing
+            Me.LabelError.Text = Nothing
+            Me.ListFiles.Visible = True
             Me.ListFiles.ShowDrives()
         Else
             Me._currentDir = e.Directory

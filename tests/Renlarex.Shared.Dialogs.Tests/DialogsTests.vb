@@ -74,6 +74,29 @@ Public Class DialogsTests
     End Sub
 
     <Fact>
+    Public Sub SelectingTheComputerAfterAnErrorShowsTheDriveList()
+        Dim hidden As Boolean, visible As Boolean, message As String = Nothing
+        RunDialog(Function() Renlarex.Shared.Dialogs.Dialogs.GetFileForOpening(Nothing, "", "", 0, _dir, ""),
+                  Sub(dlg)
+                      Dim tree = DirectCast(dlg.Controls.Find("TreeDirectories", True)(0), TreeView)
+                      Dim list = dlg.Controls.Find("ListFiles", True)(0)
+                      ' A folder removed after the tree read it gives an error when it is opened.
+                      tree.SelectedNode.Expand()
+                      Dim subNode = tree.SelectedNode.Nodes(0)
+                      Directory.Delete(Path.Combine(_dir.FullName, "sub"))
+                      tree.SelectedNode = subNode
+                      hidden = Not list.Visible
+                      tree.SelectedNode = tree.Nodes(0)
+                      visible = list.Visible
+                      message = dlg.Controls.Find("LabelError", True)(0).Text
+                  End Sub,
+                  AddressOf Cancel)
+        Assert.True(hidden)
+        Assert.True(visible)
+        Assert.Equal("", message)
+    End Sub
+
+    <Fact>
     Public Sub Drive_NoShare_ThrowsArgumentException_EvenWithBracesInPath()
         ' The error is logged before it is thrown; braces in its text must not break the logging.
         Dim dir As New DirectoryInfo(Path.Combine(_dir.FullName, "a{0}b"))
