@@ -236,9 +236,11 @@ Friend Class FileSystemListView : Inherits ListView
             ' SelectedFiles is an empty list.
             If TypeOf item.Tag Is FileInfo Then
                 _selectedFiles.Add(CType(item.Tag, FileInfo))
-                Me.OnFilesSelected(_selectedFiles, False)
             End If
         Next
+        If _selectedFiles.Count > 0 Then
+            Me.OnFilesSelected(_selectedFiles, False)
+        End If
 
     End Sub
 
