@@ -46,10 +46,12 @@ Class MultiValueComboBoxView
                 RemoveHandler oldValue.DataFieldToViewEvent, AddressOf OnDataFieldToView
             End If
             DataContext = value
-            ' The handler is removed before it is added, so assigning the same view model again
-            ' does not subscribe twice.
-            RemoveHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
-            AddHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+            If value IsNot Nothing Then
+                ' The handler is removed before it is added, so assigning the same view model again
+                ' does not subscribe twice.
+                RemoveHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+                AddHandler value.DataFieldToViewEvent, AddressOf OnDataFieldToView
+            End If
         End Set
     End Property
 
