@@ -506,12 +506,12 @@ Namespace [Shared].Controls
 
             NormalQuestionParams(yesText, noText, messageText)
 
-            ' Button 2 is collapsed for type 3, so only Button1 or Aborted can come back. Only
-            ' Aborted changes the result from Yes.
+            ' Button 2 is collapsed for type 3, so only Button1 or Aborted can come back, or
+            ' Waiting when the new design returns unanswered. Only Button1 gives Yes.
             Select Case ShowModalMessageBox(3, host, parent, "", messageText, MessageType.UserHelp, "", yesText, "", False, withDarkening, showInNewDesign)
                 Case StateChangedEventArgs.CustomMessageBoxState.Button1
                     result = MessageYesNoCancelEnum.Yes
-                Case StateChangedEventArgs.CustomMessageBoxState.Aborted
+                Case StateChangedEventArgs.CustomMessageBoxState.Waiting, StateChangedEventArgs.CustomMessageBoxState.Aborted
                     result = MessageYesNoCancelEnum.Cancel
             End Select
 
@@ -533,7 +533,7 @@ Namespace [Shared].Controls
             Select Case ShowModalMessageBox(3, host, parent, "", messageText, MessageType.UserHelp, "", yesText, "", False, withDarkening, True, warnings)
                 Case StateChangedEventArgs.CustomMessageBoxState.Button1
                     result = MessageYesNoCancelEnum.Yes
-                Case StateChangedEventArgs.CustomMessageBoxState.Aborted
+                Case StateChangedEventArgs.CustomMessageBoxState.Waiting, StateChangedEventArgs.CustomMessageBoxState.Aborted
                     result = MessageYesNoCancelEnum.Cancel
             End Select
 
