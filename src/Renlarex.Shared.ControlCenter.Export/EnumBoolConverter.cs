@@ -60,14 +60,19 @@ namespace Renlarex.Shared.ControlCenter.Export
         /// <returns></returns>
         public object ConvertBack(object value, Type targetType, object parameter, CultureInfo culture)
         {
+            // Only the checked control writes back; an unchecked one leaves the source alone.
+            if (!true.Equals(value))
+            {
+                return Binding.DoNothing;
+            }
+
             // Any parse failure leaves UnsetValue, so the binding keeps the source unchanged
             // instead of throwing.
             object result = System.Windows.DependencyProperty.UnsetValue;
             try
             {
                 string parameterString = (string)parameter;
-                // The value being converted back is not read: whichever control drives the
-                // binding, its parameter becomes the new enum value.
+                // The checked control's parameter becomes the new enum value.
                 result = Enum.Parse(targetType, parameterString);
             }
             catch (Exception)
