@@ -26,20 +26,22 @@ namespace Renlarex.Shared.RealTimeData.Common
                 {                    
                     try
                     {
-                        // Reads from HKEY_LOCAL_MACHINE; the registry key is not disposed here.
-                        Microsoft.Win32.RegistryKey key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(@"Software\Sage\Office Line\MetadataOptions");
-                        if (key == null)
+                        // Reads from HKEY_LOCAL_MACHINE; the registry key is disposed on leaving.
+                        using (Microsoft.Win32.RegistryKey key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(@"Software\Sage\Office Line\MetadataOptions"))
                         {
-                            _isDeveloperVersion = false;
-                            return false;
-                        }
+                            if (key == null)
+                            {
+                                _isDeveloperVersion = false;
+                                return false;
+                            }
 
-                        // The value must be stored as a DWORD: any other type fails the Int32 cast
-                        // and lands in the catch as false. A missing value defaults to 0, which is
-                        // false.
-                        Int32 isDeveloperVersion = (Int32)key.GetValue("IsDeveloperVersion", 0);                        
-                        // Any nonzero DWORD, not only 1, switches developer mode on.
-                        _isDeveloperVersion = !(isDeveloperVersion == 0);
+                            // The value must be stored as a DWORD: any other type fails the Int32 cast
+                            // and lands in the catch as false. A missing value defaults to 0, which is
+                            // false.
+                            Int32 isDeveloperVersion = (Int32)key.GetValue("IsDeveloperVersion", 0);                        
+                            // Any nonzero DWORD, not only 1, switches developer mode on.
+                            _isDeveloperVersion = !(isDeveloperVersion == 0);
+                        }
                     }
                     catch
                     {
