@@ -888,10 +888,11 @@ Namespace PartControls.DataEdit
 		''' </summary>
 		Private Shared Function GetOption(key As String, defaultVal As Integer) As Integer
 			Try
-				Dim l1Key As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Sage\\Office Line\\MetadataOptions")
-				If l1Key Is Nothing Then Return defaultVal
+				Using l1Key As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Sage\\Office Line\\MetadataOptions")
+					If l1Key Is Nothing Then Return defaultVal
 
-				Return CInt(l1Key.GetValue(key, defaultVal))
+					Return CInt(l1Key.GetValue(key, defaultVal))
+				End Using
 			Catch ex As Exception
 				TraceLog.Logger.LogWarning("Failed get option '{0}': {1}", key, ex)
 				Return defaultVal
