@@ -549,13 +549,13 @@ Namespace [Shared].Controls.FilterConfiguration
         Public Property CalculationValueInvariant As String
             Get
                 If Me.CalculationValue = "" Then Return ""
-                Return ValueToInvariant(Me.CalculationValue)
+                Return Utilities.Conversion.ToString(Utilities.Conversion.Convert(Me.CalculationValue, Me.CurrentField.CalculationDataType, True), False, Me.CurrentField.CalculationDataType)
             End Get
             Set(ByVal value As String)
                 If value = "" Then
                     CalculationValue = ""
                 Else
-                    CalculationValue = ValueFromInvariant(value)
+                    CalculationValue = Utilities.Conversion.ToString(Utilities.Conversion.Convert(value, Me.CurrentField.CalculationDataType, False), True, Me.CurrentField.CalculationDataType)
                 End If
             End Set
         End Property
