@@ -702,13 +702,13 @@ Namespace [Shared].Controls.FilterConfiguration
     Public Property CalculationValueInvariant() As String
         Get
             If Me.CalculationValue = "" Then Return ""
-            Return Me.ValueToInvariant(Me.CalculationValue)
+            Return Conversion.ToString(Conversion.Convert(Me.CalculationValue, Me.CurrentField.CalculationDataType, True), False, Me.CurrentField.CalculationDataType)
         End Get
         Set(ByVal value As String)
             If value = "" Then
                 Me.CalculationValue = ""
             Else
-                Me.CalculationValue = Me.ValueFromInvariant(value)
+                Me.CalculationValue = Conversion.ToString(Conversion.Convert(value, Me.CurrentField.CalculationDataType, False), True, Me.CurrentField.CalculationDataType)
             End If
         End Set
     End Property
