@@ -89,9 +89,9 @@ Namespace [Shared].Dialogs.FilterConfiguration
 
         Public Sub AdjustBetweenFilter()
             ' Swaps the bounds so FilterValue1 is the lower one, for numeric DefaultBetween only.
-            ' It compares the strings stored on the field, so it should run after
+            ' It compares the values stored on the field as numbers, so it should run after
             ' UpdateFilterSettings. Example: stored 10 and 5 become 5 and 10.
-            If IsNumericFilter() AndAlso (_fieldViewModel.FilterOption = FilterType.DefaultBetween And Tools.ObjectOperators.LessThen(_field.FilterValue2, _field.FilterValue1)) Then
+            If IsNumericFilter() AndAlso (_fieldViewModel.FilterOption = FilterType.DefaultBetween And Tools.ObjectOperators.LessThen(RealTimeData.Common.Utilities.Conversion.Convert(_field.FilterValue2, _field.DataType, False), RealTimeData.Common.Utilities.Conversion.Convert(_field.FilterValue1, _field.DataType, False))) Then
                 Dim temp As String = _field.FilterValue1
                 _field.FilterValue1 = _field.FilterValue2
                 _field.FilterValue2 = temp
