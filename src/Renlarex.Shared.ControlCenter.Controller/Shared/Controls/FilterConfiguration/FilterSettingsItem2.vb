@@ -156,6 +156,7 @@ Namespace [Shared].Controls.FilterConfiguration
         MyBase.New()
 
         Initialize(field, parent)
+        If field Is Nothing Then Exit Sub
 
         Dim value1 As String = field.FilterValue1
 
