@@ -156,6 +156,7 @@ Namespace [Shared].Controls.FilterConfiguration
         MyBase.New()
 
         Initialize(field, parent)
+        If field Is Nothing Then Exit Sub
 
         Dim value1 As String = field.FilterValue1
 
@@ -278,6 +279,11 @@ Namespace [Shared].Controls.FilterConfiguration
         Me.CurrentField.FilterType = FilterType.FilterMultiSelect
         Me.CurrentField.IsFilterActive = True
 
+        If Me.DataReferenceSettings IsNot Nothing Then
+            RemoveHandler Me.DataReferenceSettings.SelectionChanged, AddressOf Me.OnDataReferenceSettingsChanged
+            Me.DataReferenceSettings.Dispose()
+        End If
+
         ' The field's current FilterValue1 is passed in as the initial selection.
         Me.DataReferenceSettings = New DataReferenceComboBoxViewModel2(Me._parent.Presenter, New DataPartField(Me.CurrentField), Me.CurrentField.FilterValue1, Me._parent.Presenter.ServiceGuid)
 
@@ -321,6 +327,12 @@ Namespace [Shared].Controls.FilterConfiguration
         ' A calculation operator takes its value from the field element, so switching to it shows
         ' the stored calculation.
         If Me.IsCalculation Then Me.CalculationValue = Me.CurrentField.CalculationValue
+
+        ' Data-class editors replace the plain editors, so they are re-applied for the new operator.
+        If Me.CurrentField IsNot Nothing AndAlso Me.CurrentField.DataClass IsNot Nothing Then
+            Me.HasDataClass2 = False
+            Me.UpdateDataClassSettings()
+        End If
     End Sub
 
     ''' <summary>
@@ -691,13 +703,13 @@ Namespace [Shared].Controls.FilterConfiguration
     Public Property CalculationValueInvariant() As String
         Get
             If Me.CalculationValue = "" Then Return ""
-            Return Me.ValueToInvariant(Me.CalculationValue)
+            Return Conversion.ToString(Conversion.Convert(Me.CalculationValue, Me.CurrentField.CalculationDataType, True), False, Me.CurrentField.CalculationDataType)
         End Get
         Set(ByVal value As String)
             If value = "" Then
                 Me.CalculationValue = ""
             Else
-                Me.CalculationValue = Me.ValueFromInvariant(value)
+                Me.CalculationValue = Conversion.ToString(Conversion.Convert(value, Me.CurrentField.CalculationDataType, False), True, Me.CurrentField.CalculationDataType)
             End If
         End Set
     End Property
