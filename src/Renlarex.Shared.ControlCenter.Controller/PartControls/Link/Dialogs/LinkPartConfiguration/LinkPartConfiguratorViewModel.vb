@@ -231,7 +231,18 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
             actualGroup.RemoveLink(item)
 
             item.GroupTitle = groupTitle
+            AddLinkToNamedGroup(item)
 
+            ' Moving the link out can leave its old group empty.
+            _linkInfoItemGroups.DeleteEmptyGroupsInternal()
+        End Sub
+
+        ''' <summary>
+        ''' Adds the item to the group named by its GroupTitle, creating the group when there is
+        ''' none.
+        ''' </summary>
+        Private Sub AddLinkToNamedGroup(ByVal item As LinkInfoItem)
+            Dim groupTitle As String = item.GroupTitle
             If _linkInfoItemGroups.HasGroup(groupTitle) Then
                 Dim expectedGroup = _linkInfoItemGroups.GetGroup(groupTitle)
                 expectedGroup.AddLink(item, False)
@@ -242,9 +253,6 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
 
                 _linkInfoItemGroups.Add(group)
             End If
-
-            ' Moving the link out can leave its old group empty.
-            _linkInfoItemGroups.DeleteEmptyGroupsInternal()
         End Sub
 
         Public Function AddLinkToGroup(ByVal selectedLinkInfo As LinkInfoItem, ByVal groupName As String) As LinkInfoItem
@@ -259,15 +267,7 @@ Namespace PartControls.Link.Dialogs.LinkPartConfiguration
             Else
                 selectedLink.GroupTitle = groupName
                 selectedLink.Metadata.GroupName = groupName
-
-                If _linkInfoItemGroups.HasGroup(groupName) Then
-                    _linkInfoItemGroups.GetGroup(groupName).AddLink(selectedLink, False)
-                Else
-                    Dim group = New LinkInfoItemGroup With {.Title = groupName}
-                    group.AddLink(selectedLink, False)
-
-                    _linkInfoItemGroups.Add(group)
-                End If
+                AddLinkToNamedGroup(selectedLink)
             End If
 
             ' The new link goes into both lists: added, so it is written back on commit, and
