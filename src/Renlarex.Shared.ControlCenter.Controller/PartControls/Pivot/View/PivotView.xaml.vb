@@ -44,15 +44,22 @@ Namespace PartControls.Pivot.View
                 ' MandantId is formatted with the invariant culture, so the string does not depend
                 ' on the user's locale.
                 Me.PivotGrid.Initialize(DirectCast(_presenter.Metadata, PivotPart), _presenter.Data, isLicenseAvailable, _presenter.Host.AppInfo.MandantId.ToString(System.Globalization.CultureInfo.InvariantCulture), _presenter.Host.AppInfo.CurrentUser, _presenter.Host.AppInfo.DisplayName, _presenter.Host.AppInfo.MandantName, _presenter.Host.AppInfo.SecDatenexport, _presenter.Host.AppInfo.IsSOOE)
-                AddHandler PivotGrid.GetExportFilePath, AddressOf pivotView_GetExportFileName
-                AddHandler PivotGrid.ExportCompleted, AddressOf pivotView_ExportCompleted
-                AddHandler PivotGrid.ShowWaitGraphic, AddressOf ShowWaitGraphic
-                AddHandler PivotGrid.HideWaitGraphic, AddressOf RemoveWaitGraphic
-                AddHandler PivotGrid.OpenSelectionForm, AddressOf OpenSelectionForm
+                AddGridHandlers()
             Catch ex As Exception
                 TraceLog.Logger.Error(ex.Message)
                 RemoveWaitGraphic()
             End Try
+        End Sub
+
+        ''' <summary>
+        ''' Attaches the five grid handlers that UserControl_Unloaded_1 detaches.
+        ''' </summary>
+        Private Sub AddGridHandlers()
+            AddHandler PivotGrid.GetExportFilePath, AddressOf pivotView_GetExportFileName
+            AddHandler PivotGrid.ExportCompleted, AddressOf pivotView_ExportCompleted
+            AddHandler PivotGrid.ShowWaitGraphic, AddressOf ShowWaitGraphic
+            AddHandler PivotGrid.HideWaitGraphic, AddressOf RemoveWaitGraphic
+            AddHandler PivotGrid.OpenSelectionForm, AddressOf OpenSelectionForm
         End Sub
 
         Private Sub pivotView_GetExportFileName(ByVal fileType As String)
@@ -198,11 +205,7 @@ Namespace PartControls.Pivot.View
             Me.AllowDrop = True
             If _gridHandlersDetached Then
                 _gridHandlersDetached = False
-                AddHandler PivotGrid.GetExportFilePath, AddressOf pivotView_GetExportFileName
-                AddHandler PivotGrid.ExportCompleted, AddressOf pivotView_ExportCompleted
-                AddHandler PivotGrid.ShowWaitGraphic, AddressOf ShowWaitGraphic
-                AddHandler PivotGrid.HideWaitGraphic, AddressOf RemoveWaitGraphic
-                AddHandler PivotGrid.OpenSelectionForm, AddressOf OpenSelectionForm
+                AddGridHandlers()
             End If
             Dim basePartService As BasePartService = ServiceManager.Current.GetService(Of BasePartService)(_presenter.ServiceGuid)
             If basePartService IsNot Nothing Then
@@ -275,7 +278,7 @@ Namespace PartControls.Pivot.View
         End Sub
 
         Private Sub UserControl_Unloaded_1(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
-            ' These match the five handlers added in the constructor. Each must name the same
+            ' These match the five handlers added by AddGridHandlers. Each must name the same
             ' method that was added, or the handler stays attached.
             RemoveHandler PivotGrid.GetExportFilePath, AddressOf pivotView_GetExportFileName
             RemoveHandler PivotGrid.ExportCompleted, AddressOf pivotView_ExportCompleted
