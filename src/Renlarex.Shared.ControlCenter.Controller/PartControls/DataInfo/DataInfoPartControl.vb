@@ -234,12 +234,13 @@ Namespace PartControls.DataInfo
       ' Failed results only remove the wait graphic. A cancelled result leaves it to the update
       ' that replaced it, and a missing view changes nothing here. Otherwise the view is rebuilt
       ' with the loaded model, which may be Nothing.
-      If workerOut.CancelWorker = False AndAlso TypeOf Content Is DataInfoPartView Then CType(Content, DataInfoPartView).RemoveWaitGraphic() ' Warteanimation deaktivieren
-      If workerOut.CancelWorker = False AndAlso workerOut.Error Is Nothing AndAlso TypeOf Content Is DataInfoPartView Then
-        Dim model = CType(workerOut.Data, DataContainer)
+      If workerOut.CancelWorker = False AndAlso TypeOf Content Is DataInfoPartView Then
         Dim view = CType(Content, DataInfoPartView)
-
-      InitializeView(model)
+        view.RemoveWaitGraphic() ' Warteanimation deaktivieren
+        If workerOut.Error Is Nothing Then
+          Dim model = CType(workerOut.Data, DataContainer)
+          InitializeView(model)
+        End If
       End If
     End Sub
 
