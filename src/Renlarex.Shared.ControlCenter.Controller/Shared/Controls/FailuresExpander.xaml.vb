@@ -66,7 +66,6 @@ Friend Class FailuresExpander
     ''' every row to be a DialogErrorItem.
     ''' </summary>
     Private Sub OnGoToButtonClick(sender As Object, e As RoutedEventArgs)
-        Dim cellInfo As DataGridCellInfo = Me.DataGrid1.CurrentCell
         Dim errorItem = DirectCast(DirectCast(sender, FrameworkElement).DataContext, DialogErrorItem)
 
         RaiseEvent GoToErrorField(Me, errorItem.SubPartName, errorItem.Uuid, errorItem.FieldName)
