@@ -117,10 +117,13 @@ Namespace [Shared].Controls.DataFieldMultiEdit
                 html.AppendLine("</html>")
 
                 'Update positions
-                html.Replace("0000000001", Utf8Offset(html.ToString(), html.ToString().IndexOf("<html>") + "<html>".Length).ToString("D10"))
-                html.Replace("0000000002", Utf8Offset(html.ToString(), html.ToString().IndexOf("</html>")).ToString("D10"))
-                html.Replace("0000000003", Utf8Offset(html.ToString(), html.ToString().IndexOf("<!--StartFragment-->") + "<!--StartFragment-->".Length).ToString("D10"))
-                html.Replace("0000000004", Utf8Offset(html.ToString(), html.ToString().IndexOf("<!--EndFragment-->")).ToString("D10"))
+                ' Each placeholder is replaced by as many ASCII digits, so the offsets taken from this
+                ' one text stay valid.
+                Dim text As String = html.ToString()
+                html.Replace("0000000001", Utf8Offset(text, text.IndexOf("<html>") + "<html>".Length).ToString("D10"))
+                html.Replace("0000000002", Utf8Offset(text, text.IndexOf("</html>")).ToString("D10"))
+                html.Replace("0000000003", Utf8Offset(text, text.IndexOf("<!--StartFragment-->") + "<!--StartFragment-->".Length).ToString("D10"))
+                html.Replace("0000000004", Utf8Offset(text, text.IndexOf("<!--EndFragment-->")).ToString("D10"))
 
                 xmlBody = html.ToString()
             End If
