@@ -451,21 +451,18 @@ Namespace Tools
             ' Cancellation is checked when the queued delegate runs, not when it is queued. The
             ' returned task completes once func has been started, not when its task finishes.
             If dispPrio = DispatcherPriority.Invalid Then Throw New ArgumentException("dispPrio")
-            Do
-                Dim tcs As New TaskCompletionSource(Of Object)()
-                disp.InvokeAsync(
-                    Function()
-                        If cancellationToken.IsCancellationRequested Then
-                            tcs.SetCanceled()
-                            Return tcs.Task
-                        Else
-                            tcs.SetResult(Nothing)
-                            Return func()
-                        End If
-                    End Function, dispPrio)
-                Await tcs.Task
-                Exit Do
-            Loop
+            Dim tcs As New TaskCompletionSource(Of Object)()
+            disp.InvokeAsync(
+                Function()
+                    If cancellationToken.IsCancellationRequested Then
+                        tcs.SetCanceled()
+                        Return tcs.Task
+                    Else
+                        tcs.SetResult(Nothing)
+                        Return func()
+                    End If
+                End Function, dispPrio)
+            Await tcs.Task
         End Function
 
         <DebuggerStepThrough>
@@ -473,19 +470,17 @@ Namespace Tools
             ' Cancellation is checked only when the queued delegate runs. The awaited task is set
             ' once func's task finishes, so func's own result is what is returned.
             If dispPrio = DispatcherPriority.Invalid Then Throw New ArgumentException("dispPrio")
-            Do
-                Dim tcs As New TaskCompletionSource(Of T)()
-                disp.InvokeAsync(
-                    Function()
-                        If cancellationToken.IsCancellationRequested Then
-                            tcs.SetCanceled()
-                            Return tcs.Task
-                        Else
-                            Return CompleteFromFunc(func, tcs)
-                        End If
-                    End Function, dispPrio)
-                Return Await tcs.Task
-            Loop
+            Dim tcs As New TaskCompletionSource(Of T)()
+            disp.InvokeAsync(
+                Function()
+                    If cancellationToken.IsCancellationRequested Then
+                        tcs.SetCanceled()
+                        Return tcs.Task
+                    Else
+                        Return CompleteFromFunc(func, tcs)
+                    End If
+                End Function, dispPrio)
+            Return Await tcs.Task
         End Function
 
         Private Async Function CompleteFromFunc(Of T)(func As Func(Of Task(Of T)), tcs As TaskCompletionSource(Of T)) As Task(Of T)
