@@ -213,17 +213,13 @@ Public Class PrintQueue
     Public Sub Clear()
 
         Try
-            Dim vm As New ReportViewerViewModel()
-            vm.Dispose()
+            Dim vm As ReportViewerViewModel = Nothing
 
-            ' vm starts as a new instance only so that the loop is entered. TryDequeue sets it to
-            ' Nothing when the queue is empty, which ends the loop. Each removed item is disposed,
-            ' and the waiting queue is left as it is.
-            While vm IsNot Nothing
-                If _outQueue.TryDequeue(vm) Then
-                    RemoveHandlers(vm)
-                    vm.Dispose()
-                End If
+            ' The loop ends when the queue is empty. Each removed item is disposed, and the
+            ' waiting queue is left as it is.
+            While _outQueue.TryDequeue(vm)
+                RemoveHandlers(vm)
+                vm.Dispose()
             End While
         Catch ex As Exception
             LogError(ex, "Clear")
