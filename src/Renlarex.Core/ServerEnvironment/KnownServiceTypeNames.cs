@@ -114,11 +114,11 @@ namespace Renlarex.Core.ServerEnvironment
 
             // Parameters are ordered by key, so insertion order does not change the result. Only
             // the values are appended, not the keys.
-            foreach (var a in Parameters.OrderBy(pair => pair.Key))
+            foreach (var parameter in Parameters.OrderBy(pair => pair.Key))
             {
-                if (a.Value != null)
+                if (parameter.Value != null)
                 {
-                    sb.Append(a.Value.Trim());
+                    sb.Append(parameter.Value.Trim());
                 }
             }
 
