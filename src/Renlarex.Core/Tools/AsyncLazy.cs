@@ -100,11 +100,10 @@ namespace Renlarex.Core.Tools
             {
                 try
                 {
-                    TaskCompletionSource<T> t = tcs;
                     // Any failure, cancellation included, is passed to the shared task so every
                     // waiter sees the same outcome.
                     var value = await _initializer(cancellationToken).ConfigureAwait(ContinueOnCapturedContextRequired);
-                    t.TrySetResult(value);
+                    tcs.TrySetResult(value);
                 }
                 catch (Exception ex)
                 {
@@ -117,8 +116,7 @@ namespace Renlarex.Core.Tools
             bool resultIsSet = false;
             try
             {
-                var awaitableResult = await creationTask.ConfigureAwait(ContinueOnCapturedContextRequired);
-                result = awaitableResult;
+                result = await creationTask.ConfigureAwait(ContinueOnCapturedContextRequired);
                 resultIsSet = true;
 
                 // The token is cancelled when the value was invalidated or set manually during
