@@ -55,7 +55,7 @@ namespace Renlarex.Core.MultiUser
 
         public SemaphoreContext CreateSemaphoreContext()
         {
-            return new SemaphoreContext((ISemaphoreService)this);
+            return new SemaphoreContext(this);
         }
 
         public ISemaphoreProvider SemaphoreProvider
