@@ -25,7 +25,7 @@ namespace Renlarex.Core.Expressions
 
         public LogicalOperatorExpression Add(IRestrictionExpression expression)
         {
-            Children.Add((IExpression)expression);
+            Children.Add(expression);
             return this;
         }
 
