@@ -160,8 +160,7 @@ namespace Renlarex.Core.Tools
 			LambdaExpression lambda = System.Linq.Expressions.Expression.Lambda(typeof(ObjectActivator<T>), newExp, param);
 
 			//compile it
-			ObjectActivator<T> compiled = (ObjectActivator<T>) lambda.Compile();
-			return compiled;
+			return (ObjectActivator<T>) lambda.Compile();
 		}
 	}
 }
