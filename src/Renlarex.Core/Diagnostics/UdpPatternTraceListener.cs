@@ -191,7 +191,7 @@ namespace Renlarex.Core.Diagnostics
             catch (SocketException soex)
             {
                 // message too long, send truncated packet again
-                if (soex.ErrorCode == 10040)
+                if (soex.ErrorCode == (int)SocketError.MessageSize)
                 {
                     Send(TruncateMessage(traceMessage));
                 }
