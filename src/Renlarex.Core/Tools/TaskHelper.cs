@@ -125,8 +125,7 @@ namespace Renlarex.Core.Tools
             var info = (PostDelegateInfo<T>)state;
             try
             {
-                var result = await info.Task().ConfigureAwait(true);
-                info.Result = result;
+                info.Result = await info.Task().ConfigureAwait(true);
             }
             catch (Exception ex)
             {
