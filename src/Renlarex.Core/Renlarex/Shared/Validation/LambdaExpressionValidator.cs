@@ -71,8 +71,7 @@ namespace Renlarex.Shared.Validation
         /// <returns>The expression compiled to a delegate.</returns>
         private Func<T, bool> CreateLambda()
         {
-            LinqExpressionAdapter linqExpressionAdapter = new LinqExpressionAdapter();
-            return linqExpressionAdapter.GetCompiledValidationLambda<T>(Expression);
+            return new LinqExpressionAdapter().GetCompiledValidationLambda<T>(Expression);
         }
 
         /// <summary>
