@@ -254,18 +254,18 @@ namespace Renlarex.Core.Tools
 			{
 				startIndex = Strings.InStr(startIndex + 1, expression, parameterName, CompareMethod.Text);
 
-				bool flag = (startIndex > 0);
+				bool isValidHit = (startIndex > 0);
 				// Count returns the quote count plus one, so an odd result means an even number of
 				// quotes before the hit, i.e. the hit is not inside a quoted value.
-				flag = (flag && Count(expression.Substring(0, startIndex), Convert.ToString('"')) % 2 == 1);
+				isValidHit = (isValidHit && Count(expression.Substring(0, startIndex), Convert.ToString('"')) % 2 == 1);
 				if (startIndex > 1)
 				{
 					// The character before the hit must be a space or ";", so "b" does not match
 					// inside "ab:=1".
-					flag = (flag && Strings.InStr(" ;", expression.Substring(startIndex - 1 - 1, 1), CompareMethod.Binary) > 0);
+					isValidHit = (isValidHit && Strings.InStr(" ;", expression.Substring(startIndex - 1 - 1, 1), CompareMethod.Binary) > 0);
 				}
 
-				if (flag)
+				if (isValidHit)
 				{
 					offset = (short)(startIndex + parameterName.Length);
 					text = expression.Substring(startIndex + parameterName.Length - 1);
@@ -286,24 +286,24 @@ namespace Renlarex.Core.Tools
 						if (Conversions.ToChar(text.Substring(0, 1)) == '"')
 						{
 							offset = (short)((int)offset + 1);
-							int num = 2;
+							int quotePosition = 2;
 							while (true)
 							{
 								// The search starts after the opening quote; a quote followed by
 								// another quote is an escaped pair and is skipped.
-								num = Strings.InStr(num, text, Convert.ToString('"'), CompareMethod.Binary);
-								if (num <= 0 || num >= text.Length || text[num] != '"')
+								quotePosition = Strings.InStr(quotePosition, text, Convert.ToString('"'), CompareMethod.Binary);
+								if (quotePosition <= 0 || quotePosition >= text.Length || text[quotePosition] != '"')
 								{
 									break;
 								}
 
-								num = (short)(num + 2);
+								quotePosition = (short)(quotePosition + 2);
 							}
 
-							// num is the 1-based position of the closing quote, so num - 2 counts
-							// the characters between the quotes; an unclosed value runs to the
-							// end.
-							length = (short)(num - 2);
+							// quotePosition is the 1-based position of the closing quote, so
+							// quotePosition - 2 counts the characters between the quotes; an
+							// unclosed value runs to the end.
+							length = (short)(quotePosition - 2);
 							if (length < 0)
 							{
 								length = (short)(text.Length - 1);
