@@ -11,7 +11,7 @@ namespace Renlarex.Core.Tools
         /// </summary>
         public static IEnumerable<X509Certificate2> TryGetIssuedCertificate(string name, string issuerName)
         {
-            return TryGetIssuedCertificate(name, issuerName, (string)null);
+            return TryGetIssuedCertificate(name, issuerName, null);
         }
 
         public static IEnumerable<X509Certificate2> TryGetIssuedCertificate(string name, string issuerName, string signatureAlgorithmOid)
