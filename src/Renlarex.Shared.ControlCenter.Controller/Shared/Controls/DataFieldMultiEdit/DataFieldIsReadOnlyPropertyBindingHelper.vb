@@ -24,10 +24,10 @@ Namespace [Shared].Controls.DataFieldMultiEdit
             Dim txt As DevExpress.Xpf.Editors.ButtonEdit = TryCast(obj, DevExpress.Xpf.Editors.ButtonEdit)
             If txt Is Nothing Then Return
 
-            Dim je_le_jure_que_je_vais_faire_mon_commit As Boolean = GetIsReadOnly(txt)
+            Dim requestedReadOnly As Boolean = GetIsReadOnly(txt)
 
             ' Setting False does nothing; a binding set earlier stays in place.
-            If je_le_jure_que_je_vais_faire_mon_commit = False Then Exit Sub
+            If requestedReadOnly = False Then Exit Sub
 
             Dim gridEditor As CellEditor = TryCast(txt.TemplatedParent, CellEditor)
 
