@@ -78,9 +78,9 @@ Namespace [Shared].Controls
 
             ' Enter with any modifier held falls through to the editor.
             If _moveAfterEnter AndAlso e.KeyCode = System.Windows.Forms.Keys.Enter AndAlso e.KeyCode = System.Windows.Forms.Keys.Enter AndAlso Not e.SuppressKeyPress AndAlso Keyboard.Modifiers = ModifierKeys.None Then
-                Dim senderBonus = CType(Keyboard.FocusedElement, UIElement)
-                If Not senderBonus Is Nothing Then
-                    senderBonus.MoveFocus(New TraversalRequest(FocusNavigationDirection.Next))
+                Dim focusedElement = CType(Keyboard.FocusedElement, UIElement)
+                If Not focusedElement Is Nothing Then
+                    focusedElement.MoveFocus(New TraversalRequest(FocusNavigationDirection.Next))
                 End If
                 e.Handled = True
                 Exit Sub
