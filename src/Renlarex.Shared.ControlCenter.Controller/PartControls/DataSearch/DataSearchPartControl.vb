@@ -736,9 +736,9 @@ Namespace PartControls.DataSearch
                         Dim nameTo = tmpName & "__Bis"
                         Dim valueFrom = Param.Value
                         Dim valueTo As String = Nothing
-                        Dim SomethingTo = _callerService.DataSearchArgs.AdditionalParameters.FromName(nameTo)
-                        If SomethingTo IsNot Nothing Then
-                            valueTo = SomethingTo.Value
+                        Dim paramTo = _callerService.DataSearchArgs.AdditionalParameters.FromName(nameTo)
+                        If paramTo IsNot Nothing Then
+                            valueTo = paramTo.Value
                         End If
 
                         'vom Payload des Callers übermittelte Werte als Filterwerte übernehmen
@@ -777,10 +777,10 @@ Namespace PartControls.DataSearch
                         If field IsNot Nothing Then
                             Dim nameFrom = tmpName & "__Von"
                             Dim valueTo = Param.Value
-                            Dim SomethingFrom = _callerService.DataSearchArgs.AdditionalParameters.FromName(nameFrom)
+                            Dim paramFrom = _callerService.DataSearchArgs.AdditionalParameters.FromName(nameFrom)
                             ' The upper bound is applied here only when no "__Von" partner exists.
                             ' A pair is therefore handled once, from its "__Von" entry.
-                            If SomethingFrom Is Nothing And Not String.IsNullOrEmpty(valueTo) Then
+                            If paramFrom Is Nothing And Not String.IsNullOrEmpty(valueTo) Then
                                 field.AdHocFilter = New FieldFilter()
                                 field.AdHocFilter.FieldName = field.Name
                                 field.AdHocFilter.FilterType = FilterType.EqualOrLess
