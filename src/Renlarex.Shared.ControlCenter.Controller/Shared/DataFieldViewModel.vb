@@ -800,7 +800,7 @@ Namespace [Shared]
                 _metadataField IsNot Nothing _
                 AndAlso (_metadataField.DataType = DataTypeDataRecord.PlaceHolder _
                          Or _metadataField.DataType = DataTypeDataRecord.IndexedInfoType _
-                         Or _metadataField.DataType = 900)
+                         Or _metadataField.DataType = DataTypeDataRecord.StringList)
 
             End Get
         End Property
