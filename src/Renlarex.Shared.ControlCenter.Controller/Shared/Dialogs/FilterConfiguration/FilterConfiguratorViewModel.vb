@@ -185,7 +185,7 @@ Namespace [Shared].Dialogs.FilterConfiguration
         ''' </summary>
         Public ReadOnly Property IsLikeVisible() As Boolean
             Get
-                Return FilterDataType = DataTypeExtended.[String] Or FilterDataType = 900 Or FilterDataType = DataTypeExtended.Zip
+                Return FilterDataType = DataTypeExtended.[String] Or FilterDataType = DataTypeExtended.StringList Or FilterDataType = DataTypeExtended.Zip
             End Get
         End Property
 
