@@ -272,7 +272,7 @@ Friend Class FilterConfigurationViewModel
                     Return False
                 Else
                     ' Alle Filterwerte für das Field validieren und übernehmen
-                    If item.CurrentField.DataType = 900 OrElse item.CurrentField.DataType = 15 OrElse item.CurrentField.DataType = 16 OrElse item.CurrentField.DataType = 1 Then
+                    If item.CurrentField.DataType = DataTypeExtended.StringList OrElse item.CurrentField.DataType = DataTypeExtended.IndexedString OrElse item.CurrentField.DataType = DataTypeExtended.IndexedImage OrElse item.CurrentField.DataType = DataTypeExtended.Boolean Then
                         item.CurrentField.FilterType = RealTimeData.Common.Enumerations.FilterType.MultivalueFilter
                         ' An empty selection leaves the field inactive even though its FilterType
                         ' is already set.
@@ -969,9 +969,9 @@ Friend Class FilterConfigurationViewModel
             If item.CurrentField Is Nothing Then Continue For
             Dim filter = New FieldFilter
 
-            ' Rows whose field has DataType 4 or 6 store the invariant values instead of the
+            ' Rows whose field has DataType Date or DateTime store the invariant values instead of the
             ' displayed ones; a row with an empty FilterValue1 stores no values at all.
-            If Not item.CurrentField Is Nothing AndAlso Not item.FilterValue1 Is Nothing AndAlso Not item.FilterValue1 = "" AndAlso item.CurrentField.DataType <> 4 AndAlso item.CurrentField.DataType <> 6 Then
+            If Not item.CurrentField Is Nothing AndAlso Not item.FilterValue1 Is Nothing AndAlso Not item.FilterValue1 = "" AndAlso item.CurrentField.DataType <> DataTypeExtended.Date AndAlso item.CurrentField.DataType <> DataTypeExtended.DateTime Then
                 filter.FilterValue1 = item.FilterValue1
                 filter.FilterValue2 = item.FilterValue2
             End If
