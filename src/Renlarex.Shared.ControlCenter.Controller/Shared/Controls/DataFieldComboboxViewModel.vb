@@ -487,7 +487,7 @@ Namespace [Shared].Controls
 
         ''' <summary>
         ''' Mandatory fields never get an empty entry. Int32, Int64 and Special use key "0" with
-        ''' empty text; String and type 900 use key "". Byte, Number and Boolean get none. Returns
+        ''' empty text; String and StringList use key "". Byte, Number and Boolean get none. Returns
         ''' True when an entry was inserted at index 0.
         ''' </summary>
         Private Function CreateEmptyEntry(ByVal entryList As IList(Of DataFieldComboBoxEntry)) As Boolean
@@ -500,12 +500,12 @@ Namespace [Shared].Controls
                 addEmptyEntry = True
                 For Each e In entryList
                     ' An existing "0" key counts as the empty entry only for integer types; an
-                    ' existing "" key counts for String, 900, Int64 and Special.
+                    ' existing "" key counts for String, StringList, Int64 and Special.
                     If (e.IndexedNormalizedKey = DefaultForEmptyIntegerFields) AndAlso
                         ((DataType = DataTypeDataRecord.Int32) Or (DataType = DataTypeDataRecord.Int64) Or (DataType = DataTypeDataRecord.Special)) Then '-- Integer Displays will show 0 for empty Values   - only the Value is empty!!
 
                         addEmptyEntry = False
-                    ElseIf (String.IsNullOrEmpty(e.IndexedNormalizedKey) AndAlso ((DataType = DataTypeDataRecord.String) Or ((DataType = 900)) Or (DataType = DataTypeDataRecord.Int64) Or (DataType = DataTypeDataRecord.Special))) Then
+                    ElseIf (String.IsNullOrEmpty(e.IndexedNormalizedKey) AndAlso ((DataType = DataTypeDataRecord.String) Or ((DataType = DataTypeDataRecord.StringList)) Or (DataType = DataTypeDataRecord.Int64) Or (DataType = DataTypeDataRecord.Special))) Then
                         addEmptyEntry = False
                     End If
                 Next
@@ -515,7 +515,7 @@ Namespace [Shared].Controls
                         entry = New DataFieldComboBoxEntry With {.IndexedKey = DefaultForEmptyIntegerFields, .IndexedNormalizedKey = DefaultForEmptyIntegerFields, .IndexedValue = String.Empty, .IndexedValueExt = String.Empty, .IndexedSearch = String.Empty}
                         entryList.Insert(0, entry)
                         Return True
-                    ElseIf ((DataType = DataTypeDataRecord.String) Or (DataType = 900) Or (DataType = DataTypeDataRecord.Int64) Or (DataType = DataTypeDataRecord.Special)) Then
+                    ElseIf ((DataType = DataTypeDataRecord.String) Or (DataType = DataTypeDataRecord.StringList) Or (DataType = DataTypeDataRecord.Int64) Or (DataType = DataTypeDataRecord.Special)) Then
                         entry = New DataFieldComboBoxEntry With {.IndexedKey = String.Empty, .IndexedNormalizedKey = String.Empty, .IndexedValue = String.Empty, .IndexedValueExt = String.Empty, .IndexedSearch = String.Empty}
                         entryList.Insert(0, entry)
                         Return True
