@@ -146,7 +146,7 @@ Namespace PartControls.List
 
         ''' <summary>
         ''' EditField wins when it is set; DisplayField is not consulted even if EditField does not
-        ''' qualify. Infos are returned only for Language, DataRecord or type 900 fields that have
+        ''' qualify. Infos are returned only for Language, DataRecord or StringList fields that have
         ''' infos.
         ''' </summary>
         Private Function GetIndexedInfos(ByVal columnViewModel As ListColumnViewModel) As DataTypeIndexedInfos
@@ -155,7 +155,7 @@ Namespace PartControls.List
                     Return columnViewModel.EditField.DataTypeIndexedInfos
                 ElseIf columnViewModel.EditField.DataType = DataTypeDataRecord.DataRecord AndAlso Not IsNothing(columnViewModel.EditField.DataTypeIndexedInfos) Then
                     Return columnViewModel.EditField.DataTypeIndexedInfos
-                ElseIf columnViewModel.EditField.DataType = 900 AndAlso Not IsNothing(columnViewModel.EditField.DataTypeIndexedInfos) Then
+                ElseIf columnViewModel.EditField.DataType = DataTypeDataRecord.StringList AndAlso Not IsNothing(columnViewModel.EditField.DataTypeIndexedInfos) Then
                     Return columnViewModel.EditField.DataTypeIndexedInfos
                 End If
             ElseIf columnViewModel.DisplayField IsNot Nothing Then
@@ -163,7 +163,7 @@ Namespace PartControls.List
                     Return columnViewModel.DisplayField.DataTypeIndexedInfos
                 ElseIf columnViewModel.DisplayField.DataType = DataTypeExtended.DataRecord AndAlso Not IsNothing(columnViewModel.DisplayField.DataTypeIndexedInfos) Then
                     Return columnViewModel.DisplayField.DataTypeIndexedInfos
-                ElseIf columnViewModel.DisplayField.DataType = 900 AndAlso Not IsNothing(columnViewModel.DisplayField.DataTypeIndexedInfos) Then
+                ElseIf columnViewModel.DisplayField.DataType = DataTypeExtended.StringList AndAlso Not IsNothing(columnViewModel.DisplayField.DataTypeIndexedInfos) Then
                     Return columnViewModel.DisplayField.DataTypeIndexedInfos
                 End If
             End If
