@@ -51,7 +51,7 @@ Namespace PartControls.List.View
                     ' IsExtensible selects the editable combo box variant over the fixed one. The
                     ' same rule applies to every combo box branch.
                     result = If(given.IsExtensible, Me.EditableComboboxTemplate, Me.ComboboxTemplate)
-                ElseIf given.EditField.DataType = CType(900, DataTypeDataRecord) AndAlso Not IsNothing(given.EditField.DataTypeIndexedInfos) Then
+                ElseIf given.EditField.DataType = DataTypeDataRecord.StringList AndAlso Not IsNothing(given.EditField.DataTypeIndexedInfos) Then
                     result = If(given.IsExtensible, Me.EditableComboboxTemplate, Me.ComboboxTemplate)
                 ElseIf given.EditField.DataReference IsNot Nothing Then
                     ' A non-extensible reference uses the string reference display only when
@@ -86,7 +86,7 @@ Namespace PartControls.List.View
                     result = Me.IndexedImageTemplate
                 ElseIf given.DisplayField.DataType = DataTypeExtended.IndexedText AndAlso Not IsNothing(given.DisplayField.DataTypeIndexedInfos) Then
                     result = If(given.IsExtensible, Me.EditableComboboxTemplate, Me.ComboboxTemplate)
-                ElseIf given.DisplayField.DataType = CType(900, DataTypeExtended) AndAlso Not IsNothing(given.DisplayField.DataTypeIndexedInfos) Then
+                ElseIf given.DisplayField.DataType = DataTypeExtended.StringList AndAlso Not IsNothing(given.DisplayField.DataTypeIndexedInfos) Then
                     result = If(given.IsExtensible, Me.EditableComboboxTemplate, Me.ComboboxTemplate)
                 ElseIf given.DisplayField.DataReference IsNot Nothing Then
                     result = If(given.IsExtensible, Me.EditableComboboxTemplate, If(given.DisplayField.DataType = DataTypeExtended.String_String, Me.StringDataRefereceDisplay, Me.ComboboxTemplate))
