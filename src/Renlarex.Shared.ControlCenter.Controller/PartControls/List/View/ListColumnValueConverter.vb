@@ -316,7 +316,7 @@ Namespace PartControls.List.View
                     Return Formatting.Format(intValue, columnModel.DisplayField.DataType, columnModel.DisplayField.DecimalPlaces, True)
                 Case DataTypeExtended.Percentage_Number, DataTypeExtended.Number_Integer
                     Return Formatting.Format(intValue, columnModel.DisplayField.DataType, 0, True)
-                Case DataTypeExtended.String_String, CType(900, DataTypeExtended), DataTypeExtended.Binary_Binary, DataTypeExtended.Flag_Binary, DataTypeExtended.Null_Null
+                Case DataTypeExtended.String_String, DataTypeExtended.StringList, DataTypeExtended.Binary_Binary, DataTypeExtended.Flag_Binary, DataTypeExtended.Null_Null
                     Return Formatting.Format(intValue, columnModel.DisplayField.DataType, 0, True)
                 ' Types not listed are returned unformatted.
                 Case Else
