@@ -188,9 +188,9 @@ Friend Class FilterConfigurationViewModel
             IsInitializing = False
         Else
             If Not fields Is Nothing Then
-                ' Zero is the value ReApplyFilterSettings writes when it clears a field, so only
+                ' Disabled is the value ReApplyFilterSettings writes when it clears a field, so only
                 ' fields that still carry a filter type get a row.
-                For Each field In (From p In fields Where p.FilterType <> RealTimeData.Common.Enumerations.FilterType.Undefined AndAlso p.FilterType <> 0)
+                For Each field In (From p In fields Where p.FilterType <> RealTimeData.Common.Enumerations.FilterType.Undefined AndAlso p.FilterType <> RealTimeData.Common.Enumerations.FilterType.Disabled)
                     Dim item = New FilterSettingsItem(field, Me)
                     AddHandler item.ContentChanged, AddressOf OnFilterItemChanged
                     FilterItems.Add(item)
