@@ -117,8 +117,8 @@ Namespace [Shared].Dialogs.FilterConfiguration
 #Region "Helper Methods"
 
         Private Function GetFilterType() As FilterType
-            ' 0 means no stored operator.
-            If _field.FilterType <> 0 Then
+            ' Disabled means no stored operator.
+            If _field.FilterType <> FilterType.Disabled Then
                 Return _field.FilterType
             End If
 
