@@ -447,8 +447,8 @@ Friend Class LinkInfoItem
     Private Sub InitFilterFields()
         If _link.Fields IsNot Nothing AndAlso _link.Fields.Count > 0 Then
             For Each field As LinkPartLinkField In _link.Fields
-                ' FilterType -1 marks a field that offers no filter.
-                If field.FilterType <> -1 Then
+                ' FilterType NotFilterable marks a field that offers no filter.
+                If field.FilterType <> FilterType.NotFilterable Then
                     Dim filder As New FilterFieldPresenter(field)
                     _filterFields.Add(filder)
                 End If
