@@ -223,22 +223,22 @@ Namespace PartControls.Pivot.View
                 If _presenter.Data IsNot Nothing AndAlso _presenter.Data.Rows IsNot Nothing AndAlso _presenter.Data.Rows.Count > 0 Then
                     ' Any field that is neither missing from the first row nor UnUsed keeps its
                     ' filter type. A missing, used field has its original filter type saved and is
-                    ' set to -1 for now. Only row 0 is checked, and with no rows nothing is
+                    ' set to NotFilterable for now. Only row 0 is checked, and with no rows nothing is
                     ' disabled.
                     For i = 0 To _presenter.MyMetadata.Fields.Count - 1
                         If Not _presenter.Data.Rows(0).FieldNames.Contains(_presenter.MyMetadata.Fields(i).Name) AndAlso _
                            _presenter.MyMetadata.Fields(i).Type <> PivotPartFieldType.UnUsed Then
                             _unavailableFilters.Add(New KeyValuePair(Of String, FilterType)(_presenter.MyMetadata.Fields(i).Name, _presenter.MyMetadata.Fields(i).FilterType))
-                            _presenter.MyMetadata.Fields(i).FilterType = CType(-1, FilterType)
+                            _presenter.MyMetadata.Fields(i).FilterType = FilterType.NotFilterable
                         End If
                     Next
                 End If
                 ' PartHelper.GetFields and the filter setup must run while the disabled fields
-                ' hold -1, so they treat those fields as not filterable.
+                ' hold NotFilterable, so they treat those fields as not filterable.
                 Dim filterableFields = PartHelper.GetFields(_presenter.MyMetadata, False)
                 ' The filter bar is shown only if at least one field still has a filter type other
-                ' than -1; otherwise it stays collapsed.
-                If filterableFields IsNot Nothing AndAlso filterableFields.Count(Function(p) CInt(p.FilterType) <> -1) > 0 Then
+                ' than NotFilterable; otherwise it stays collapsed.
+                If filterableFields IsNot Nothing AndAlso filterableFields.Count(Function(p) p.FilterType <> FilterType.NotFilterable) > 0 Then
                     Filter.ViewModel.Initialize(_presenter.MyMetadata, _presenter)
                     Filter.Visibility = Visibility.Visible
                 Else
