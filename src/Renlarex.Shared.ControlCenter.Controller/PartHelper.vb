@@ -967,8 +967,7 @@ Friend NotInheritable Class PartHelper
 
     Public Shared Function CallDynamicMenu(presenter As IPartControl, dllName As String, className As String, ByRef parameters As NamedParameters, ByRef cancel As Boolean, ByRef cancelMessage As String) As FunctionSet
         Dim core = presenter.GetCoreWithException
-        Dim funcSet = core.CallDynamicMenu(presenter.Host.AppInfo, dllName, className, parameters, cancel, cancelMessage)
-        Return funcSet
+        Return core.CallDynamicMenu(presenter.Host.AppInfo, dllName, className, parameters, cancel, cancelMessage)
     End Function
 
     Public Shared Async Function CallDynamicMenuAsync(presenter As IPartControl, dllName As String, className As String, parameters As NamedParameters, cancellationToken As CancellationToken) As Task(Of FunctionSet)
@@ -978,8 +977,7 @@ Friend NotInheritable Class PartHelper
 
     Public Shared Function CallDataReference(presenter As IPartControl, dllName As String, className As String, ByRef parameters As NamedParameters, ByRef cancel As Boolean, ByRef cancelMessage As String) As NamedParameters
         Dim core = presenter.GetCoreWithException
-        Dim dataParams = core.CallDataReference(dllName, className, parameters, presenter.Host.AppInfo, cancel, cancelMessage)
-        Return dataParams
+        Return core.CallDataReference(dllName, className, parameters, presenter.Host.AppInfo, cancel, cancelMessage)
     End Function
 
     ''' <summary>
