@@ -32,8 +32,7 @@ Namespace Tools
         Public Function GetLayoutVersionNode(xmlDoc As XmlDocument) As XmlElement
             If xmlDoc Is Nothing Then Return Nothing
             ' The element is returned as is, even when it carries isnull="true" or has no text.
-            Dim layoutVersionElement As XmlElement = xmlDoc.SelectSingleNode("/XtraSerializer/property[@name='#LayoutVersion']").TryCast(Of XmlElement)()
-            Return layoutVersionElement
+            Return xmlDoc.SelectSingleNode("/XtraSerializer/property[@name='#LayoutVersion']").TryCast(Of XmlElement)()
         End Function
 
         ''' <summary>
@@ -46,8 +45,7 @@ Namespace Tools
             If xmlDoc Is Nothing Then Return Nothing
             ' Only the Items property directly below the root's $DockLayoutManager property
             ' counts; any other nesting yields Nothing.
-            Dim itemsElement As XmlElement = xmlDoc.SelectSingleNode("/XtraSerializer/property[@name='$DockLayoutManager']/property[@name='Items']").TryCast(Of XmlElement)()
-            Return itemsElement
+            Return xmlDoc.SelectSingleNode("/XtraSerializer/property[@name='$DockLayoutManager']/property[@name='Items']").TryCast(Of XmlElement)()
         End Function
 
         ''' <summary>
