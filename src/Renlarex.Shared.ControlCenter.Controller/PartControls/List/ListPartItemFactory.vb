@@ -119,8 +119,7 @@ Namespace PartControls.List
                 ElseIf field.TrafficLight = Common.Enumerations.TrafficLightType.BackgroundColorOfHeader Then
                     Return New ListPartTrafficLightAsBackgroundItem(value, valueAsString, field.Alignment, brush)
                 ElseIf field.TrafficLight = Common.Enumerations.TrafficLightType.BackgroundColorOfText Then
-                    Dim textItem = New ListPartTextItem(value, valueAsString, field.Alignment, brush)
-                    Return textItem
+                    Return New ListPartTextItem(value, valueAsString, field.Alignment, brush)
                 Else
                     Return GetTextItem(value, field, numberOfDecimalPlaces)
                 End If
@@ -134,8 +133,7 @@ Namespace PartControls.List
             ' The cell is checked only when the formatted value equals the localized Yes resource.
             ' The item text is then "True" or "False".
             Dim isChecked As Boolean = GetValue(value, field, 0) = My.Resources.Resources.Yes
-            Dim checkboxItem = New ListPartTextItem(value, isChecked.ToString(), field.Alignment)
-            Return checkboxItem
+            Return New ListPartTextItem(value, isChecked.ToString(), field.Alignment)
         End Function
 
         ''' <summary>
