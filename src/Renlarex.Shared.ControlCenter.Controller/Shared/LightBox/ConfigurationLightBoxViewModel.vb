@@ -124,11 +124,9 @@ Namespace [Shared].LightBox
                 ' A plain light box shows only a one-pixel top edge. A message box gets a full
                 ' one-pixel frame.
                 If Not Me.IsMessageBox Then
-                    Dim lightBoxThickness = New Thickness(0, 1, 0, 0)
-                    Return lightBoxThickness
+                    Return New Thickness(0, 1, 0, 0)
                 Else
-                    Dim messageBoxThickness = New Thickness(1)
-                    Return messageBoxThickness
+                    Return New Thickness(1)
                 End If
 
             End Get
