@@ -54,8 +54,7 @@ Friend Class ButtonBar
 
     Public Property ParentHasData As Boolean
         Get
-            Dim hasData As Boolean = ViewModel.ParentHasData
-            Return hasData
+            Return ViewModel.ParentHasData
         End Get
         Set(value As Boolean)
             ' The change check runs before the value is stored, and the controls are refreshed
@@ -70,8 +69,7 @@ Friend Class ButtonBar
 
     Public Property ParentSelectionState As ContextMenuManager.SelectionUnit
         Get
-            Dim selectionState As ContextMenuManager.SelectionUnit = ViewModel.ParentSelectionState
-            Return selectionState
+            Return ViewModel.ParentSelectionState
         End Get
         Set(value As ContextMenuManager.SelectionUnit)
             ' The same order applies as for ParentHasData: check first, store, then refresh only
