@@ -603,8 +603,7 @@ Namespace PartControls.DataSearch
                 Case PartType.ListPart
                     Dim listPartInstance = TryCast(MyMetadata.MasterPart.Instance, ListPart)
                     If listPartInstance Is Nothing Then Throw New InvalidCastException(MyMetadata.KeyValue)
-                    Dim field = listPartInstance.Fields.TryGetItem(columnName)
-                    Return field
+                    Return listPartInstance.Fields.TryGetItem(columnName)
                 Case PartType.ChartPart
                     Dim chartPartInstance = TryCast(MyMetadata.MasterPart.Instance, ChartPart)
                     If chartPartInstance Is Nothing Then Throw New InvalidCastException(MyMetadata.KeyValue)
