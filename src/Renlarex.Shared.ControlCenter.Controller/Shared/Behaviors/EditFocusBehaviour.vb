@@ -235,8 +235,7 @@ Namespace [Shared].Behaviors
                     'Last EditControl is a Cell?
                     If Not c.DataContext Is Nothing Then
                         If TypeOf c.DataContext Is EditGridCellData Then
-                            Dim lastTable = LayoutTreeHelper.GetVisualChildren(item).OfType(Of TableView)().LastOrDefault()
-                            Return lastTable
+                            Return LayoutTreeHelper.GetVisualChildren(item).OfType(Of TableView)().LastOrDefault()
                         End If
                     End If
                     
@@ -295,8 +294,7 @@ Namespace [Shared].Behaviors
                     'Last EditControl is a Cell?
                     If Not c.DataContext Is Nothing Then
                         If TypeOf c.DataContext Is EditGridCellData Then
-                            Dim lastTable = LayoutTreeHelper.GetVisualChildren(item).OfType(Of TableView)().LastOrDefault()
-                            Return lastTable
+                            Return LayoutTreeHelper.GetVisualChildren(item).OfType(Of TableView)().LastOrDefault()
 
                         End If
                     End If
