@@ -158,7 +158,7 @@ Namespace PartControls.DataEdit
 		Private Sub EnqeueLogRenderFinishedMessages(startTime As Long)
 			'Höhere Priorität als Eventbased Load Data Picture Background
 			Dispatcher.BeginInvoke(New Action(Sub()
-																					'Logging für Zeitmessung der Gesamtdauer einer Erfassung. Wird für TFS Task:2286 und TFS Feature:81401 benötigt
+																					'Logging für Zeitmessung der Gesamtdauer einer Erfassung.
 																					TraceLog.Logger.LogTime("DataEditPartControl_RenderingFinished", startTime, String.Format(Globalization.CultureInfo.InvariantCulture, "Render view for part '{0}'", If(MyMetadata Is Nothing, "<leer>", MyMetadata.KeyValue)), TryGetAppInfoCorrelationId)
 
 																					If PartHelperPublic.LogTimeLastTaskPaneItemClickToLoadPart Then
@@ -182,7 +182,7 @@ Namespace PartControls.DataEdit
 
 			EnqeueLogRenderFinishedMessages(HighResolutionTimer.Now)
 
-			'TFS 96295/84736: Bei Verwendung von BusinessObjects (z.B. beim Neu-Anlegen einer Transaktion) ist der Task oben, der den
+			'Bei Verwendung von BusinessObjects (z.B. beim Neu-Anlegen einer Transaktion) ist der Task oben, der den
 			'Code zum suchen des Parents hat, schneller und gibt Null zurück. Erst nach dem Neu-Anlegen ist die Transaktion im Index.
 			'Aus Performancesicht macht es allerdings Sinn, das Parent nicht in der Hauptmethode der Erfassung zu suchen, weil wir
 			'dafür keine einfache Lösung gefunden haben und der Task immer aufgerufen wird.
@@ -253,8 +253,8 @@ Namespace PartControls.DataEdit
 				'das Normale, dieser Part wird als Part geöffnet.
 
 
-				'TFS:110341 - PostInitializeAfterRenderingFinishedTask bevor LoadDataAsync, denn das Kommando vom Event ist synchron ausgeführt (und nicht als Task deklariert).
-				'TFS:101083 - Wann immer die Erfassung aufgemacht wird, wird der DataTemplateaction sofort ausgeführt.
+				'PostInitializeAfterRenderingFinishedTask bevor LoadDataAsync, denn das Kommando vom Event ist synchron ausgeführt (und nicht als Task deklariert).
+				'Wann immer die Erfassung aufgemacht wird, wird der DataTemplateaction sofort ausgeführt.
 				'Damit wirklich immer alle Daten da sind (wie manchmal vorher der Fall), lassen wir den DataTemplateaction zuerst fertig laufen
 				Dim task1 = Task.Run(Function()
 																' Ausführung der Loadactions/Filterungen (DB-Refresh) soll nicht alleine abgearbeitet werden, sondern immer erst nach der DataTemplate Action.
@@ -404,7 +404,7 @@ Namespace PartControls.DataEdit
 				Select Case viewModel.State
 					Case DialogState.Create
 						viewModel.RecordsInfo = CType(MyMetadata, Part).Title & " (" & My.Resources.Resources.NewRecord & ")"
-						'TFS 133292: In der DummyCreate Datenerfassung gibt es keine Messages. Insbesondere kann es da passieren, dass selbst wenn das Ereignis dafür geworfen wird, die MessageCollection uns trotzdem auf Null zurückliefert.
+						'In der DummyCreate Datenerfassung gibt es keine Messages. Insbesondere kann es da passieren, dass selbst wenn das Ereignis dafür geworfen wird, die MessageCollection uns trotzdem auf Null zurückliefert.
 						If Not dataActionResult Is Nothing Then
 							viewModel.LoadData(dataActionResult.Messages, "Init DataEdit")
 						Else
@@ -540,7 +540,7 @@ Namespace PartControls.DataEdit
 			AddHandler navigationPartControl.ShouldParentShowSearchControl, AddressOf OnShouldParentShowSearchControl
 			AddHandler navigationPartControl.MacroCommandViaDataEditEvent, AddressOf OnMacroCommandViaDataEdit
 
-			' Global TFS 31303: Wenn es als Navigation Part die Druckfunktion gibt, wird diese nicht aktiviert,
+			' Wenn es als Navigation Part die Druckfunktion gibt, wird diese nicht aktiviert,
 			'                             da sie keine Daten drucken kann (nur Vorlagen) -> TableView als Template um eine Aufgabe erweitert
 			navigationPartControl.Initialize()
 			navigationPartControl.IsActive = True
@@ -1018,7 +1018,7 @@ Namespace PartControls.DataEdit
 		''' <summary>
 		'''     Legt sofort eine Konfigurations-Settings Value dieses Parts an. Für DataEdit immer verwenden
 		'''     wenn man Werte von ausserhalb der Erfassung abspeichern will. Denn die Konfig-Settings der Erfassung
-		'''     kommen sonst beim Speichern der Erfassung mit rein und hätten schon mal die Werte für die Gesamtkonfiguration überschrieben. TFS 33068
+		'''     kommen sonst beim Speichern der Erfassung mit rein und hätten schon mal die Werte für die Gesamtkonfiguration überschrieben.
 		''' </summary>
 		''' <param name="key">Key der Config-Settings, welche aktualisiert werden soll.</param>
 		''' <param name="val">Neuer Wert</param>
@@ -1032,7 +1032,7 @@ Namespace PartControls.DataEdit
 		''' <summary>
 		'''     Legt sofort eine Konfigurations-Settings Value dieses Parts an. Für DataEdit immer verwenden
 		'''     wenn man Werte von ausserhalb der Erfassung abspeichern will. Denn die Konfig-Settings der Erfassung
-		'''     kommen sonst beim Speichern der Erfassung mit rein und hätten schon mal die Werte für die Gesamtkonfiguration überschrieben. TFS 33068
+		'''     kommen sonst beim Speichern der Erfassung mit rein und hätten schon mal die Werte für die Gesamtkonfiguration überschrieben.
 		''' </summary>
 		''' <param name="key">Key der Config-Settings, welche aktualisiert werden soll.</param>
 		''' <param name="val">Neuer Wert</param>
