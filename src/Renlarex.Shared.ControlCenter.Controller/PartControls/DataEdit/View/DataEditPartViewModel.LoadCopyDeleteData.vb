@@ -330,7 +330,7 @@ Namespace PartControls.DataEdit.View
 
             ' IgnoreWarnings stays True for the whole copy and is reset in Finally.
             IgnoreWarnings = True
-            '! Da wir laut Vereinbarung (Ticket 6157) immer mit Warnings arbeiten, 
+            '! Da wir laut Vereinbarung immer mit Warnings arbeiten, 
             ' werden diese beim Kopieren ignoriert
             Dim success As Boolean = False
             Dim serverResult As ApplicationContext = Nothing ' Client-Serverkontext
@@ -366,7 +366,7 @@ Namespace PartControls.DataEdit.View
                                 .IsPrimaryButton = False,
                                 .Type = FunctionBehavior.Neutral,
                                 .UseForRewe = True,
-                                .UseForWawi = True, ' #15068 Kopieren-Button in Liste wird entsprechend setting aktiviert oder deaktiviert
+                                .UseForWawi = True, ' Kopieren-Button in Liste wird entsprechend setting aktiviert oder deaktiviert
                                 .FunctionCallId = "DataServiceExecute",
                                 .Country = CType(-1, Enumerations.Country),
                                 .FunctionCall = New Renlarex.Shared.RealTimeData.Common.FunctionCall With _
