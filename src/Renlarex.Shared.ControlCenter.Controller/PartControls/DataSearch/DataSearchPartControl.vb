@@ -529,7 +529,6 @@ Namespace PartControls.DataSearch
             If rows.Count < 1 Then Return
             dataRow = rows.First
 
-            '#8130
             '-> aktive Werte in die jeweils aktuelle (ggf. spätere) Callerkomponente übertragen
             Dim handled As Boolean = False
             ' The callback can set handled to True to replace the standard transfer. When it does,
