@@ -208,7 +208,7 @@ Partial Class ListPartView
     End Sub
 
     Private Sub OnDynamicContextMenuButtonClick(func As [Function], buttonName As String) Handles SecondaryButtonBar.FunctionClick
-        '#11612: 20170210: neues VZ OL-Ansicht-Drucken als interessante Funktion zählen.
+        '20170210: neues VZ OL-Ansicht-Drucken als interessante Funktion zählen.
         _presenter.Host.CreateOrIncreaseSaipCounter($"ControlCenter: {func.FunctionSetKeyValue}: {func.Name}")
 
         Select Case buttonName
