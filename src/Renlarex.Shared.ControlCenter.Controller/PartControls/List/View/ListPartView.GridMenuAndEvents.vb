@@ -335,7 +335,6 @@ Partial Friend Class ListPartView
 	End Sub
 
 	''' <summary>
-	''' HotFix DC Bug 3770
 	''' 1: Because the old Implicit Selection is added by ViewModel?.RecomputFocusedIndexAndReselectFocusedItem if we click and data are loaded
 	''' 2: At close of the Form this SelectonChange will be trigerd again with a Nothing Parameter, because this.ListTableView.IsFocusedRowInEditing returns tru but SelectedItemInternal is nothing and this erase the last Line from Focus
 	''' </summary>
