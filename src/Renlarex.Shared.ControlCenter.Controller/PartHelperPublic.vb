@@ -20,7 +20,7 @@ Public NotInheritable Class PartHelperPublic
 	Private Shared _preloadUiResourcesTask As Task = Nothing
 	Private Shared ReadOnly _preloadUiResourcesLock As New Object
 	Private Shared _theme As DevExpress.Xpf.Core.Theme
-	Private Const UsePreloadWindow As Boolean = False 'OL-29128 Flackern in Bestandsliste, so setting waitcursor
+	Private Const UsePreloadWindow As Boolean = False 'Flackern in Bestandsliste, so setting waitcursor
 
 	Private Sub New()
 	End Sub
@@ -369,7 +369,7 @@ Public NotInheritable Class PartHelperPublic
 		_preloadUiResourcesTask = loadTask.Task
 		' Task.CurrentId has a value only while code runs inside a Task. In that case the JIT
 		' work goes to the thread pool. Otherwise it runs synchronously on the calling thread.
-		Dim threadMove As Boolean = Task.CurrentId.HasValue 'OL-47169 use threadpool task to cancel properly
+		Dim threadMove As Boolean = Task.CurrentId.HasValue 'use threadpool task to cancel properly
 
 		If threadMove Then
 			Await Task.Run(Sub() DoManualJit(cancellationToken))
