@@ -785,7 +785,7 @@ Namespace [Shared].Controls
                         ' shows whether pushing the text changed it.
                         oldValue = dataClassVm.Field1.Value
                         expr.UpdateSource()
-                        'Redmine #14965 (Fix for #5818): OnPropertyChanged() is executed in get of DataClassField.Value, if old- and new-value is equal there is no OnPropertyChanged() and so no OnKeyFieldChange() of DataClassField1
+                        'OnPropertyChanged() is executed in get of DataClassField.Value, if old- and new-value is equal there is no OnPropertyChanged() and so no OnKeyFieldChange() of DataClassField1
                         'This OnKeyFieldChange() has processing-logic e.g.: to create auto key or apply recent-key -> auto complete window
                         'This statement will fix this problem and execute "ValueUnattendedFinish" manually, what means execute "OnKeyFieldChange()" even if old- and new-value of DataClassField are the same
                         If oldValue = dataClassVm.Field1.Value And value2Changed Then
