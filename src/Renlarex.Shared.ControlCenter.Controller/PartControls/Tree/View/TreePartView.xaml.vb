@@ -1465,11 +1465,11 @@ Namespace PartControls.Tree.View
                         If parentMenu Is Nothing Then
                             Dim submenu = TryCast(myitem.Parent, MenuItem)
                             If submenu IsNot Nothing Then
-                                Dim countToSix As Int32 = 0
-                                While parentMenu Is Nothing AndAlso countToSix < 5
+                                Dim parentSteps As Int32 = 0
+                                While parentMenu Is Nothing AndAlso parentSteps < 5
                                     parentMenu = TryCast(submenu.Parent, ContextMenu)
                                     submenu = TryCast(submenu.Parent, MenuItem)
-                                    countToSix += 1
+                                    parentSteps += 1
                                 End While
                             End If
                         End If
