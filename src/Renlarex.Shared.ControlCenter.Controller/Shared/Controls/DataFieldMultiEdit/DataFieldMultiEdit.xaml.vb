@@ -468,9 +468,9 @@ Partial Friend Class DataFieldMultiEdit
                     ' example, 2044 becomes modifier value 2 and key value 44.
                     Dim modifierKey As ModifierKeys = CType(CInt(function_sc.FunctionShortcut) \ 1000, ModifierKeys)
                     Dim shortcutKey As Key = CType((CInt(function_sc.FunctionShortcut) Mod 1000), Key)
-                    Dim kg As InputBinding = New InputBinding(CType(Me.DataContext, DataFieldMultiEditViewModel).ButtonShortcutTriggeredCommand, New KeyGesture(shortcutKey, modifierKey))
-                    kg.CommandParameter = function_sc
-                    Me.InputBindings.Add(kg)
+                    Dim shortcutBinding As InputBinding = New InputBinding(CType(Me.DataContext, DataFieldMultiEditViewModel).ButtonShortcutTriggeredCommand, New KeyGesture(shortcutKey, modifierKey))
+                    shortcutBinding.CommandParameter = function_sc
+                    Me.InputBindings.Add(shortcutBinding)
                 Next
             End If
         End If
