@@ -96,7 +96,7 @@ Public Partial Class HeaderMenuHelper
 
             Dim p = DirectCast(ie.Tag, Object())
             Dim pc As PivotGridControl = CType(p(0), PivotGridControl)
-            Dim field As PivotGridField = CType(pc.Fields.GetFieldByName(CStr(p(1))), PivotGridField)
+            Dim field As PivotGridField = pc.Fields.GetFieldByName(CStr(p(1)))
             ' Count maps to Count, Maximum to Max and Minimum to Min. Any other member falls
             ' back to Sum.
             Select Case CType(p(2), PivotPartFieldSubType)
@@ -146,7 +146,7 @@ Public Partial Class HeaderMenuHelper
             ' FieldSummaryDisplayType in the third slot.
             Dim p = DirectCast(barItem.Tag, Object())
             Dim pc As PivotGridControl = CType(p(0), PivotGridControl)
-            Dim field As PivotGridField = CType(pc.Fields.GetFieldByName(CStr(p(1))), PivotGridField)
+            Dim field As PivotGridField = pc.Fields.GetFieldByName(CStr(p(1)))
             field.SummaryDisplayType = CType(p(2), FieldSummaryDisplayType)
             UpdateSummaryDisplayTypeItemsCheckState(field, CType(p(3), BarSubItem))
         Catch ex As Exception
