@@ -112,7 +112,7 @@ Friend Class SharedFunctions
         If Keyboard.IsKeyDown(Key.LeftCtrl) OrElse Keyboard.IsKeyDown(Key.RightCtrl) Then
             ' Each wheel event moves the zoom by 0.1 whatever the size of Delta. The Slider
             ' keeps Value within its Minimum and Maximum.
-            zoomSlider.Value += CType(If(e.Delta > 0, 0.1#, -0.1#), Double)
+            zoomSlider.Value += If(e.Delta > 0, 0.1#, -0.1#)
         End If
     End Sub
 
