@@ -1330,7 +1330,7 @@ Partial Public Class ViewerPresenter
         If settings.ExistParameter("AccessFormHandle") Then
             ' A handle of 0 is ignored, and the previous _accessFormHandle is kept.
             If settings.IntegerValues("AccessFormHandle") <> 0 Then
-                _accessFormHandle = CType(settings.IntegerValues("AccessFormHandle"), Integer)
+                _accessFormHandle = settings.IntegerValues("AccessFormHandle")
             End If
         End If
 
