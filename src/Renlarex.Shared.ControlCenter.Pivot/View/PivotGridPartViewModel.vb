@@ -106,7 +106,7 @@ Public Class PivotGridPartViewModel
                                     Dim formatString As String = "{0:N"
                                     ' DecimalPlaces 2 gives "{0:N2}". A negative value gives
                                     ' "{0:N}", which uses the culture's default digits.
-                                    If field.DecimalPlaces >= 0 Then formatString = formatString & CType(field.DecimalPlaces, Int16).ToString
+                                    If field.DecimalPlaces >= 0 Then formatString = formatString & field.DecimalPlaces.ToString
                                     formatString = formatString & "}"
                                     pivotField.CellFormat = formatString
                                     pivotField.ValueFormat = formatString
