@@ -302,8 +302,7 @@ namespace Renlarex.Shared.ControlCenter.Export
         /// <returns></returns>
         public UserControl OpenDialog()
         {
-            var export = new PreView(presenter);
-            return export;
+            return new PreView(presenter);
         }
 
         /// <summary>
