@@ -13,8 +13,7 @@ Friend Class MyLayoutGroup
     ''' when its title is clicked.
     ''' </summary>
     Protected Overrides Function CreateGroupBox() As DevExpress.Xpf.LayoutControl.GroupBox
-        Dim groupBox As MyGroupBox = New MyGroupBox
-        Return groupBox
+        Return New MyGroupBox
     End Function
 
 End Class
