@@ -779,8 +779,7 @@ namespace Renlarex.Shared.ReportViewerControl
         private string CreateInitialUrl()
         {
             // runStamp is local time in round-trip format, so it includes the UTC offset.
-            string url = string.Format("{0}/$service/ExecuteReport?trackingId={1}&runName=full&runStamp={2}", this._endpoint, this.TrackingId, XmlConvert.ToString(DateTime.Now, XmlDateTimeSerializationMode.RoundtripKind));
-            return url;
+            return string.Format("{0}/$service/ExecuteReport?trackingId={1}&runName=full&runStamp={2}", this._endpoint, this.TrackingId, XmlConvert.ToString(DateTime.Now, XmlDateTimeSerializationMode.RoundtripKind));
         }
 
         /// <summary>
@@ -790,8 +789,7 @@ namespace Renlarex.Shared.ReportViewerControl
         private string CreatePollingUrl()
         {
             // Same resource address that DeleteRequest removes with DELETE.
-            string url = string.Format("{0}/$service/ExecuteReport('{1}')", this._endpoint, this.TrackingId);
-            return url;
+            return string.Format("{0}/$service/ExecuteReport('{1}')", this._endpoint, this.TrackingId);
         }
 
         /// <summary>
