@@ -1079,7 +1079,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 				case MetadataConstants.Refresh:
 					// The range starts at -1, so -1 is accepted alongside zero and values up to
 					// 120.
-					ValidationHelper.ValidateRange(MetadataConstants.Refresh, this.Refresh, -1, 120);
+					ValidationHelper.ValidateRange(MetadataConstants.Refresh, this.Refresh, MetadataConstants.MinRefresh, MetadataConstants.MaxRefresh);
 					break;
 				case MetadataConstants.RefreshNotifications:
 					// A null or empty notification list passes without error; only present entries

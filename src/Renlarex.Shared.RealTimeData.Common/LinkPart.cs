@@ -185,7 +185,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 
                 case "Refresh":
                     // Allowed range is -1 to 120.
-                    ValidationHelper.ValidateRange("Refresh", Refresh, -1, 120);
+                    ValidationHelper.ValidateRange("Refresh", Refresh, MetadataConstants.MinRefresh, MetadataConstants.MaxRefresh);
                     break;
             }
         }

@@ -635,7 +635,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case MetadataConstants.Refresh:
                     // -1 is the lowest accepted value, 0 is accepted too, and the upper bound is
                     // 120.
-                    ValidationHelper.ValidateRange(MetadataConstants.Refresh, Refresh, -1, 120);
+                    ValidationHelper.ValidateRange(MetadataConstants.Refresh, Refresh, MetadataConstants.MinRefresh, MetadataConstants.MaxRefresh);
                     break;
 
                 case MetadataConstants.FunctionSetPartnerId:
