@@ -194,10 +194,10 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Height":
                     // Browser parts narrow the size to a height of 80 to 760 and a minimum height
                     // of 80 to 300. The default height of 300 and minimum height of 120 both fit.
-                    ValidationHelper.ValidateRange("Height", this.Height, 80, 760);
+                    ValidationHelper.ValidateRange("Height", this.Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
                     break;
                 case "MinimumHeight":
-                    ValidationHelper.ValidateRange("MinimumHeight", this.MinimumHeight, 80, 300);
+                    ValidationHelper.ValidateRange("MinimumHeight", this.MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
                     break;
             }
         }

@@ -1071,10 +1071,10 @@ namespace Renlarex.Shared.RealTimeData.Common
 					ValidationHelper.StringLengthValidation(MetadataConstants.TitleLegend, this.TitleLegend, 70);
 					break;
 				case MetadataConstants.Height:
-					ValidationHelper.ValidateRange(MetadataConstants.Height, this.Height, 80, 760);
+					ValidationHelper.ValidateRange(MetadataConstants.Height, this.Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
 					break;
 				case MetadataConstants.MinimumHeight:
-					ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, this.MinimumHeight, 80, 300);
+					ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, this.MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
 					break;
 				case MetadataConstants.Refresh:
 					// The range starts at -1, so -1 is accepted alongside zero and values up to

@@ -548,11 +548,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Height":
                     // Height and MinimumHeight are checked here even though this class does not
                     // declare them, so their values come from the base part.
-                    ValidationHelper.ValidateRange( "Height", Height, 80, 760 );
+                    ValidationHelper.ValidateRange( "Height", Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight );
                     break;
 
                 case "MinimumHeight":
-                    ValidationHelper.ValidateRange( "MinimumHeight", MinimumHeight, 80, 300 );
+                    ValidationHelper.ValidateRange( "MinimumHeight", MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight );
                     break;
 
                 case "Width":

@@ -176,11 +176,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Height":
                     // Allowed range is 80 to 760; both ends are assumed inclusive, as in
                     // ValidationHelper.ValidateRange.
-                    ValidationHelper.ValidateRange("Height", Height, 80, 760);
+                    ValidationHelper.ValidateRange("Height", Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
                     break;
 
                 case "MinimumHeight":
-                    ValidationHelper.ValidateRange("MinimumHeight", MinimumHeight, 80, 300);
+                    ValidationHelper.ValidateRange("MinimumHeight", MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
                     break;
 
                 case "Refresh":

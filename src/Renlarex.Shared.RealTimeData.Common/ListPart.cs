@@ -617,11 +617,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case MetadataConstants.Height:
                     // Height must lie between 80 and 760, whereas MinimumHeight is capped lower,
                     // at 300.
-                    ValidationHelper.ValidateRange(MetadataConstants.Height, Height, 80, 760);
+                    ValidationHelper.ValidateRange(MetadataConstants.Height, Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
                     break;
 
                 case MetadataConstants.MinimumHeight:
-                    ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, MinimumHeight, 80, 300);
+                    ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
                     break;
 
                 case MetadataConstants.RefreshNotifications:

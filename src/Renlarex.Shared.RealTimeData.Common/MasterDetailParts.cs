@@ -1013,11 +1013,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Height":
                     // These ranges are inclusive pixel bounds. Note that the maximum width of 950
                     // equals the default Width.
-                    ValidationHelper.ValidateRange("Height", this.Height, 80, 760);
+                    ValidationHelper.ValidateRange("Height", this.Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
                     break;
 
                 case "MinimumHeight":
-                    ValidationHelper.ValidateRange("MinimumHeight", this.MinimumHeight, 80, 300);
+                    ValidationHelper.ValidateRange("MinimumHeight", this.MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
                     break;
 
                 case "Width":
