@@ -556,11 +556,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
 
                 case "Width":
-                    ValidationHelper.ValidateRange( "Width", Width, 80, 950 );
+                    ValidationHelper.ValidateRange( "Width", Width, MetadataConstants.MinPartWidth, MetadataConstants.MaxPartWidth );
                     break;
 
                 case "MinimumWidth":
-                    ValidationHelper.ValidateRange( "MinimumWidth", MinimumWidth, 80, 300 );
+                    ValidationHelper.ValidateRange( "MinimumWidth", MinimumWidth, MetadataConstants.MinPartWidth, MetadataConstants.MaxMinWidth );
                     break;
             }
         }

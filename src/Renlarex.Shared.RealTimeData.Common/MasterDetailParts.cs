@@ -1021,11 +1021,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
 
                 case "Width":
-                    ValidationHelper.ValidateRange("Width", this.Width, 80, 950);
+                    ValidationHelper.ValidateRange("Width", this.Width, MetadataConstants.MinPartWidth, MetadataConstants.MaxPartWidth);
                     break;
 
                 case "MinimumWidth":
-                    ValidationHelper.ValidateRange("MinimumWidth", this.MinimumWidth, 80, 300);
+                    ValidationHelper.ValidateRange("MinimumWidth", this.MinimumWidth, MetadataConstants.MinPartWidth, MetadataConstants.MaxMinWidth);
                     break;
 
                 case "PermissionPathDesktop":
