@@ -229,7 +229,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					// Forbidden fields are never shown, so their width is not checked.
 					if (Visibility != Enumerations.Visibility.Forbidden)
 					{
-						ValidationHelper.ValidateRange("Width", Width, 10, 600);
+						ValidationHelper.ValidateRange("Width", Width, MetadataConstants.MinFieldWidth, MetadataConstants.MaxFieldWidth);
 					}
 					break;
 				case "Position":

@@ -969,7 +969,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // hold any width.
                     if (Visibility != Enumerations.Visibility.Forbidden)
                     {
-                        ValidationHelper.ValidateRange(MetadataConstants.Width, Width, 10, 600);
+                        ValidationHelper.ValidateRange(MetadataConstants.Width, Width, MetadataConstants.MinFieldWidth, MetadataConstants.MaxFieldWidth);
                     }
 
                     break;

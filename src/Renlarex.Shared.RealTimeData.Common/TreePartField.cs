@@ -107,7 +107,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // between 10 and 600, such as the default of 150.
                     if (this.Visibility != Enumerations.Visibility.Forbidden)
                     {
-                        ValidationHelper.ValidateRange("Width", this.Width, 10, 600);
+                        ValidationHelper.ValidateRange("Width", this.Width, MetadataConstants.MinFieldWidth, MetadataConstants.MaxFieldWidth);
                     }
 
                     break;
