@@ -74,7 +74,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					// Name is required, at most 50 characters, and may only hold characters
 					// allowed by ValidateNameChars.
 					ValidationHelper.NullValidation("Name", Name);
-					ValidationHelper.StringLengthValidation("Name", Name, 50);
+					ValidationHelper.StringLengthValidation("Name", Name, MetadataConstants.MaxNameLength);
 					ValidationHelper.ValidateNameChars("Name", Name);
 					break;
 			}

@@ -239,7 +239,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Title":
                     ValidationHelper.NullValidation("Title", Title);
                     // Titles longer than 70 characters fail validation.
-                    ValidationHelper.StringLengthValidation("Title", Title, 70);
+                    ValidationHelper.StringLengthValidation("Title", Title, MetadataConstants.MaxTitleLength);
                     break;
                 case "GroupName":
                     ValidationHelper.ValidateName("GroupName", GroupName, true);

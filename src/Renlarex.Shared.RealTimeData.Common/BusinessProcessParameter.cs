@@ -153,7 +153,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
                 case "Title":
                     ValidationHelper.NullValidation("Title", Title);
-                    ValidationHelper.StringLengthValidation("Title", Title, 70);
+                    ValidationHelper.StringLengthValidation("Title", Title, MetadataConstants.MaxTitleLength);
                     break;
                 case "OrderPosition":
                     // Negative screen positions fail; zero, the default, is allowed.

@@ -1044,7 +1044,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					}
 					break;
 				case MetadataConstants.ChildTitleExtension:
-					ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, this.ChildTitleExtension, 255);
+					ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, this.ChildTitleExtension, MetadataConstants.MaxChildTitleExtensionLength);
 					break;
 				case MetadataConstants.NumberOfCategories:
 					ValidationHelper.ValidateNegativeValue(MetadataConstants.NumberOfCategories, this.NumberOfCategories);

@@ -421,7 +421,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Title":
                     ValidationHelper.NullValidation("Title", this.Title);
                     // Title is required and limited to 70 characters.
-                    ValidationHelper.StringLengthValidation("Title", this.Title, 70);
+                    ValidationHelper.StringLengthValidation("Title", this.Title, MetadataConstants.MaxTitleLength);
                     break;
                 case "DataTypeKey":
                     // Undefined counts as a missing value and is reported as a null-validation

@@ -353,7 +353,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 				case "Title" : 
 					// A title is required and may be at most 70 characters long.
 					ValidationHelper.NullValidation( "Title", Title );
-					ValidationHelper.StringLengthValidation( "Title", Title, 70 );
+					ValidationHelper.StringLengthValidation( "Title", Title, MetadataConstants.MaxTitleLength );
 					break;
 				case "DataType" : 
 					// None counts as missing, and the error is reported as a null value for

@@ -231,7 +231,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 				case "Title":
 					ValidationHelper.NullValidation("Title", this.Title);
 					// Title must be present and at most 70 characters; a 71-character title fails.
-					ValidationHelper.StringLengthValidation("Title", this.Title, 70);
+					ValidationHelper.StringLengthValidation("Title", this.Title, MetadataConstants.MaxTitleLength);
 					break;
 
 				case "PageName":

@@ -194,7 +194,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					ValidationHelper.NullValidation("Title", this.Title);
 					// A page title must be present and at most 70 characters, the same rule as for
 					// field groups.
-					ValidationHelper.StringLengthValidation("Title", this.Title, 70);
+					ValidationHelper.StringLengthValidation("Title", this.Title, MetadataConstants.MaxTitleLength);
 					break;
 
 				case "Position":

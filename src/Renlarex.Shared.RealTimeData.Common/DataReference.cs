@@ -443,7 +443,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 
                 case "Title":
                     ValidationHelper.NullValidation("Title", Title);
-                    ValidationHelper.StringLengthValidation("Title", Title, 70);
+                    ValidationHelper.StringLengthValidation("Title", Title, MetadataConstants.MaxTitleLength);
                     break;
 
                 case "GroupName":

@@ -194,7 +194,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					break;
 				case "Title":
 					ValidationHelper.NullValidation("Title", Title);
-					ValidationHelper.StringLengthValidation("Title", Title, 70);		
+					ValidationHelper.StringLengthValidation("Title", Title, MetadataConstants.MaxTitleLength);		
 					break;
 				case "Precedence":
 					ValidationHelper.ValidateNegativeValue("Precedence", Precedence);

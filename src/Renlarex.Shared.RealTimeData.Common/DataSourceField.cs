@@ -322,7 +322,7 @@ namespace Renlarex.Shared.RealTimeData.Common
             {
                 case "Title":
                     ValidationHelper.NullValidation("Title", Title);
-                    ValidationHelper.StringLengthValidation("Title", Title, 70);
+                    ValidationHelper.StringLengthValidation("Title", Title, MetadataConstants.MaxTitleLength);
                     break;
                 case "Precedence":
                     ValidationHelper.ValidateNegativeValue("Precedence", Precedence);
@@ -426,7 +426,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                         throw new ValidationException("UseFilterInInnerClause", UseFilterInInnerClause, Resources.Error_NotValidWithFormat("UseFilterInInnerClause", "IsSqlQueryAnAggregate"));
                     break;
                 case "CalculationTitle":
-                    ValidationHelper.StringLengthValidation("Title", CalculationTitle, 70);
+                    ValidationHelper.StringLengthValidation("Title", CalculationTitle, MetadataConstants.MaxTitleLength);
                     break;
                 case "CalculationDataType":
                     // An empty CalculationTitle turns the calculation off, and the calculation

@@ -954,7 +954,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Title":
                     ValidationHelper.NullValidation("Title", Title);
                     // Title and TitleShort are both required and limited to 70 characters.
-                    ValidationHelper.StringLengthValidation("Title", Title, 70);
+                    ValidationHelper.StringLengthValidation("Title", Title, MetadataConstants.MaxTitleLength);
                     break;
                 case "TitleShort":
                     ValidationHelper.NullValidation("TitleShort", TitleShort);
@@ -969,7 +969,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Icon":
                     // Icon is limited to 70 characters and may only contain characters that are
                     // allowed in a file name.
-                    ValidationHelper.StringLengthValidation("Icon", Icon, 70);
+                    ValidationHelper.StringLengthValidation("Icon", Icon, MetadataConstants.MaxIconLength);
                     ValidationHelper.ValidateFilenameChars("Icon", Icon);
                     break;
 
@@ -992,7 +992,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // characters. For Dynamic, NotNullValidation applies to it instead.
                     if (Type == Enumerations.FunctionBehavior.Regular || Type == Enumerations.FunctionBehavior.Default)
                         ValidationHelper.NullValidation("FunctionCallId", FunctionCallId);
-                    ValidationHelper.StringLengthValidation("FunctionCallId", FunctionCallId, 50);
+                    ValidationHelper.StringLengthValidation("FunctionCallId", FunctionCallId, MetadataConstants.MaxFunctionCallIdLength);
                     if (Type == Enumerations.FunctionBehavior.Dynamic)
                         ValidationHelper.NotNullValidation("FunctionCallId", FunctionCallId);
                     break;

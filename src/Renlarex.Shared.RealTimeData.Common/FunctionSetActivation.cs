@@ -80,7 +80,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                         // Errors are reported under the property name "Name". The value must be
                         // non-null, at most 50 characters long, and made of valid name characters.
                         ValidationHelper.NullValidation("Name", FunctionName);
-                        ValidationHelper.StringLengthValidation("Name", FunctionName, 50);
+                        ValidationHelper.StringLengthValidation("Name", FunctionName, MetadataConstants.MaxNameLength);
                         ValidationHelper.ValidateNameChars("Name", FunctionName);
 
                         break;

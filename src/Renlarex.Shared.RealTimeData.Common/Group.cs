@@ -144,7 +144,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 				case "Title":
 					ValidationHelper.NullValidation("Title", Title);
                     // Title is required and limited to 70 characters.
-                    ValidationHelper.StringLengthValidation("Title", Title,70);
+                    ValidationHelper.StringLengthValidation("Title", Title,MetadataConstants.MaxTitleLength);
 					break;
 			}
 		}

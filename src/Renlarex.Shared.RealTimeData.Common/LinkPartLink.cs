@@ -648,7 +648,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // Title, TitleLink and TitleButton must be present and at most 70 characters;
                     // TitleSymbol has only a 255-character limit.
                     ValidationHelper.NullValidation("Title", Title);
-                    ValidationHelper.StringLengthValidation("Title", Title, 70);
+                    ValidationHelper.StringLengthValidation("Title", Title, MetadataConstants.MaxTitleLength);
                     break;
 
                 case "TitleLink":
@@ -662,7 +662,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
 
                 case "TitleSymbol":
-                    ValidationHelper.StringLengthValidation("TitleSymbol", TitleSymbol, 255);
+                    ValidationHelper.StringLengthValidation("TitleSymbol", TitleSymbol, MetadataConstants.MaxTitleSymbolLength);
                     break;
 
                 case "GroupName":
@@ -698,7 +698,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 
                 case "FunctionCallId":
                     ValidationHelper.NullValidation("FunctionCallId", FunctionCallId);
-                    ValidationHelper.StringLengthValidation("FunctionCallId", FunctionCallId, 50);
+                    ValidationHelper.StringLengthValidation("FunctionCallId", FunctionCallId, MetadataConstants.MaxFunctionCallIdLength);
                     break;
 
                 case "ChildPartPartnerId":

@@ -611,7 +611,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
 
                 case MetadataConstants.ChildTitleExtension:
-                    ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, ChildTitleExtension, 255);
+                    ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, ChildTitleExtension, MetadataConstants.MaxChildTitleExtensionLength);
                     break;
 
                 case MetadataConstants.Height:

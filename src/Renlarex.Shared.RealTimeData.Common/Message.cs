@@ -188,7 +188,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     ValidationHelper.NullValidation("Name", Name);
                     // Names are limited to 50 characters and to the characters accepted by
                     // ValidateNameChars.
-                    ValidationHelper.StringLengthValidation("Name", Name, 50);
+                    ValidationHelper.StringLengthValidation("Name", Name, MetadataConstants.MaxNameLength);
                     ValidationHelper.ValidateNameChars("Name", Name);
                     break;
 

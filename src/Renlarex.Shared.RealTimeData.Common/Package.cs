@@ -239,18 +239,18 @@ namespace Renlarex.Shared.RealTimeData.Common
 					ValidationHelper.NullValidation("PackageId", PackageId);
                     // PackageId has a hard limit of 20 characters. It must also pass the name rule
                     // below, where the true flag is passed through to ValidateName.
-                    ValidationHelper.StringLengthValidation("PackageId", PackageId, 20);
+                    ValidationHelper.StringLengthValidation("PackageId", PackageId, MetadataConstants.MaxPackageIdLength);
                     ValidationHelper.ValidateName("PackageId",PackageId,true);					
 					break;
 				case "PartnerId":
 					ValidationHelper.NullValidation("PartnerId", PartnerId);
 					// PartnerId is limited to 10 characters and has no name-character check,
 					// unlike PackageId.
-					ValidationHelper.StringLengthValidation("PartnerId", PartnerId, 10);					
+					ValidationHelper.StringLengthValidation("PartnerId", PartnerId, MetadataConstants.MaxPartnerIdLength);					
 					break;
 				case "PartnerAlias":
 					ValidationHelper.NullValidation("PartnerAlias", PartnerAlias);
-					ValidationHelper.StringLengthValidation("PartnerAlias", PartnerAlias, 100);			
+					ValidationHelper.StringLengthValidation("PartnerAlias", PartnerAlias, MetadataConstants.MaxPartnerAliasLength);			
 					break;	
 				case "MajorVersion":
 					// The range 0 to 32767 keeps each version part within a signed 16-bit value,

@@ -82,7 +82,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     if (IsKeyElement("PackageId"))
                     {
                         ValidationHelper.NullValidation("PackageId", PackageId);
-                        ValidationHelper.StringLengthValidation("PackageId", PackageId, 20);
+                        ValidationHelper.StringLengthValidation("PackageId", PackageId, MetadataConstants.MaxPackageIdLength);
                         ValidationHelper.ValidateName("PackageId", PackageId, true);
                     }
                     break;
@@ -93,7 +93,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     if(IsKeyElement("PartnerId"))
                     {
                         ValidationHelper.NullValidation("PartnerId", PartnerId);
-                        ValidationHelper.StringLengthValidation("PartnerId", PartnerId, 10);
+                        ValidationHelper.StringLengthValidation("PartnerId", PartnerId, MetadataConstants.MaxPartnerIdLength);
                     }
                     break;
             }

@@ -371,7 +371,7 @@ namespace Renlarex.Shared.RealTimeData.Common {
                     break;
                 case "Title":
                     ValidationHelper.NullValidation("Title", this.Title);
-                    ValidationHelper.StringLengthValidation("Title", this.Title, 70);
+                    ValidationHelper.StringLengthValidation("Title", this.Title, MetadataConstants.MaxTitleLength);
                     break;
                 case "Type":
                     // Undefined counts as no type chosen and is reported as a missing value.

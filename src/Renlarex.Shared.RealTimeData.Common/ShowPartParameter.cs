@@ -120,7 +120,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // lookups must use that key.
                     ValidationHelper.NullValidation("Name", this.ParameterName);
                     // At most 50 characters.
-                    ValidationHelper.StringLengthValidation("Name", this.ParameterName, 50);
+                    ValidationHelper.StringLengthValidation("Name", this.ParameterName, MetadataConstants.MaxNameLength);
                     ValidationHelper.ValidateNameChars("Name", this.ParameterName);
                     break;
             }

@@ -94,7 +94,7 @@ namespace Renlarex.Shared.RealTimeData.Common
             {
                 case "Notification":
                     ValidationHelper.NullValidation("Notification", Notification);
-                    ValidationHelper.StringLengthValidation("Notification", Notification, 20);
+                    ValidationHelper.StringLengthValidation("Notification", Notification, MetadataConstants.MaxNotificationLength);
                     break;
             }
         }
