@@ -183,13 +183,13 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "NoConnectionFile":
                     // Only the length of offline page names is checked; each must be at most 70
                     // characters.
-                    ValidationHelper.StringLengthValidation("NoConnectionFile", this.NoConnectionFile, 70);
+                    ValidationHelper.StringLengthValidation("NoConnectionFile", this.NoConnectionFile, MetadataConstants.MaxNoConnectionFileLenght);
                     break;
                 case "NoConnectionFileA":
-                    ValidationHelper.StringLengthValidation("NoConnectionFileA", this.NoConnectionFileA, 70);
+                    ValidationHelper.StringLengthValidation("NoConnectionFileA", this.NoConnectionFileA, MetadataConstants.MaxNoConnectionFileLenght);
                     break;
                 case "NoConnectionFileCH":
-                    ValidationHelper.StringLengthValidation("NoConnectionFileCH", this.NoConnectionFileCH, 70);
+                    ValidationHelper.StringLengthValidation("NoConnectionFileCH", this.NoConnectionFileCH, MetadataConstants.MaxNoConnectionFileLenght);
                     break;
                 case "Height":
                     // Browser parts narrow the size to a height of 80 to 760 and a minimum height

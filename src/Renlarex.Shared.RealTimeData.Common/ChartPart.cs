@@ -1028,11 +1028,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 			{
 				case MetadataConstants.DataSourcePartnerId:
 					ValidationHelper.NullValidation(MetadataConstants.DataSourcePartnerId, this.DataSourcePartnerId);
-					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, this.DataSourcePartnerId, 10);
+					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, this.DataSourcePartnerId, MetadataConstants.MaxDataSourcePartnerId);
 					break;
 				case MetadataConstants.DataSourcePackageId:
 					ValidationHelper.NullValidation(MetadataConstants.DataSourcePackageId, this.DataSourcePackageId);
-					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, this.DataSourcePackageId, 20);
+					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, this.DataSourcePackageId, MetadataConstants.MaxDataSourcePackageId);
 					break;
 				case MetadataConstants.DataSourceName:
 					ValidationHelper.ValidateName(MetadataConstants.DataSourceName, this.DataSourceName, true);

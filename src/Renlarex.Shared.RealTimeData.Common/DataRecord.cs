@@ -684,10 +684,10 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // Table1, PrimaryKeyField1 and RowVersionFieldTable1 are required; their
                     // second-table and secondary counterparts may be empty.
                     ValidationHelper.NullValidation("Table1", Table1);
-                    ValidationHelper.StringLengthValidation("Table1", Table1, 255);
+                    ValidationHelper.StringLengthValidation("Table1", Table1, MetadataConstants.MaxTableLength);
                     break;
                 case "Table2":
-                    ValidationHelper.StringLengthValidation("Table2", Table2, 255);
+                    ValidationHelper.StringLengthValidation("Table2", Table2, MetadataConstants.MaxTableLength);
                     break;
                 case "MandantFieldTable1":
                     ValidationHelper.StringLengthValidation("MandantFieldTable1", MandantFieldTable1, 20);
@@ -703,29 +703,29 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
                 case "PrimaryKeyField1":
                     ValidationHelper.NullValidation("PrimaryKeyField1", PrimaryKeyField1);
-                    ValidationHelper.StringLengthValidation("PrimaryKeyField1", PrimaryKeyField1, 50);
+                    ValidationHelper.StringLengthValidation("PrimaryKeyField1", PrimaryKeyField1, MetadataConstants.MaxPrimaryKeyFieldLength);
                     break;
                 case "PrimaryKeyField2":
-                    ValidationHelper.StringLengthValidation("PrimaryKeyField2", PrimaryKeyField2, 50);
+                    ValidationHelper.StringLengthValidation("PrimaryKeyField2", PrimaryKeyField2, MetadataConstants.MaxPrimaryKeyFieldLength);
                     break;
                 case "PrimaryKeyField3":
-                    ValidationHelper.StringLengthValidation("PrimaryKeyField3", PrimaryKeyField3, 50);
+                    ValidationHelper.StringLengthValidation("PrimaryKeyField3", PrimaryKeyField3, MetadataConstants.MaxPrimaryKeyFieldLength);
                     break;
                 case "PrimaryKeyValue1":
-                    ValidationHelper.StringLengthValidation("PrimaryKeyValue1", PrimaryKeyValue1, 255);
+                    ValidationHelper.StringLengthValidation("PrimaryKeyValue1", PrimaryKeyValue1, MetadataConstants.MaxPrimaryKeyValueLength);
                     break;
                 case "PrimaryKeyValue2":
-                    ValidationHelper.StringLengthValidation("PrimaryKeyValue2", PrimaryKeyValue2, 255);
+                    ValidationHelper.StringLengthValidation("PrimaryKeyValue2", PrimaryKeyValue2, MetadataConstants.MaxPrimaryKeyValueLength);
                     break;
                 case "PrimaryKeyValue3":
-                    ValidationHelper.StringLengthValidation("PrimaryKeyValue3", PrimaryKeyValue3, 255);
+                    ValidationHelper.StringLengthValidation("PrimaryKeyValue3", PrimaryKeyValue3, MetadataConstants.MaxPrimaryKeyValueLength);
                     break;
                 case "RowVersionFieldTable1":
                     ValidationHelper.NullValidation("RowVersionFieldTable1", RowVersionFieldTable1);
-                    ValidationHelper.StringLengthValidation("RowVersionFieldTable1", RowVersionFieldTable1, 50);
+                    ValidationHelper.StringLengthValidation("RowVersionFieldTable1", RowVersionFieldTable1, MetadataConstants.MaxRowVersionFieldTableLength);
                     break;
                 case "RowVersionFieldTable2":
-                    ValidationHelper.StringLengthValidation("RowVersionFieldTable2", RowVersionFieldTable2, 50);
+                    ValidationHelper.StringLengthValidation("RowVersionFieldTable2", RowVersionFieldTable2, MetadataConstants.MaxRowVersionFieldTableLength);
                     // Here the order is reversed: the length is checked first, then the dependency
                     // on Table2.
                     if (!string.IsNullOrEmpty(RowVersionFieldTable2) && string.IsNullOrEmpty(Table2))

@@ -672,11 +672,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "DataSourcePartnerId":
                     // Partner IDs are limited to 10 characters and package IDs to 20, for data
                     // sources, function calls and child parts alike.
-                    ValidationHelper.StringLengthValidation("DataSourcePartnerId", DataSourcePartnerId, 10);
+                    ValidationHelper.StringLengthValidation("DataSourcePartnerId", DataSourcePartnerId, MetadataConstants.MaxDataSourcePartnerId);
                     break;
 
                 case "DataSourcePackageId":
-                    ValidationHelper.StringLengthValidation("DataSourcePackageId", DataSourcePackageId, 20);
+                    ValidationHelper.StringLengthValidation("DataSourcePackageId", DataSourcePackageId, MetadataConstants.MaxDataSourcePackageId);
                     break;
 
                 case "DataSourceName":

@@ -597,13 +597,13 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case MetadataConstants.DataSourcePartnerId:
                     // Partner ID must be present and at most 10 characters long.
                     ValidationHelper.NullValidation(MetadataConstants.DataSourcePartnerId, DataSourcePartnerId);
-                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, DataSourcePartnerId, 10);
+                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, DataSourcePartnerId, MetadataConstants.MaxDataSourcePartnerId);
                     break;
 
                 case MetadataConstants.DataSourcePackageId:
                     // Package ID must be present and at most 20 characters long.
                     ValidationHelper.NullValidation(MetadataConstants.DataSourcePackageId, DataSourcePackageId);
-                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, DataSourcePackageId, 20);
+                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, DataSourcePackageId, MetadataConstants.MaxDataSourcePackageId);
                     break;
 
                 case MetadataConstants.DataSourceName:

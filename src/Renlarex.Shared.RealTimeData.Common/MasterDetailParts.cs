@@ -888,7 +888,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                         ValidationHelper.NullValidation("TitleDetails", this.TitleDetails);
                     }
 
-                    ValidationHelper.StringLengthValidation("TitleDetails", this.TitleDetails, 70);
+                    ValidationHelper.StringLengthValidation("TitleDetails", this.TitleDetails, MetadataConstants.MaxTitleDetailLenght);
                     break;
 
                 case "MasterPartPartnerId":

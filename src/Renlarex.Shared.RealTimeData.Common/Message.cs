@@ -219,11 +219,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "ButtonText1":
                     // Button texts are optional; only their length of at most 70 characters is
                     // checked.
-                    ValidationHelper.StringLengthValidation("ButtonText1", ButtonText1, 70);
+                    ValidationHelper.StringLengthValidation("ButtonText1", ButtonText1, MetadataConstants.MaxButtonTextLength);
                     break;
 
                 case "ButtonText2":
-                    ValidationHelper.StringLengthValidation("ButtonText2", ButtonText2, 70);
+                    ValidationHelper.StringLengthValidation("ButtonText2", ButtonText2, MetadataConstants.MaxButtonTextLength);
                     break;
 
             }

@@ -364,11 +364,11 @@ namespace Renlarex.Shared.RealTimeData.Common
                 // callers matching on names must use that label.
                 case "MainDataSourcePartnerId":
                     ValidationHelper.NullValidation("DataSourcePartnerId", MainDataSourcePartnerId);
-                    ValidationHelper.StringLengthValidation("DataSourcePartnerId", MainDataSourcePartnerId, 10);
+                    ValidationHelper.StringLengthValidation("DataSourcePartnerId", MainDataSourcePartnerId, MetadataConstants.MaxDataSourcePartnerId);
                     break;
                 case "MainDataSourcePackageId":
                     ValidationHelper.NullValidation("DataSourcePackageId", MainDataSourcePackageId);
-                    ValidationHelper.StringLengthValidation("DataSourcePackageId", MainDataSourcePackageId, 20);
+                    ValidationHelper.StringLengthValidation("DataSourcePackageId", MainDataSourcePackageId, MetadataConstants.MaxDataSourcePackageId);
                     break;
                 case "MainDataSourceName":
                     ValidationHelper.ValidateName("DataSourceName", MainDataSourceName, true);
