@@ -235,19 +235,19 @@ namespace Renlarex.Shared.Wpf.DragDock
         {
             get
             {
-                double tmp = 0;
+                double layoutWidth = 0;
                 if (IsInMultiPanel)
                 {
                     // Inside a multi panel, the width comes from the multi panel minus its border
                     // offset. For example, a 400 wide multi panel gives 390.
-                    tmp = MultiPanel.Width - MultiPanel_Offset_Width;
+                    layoutWidth = MultiPanel.Width - MultiPanel_Offset_Width;
                 }
                 else
                 {
-                    tmp = this.Width;
+                    layoutWidth = this.Width;
                 }
 
-                return tmp;
+                return layoutWidth;
             }
         }
 
@@ -263,15 +263,15 @@ namespace Renlarex.Shared.Wpf.DragDock
 
             get
             {
-                double tmp = 0;
+                double layoutHeight = 0;
                 if (this.IsInMultiPanel)
                 {
                     // While minimized, Height is the collapsed height, so the saved height is used
                     // instead. For example, a multi panel restore height of 350 gives 300.
                     if(this.MultiPanel.IsMinimized == false)
-                        tmp = MultiPanel.Height - MultiPanel_Offset_Height;
+                        layoutHeight = MultiPanel.Height - MultiPanel_Offset_Height;
                     else
-                        tmp = this.MultiPanel.HeightToRestoreFromMinimizedState - MultiPanel_Offset_Height;
+                        layoutHeight = this.MultiPanel.HeightToRestoreFromMinimizedState - MultiPanel_Offset_Height;
 
                 }
                 else
@@ -279,12 +279,12 @@ namespace Renlarex.Shared.Wpf.DragDock
                     // A minimized panel reports the height it will return to, not its collapsed
                     // height.
                     if (this.IsMinimized)
-                        tmp = this.HeightToRestoreFromMinimizedState;
+                        layoutHeight = this.HeightToRestoreFromMinimizedState;
                     else
-                        tmp = this.Height;
+                        layoutHeight = this.Height;
                 }
 
-                return tmp;
+                return layoutHeight;
             }
         }
 
