@@ -356,7 +356,7 @@ namespace Renlarex.Shared.ReportViewerControl
 
             tt = KeyToText(Key.LeftCtrl, Key.S, true);
 
-            var l1 = new StackPanel { Orientation = Orientation.Horizontal };
+            var pnlSaveButton = new StackPanel { Orientation = Orientation.Horizontal };
             // A zero-sized image without a source leaves only the text visible. The Loaded handler
             // strips the images in the viewer's own StackPanel buttons the same way.
             var imgSave = new Image
@@ -374,14 +374,14 @@ namespace Renlarex.Shared.ReportViewerControl
                 HorizontalAlignment = HorizontalAlignment.Center,
                 TextAlignment = TextAlignment.Center
             };
-            l1.Children.Add(imgSave);
-            l1.Children.Add(txtSave);
+            pnlSaveButton.Children.Add(imgSave);
+            pnlSaveButton.Children.Add(txtSave);
 
             // Stays disabled until "save" or "print" is enabled through EnableDisableButtons after
             // the Loaded handler has put it in the main toolbar.
             _btnSave = new Button
             {
-                Content = l1,
+                Content = pnlSaveButton,
                 ContextMenu = (ContextMenu)FindResource("SaveMenu"),
                 Visibility = Visibility.Visible,
                 ToolTip = ReportingLocalizationManager.Get("Caption_Save") + tt,
@@ -450,7 +450,7 @@ namespace Renlarex.Shared.ReportViewerControl
 
             tt = KeyToText(Key.LeftCtrl, Key.E, true);
             _pnlDesigner = new StackPanel() { Orientation = Orientation.Horizontal, MinWidth = ButtonMinWidth };
-            var l = new StackPanel() { Orientation = Orientation.Horizontal };
+            var pnlDesignerButton = new StackPanel() { Orientation = Orientation.Horizontal };
             var img = new Image
             {
                 ToolTip = ReportingLocalizationManager.Get("Caption_Design") + tt,
@@ -466,12 +466,12 @@ namespace Renlarex.Shared.ReportViewerControl
                 HorizontalAlignment = HorizontalAlignment.Center,
                 TextAlignment = TextAlignment.Center
             };
-            l.Children.Add(img);
-            l.Children.Add(txt);
+            pnlDesignerButton.Children.Add(img);
+            pnlDesignerButton.Children.Add(txt);
 
             _btnDesigner = new Button
             {
-                Content = l,
+                Content = pnlDesignerButton,
                 ToolTip = ReportingLocalizationManager.Get("Caption_Design") + tt,
                 Visibility = Visibility.Collapsed,
                 Name = "buttonDesigner",
