@@ -1145,9 +1145,9 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 			foreach (var parameterItem in parameterItemArray)
 			{
 				Enumerations.DataTypeSimple dataType;
-				bool dummyIsList;
-				var parameterItemInvariant = this.SolveExpression(parameterItem, out dataType, out dummyIsList);
-				if (dummyIsList)
+				bool isList;
+				var parameterItemInvariant = this.SolveExpression(parameterItem, out dataType, out isList);
+				if (isList)
 				{
 					char listDelimiter = Conversion.GetDelimiter(dataType);
 					var list = SeparatedListParser.GetItems(parameterItemInvariant, ';', listDelimiter);
