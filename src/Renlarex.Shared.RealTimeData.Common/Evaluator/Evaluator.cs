@@ -1211,23 +1211,23 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
                         // The arguments are ROUND(value, digits, mode). With mode 0 the value is
                         // rounded, using banker's rounding in double, so ROUND(2.5, 0) = 2. A
                         // nonzero mode truncates instead.
-                        var nDigits = operands.Pop().OperandInteger;
-                        var x2 = Convert.ToInt32(operands.Pop().OperandDecimal);
+                        var roundMode = operands.Pop().OperandInteger;
+                        var digits = Convert.ToInt32(operands.Pop().OperandDecimal);
                         var dValue = Convert.ToDouble(operands.Pop().OperandDecimal);
-                        if (nDigits == 0)
+                        if (roundMode == 0)
                         {
-                            if (x2 < 0)
+                            if (digits < 0)
                             {
                                 // Negative digits round to tens, hundreds and so on: ROUND(1250,
                                 // -2) = Round(12.5) * 100 = 1200. This branch is needed because
                                 // Math.Round rejects a negative digit count.
-                                result = Convert.ToDecimal(Math.Round(dValue / Math.Pow(10, -x2), 0) * Math.Pow(10, Math.Abs(x2)));
+                                result = Convert.ToDecimal(Math.Round(dValue / Math.Pow(10, -digits), 0) * Math.Pow(10, Math.Abs(digits)));
                             }
                             else
                             {
                                 // Math.Round(double, int) throws for more than 15 digits, which
                                 // then lands in the catch block.
-                                result = Convert.ToDecimal(Math.Round(dValue, x2));
+                                result = Convert.ToDecimal(Math.Round(dValue, digits));
                             }
                         }
                         else
@@ -1235,7 +1235,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
                             // In truncation mode the value is cut at the given position:
                             // ROUND(1.279, 2, 1) = Truncate(127.9) * 0.01 = 1.27. The result goes
                             // through double, so it can carry binary rounding noise.
-                            result = Convert.ToDecimal(Math.Truncate(dValue / Math.Pow(10, -x2)) * Math.Pow(10, -x2));
+                            result = Convert.ToDecimal(Math.Truncate(dValue / Math.Pow(10, -digits)) * Math.Pow(10, -digits));
                         }
                         break;
 
