@@ -44,9 +44,7 @@ namespace Renlarex.Shared.ControlCenter.Export
                 // 260 characters is the fixed buffer size this call fills.
                 System.Text.StringBuilder path = new System.Text.StringBuilder(260);
                 SHGetFolderPath(IntPtr.Zero, 0x0014, IntPtr.Zero, 0, path);
-                string tmpFontPath = path.ToString();
-
-                fontPath = tmpFontPath;
+                fontPath = path.ToString();
             }
 
             return fontPath;
