@@ -30,10 +30,10 @@ namespace Renlarex.Shared.ControlCenter.Export
             // folder-ID API.
             if (Environment.OSVersion.Version.Major > 5)
             {
-                Guid localAppData = new Guid("{FD228CB7-AE11-4AE3-864C-16F3910AB8FE}");
+                Guid fontsFolderId = new Guid("{FD228CB7-AE11-4AE3-864C-16F3910AB8FE}");
 
                 IntPtr pszPath;
-                SHGetKnownFolderPath(ref localAppData, 0, 0, out pszPath);
+                SHGetKnownFolderPath(ref fontsFolderId, 0, 0, out pszPath);
                 // Copy the string into managed memory before freeing it. After CoTaskMemFree the
                 // pointer must not be read.
                 fontPath = Marshal.PtrToStringUni(pszPath);
