@@ -82,7 +82,7 @@ Public NotInheritable Class COMHelper
     ''' </summary>
     ''' 
     Public Shared Function GetNetworkDrives() As IEnumerable(Of String)
-        Dim Drive As String, temp As Object
+        Dim Drive As String, networkDrives As Object
         Dim zaehler As Integer
         Dim wshnet As Object
         Dim host As New List(Of String)
@@ -90,10 +90,10 @@ Public NotInheritable Class COMHelper
         Try
             ' This is a late-bound COM call, so the file cannot use Option Strict On.
             wshnet = CreateObject("WScript.Network")
-            temp = wshnet.EnumNetworkDrives
+            networkDrives = wshnet.EnumNetworkDrives
 
-            For zaehler = 0 To (temp.Count - 1)
-                Drive = temp(zaehler)
+            For zaehler = 0 To (networkDrives.Count - 1)
+                Drive = networkDrives(zaehler)
 
                 ' Only redirected client drives are kept, matched by the "\\tsclient\" prefix
                 ' regardless of case. On any error the list so far is returned, which may be
@@ -105,7 +105,7 @@ Public NotInheritable Class COMHelper
         Catch ex As Exception
             TraceLog.ErrorFormat(TraceLog.Logger, "Fehler beim Ermitteln der in die Remote-Sitzung umgeleiteten lokalen Laufwerke. {0}", ex.ToString())
         Finally
-            temp = Nothing
+            networkDrives = Nothing
             wshnet = Nothing
         End Try
 
