@@ -85,7 +85,7 @@ Public NotInheritable Class COMHelper
         Dim Drive As String, networkDrives As Object
         Dim zaehler As Integer
         Dim wshnet As Object
-        Dim host As New List(Of String)
+        Dim redirectedDrives As New List(Of String)
 
         Try
             ' This is a late-bound COM call, so the file cannot use Option Strict On.
@@ -99,7 +99,7 @@ Public NotInheritable Class COMHelper
                 ' regardless of case. On any error the list so far is returned, which may be
                 ' empty.
                 If Drive.ToLower.StartsWith("\\tsclient\") Then
-                    host.Add(Drive)
+                    redirectedDrives.Add(Drive)
                 End If
             Next
         Catch ex As Exception
@@ -109,6 +109,6 @@ Public NotInheritable Class COMHelper
             wshnet = Nothing
         End Try
 
-        Return host
+        Return redirectedDrives
     End Function
 End Class
