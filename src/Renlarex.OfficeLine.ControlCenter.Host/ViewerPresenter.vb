@@ -621,7 +621,7 @@ Partial Public Class ViewerPresenter
                         ' Handle DataSource ...
                         ReportSelectionPartHandleParameters(reportMetadata, modalParams.OutParams)
 
-                        Dim t As New Tuple(Of String, NamedParameters)(reportMetadata.KeyValue, modalParams.OutParams)
+                        Dim reportParams As New Tuple(Of String, NamedParameters)(reportMetadata.KeyValue, modalParams.OutParams)
 
                         partControl.Release()
                         partControl = Nothing
@@ -629,7 +629,7 @@ Partial Public Class ViewerPresenter
                         ' The report key stays the same, but the parameters are now the merged
                         ' dialog output. The next pass reaches the print or preview branch,
                         ' because _selPartAlreadyShowed is set.
-                        InitializeServerAsync(t)
+                        InitializeServerAsync(reportParams)
 
                     Else
                         If Not _selPartAlreadyShowed Then
