@@ -92,9 +92,9 @@ Public Partial Class HeaderMenuHelper
 
     Private Shared Sub OnSummaryTypeClicked(sender As Object, e As ItemClickEventArgs)
         Try
-            Dim ie = TryCast(sender, BarItem)
+            Dim barItem = TryCast(sender, BarItem)
 
-            Dim p = DirectCast(ie.Tag, Object())
+            Dim p = DirectCast(barItem.Tag, Object())
             Dim pc As PivotGridControl = CType(p(0), PivotGridControl)
             Dim field As PivotGridField = pc.Fields.GetFieldByName(CStr(p(1)))
             ' Count maps to Count, Maximum to Max and Minimum to Min. Any other member falls
