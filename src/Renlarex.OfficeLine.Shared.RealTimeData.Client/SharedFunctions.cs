@@ -8,7 +8,7 @@ using Renlarex.Shared.RealTimeData.Common;
 namespace Renlarex.OfficeLine.Shared.RealTimeData.Client
 {
     /// <summary>
-    /// What the ERP supplies to the Control Center (031 <see cref="IApplicationContextProvider"/>):
+    /// What the ERP supplies to the Control Center (<see cref="IApplicationContextProvider"/>):
     /// the shared folder and configuration stores of its own settings, and the application context
     /// of a company (<see cref="Mandant"/>) with the settings bag the Control Center was started with.
     /// </summary>
