@@ -1,6 +1,6 @@
-// Written for the report viewer part (032 ReportingHelpProviderWpf) and the COM facade (019
-// BasicFunctions.gbSEOSStartProgram/gbSEOSShowFile), which call it in the hosted (SOOE) mode;
-// only the members they call.
+// Written for the report viewer part (ReportingHelpProviderWpf of Renlarex.Shared.ReportViewerControl)
+// and the COM facade (BasicFunctions.gbSEOSStartProgram/gbSEOSShowFile of Renlarex.OfficeLine), which
+// call it in the hosted (SOOE) mode; only the members they call.
 using System;
 using System.Diagnostics;
 using System.IO;
