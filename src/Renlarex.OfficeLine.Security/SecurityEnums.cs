@@ -37,7 +37,7 @@ namespace Renlarex.OfficeLine.Security
         Insert = 2,
         Update = 4,
         Delete = 8,
-        // The Control Center's configuration right is the Read entry of its form option (024 reads the same).
+        // The Control Center's configuration right is the Read entry of its form option (its controller reads the same).
         Configure = Read
     }
 
