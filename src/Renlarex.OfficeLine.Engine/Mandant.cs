@@ -256,7 +256,7 @@ namespace Renlarex.OfficeLine.Engine {
 
             _objectFactory = new ObjectFactory(MainDevice, _mandantID, _benutzer, ApplicationStateInfo, _license, _multiUserSession.MainContext, ClientCallback);
 
-            if (CountryId == (short)0) {
+            if (CountryId == 0) {
                 throw EngineExceptionMananger.MandantNotExists(Id);
             }
 
