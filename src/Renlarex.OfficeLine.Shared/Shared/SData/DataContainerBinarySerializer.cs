@@ -193,7 +193,7 @@ namespace Renlarex.Shared.SData.Serialization
                 {
                     var type = FindType(reader.ReadString());
                     var raw = reader.ReadInt64();
-                    return type != null && type.IsEnum ? Enum.ToObject(type, raw) : (object)raw;
+                    return type != null && type.IsEnum ? Enum.ToObject(type, raw) : raw;
                 }
                 default:
                     throw new InvalidDataException("Unknown value tag " + (byte)tag + ".");
