@@ -33,13 +33,13 @@ namespace Renlarex.OfficeLine.Security
             // Without an admin credential no server-side users or sysadmins are listed; only the
             // users table and NT groups contribute.
             var sysadminUserCredential = Protection.GetSecureDatabaseUserManager().GetMainDeviceAdminCredential(SecurityRoot.Device.GenericConnection);
-            Task<IEnumerable<Tuple<string, string>>> cp = null;
+            Task<IEnumerable<Tuple<string, string>>> sqlUsers = null;
             Task<IEnumerable<string>> sysAdminsList = null;
             if (sysadminUserCredential != null)
             {
                 // Both server queries start in parallel before the synchronous reads below, and
                 // are awaited only once those have finished.
-                cp = Task.Run(() => SecurityRoot.Device.DataMethodsProvider.SqlGetUsers(sysadminUserCredential));
+                sqlUsers = Task.Run(() => SecurityRoot.Device.DataMethodsProvider.SqlGetUsers(sysadminUserCredential));
                 sysAdminsList = Task.Run(() => SecurityRoot.Device.DataMethodsProvider.SqlGetSysAdminRoleMembers(sysadminUserCredential));
             }
             var sqlNtGroups = SecurityRoot.Device.DataMethodsProvider.SqlGetNtGroups();
@@ -50,7 +50,7 @@ namespace Renlarex.OfficeLine.Security
 
             if (sysadminUserCredential != null)
             {
-                foreach (var u in await cp.ConfigureAwait(false))
+                foreach (var u in await sqlUsers.ConfigureAwait(false))
                 {
                     var userName = u.Item1;
                     var dbUserName = u.Item2;
