@@ -25,19 +25,19 @@ namespace Renlarex.OfficeLine.Security
         public override async Task<bool> LoadUsersAsync(SecUserCollection users)
         {
             var sysadminUserCredential = Protection.GetSecureDatabaseUserManager().GetMainDeviceAdminCredential(SecurityRoot.Device.GenericConnection);
-            Task<IEnumerable<Tuple<string, string>>> cp = null;
+            Task<IEnumerable<Tuple<string, string>>> sqlUsers = null;
             if (sysadminUserCredential != null)
             {
-                cp = Task.Run(() => SecurityRoot.Device.DataMethodsProvider.SqlGetUsers(sysadminUserCredential));
+                sqlUsers = Task.Run(() => SecurityRoot.Device.DataMethodsProvider.SqlGetUsers(sysadminUserCredential));
             }
 
             // Materialized at once so the table read finishes while the server query runs in
             // parallel.
             var additionalUserInfos = ReadFromUsersTable().ToList();
 
-            if (cp != null)
+            if (sqlUsers != null)
             {
-                foreach (var u in await cp.ConfigureAwait(false))
+                foreach (var u in await sqlUsers.ConfigureAwait(false))
                 {
                     var userName = u.Item1;
                     var dbUserName = u.Item2;
