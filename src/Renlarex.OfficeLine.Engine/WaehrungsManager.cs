@@ -228,7 +228,7 @@ namespace Renlarex.OfficeLine.Engine
                 // callback exists. The option is written to -1 only when the dialog returns 7.
                 if (!Validate(ref message)
                     && _clientCallback != null
-                    && _clientCallback.ShowMessage(message, 4, 16, 0) == 7)
+                    && _clientCallback.ShowMessage(message, 4, 16, 0) == (int)MessageResult.No)
                 {
                     ConfigurationAccess.CurrentUserConfig.SetValue(
                         @"Options\CheckCurrencies",
