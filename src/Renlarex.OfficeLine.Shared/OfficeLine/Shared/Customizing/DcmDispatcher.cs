@@ -47,7 +47,7 @@ namespace Renlarex.OfficeLine.Shared.Customizing
         private bool ExecuteGeneral(IDcmContext context, object ccwMandant, object ccwParameterBag)
         {
             // Holds the name of the definition being run so the exception message can name it.
-            var currentList = string.Empty;
+            var currentDefinitionName = string.Empty;
 
             try
             {
@@ -55,7 +55,7 @@ namespace Renlarex.OfficeLine.Shared.Customizing
                 // them stops the rest.
                 foreach (var dcmDefinition in _dcmDefinitionManager[context.Listname])
                 {
-                    currentList = dcmDefinition.Name;
+                    currentDefinitionName = dcmDefinition.Name;
 
                     Type type;
 
@@ -93,7 +93,7 @@ namespace Renlarex.OfficeLine.Shared.Customizing
             }
             catch (Exception exception)
             {
-                throw new DcmDispatcherExecuteException(Properties.Resources.DcmCallErrorInfoFormat(currentList, context.Listname), exception);
+                throw new DcmDispatcherExecuteException(Properties.Resources.DcmCallErrorInfoFormat(currentDefinitionName, context.Listname), exception);
             }
 
             // Always true when returning normally; failure is signalled only by the exception.
