@@ -1175,7 +1175,7 @@ namespace Renlarex.OfficeLine.Engine
             // returning an invalid account.
             if (!k.IsValid)
             {
-                if (Festkonto == 9)
+                if (Festkonto == (int)KontoType.SysUStErloese)
                 {
                     if (_propertyService.PropertiesAllUsers.ErloeskontenAutomatischAnlegen)
                     {
@@ -1186,7 +1186,7 @@ namespace Renlarex.OfficeLine.Engine
                         throw new FestkontoNotFoundException(1107, Properties.Resources.FestkontoErloeseNotFoundErrorFormat(erloescode, FestkontoSteuercode));
                     }
                 }
-                if (Festkonto == 10)
+                if (Festkonto == (int)KontoType.SysVStEinkauf)
                 {
                     if (_propertyService.PropertiesAllUsers.EinkaufskontenAutomatischAnlegen)
                     {
@@ -1197,7 +1197,7 @@ namespace Renlarex.OfficeLine.Engine
                         throw new FestkontoNotFoundException(1108, Properties.Resources.FestkontoEinkaufNotFoundErrorFormat(erloescode, FestkontoSteuercode));
                     }
                 }
-                if (Festkonto == 35)
+                if (Festkonto == (int)KontoType.SysWarenbestand)
                 {
                     if (_propertyService.PropertiesAllUsers.WarenbestandskontenAutomatischAnlegen)
                     {
@@ -1208,7 +1208,7 @@ namespace Renlarex.OfficeLine.Engine
                         throw new FestkontoNotFoundException(1117, Properties.Resources.FestkontoWarenbestandNotFoundErrorFormat(erloescode, FestkontoSteuercode));
                     }
                 }
-                if (Festkonto == 34)
+                if (Festkonto == (int)KontoType.SysWareneinsatz)
                 {
                     if (_propertyService.PropertiesAllUsers.WareneinsatzkontenAutomatischAnlegen)
                     {
