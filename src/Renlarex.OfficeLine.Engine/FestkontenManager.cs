@@ -297,7 +297,7 @@ namespace Renlarex.OfficeLine.Engine
                     // For these types an "x" after the first character marks a revenue code
                     // placeholder. Example: "84x0" gives Erloescode -1 and the account number
                     // "8400"; the unchanged value is kept in Template.
-                    if (ktoSys == 9 || ktoSys == 10 || ktoSys == 35 || ktoSys == 34)
+                    if (ktoSys == (int)KontoType.SysUStErloese || ktoSys == (int)KontoType.SysVStEinkauf || ktoSys == (int)KontoType.SysWarenbestand || ktoSys == (int)KontoType.SysWareneinsatz)
                     {
                         isErloescode = ktoValue.IndexOf("x", StringComparison.Ordinal) > 0;
                         ktoValue = ktoValue.Replace("x", "0");
