@@ -305,7 +305,7 @@ namespace Renlarex.OfficeLine.Engine
 			var result = new List<string>();
 			var buffer = string.Empty;
 			var character = string.Empty;
-			var set = true;
+			var outsideBraces = true;
 
 
 			if (String.IsNullOrEmpty(toTranslate))
@@ -334,7 +334,7 @@ namespace Renlarex.OfficeLine.Engine
 
 				if (character == "{")
 				{
-					set = false;
+					outsideBraces = false;
 					if (!string.IsNullOrEmpty(buffer.Trim()))
 					{
 						result.Add(buffer.Trim());
@@ -344,7 +344,7 @@ namespace Renlarex.OfficeLine.Engine
 
 				// Characters from "{" through the matching "}" are skipped, including both braces;
 				// nesting is not tracked.
-				if (set)
+				if (outsideBraces)
 				{
 					buffer += character;
 
@@ -352,7 +352,7 @@ namespace Renlarex.OfficeLine.Engine
 
 				if (character == "}")
 				{
-					set = true;
+					outsideBraces = true;
 				}
 
 			}
