@@ -305,7 +305,7 @@ namespace Renlarex.OfficeLine.Engine
 
                     Konto ktoTemp = _kontenManager.GetKonto(ktoValue, festkonten.Ktotyp.GetValueOrDefault());
                     // Typ 0 is mapped to 3, the default type also used by GetKonto(string).
-                    ktoTemp.Typ = ktoTemp.Typ == 0 ? (short) 3 : ktoTemp.Typ;
+                    ktoTemp.Typ = ktoTemp.Typ == 0 ? (short) KontoTypEnum.Sachkonto : ktoTemp.Typ;
                     ktoTemp.Festkonto = ktoSys;
                     ktoTemp.FestkontoSteuercode = steuercode;
                     ktoTemp.FestkontoGueltigAb = festkonten.GueltigAb;
