@@ -86,8 +86,8 @@ namespace Renlarex.OfficeLine.Engine
         /// <returns>Konto-Objekt</returns>
         public Konto GetKonto(string kontoNummer)
         {
-            // 3 is the default account type.
-            return GetKonto(kontoNummer, 3);
+            // Sachkonto is the default account type.
+            return GetKonto(kontoNummer, (short)KontoTypEnum.Sachkonto);
         }
 
         /// <summary>
