@@ -906,7 +906,7 @@ namespace Renlarex.OfficeLine.Engine
                 return;
             }
 
-            var sb2 = "SELECT Convert(Money,Sum(SollEw)) As JvzSollEw, \r\n" +
+            var sumQuery = "SELECT Convert(Money,Sum(SollEw)) As JvzSollEw, \r\n" +
                                     "Convert(Money,Sum(SollFw)) As JvzSollFw,\r\n" +
                                     "Convert(Money,Sum(HabenEw)) As JvzHabenEw, \r\n" +
                                     "Convert(Money,Sum(HabenFw)) As JvzHabenFw,\r\n" +
@@ -918,12 +918,12 @@ namespace Renlarex.OfficeLine.Engine
             // group, and turnover is limited to that group's journals.
             if (journal < 0)
             {
-                sb2 += " INNER JOIN KHKAuswertungskreiseJournale Awk ON \r\n" +
+                sumQuery += " INNER JOIN KHKAuswertungskreiseJournale Awk ON \r\n" +
                        "         Awk.Journal = KHKKontenumsatz.Journal AND\r\n" +
                        "         Awk.Auswertungskreis = " + ConversionHelper.ToString(Math.Abs(journal));
             }
 
-            var baseCmd = new QueryStringBuilder(_device.QueryParameterFormatter, sb2);
+            var baseCmd = new QueryStringBuilder(_device.QueryParameterFormatter, sumQuery);
             baseCmd.AppendAndEqualsClause(@"Mandant", _mandantID);
             baseCmd.AppendAndEqualsClause(@"KtoTyp", Typ);
             baseCmd.AppendAndEqualsClause(@"Kto", Kontonummer);
@@ -1244,8 +1244,8 @@ namespace Renlarex.OfficeLine.Engine
             // (EC 12)". It is cut to 80 characters before it is quoted.
             var aBez = SqlStrings.ToSqlString((Bezeichnung + " (" + ktoCode + " " + erloescode.ToString(CultureInfo.InvariantCulture) + ")").Left(80));
             var cols2 = string.Format(CultureInfo.InvariantCulture, cols, aClone, aBez);
-            var sb2 = "INSERT INTO KHKSachkonten (" + cols1 + ") SELECT " + cols2 + " FROM KHKSachkonten";
-            var cloneCmd = new QueryStringBuilder(_device.QueryParameterFormatter, sb2);
+            var insertQuery = "INSERT INTO KHKSachkonten (" + cols1 + ") SELECT " + cols2 + " FROM KHKSachkonten";
+            var cloneCmd = new QueryStringBuilder(_device.QueryParameterFormatter, insertQuery);
             cloneCmd.AppendAndEqualsClause("Mandant", _mandantID);
             cloneCmd.AppendAndEqualsClause("SaKto", Kontonummer);
             _device.GenericConnection.ExecuteNonQuery(cloneCmd.ToString());
