@@ -364,43 +364,43 @@ Public Class RessourcenArbeitsgangPosition
         ' Every column is optional. When one is missing, the current value stays and is still
         ' copied into its load value, so that field counts as unchanged.
         If arbeitsgangPositionenReader.Contains("BelAGPosID") Then
-            _belegArbeitsgangPositionsHandle = CType(arbeitsgangPositionenReader, IGenericRecord).GetInt32("BelAGPosID")
+            _belegArbeitsgangPositionsHandle = arbeitsgangPositionenReader.GetInt32("BelAGPosID")
         End If
         _belegArbeitsgangPositionsHandleLoad = _belegArbeitsgangPositionsHandle
 
         If arbeitsgangPositionenReader.Contains("BelPosID") Then
-            _belegPositionsHandle = CType(arbeitsgangPositionenReader, IGenericRecord).GetInt32("BelPosID")
+            _belegPositionsHandle = arbeitsgangPositionenReader.GetInt32("BelPosID")
         End If
         _belegPositionsHandleLoad = _belegPositionsHandle
 
         If arbeitsgangPositionenReader.Contains("Position") Then
             ' Position is read as a 16-bit value and widened into the 32-bit field.
-            _position = CType(arbeitsgangPositionenReader, IGenericRecord).GetInt16("Position")
+            _position = arbeitsgangPositionenReader.GetInt16("Position")
         End If
         _positionLoad = _position
 
         If arbeitsgangPositionenReader.Contains("RessourcetypAg") Then
-            Me.RessourceTypAG = CType(arbeitsgangPositionenReader, IGenericRecord).GetInt16("RessourceTypAg")
+            Me.RessourceTypAG = arbeitsgangPositionenReader.GetInt16("RessourceTypAg")
         End If
         _ressourceTypAgLoad = Me.RessourceTypAG
 
         If arbeitsgangPositionenReader.Contains("RessourcenummerAg") Then
-            Me.RessourceNummerAG = CType(arbeitsgangPositionenReader, IGenericRecord).GetString("RessourcenummerAg")
+            Me.RessourceNummerAG = arbeitsgangPositionenReader.GetString("RessourcenummerAg")
         End If
         _ressourceNummerAgLoad = Me.RessourceNummerAG
 
         If arbeitsgangPositionenReader.Contains("Matchcode") Then
-            Me.RessourceMatchcodeAG = CType(arbeitsgangPositionenReader, IGenericRecord).GetString("Matchcode")
+            Me.RessourceMatchcodeAG = arbeitsgangPositionenReader.GetString("Matchcode")
         End If
         _matchcodeAgLoad = Me.RessourceMatchcodeAG
 
         If arbeitsgangPositionenReader.Contains("Dimensionstext") Then
-            _dimensionsText = CType(arbeitsgangPositionenReader, IGenericRecord).GetString("Dimensionstext")
+            _dimensionsText = arbeitsgangPositionenReader.GetString("Dimensionstext")
         End If
         _dimensionsTextLoad = _dimensionsText
 
         If arbeitsgangPositionenReader.Contains("Leistungsgrad") Then
-            Me.Leistungsgrad = CType(arbeitsgangPositionenReader, IGenericRecord).GetDecimal("Leistungsgrad")
+            Me.Leistungsgrad = arbeitsgangPositionenReader.GetDecimal("Leistungsgrad")
         End If
 
         ' The type is read before this check, so only workplaces get the default of 100 for a
@@ -412,12 +412,12 @@ Public Class RessourcenArbeitsgangPosition
         _leistungsgradLoad = Me.Leistungsgrad
 
         If arbeitsgangPositionenReader.Contains("Wartezeittext") Then
-            _wartezeitText = CType(arbeitsgangPositionenReader, IGenericRecord).GetString("Wartezeittext")
+            _wartezeitText = arbeitsgangPositionenReader.GetString("Wartezeittext")
         End If
         _wartezeitTextLoad = _wartezeitText
 
         If arbeitsgangPositionenReader.Contains("Wartezeit") Then
-            _wartezeit = CType(arbeitsgangPositionenReader, IGenericRecord).GetDecimal("Wartezeit")
+            _wartezeit = arbeitsgangPositionenReader.GetDecimal("Wartezeit")
         End If
         _wartezeitLoad = _wartezeit
 
@@ -637,16 +637,16 @@ Public Class RessourcenArbeitsgangPosition
 
                     Me.SetUserProperties("Arbeitsplatz", rs)
 
-                    Me.RessourceMatchcodeAG = CType(rs, IGenericRecord).GetString("Matchcode")
+                    Me.RessourceMatchcodeAG = rs.GetString("Matchcode")
 
-                    Me.Leistungsgrad = CType(rs, IGenericRecord).GetDecimal("Leistungsgrad")
+                    Me.Leistungsgrad = rs.GetDecimal("Leistungsgrad")
                     ' Non-positive rates from the master data fall back to 100, the same as in
                     ' Read.
                     If Me.Leistungsgrad <= 0 Then
                         Me.Leistungsgrad = 100
                     End If
 
-                    Me.WartezeitText = CType(rs, IGenericRecord).GetString("Wartezeittext")
+                    Me.WartezeitText = rs.GetString("Wartezeittext")
                     ' The wait time value is derived from the text with the same conversion
                     ' that Write uses.
                     Me.Wartezeit = Tools.ConversionHelper.ToDecimal(ZeitKonvertierung.TextToTime(Me.WartezeitText, Me.Mandant, False, False))
@@ -674,7 +674,7 @@ Public Class RessourcenArbeitsgangPosition
                     ' and wait time keep their previous values.
                     Me.SetUserProperties(Me.RessourceTypAGToOLClass(), rs)
 
-                    Me.RessourceMatchcodeAG = CType(rs, IGenericRecord).GetString("Matchcode")
+                    Me.RessourceMatchcodeAG = rs.GetString("Matchcode")
 
                 End If
             End Using
@@ -697,7 +697,7 @@ Public Class RessourcenArbeitsgangPosition
                 If Not rs.EOF Then
                     Me.SetUserProperties("Mitarbeiter", rs)
 
-                    Me.RessourceMatchcodeAG = CType(rs, IGenericRecord).GetString("Matchcode")
+                    Me.RessourceMatchcodeAG = rs.GetString("Matchcode")
 
                     ' Employees always get rate 100, and the wait time is not touched.
                     Me.Leistungsgrad = 100
