@@ -854,7 +854,7 @@ Public Class RessourcenKopf
                 End If
             Finally
                 If _
-                reader IsNot Nothing Then CType(reader, IDisposable).Dispose()
+                reader IsNot Nothing Then reader.Dispose()
             End Try
         Catch
 
