@@ -275,22 +275,22 @@ Public NotInheritable Class ZeitKonvertierung
             intStunden = 0
             intMinuten = 0
             ' With a single field, the whole text is the seconds value.
-            intSekunden = CInt(Core.Tools.ConversionHelper.ToInt32(zeitText))
+            intSekunden = Core.Tools.ConversionHelper.ToInt32(zeitText)
          Case 2
             intTage = 0
             intStunden = 0
-            intMinuten = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 1, trennzeichen)))
-            intSekunden = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 2, trennzeichen)))
+            intMinuten = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 1, trennzeichen))
+            intSekunden = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 2, trennzeichen))
          Case 3
             intTage = 0
-            intStunden = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 1, trennzeichen)))
-            intMinuten = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 2, trennzeichen)))
-            intSekunden = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 3, trennzeichen)))
+            intStunden = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 1, trennzeichen))
+            intMinuten = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 2, trennzeichen))
+            intSekunden = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 3, trennzeichen))
          Case 4
-            intTage = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 1, trennzeichen)))
-            intStunden = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 2, trennzeichen)))
-            intMinuten = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 3, trennzeichen)))
-            intSekunden = CInt(Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 4, trennzeichen)))
+            intTage = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 1, trennzeichen))
+            intStunden = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 2, trennzeichen))
+            intMinuten = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 3, trennzeichen))
+            intSekunden = Core.Tools.ConversionHelper.ToInt32(Core.Tools.Expression.Parse(zeitText, 4, trennzeichen))
       End Select
 
       'Konvertieren, wenn Sekunden größer als eine Minute, Minuten größer als eine Stunde
