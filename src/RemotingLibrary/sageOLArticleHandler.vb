@@ -183,19 +183,19 @@ Public Class sageOLArticleHandler
             Using (reader)
 
                 If (reader.Read() = True) Then
-                    Dim rdn As Long = CLng(reader.GetValue("NextItemNumber"))
+                    Dim nextItemNumber As Long = CLng(reader.GetValue("NextItemNumber"))
                     Dim maske As String = ArticleGetParameterMask()
                     ' The number is padded with leading zeros to the mask length only when the
                     ' lengths differ. Example: mask "######" and 1003 give "001003". A number
                     ' longer than the mask is returned unchanged.
-                    If maske.Length <> rdn.ToString.Length Then
+                    If maske.Length <> nextItemNumber.ToString.Length Then
                         Dim wildcards As New System.Text.StringBuilder
                         wildcards.Append("0"c, maske.Length)
 
-                        Return rdn.ToString(wildcards.ToString)
+                        Return nextItemNumber.ToString(wildcards.ToString)
                     End If
 
-                    Return rdn.ToString
+                    Return nextItemNumber.ToString
 
                 Else
 
