@@ -14,8 +14,8 @@ Namespace BusinessProcesses
 
         Private Function GetApplicationData(ByVal applicationData As RowSet) As RowSet
             Dim periode As Int32 = 0
-            Dim Datum As DateTime = DateTime.MinValue
-            Dim Datum2 As DateTime = DateTime.MinValue
+            Dim zeitraumStart As DateTime = DateTime.MinValue
+            Dim zeitraumEnde As DateTime = DateTime.MinValue
 
             ' Must run before the loop, because the Select reads _zeitachse.Zeiteinheit.
             InitZeiteinheit()
@@ -28,16 +28,16 @@ Namespace BusinessProcesses
 
                 Select Case _zeitachse.Zeiteinheit
                     Case Zeiteinheit.Tag
-                        Datum = Mandant.PeriodenManager.Perioden.Periode2DateFirst(periode)
-                        Datum2 = Mandant.PeriodenManager.Perioden.Periode2DateLast(periode)
+                        zeitraumStart = Mandant.PeriodenManager.Perioden.Periode2DateFirst(periode)
+                        zeitraumEnde = Mandant.PeriodenManager.Perioden.Periode2DateLast(periode)
                     Case Zeiteinheit.Monat
-                        Datum = Mandant.PeriodenManager.Perioden.Periode2DateFirst(Mandant.PeriodenManager.PeriodeFirst(periode))
+                        zeitraumStart = Mandant.PeriodenManager.Perioden.Periode2DateFirst(Mandant.PeriodenManager.PeriodeFirst(periode))
 
                         ' The end period key is periode * 1000 + PeriodeCount(periode). For
                         ' example, period 12 with 4 sub-periods gives 12004.
-                        Datum2 = Mandant.PeriodenManager.Perioden.Periode2DateLast(periode * 1000 + Mandant.PeriodenManager.Perioden.PeriodeCount(periode))
+                        zeitraumEnde = Mandant.PeriodenManager.Perioden.Periode2DateLast(periode * 1000 + Mandant.PeriodenManager.Perioden.PeriodeCount(periode))
                 End Select
-                row("Wert") = GetRuestZeit(Datum, Datum2)
+                row("Wert") = GetRuestZeit(zeitraumStart, zeitraumEnde)
             Next
 
             Return applicationData
