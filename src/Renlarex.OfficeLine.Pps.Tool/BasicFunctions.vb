@@ -298,14 +298,14 @@ Public NotInheritable Class BasicFunctions
           " WHERE Mandant = " & mandant.Id &
           " AND BelID = " & belegHandle
 
-    Dim temp As String
+    Dim artikelnummer As String
     Dim auspraegungID As Int32
     Dim faBeendet As Boolean
 
     Using reader As IGenericReader = mandant.MainDevice.GenericConnection.CreateSqlStringCommand(sql).ExecuteReader()
       ' If the production order does not exist, 0 is returned and no prices are touched.
       If reader.Read() Then
-        temp = reader.GetString("Artikelnummer")
+        artikelnummer = reader.GetString("Artikelnummer")
         auspraegungID = reader.GetInt32("AuspraegungID")
         reader.GetDecimal("IstMenge")
         faBeendet = reader.GetDBBoolean("istBeendet")
@@ -316,7 +316,7 @@ Public NotInheritable Class BasicFunctions
 
     Dim teilfertigmeldung As Int16 = ConversionHelper.ToInt16(mandant.PropertyManager.PropertiesAllUsers.PpsTeilfertigmeldungKostenberechnungsArt)
     ' This overload always updates prices (mitPreisUpdate True).
-    Return GetEinstandspreis(mandant, belegHandle, temp, auspraegungID, zuschlagsArt, teilfertigmeldung, faBeendet, True)
+    Return GetEinstandspreis(mandant, belegHandle, artikelnummer, auspraegungID, zuschlagsArt, teilfertigmeldung, faBeendet, True)
 
   End Function
 
