@@ -1035,8 +1035,8 @@ Public Class RessourcenPosition
         Me._positionExternSuffixLoad = String.Empty
 
         'Felder vom Arbeitsgang-Positionstyp
-        Me.RessourceTypAG = 0
-        Me._ressourceTypAgLoad = 0
+        Me.RessourceTypAG = RessourcenListeTypKapazitaetsstellenArten.NichtDefiniert
+        Me._ressourceTypAgLoad = RessourcenListeTypKapazitaetsstellenArten.NichtDefiniert
         Me.RessourceNummerAG = String.Empty
         Me._ressourceNummerAgLoad = String.Empty
         Me.RessourceMatchcodeAG = String.Empty
@@ -1360,7 +1360,7 @@ Public Class RessourcenPosition
                         Me.RessourceTypAG = agReader.GetInt16("DefaultRessourceTyp")
 
                         'Bei NULL wird der Wert auf 0 gesetzt
-                        If Me.RessourceTypAG = 0 Then Me.RessourceTypAG = 1
+                        If Me.RessourceTypAG = RessourcenListeTypKapazitaetsstellenArten.NichtDefiniert Then Me.RessourceTypAG = RessourcenListeTypKapazitaetsstellenArten.Arbeitsplatz
 
                         Me.RessourceNummerAG = agReader.GetString("defaultRessourcenummer")
 
@@ -1398,7 +1398,7 @@ Public Class RessourcenPosition
     Public Function SetDefaultRessource() As Boolean
         If ArbeitsgangPositionen.Count = 0 Then
             'Nichts
-            Me.RessourceTypAG = 0
+            Me.RessourceTypAG = RessourcenListeTypKapazitaetsstellenArten.NichtDefiniert
             Me.RessourceNummerAG = String.Empty
             Me.RessourceMatchcodeAG = String.Empty
         ElseIf ArbeitsgangPositionen.Count = 1 Then
@@ -1408,7 +1408,7 @@ Public Class RessourcenPosition
             Me.RessourceNummerAG = arbeitsgangPosition.RessourceNummerAG
             Me.RessourceMatchcodeAG = arbeitsgangPosition.RessourceMatchcodeAG
         Else
-            Me.RessourceTypAG = 0
+            Me.RessourceTypAG = RessourcenListeTypKapazitaetsstellenArten.NichtDefiniert
             Me.RessourceNummerAG = String.Empty
             Me.RessourceMatchcodeAG = "Diverse"
         End If
@@ -2549,7 +2549,7 @@ Public Class RessourcenPosition
                     _dimensionsText = ressourceReader.GetString("Dimensionstext")
                     'Hinweis:   Ich beillige, dass jede Arbeitsgnagposition default gesetzt wird, auch wenn alle Arbeitsgangpositionen-Felder leer und 0 sind.
                     'Frage:     Wann habe ich ein AG am Anfang NICHT gesetzt, weil in der Arbeitsgangposition bereits Daten ungleich null und leer vorhanden sind?
-                    If Me.RessourceTypAG = 0 And Me.RessourceNummerAG = String.Empty Then
+                    If Me.RessourceTypAG = RessourcenListeTypKapazitaetsstellenArten.NichtDefiniert And Me.RessourceNummerAG = String.Empty Then
 
                         'Arbeitsgangposition default setzen
                         defaultRessourceGesetzt = True
@@ -2558,7 +2558,7 @@ Public Class RessourcenPosition
                         ' SetArbeitsgang, a type of 0 stays 0 here and leaves the number
                         ' empty.
                         Me.RessourceTypAG = ressourceReader.GetInt16("DefaultRessourceTyp")
-                        If Me.RessourceTypAG = 0 Then
+                        If Me.RessourceTypAG = RessourcenListeTypKapazitaetsstellenArten.NichtDefiniert Then
                             Me.RessourceNummerAG = String.Empty
                         Else
                             Me.RessourceNummerAG = ressourceReader.GetString("DefaultRessourceNummer")
