@@ -400,7 +400,7 @@ Public Class SageOLRessourceListHandler
 
                                         ' History code 1 marks an update. CreateOrUpdateArticle
                                         ' writes 0 for a newly created article.
-                                        _artikelLogHelper.WriteLogEntry(targetArticle.ArticleNumber, 1)
+                                        _artikelLogHelper.WriteLogEntry(targetArticle.ArticleNumber, SageOLApplicationConsts.ChangeType_e.update)
 
                                     End If
                                 End If
@@ -603,7 +603,7 @@ Public Class SageOLRessourceListHandler
                 If Not UpdateArticle(currentArticle.ArticleNumber, currentArticle.MetaData, xmlIsAssy) Then
                     Return False
                 Else
-                    _artikelLogHelper.WriteLogEntry(currentArticle.ArticleNumber, 0)
+                    _artikelLogHelper.WriteLogEntry(currentArticle.ArticleNumber, SageOLApplicationConsts.ChangeType_e.create)
 
                 End If
             End If

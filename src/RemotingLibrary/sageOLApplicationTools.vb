@@ -483,7 +483,7 @@ Friend Class sageOLArticleLogHelper
     End Sub
     Public Function WriteLogEntry(artNumber As String, ressPosChangeType As Integer) As Boolean
         'Hiermit wird ein Logeintrag in der Datenbasis durchgeführt.
-        If String.Compare(artNumber, Me._lastEntryArtNumber) = 0 And ressPosChangeType = 1 Then Return True
+        If String.Compare(artNumber, Me._lastEntryArtNumber) = 0 And ressPosChangeType = SageOLApplicationConsts.ChangeType_e.update Then Return True
 
         ' The last article number is stored even when writing is disabled, so the duplicate check
         ' still works.
