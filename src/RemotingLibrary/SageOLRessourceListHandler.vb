@@ -231,20 +231,20 @@ Public Class SageOLRessourceListHandler
                     ' Rows are read by number from 1 to count-1, so row_no must run without gaps
                     ' after 0. Example: rows 0, 1, 3 give count 3, so row 2 is looked up and
                     ' skipped with a warning, and row 3 is never read.
-                    For _maxX As Integer = 1 To intBomCount - 1
+                    For rowNumber As Integer = 1 To intBomCount - 1
 
                         ' The initializer resets consFind on every row. A Dim without one inside a
                         ' loop would keep the previous row's value in VB.
                         Dim consFind As Boolean = False
                         Dim quantity As Double = 0.0F
 
-                        sageOLApplicationHandler._logger.Log(NLog.LogLevel.Debug, "Artikelknoten " & _maxX)
+                        sageOLApplicationHandler._logger.Log(NLog.LogLevel.Debug, "Artikelknoten " & rowNumber)
 
                         Dim myXMLValues As Hashtable
 
                         Try
 
-                            myXMLValues = GetXMLValues(MyXMLDoc, myXMLHeaderNodes, myIdentifier, _maxX)
+                            myXMLValues = GetXMLValues(MyXMLDoc, myXMLHeaderNodes, myIdentifier, rowNumber)
 
                         Catch ex As System.NullReferenceException
 
