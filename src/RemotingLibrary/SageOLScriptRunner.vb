@@ -248,8 +248,8 @@ Public Class SageOLScriptRunner
 	''' <remarks></remarks>
 	Private Function BuildHash(ByVal strString As String) As String
 
-		Dim x As Security.Cryptography.MD5CryptoServiceProvider = New Security.Cryptography.MD5CryptoServiceProvider
-		Dim bs As Byte() = x.ComputeHash(System.Text.Encoding.UTF8.GetBytes(strString))
+		Dim md5 As Security.Cryptography.MD5CryptoServiceProvider = New Security.Cryptography.MD5CryptoServiceProvider
+		Dim bs As Byte() = md5.ComputeHash(System.Text.Encoding.UTF8.GetBytes(strString))
 		Dim s As StringBuilder = New StringBuilder
 
 		' Hex omits the leading zero, so byte 10 gives "A" and the padding makes it "0A". The
