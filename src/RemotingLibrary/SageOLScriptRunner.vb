@@ -191,7 +191,7 @@ Public Class SageOLScriptRunner
 			' Ob die Prozedur ansonsten solide aufgebaut wurde, ist allein der des Programmierers Freude 
 			Dim plist As List(Of System.Reflection.ParameterInfo) = GetParameterFromMethod(clsMethod)
 			RemoveHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf OnAssemblyResolve
-			Dim constructorArguments As New List(Of Object)
+			Dim methodArguments As New List(Of Object)
 			Select Case plist.Count
 				Case 0
 					' Nix zu tun.
@@ -204,7 +204,7 @@ Public Class SageOLScriptRunner
 					If parameterType IsNot GetType(Object) AndAlso parameterType IsNot GetType(RunContext) Then
 						Throw New ApplicationException(String.Format("Der Parameter der Prozedur mit dem Namen '{0}' muss den Typ JobBox.Interfaces.IVariable oder Object haben anstelle {1}.", subNameOfScript, parameterType.ToString))
 					Else
-						constructorArguments.Add(context)
+						methodArguments.Add(context)
 					End If
 				Case Else
 					' Fehler
@@ -214,7 +214,7 @@ Public Class SageOLScriptRunner
 			' Stays attached while the script runs, because the script may load its
 			' dependencies lazily. It is removed in Finally.
 			AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf OnAssemblyResolve
-			InvokeCall(clsMethod, sysClass, constructorArguments.ToArray())
+			InvokeCall(clsMethod, sysClass, methodArguments.ToArray())
 
 		Catch ex As ApplicationException
 			Throw ex
