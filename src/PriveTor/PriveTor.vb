@@ -268,7 +268,7 @@ Public Class PriveTor
 
     Friend Function ProcessFolder(xmlFileSystemWatcherPath As String) As Boolean
         _logger.Log(LogLevel.Trace, "Start ProcessFolder")
-        Dim ReturnValue As Boolean = False
+        Dim hasError As Boolean = False
         Dim FileList() As String
         Dim ActualFileIndex As Integer
         Try
@@ -289,7 +289,7 @@ Public Class PriveTor
                     _logger.Log(LogLevel.Debug, "XML: " & FileList(ActualFileIndex))
                     If ProcessFile(FileList(ActualFileIndex)) = False Then
                         _logger.Log(LogLevel.Error, "Fehler beim Bearbeiten von " & FileList(ActualFileIndex))
-                        ReturnValue = True
+                        hasError = True
                     End If
                     LogHelper.ChangeXMLLogTargetToDefault()
                 Next
@@ -308,7 +308,7 @@ Public Class PriveTor
             End If
 
             _logger.Log(LogLevel.Error, ex.ToString())
-            ReturnValue = True
+            hasError = True
 
             LogoutAndReleaseLock()
 
@@ -328,7 +328,7 @@ Public Class PriveTor
 
         _logger.Log(LogLevel.Trace, "Ende ProcessFolder")
 
-        Return Not ReturnValue
+        Return Not hasError
     End Function
     Friend Function ProcessFile(FilePath As String) As Boolean
         Dim ProcessedDirectoryName As String = "Processed"
@@ -459,7 +459,7 @@ Public Class PriveTor
 
     Friend Function ProcessSammelmappenFolder() As Boolean
 
-        Dim ReturnValue As Boolean = False
+        Dim hasError As Boolean = False
         Dim ActualFileIndex As Integer
         Try
             _fileSystemWatcherForSammelMappe.EnableRaisingEvents = False
@@ -484,7 +484,7 @@ Public Class PriveTor
 
                     If _SammelmappenHandler.ProcessFile(fileList(ActualFileIndex)) = False Then
                         _logger.Log(LogLevel.Error, "Fehler beim Bearbeiten von " & fileList(ActualFileIndex))
-                        ReturnValue = True
+                        hasError = True
                     End If
 
                     LogHelper.ChangeXMLLogTargetToDefault()
@@ -510,7 +510,7 @@ Public Class PriveTor
             End If
 
             _logger.Log(LogLevel.Error, ex.ToString())
-            ReturnValue = True
+            hasError = True
 
             LogoutAndReleaseLock()
         Finally
@@ -528,7 +528,7 @@ Public Class PriveTor
 
         End Try
 
-        Return Not ReturnValue
+        Return Not hasError
 
     End Function
 
