@@ -540,7 +540,7 @@ Public Class PriveTor
 
     Private Function OnAssemblyResolve(sender As [Object], args As ResolveEventArgs) As Assembly
         Try
-            Dim assemblyPath As Assembly = Nothing
+            Dim loadedAssembly As Assembly = Nothing
             Dim AssemblyName As New AssemblyName(args.Name)
             _logger.Log(NLog.LogLevel.Debug, "Gesuchte Assembly: " & AssemblyName.Name)
 
@@ -556,16 +556,16 @@ Public Class PriveTor
                 If File.Exists(libPath) Then
                     Try
                         AssemblyName = AssemblyName.GetAssemblyName(libPath)
-                        assemblyPath = [Assembly].Load(AssemblyName)
+                        loadedAssembly = [Assembly].Load(AssemblyName)
                         _logger.Log(NLog.LogLevel.Debug, "Gefundene Assembly: " & libPath)
-                        Return assemblyPath
+                        Return loadedAssembly
                     Catch
                     End Try
                 End If
             Next
 
-            Dim ASN = assemblyPath.FullName
-            Dim loc = assemblyPath.Location
+            Dim ASN = loadedAssembly.FullName
+            Dim loc = loadedAssembly.Location
 
             Return Nothing
 
