@@ -121,10 +121,10 @@ Public Class LibraryExposed
                 ReturnHashtable.Clear()
                 'Prüfe Schlüsselwörter um Einstellungen abzufragen
                 Dim mySettings As New SageOLSettingNames
-                Dim mySettingsHash As List(Of String) = mySettings.GetSettingNames
+                Dim mySettingNames As List(Of String) = mySettings.GetSettingNames
                 Dim SettingFound As Boolean = False
 
-                For Each mySettingItem As String In mySettingsHash
+                For Each mySettingItem As String In mySettingNames
                     If paramHashtable.ContainsKey(mySettingItem) Then
 
                         ReturnHashtable.Add(mySettingItem, sageOLApplicationHandler.GetAppSetting(mySettingItem))
