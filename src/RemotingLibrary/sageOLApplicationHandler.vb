@@ -115,8 +115,7 @@ Public Class sageOLApplicationHandler
     End Function
 
     Public Shared Function GetAssemblyFolder() As String
-        Dim Path As String = GetAssemblyPath()
-        Return IO.Path.GetDirectoryName(Path)
+        Return IO.Path.GetDirectoryName(GetAssemblyPath())
     End Function
 
     Public Function GetOLInstallationsfolder(ByVal olVersion As String) As String
