@@ -178,7 +178,7 @@ Public Class RessourcenTools
         Dim ressourcenPosition As New RessourcenPosition(mandant)
         Dim ressourcenPositionArbeitsgang As New RessourcenArbeitsgangPosition(mandant)
 
-        Dim i As Integer
+        Dim kopfId As Integer
         Dim t As Integer
         Dim y As Integer
 
@@ -213,13 +213,13 @@ Public Class RessourcenTools
                     Using recordsetArbeitsgang As IGenericRecordset = mandant.MainDevice.GenericConnection.OpenRecordset("SELECT * FROM tKHKPpsRessourcenAGPositionen WHERE 1 = 2", False)
 
                         _ressourcenHandle += 1
-                        i = _ressourcenHandle
+                        kopfId = _ressourcenHandle
 
                         With recordsetKopf
                             .AddNew()
                             .Item("ConnID") = mandant.MultiUserServiceMain.ConnectionId
                             .Item("Mandant") = mandant.Id
-                            .Item("ID") = i
+                            .Item("ID") = kopfId
                             .Item("Indent") = _indent
                             .Item("VerursacherID") = verursacherHandle
                             .Item("VerursacherPosId") = verursacherPositionsHandle
@@ -249,7 +249,7 @@ Public Class RessourcenTools
                                 .AddNew()
                                 .Item("ConnID") = mandant.MultiUserServiceMain.ConnectionId
                                 .Item("Mandant") = mandant.Id
-                                .Item("ID") = i
+                                .Item("ID") = kopfId
                                 .Item("PosId") = _ressourcenPositionsHandle
                                 .Item("Typ") = typ
                                 .Item("Artikelnummer") = ressourcenkopf.Artikelnummer
@@ -315,7 +315,7 @@ Public Class RessourcenTools
                                     ' is saved. Its quantity is this position's computed
                                     ' Sollmenge, so the child scales with the parent.
                                     RessourcenStrukturenToTempTable(mandant, ressourcenPosition.RessourceNummer, ressourcenPosition.PositionVariante, _
-                                    ConversionHelper.ToDecimal(.Item("Sollmenge")), i, _ressourcenPositionsHandle, False, typ, True, ressourcenPosition.AuspraegungsHandle)
+                                    ConversionHelper.ToDecimal(.Item("Sollmenge")), kopfId, _ressourcenPositionsHandle, False, typ, True, ressourcenPosition.AuspraegungsHandle)
                                     _indent = CShort(_indent - 1)
                                 End If
                                 .Item("PositionCad") = ressourcenPosition.PositionCad
