@@ -544,8 +544,7 @@ Public NotInheritable Class BasicFunctions
   ''' <param name="prperty">Property Name, mögliches Zeichen '*' (Wildcard, Suchformat); If Null oder String.Empty = '*'</param>
   ''' <param name="mandantId">Mandant Id</param>
     Public Shared Function StatusGetDate(ByVal mandant As Mandant, ByVal token As String, ByVal prperty As String, ByVal mandantId As Int16) As Date
-    Dim minWert As Date = DateTime.MinValue
-    StatusGetDate = minWert.Add(New TimeSpan(1))
+    StatusGetDate = DateTime.MinValue.Add(New TimeSpan(1))
   End Function
 
   ''' <summary>
