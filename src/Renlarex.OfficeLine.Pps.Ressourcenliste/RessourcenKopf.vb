@@ -462,11 +462,7 @@ Public Class RessourcenKopf
     ''' Returns the result of RessourcenTools.VariantenAlle unchanged.
     ''' </summary>
     Public Shared Function Varianten(ByVal mandant As Mandant, ByVal artikelnummer As String, ByVal auspraegungsHandle As Int32, ByVal istGueltig As Boolean) As String
-        Dim variantenList As String
-
-        variantenList = RessourcenTools.VariantenAlle(mandant, artikelnummer, auspraegungsHandle, istGueltig)
-
-        Return variantenList
+        Return RessourcenTools.VariantenAlle(mandant, artikelnummer, auspraegungsHandle, istGueltig)
     End Function
 
 
