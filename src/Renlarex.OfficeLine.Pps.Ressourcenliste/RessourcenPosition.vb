@@ -1156,12 +1156,8 @@ Public Class RessourcenPosition
     ''' Uses variant handle 0 and discards the handle returned by the lookup.
     ''' </summary>
     Public Function SetRessource(ByVal ressourceNummer As String) As Boolean
-        Dim returnValue As Boolean = False
-
         Dim auspraegunsHandleTemp As Integer = 0
-        returnValue = SetRessource(ressourceNummer, auspraegunsHandleTemp)
-
-        Return returnValue
+        Return SetRessource(ressourceNummer, auspraegunsHandleTemp)
     End Function
 
     ''' <summary>
