@@ -57,10 +57,8 @@ Public Class sageOLLoginHandler
 
     Public ReadOnly Property GUID As String
         Get
-            Dim g As String = String.Empty
             ' Reading Session may trigger a login first.
-            g = Me.Session.Devices.Main.GUID
-            Return g
+            Return Me.Session.Devices.Main.GUID
         End Get
     End Property
 
