@@ -323,7 +323,7 @@ Namespace Interop80
             Dim device As New Renlarex.OfficeLine.Data.Devices.ApplicationDevice( _
                 oRealDS, _
                 fConnect, _
-                CType(7, DeviceBehavior))
+                DeviceBehavior.Client)
             ' The device is opened with an empty credential. A failed Open returns Nothing rather
             ' than throwing, so callers must test the result.
             If device.Open(New NamePasswordCredential()) Then
