@@ -76,7 +76,7 @@ Public Class BIUpdate
     ''' ----------------------------------------------------------------------------------------------------
     Public Function oOpenTemplate(ByRef bMessage As Boolean) As OLSysIInterop80.OLDataSource Implements OLSysIInterop80.BIUpdate.oOpenTemplate
         'Durch Methode BIUpDate.OpenTemplate Vorlage öffnen
-        Return New OLDataSource(Renlarex.OfficeLine.BusinessIntelligence.BIUpdate.OpenTemplate(bMessage, CType(4, Renlarex.OfficeLine.Data.DeviceBehavior)))
+        Return New OLDataSource(Renlarex.OfficeLine.BusinessIntelligence.BIUpdate.OpenTemplate(bMessage, Renlarex.OfficeLine.Data.DeviceBehavior.MainDevice))
     End Function
 
     ''' ----------------------------------------------------------------------------------------------------
