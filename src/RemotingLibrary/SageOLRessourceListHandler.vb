@@ -321,7 +321,7 @@ Public Class SageOLRessourceListHandler
 
                         For Each variante As String In varianten
 
-                            Dim maxX As Integer = 0
+                            Dim auspraegung As Integer = 0
 
                             ' Children are cloned per variant because the raw-part step rewrites
                             ' ArticleNumber and Fertigteil on the entries. Without clones, one
@@ -338,7 +338,7 @@ Public Class SageOLRessourceListHandler
                                     myWatch.Start()
 
 
-                                    UpdateArticleListWithRawPartResslistPositions(targetArticle.ArticleNumber, myClonedChildArticles, variante, maxX)
+                                    UpdateArticleListWithRawPartResslistPositions(targetArticle.ArticleNumber, myClonedChildArticles, variante, auspraegung)
 
 
                                     myWatch.Stop()
