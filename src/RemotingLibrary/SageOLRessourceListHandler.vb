@@ -1292,23 +1292,23 @@ Public Class SageOLRessourceListHandler
         cpl.Value = artikelGruppe
         qpl.AddClauseParameter(cpl)
 
-        Dim artgaPos As ArtikelgruppenItem
+        Dim gruppenItem As ArtikelgruppenItem
 
-        artgaPos = _mandator.MainDevice.Entities.Artikelgruppen.GetItem(qpl)
+        gruppenItem = _mandator.MainDevice.Entities.Artikelgruppen.GetItem(qpl)
 
         With artikel
 
 
             ' The generic WriteField call after this still writes the group number, so only the
             ' main and parent group stay unset.
-            If artgaPos Is Nothing Then
+            If gruppenItem Is Nothing Then
                 sageOLApplicationHandler._logger.Log(NLog.LogLevel.Warn, _
                                                       String.Format("Artikelgruppe {0} nicht vorhanden. Es wird nur die Artikelgruppe gesetzt. Hauptartikelgruppe und Vaterartikelgruppe können nicht gesetzt werden.", artikelGruppe))
             Else
                 With artikel
                     .Artikelgruppe = artikelGruppe
-                    .Hauptartikelgruppe = artgaPos.Hauptartikelgruppe
-                    .Vaterartikelgruppe = artgaPos.VaterArtikelgruppe
+                    .Hauptartikelgruppe = gruppenItem.Hauptartikelgruppe
+                    .Vaterartikelgruppe = gruppenItem.VaterArtikelgruppe
                 End With
 
             End If
