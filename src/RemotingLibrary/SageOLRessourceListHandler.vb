@@ -1699,11 +1699,11 @@ Public Class SageOLRessourceListHandler
             ressPos = resspPosCandidates(0)
 
             If resspPosCandidatesCad.Count = 0 Then
-                Dim myBool As Boolean
+                Dim cadFlagSet As Boolean
                 Dim myPlatzHandleTmp As Integer
 
                 ' CAD-Bit setzen
-                myBool = SetBoolUserField(ressPos, BenutzerFeldNameAusCad, True)
+                cadFlagSet = SetBoolUserField(ressPos, BenutzerFeldNameAusCad, True)
 
                 ' Speichern (Hack über temporären PlatzHandle)
                 myPlatzHandleTmp = ressPos.PlatzHandle
@@ -1715,7 +1715,7 @@ Public Class SageOLRessourceListHandler
                 ressPos.PlatzHandle = myPlatzHandleTmp
 
                 ' Bit muss mindestens vorhanden sein
-                Return (myBool And ressKopf.Save)
+                Return (cadFlagSet And ressKopf.Save)
             End If
 
         End If
