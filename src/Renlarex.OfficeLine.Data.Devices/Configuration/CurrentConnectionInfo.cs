@@ -14,7 +14,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
         {
             // When no value is stored, the default is an encrypted empty string, so decryption
             // still gets a value in the expected form.
-            return Protection.DecryptConnectionInfo((string)ConfigurationAccess.CurrentUserConfig.QueryValue(applicationId, olConnInfo, (object)Protection.EncryptConnectionInfo("", userName)), userName);
+            return Protection.DecryptConnectionInfo((string)ConfigurationAccess.CurrentUserConfig.QueryValue(applicationId, olConnInfo, Protection.EncryptConnectionInfo("", userName)), userName);
         }
 
         [MethodImpl(MethodImplOptions.NoInlining)]
@@ -24,7 +24,7 @@ namespace Renlarex.OfficeLine.Data.Configuration
             if (String.IsNullOrEmpty(Protection.EncryptConnectionInfo(pwd, userName)))
                 ResetConnectionInfo(applicationId);
             else
-                ConfigurationAccess.CurrentUserConfig.SetValue(applicationId, olConnInfo, (string)Protection.EncryptConnectionInfo(pwd, userName));
+                ConfigurationAccess.CurrentUserConfig.SetValue(applicationId, olConnInfo, Protection.EncryptConnectionInfo(pwd, userName));
             // The result is always true; failures surface only as exceptions.
             return true;
         }
