@@ -503,8 +503,7 @@ namespace Renlarex.OfficeLine.Data
             {
                 // An open connection or an active transaction is required. If nothing is open,
                 // GenericConnection is null and accessing Lookup throws.
-                var conn = GenericConnection;
-                return conn.Lookup;
+                return GenericConnection.Lookup;
             }
         }
 
