@@ -93,7 +93,7 @@ namespace Renlarex.OfficeLine.Internal
       }
     }
 
-    private static Renlarex.Core.Settings.RemoteRegistryAccess RemoteRegistry => (Renlarex.Core.Settings.RemoteRegistryAccess)(object)Renlarex.Settings.OfficeLine.ConfigurationService.ConfigurationAccess.RemoteRegistry;
+    private static Renlarex.Core.Settings.RemoteRegistryAccess RemoteRegistry => (Renlarex.Core.Settings.RemoteRegistryAccess)Renlarex.Settings.OfficeLine.ConfigurationService.ConfigurationAccess.RemoteRegistry;
 
     [MethodImpl(MethodImplOptions.NoInlining)]
     internal static bool Exists(string name)
