@@ -762,7 +762,7 @@ namespace Renlarex.OfficeLine.Data.Devices
       // dataSourceSettings stays null.
       if(dataSourceSettings == null)
       {
-        // #14693 - Prüfung der Datenquellen-Arten, die wir noch nicht kennen und damit ggf. nachladen müssen
+        // Prüfung der Datenquellen-Arten, die wir noch nicht kennen und damit ggf. nachladen müssen
         DataConfigProvider.GetPublicDataSourcesSettingsManager.Load(DataConfigProvider.GetPublicDataSourcesSettingsManager.ApplicationToken);
 
         dataSourceSettings = DataConfigProvider.GetPublicDataSourceSettings(datasourceName);
