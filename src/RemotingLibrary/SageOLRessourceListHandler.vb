@@ -231,20 +231,20 @@ Public Class SageOLRessourceListHandler
                     ' Rows are read by number from 1 to count-1, so row_no must run without gaps
                     ' after 0. Example: rows 0, 1, 3 give count 3, so row 2 is looked up and
                     ' skipped with a warning, and row 3 is never read.
-                    For _maxX As Integer = 1 To intBomCount - 1
+                    For rowNumber As Integer = 1 To intBomCount - 1
 
                         ' The initializer resets consFind on every row. A Dim without one inside a
                         ' loop would keep the previous row's value in VB.
                         Dim consFind As Boolean = False
                         Dim quantity As Double = 0.0F
 
-                        sageOLApplicationHandler._logger.Log(NLog.LogLevel.Debug, "Artikelknoten " & _maxX)
+                        sageOLApplicationHandler._logger.Log(NLog.LogLevel.Debug, "Artikelknoten " & rowNumber)
 
                         Dim myXMLValues As Hashtable
 
                         Try
 
-                            myXMLValues = GetXMLValues(MyXMLDoc, myXMLHeaderNodes, myIdentifier, _maxX)
+                            myXMLValues = GetXMLValues(MyXMLDoc, myXMLHeaderNodes, myIdentifier, rowNumber)
 
                         Catch ex As System.NullReferenceException
 
@@ -321,7 +321,7 @@ Public Class SageOLRessourceListHandler
 
                         For Each variante As String In varianten
 
-                            Dim maxX As Integer = 0
+                            Dim auspraegung As Integer = 0
 
                             ' Children are cloned per variant because the raw-part step rewrites
                             ' ArticleNumber and Fertigteil on the entries. Without clones, one
@@ -338,7 +338,7 @@ Public Class SageOLRessourceListHandler
                                     myWatch.Start()
 
 
-                                    UpdateArticleListWithRawPartResslistPositions(targetArticle.ArticleNumber, myClonedChildArticles, variante, maxX)
+                                    UpdateArticleListWithRawPartResslistPositions(targetArticle.ArticleNumber, myClonedChildArticles, variante, auspraegung)
 
 
                                     myWatch.Stop()
@@ -400,7 +400,7 @@ Public Class SageOLRessourceListHandler
 
                                         ' History code 1 marks an update. CreateOrUpdateArticle
                                         ' writes 0 for a newly created article.
-                                        _artikelLogHelper.WriteLogEntry(targetArticle.ArticleNumber, 1)
+                                        _artikelLogHelper.WriteLogEntry(targetArticle.ArticleNumber, SageOLApplicationConsts.ChangeType_e.update)
 
                                     End If
                                 End If
@@ -603,7 +603,7 @@ Public Class SageOLRessourceListHandler
                 If Not UpdateArticle(currentArticle.ArticleNumber, currentArticle.MetaData, xmlIsAssy) Then
                     Return False
                 Else
-                    _artikelLogHelper.WriteLogEntry(currentArticle.ArticleNumber, 0)
+                    _artikelLogHelper.WriteLogEntry(currentArticle.ArticleNumber, SageOLApplicationConsts.ChangeType_e.create)
 
                 End If
             End If
@@ -1292,23 +1292,23 @@ Public Class SageOLRessourceListHandler
         cpl.Value = artikelGruppe
         qpl.AddClauseParameter(cpl)
 
-        Dim artgaPos As ArtikelgruppenItem
+        Dim gruppenItem As ArtikelgruppenItem
 
-        artgaPos = _mandator.MainDevice.Entities.Artikelgruppen.GetItem(qpl)
+        gruppenItem = _mandator.MainDevice.Entities.Artikelgruppen.GetItem(qpl)
 
         With artikel
 
 
             ' The generic WriteField call after this still writes the group number, so only the
             ' main and parent group stay unset.
-            If artgaPos Is Nothing Then
+            If gruppenItem Is Nothing Then
                 sageOLApplicationHandler._logger.Log(NLog.LogLevel.Warn, _
                                                       String.Format("Artikelgruppe {0} nicht vorhanden. Es wird nur die Artikelgruppe gesetzt. Hauptartikelgruppe und Vaterartikelgruppe können nicht gesetzt werden.", artikelGruppe))
             Else
                 With artikel
                     .Artikelgruppe = artikelGruppe
-                    .Hauptartikelgruppe = artgaPos.Hauptartikelgruppe
-                    .Vaterartikelgruppe = artgaPos.VaterArtikelgruppe
+                    .Hauptartikelgruppe = gruppenItem.Hauptartikelgruppe
+                    .Vaterartikelgruppe = gruppenItem.VaterArtikelgruppe
                 End With
 
             End If
@@ -1699,11 +1699,11 @@ Public Class SageOLRessourceListHandler
             ressPos = resspPosCandidates(0)
 
             If resspPosCandidatesCad.Count = 0 Then
-                Dim myBool As Boolean
+                Dim cadFlagSet As Boolean
                 Dim myPlatzHandleTmp As Integer
 
                 ' CAD-Bit setzen
-                myBool = SetBoolUserField(ressPos, BenutzerFeldNameAusCad, True)
+                cadFlagSet = SetBoolUserField(ressPos, BenutzerFeldNameAusCad, True)
 
                 ' Speichern (Hack über temporären PlatzHandle)
                 myPlatzHandleTmp = ressPos.PlatzHandle
@@ -1715,7 +1715,7 @@ Public Class SageOLRessourceListHandler
                 ressPos.PlatzHandle = myPlatzHandleTmp
 
                 ' Bit muss mindestens vorhanden sein
-                Return (myBool And ressKopf.Save)
+                Return (cadFlagSet And ressKopf.Save)
             End If
 
         End If

@@ -462,11 +462,7 @@ Public Class RessourcenKopf
     ''' Returns the result of RessourcenTools.VariantenAlle unchanged.
     ''' </summary>
     Public Shared Function Varianten(ByVal mandant As Mandant, ByVal artikelnummer As String, ByVal auspraegungsHandle As Int32, ByVal istGueltig As Boolean) As String
-        Dim variantenList As String
-
-        variantenList = RessourcenTools.VariantenAlle(mandant, artikelnummer, auspraegungsHandle, istGueltig)
-
-        Return variantenList
+        Return RessourcenTools.VariantenAlle(mandant, artikelnummer, auspraegungsHandle, istGueltig)
     End Function
 
 
@@ -854,7 +850,7 @@ Public Class RessourcenKopf
                 End If
             Finally
                 If _
-                reader IsNot Nothing Then CType(reader, IDisposable).Dispose()
+                reader IsNot Nothing Then reader.Dispose()
             End Try
         Catch
 

@@ -30,10 +30,10 @@ namespace Renlarex.Shared.ControlCenter.Export
             // folder-ID API.
             if (Environment.OSVersion.Version.Major > 5)
             {
-                Guid localAppData = new Guid("{FD228CB7-AE11-4AE3-864C-16F3910AB8FE}");
+                Guid fontsFolderId = new Guid("{FD228CB7-AE11-4AE3-864C-16F3910AB8FE}");
 
                 IntPtr pszPath;
-                SHGetKnownFolderPath(ref localAppData, 0, 0, out pszPath);
+                SHGetKnownFolderPath(ref fontsFolderId, 0, 0, out pszPath);
                 // Copy the string into managed memory before freeing it. After CoTaskMemFree the
                 // pointer must not be read.
                 fontPath = Marshal.PtrToStringUni(pszPath);
@@ -44,9 +44,7 @@ namespace Renlarex.Shared.ControlCenter.Export
                 // 260 characters is the fixed buffer size this call fills.
                 System.Text.StringBuilder path = new System.Text.StringBuilder(260);
                 SHGetFolderPath(IntPtr.Zero, 0x0014, IntPtr.Zero, 0, path);
-                string tmpFontPath = path.ToString();
-
-                fontPath = tmpFontPath;
+                fontPath = path.ToString();
             }
 
             return fontPath;

@@ -183,21 +183,21 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "NoConnectionFile":
                     // Only the length of offline page names is checked; each must be at most 70
                     // characters.
-                    ValidationHelper.StringLengthValidation("NoConnectionFile", this.NoConnectionFile, 70);
+                    ValidationHelper.StringLengthValidation("NoConnectionFile", this.NoConnectionFile, MetadataConstants.MaxNoConnectionFileLenght);
                     break;
                 case "NoConnectionFileA":
-                    ValidationHelper.StringLengthValidation("NoConnectionFileA", this.NoConnectionFileA, 70);
+                    ValidationHelper.StringLengthValidation("NoConnectionFileA", this.NoConnectionFileA, MetadataConstants.MaxNoConnectionFileLenght);
                     break;
                 case "NoConnectionFileCH":
-                    ValidationHelper.StringLengthValidation("NoConnectionFileCH", this.NoConnectionFileCH, 70);
+                    ValidationHelper.StringLengthValidation("NoConnectionFileCH", this.NoConnectionFileCH, MetadataConstants.MaxNoConnectionFileLenght);
                     break;
                 case "Height":
                     // Browser parts narrow the size to a height of 80 to 760 and a minimum height
                     // of 80 to 300. The default height of 300 and minimum height of 120 both fit.
-                    ValidationHelper.ValidateRange("Height", this.Height, 80, 760);
+                    ValidationHelper.ValidateRange("Height", this.Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
                     break;
                 case "MinimumHeight":
-                    ValidationHelper.ValidateRange("MinimumHeight", this.MinimumHeight, 80, 300);
+                    ValidationHelper.ValidateRange("MinimumHeight", this.MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
                     break;
             }
         }

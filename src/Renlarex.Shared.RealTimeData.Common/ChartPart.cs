@@ -1028,11 +1028,11 @@ namespace Renlarex.Shared.RealTimeData.Common
 			{
 				case MetadataConstants.DataSourcePartnerId:
 					ValidationHelper.NullValidation(MetadataConstants.DataSourcePartnerId, this.DataSourcePartnerId);
-					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, this.DataSourcePartnerId, 10);
+					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, this.DataSourcePartnerId, MetadataConstants.MaxDataSourcePartnerId);
 					break;
 				case MetadataConstants.DataSourcePackageId:
 					ValidationHelper.NullValidation(MetadataConstants.DataSourcePackageId, this.DataSourcePackageId);
-					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, this.DataSourcePackageId, 20);
+					ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, this.DataSourcePackageId, MetadataConstants.MaxDataSourcePackageId);
 					break;
 				case MetadataConstants.DataSourceName:
 					ValidationHelper.ValidateName(MetadataConstants.DataSourceName, this.DataSourceName, true);
@@ -1044,7 +1044,7 @@ namespace Renlarex.Shared.RealTimeData.Common
 					}
 					break;
 				case MetadataConstants.ChildTitleExtension:
-					ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, this.ChildTitleExtension, 255);
+					ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, this.ChildTitleExtension, MetadataConstants.MaxChildTitleExtensionLength);
 					break;
 				case MetadataConstants.NumberOfCategories:
 					ValidationHelper.ValidateNegativeValue(MetadataConstants.NumberOfCategories, this.NumberOfCategories);
@@ -1071,15 +1071,15 @@ namespace Renlarex.Shared.RealTimeData.Common
 					ValidationHelper.StringLengthValidation(MetadataConstants.TitleLegend, this.TitleLegend, 70);
 					break;
 				case MetadataConstants.Height:
-					ValidationHelper.ValidateRange(MetadataConstants.Height, this.Height, 80, 760);
+					ValidationHelper.ValidateRange(MetadataConstants.Height, this.Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
 					break;
 				case MetadataConstants.MinimumHeight:
-					ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, this.MinimumHeight, 80, 300);
+					ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, this.MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
 					break;
 				case MetadataConstants.Refresh:
 					// The range starts at -1, so -1 is accepted alongside zero and values up to
 					// 120.
-					ValidationHelper.ValidateRange(MetadataConstants.Refresh, this.Refresh, -1, 120);
+					ValidationHelper.ValidateRange(MetadataConstants.Refresh, this.Refresh, MetadataConstants.MinRefresh, MetadataConstants.MaxRefresh);
 					break;
 				case MetadataConstants.RefreshNotifications:
 					// A null or empty notification list passes without error; only present entries

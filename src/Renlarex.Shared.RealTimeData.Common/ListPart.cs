@@ -597,13 +597,13 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case MetadataConstants.DataSourcePartnerId:
                     // Partner ID must be present and at most 10 characters long.
                     ValidationHelper.NullValidation(MetadataConstants.DataSourcePartnerId, DataSourcePartnerId);
-                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, DataSourcePartnerId, 10);
+                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePartnerId, DataSourcePartnerId, MetadataConstants.MaxDataSourcePartnerId);
                     break;
 
                 case MetadataConstants.DataSourcePackageId:
                     // Package ID must be present and at most 20 characters long.
                     ValidationHelper.NullValidation(MetadataConstants.DataSourcePackageId, DataSourcePackageId);
-                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, DataSourcePackageId, 20);
+                    ValidationHelper.StringLengthValidation(MetadataConstants.DataSourcePackageId, DataSourcePackageId, MetadataConstants.MaxDataSourcePackageId);
                     break;
 
                 case MetadataConstants.DataSourceName:
@@ -611,17 +611,17 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
 
                 case MetadataConstants.ChildTitleExtension:
-                    ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, ChildTitleExtension, 255);
+                    ValidationHelper.StringLengthValidation(MetadataConstants.ChildTitleExtension, ChildTitleExtension, MetadataConstants.MaxChildTitleExtensionLength);
                     break;
 
                 case MetadataConstants.Height:
                     // Height must lie between 80 and 760, whereas MinimumHeight is capped lower,
                     // at 300.
-                    ValidationHelper.ValidateRange(MetadataConstants.Height, Height, 80, 760);
+                    ValidationHelper.ValidateRange(MetadataConstants.Height, Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
                     break;
 
                 case MetadataConstants.MinimumHeight:
-                    ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, MinimumHeight, 80, 300);
+                    ValidationHelper.ValidateRange(MetadataConstants.MinimumHeight, MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
                     break;
 
                 case MetadataConstants.RefreshNotifications:
@@ -635,7 +635,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case MetadataConstants.Refresh:
                     // -1 is the lowest accepted value, 0 is accepted too, and the upper bound is
                     // 120.
-                    ValidationHelper.ValidateRange(MetadataConstants.Refresh, Refresh, -1, 120);
+                    ValidationHelper.ValidateRange(MetadataConstants.Refresh, Refresh, MetadataConstants.MinRefresh, MetadataConstants.MaxRefresh);
                     break;
 
                 case MetadataConstants.FunctionSetPartnerId:
@@ -969,7 +969,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                     // hold any width.
                     if (Visibility != Enumerations.Visibility.Forbidden)
                     {
-                        ValidationHelper.ValidateRange(MetadataConstants.Width, Width, 10, 600);
+                        ValidationHelper.ValidateRange(MetadataConstants.Width, Width, MetadataConstants.MinFieldWidth, MetadataConstants.MaxFieldWidth);
                     }
 
                     break;

@@ -888,7 +888,7 @@ namespace Renlarex.Shared.RealTimeData.Common
                         ValidationHelper.NullValidation("TitleDetails", this.TitleDetails);
                     }
 
-                    ValidationHelper.StringLengthValidation("TitleDetails", this.TitleDetails, 70);
+                    ValidationHelper.StringLengthValidation("TitleDetails", this.TitleDetails, MetadataConstants.MaxTitleDetailLenght);
                     break;
 
                 case "MasterPartPartnerId":
@@ -1013,19 +1013,19 @@ namespace Renlarex.Shared.RealTimeData.Common
                 case "Height":
                     // These ranges are inclusive pixel bounds. Note that the maximum width of 950
                     // equals the default Width.
-                    ValidationHelper.ValidateRange("Height", this.Height, 80, 760);
+                    ValidationHelper.ValidateRange("Height", this.Height, MetadataConstants.MinPartHeight, MetadataConstants.MaxPartHeight);
                     break;
 
                 case "MinimumHeight":
-                    ValidationHelper.ValidateRange("MinimumHeight", this.MinimumHeight, 80, 300);
+                    ValidationHelper.ValidateRange("MinimumHeight", this.MinimumHeight, MetadataConstants.MinPartHeight, MetadataConstants.MaxMinHeight);
                     break;
 
                 case "Width":
-                    ValidationHelper.ValidateRange("Width", this.Width, 80, 950);
+                    ValidationHelper.ValidateRange("Width", this.Width, MetadataConstants.MinPartWidth, MetadataConstants.MaxPartWidth);
                     break;
 
                 case "MinimumWidth":
-                    ValidationHelper.ValidateRange("MinimumWidth", this.MinimumWidth, 80, 300);
+                    ValidationHelper.ValidateRange("MinimumWidth", this.MinimumWidth, MetadataConstants.MinPartWidth, MetadataConstants.MaxMinWidth);
                     break;
 
                 case "PermissionPathDesktop":
