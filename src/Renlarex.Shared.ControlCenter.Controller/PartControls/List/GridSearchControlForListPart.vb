@@ -24,25 +24,17 @@ Namespace PartControls.List
         ''' </summary>
         Private ReadOnly _groupSeperator As String = CultureInfo.CurrentUICulture.NumberFormat.CurrencyGroupSeparator
         Private ReadOnly _decimalSeperator As String = CultureInfo.CurrentUICulture.NumberFormat.CurrencyDecimalSeparator
-        ''' <summary>
-        ''' Last text that was processed.
-        ''' </summary>
-        Private _searchText As String
 
         Protected Overrides Sub UpdateFilterCriteria()
             MyBase.UpdateFilterCriteria()
 
-            ' Empty text or a missing column provider clears the filter and forgets the last text.
+            ' Empty text or a missing column provider clears the filter.
             If String.IsNullOrEmpty(SearchText) Or ColumnProvider Is Nothing Then
                 If Me.FilterCriteria IsNot Nothing Then
                     Me.FilterCriteria = Nothing
                 End If
-
-                _searchText = Nothing
                 Return
             End If
-
-            _searchText = SearchText
 
             Try
                 ' Splits on single spaces. Runs of spaces give empty terms, which are skipped
