@@ -295,7 +295,6 @@ Friend Class ControlCenterView
                 Dim part As IPartControl = DirectCast(panel.Content, IPartControl)
                 ' Parts without Metadata are not removed.
                 If (part.Metadata IsNot Nothing) Then
-                    reactivate = True
                     Dim children = Me._presenter.GetDrilldownChildren(part.Metadata.ConfigurationId)
                     If (children IsNot Nothing AndAlso children.Count > 0) Then
                         Me.ShowRemoveDrillDownChildrenMessageBox(children)
