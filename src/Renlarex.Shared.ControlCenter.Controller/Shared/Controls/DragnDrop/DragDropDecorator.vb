@@ -313,13 +313,9 @@ Namespace [Shared].Controls.DragnDrop
                         ' This is read before the removal, so the item inserted is the same one
                         ' that is removed.
                         newData = GetHitData()
-                        ' The effect reported to the source is Move with or without
-                        ' Ctrl. The list edits below are the same in both cases.
-                        If (e.KeyStates And DragDropKeyStates.ControlKey) = 0 Then
-                            e.Effects = DragDropEffects.Move
-                        Else
-                            e.Effects = DragDropEffects.Move
-                        End If
+                        ' The effect reported to the source is Move with or without Ctrl, as the list
+                        ' edits below move the item in both cases.
+                        e.Effects = DragDropEffects.Move
                         Dim i As Integer = GetPosition(Helper.GetDataObjectFromItemsControl(CType(sender, ItemsControl), e.GetPosition(CType(sender, ItemsControl))))
                         ' Removing from the source first lets a drop onto the same list reorder
                         ' the item instead of leaving a duplicate.
