@@ -971,7 +971,7 @@ Friend Class FilterConfigurationViewModel
 
             ' Rows whose field has DataType Date or DateTime store the invariant values instead of the
             ' displayed ones; a row with an empty FilterValue1 stores no values at all.
-            If Not item.CurrentField Is Nothing AndAlso Not item.FilterValue1 Is Nothing AndAlso Not item.FilterValue1 = "" AndAlso item.CurrentField.DataType <> DataTypeExtended.Date AndAlso item.CurrentField.DataType <> DataTypeExtended.DateTime Then
+            If Not item.FilterValue1 Is Nothing AndAlso Not item.FilterValue1 = "" AndAlso item.CurrentField.DataType <> DataTypeExtended.Date AndAlso item.CurrentField.DataType <> DataTypeExtended.DateTime Then
                 filter.FilterValue1 = item.FilterValue1
                 filter.FilterValue2 = item.FilterValue2
             End If
