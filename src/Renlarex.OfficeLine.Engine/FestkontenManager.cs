@@ -304,7 +304,7 @@ namespace Renlarex.OfficeLine.Engine
                     }
 
                     Konto ktoTemp = _kontenManager.GetKonto(ktoValue, festkonten.Ktotyp.GetValueOrDefault());
-                    // Typ 0 is mapped to 3, the default type also used by GetKonto(string).
+                    // Typ 0 is mapped to Sachkonto, the default type also used by GetKonto(string).
                     ktoTemp.Typ = ktoTemp.Typ == 0 ? (short) KontoTypEnum.Sachkonto : ktoTemp.Typ;
                     ktoTemp.Festkonto = ktoSys;
                     ktoTemp.FestkontoSteuercode = steuercode;
