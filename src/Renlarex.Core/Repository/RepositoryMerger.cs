@@ -15,13 +15,6 @@ namespace Renlarex.Core.Repository
 		/// <param name="item2">Datensatz aus dem gemergt wird.</param>
 		public static void MergeItem(IRepositoryItem item1, IRepositoryItem item2)
 		{
-			// If either side has no children, nothing is merged, not even properties or the change
-			// date.
-			if ((item1.Children == null) || (item2.Children == null))
-			{
-				return;
-			}
-
 			// Änderungsdatum bestimmen.
 			DateTime newChangeDateTime = item2.ChangeDateTime > item1.ChangeDateTime ? item2.ChangeDateTime : item1.ChangeDateTime;
 
@@ -30,6 +23,12 @@ namespace Renlarex.Core.Repository
 
 			// Änderungsdatum setzen.
 			item1.ChangeDateTime = newChangeDateTime;
+
+			// If either side has no children, there are no children to merge.
+			if ((item1.Children == null) || (item2.Children == null))
+			{
+				return;
+			}
 
 			// über alle Kind-Elemente von Item2 iterieren.
 			foreach (IRepositoryElement itemChild2 in item2.Children)
