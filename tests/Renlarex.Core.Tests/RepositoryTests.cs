@@ -38,5 +38,17 @@ namespace Renlarex.Core.Tests
 
             Assert.Equal(new DateTime(2020, 5, 1), leaf1.ChangeDateTime);
         }
+
+        [Fact]
+        public void GetOwnersForItemListsTheOwnerOfALeafChild()
+        {
+            var item = new Item();
+            item.Children.Add(new Reference(new Item()) { Owner = "Kunde" });
+            var owners = new List<string>();
+
+            RepositoryOwnerHelper.GetOwnersForItem(item, ref owners);
+
+            Assert.Equal(new[] { "Hersteller", "Kunde" }, owners);
+        }
     }
 }

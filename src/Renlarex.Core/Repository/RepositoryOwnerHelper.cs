@@ -82,16 +82,16 @@ namespace Renlarex.Core.Repository
 			}
 
 			// Prüfung auf Owner-Property
-			if (item.Children == null)
-			{
-				// Items without a children list contribute no owner, not even their own.
-				return;
-			}
-
 			// Keeps the list free of duplicates; a null owner may be added once.
 			if (!ownerList.Contains(item.Owner))
 			{
 				ownerList.Add(item.Owner);
+			}
+
+			if (item.Children == null)
+			{
+				// Items without a children list have no child owners to add.
+				return;
 			}
 
 			foreach (IRepositoryElement itemChild in item.Children)
