@@ -222,13 +222,13 @@ Public NotInheritable Class BasicFunctions
     Using reader = commando.ExecuteReader()
       Do While reader.Read()
         ' When the per-piece flag is set, gesamtpreis is menge times the cost, e.g. 20 × 3.00 =
-        ' 60.00; otherwise it is the cost itself. stueckAbhaengig is set exactly as written here.
+        ' 60.00, and stueckAbhaengig is True; otherwise it is the cost itself and False.
         If reader.GetDBBoolean("IstKalkKostenProStueck") Then
           gesamtpreis = menge * reader.GetDecimal("KalkulatorischeKosten")
-          stueckAbhaengig = False
+          stueckAbhaengig = True
         Else
           gesamtpreis = reader.GetDecimal("KalkulatorischeKosten")
-          stueckAbhaengig = True
+          stueckAbhaengig = False
         End If
         ' The return value is the stored cost. If no tool is found, it returns 0 and leaves both
         ' ByRef arguments unchanged.

@@ -108,6 +108,20 @@ Public Class BasicFunctionsTests
         Assert.Equal(12.35D, BasicFunctions.RoundFix(12.3456D, 2, 1))
     End Sub
 
+    <Fact>
+    Public Sub WerkzeugPreisMarksPerPieceCostsAsPieceDependent()
+        Dim gesamtpreis As Decimal
+        Dim stueckAbhaengig As Boolean
+        For Each proStueck In {True, False}
+            Dim m = SerienNummerTests.Mandant("", "", New HashSet(Of String), werkzeuge:=New List(Of Dictionary(Of String, Object)) From {
+                New Dictionary(Of String, Object) From {{"KalkulatorischeKosten", 3D}, {"IstKalkKostenProStueck", proStueck}}})
+
+            Assert.Equal(3D, BasicFunctions.WerkzeugPreis(m, "W1", 20D, gesamtpreis, stueckAbhaengig))
+            Assert.Equal(If(proStueck, 60D, 3D), gesamtpreis)
+            Assert.Equal(proStueck, stueckAbhaengig)
+        Next
+    End Sub
+
 End Class
 
 Public Class ZeitKonvertierungTests

@@ -14,13 +14,14 @@ Public Class SerienNummerTests
 
     ''' <summary>
     ''' The main device's connection: spSysTan counts up, the SELECT on the serial-number table
-    ''' finds the numbers held in Vergeben.
+    ''' finds the numbers held in Vergeben, the one on the tools table reads Werkzeuge.
     ''' </summary>
     Private NotInheritable Class SerienNrConnection
         Inherits GenericConnection
 
         Public Vergeben As HashSet(Of String)
         Public Buchungen As New List(Of Dictionary(Of String, Object))
+        Public Werkzeuge As List(Of Dictionary(Of String, Object))
 
         Private Sub New()
             MyBase.New(Nothing)
@@ -36,6 +37,7 @@ Public Class SerienNummerTests
                         Case "AppendInParameter" : If CStr(a(0)) = "Seriennummer" Then nummer = CStr(a(a.Length - 1))
                         Case "ExecuteReader"
                             If commandText.Contains("FROM KHKLagerplatzbuchungen") Then Return Reader(Buchungen)
+                            If commandText.Contains("FROM KHKPpsWerkzeuge") Then Return Reader(Werkzeuge)
                             Dim found As Boolean = commandText.Contains("FROM ELBELORLagerPlatzbuchungenSerienNr") AndAlso Vergeben.Contains(nummer)
                             Return Fake(Of IGenericReader)(Function(r, b) If(r = "get_HasRows", CObj(found), Nothing))
                     End Select
@@ -73,7 +75,7 @@ Public Class SerienNummerTests
                         index += 1
                         Return index < rows.Count
                     Case "get_HasRows" : Return rows.Count > 0
-                    Case "GetInt32", "GetInt16", "GetString" : Return rows(index)(CStr(a(0)))
+                    Case "GetInt32", "GetInt16", "GetString", "GetDecimal", "GetDBBoolean" : Return rows(index)(CStr(a(0)))
                 End Select
                 Return Nothing
             End Function)
@@ -105,13 +107,14 @@ Public Class SerienNummerTests
     End Function
 
     ''' <summary>A Mandant with prefix/suffix settings, no periods, and a main device on <paramref name="vergeben"/>.</summary>
-    Private Shared Function Mandant(praefix As String, suffix As String, vergeben As HashSet(Of String), Optional buchungen As List(Of Dictionary(Of String, Object)) = Nothing) As Mandant
+    Friend Shared Function Mandant(praefix As String, suffix As String, vergeben As HashSet(Of String), Optional buchungen As List(Of Dictionary(Of String, Object)) = Nothing, Optional werkzeuge As List(Of Dictionary(Of String, Object)) = Nothing) As Mandant
         Dim m = InMemoryMandant.Create(New Dictionary(Of Integer, String) From {
             {PropertyIds.PpsSeriennummerPraefix, praefix}, {PropertyIds.PpsSeriennummerSuffix, suffix}, {PropertyIds.PpsSeriennummernvergabe, "-1"}})
 
         Dim connection = Uninitialized(Of SerienNrConnection)()
         connection.Vergeben = vergeben
         If buchungen IsNot Nothing Then connection.Buchungen = buchungen
+        connection.Werkzeuge = werkzeuge
         Dim coordinator As New ExcludingTransactionCoordinator(True)
         SetField(coordinator, GetType(ExcludingTransactionCoordinator), "_currentConnection", connection)
 
