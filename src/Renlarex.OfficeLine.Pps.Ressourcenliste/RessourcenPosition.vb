@@ -2731,7 +2731,7 @@ Public Class RessourcenPosition
 
                     If arbeitsgangPosition.IsNew = False Then
                         ' Die Position ist geändert
-                        _isNew = Not Mandant.MainDevice.Lookup.RowExists("BelAGPosID", "KHKPpsRessourcenAGPositionen", "Mandant = " & Mandant.Id & " AND BelAgPosID = " & arbeitsgangPosition.BelegArbeitsgangPositionsHandle)
+                        arbeitsgangPosition.IsNew = Not Mandant.MainDevice.Lookup.RowExists("BelAGPosID", "KHKPpsRessourcenAGPositionen", "Mandant = " & Mandant.Id & " AND BelAgPosID = " & arbeitsgangPosition.BelegArbeitsgangPositionsHandle)
                     End If
 
                     'Position mit index+1

@@ -1,5 +1,10 @@
 Imports System.Reflection
+Imports System.Runtime.Remoting.Messaging
+Imports System.Runtime.Remoting.Proxies
 Imports System.Runtime.Serialization
+Imports Renlarex.Core.Tools
+Imports Renlarex.OfficeLine.Data
+Imports Renlarex.OfficeLine.Data.Devices
 Imports Renlarex.OfficeLine.Engine
 Imports Renlarex.OfficeLine.Pps.Ressourcenliste
 Imports Renlarex.OfficeLine.Pps.Tool
@@ -90,6 +95,99 @@ Public Class RessourcenlisteTests
         Assert.False(neu.IsDirty)
         Assert.False(benutzt.IsDirty)
         Assert.Equal(0, benutzt.BelegPositionsHandle)
+    End Sub
+
+    ''' <summary>
+    ''' The main device's connection: a lookup finds no row, and each statement run is kept in
+    ''' Statements.
+    ''' </summary>
+    Private NotInheritable Class LeereConnection
+        Inherits GenericConnection
+
+        Public Statements As List(Of String)
+
+        Private Sub New()
+            MyBase.New(Nothing)
+        End Sub
+
+        Public Overrides Function CreateCommand(commandType As GenericCommandType, commandText As String, useEnhancedTimeout As Boolean) As IGenericCommand
+            Return Fake(Of IGenericCommand)(
+                Function(m, a)
+                    If m = "ExecuteNonQuery" Then
+                        Statements.Add(commandText)
+                        Return 1
+                    End If
+                    Return Nothing
+                End Function)
+        End Function
+
+        Public Overrides Sub Open(namePasswordCredential As NamePasswordCredential)
+        End Sub
+        Public Overrides Sub Close()
+        End Sub
+        Public Overrides ReadOnly Property IsConnected As Boolean
+        Public Overrides ReadOnly Property LastErrorNumber As GenericConnectionError
+        Protected Overrides Sub BeginTransactionHandler()
+        End Sub
+        Protected Overrides Sub RollbackTransactionHandler()
+        End Sub
+        Protected Overrides Sub CommitTransactionHandler()
+        End Sub
+        Public Overrides Function GetParameterPlaceholder(fieldName As String) As String
+            Return "@" & fieldName
+        End Function
+    End Class
+
+    Private NotInheritable Class Proxy
+        Inherits RealProxy
+        Private ReadOnly _answer As Func(Of String, Object(), Object)
+
+        Public Sub New(type As Type, answer As Func(Of String, Object(), Object))
+            MyBase.New(type)
+            _answer = answer
+        End Sub
+
+        Public Overrides Function Invoke(msg As IMessage) As IMessage
+            Dim c = DirectCast(msg, IMethodCallMessage)
+            Return New ReturnMessage(_answer(c.MethodName, c.InArgs), Nothing, 0, c.LogicalCallContext, c)
+        End Function
+    End Class
+
+    Private Shared Function Fake(Of T)(answer As Func(Of String, Object(), Object)) As T
+        Return DirectCast(New Proxy(GetType(T), answer).GetTransparentProxy(), T)
+    End Function
+
+    Private Shared Function Uninitialized(Of T)() As T
+        Dim item = DirectCast(FormatterServices.GetUninitializedObject(GetType(T)), T)
+        GC.SuppressFinalize(item)
+        Return item
+    End Function
+
+    <Fact>
+    Public Sub FehlenderGespeicherterArbeitsgangWirdNeuEingefuegt()
+        Dim statements As New List(Of String)
+        Dim connection = Uninitialized(Of LeereConnection)()
+        connection.Statements = statements
+        GetType(GenericConnection).GetField("_lookup", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(connection,
+            Fake(Of IDataLookup)(Function(m, a) If(m = "RowExists", CObj(False), Nothing)))
+        Dim coordinator As New ExcludingTransactionCoordinator(True)
+        GetType(ExcludingTransactionCoordinator).GetField("_currentConnection", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(coordinator, connection)
+        Dim device = Uninitialized(Of MainDevice)()
+        GetType(GenericDevice).GetField("_transactionCoordinator", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(device, coordinator)
+        Dim mandant = Uninitialized(Of Mandant)()
+        GetType(Mandant).GetField("_mainDevice", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, device)
+
+        ' A stored operation line whose stored sub-line row (77) no longer exists.
+        Dim position As New RessourcenPosition(mandant) With {.RessourceTyp = "AG", .BelegPositionsHandle = 5}
+        position.ArbeitsgangPositionen.Add(New RessourcenArbeitsgangPosition(mandant) With {
+            .BelegArbeitsgangPositionsHandle = 77, .RessourceTypAG = Konstanten.RessourcenListeTypKapazitaetsstellenArten.Mitarbeiter,
+            .RessourceNummerAG = "M1", .RessourceMatchcodeAG = "Meier", .UserProperties = New UserDefinedFieldCollection()})
+
+        Dim saved = GetType(RessourcenPosition).GetMethod("SaveRessourcenArbeitsgangPositionen", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(position, Nothing)
+
+        Assert.True(CBool(saved))
+        Assert.False(position.IsNew)
+        Assert.StartsWith("INSERT INTO KHKPpsRessourcenAGPositionen", statements.Single())
     End Sub
 
 End Class
