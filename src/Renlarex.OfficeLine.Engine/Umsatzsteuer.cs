@@ -151,6 +151,15 @@ namespace Renlarex.OfficeLine.Engine
 		}
 
 		/// <summary>
+		/// A copy of this code for one caller's currency. The replacement chain is shared, as it is
+		/// only built while UmsatzsteuerManager loads.
+		/// </summary>
+		internal Umsatzsteuer Clone()
+		{
+			return (Umsatzsteuer)MemberwiseClone();
+		}
+
+		/// <summary>
 		/// Entries are appended in the order of the replacement chain. A -1 entry marks a break in
 		/// the chain.
 		/// </summary>

@@ -130,7 +130,7 @@ namespace Renlarex.OfficeLine.Engine
 			Umsatzsteuer umsatzsteuer;
 			if (_umsatzsteuerCollection.ContainsKey(steuercode))
 			{
-				umsatzsteuer = _umsatzsteuerCollection[steuercode];
+				umsatzsteuer = _umsatzsteuerCollection[steuercode].Clone();
 			}
 			else
 			{
@@ -142,8 +142,8 @@ namespace Renlarex.OfficeLine.Engine
 					umsatzsteuer = new Umsatzsteuer(new SteuertabelleItem(steuercode), _periodenManager);
 			}
 
-			// The currency is set on the shared cached instance, so the last caller's currency is
-			// the one that applies.
+			// Each caller gets its own copy of the cached code, so the currency set here applies to
+			// this caller's instance only.
 			umsatzsteuer.SetWaehrung(_waehrungsManager.GetWaehrung(wkz));
 
 			return umsatzsteuer;

@@ -118,11 +118,9 @@ namespace Renlarex.OfficeLine.Engine.Tests
             Assert.Equal(19.00m, tax.GetSteuerNetto(100m, 2019012));
         }
 
-        [Fact]
-        public void AnUnknownCurrencyIsRefusedNamingItsCode()
+        private static WaehrungsManager CurrencyManager(Waehrung[] c)
         {
             var manager = (WaehrungsManager)FormatterServices.GetUninitializedObject(typeof(WaehrungsManager));
-            var c = Currencies();
             var loaded = new WaehrungCollection();
             foreach (var w in c)
             {
@@ -133,9 +131,32 @@ namespace Renlarex.OfficeLine.Engine.Tests
             Set(manager, "_waehrungEUR", c[0]);
             Set(manager, "_waehrungMandant", c[0]);
             Set(manager, "_loaded", true);
+            return manager;
+        }
+
+        [Fact]
+        public void AnUnknownCurrencyIsRefusedNamingItsCode()
+        {
+            var manager = CurrencyManager(Currencies());
 
             var error = Assert.Throws<WaehrungNotFoundException>(() => manager.GetWaehrung("XYZ"));
             Assert.Contains("XYZ", error.Message);
+        }
+
+        [Fact]
+        public void EachCallerKeepsTheCurrencyItFetchedTheTaxCodeIn()
+        {
+            var c = Currencies();
+            var manager = (UmsatzsteuerManager)FormatterServices.GetUninitializedObject(typeof(UmsatzsteuerManager));
+            Set(manager, "_umsatzsteuerCollection", new UmsatzsteuerCollection { { 1, Tax(0) } });
+            Set(manager, "_waehrungsManager", CurrencyManager(c));
+            Set(manager, "_loaded", true);
+
+            var inEuro = manager.GetUmsatzsteuer(1, "EUR");
+            var inFranc = manager.GetUmsatzsteuer(1, "CHF");
+
+            Assert.Same(c[0], inEuro.Waehrung);
+            Assert.Same(c[1], inFranc.Waehrung);
         }
 
         [Fact]
