@@ -233,21 +233,21 @@ namespace Renlarex.OfficeLine.Saip.Metrics
         #region Private Methods
 
         /// <summary>
-        /// Adds one to an existing count or starts a new identifier at 1; the lock covers only the
-        /// increment, not the lookup or the add.
+        /// Adds one to an existing count or starts a new identifier at 1; the lock covers the
+        /// lookup, the increment and the add.
         /// </summary>
         private void WriteToDictionary(string id)
         {
-            if (_dict.ContainsKey(id))
+            lock (_lockObject)
             {
-                lock (_lockObject)
+                if (_dict.ContainsKey(id))
                 {
                     _dict[id]++;
                 }
-            }
-            else
-            {
-                _dict.Add(id, 1);
+                else
+                {
+                    _dict.Add(id, 1);
+                }
             }
         }
 
@@ -256,13 +256,16 @@ namespace Renlarex.OfficeLine.Saip.Metrics
         /// </summary>
         private void WriteToDictionary(string id, uint count)
         {
-            if (_dict.ContainsKey(id))
+            lock (_lockObject)
             {
-                _dict[id] = count;
-            }
-            else
-            {
-                _dict.Add(id, count);
+                if (_dict.ContainsKey(id))
+                {
+                    _dict[id] = count;
+                }
+                else
+                {
+                    _dict.Add(id, count);
+                }
             }
         }
 

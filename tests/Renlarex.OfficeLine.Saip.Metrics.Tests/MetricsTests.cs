@@ -48,6 +48,22 @@ namespace Renlarex.OfficeLine.Saip.Metrics.Tests
         }
 
         [Fact]
+        public void CounterData_CountsEveryIdOfThreadsCountingAtOnce()
+        {
+            CounterData counter = new CounterData();
+            System.Threading.Tasks.Parallel.For(0, 8, thread =>
+            {
+                for (int i = 0; i < 2000; i++)
+                {
+                    counter.IdToCount = "Id" + i;
+                }
+            });
+
+            Assert.Equal(2000, counter.Metrics.Count);
+            Assert.All(counter.Metrics.Values, count => Assert.Equal(8u, count));
+        }
+
+        [Fact]
         public void SystemData_SurvivesXmlRoundTrip()
         {
             SystemData system = new SystemData();
