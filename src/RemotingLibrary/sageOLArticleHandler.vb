@@ -120,15 +120,16 @@ Public Class sageOLArticleHandler
 
 
             ' MAX compares the numbers as text, so only numbers of equal length order like
-            ' numbers. Adding 1 makes the server convert the result to a number, so a maximum of
-            ' "00041" gives 42 without its leading zeros.
-            sSQL = "Select max(Artikelnummer)+1 from KHKArtikel where Artikelnummer like '" & sql_maske.Replace("'", "''") & "'"
+            ' numbers. The digits at the end of the maximum are counted on by 1 in their own
+            ' width, so a letter prefix and leading zeros stay: "AB0041" gives "AB0042".
+            sSQL = "Select max(Artikelnummer) from KHKArtikel where Artikelnummer like '" & sql_maske.Replace("'", "''") & "'"
             Dim _rs As Renlarex.OfficeLine.Data.IGenericRecordset = Mandant.MainDevice.GenericConnection.OpenRecordset(sSQL, True, True, Renlarex.OfficeLine.Data.DataConcurrencyHandling.FreeLocking)
             Using (_rs)
                 ' A NULL result, meaning no number matches the mask, gives an empty string here.
                 Wert = _rs.Item(0).ToString
                 If Wert <> String.Empty Then
-                    ArtikelNummer = _rs.Item(0).ToString
+                    Dim stellen As Integer = Wert.Length - Wert.TrimEnd("0123456789".ToCharArray).Length
+                    ArtikelNummer = Wert.Substring(0, Wert.Length - stellen) & (CLng(Wert.Substring(Wert.Length - stellen)) + 1).ToString(New String("0"c, stellen))
                 Else
                     ' With no matching article the first number is the mask with its placeholders
                     ' set to zero. Example: "AB####" gives "AB0000".

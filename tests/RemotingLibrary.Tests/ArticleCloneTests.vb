@@ -52,8 +52,25 @@ Public Class ArticleCloneTests
         Dim answer = SetData(New Hashtable From {{"ItemTemplateFieldValue", "VORLAGE"}, {"STANDARD_Bezeichnung1", "Geklont"}, {"USER_USER_Farbe", "rot"}})
 
         Assert.True(0.Equals(answer("StatusCode")), CStr(answer("StatusMessage")))
-        Assert.Equal("4712", answer("itemNewNumber"))
-        AssertClonedFromTemplate("4712")
+        Assert.Equal("004712", answer("itemNewNumber"))
+        AssertClonedFromTemplate("004712")
+    End Sub
+
+    <Fact>
+    Public Sub TheCloneKeepsTheLetterPrefixOfTheMask()
+        ' Seven characters, so its numbers stay out of the six-character mask of the test above.
+        _erp.Execute("UPDATE KHKMandanten SET Wert = 'Mask:=AB#####' WHERE Eigenschaft = 10084 AND Mandant = 1")
+        Try
+            _erp.Article("AB00041", "vorhanden", "", "")
+
+            Dim answer = SetData(New Hashtable From {{"ItemTemplateFieldValue", "VORLAGE"}, {"STANDARD_Bezeichnung1", "Geklont"}, {"USER_USER_Farbe", "rot"}})
+
+            Assert.True(0.Equals(answer("StatusCode")), CStr(answer("StatusMessage")))
+            Assert.Equal("AB00042", answer("itemNewNumber"))
+            AssertClonedFromTemplate("AB00042")
+        Finally
+            _erp.Execute("UPDATE KHKMandanten SET Wert = 'Mask:=######' WHERE Eigenschaft = 10084 AND Mandant = 1")
+        End Try
     End Sub
 
     <Fact>
