@@ -747,8 +747,9 @@ Namespace PartControls.DataSearch
                             If Not String.IsNullOrEmpty(valueFrom) And Not String.IsNullOrEmpty(valueTo) Then
                                 field.AdHocFilter = New FieldFilter()
                                 field.AdHocFilter.FieldName = field.Name
-                                field.AdHocFilter.FilterType = FilterType.EqualOrGreater
+                                field.AdHocFilter.FilterType = FilterType.Between
                                 field.AdHocFilter.FilterValue1 = valueFrom
+                                field.AdHocFilter.FilterValue2 = valueTo
                                 field.AdHocFilter.IsFilterActive = True
                                 field.AdHocFilter.ControlDeactivated = Param.DeactivateFilerControl
                             ElseIf Not String.IsNullOrEmpty(valueFrom) And String.IsNullOrEmpty(valueTo) Then
