@@ -382,8 +382,8 @@ Namespace [Shared].Controls
         Private Async Sub TextChangedTimed()
             _keypressTimer.Stop()
 
-            'add RecentlyUsed to the recentList
-            ShowEntries(ShowEntriesMode.Recent)
+            'request the suggestions, or the recent list for empty text
+            NotifyTextboxTextChanged(Nothing, Nothing)
         End Sub
 
 
@@ -412,6 +412,7 @@ Namespace [Shared].Controls
                 Return
             End If
 
+            SuggestionsShowMode = ShowEntriesMode.Recent
             ShowEntries(ShowEntriesMode.Recent)
 
         End Function
