@@ -83,13 +83,13 @@ Namespace [Shared].Expressions
                 Case FunctionOperatorType.IsOutlookIntervalLaterThisWeek
                     Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeDayAfterTomorrow, FunctionOperatorType.LocalDateTimeNextWeek)
                 Case FunctionOperatorType.IsOutlookIntervalTomorrow
-                    ' Equality against a single day value. Unlike the range forms, only values
-                    ' exactly equal to that value match, not other times within that day.
-                    Return Expression.Eq(theOperator.Operands(0).Accept(Me), Expression.Literal(EvalHelpers.EvaluateLocalDateTime(FunctionOperatorType.LocalDateTimeTomorrow)))
+                    ' A single day is the range from its midnight up to the next day's, so any
+                    ' time within that day matches.
+                    Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeTomorrow, FunctionOperatorType.LocalDateTimeDayAfterTomorrow)
                 Case FunctionOperatorType.IsOutlookIntervalToday
-                    Return Expression.Eq(theOperator.Operands(0).Accept(Me), Expression.Literal(EvalHelpers.EvaluateLocalDateTime(FunctionOperatorType.LocalDateTimeToday)))
+                    Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeToday, FunctionOperatorType.LocalDateTimeTomorrow)
                 Case FunctionOperatorType.IsOutlookIntervalYesterday
-                    Return Expression.Eq(theOperator.Operands(0).Accept(Me), Expression.Literal(EvalHelpers.EvaluateLocalDateTime(FunctionOperatorType.LocalDateTimeYesterday)))
+                    Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeYesterday, FunctionOperatorType.LocalDateTimeToday)
                 Case FunctionOperatorType.IsOutlookIntervalEarlierThisWeek
                     ' Range forms are half-open, from the lower bound up to but excluding the
                     ' upper one. Neighbouring periods share their boundary without overlap: later

@@ -1,0 +1,30 @@
+Imports DevExpress.Data.Filtering
+Imports Renlarex.Core.Expressions
+Imports Renlarex.Shared.ControlCenter.Controller.Shared.Expressions
+
+''' <summary>
+''' A grid filter on a date column becomes a restriction of the core expressions
+''' (DevExpressCreteriaToExpressionVisitor.Process).
+''' </summary>
+Public Class CriteriaToExpressionTests
+
+    Private Shared Function Bound(comparison As IExpression) As Date
+        Return CDate(DirectCast(DirectCast(comparison, BinaryExpression).Right, LiteralExpression).Value)
+    End Function
+
+    <Theory>
+    <InlineData(FunctionOperatorType.IsOutlookIntervalYesterday, -1)>
+    <InlineData(FunctionOperatorType.IsOutlookIntervalToday, 0)>
+    <InlineData(FunctionOperatorType.IsOutlookIntervalTomorrow, 1)>
+    Public Sub DayFilterMatchesEveryTimeOfThatDay(kind As FunctionOperatorType, days As Integer)
+        Dim afternoon = Date.Today.AddDays(days).AddHours(15.5)
+
+        Dim range = DirectCast(DevExpressCreteriaToExpressionVisitor.Process(New FunctionOperator(kind, New OperandProperty("Due"))), LogicalAndExpression).Children
+
+        ' lower <= value < upper
+        Assert.IsType(Of GreaterThanOrEqualExpression)(range(0))
+        Assert.IsType(Of LessThanExpression)(range(1))
+        Assert.InRange(afternoon, Bound(range(0)), Bound(range(1)).AddTicks(-1))
+    End Sub
+
+End Class
