@@ -1,9 +1,11 @@
 Imports DevExpress.Data.Filtering
 Imports Renlarex.Core.Expressions
 Imports Renlarex.Shared.ControlCenter.Controller.Shared.Expressions
+Imports Renlarex.Shared.RealTimeData.Common
+Imports Renlarex.Shared.RealTimeData.Common.Enumerations
 
 ''' <summary>
-''' A grid filter on a date column becomes a restriction of the core expressions
+''' A grid filter becomes a restriction of the core expressions
 ''' (DevExpressCreteriaToExpressionVisitor.Process).
 ''' </summary>
 Public Class CriteriaToExpressionTests
@@ -25,6 +27,15 @@ Public Class CriteriaToExpressionTests
         Assert.IsType(Of GreaterThanOrEqualExpression)(range(0))
         Assert.IsType(Of LessThanExpression)(range(1))
         Assert.InRange(afternoon, Bound(range(0)), Bound(range(1)).AddTicks(-1))
+    End Sub
+
+    <Fact>
+    Public Sub GridLikeFilterTestsTheColumn()
+        Dim filter As New FieldFilter() With {.FieldName = "Name", .FilterType = FilterType.ContainsMatchStart, .FilterValue1 = "%or%"}
+
+        Dim restriction = DirectCast(DevExpressCreteriaToExpressionVisitor.Process(FilterHelper.GetDevExpressCriteriaFromFieldFilter(filter, DataTypeExtended.String, "")), LikeExpression)
+
+        Assert.Equal("Name", DirectCast(restriction.Test, FieldExpression).Name)
     End Sub
 
 End Class

@@ -52,7 +52,8 @@ Namespace [Shared].Expressions
         End Function
 
         ''' <summary>
-        ''' Operands(0) is the tested value. The text forms require the pattern operand to be an
+        ''' Operands(0) is the tested value, Operands(1) for a custom function, whose name comes
+        ''' first. The text forms require the pattern operand to be an
         ''' OperandValue holding a String; any other operand fails the cast.
         ''' </summary>
         Private Function Visit(theOperator As FunctionOperator) As IExpression Implements ICriteriaVisitor(Of IExpression).Visit
@@ -68,7 +69,7 @@ Namespace [Shared].Expressions
                 Case FunctionOperatorType.Custom
                     ' The pattern is read from the third operand here, not the second, and is
                     ' always matched as Contains.
-                    Return New LikeExpression(theOperator.Operands(0).Accept(Me), DirectCast(CType(theOperator.Operands(2), OperandValue).Value, String), LikeMatchmode.Any)
+                    Return New LikeExpression(theOperator.Operands(1).Accept(Me), DirectCast(CType(theOperator.Operands(2), OperandValue).Value, String), LikeMatchmode.Any)
                 ' Each period boundary is computed once, while translating, and stored as a
                 ' literal. The resulting expression keeps that moment's dates, so it must be
                 ' translated again for a later day.
