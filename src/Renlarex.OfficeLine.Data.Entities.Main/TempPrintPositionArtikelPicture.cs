@@ -119,7 +119,7 @@ namespace Renlarex.OfficeLine.Data.Entities.Main
         }
 
         /// <summary>
-        /// Gets the value of field 'BildPfad' without mapping a null value to empty.
+        /// Gets the value of field 'BildPfad', with a null value mapped to empty.
         /// </summary>
         [HiddenForDataBinding]
         [Browsable(false)]

@@ -24,7 +24,7 @@ namespace Renlarex.Core.Logging
     {
         /// <summary>
         /// Held in a static field, so one value applies to every logger created after it is set;
-        /// loggers already built keep the provider they were constructed with.
+        /// as all loggers share one tracer, the loggers already built write to it too.
         /// </summary>
         private static string _windowsTracingProviderId;
 
