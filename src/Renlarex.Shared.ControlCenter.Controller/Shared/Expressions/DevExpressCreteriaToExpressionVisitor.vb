@@ -52,7 +52,8 @@ Namespace [Shared].Expressions
         End Function
 
         ''' <summary>
-        ''' Operands(0) is the tested value. The text forms require the pattern operand to be an
+        ''' Operands(0) is the tested value, Operands(1) for a custom function, whose name comes
+        ''' first. The text forms require the pattern operand to be an
         ''' OperandValue holding a String; any other operand fails the cast.
         ''' </summary>
         Private Function Visit(theOperator As FunctionOperator) As IExpression Implements ICriteriaVisitor(Of IExpression).Visit
@@ -68,7 +69,7 @@ Namespace [Shared].Expressions
                 Case FunctionOperatorType.Custom
                     ' The pattern is read from the third operand here, not the second, and is
                     ' always matched as Contains.
-                    Return New LikeExpression(theOperator.Operands(0).Accept(Me), DirectCast(CType(theOperator.Operands(2), OperandValue).Value, String), LikeMatchmode.Any)
+                    Return New LikeExpression(theOperator.Operands(1).Accept(Me), DirectCast(CType(theOperator.Operands(2), OperandValue).Value, String), LikeMatchmode.Any)
                 ' Each period boundary is computed once, while translating, and stored as a
                 ' literal. The resulting expression keeps that moment's dates, so it must be
                 ' translated again for a later day.
@@ -83,13 +84,13 @@ Namespace [Shared].Expressions
                 Case FunctionOperatorType.IsOutlookIntervalLaterThisWeek
                     Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeDayAfterTomorrow, FunctionOperatorType.LocalDateTimeNextWeek)
                 Case FunctionOperatorType.IsOutlookIntervalTomorrow
-                    ' Equality against a single day value. Unlike the range forms, only values
-                    ' exactly equal to that value match, not other times within that day.
-                    Return Expression.Eq(theOperator.Operands(0).Accept(Me), Expression.Literal(EvalHelpers.EvaluateLocalDateTime(FunctionOperatorType.LocalDateTimeTomorrow)))
+                    ' A single day is the range from its midnight up to the next day's, so any
+                    ' time within that day matches.
+                    Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeTomorrow, FunctionOperatorType.LocalDateTimeDayAfterTomorrow)
                 Case FunctionOperatorType.IsOutlookIntervalToday
-                    Return Expression.Eq(theOperator.Operands(0).Accept(Me), Expression.Literal(EvalHelpers.EvaluateLocalDateTime(FunctionOperatorType.LocalDateTimeToday)))
+                    Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeToday, FunctionOperatorType.LocalDateTimeTomorrow)
                 Case FunctionOperatorType.IsOutlookIntervalYesterday
-                    Return Expression.Eq(theOperator.Operands(0).Accept(Me), Expression.Literal(EvalHelpers.EvaluateLocalDateTime(FunctionOperatorType.LocalDateTimeYesterday)))
+                    Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeYesterday, FunctionOperatorType.LocalDateTimeToday)
                 Case FunctionOperatorType.IsOutlookIntervalEarlierThisWeek
                     ' Range forms are half-open, from the lower bound up to but excluding the
                     ' upper one. Neighbouring periods share their boundary without overlap: later
