@@ -1,8 +1,5 @@
 Imports System.Reflection
-Imports System.Runtime.Remoting.Messaging
-Imports System.Runtime.Remoting.Proxies
 Imports System.Runtime.Serialization
-Imports Renlarex.Core.Tools
 Imports Renlarex.OfficeLine.Data
 Imports Renlarex.OfficeLine.Data.Devices
 Imports Renlarex.OfficeLine.Engine
@@ -102,13 +99,9 @@ Public Class RessourcenlisteTests
     ''' Statements.
     ''' </summary>
     Private NotInheritable Class LeereConnection
-        Inherits GenericConnection
+        Inherits FakeConnection
 
         Public Statements As List(Of String)
-
-        Private Sub New()
-            MyBase.New(Nothing)
-        End Sub
 
         Public Overrides Function CreateCommand(commandType As GenericCommandType, commandText As String, useEnhancedTimeout As Boolean) As IGenericCommand
             Return Fake(Of IGenericCommand)(
@@ -120,48 +113,7 @@ Public Class RessourcenlisteTests
                     Return Nothing
                 End Function)
         End Function
-
-        Public Overrides Sub Open(namePasswordCredential As NamePasswordCredential)
-        End Sub
-        Public Overrides Sub Close()
-        End Sub
-        Public Overrides ReadOnly Property IsConnected As Boolean
-        Public Overrides ReadOnly Property LastErrorNumber As GenericConnectionError
-        Protected Overrides Sub BeginTransactionHandler()
-        End Sub
-        Protected Overrides Sub RollbackTransactionHandler()
-        End Sub
-        Protected Overrides Sub CommitTransactionHandler()
-        End Sub
-        Public Overrides Function GetParameterPlaceholder(fieldName As String) As String
-            Return "@" & fieldName
-        End Function
     End Class
-
-    Private NotInheritable Class Proxy
-        Inherits RealProxy
-        Private ReadOnly _answer As Func(Of String, Object(), Object)
-
-        Public Sub New(type As Type, answer As Func(Of String, Object(), Object))
-            MyBase.New(type)
-            _answer = answer
-        End Sub
-
-        Public Overrides Function Invoke(msg As IMessage) As IMessage
-            Dim c = DirectCast(msg, IMethodCallMessage)
-            Return New ReturnMessage(_answer(c.MethodName, c.InArgs), Nothing, 0, c.LogicalCallContext, c)
-        End Function
-    End Class
-
-    Private Shared Function Fake(Of T)(answer As Func(Of String, Object(), Object)) As T
-        Return DirectCast(New Proxy(GetType(T), answer).GetTransparentProxy(), T)
-    End Function
-
-    Private Shared Function Uninitialized(Of T)() As T
-        Dim item = DirectCast(FormatterServices.GetUninitializedObject(GetType(T)), T)
-        GC.SuppressFinalize(item)
-        Return item
-    End Function
 
     <Fact>
     Public Sub FehlenderGespeicherterArbeitsgangWirdNeuEingefuegt()

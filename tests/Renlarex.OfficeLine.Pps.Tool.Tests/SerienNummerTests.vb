@@ -1,9 +1,5 @@
 Imports System.Reflection
-Imports System.Runtime.Remoting.Messaging
-Imports System.Runtime.Remoting.Proxies
-Imports System.Runtime.Serialization
 Imports System.Threading
-Imports Renlarex.Core.Tools
 Imports Renlarex.OfficeLine.Data
 Imports Renlarex.OfficeLine.Data.Devices
 Imports Renlarex.OfficeLine.Engine
@@ -17,15 +13,11 @@ Public Class SerienNummerTests
     ''' finds the numbers held in Vergeben, the one on the tools table reads Werkzeuge.
     ''' </summary>
     Private NotInheritable Class SerienNrConnection
-        Inherits GenericConnection
+        Inherits FakeConnection
 
         Public Vergeben As HashSet(Of String)
         Public Buchungen As New List(Of Dictionary(Of String, Object))
         Public Werkzeuge As List(Of Dictionary(Of String, Object))
-
-        Private Sub New()
-            MyBase.New(Nothing)
-        End Sub
 
         Public Overrides Function CreateCommand(commandType As GenericCommandType, commandText As String, useEnhancedTimeout As Boolean) As IGenericCommand
             Dim nummer As String = Nothing
@@ -44,27 +36,7 @@ Public Class SerienNummerTests
                     Return Nothing
                 End Function)
         End Function
-
-        Public Overrides Sub Open(namePasswordCredential As NamePasswordCredential)
-        End Sub
-        Public Overrides Sub Close()
-        End Sub
-        Public Overrides ReadOnly Property IsConnected As Boolean
-        Public Overrides ReadOnly Property LastErrorNumber As GenericConnectionError
-        Protected Overrides Sub BeginTransactionHandler()
-        End Sub
-        Protected Overrides Sub RollbackTransactionHandler()
-        End Sub
-        Protected Overrides Sub CommitTransactionHandler()
-        End Sub
-        Public Overrides Function GetParameterPlaceholder(fieldName As String) As String
-            Return "@" & fieldName
-        End Function
     End Class
-
-    Private Shared Function Fake(Of T)(answer As Func(Of String, Object(), Object)) As T
-        Return DirectCast(New Proxy(GetType(T), answer).GetTransparentProxy(), T)
-    End Function
 
     Private Shared Function Reader(rows As List(Of Dictionary(Of String, Object))) As IGenericReader
         Dim index As Integer = -1
@@ -81,30 +53,9 @@ Public Class SerienNummerTests
             End Function)
     End Function
 
-    Private NotInheritable Class Proxy
-        Inherits RealProxy
-        Private ReadOnly _answer As Func(Of String, Object(), Object)
-
-        Public Sub New(type As Type, answer As Func(Of String, Object(), Object))
-            MyBase.New(type)
-            _answer = answer
-        End Sub
-
-        Public Overrides Function Invoke(msg As IMessage) As IMessage
-            Dim c = DirectCast(msg, IMethodCallMessage)
-            Return New ReturnMessage(_answer(c.MethodName, c.InArgs), Nothing, 0, c.LogicalCallContext, c)
-        End Function
-    End Class
-
     Private Shared Sub SetField(target As Object, type As Type, name As String, value As Object)
         type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(target, value)
     End Sub
-
-    Private Shared Function Uninitialized(Of T)() As T
-        Dim item = DirectCast(FormatterServices.GetUninitializedObject(GetType(T)), T)
-        GC.SuppressFinalize(item)
-        Return item
-    End Function
 
     ''' <summary>A Mandant with prefix/suffix settings, no periods, and a main device on <paramref name="vergeben"/>.</summary>
     Friend Shared Function Mandant(praefix As String, suffix As String, vergeben As HashSet(Of String), Optional buchungen As List(Of Dictionary(Of String, Object)) = Nothing, Optional werkzeuge As List(Of Dictionary(Of String, Object)) = Nothing) As Mandant
