@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Runtime.Serialization
 Imports Renlarex.OfficeLine.Data.Entities.Main
 Imports Renlarex.OfficeLine.Engine
 
@@ -13,12 +12,6 @@ Friend Module InMemoryMandant
         target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(target, value)
     End Sub
 
-    Private Function Create(Of T)() As T
-        Dim item = DirectCast(FormatterServices.GetUninitializedObject(GetType(T)), T)
-        GC.SuppressFinalize(item)
-        Return item
-    End Function
-
     Public Function Create(ByVal settings As IDictionary(Of Integer, String)) As Mandant
         Const id As Short = 1
         Dim cache As New MandantenSet()
@@ -26,8 +19,8 @@ Friend Module InMemoryMandant
             cache.Add(New MandantenItem(setting.Key, 0, id, "*") With {.Wert = setting.Value})
         Next
 
-        Dim propertyManager = Create(Of PropertyManager)()
-        Dim allUsers = Create(Of PropertiesAllUsers)()
+        Dim propertyManager = Uninitialized(Of PropertyManager)()
+        Dim allUsers = Uninitialized(Of PropertiesAllUsers)()
         SetField(allUsers, "_parent", propertyManager)
         SetField(allUsers, "_mandantId", id)
         SetField(allUsers, "_loaded", True)
@@ -37,10 +30,10 @@ Friend Module InMemoryMandant
         cacheField.SetValue(allUsers, Activator.CreateInstance(cacheField.FieldType, True))
         SetField(propertyManager, "_propertiesAllUsers", allUsers)
 
-        Dim factory = Create(Of ObjectFactory)()
+        Dim factory = Uninitialized(Of ObjectFactory)()
         SetField(factory, "_propertyManager", propertyManager)
 
-        Dim mandant = Create(Of Mandant)()
+        Dim mandant = Uninitialized(Of Mandant)()
         SetField(mandant, "_mandantID", id)
         SetField(mandant, "_objectFactory", factory)
         Return mandant
