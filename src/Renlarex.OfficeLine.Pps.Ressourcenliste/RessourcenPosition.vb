@@ -1363,6 +1363,8 @@ Public Class RessourcenPosition
                         If RessourceNummerAG <> String.Empty Then
                             neArbeitsgangPosition = New RessourcenArbeitsgangPosition(Mandant)
                             neArbeitsgangPosition.Reset()
+                            neArbeitsgangPosition.RessourceTypAG = Me.RessourceTypAG
+                            neArbeitsgangPosition.RessourceNummerAG = Me.RessourceNummerAG
                             ArbeitsgangPositionen.Add(neArbeitsgangPosition) 'Zur Bildung der Summe vor Save notwendig
                             ' On failure a warning has already been logged. The added entry is
                             ' removed and the default number cleared, while RessourceTypAG

@@ -1,3 +1,4 @@
+Imports System.Collections.Concurrent
 Imports System.Reflection
 Imports System.Runtime.Serialization
 Imports Renlarex.OfficeLine.Data
@@ -140,6 +141,78 @@ Public Class RessourcenlisteTests
         Assert.True(CBool(saved))
         Assert.False(position.IsNew)
         Assert.StartsWith("INSERT INTO KHKPpsRessourcenAGPositionen", statements.Single())
+    End Sub
+
+    ''' <summary>
+    ''' The main device's connection: each query, and each lookup by its where clause, answers the
+    ''' row of the first entry of Rows whose key the statement contains, or no row.
+    ''' </summary>
+    Private NotInheritable Class StammdatenConnection
+        Inherits FakeConnection
+
+        Public Rows As Dictionary(Of String, Dictionary(Of String, Object))
+
+        Public Function Row(statement As String) As Dictionary(Of String, Object)
+            Return Rows.Where(Function(r) statement.Contains(r.Key)).Select(Function(r) r.Value).FirstOrDefault()
+        End Function
+
+        Public Overrides Function CreateCommand(commandType As GenericCommandType, commandText As String, useEnhancedTimeout As Boolean) As IGenericCommand
+            Dim row = Me.Row(commandText)
+            Dim gelesen As Boolean = False
+            Dim reader = Fake(Of IGenericReader)(
+                Function(m, a)
+                    Select Case m
+                        Case "Read"
+                            gelesen = Not gelesen AndAlso row IsNot Nothing
+                            Return gelesen
+                        Case "Contains"
+                            Return row.ContainsKey(CStr(a(0)))
+                        Case "GetString", "get_Item"
+                            Return If(row.ContainsKey(CStr(a(0))), row(CStr(a(0))), String.Empty)
+                        Case "GetInt16"
+                            Return If(row.ContainsKey(CStr(a(0))), row(CStr(a(0))), 0S)
+                        Case "GetDecimal"
+                            Return If(row.ContainsKey(CStr(a(0))), row(CStr(a(0))), 0D)
+                    End Select
+                    Return Nothing
+                End Function)
+            Return Fake(Of IGenericCommand)(Function(m, a) If(m = "ExecuteReader", reader, Nothing))
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub ArbeitsgangUebernimmtSeineDefaultRessource()
+        Dim connection = Uninitialized(Of StammdatenConnection)()
+        connection.Rows = New Dictionary(Of String, Dictionary(Of String, Object)) From {
+            {"PpsArbeitsgaenge", New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase) From {
+                {"DefaultRessourceTyp", 2S}, {"DefaultRessourcenummer", "KG1"}, {"Bezeichnung1", "Drehen"}, {"Umrechnungsfaktor", 1D}}},
+            {"KapGruppe = 'KG1'", New Dictionary(Of String, Object) From {{"Matchcode", "Drehgruppe"}}}}
+        GetType(GenericConnection).GetField("_lookup", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(connection,
+            Fake(Of IDataLookup)(Function(m, a) If(connection.Row(CStr(a(2)))?("Matchcode"), a(3))))
+        Dim coordinator As New ExcludingTransactionCoordinator(True)
+        GetType(ExcludingTransactionCoordinator).GetField("_currentConnection", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(coordinator, connection)
+        Dim device = Uninitialized(Of MainDevice)()
+        GetType(GenericDevice).GetField("_transactionCoordinator", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(device, coordinator)
+        ' The sub-lines' custom fields: none.
+        Dim felder = Uninitialized(Of UserDefinedFieldManager)()
+        Dim cache As New ConcurrentDictionary(Of String, UserDefinedFieldCollection)(StringComparer.OrdinalIgnoreCase)
+        cache("RessourcenAgPosition") = New UserDefinedFieldCollection()
+        GetType(UserDefinedFieldManager).GetField("_cache", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(felder, cache)
+        GetType(UserDefinedFieldManager).GetField("_cacheLock", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(felder, New Object())
+        Dim factory = Uninitialized(Of ObjectFactory)()
+        GetType(ObjectFactory).GetField("_userDefinedFieldManager", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(factory, felder)
+        Dim mandant = Uninitialized(Of Mandant)()
+        GetType(Mandant).GetField("_mainDevice", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, device)
+        GetType(Mandant).GetField("_objectFactory", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, factory)
+        GetType(Mandant).GetField("_applicationStateInfo", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, New ApplicationStateInfo())
+        Dim position As New RessourcenPosition(mandant) With {.RessourceTyp = "AG"}
+
+        Assert.True(position.SetArbeitsgang("AG10"))
+
+        Assert.Equal(Konstanten.RessourcenListeTypKapazitaetsstellenArten.Kapazitaetsgruppe, position.RessourceTypAG)
+        Assert.Equal("KG1", position.RessourceNummerAG)
+        Assert.Equal("Drehgruppe", position.RessourceMatchcodeAG)
+        Assert.Equal("KG1", position.ArbeitsgangPositionen.Single().RessourceNummerAG)
     End Sub
 
 End Class
