@@ -112,7 +112,7 @@ Public Class PriveTor
 
         Catch ex As Exception
             _logger.Log(LogLevel.Error, ex.ToString())
-            If ex.HResult = &H80131500 Then 'Passwort abgelaufen
+            If ex.HResult = &H800403F7 Then 'Passwort abgelaufen: die Datenbank lehnt die Anmeldung ab (GenericDeviceConnectException 1015)
                 KillService()
             Else
                 Throw ex
@@ -303,7 +303,7 @@ Public Class PriveTor
             _fileSystemWatcher.EnableRaisingEvents = True
         Catch ex As Exception
 
-            If ex.HResult = &H80131500 Then 'Passwort abgelaufen
+            If ex.HResult = &H800403F7 Then 'Passwort abgelaufen: die Datenbank lehnt die Anmeldung ab (GenericDeviceConnectException 1015)
                 KillService()
             End If
 
@@ -497,7 +497,7 @@ Public Class PriveTor
 
         Catch ex As Exception
 
-            If ex.HResult = &H80131500 Then 'Passwort abgelaufen
+            If ex.HResult = &H800403F7 Then 'Passwort abgelaufen: die Datenbank lehnt die Anmeldung ab (GenericDeviceConnectException 1015)
                 Try
                     LogHelper.ChangeXMLLogTargetToDefault()
                 Catch exCGG As Exception

@@ -80,6 +80,20 @@ Public Class FolderWatchTests
         Assert.True(IO.File.Exists(file))
         Assert.False(Directory.Exists(Path.Combine(_host.ImportFolder, "Processed")))
     End Sub
+
+    <Fact>
+    Public Sub AFailedLoginOfTheXmlFolderLeavesTheServiceRunning()
+        Assert.True(_host.Listening(), _host.Log())
+        IO.File.WriteAllText(Path.Combine(_host.ImportFolder, "login.xml"), "<xml><transactions/></xml>")
+
+        ' The folder job logs the login's exception itself once it has handled it.
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(20)
+        Do Until _host.Log().Contains("PriveTor.PriveTor Renlarex.Core.MultiUser.MultiUserException") OrElse DateTime.Now > deadline
+            Thread.Sleep(250)
+        Loop
+
+        Assert.True(_host.Listening(), _host.Log())
+    End Sub
 End Class
 
 <Collection("PriveTor")>

@@ -6,7 +6,7 @@ Imports System.Threading
 ''' <summary>
 ''' Runs PriveTor.exe the way it is started here: a copy of the build output in a temp folder,
 ''' a PriveTor.exe.config with a free port and the temp Import/Archiv folders, started by
-''' mono-service. The service ends itself on a failed ERP login, so each fixture has its own.
+''' mono-service. A login the database refuses ends the service, so each fixture has its own.
 ''' </summary>
 Public Class ServiceHost
     Implements IDisposable
