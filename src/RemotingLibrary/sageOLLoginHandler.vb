@@ -187,6 +187,7 @@ Public Class sageOLLoginHandler
 
         Catch ex As MandantException
             sageOLApplicationHandler._logger.Log(LogLevel.Error, ex.ToString)
+            Throw ex
         Catch ex As Renlarex.OfficeLine.Data.GenericDeviceConnectException
             sageOLApplicationHandler._logger.Log(LogLevel.Error, ex.ToString)
             sageOLApplicationHandler._logger.Log(LogLevel.Error, "Bitte überprüfen Sie die SQL Server Verbindung.")
