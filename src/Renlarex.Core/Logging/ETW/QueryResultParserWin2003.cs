@@ -152,9 +152,9 @@ namespace Renlarex.Core.Logging.ETW
 
             if (_logmanQueryResult.TryGetValue("File Mode", out string fileMode))
             {
-                // Any mode text without "RealTime" is treated as a file session; without a "File
+                // Any mode text without "Real Time" is treated as a file session; without a "File
                 // Mode" line, both flags stay false.
-                if (fileMode.Contains("RealTime"))
+                if (fileMode.Contains("Real Time"))
                 {
                     _isFileSession = false;
                     _isRealtimeSession = true;
