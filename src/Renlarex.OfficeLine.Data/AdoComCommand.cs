@@ -211,8 +211,9 @@ namespace Renlarex.OfficeLine.Data
 			{
 				// Statements that produce no rows (for example row counts from preceding
 				// statements) give closed record sets; skip them until one with rows is open. A
-				// batch with no row-returning statement at all keeps looping on a null result.
-				while (recordset.State == (int)ObjectStateEnum.adStateClosed)
+				// batch with no row-returning statement at all ends with a null record set, which
+				// is returned.
+				while (recordset != null && recordset.State == (int)ObjectStateEnum.adStateClosed)
 				{
 					object recordsAffected;
 					recordset = recordset.NextRecordset(out recordsAffected);
