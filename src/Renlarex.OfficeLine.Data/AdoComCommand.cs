@@ -384,7 +384,8 @@ namespace Renlarex.OfficeLine.Data
 					size = bytes.Length;
 				}
 			}
-			else if (parameter.Type == DataType.adVarChar || parameter.Type == DataType.adLongVarChar)
+			else if (parameter.Type == DataType.adVarChar || parameter.Type == DataType.adLongVarChar ||
+			         parameter.Type == DataType.adVarWChar || parameter.Type == DataType.adLongVarWChar)
 			{
 				var stringParameter = value as string;
 				if (stringParameter != null)
