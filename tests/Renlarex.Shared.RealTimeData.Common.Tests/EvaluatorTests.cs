@@ -33,9 +33,16 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
         [InlineData("IIF(2 > 1, \"yes\", \"no\")", "String:yes")]
         [InlineData("ROUND(2.345, 2, 0)", "Decimal:2.35")]
         [InlineData("YEAR(DATESERIAL(2020, 2, 29))", "Integer:2020")]
+        [InlineData("ISEMPTY(#T10:30:15#)", "Boolean:False")]
         public void Functions(string expression, string expected)
         {
             Assert.Equal(expected, Eval(expression));
+        }
+
+        [Fact]
+        public void WholeNumbers_BeyondTheIntegerRange_StayDecimal()
+        {
+            Assert.Equal("Decimal:10000000000", Eval("100000*100000"));
         }
 
         [Fact]

@@ -1790,7 +1790,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
                 switch (i)
                 {
                     case 2:
-                    case 6:
+                    case 5:
                         if (c != ':')
                         {
                             return false;
@@ -1989,9 +1989,9 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
                         break;
 
                     case Enumerations.DataTypeSimple.Decimal:
-                        // Whole decimals are stored as Integer: 3.0 becomes Integer 3. The (int)
-                        // cast throws an OverflowException for whole values outside the int range.
-                        if ((decimal) operand == Math.Floor((decimal) operand))
+                        // Whole decimals within the int range are stored as Integer: 3.0 becomes
+                        // Integer 3. Larger whole values stay Decimal.
+                        if ((decimal) operand == Math.Floor((decimal) operand) && (decimal) operand >= int.MinValue && (decimal) operand <= int.MaxValue)
                         {
                             _operand = (int) (decimal) operand;
                             _operandType = Enumerations.DataTypeSimple.Integer;
@@ -2040,10 +2040,10 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
 
             public Operand(decimal operandDecimal, int position)
             {
-                // Same narrowing as the typed constructor: whole values become Integer and must
-                // fit in an int. For example, 7/2 = 3.5 stays Decimal, while 6/2 = 3 becomes
+                // Same narrowing as the typed constructor: whole values within the int range
+                // become Integer. For example, 7/2 = 3.5 stays Decimal, while 6/2 = 3 becomes
                 // Integer.
-                if (operandDecimal == Math.Floor(operandDecimal))
+                if (operandDecimal == Math.Floor(operandDecimal) && operandDecimal >= int.MinValue && operandDecimal <= int.MaxValue)
                 {
                     _operand = (int) operandDecimal;
                     _operandType = Enumerations.DataTypeSimple.Integer;
