@@ -157,13 +157,9 @@ namespace Renlarex.Shared.RealTimeData.Common
 
 	public class DeleteRecentListResponse : ServiceOperationResponseBase
 	{
-        /// <summary>
-        /// Returns a GetRecentListResponse, not a DeleteRecentListResponse, so callers get the
-        /// get-list type here.
-        /// </summary>
-        public static GetRecentListResponse ErrorResponse(string error)
+        public static DeleteRecentListResponse ErrorResponse(string error)
         {
-            return new GetRecentListResponse { Success = false, Error = error };
+            return new DeleteRecentListResponse { Success = false, Error = error };
         }
 
         public DeleteRecentListResponse()
