@@ -122,9 +122,7 @@ namespace Renlarex.Shared.RealTimeData.Common
             switch (propertyName)
             {
                 case MetadataConstants.Type:
-                    // A zero type counts as missing, so the FilterIndex branches that test Type ==
-                    // 0 are only reached when Validate(FilterIndex) is called on its own, as
-                    // Validate() stops at the Type check.
+                    // A zero type counts as missing.
                     if (Type == 0)
                     {
                         throw new ValidationNullException(MetadataConstants.Type);
@@ -137,14 +135,14 @@ namespace Renlarex.Shared.RealTimeData.Common
                     break;
 
                 case MetadataConstants.FilterIndex:
-                    // A link with a type must leave FilterIndex at 0; only a type of 0 uses the
-                    // filter index, and then it must be between 1 and 9.
-                    if (Type != 0 && FilterIndex != 0)
+                    // Only the filter type -1 uses the filter index, and then it must be between
+                    // 1 and 9; any other type must leave FilterIndex at 0.
+                    if (Type != -1 && FilterIndex != 0)
                     {
                         throw new ValidationException(MetadataConstants.FilterIndex, FilterIndex, Properties.Resources.Error_ValueHasToBeZeroFormat(propertyName));
                     }
 
-                    if (Type == 0)
+                    if (Type == -1)
                     {
                         ValidationHelper.ValidateRange(MetadataConstants.FilterIndex, FilterIndex, 1, 9);
                     }

@@ -30,5 +30,14 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
 
             parent.Validate("AccessPermissionNodeName");
         }
+
+        [Fact]
+        public void LinkField_OfTheFilterType_TakesAFilterIndex()
+        {
+            var field = new LinkPartLinkField { Type = -1, FilterIndex = 3 };
+
+            field.Validate("Type");
+            field.Validate("FilterIndex");
+        }
     }
 }
