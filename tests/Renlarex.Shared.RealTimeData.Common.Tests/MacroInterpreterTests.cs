@@ -58,6 +58,15 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
         }
 
         [Fact]
+        public void ContextMenuParameter_WithAWholeNumber_IsTypedInteger()
+        {
+            var args = new CallContextMenuParameters { Parameters = new NamedParameters() };
+            args.Parameters.Add(new NamedParameter { Name = "Kopien", Value = "2" });
+
+            Assert.Equal(Enumerations.DataTypeSimple.Integer, Assert.Single(args.NamedParameters).DataType);
+        }
+
+        [Fact]
         public void EndIfWithoutIf_FailsAsMacroException()
         {
             Assert.Throws<MacroException>(() => Run(out _, new Macro(Cmd.EndIf)));

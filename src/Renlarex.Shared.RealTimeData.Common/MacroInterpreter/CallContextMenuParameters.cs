@@ -54,13 +54,12 @@ namespace Renlarex.Shared.RealTimeData.Common.MacroInterpreter
 					int newInt;
 					bool newBool;
 					// Numeric parsing runs last and is skipped for quoted values, so "\"42\"" stays
-					// String. Decimal is tried before Integer, so whole numbers
-					// are always typed Decimal and the Integer branch is never reached.
+					// String. Integer is tried before Decimal, so whole numbers are typed Integer.
 					if (dType != Enumerations.DataTypeSimple.String) {
-						if (decimal.TryParse(val, out newDecimal))
-							dType = Enumerations.DataTypeSimple.Decimal;
-						else if (int.TryParse(val, out newInt))
+						if (int.TryParse(val, out newInt))
 							dType = Enumerations.DataTypeSimple.Integer;
+						else if (decimal.TryParse(val, out newDecimal))
+							dType = Enumerations.DataTypeSimple.Decimal;
 						else if (bool.TryParse(val, out newBool))
 							dType = Enumerations.DataTypeSimple.Boolean;
 					}
