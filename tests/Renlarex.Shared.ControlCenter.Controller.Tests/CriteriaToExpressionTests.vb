@@ -30,6 +30,16 @@ Public Class CriteriaToExpressionTests
     End Sub
 
     <Fact>
+    Public Sub YearToDateFilterMatchesToday()
+        Dim afternoon = Date.Today.AddHours(15.5)
+
+        Dim range = DirectCast(DevExpressCreteriaToExpressionVisitor.Process(New FunctionOperator(FunctionOperatorType.IsYearToDate, New OperandProperty("Due"))), LogicalAndExpression).Children
+
+        Assert.Equal(New Date(Date.Today.Year, 1, 1), Bound(range(0)))
+        Assert.InRange(afternoon, Bound(range(0)), Bound(range(1)).AddTicks(-1))
+    End Sub
+
+    <Fact>
     Public Sub GridLikeFilterTestsTheColumn()
         Dim filter As New FieldFilter() With {.FieldName = "Name", .FilterType = FilterType.ContainsMatchStart, .FilterValue1 = "%or%"}
 

@@ -118,9 +118,9 @@ Namespace [Shared].Expressions
                     Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeLastMonth, FunctionOperatorType.LocalDateTimeThisMonth)
                 Case FunctionOperatorType.IsLastYear
                     Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeLastYear, FunctionOperatorType.LocalDateTimeThisYear)
-                ' Today is the exclusive upper bound, so values on today itself are not included.
+                ' Tomorrow is the exclusive upper bound, so the period runs up to and including today.
                 Case FunctionOperatorType.IsYearToDate
-                    Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeThisYear, FunctionOperatorType.LocalDateTimeToday)
+                    Return GetOutlookIntervalExpression(theOperator.Operands(0).Accept(Me), FunctionOperatorType.LocalDateTimeThisYear, FunctionOperatorType.LocalDateTimeTomorrow)
                 Case Else
                     Throw New NotImplementedException($"FunctionOperatorType: {theOperator.OperatorType}")
             End Select
