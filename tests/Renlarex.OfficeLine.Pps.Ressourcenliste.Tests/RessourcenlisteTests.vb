@@ -95,6 +95,18 @@ Public Class RessourcenlisteTests
         Assert.Equal(0, benutzt.BelegPositionsHandle)
     End Sub
 
+    ''' <summary>A Mandant whose main device runs on <paramref name="connection"/>, its lookups answered by <paramref name="lookup"/>.</summary>
+    Private Shared Function MandantAuf(connection As FakeConnection, lookup As IDataLookup) As Mandant
+        GetType(GenericConnection).GetField("_lookup", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(connection, lookup)
+        Dim coordinator As New ExcludingTransactionCoordinator(True)
+        GetType(ExcludingTransactionCoordinator).GetField("_currentConnection", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(coordinator, connection)
+        Dim device = Uninitialized(Of MainDevice)()
+        GetType(GenericDevice).GetField("_transactionCoordinator", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(device, coordinator)
+        Dim mandant = Uninitialized(Of Mandant)()
+        GetType(Mandant).GetField("_mainDevice", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, device)
+        Return mandant
+    End Function
+
     ''' <summary>
     ''' The main device's connection: a lookup finds no row, and each statement run is kept in
     ''' Statements.
@@ -121,14 +133,7 @@ Public Class RessourcenlisteTests
         Dim statements As New List(Of String)
         Dim connection = Uninitialized(Of LeereConnection)()
         connection.Statements = statements
-        GetType(GenericConnection).GetField("_lookup", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(connection,
-            Fake(Of IDataLookup)(Function(m, a) If(m = "RowExists", CObj(False), Nothing)))
-        Dim coordinator As New ExcludingTransactionCoordinator(True)
-        GetType(ExcludingTransactionCoordinator).GetField("_currentConnection", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(coordinator, connection)
-        Dim device = Uninitialized(Of MainDevice)()
-        GetType(GenericDevice).GetField("_transactionCoordinator", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(device, coordinator)
-        Dim mandant = Uninitialized(Of Mandant)()
-        GetType(Mandant).GetField("_mainDevice", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, device)
+        Dim mandant = MandantAuf(connection, Fake(Of IDataLookup)(Function(m, a) If(m = "RowExists", CObj(False), Nothing)))
 
         ' A stored operation line whose stored sub-line row (77) no longer exists.
         Dim position As New RessourcenPosition(mandant) With {.RessourceTyp = "AG", .BelegPositionsHandle = 5}
@@ -187,12 +192,7 @@ Public Class RessourcenlisteTests
             {"PpsArbeitsgaenge", New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase) From {
                 {"DefaultRessourceTyp", 2S}, {"DefaultRessourcenummer", "KG1"}, {"Bezeichnung1", "Drehen"}, {"Umrechnungsfaktor", 1D}}},
             {"KapGruppe = 'KG1'", New Dictionary(Of String, Object) From {{"Matchcode", "Drehgruppe"}}}}
-        GetType(GenericConnection).GetField("_lookup", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(connection,
-            Fake(Of IDataLookup)(Function(m, a) If(connection.Row(CStr(a(2)))?("Matchcode"), a(3))))
-        Dim coordinator As New ExcludingTransactionCoordinator(True)
-        GetType(ExcludingTransactionCoordinator).GetField("_currentConnection", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(coordinator, connection)
-        Dim device = Uninitialized(Of MainDevice)()
-        GetType(GenericDevice).GetField("_transactionCoordinator", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(device, coordinator)
+        Dim mandant = MandantAuf(connection, Fake(Of IDataLookup)(Function(m, a) If(connection.Row(CStr(a(2)))?("Matchcode"), a(3))))
         ' The sub-lines' custom fields: none.
         Dim felder = Uninitialized(Of UserDefinedFieldManager)()
         Dim cache As New ConcurrentDictionary(Of String, UserDefinedFieldCollection)(StringComparer.OrdinalIgnoreCase)
@@ -201,8 +201,6 @@ Public Class RessourcenlisteTests
         GetType(UserDefinedFieldManager).GetField("_cacheLock", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(felder, New Object())
         Dim factory = Uninitialized(Of ObjectFactory)()
         GetType(ObjectFactory).GetField("_userDefinedFieldManager", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(factory, felder)
-        Dim mandant = Uninitialized(Of Mandant)()
-        GetType(Mandant).GetField("_mainDevice", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, device)
         GetType(Mandant).GetField("_objectFactory", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, factory)
         GetType(Mandant).GetField("_applicationStateInfo", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(mandant, New ApplicationStateInfo())
         Dim position As New RessourcenPosition(mandant) With {.RessourceTyp = "AG"}
