@@ -1,7 +1,10 @@
 using System;
 using System.IO;
+using System.Reflection;
 using Renlarex.Core.Settings;
+using Renlarex.OfficeLine.Shared.ServerConfiguration;
 using Renlarex.Settings.OfficeLine;
+using Renlarex.Shared.ApplicationServer;
 using Xunit;
 
 namespace Renlarex.OfficeLine.Shared.Tests
@@ -100,6 +103,30 @@ namespace Renlarex.OfficeLine.Shared.Tests
             var access = new ConfigurationAccess("NoSuchApp" + Guid.NewGuid().ToString("N"), "1.0");
             var ex = Assert.Throws<SettingsAccessException>(() => access.ValidateCommonSettings());
             Assert.Contains(access.GetConfigFileName(true), ex.Message);
+        }
+
+        private static object CallProxy(string method, HostConfiguration host, string authentication, string protocol)
+        {
+            return typeof(ServerConfigurationProxy).GetMethod(method, BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, new object[] { host, authentication, protocol });
+        }
+
+        [Theory]
+        [InlineData("https://srv:5493/sdata/", "https", 5493)]
+        [InlineData("https://srv/sdata/", "https", 443)]
+        [InlineData("http://srv/sdata/", "http", 80)]
+        public void EndpointPortIsTheSchemeDefaultWhenTheAddressHasNone(string address, string protocol, int port)
+        {
+            var host = new HostConfiguration("srv", 1, HostConfiguration.State.Running);
+            host.SDataEndpointConfiguration.Add(new Endpoint { Name = protocol + "Basic", Address = address, Authentication = "Basic" });
+            Assert.Equal(port, CallProxy("ExtractPort", host, "Basic", protocol));
+        }
+
+        [Fact]
+        public void RunningHostWithoutEndpointForTheAuthenticationIsUnavailable()
+        {
+            var host = new HostConfiguration("127.0.0.1", 1, HostConfiguration.State.Running);
+            host.SDataEndpointConfiguration.Add(new Endpoint { Name = "httpsWindows", Address = "https://127.0.0.1:5493/sdata/", Authentication = "Windows" });
+            Assert.False((bool)CallProxy("IsAvailable", host, "Basic", "https"));
         }
     }
 }

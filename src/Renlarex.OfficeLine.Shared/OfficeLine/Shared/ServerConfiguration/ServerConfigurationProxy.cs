@@ -253,9 +253,17 @@ namespace Renlarex.OfficeLine.Shared.ServerConfiguration
 				return false;
 			}
 
-			// This sits outside the try, so a missing port ends in an InvalidOperationException
-			// that reaches the caller instead of counting as unavailable.
-			var port = ExtractPort(host, authentication, protocol);
+			// A host with no endpoint for this authentication and scheme cannot serve the request,
+			// so it counts as unavailable and the other hosts are still asked.
+			int port;
+			try
+			{
+				port = ExtractPort(host, authentication, protocol);
+			}
+			catch (InvalidOperationException)
+			{
+				return false;
+			}
 			var endpointKey = string.Join(":", host.Host, port);
 			if (_availableEndpoints.ContainsKey(endpointKey))
 			{
@@ -377,7 +385,9 @@ namespace Renlarex.OfficeLine.Shared.ServerConfiguration
 				var match = regex.Match(item.Address);
 				if (match.Success && StringHelper.EqualsIgnCase(match.Result(@"${protocol}"), protocol))
 				{
-                    int.TryParse(match.Result(@"${port}").Trim(':'), out int port);
+                    // Without an explicit port the scheme's default port applies.
+                    if (!int.TryParse(match.Result(@"${port}").Trim(':'), out int port))
+                        port = StringHelper.EqualsIgnCase(protocol, Uri.UriSchemeHttps) ? 443 : 80;
 					return port;
 				}
 			}
