@@ -40,6 +40,8 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
 
             var literal = Assert.IsType<EqualsExpression>(Conversion.StringToExpression("Firma = \"A & B\""));
             Assert.Equal("A & B", Assert.IsType<LiteralExpression>(literal.Right).Value);
+            literal = Assert.IsType<EqualsExpression>(Conversion.StringToExpression("Nr = \"50%25 #1+2\""));
+            Assert.Equal("50%25 #1+2", Assert.IsType<LiteralExpression>(literal.Right).Value);
 
             Assert.Null(Conversion.StringToExpression(""));
         }

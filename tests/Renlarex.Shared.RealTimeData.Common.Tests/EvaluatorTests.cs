@@ -22,6 +22,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
         [InlineData("2^3*2", "Integer:16")]
         [InlineData("10-4-3", "Integer:3")]
         [InlineData("1+7 MOD 5", "Integer:3")]
+        [InlineData("9 MOD 5\\2", "Integer:1")]
         [InlineData("1 < 2 AND NOT 3 > 4", "Boolean:True")]
         public void Operators_FollowPrecedence(string expression, string expected)
         {
@@ -34,6 +35,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Tests
         [InlineData("ROUND(2.345, 2, 0)", "Decimal:2.35")]
         [InlineData("YEAR(DATESERIAL(2020, 2, 29))", "Integer:2020")]
         [InlineData("ISEMPTY(#T10:30:15#)", "Boolean:False")]
+        [InlineData("GETDATAREFVALUE(TRUE, 0)", "Boolean:True")]
         public void Functions(string expression, string expected)
         {
             Assert.Equal(expected, Eval(expression));

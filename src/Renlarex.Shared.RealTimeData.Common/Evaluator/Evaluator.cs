@@ -530,7 +530,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
 
                                 case '\\':
                                     // \ reduces * / % ^ and the signs, but not MOD.
-                                    Compute(stackOperator, stackOperand, "(XOAN<>=KGU&+-", suppressCalculationErrors, i, expression);
+                                    Compute(stackOperator, stackOperand, "(XOAN<>=KGU&+-M", suppressCalculationErrors, i, expression);
                                     break;
 
                                 case '&':
@@ -1683,7 +1683,7 @@ namespace Renlarex.Shared.RealTimeData.Common.Evaluator
                             case Enumerations.DataTypeSimple.Integer:
                             case Enumerations.DataTypeSimple.Decimal:
                             case Enumerations.DataTypeSimple.Duration:
-                                result = dateRef.OperandString;
+                                result = dateRef.OperandObject;
                                 break;
 
                             case Enumerations.DataTypeSimple.Date:

@@ -1255,8 +1255,9 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
                 if (inAnExpressionBlock)
                 {
                     // Within a literal, a single quote is doubled so it survives inside the
-                    // single-quoted output, and a backslash is replaced by MaskBackSlash so the
-                    // URI parse below does not read it as an escape.
+                    // single-quoted output, a backslash is replaced by MaskBackSlash so the
+                    // URI parse below does not read it as an escape, and % & # + are
+                    // percent-encoded so the URI parse gives them back unchanged.
                     if (markKeywordAlreadyProcessed)
                     {
                         replacedExpression += "'";
@@ -1268,6 +1269,10 @@ namespace Renlarex.Shared.RealTimeData.Common.Utilities
                     else if (expressionString[i] == '\\')
                     {
                         replacedExpression += MaskBackSlash;
+                    }
+                    else if ("%&#+".IndexOf(expressionString[i]) >= 0)
+                    {
+                        replacedExpression += Uri.EscapeDataString(expressionString[i].ToString());
                     }
                     else
                     {
