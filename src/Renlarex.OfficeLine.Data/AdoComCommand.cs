@@ -246,6 +246,7 @@ namespace Renlarex.OfficeLine.Data
 				ParameterMappingStrategy.Initialize(GetFilteredCommandText());
 
 				_realCommand.CommandText = ParameterMappingStrategy.CommandText;
+				_realCommand.CommandTimeout = _adoComConnection.ConnectionSettings.GetTimeout(UseEnhancedTimeout);
 				_realCommand.Prepared = true;
 			}
 		}
@@ -300,7 +301,8 @@ namespace Renlarex.OfficeLine.Data
 				ParameterMappingStrategy.Initialize(GetFilteredCommandText());
 
 				_realCommand.CommandText = ParameterMappingStrategy.CommandText;
-				// Timeout is set only on first initialization together with the rewritten text.
+				// Timeout is set on first initialization together with the rewritten text, here or
+				// in Prepare.
 				_realCommand.CommandTimeout = _adoComConnection.ConnectionSettings.GetTimeout(UseEnhancedTimeout);
 			}
 
